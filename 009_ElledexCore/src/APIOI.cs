@@ -1,0 +1,314 @@
+using Elledex.Core.Items;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using Microsoft.Win32;
+using PGK.Extensions;
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+
+namespace Elledex.Core {
+
+    public sealed partial class APIOI
+    {
+        /// <summary>
+        /// Runs the whole set-up once; any failure inside the outer try ends it quietly by setting
+        /// inCompleteConfig instead of throwing to the caller. configInit lets set-up go on even
+        /// when neither configuration file exists yet.
+        /// </summary>
+        public static void InitAPI(bool configInit = false)
+        {
+            try
+            {
+                try
+                {
+                    // Clears the temporary folder left by an earlier run; a failure here is
+                    // swallowed so a locked file cannot stop initialisation.
+                    if (Directory.Exists(tmpFolderPath))
+                        Directory.Delete(tmpFolderPath, true);
+                }
+                catch (Exception ex1)
+                {
+                    ProjectData.SetProjectError(ex1);
+                    var ex = ex1;
+                    ProjectData.ClearProjectError();
+                }
+                // A stored licence is used when present, otherwise one is fetched; without the API
+                // module, set-up ends in the outer catch.
+                if (!MiscellaneousExtension.IfNull(Common.LicInfo, LicenceInfo.GetLicenceInfo()).ModulAPI)
+                {
+                    throw new Exception("API - Keine Lizenz.");
+                }
+
+                // A settings key counts only if it exists and holds the
+                // FunktionskennzeichenErsetzenInBetrefftext subkey; a null key from OpenSubKey
+                // gives false.
+                var validKey = new Func<RegistryKey, bool>(x => x is object && x.GetSubKeyNames().Contains("FunktionskennzeichenErsetzenInBetrefftext"));
+                // Checked in order: current user 32-bit, current user 64-bit, local machine
+                // 32-bit, local machine 64-bit. Each later view is read only while flag is still
+                // false.
+                var registryKeyHkcu1Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                bool flag;
+
+                try
+                {
+                    flag = validKey(registryKeyHkcu1Software3);
+                }
+                finally
+                {
+                    registryKeyHkcu1Software3?.Dispose();
+                }
+
+                try
+                {
+                    if (!flag)
+                    {
+                        var registryKeyHkcu2Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                        try
+                        {
+                            flag = validKey(registryKeyHkcu2Software3);
+                        }
+                        finally
+                        {
+                            registryKeyHkcu2Software3?.Dispose();
+                        }
+                    }
+                }
+                catch (Exception ex2)
+                {
+                    ProjectData.SetProjectError(ex2);
+                    var ex = ex2;
+                    ProjectData.ClearProjectError();
+                }
+
+                // Unlike the other three lookups, an exception from this one is not caught here
+                // and goes to the outer catch.
+                if (!flag)
+                {
+                    var registryKeyHklm1Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                    try
+                    {
+                        flag = validKey(registryKeyHklm1Software3);
+                    }
+                    finally
+                    {
+                        registryKeyHklm1Software3?.Dispose();
+                    }
+                }
+
+                if (!flag)
+                {
+                    try
+                    {
+                        var registryKeyHklm2Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                        try
+                        {
+                            flag = validKey(registryKeyHklm2Software3);
+                        }
+                        finally
+                        {
+                            registryKeyHklm2Software3?.Dispose();
+                        }
+                    }
+                    catch (Exception ex3)
+                    {
+                        ProjectData.SetProjectError(ex3);
+                        var ex = ex3;
+                        ProjectData.ClearProjectError();
+                    }
+                }
+
+                // With no settings key found, the MSGraph helper next to the add-in is the only
+                // option, and it also needs a global or local configuration file unless configInit
+                // is set.
+                if (!flag)
+                {
+
+                    var startupPathAPIMSGraph = Path.Combine(Application.StartupPath, "Elledex.API.MSGraph.exe");
+                    ApiType = APIOI.ApiKind.MSGraph;
+                    if (File.Exists(startupPathAPIMSGraph))
+                    {
+                        if (File.Exists(Conversions.ToString(APIConfigPathGlobal)) || File.Exists(Conversions.ToString(APIConfigPathLocal)) || configInit)
+                        {
+                            APIOI.startupPathAPI = startupPathAPIMSGraph;
+                            FunctionModeKey = "BS";
+                        }
+                        else
+                        {
+                            // ApiType is set back to API before throwing, so a failed lookup never
+                            // leaves MSGraph recorded as the kind.
+                            ApiType = APIOI.ApiKind.API;
+                            throw new Exception("Unvollständige konfiguration (2).");
+                        }
+                    }
+                    else
+                    {
+                        ApiType = APIOI.ApiKind.API;
+                        throw new Exception("Unvollständige konfiguration (2).");
+                    }
+                }
+
+                try
+                {
+                    // The version check is advisory: the exception raised for an outdated helper
+                    // is caught just below and logged, so set-up still goes on after the message
+                    // box. It only applies to eAkte 1.0.x and windream 1.0.x or 1.1.x.
+                    var fVersion = FileVersionInfo.GetVersionInfo(startupPathAPI).FileVersion;
+                    if (ApiType == APIOI.ApiKind.eAkte && fVersion.StartsWith("1.0") || ApiType == APIOI.ApiKind.windream && (fVersion.StartsWith("1.1") || fVersion.StartsWith("1.0")))
+                    {
+                        ControlExtension.ShowMsgBox("Sie nutzen eine veraltete Version der {1}-API.{0}{0}Bitte aktualiseren Sie diese umgehend!".FormatWith("\r\n", ApiType.ToString()));
+                        throw new Exception("Unvollständige konfiguration (3).");
+                    }
+                }
+                catch (Exception ex44)
+                {
+                    ProjectData.SetProjectError(ex44);
+                    var ex = ex44;
+                    MiscellaneousExtension.Save(ex);
+                    ProjectData.ClearProjectError();
+                }
+
+                // The request and response exchange folders must exist before the test transfer; a
+                // stale API.xml is removed so the transfer does not pick up an old request.
+                Directory.CreateDirectory(Conversions.ToString(TransFolderPathAPI));
+                Directory.CreateDirectory(Conversions.ToString(TransFolderPathAPIResponse));
+                string filename = Path.Combine(Conversions.ToString(TransFolderPathAPI), "API.xml");
+                if (File.Exists(filename))
+                    File.Delete(filename);
+
+                try
+                {
+                    // The global configuration overwrites the local copy on every start. If the
+                    // global file is missing, the copy fails quietly and any existing local file
+                    // stays as it was.
+                    Directory.CreateDirectory(Path.GetDirectoryName(Conversions.ToString(APIConfigPathLocal)));
+                    File.Copy(Conversions.ToString(APIConfigPathGlobal), Conversions.ToString(APIConfigPathLocal), true);
+                }
+                catch (Exception ex55)
+                {
+                    ProjectData.SetProjectError(ex55);
+                    var ex = ex55;
+                    MiscellaneousExtension.SaveIfDebugmodus(ex);
+                    ProjectData.ClearProjectError();
+                }
+                // Set before the MSGraph user file and the test transfer, so OpenConfig and
+                // CheckIfAPIIsRunning work even if those later steps fail.
+                IsInitalized = true;
+
+                try
+                {
+                    if (ApiType == APIOI.ApiKind.MSGraph)
+                    {
+                        // The MSGraph helper reads the current user name from this fixed file
+                        // under the temp folder; it is rewritten on each start.
+                        var cachePath = Path.Combine(Path.GetTempPath(), "ShPointApi");
+                        Directory.CreateDirectory(cachePath);
+                        File.WriteAllText(Path.Combine(cachePath, "APIUsername"), Common.Benutzer);
+                    }
+                }
+                catch (Exception ex66)
+                {
+                    ProjectData.SetProjectError(ex66);
+                    var ex = ex66;
+                    MiscellaneousExtension.SaveIfDebugmodus(ex);
+                    ProjectData.ClearProjectError();
+                }
+
+                // Test transfer using an empty mail entry and user properties loaded from file;
+                // the outcome of MoveToAPI is not checked here.
+                var activityItem1 = new ActivityItem();
+                var userPropertyDataTable = new dsUserProperties.UserPropertyDataTable();
+                activityItem1.UserProperties = userPropertyDataTable;
+                var userPropertyDataTable1 = activityItem1.UserProperties;
+                UserPropertiesExtension.LoadFromFile(ref userPropertyDataTable1);
+                activityItem1.UserProperties = userPropertyDataTable1;
+                var fileNameOptions = new Documents.FileNameOptions();
+                string boundText = "";
+                string permission = "";
+                bool useModelProperties = false;
+                bool buildFileName = true;
+                var activityEntry = new ActivityEntry();
+                activityEntry.Type = ActivityEntry.ActivityEntryType.Mail;
+                activityEntry.Mail = new MailItem();
+                int otdVersion = 0;
+                MoveToAPI(activityItem1, fileNameOptions, boundText, permission, null, useModelProperties, buildFileName, activityEntry, false, otdVersion, false);
+            }
+            catch (Exception ex7)
+            {
+                ProjectData.SetProjectError(ex7);
+                var ex = ex7;
+                MiscellaneousExtension.SaveIfDebugmodus(ex);
+                inCompleteConfig = true;
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        /// <summary>
+        /// Does nothing until InitAPI has succeeded. The configuration tool is expected in the same
+        /// folder as the helper, and a missing file is ignored.
+        /// </summary>
+        public static void OpenConfig()
+        {
+            if (IsInitalized)
+            {
+                try
+                {
+                    var cfp = Path.Combine(new FileInfo(startupPathAPI).Directory.FullName, "Elledex.API.Matcher.exe");
+                    if (File.Exists(cfp))
+                    {
+                        Process.Start(cfp);
+                    }
+                }
+                catch (Exception ex8)
+                {
+                    ProjectData.SetProjectError(ex8);
+                    var ex = ex8;
+                    MiscellaneousExtension.Show(ex);
+                    ProjectData.ClearProjectError();
+                }
+            }
+        }
+
+        /// <summary>
+        /// Starts the helper only when no process with the same file name (minus extension) is
+        /// running in this Windows session; copies running for other users on the same machine do
+        /// not count. Errors are swallowed.
+        /// </summary>
+        private static void CheckIfAPIIsRunning()
+        {
+            if (IsInitalized)
+            {
+                try
+                {
+                    var fileInfo = new FileInfo(startupPathAPI);
+                    // LastIndexOf returns -1 when the name has no dot, and Substring then throws;
+                    // that error ends up in the catch below.
+                    var processesByName = System.Diagnostics.Process.GetProcessesByName(fileInfo.Name.Substring(0, fileInfo.Name.LastIndexOf(".")));
+                    int num = 0;
+                    bool isAlreadyrunning = false;
+                    for (int i = num; i < processesByName.Length; i = checked(i + 1))
+                    {
+                        if (processesByName[i].SessionId == System.Diagnostics.Process.GetCurrentProcess().SessionId)
+                        {
+                            isAlreadyrunning = true;
+                            break;
+                        }
+                    }
+                    if (!isAlreadyrunning)
+                    {
+                        var ScureAPIIpc = startupPathAPI;
+                        System.Diagnostics.Process.Start(ScureAPIIpc);
+                    }
+                }
+                catch (Exception ex10)
+                {
+                    ProjectData.SetProjectError(ex10);
+                    var ex = ex10;
+                    ProjectData.ClearProjectError();
+                }
+            }
+        }
+    }
+}

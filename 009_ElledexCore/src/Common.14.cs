@@ -1,0 +1,81 @@
+using System;
+using System.Linq;
+using System.Windows.Forms;
+using Elledex.Core.Items;
+
+namespace Elledex.Core;
+
+public sealed partial class Common
+{
+	/// <summary>
+	/// Prefix matching is ordinal-by-culture StartsWith and case-sensitive; a null subject throws.
+	/// </summary>
+	public static bool CheckIfStartsWithStatusMailPräfix(string subject)
+	{
+		var flag = (from prefix in new[]
+		{
+			StatusMailPräfixUpdate,
+			StatusMailPräfixDone,
+			StatusMailPräfixResponsible,
+			StatusMailPräfixNotResponsible,
+			StatusMailPräfixInfo
+		}
+		select prefix).Any((string prefix) => subject.StartsWith(prefix));
+		return flag;
+	}
+
+	public static void AddlinkToClipboard(string address, string title = "")
+	{
+		if (!address.IsEmptyOrWhiteSpace())
+		{
+			try
+			{
+				// The <<<<<<<n markers stand in for the byte offsets the CF_HTML header expects;
+				// they are never replaced here.
+				var hTMLClipboard = $"Version:0.9\r\nStartHTML:<<<<<<<1\r\nEndHTML:<<<<<<<2\r\nStartFragment:<<<<<<<3\r\nEndFragment:<<<<<<<4\r\nSourceURL: {address}\r\n<html>\r\n<body>\r\n<!--StartFragment-->\r\n<a href='{address}'>{title.IfEmptyOrWhiteSpace(address)}</a>\r\n<!--EndFragment-->\r\n</body>\r\n</html>";
+				if (OIConfigUser.UseActivityHyperlink)
+				{
+					Clipboard.SetText(hTMLClipboard, TextDataFormat.Html);
+				}
+				else
+				{
+					Clipboard.SetText(address);
+				}
+			}
+			catch (Exception ex)
+			{
+				ex.SaveIfDebugmodus("");
+			}
+		}
+	}
+
+	/// <summary>
+	/// Returns the activity name only when it exactly matches a known work entry, otherwise an
+	/// empty string, also after an exception.
+	/// </summary>
+	public static string GetTätigkeitFromActivitySubject(string activitySubject)
+	{
+		string result;
+		try
+		{
+			var subjectFromName = MDB.GetSubjectFromName(activitySubject);
+			if (subjectFromName.IsNotNull() && subjectFromName.Description.IsNotEmptyOrWhiteSpace() && subjectFromName.Description.Contains("Tätigkeit:"))
+			{
+				// The capture runs to the end of the line, so a "\r\n" description leaves a
+				// trailing "\r" and the exact Name comparison below then fails.
+				var tmpTätigkeit = System.Text.RegularExpressions.Regex.Match(subjectFromName.Description, "Tätigkeit:\\s*(?'tätigkeit'[^\\n]+)").Groups["tätigkeit"].Value;
+				var work = MDB.Workings.FirstOrDefault((MasterData.Work work) => work.Name == tmpTätigkeit);
+				if (work.IsNotNull())
+				{
+					return work.Name;
+				}
+			}
+		}
+		catch (Exception ex)
+		{
+			ex.Save("");
+		}
+		result = string.Empty;
+		return result;
+	}
+}

@@ -1,0 +1,245 @@
+using System;
+using System.IO;
+using System.Threading.Tasks;
+
+using Microsoft.VisualBasic.CompilerServices;
+using Microsoft.VisualBasic;
+
+using System.Windows.Forms;
+
+using System.Linq;
+
+namespace Elledex.Core
+{
+	public sealed partial class Common
+	{
+		/// <summary>
+		/// Logs the text with the user and a timestamp, then optionally shows only the plain text
+		/// to the user. All exceptions are swallowed, so reporting an error never throws.
+		/// </summary>
+		public static void ShowError(string text, Exception ex = null, MsgBoxStyle MessageBoxIcon = MsgBoxStyle.Critical, string DebugInfo = "", bool show = true)
+		{
+			try
+			{
+				string txt = text;
+
+				string benutzer = _Benutzer;
+				// CompareString treats null like "", so a null or empty user name falls back to
+				// the Windows account name.
+				if (Operators.CompareString(benutzer, "", false) == 0)
+				{
+					benutzer = Environment.UserName;
+				}
+
+				if (ex != null)
+				{
+					txt = string.Format("USER: {0} _____________________ {1} __________________________________ {2}{2}{3}{2}{4}", benutzer, DateTime.Now, "\r\n", txt, ex);
+				}
+				else
+				{
+					txt = string.Format("USER: {0} _____________________ {1} __________________________________ {2}{2}{3}", benutzer, DateTime.Now, "\r\n", txt);
+				}
+				if (Operators.CompareString(DebugInfo, "", false) != 0)
+				{
+					txt = txt + "\r\n\r\n" + DebugInfo;
+				}
+
+				WriteErrorLogAndDeleteOldFiles(txt);
+
+				if (show)
+				{
+					// The MsgBoxStyle value is cast directly to MessageBoxIcon. Critical (16)
+					// matches MessageBoxIcon.Hand (16).
+					text.ShowMsgBox(MessageBoxButtons.OK, (System.Windows.Forms.MessageBoxIcon)MessageBoxIcon);
+				}
+			}
+			catch (Exception ex2)
+			{
+				ProjectData.SetProjectError(ex2);
+				Exception ex3 = ex2;
+				ProjectData.ClearProjectError();
+			}
+		}
+
+		/// <summary>
+		/// Returns at once. Writing and cleanup run on a background task whose failures are
+		/// ignored.
+		/// </summary>
+		public static void WriteErrorLogAndDeleteOldFiles(string txt)
+		{
+			try
+			{
+				var txtForTask = txt;
+				try
+				{
+					Task.Run(() => // fire-and-forget
+					{
+						try
+						{
+							// The day folder sits beside the directory part of the given text,
+							// e.g. "...\Error_20240131".
+							string path = Path.GetDirectoryName(txtForTask) + "\\" + "Error_" + DateTime.Now.ToString("yyyyMMdd");
+							if (Directory.Exists(path) == false)
+							{
+								Directory.CreateDirectory(path);
+							}
+
+							if (File.Exists(path + "\\Log.txt") == false)
+							{
+								File.Create(path + "\\Log.txt").Dispose();
+							}
+
+							foreach (string dir in Directory.GetDirectories(Path.GetDirectoryName(txt)))
+							{
+								// A folder is removed only if its Log.txt was created more than
+								// seven days ago. Folders without a Log.txt are kept.
+								if (File.Exists(dir + "\\Log.txt") == true && File.GetCreationTime(dir + "\\Log.txt").Date < DateTime.Now.AddDays(-7.0))
+								{
+									bool flag = false;
+									// Retries until the delete succeeds and shows the text after
+									// every failed attempt.
+									while (!flag)
+									{
+										try
+										{
+											Directory.Delete(dir, true);
+											flag = true;
+										}
+										catch (Exception ex)
+										{
+											ProjectData.SetProjectError(ex);
+											Exception ex2 = ex;
+											flag = false;
+
+											// UI-Aufruf muss im UI-Thread passieren
+											if (Application.OpenForms.Count > 0 && Application.OpenForms[0].IsHandleCreated)
+											{
+												Application.OpenForms[0].Invoke((Action)(() => txtForTask.ShowMsgBox(MessageBoxButtons.OK, MessageBoxIcon.Hand)));
+											}
+											else
+											{
+												txtForTask.ShowMsgBox(MessageBoxButtons.OK, MessageBoxIcon.Hand);
+											}
+											
+											ProjectData.ClearProjectError();
+										}
+									}
+								}
+							}
+
+							// num = 1 means pending. Success sets it to 0 and each failure
+							// increments it, so there are at most 9 attempts (num 1 through 9).
+							int num = 1;
+							do
+							{
+								try
+								{
+									// FileShare.ReadWrite lets concurrent writers append to the
+									// shared log.
+									using (FileStream fileStream = new FileStream(path + "\\Log.txt", FileMode.Append, FileAccess.Write, FileShare.ReadWrite))
+									{
+										byte[] bytes = System.Text.Encoding.UTF8.GetBytes(txtForTask);
+										fileStream.Write(bytes, 0, bytes.Length);
+										fileStream.Flush();
+
+										byte[] value = "-------------------------------------------------------------------------------\r\n".EncodeToUTF8ByteArray();
+										fileStream.Write(value, 0, value.Count<byte>());
+										fileStream.Flush();
+									}
+									// A separate timestamped file per error, with millisecond
+									// precision so entries within a second stay distinct.
+									string str = Path.GetFileNameWithoutExtension(txtForTask) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
+
+									using (FileStream fileStream2 = File.Create(path + "\\" + str))
+									{
+										byte[] bytes = System.Text.Encoding.UTF8.GetBytes(txtForTask);
+										fileStream2.Write(bytes, 0, bytes.Length);
+										fileStream2.Flush();
+									}
+									num = 0;
+								}
+								catch (Exception ex3)
+								{
+									ProjectData.SetProjectError(ex3);
+									Exception ex4 = ex3;
+									num++;
+									ProjectData.ClearProjectError();
+								}
+							}
+							while (num > 0 && num < 10);
+						}
+						catch (Exception ex5)
+						{
+							ProjectData.SetProjectError(ex5);
+							Exception ex6 = ex5;
+							ProjectData.ClearProjectError();
+						}
+					}).IgnoreExceptions();
+				}
+				catch (AggregateException ex7)
+				{
+					ProjectData.SetProjectError(ex7);
+					AggregateException ex8 = ex7;
+					ProjectData.ClearProjectError();
+				}
+				catch (Exception ex9)
+				{
+					ProjectData.SetProjectError(ex9);
+					Exception ex10 = ex9;
+					ProjectData.ClearProjectError();
+				}
+			}
+			catch (Exception ex11)
+			{
+				ProjectData.SetProjectError(ex11);
+				Exception ex12 = ex11;
+				ProjectData.ClearProjectError();
+			}
+		}
+
+		public static string GetImportanceString(Microsoft.Office.Interop.Outlook.OlImportance olImportance)
+		{
+			switch (olImportance)
+			{
+				case Microsoft.Office.Interop.Outlook.OlImportance.olImportanceLow:
+					return "Niedrig";
+				case Microsoft.Office.Interop.Outlook.OlImportance.olImportanceNormal:
+					return "Normal";
+				case Microsoft.Office.Interop.Outlook.OlImportance.olImportanceHigh:
+					return "Hoch";
+			}
+			// Values not handled above read as "Normal".
+			return "Normal";
+		}
+
+		/// <summary>
+		/// This is case-sensitive. "Niedrig" and any unknown or null string give 0, "Normal" gives
+		/// 1, and "Hoch" gives 2.
+		/// </summary>
+		public static int GetImportanceValue(string importanceStr)
+		{
+			string text = importanceStr;
+			int result;
+			if (Operators.CompareString(text, "Niedrig", false) != 0)
+			{
+				if (Operators.CompareString(text, "Hoch", false) == 0)
+				{
+					result = 2;
+				}
+				else if (Operators.CompareString(text, "Normal", false) == 0)
+				{
+					result = 1;
+				}
+				else
+				{
+					result = 0;
+				}
+			}
+			else
+			{
+				result = 0;
+			}
+			return result;
+		}
+	}
+}

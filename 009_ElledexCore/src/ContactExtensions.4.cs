@@ -1,0 +1,100 @@
+using System;
+using System.Linq;
+
+using Elledex.Core.Items;
+
+namespace Elledex.Core
+{
+    public sealed partial class ContactExtensions
+    {
+
+        public static void SetTitleFromIndex(ContactItem obj)
+        {
+            // Only fills an empty title and needs a first name; an existing title is never
+            // overwritten.
+            if (!obj.Title.IsNotEmptyOrWhiteSpace() && !obj.FirstName.IsEmptyOrWhiteSpace())
+            {
+                try
+                {
+                    using (var uow = UnitOfWorkExtensions.CreateUnitOfWork())
+                    {
+                        // Any failure opening the unit of work or reading the index leaves the
+                        // title unchanged.
+                        obj.Title = uow.GetContactByTitle(obj.FirstName);
+                    }
+                }
+                catch (Exception)
+                {
+                }
+            }
+        }
+        public static string GetWebPageFromEmail1(ContactItem contact)
+        {
+            try
+            {
+                var obj = contact;
+                // Addresses whose domain counts as ignored get no website, as do addresses without
+                // "@".
+                if (obj.Email1Address.IsNotEmptyOrWhiteSpace() && obj.Email1Address.Contains("@") && !Common.MDB.ContainsIgnoredDomain(obj.Email1Address))
+                {
+                    string domain = obj.Email1Address.GetAfter("@");
+                    if (domain.IsNotEmptyOrWhiteSpace() && domain.Length > 2 && domain.Contains("."))
+                    {
+                        return "www." + domain;
+                    }
+                    else
+                    {
+                        obj = null;
+                    }
+                }
+                else
+                {
+                    obj = null;
+                }
+            }
+            catch (Exception)
+            {
+            }
+            return string.Empty;
+        }
+
+        public static string GetEmailAddressSuggestion(ContactItem contact)
+        {
+            string lstnameFirstname = string.Empty;
+            string widDomain = string.Empty;
+
+            try
+            {
+                var obj = contact;
+                if (obj.LastName.IsNotEmptyOrWhiteSpace())
+                {
+                    lstnameFirstname = (obj.FirstName.IsEmptyOrWhiteSpace() ? obj.LastName : string.Format("{0}.{1}", obj.FirstName, obj.LastName)).ConvertUmlaute();
+                }
+                // A template domain takes priority over the web page.
+                if (obj.TemplateEmailDomain.IsNotEmpty())
+                {
+                    widDomain = obj.TemplateEmailDomain;
+                }
+                else if (obj.WebPage.IsNotEmptyOrWhiteSpace())
+                {
+                    var match = System.Text.RegularExpressions.Regex.Match(obj.WebPage, @"((H|h){0,1}(T|t){0,1}(F|f){0,1}(T|t)(P|p)(E|e){0,1}(S|s){0,1}:){0,1}(\\|\/){0,4}(www(2){0,1}\.|WWW(2){0,1}\.){0,1}(?'domain'.+\.[^/]+)");
+                    if (match.Success)
+                    {
+                        widDomain = match.Groups["domain"].Value;
+                    }
+                }
+                obj = null;
+            }
+            catch (Exception)
+            {
+            }
+            // With no last name and no domain, an empty string is returned instead of a lone "@".
+            if ((lstnameFirstname + widDomain).IsEmpty())
+            {
+                return "";
+            }
+            return new string[] { lstnameFirstname, widDomain }.ConcatWith("@");
+        }
+    }
+
+}

@@ -1,0 +1,73 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Text;
+using DevExpress.Docs.Text;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace Elledex.Core;
+
+public static partial class FileExtensions
+{
+    /// <summary>
+    /// Deletes each file under filesToDeleteDirectory whose "\folder\file" key (lower-cased, so
+    /// case is ignored) has no match under source, then removes empty folders.
+    /// </summary>
+    public static void DeleteDiffFilesInSubDirectories(DirectoryInfo filesToDeleteDirectory, DirectoryInfo source,
+        params string[] filterFolders)
+    {
+        try
+        {
+            // Keys hold only the immediate folder name, so same-named files in same-named folders
+            // at different depths count as matching.
+            IEnumerable<string> second = EnumerateDirectoriesSave(source, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
+                select ("\\" + di.Name + "\\" + fi.Name).ToLower());
+            // Except also drops duplicate keys, so each path is tried once.
+            IEnumerable<string> filesToDelete = EnumerateDirectoriesSave(filesToDeleteDirectory, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
+                    select ("\\" + di.Name + "\\" + fi.Name).ToLower()).Except(second)
+                .Select(fi => filesToDeleteDirectory + fi, true);
+            filesToDelete.ForEach(delegate(string path)
+            {
+                FileInfo fi = new FileInfo(path);
+                // A failed delete is logged and skipped so the remaining files are still
+                // processed.
+                try
+                {
+                    fi.Delete();
+                }
+                catch (Exception ex5)
+                {
+                    ProjectData.SetProjectError(ex5);
+                    MiscellaneousExtension.Save(ex5, $"FileExtensions::DeleteFile [{fi.FullName}]");
+                    ProjectData.ClearProjectError();
+                }
+            });
+            DeleteEmptyDirectories(filesToDeleteDirectory, false);
+        }
+        catch (Exception ex)
+        {
+            ProjectData.SetProjectError(ex);
+            MiscellaneousExtension.Save(ex, "");
+            ProjectData.ClearProjectError();
+        }
+    }
+
+    public static string DecodeText(byte[] bytes)
+    {
+        string source = MiscellaneousExtension.DefaultIfNull(new EncodingDetector().Detect(bytes), Encoding.Default).GetString(bytes);
+        string result;
+        // The detected decoding wins when it shows an umlaut; otherwise Encoding.Default is tried,
+        // and the detected text is kept if neither shows one.
+        if (source.ToLower().ContainsAny("ä", "ö", "ü"))
+        {
+            result = source;
+        }
+        else
+        {
+            string source2 = Encoding.Default.GetString(bytes);
+            result = (source2.ToLower().ContainsAny("ä", "ö", "ü") ? source2 : source);
+        }
+        return result;
+    }
+}

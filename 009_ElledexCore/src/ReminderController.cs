@@ -1,0 +1,128 @@
+namespace Elledex.Core
+{
+    using System;
+    using System.Linq;
+    using Microsoft.VisualBasic.CompilerServices;
+    using Microsoft.VisualBasic;
+    using PGK.Extensions.Collections.Generic.KeyValuePairExtension;
+    using PGK.Extensions.ObjectExtension;
+    using PGK.Extensions;
+    using Redemption;
+    using PostSharp.Patterns.Diagnostics;
+
+    internal sealed partial class ReminderController
+    {
+
+        public static void SetReminder(Core.Items.ActivityItem item, RDOTaskItem task)
+        {
+            try
+            {
+                if (Common.OIConfigUser.WVAsTask && (item.IsReminderSupported != null && (bool)item.IsReminderSupported || task.IsReminderSupported()))
+                {
+                    SetItemReminder(item, task);
+                }
+                else if (item.Status.OutlookStatus == Shared.OIStatusOutlook.ocStatusClosed || item.GetOriginalValues().Any(x => x.Key.EqualsAny("OIReminder", "OIReminderDateTime")) || item.OIReminder == true && Common.OIConfigUser.WVNotizen == true)
+                {
+                    // A separate user reminder is written when the activity is closed, either
+                    // reminder field has changed, or a reminder is on while WVNotizen is enabled.
+                    SetUserReminder(item, task);
+                }
+            }
+            catch (Exception ex)
+            {
+                // Errors are shown to the user, not rethrown.
+                ex.Show("Die Erinnerung konnte nicht gesetzt werden!");
+            }
+        }
+
+        private static void SetItemReminder(Core.Items.ActivityItem item, RDOTaskItem task)
+        {
+            if (item.ValidateReminder())
+            {
+                task.ReminderTime = (DateTime)item.OIReminderDateTime;
+                task.ReminderSet = true;
+            }
+            else
+            {
+                task.ClearReminder();
+            }
+        }
+
+        public static void GetReminder(Core.Items.ActivityItem item, RDOTaskItem task)
+        {
+            RDOFolder2 taskfolder = null;
+
+            try
+            {
+                // Only activities with an EntryID are read back.
+                if (String.IsNullOrEmpty(item.EntryID) == false)
+                {
+                    if (Common.OIConfigUser.WVAsTask && task.IsReminderSupported() == true)
+                    {
+                        item.IsReminderSupported = true;
+                        item.OIReminder = task.ReminderSet;
+                        item.OIReminderDateTime = task.ReminderTime;
+                    }
+                    else
+                    {
+                        item.IsReminderSupported = false;
+                        if (Common.OIConfigUser.WVAsTask)
+                        {
+                            taskfolder = (RDOFolder2)task.Session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks);
+                        }
+                        else
+                        {
+                            taskfolder = (RDOFolder2)task.Session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
+                        }
+                        // Matches reminder items by their VorgangEntryID and sorts by
+                        // LastModificationTime. Single quotes are doubled so the EntryID stays one
+                        // string literal, e.g. a'b becomes a''b.
+                        var restrict = string.Format("{0} = '{1}' ORDER BY LastModificationTime",
+                            RDOExtension.GetDASLPropFilter(TagTypes.TypeUnicode, "VorgangEntryID"),
+                            item.EntryID.Replace("'", "''"));
+                        var foundItem = false;
+                        foreach (RDOMail mail in taskfolder.GetItems<RDOFolder2, RDOMail>(restrict, true))
+                        {
+                            {
+                                try
+                                {
+                                    // Only the first item with a reminder set (oldest change
+                                    // first, per the sort) is kept. Every later one is deleted,
+                                    // and when the activity is closed all of them are.
+                                    if (!foundItem && mail.ReminderSet == true && (item.Status.OutlookStatus != Shared.OIStatusOutlook.ocStatusClosed))
+                                    {
+                                        item.ReminderID = mail.EntryID;
+                                        item.OIReminder = mail.ReminderSet;
+                                        item.OIReminderDateTime = mail.ReminderTime;
+                                        foundItem = true;
+                                    }
+                                    else
+                                    {
+                                        mail.Delete();
+                                    }
+                                }
+                                catch (Exception ex)
+                                {
+                                    // A failure on one reminder item is saved and the loop goes on
+                                    // with the next.
+                                    ex.Save();
+                                }
+                            }
+                        }
+                    }
+                    item.ValidateReminder();
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.Save();
+            }
+            finally
+            {
+                // Runs on every path. The folder stays null when the reminder was read from the
+                // task itself.
+                OutlookExtension.ReleaseCom(ref taskfolder);
+            }
+        }
+    }
+}

@@ -1,0 +1,183 @@
+using System;
+using System.Data;
+using System.Linq;
+using System.Threading.Tasks;
+using DevExpress.Data;
+using Microsoft.VisualBasic;
+using PGK.Extensions;
+using Elledex.Core;
+
+namespace Elledex.Forms
+{
+	public partial class AppointmentViewsForm : DevExpress.XtraBars.Ribbon.RibbonForm
+	{
+		private void ShowRowCount()
+		{
+			string strStandTime;
+			DateTime dtStandTime;
+
+			try
+			{
+				dtStandTime = DateAndTime.Now;
+				strStandTime = dtStandTime.ToShortTimeString();
+				if (Common.TblAppointmentsLastRefresh is object)
+				{
+					dtStandTime = Common.TblAppointmentsLastRefresh.Value;
+					strStandTime = dtStandTime.ToShortTimeString();
+				}
+
+				BarStaticItemsCount.Caption = "Elemente:  {0} - Stand (Uhrzeit): {1}".FormatWith(this.GridViewTermine.DataRowCount.ToString(), strStandTime);
+				CheckIfCountOF();
+			}
+			catch (Exception ex)
+			{
+			}
+
+		}
+
+		private string[] GetEntryIDsFromGridView()
+		{
+			var pSortInfo = GridViewTermine.SortInfo.ToArray();
+
+			try
+			{
+				GridViewTermine.BeginSort();
+				GridViewTermine.ClearSorting();
+				GridViewTermine.SortInfo.Add(this.colFolderPathName, ColumnSortOrder.Ascending);
+				GridViewTermine.EndSort();
+				if (GridControlAppointment.DataSource == RealTimeSource1)
+				{
+					return GridViewTermine.DataController.GetAllFilteredAndSortedRows().Cast<object>()
+					   .Select(row => (RealTimeProxyForObject)row)
+					   .Select(row => (string)row["EntryID"])
+					   .IgnoreNulls()
+					   .ToArray();
+				}
+				else
+				{
+					return GridViewTermine.DataController.GetAllFilteredAndSortedRows().Cast<object>()
+					   .Select(row => (DataRowView)row)
+					   .Select(rowView => (string)rowView["EntryID"])
+					   .IgnoreNulls()
+				
+				.ToArray();
+
+				}
+			}
+			finally
+			{
+				GridViewTermine.BeginSort();
+				GridViewTermine.SortInfo.ClearAndAddRange(pSortInfo);
+				GridViewTermine.EndSort();
+			}
+
+		}
+
+		private async void MarkAppointments(Elledex.Enums.TerminAbrechnungsStatus status, bool force = false)
+		{
+			string[] entryIds;
+			if (force)
+				entryIds = GetEntryIDsFromGridView();
+			else
+			{
+				entryIds = GridViewTermine.GetSelectedRows().Select(index => (Core.dsTermin.TerminRow)GridViewTermine.GetDataRow(index)).Select(row => row.EntryID).ToArray();
+			}
+
+			if (!force)
+				// Filtern bereits bearbeiteter Reisetermine
+				entryIds = Common.GetDb().GetFilteredEntryIds(entryIds, status);
+			var appointmentCollection = await Core.Outlook.GetAppointmentsByEntryIDAsync(entryIds);
+
+			var appointments = appointmentCollection.ToArray();
+			try
+			{
+				int totalCount;
+				int done = 0;
+				string remaining;
+
+				totalCount = entryIds.Length;
+
+				if (totalCount == appointments.Length)
+					for (var i = 0; i <= totalCount - 1; i++)
+					{
+						var v = (Core.Outlook.AppointmentItem)appointments[i];
+						if (v != null)
+						{
+							done += 1;
+							Common.LoadClient((Core.dbContextDataContext)Common.GetDb());
+							var newStatus = status;
+							if (force)
+							{
+								if (Microsoft.VisualBasic.Strings.LCase(v.Subject).Contains("code grün"))
+									newStatus = Elledex.Enums.TerminAbrechnungsStatus.CODE_GRAU;
+
+							}
+
+							this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...".FormatWith(done, totalCount), true, true);
+
+							remaining = i < 50 ? " (ETA: ~%0Minuten)".Invoke(1) : " (ETA: ~%0 Minute)".Invoke(1);
+							await v.SetTerminAbrechnungsmethodeAsync(newStatus);
+							v.Save();
+							this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...{2}".FormatWith(done, totalCount, remaining), true, true);
+							if (v.InspectorState == Core.Outlook.OutlookInspectorState.Closed)
+								v.Close(Core.Outlook.OlInspectorClose.olDiscard);
+
+						}
+					}
+			}
+			catch (Exception ex)
+			{
+				Elledex.Core.Tools.ControlExtension.ShowMsgBox(this, ex.Message, "Fehler bei der Auswertung | Sie können die Optimierung-App benutzen, um den Termin auszuwerten. Mehr Info unter der Handbuch.", Enums.DialogResult.OK, Enums.DialogIcon.Error);
+			}
+			finally
+			{
+				this.StatusBackgroundworker(0);
+
+				await clsTerminCounter.RemoveTerminCacheAsync();
+
+				await Task.Delay(1500);
+				await GridControlAppointment.RefreshDataSourceAsync();
+				await Common.CheckIfNewAppointmentsAsync();
+				if (Common.HasNewAppointmentsSummary)
+					RefreshDataSummaryNew();
+				else
+					RefreshDataSummaryOld();
+			}
+		}
+
+		private void OpenAppointmentGridViewTermine()
+		{
+			try
+			{
+				if (GridViewTermine.GetFocusedDataSourceRowIndex() >= 0)
+				{
+					var rowView = Core.Common.TblAppointments.Rows[GridViewTermine.GetFocusedDataSourceRowIndex()];
+
+					var row = (Core.dsTermin.TerminRow)rowView;
+
+					var folderName = Core.Common.OIConfig.Outlook.GetAppointmentFolders().Where(n => n.FullStoreId == row.FolderEntryId).Select(n => n.FolderPath, true).FirstOrDefault();
+					Core.Common.OpenItem(row.EntryID, folderName);
+
+					Task.Factory.StartNewDelayed(100, () => RealTimeSource1.Reload());
+				}
+				else
+				{
+					Elledex.Core.ControlExtension.ShowMsgBox(this, "Bitte wählen Sie zuerst einen Termin aus und wiederholen die Operation.");
+				}
+			}
+			catch (Exception ex)
+			{
+				MiscellaneousExtension.Save(ex, "");
+			}
+			finally
+			{
+				flagTerminHasChanged = true;
+			}
+		}
+
+		private void GridViewTermine_DoubleClick(object sender, EventArgs e)
+		{
+			OpenAppointmentGridViewTermine();
+		}
+	}
+}

@@ -1,0 +1,162 @@
+using DevExpress.XtraBars.Ribbon;
+using DevExpress.XtraGrid.Views.Grid;
+using System;
+using System.Linq;
+using System.Threading.Tasks;
+using System.Windows.Forms;
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using PostSharp.Patterns.Diagnostics;
+using DevExpress.XtraWaitForm;
+using DevExpress.Xpo;
+using Elledex.Core;
+using Elledex.Core.Items;
+
+
+
+namespace Elledex.Forms
+{
+    public partial class AppointmentViewsForm : RibbonForm
+    {
+        [Log(LogLevel.Debug)]
+        private void BarButtonItemOpenContact_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            try
+            {
+                // The focused row is a real-time proxy, so its fields are read by name from
+                // Content rather than from a typed object.
+                var item = (DevExpress.Data.RealTimeProxyForObject)GridViewTermine.GetFocusedRow();
+                // First() throws when the row has no "Contactid" field; the outer catch then shows
+                // the error.
+                var id = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Contactid").First().Value);
+                if (id.IsNotEmptyOrWhiteSpace())
+                {
+                    using var uow = UnitOfWorkExtensions.CreateUnitOfWork();
+                    var c = uow.GetContactByContactID(id);
+                    // The contact card opens only when a contact is found and it has a non-blank
+                    // EntryID.
+                    if (c?.EntryID?.IsNotEmptyOrWhiteSpace() ?? false) ContactFormController.ShowForm(c.EntryID);
+                }
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                var E = ex;
+                E.Show();
+                ProjectData.ClearProjectError();
+            }
+        }
+
+        [Log(LogLevel.Debug)]
+        private void BarButtonItemAddToTask_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            try
+            {
+                var p = new { Subject = "", Creator = "" };
+                var item = (DevExpress.Data.RealTimeProxyForObject)GridViewTermine.GetFocusedRow();
+                var id = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Id").First().Value);
+                var detail = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Detail").First().Value);
+                var notes = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Notes").First().Value);
+
+                p = new
+                {
+                    Subject = detail.IfEmptyOrWhiteSpace(notes),
+                    Creator = p.Creator
+                };
+
+                // Falls back to the identifier only when both detail and notes are blank.
+                if (p.Subject.IsEmptyOrWhiteSpace())
+                {
+                    p = new
+                    {
+                        Subject = id,
+                        Creator = p.Creator
+                    };
+                    if (p.Subject.IsNotEmptyOrWhiteSpace())
+                    {
+                        {
+                            var withBlock = p;
+                            // Keeps only the text after the last "]", so "[x] abc def" gives "abc
+                            // def".
+                            int i = withBlock.Subject.LastIndexOf("]");
+                            if (i > -1)
+                                withBlock = new
+                                {
+                                    Subject = Strings.Trim(withBlock.Subject.Substring(checked(i + 1))),
+                                    withBlock.Creator
+                                };
+                            if ((withBlock.Subject ?? "") != Strings.Trim(""))
+                            {
+                                try
+                                {
+                                    var s0 = withBlock.Subject.Split(" ");
+                                    // A leading ":" token is skipped, so ": abc def" gives "abc",
+                                    // and "abc def" also gives "abc".
+                                    if ((s0[0] ?? "") == ":")
+                                    {
+                                        withBlock = new
+                                        {
+                                            Subject = s0[1],
+                                            withBlock.Creator
+                                        };
+                                    }
+                                    else
+                                    {
+                                        withBlock = new
+                                        {
+                                            Subject = s0[0],
+                                            withBlock.Creator
+                                        };
+                                    }
+                                }
+                                catch (Exception ex)
+                                {
+                                    // Indexing s0[1] can fail when only ":" remains; the error is
+                                    // dropped and the subject trimmed after "]" is kept.
+                                    ProjectData.SetProjectError(ex);
+                                    ProjectData.ClearProjectError();
+                                }
+                            }
+                            p = withBlock;
+                        }
+                    }
+                }
+
+                // Creator is filled from the Notes field, not from the anonymous creator in p,
+                // which stays empty.
+                var s = new
+                {
+                    p.Subject,
+                    Creator = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Notes").First().Value)
+                };
+
+                // Runs off the UI thread so the click returns at once, and failures there are
+                // ignored rather than shown.
+                Task.Run(async () =>
+                {
+                    WaitFormHelper.Show(false);
+                    // The creation stamp uses local time in the yyyyMMddHHmmss layout expected by
+                    // the task table.
+                    var s32 = System.DateTime.Now.ToString("yyyyMMddHHmmss");
+                    await OutlookExtension.UpdateOrAddTasktable(DateHelper.Converter.ConvertStringToDateTime("99991231235959"), s.Subject, s.Creator, "Prio-2-" + s.Subject, s32, "TERMIN", "Prio-2-" + s.Subject, DateHelper.Converter.ConvertStringToDateTime("00010101000000"));
+                }).IgnoreExceptions();
+            }
+            catch (Exception ex)
+            {
+                ProjectData.SetProjectError(ex);
+                var E = ex;
+                E.Show();
+                ProjectData.ClearProjectError();
+            }
+        }
+
+
+        [Log(LogLevel.Debug)]
+        private void AppointmentViewsForm_FormClosing(object sender, FormClosingEventArgs e)
+        {
+            // Detaching keeps the closed form from receiving further appointment table updates and
+            // from being kept alive by the handler.
+            Elledex.Core.Common.AppointmentsTableComplete -= TblChanged;
+        }
+    }
+}

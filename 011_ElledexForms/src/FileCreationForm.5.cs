@@ -1,0 +1,98 @@
+using System;
+using System.Windows.Forms;
+using DevExpress.XtraEditors;
+using DevExpress.XtraEditors.DXErrorProvider;
+using DevExpress.XtraSplashScreen;
+using Elledex.Core.Documents;
+using Elledex.Forms.ValidationRules;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace Elledex.Forms;
+
+public partial class FileCreationForm : XtraForm
+{
+    private void FileCreationForm_FormClosing(object sender, FormClosingEventArgs e)
+    {
+        // Closing with failed validation is blocked unless the dialog was cancelled; a cancelled
+        // close with invalid input skips WriteValues, so entered values are only saved when every
+        // rule passes.
+        if (ValidateChildren())
+        {
+            WriteValues();
+        }
+        else if (DialogResult != DialogResult.Cancel)
+        {
+            e.Cancel = true;
+        }
+    }
+
+    private void FileCreationForm_Load(object sender, EventArgs e)
+    {
+        try
+        {
+            LoadFormSize();
+            InitValues();
+            StartPosition = FormStartPosition.CenterParent;
+        }
+        catch (Exception ex)
+        {
+            // Load errors are swallowed so the dialog still opens.
+            ProjectData.SetProjectError(ex);
+            ProjectData.ClearProjectError();
+        }
+    }
+
+    private void FileCreationForm_Shown(object sender, EventArgs e)
+    {
+        try
+        {
+            flagShown = true;
+        }
+        catch (Exception ex)
+        {
+            ProjectData.SetProjectError(ex);
+            ProjectData.ClearProjectError();
+        }
+        finally
+        {
+            // Runs even if setting the flag fails, keeping the dialog above the wait form.
+            TopMost = true;
+            SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.ChangeTopLevel, false);
+        }
+    }
+
+    private void SetFileName()
+    {
+        string text;
+        // The file name is filled only when the name field is visible: with IgnoreConfig the
+        // HideFileNameAndSubject flag decides, otherwise ShowDocSubjectOnly does.
+        if (IgnoreConfig && !HideFileNameAndSubject || !IgnoreConfig && !ShowDocSubjectOnly)
+        {
+            if (FileNameOptions.UseExistingFileName)
+            {
+                text = FileNameOptions.FileName;
+            }
+            else
+            {
+                text = FileNameOptions.CreateFileName();
+            }
+            // The extension is kept apart so the user edits only the base name, e.g. "Report.docx"
+            // shows "Report" and keeps ".docx".
+            extension = System.IO.Path.GetExtension(text);
+            TextEditFileName.Text = System.IO.Path.GetFileNameWithoutExtension(text);
+            FileNameOptions.FileName = text;
+        }
+    }
+
+    private void SetValidationRules()
+    {
+        DxValidationProvider1.SetValidationRule(TextEditFileName, ValidationRulesController.GetValidationRuleNotEmpty());
+        DxValidationProvider1.SetValidationRule(TextEditSubject, ValidationRulesController.GetValidationRuleNotEmpty());
+        AddValidationRuleNotEmpty(Index1GridLookUpEdit);
+        AddValidationRuleNotEmpty(Index2GridLookUpEdit);
+        AddValidationRuleNotEmpty(Index3GridLookUpEdit);
+        AddValidationRuleNotEmpty(Index4GridLookUpEdit);
+        AddValidationRuleNotEmpty(Index5GridLookUpEdit);
+        AddValidationRuleNotEmpty(Index6GridLookUpEdit);
+    }
+}

@@ -1,0 +1,107 @@
+using System;
+using System.Windows.Forms;
+using System.IO;
+using System.Data.SqlClient;
+using Thinktecture;
+using DevExpress.XtraEditors;
+using DevExpress.XtraBars.Ribbon;
+using Elledex.Core;
+using static Elledex.Core.FileExtension;
+using static Elledex.Core.StringExtensions;
+
+
+
+
+
+
+namespace Elledex.Forms
+{
+    public static partial class FormSettingsExtensions
+    {
+        /// <summary>
+        /// Builds the recent-entries file path from the host form and editor names, e.g. form
+        /// "Orders" and editor "mruCustomer" give "OrdersmruCustomerItems.xml". Returns "" when no
+        /// form hosts the editor or path building throws.
+        /// </summary>
+        public static string GetItemsPath(MRUEdit mru, bool globalPath = false)
+        {
+            try
+            {
+                return mru.FindForm().IsNull()
+                  ? ""
+                  : Path.Combine(GetFormSettingsFolderPath(globalPath),
+                                "{0}{1}Items.xml".FormatWith(mru.FindForm().Name, mru.Name));
+
+            }
+            catch (Exception ex)
+            {
+                // An empty path tells callers to skip saving or loading rather than fail.
+                return "";
+            }
+        }
+
+        public static void SaveItemsToXML(MRUEdit mru)
+        {
+            try
+            {
+                if (mru.IsNotNull())
+                {
+                    string path = GetItemsPath(mru);
+                    if (path.IsNotEmpty())
+                    {
+                        mru.Properties.SaveItemsToXml(path);
+                    }
+                }
+            }
+            catch (Exception ex)
+            {
+                // Failures are logged and swallowed so saving settings never interrupts closing
+                // the form.
+                ex.Save();
+            }
+        }
+
+        public static void LoadItemsFromXml(MRUEdit mru)
+        {
+            try
+            {
+                if (mru.IsNotNull())
+                {
+                    var path = GetItemsPath(mru);
+                    // A first run has no file yet, so loading is skipped instead of throwing.
+                    if (path.IsNotEmpty() && File.Exists(path))
+                    {
+                        mru.Properties.LoadItemsFromXml(path);
+                    }
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.Save();
+            }
+        }
+
+        public static string GetLayoutPath(RibbonQuickAccessToolbar toolbar, bool globalPath = false)
+        {
+            string path;
+            try
+            {
+                string text = "";
+                // Touch mode keeps its own layout file, e.g. "TouchMainFormToolbar.xml", so touch
+                // and normal layouts never overwrite each other.
+                if (WindowsFormsSettings.TouchUIMode == DevExpress.LookAndFeel.TouchUIMode.True)
+                {
+                    text = "Touch";
+                }
+                path = Path.Combine(GetFormSettingsFolderPath(globalPath),
+                                   "{0}{1}Toolbar.xml".FormatWith(text, toolbar.Ribbon.Parent.Name));
+            }
+            catch (Exception ex)
+            {
+                // Any failure, such as a toolbar with no ribbon parent, yields "".
+                path = "";
+            }
+            return path;
+        }
+    }
+}

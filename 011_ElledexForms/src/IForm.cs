@@ -1,0 +1,38 @@
+using System.Windows.Forms;
+
+using Elledex.Core.UI.Menu;
+using Elledex.Core.UI.Menu.MenuItems;
+
+namespace Elledex.Forms
+{
+    public interface IValidateChildrenWorkaround
+    {
+
+        bool ValidateChildrenEx();
+
+    }
+
+    /// <summary>
+    /// Values are implicit 0, 1, 2; reordering members changes their numbers.
+    /// </summary>
+    public enum SaveSentMessageFolderOption
+    {
+
+        SaveToDeletetdItems,
+
+        SaveToSentMail,
+
+        Delete
+
+    }
+
+    public enum PopupMenuOutlookFolderType
+    {
+
+        Contact, 
+
+        Task
+
+    }
+
+}

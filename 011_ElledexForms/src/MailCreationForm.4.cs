@@ -1,0 +1,71 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using DevExpress.XtraBars.Ribbon;
+using Elledex.Core;
+using Elledex.Core.Common;
+using PGK.Extensions;
+
+namespace Elledex.Forms
+{
+    public partial class MailCreationForm : RibbonForm
+    {
+        public Elledex.Core.MailWorkerItem GetMailWorkerItem()
+        {
+            return mailWorkerItem;
+        }
+
+        private ICollection<(string filename, Elledex.Core.Items.ActivityEntry.AttachmentType type)> GetAttachments()
+        {
+            GridViewAttachments.CloseEditor();
+            ValidateChildren();
+            var x = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).Where(o => o.GetType().In(typeof(Elledex.Core.Items.Attachment), typeof(Elledex.Core.Items.Email))).Select(o => (o.FullPath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
+            var y = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).SelectMany(o => o.Versions).Where(o => o.ContainsDataInTempFile).Select(o => (o.TempFile, o.AttachmentType), true).ToList();
+            List<(string filename, Elledex.Core.Items.ActivityEntry.AttachmentType type)> list = x.Merge(y);
+            if ((list).Any(o => o.type == Elledex.Core.Items.ActivityEntry.AttachmentType.Folder))
+            {
+                this.ShowMsgBox("Ausgewählte Ordner werden übersprungen!");
+            }
+
+            list.RemoveAll(o => o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment && o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Email);
+            return list;
+        }
+
+        private void LoadSetLetterTitle()
+        {
+            try
+            {
+                var path = System.IO.Path.Combine(FormSettingsExtensions.GetFormSettingsFolderPath(false), SetLetterTitleXml);
+                if (!System.IO.File.Exists(path))
+                {
+                    BarCheckItemMailSendOptionsSetLetterTitle.Checked = !Elledex.Core.Common.OIConfig.DisableAutoMailTitle;
+                }
+                else
+                {
+                    {
+                        var withBlock = BarCheckItemMailSendOptionsSetLetterTitle;
+                        var argvalue = withBlock.Checked;
+                        Elledex.Core.SerializationExtension.LoadFromFile(ref argvalue, path);
+
+                        withBlock.Checked = argvalue;
+                    }
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.Save("");
+            }
+        }
+        private void SaveSetLetterTitle()
+        {
+            try
+            {
+                BarCheckItemMailSendOptionsSetLetterTitle.Checked.SaveToFile(System.IO.Path.Combine(FormSettingsExtensions.GetFormSettingsFolderPath(false), SetLetterTitleXml));
+            }
+            catch (Exception ex)
+            {
+                ex.Save("");
+            }
+        }
+    }
+}

@@ -1,0 +1,81 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.Data;
+using DevExpress.Snap.Core.API;
+using DevExpress.Snap.Core.Native.Data;
+using DevExpress.Snap.Extensions.UI;
+using DevExpress.Utils;
+using DevExpress.XtraEditors.DXErrorProvider;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
+using DevExpress.XtraSplashScreen;
+using Elledex.Business;
+using Elledex.Core;
+using Elledex.Core.Items;
+
+namespace Elledex.Forms
+{
+    public partial class MailMergeForm
+    {
+        private void GridView1_RowCountChanged(object sender, EventArgs e)
+        {
+            BarStaticItemCount.Caption = "Elemente: {0}".FormatWith(GridView1.DataRowCount);
+        }
+
+        private bool ValidateMailMergeSendOptions()
+        {
+            bool returnValue;
+            // Runs validation on the child editors before the subject is checked.
+            ValidateChildren();
+            if (SubjectMRUEdit.Text.IsEmptyOrWhiteSpace())
+            {
+                this.ShowMsgBox("Sie haben noch keinen Betreff eingegeben!");
+                SubjectMRUEdit.Focus();
+
+                returnValue = false;
+            }
+            else if (!CreateActivity())
+            {
+                this.ShowMsgBox("Es wurden nicht alle benötigten Vorgangsdaten eingegeben!");
+
+                returnValue = false;
+            }
+            else
+            {
+                if (SnapControl1.Options.SnapMailMergeVisualOptions.DataSourceName.IsNullOrEmpty())
+                {
+                    // An empty data source name does not fail validation; the default is used
+                    // instead.
+                    this.ShowMsgBox("Sie haben keine Datenquelle angegeben! Es wird die Standarddatenquelle genutzt.");
+                    SnapControl1.Options.SnapMailMergeVisualOptions.DataSourceName = DefaultDataSourceName;
+                }
+                // Sorting and grouping are cleared and the record index reset so the run starts at
+                // the first record and the contacts passed on keep the grid's filter without a
+                // user sort order.
+                SnapControl1.Options.SnapMailMergeVisualOptions.Sorting.Clear();
+                SnapControl1.Options.SnapMailMergeVisualOptions.CurrentRecordIndex = 0;
+                GridView1.ClearSorting();
+                GridView1.ClearGrouping();
+                returnValue = true;
+            }
+
+            return returnValue;
+        }
+
+        private void InitMailMergeProcess()
+        {
+            SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.ResetProgressBar, null);
+            // DataRowCount counts only filtered rows, matching the number of contacts passed on
+            // below.
+            SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarMaxValue, GridView1.DataRowCount);
+            SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetCancelAction, new Action(CancelTask));
+            MemoEdit1.Text = "";
+            mailMergeSendOptions.TemplateFileName = Path.ChangeExtension(Path.GetTempFileName(), ".snx");
+            SnapControl1.Document.SaveDocument(mailMergeSendOptions.TemplateFileName);
+            // Every filtered row must be an XPOContact, or the cast throws.
+            mailMergeSendOptions.SetContactOids(GridView1.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select(p => (XPOContact)p).Select(p => p.Oid));
+        }
+    }
+}

@@ -1,0 +1,182 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using PostSharp.Patterns.Diagnostics;
+using System.IO;
+
+using System.Runtime.CompilerServices;
+
+using DevExpress.Snap;
+using DevExpress.XtraTreeList.Data;
+using DevExpress.XtraTreeList.Nodes;
+using DevExpress.XtraTreeList.Columns;
+using DevExpress.XtraTreeList;
+using DevExpress.XtraBars.Docking;
+using System.Data.OleDb;
+using DevExpress.XtraBars;
+using DevExpress.XtraEditors;
+using DevExpress.XtraCharts;
+using DevExpress.XtraReports.UI;
+using DevExpress.XtraPdfViewer;
+using DevExpress.XtraRichEdit;
+using DevExpress.XtraLayout;
+using DevExpress.XtraBars.Ribbon;
+using DevExpress.XtraBars.Docking2010;
+using DevExpress.XtraSpreadsheet;
+using DevExpress.XtraVerticalGrid;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.DataAccess.ConnectionParameters;
+using DevExpress.XtraScheduler;
+using Elledex.PreviewHandler.PreviewHandlerHost;
+using DevExpress.XtraGrid;
+
+using static Elledex.Core.AlertExtension;
+using static Elledex.Core.ControlExtensions;
+using static Elledex.Core.FileExtensions;
+using static Elledex.Core.GridControlExtensions;
+using static Elledex.Core.GridViewExtensions;
+using static Elledex.Core.ListExtensions;
+using static Elledex.Core.MiscellaneousExtension;
+using static Elledex.Core.ObjectExtensions;
+using static System.Math;
+
+using Elledex.Core;
+using Elledex.Core.Items;
+using System.Runtime.Remoting.Contexts;
+using DevExpress.XtraGrid.Views.Grid;
+using PostSharp.Aspects;
+using Elledex.Contracts.Services;
+
+ 
+
+
+namespace Elledex.Forms
+
+{
+    public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
+    {
+
+        /// <summary>
+        /// Writes the sending log to the temp folder and returns the path. With an empty taskID the
+        /// file is named "Log Serienversand.txt".
+        /// </summary>
+        private string SaveLogFile(string taskID = null)
+        {
+            try
+            {
+                var fileName = "Log Serienversand" + (taskID.IsEmpty() ? "" : taskID.EnsureStartsWith(" ")) + ".txt";
+                try
+                {
+                    // A failed write goes to ex.Save and is not rethrown, so the path is returned
+                    // even when no file was written.
+                    fileName = Path.Combine(Path.GetTempPath(), fileName);
+                    MemoEdit1.Text.SaveAsFile(fileName);
+                }
+                catch (Exception ex)
+                {
+                    ex.Save();
+                }
+
+     
+                return fileName;
+            }
+            catch (Exception ex)
+            {
+
+                throw;
+            }
+        }
+
+
+        private void LoadViewMailMerge()
+        {
+            try
+            {
+                // Only the first view named "MailMerge" is used. With none, the grid keeps its
+                // current layout.
+                var view = Elledex.Core.Configuration.Views.LoadContactViews().ViewList.FirstOrDefault(i => i.Name == "MailMerge");
+
+                if (view.IsNotNull())
+                {
+                    GridView1.RestoreLayoutFromXmlString(view.XML);
+                }
+    
+            }
+            catch (Exception ex)
+            {
+                ex.Show();
+            }
+
+         
+
+    }
+
+        private async void LoadTemplates() 
+        {
+
+            List<Workdocument> docs = null;
+            if (docs is null)
+            {
+                docs = (await Root.Workdocuments.FindAllByCategoryAsync("Serienvorlage")).ToList();
+            }
+
+            // Disposes earlier template buttons so that loading again does not show them twice.
+            foreach (PrototypeBarItem item in MailMergeMenu.Manager.Items)
+            {
+                item.Dispose();
+            }
+
+            foreach (var doc in docs)
+            {
+                var item = CreateTemplateButton(this.DefaultBarManager1, doc, FileOpenItem1_ItemClick);
+                MailMergeMenu.Manager.Items.Add(item);
+                // Links the item into the menu; adding it to the manager alone does not place it
+                // there.
+                MailMergeMenu.LinksPersistInfo.AddRange(new LinkPersistInfo[] { new LinkPersistInfo(item) });
+
+            }
+
+            MailMergeMenu.Manager.FormatRibbon();
+
+    }
+
+
+        private void FileOpenItem1_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            // Keeps the grid filter from the moment a template is chosen.
+            // SnapControl1_DocumentLoaded uses it as the merge filter, so the letter covers the
+            // contacts shown in the grid.
+            currFilter = GridView1.ActiveFilterString;
+         
+        }
+
+
+        private void SnapControl1_DocumentLoaded(object sender, EventArgs e)
+        {
+            try
+            {
+                this.SnapControl1.Options.SnapMailMergeVisualOptions.FilterString = currFilter;
+                SnapControl1.Options.SnapMailMergeVisualOptions.DataSourceName = DefaultDataSourceName;
+                SnapControl1.Options.SnapMailMergeVisualOptions.CurrentRecordIndex = 0;
+                // The sender parameter is added before Fields.Update so that the update can fill
+                // fields that use it.
+                SnapControl1.Document.AddAbsenderParameter(Core.Common.BenutzerAbs);
+                SnapControl1.Document.Fields.Update();
+                // Focuses the first row only when the grid has rows.
+                if (GridView1.RowCount > 0)
+                {
+                    GridView1.FocusedRowHandle = 0;
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.Show();
+            }
+        }
+    }
+
+
+
+
+
+}

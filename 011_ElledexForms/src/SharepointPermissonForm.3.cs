@@ -1,0 +1,73 @@
+using DevExpress.XtraEditors;
+using PostSharp.Patterns.Diagnostics;
+using System;
+using System.Windows.Forms;
+
+namespace Elledex.Forms
+{
+    public partial class SharepointPermissonForm : DevExpress.XtraBars.Ribbon.RibbonForm
+    {
+
+        /// <summary>
+        /// Marks the edited row as changed. For a read or write edit it also fills in access and
+        /// expiry. Only runs once the form is shown and for real data rows, so values set while
+        /// loading and the new-item row are skipped.
+        /// </summary>
+        private void GridViewMain_CellValueChanged(object sender, DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs e)
+        {
+            if (isShown && e.RowHandle >= 0)
+            {
+                try
+                {
+                    var obj = (Core.APIOI.PermissionSharepoint)GridViewMain.GetRow(e.RowHandle);
+                    obj.Changed = true;
+                    // Double negation: this is true when the edited column is colCanRead or
+                    // colCanWrite.
+                    if (!ReferenceEquals(e.Column, colCanRead) == false || !ReferenceEquals(e.Column, colCanWrite) == false)
+                    {
+                        // Write access implies read access, so a write edit also sets CanRead.
+                        if (ReferenceEquals(e.Column, colCanWrite))
+                        {
+                            obj.CanRead = true;
+                        }
+
+                        // Without a deadline, the expiry is four weeks from now.
+                        if (!Deadline.IsNotNull())
+                        {
+                            obj.ExperiationDate = Microsoft.VisualBasic.DateAndTime.Now.AddWeeks(4);
+                        }
+                        else
+                        {
+                            obj.ExperiationDate = Deadline;
+                        }
+
+                        ValidateAndCloseEditor();
+                    }
+                }
+                catch (Exception e2)
+                {
+                    Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e2);
+                    Exception ex = e2;
+                    Core.MiscellaneousExtension.Save(ex, "");
+                    Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
+                }
+            }
+        }
+
+        /// <summary>
+        /// Commit any open cell edit before closing so the last typed value is kept.
+        /// </summary>
+        private void BarButtonItemOK_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            ValidateAndCloseEditor();
+            DialogResult = DialogResult.OK;
+            Close();
+        }
+
+        private void BarButtonItemAddNew_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            ValidateAndCloseEditor();
+            GridViewMain.AddNewRow();
+        }
+    }
+}

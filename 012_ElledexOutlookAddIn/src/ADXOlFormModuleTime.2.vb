@@ -1,0 +1,6 @@
+Imports DevExpress.XtraEditors
+
+Partial Friend Class ADXOlFormModuleTime
+    Inherits AddinExpress.OL.ADXOlForm
+
+End Class

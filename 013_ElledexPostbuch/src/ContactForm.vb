@@ -1,0 +1,6 @@
+''' <summary>
+''' The OK button returns DialogResult.OK, but the cancel button returns Abort, not Cancel.
+''' </summary>
+Public Class ContactForm
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class MainForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents DocPathDataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cmdDokumenteWeitere As System.Windows.Forms.Button
+    Friend WithEvents txtVorlagen As System.Windows.Forms.TextBox
+    Friend WithEvents cmdVorlagen As System.Windows.Forms.Button
+    Friend WithEvents txtDokumente As System.Windows.Forms.TextBox
+    Friend WithEvents cmdDokumente As System.Windows.Forms.Button
+    Friend WithEvents txtStammdaten As System.Windows.Forms.TextBox
+    Friend WithEvents cmdStammdaten As System.Windows.Forms.Button
+    Friend WithEvents TabCtrl As System.Windows.Forms.TabControl
+    Friend WithEvents SpinEdit1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents IntervallAutoUpdateComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents lblUserPage As System.Windows.Forms.Label
+    Friend WithEvents gbUPs As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioGroupUPRefreshOptions As DevExpress.XtraEditors.RadioGroup
+    Friend WithEvents lblCaption As System.Windows.Forms.Label
+    Friend WithEvents txtUPCaption As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtUP As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmdVorschau As System.Windows.Forms.Button
+    Friend WithEvents lblTyp As System.Windows.Forms.Label
+    Friend WithEvents cboTyp As System.Windows.Forms.ComboBox
+    Friend WithEvents chkMultiline As System.Windows.Forms.CheckBox
+    Friend WithEvents lblName As System.Windows.Forms.Label
+    Friend WithEvents cmdUp As System.Windows.Forms.Button
+    Friend WithEvents lstUP As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeaderName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeaderType As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeaderMultiline As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeaderCaption As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmdRemove As System.Windows.Forms.Button
+    Friend WithEvents cmdDown As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+    Friend WithEvents lblUPBeschreibung As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxCopyContactCategoriesToActivity As System.Windows.Forms.CheckBox
+    Friend WithEvents DisableSubjectAndIndexControlsAfterFirstEditingCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents CategoriesSplitterTextBox As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents chkAddFormMailToTask As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents GroupControlLicence As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LicenceInfoControl1 As Elledex.Forms.LicenceInfoControl
+    Friend WithEvents CheckEdit1 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents IndexerAutoStartIntervalTrackBarControl As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents chkUseOLDialingHelp As CheckBox
+    Friend WithEvents chkDeactivateNumberformating As CheckBox
+    Friend WithEvents UseConversationTopicFilterCheckBox As CheckBox
+    Friend WithEvents raSearchDeactivate As RadioButton
+    Friend WithEvents CheckBoxDisableUPTab As CheckBox
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents CheckBoxIgnoreUserNameInUserConfig As CheckBox
+    Friend WithEvents FolderPathTextEdit As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents txtFolderPathZN As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents DokumentenpfadÄndernToolStripMenuItem As ToolStripMenuItem
+End Class
