@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# Registers the stand-ins of stubs/ with this user's desktop, as installing the real programs would.
+set -e
+here="$(cd "$(dirname "$0")" && pwd)"
+# IPCall: URLs -> stubs/IPCall/ipcall-handler (the phone program's stand-in)
+apps="${XDG_DATA_HOME:-$HOME/.local/share}/applications"
+mkdir -p "$apps"
+cat > "$apps/ipcall-standin.desktop" <<DESKTOP
+[Desktop Entry]
+Type=Application
+Name=IPCall stand-in
+Exec=$here/IPCall/ipcall-handler %u
+MimeType=x-scheme-handler/ipcall;x-scheme-handler/IPCall;
+NoDisplay=true
+DESKTOP
+if command -v xdg-mime >/dev/null; then
+  xdg-mime default ipcall-standin.desktop x-scheme-handler/ipcall
+  xdg-mime default ipcall-standin.desktop x-scheme-handler/IPCall
+fi
