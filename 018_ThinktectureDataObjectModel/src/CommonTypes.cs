@@ -84,6 +84,33 @@ namespace Thinktecture.DataObjectModel
 		/// </summary>
 		[System.Runtime.Serialization.EnumMember]
 		Delete,
+		/// <summary>
+		/// Name used by callers for <see cref="Update"/>.
+		/// </summary>
+		Changed = Update,
+		/// <summary>
+		/// Name used by callers for <see cref="Update"/>.
+		/// </summary>
+		Modified = Update,
+		/// <summary>
+		/// Name used by callers for <see cref="Unchanged"/>.
+		/// </summary>
+		Unmodified = Unchanged,
+		/// <summary>
+		/// Name used by callers for a stored item without pending changes, that is <see cref="Unchanged"/>.
+		/// </summary>
+		Existing = Unchanged,
+	}
+
+	/// <summary>
+	/// Names of <see cref="DataObjectStateType"/> values under the name some callers use.
+	/// </summary>
+	public static class ObjectState
+	{
+		/// <summary>
+		/// <see cref="DataObjectStateType.Unchanged"/>
+		/// </summary>
+		public const DataObjectStateType Unchanged = DataObjectStateType.Unchanged;
 	}
 
 	/// <summary>

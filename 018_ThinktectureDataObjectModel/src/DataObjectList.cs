@@ -740,7 +740,7 @@ namespace Thinktecture.DataObjectModel
               info.ReadOnly = true;
             }
           }
-          else if (restriction == DataColumnRestrictionType.NoRestriction)
+          else if (restriction == DataColumnRestrictionType.Unrestricted)
           {
             DisplayAttributeInfo info = view.ColumnAttributes[columnName];
 
