@@ -1022,11 +1022,14 @@ namespace Thinktecture.DataObjectModel
       set;
     }
 
+    /// <summary>
+    /// An empty display name falls back to the property name, as for any property descriptor.
+    /// </summary>
     public override string DisplayName
     {
       get
       {
-        return _displayName;
+        return String.IsNullOrEmpty(_displayName) ? base.DisplayName : _displayName;
       }
     }
 
