@@ -69,7 +69,10 @@ namespace Thinktecture.DataObjectModel
                 CompilerParameters compilerParams = new CompilerParameters();
                 compilerParams.GenerateInMemory = true;
 
-                string exeFile = System.Reflection.Assembly.GetEntryAssembly().GetName().Name + ".exe"; ;
+                // The filter is compiled against the data object type's own assembly and its
+                // references, found beside it (there may be no entry program, as in a host's add-in).
+                string exeFile = t.Assembly.Location;
+                compilerParams.CompilerOptions = "/lib:\"" + Path.GetDirectoryName(exeFile) + "\"";
 
                 compilerParams.ReferencedAssemblies.Add(exeFile);
 
@@ -79,7 +82,7 @@ namespace Thinktecture.DataObjectModel
                 compilerParams.ReferencedAssemblies.Add("System.ServiceModel.dll");
                 compilerParams.ReferencedAssemblies.Add("System.Runtime.Serialization.dll");
 
-                AssemblyName[] referencedAssemblies = System.Reflection.Assembly.GetEntryAssembly().GetReferencedAssemblies();
+                AssemblyName[] referencedAssemblies = t.Assembly.GetReferencedAssemblies();
                 GetReferencedAssemblies(compilerParams, referencedAssemblies);
 
                 CompilerResults results = provider.CompileAssemblyFromDom(compilerParams, compileUnit);

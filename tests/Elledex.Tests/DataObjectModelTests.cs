@@ -1,0 +1,207 @@
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Reflection;
+using System.Transactions;
+using System.Windows.Forms;
+using Thinktecture.DataObjectModel;
+using Xunit;
+
+namespace Elledex.Tests
+{
+    public class Person : Thinktecture.DataObjectModel.DataObject
+    {
+        private int _id;
+        private string _name;
+        private int _age;
+
+        public int Id { get { return _id; } set { OnPropertyChanging("Id"); _id = value; OnPropertyChanged("Id"); } }
+        public string Name { get { return _name; } set { OnPropertyChanging("Name"); _name = value; OnPropertyChanged("Name"); } }
+        public int Age { get { return _age; } set { OnPropertyChanging("Age"); _age = value; OnPropertyChanged("Age"); } }
+    }
+
+    public class DataObjectModelTests
+    {
+        private static DataObjectList<Person> People()
+        {
+            return new DataObjectList<Person>(new[]
+            {
+                new Person { Id = 1, Name = "Bob", Age = 5 },
+                new Person { Id = 2, Name = "Al", Age = 7 },
+                new Person { Id = 3, Name = "Bob", Age = 2 },
+                new Person { Id = 4, Name = "Cy", Age = 4 },
+            }, "Id");
+        }
+
+        private static T Control<T>(Form form, string name)
+        {
+            return (T)form.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);
+        }
+
+        [Fact]
+        public void EditThenUndoAndRedo()
+        {
+            var person = new Person { Name = "Bob", Age = 5 };
+            person.BeginEdit();
+            person.Name = "Robert";
+            person.Age = 6;
+            Assert.Equal(DataObjectStateType.Update, person.State);
+            Assert.Equal("Bob", person.GetOriginalValue("Name"));
+
+            person.Undo();
+            Assert.Equal(5, person.Age);
+            person.Undo();
+            Assert.Equal("Bob", person.Name);
+            Assert.Equal(DataObjectStateType.Unchanged, person.State);
+
+            person.Redo();
+            Assert.Equal("Robert", person.Name);
+            Assert.Equal(5, person.Age);
+            Assert.Equal(DataObjectStateType.Update, person.State);
+        }
+
+        [Fact]
+        public void RolledBackTransactionUndoesItsChanges()
+        {
+            var person = new Person { Name = "Bob", Age = 5 };
+            person.BeginEdit();
+            person.Name = "Before";
+            using (new TransactionScope())
+            {
+                person.Name = "Inside";
+                person.Age = 9;
+            }
+
+            Assert.Equal("Before", person.Name);
+            Assert.Equal(5, person.Age);
+        }
+
+        [Fact]
+        public void SaveChangesCallsInsertUpdateDeleteAndMergesNewKeys()
+        {
+            var list = People();
+            list.BeginEdit();
+            list[1].Age = 8;
+            list.RemoveAt(3);
+            list.Add(new Person { Name = "New", Age = 1 });
+            Assert.True(list.HasChanges);
+
+            var updated = new List<string>();
+            var inserted = new List<string>();
+            var deleted = new List<string>();
+            list.SaveChanges(
+                p => { updated.Add(p.Name); return p; },
+                p => { inserted.Add(p.Name); return new Person { Id = 99, Name = p.Name, Age = p.Age }; },
+                p => deleted.Add(p.Name));
+
+            Assert.Equal(new[] { "Al" }, updated);
+            Assert.Equal(new[] { "New" }, inserted);
+            Assert.Equal(new[] { "Cy" }, deleted);
+            Assert.False(list.HasChanges);
+            Assert.Equal(99, list.Single(p => p.Name == "New").Id);
+            Assert.All(list, p => Assert.Equal(DataObjectStateType.Unchanged, p.State));
+            Assert.Equal(DataObjectEditMode.Edit, list.Mode);
+        }
+
+        [Fact]
+        public void MergeFindsAnUpdatedCopyByPrimaryKey()
+        {
+            var list = People();
+            list.BeginEdit();
+            list[0].Name = "Bobby";
+
+            list.SaveChanges(p => new Person { Id = p.Id, Name = p.Name.ToUpper(), Age = p.Age }, p => p, p => { });
+
+            Assert.Equal("BOBBY", list[0].Name);
+            Assert.Equal(DataObjectStateType.Unchanged, list[0].State);
+            Assert.Equal("Al", list[1].Name);
+        }
+
+        [Fact]
+        public void UndoInTheListRevertsRemoveAndEdit()
+        {
+            var list = People();
+            list.BeginEdit();
+            list[0].Age = 50;
+            list.RemoveAt(1);
+            Assert.Equal(3, list.Count);
+
+            list.Undo();
+            Assert.Equal(4, list.Count);
+            Assert.Equal("Al", list[1].Name);
+            Assert.Empty(list.GetChanges(DataObjectStateType.Delete));
+
+            list.Undo();
+            Assert.Equal(5, list[0].Age);
+        }
+
+        [Fact]
+        public void ViewFiltersByCompiledExpressionAndSorts()
+        {
+            var view = People().DefaultView;
+
+            view.Filter = "Name = 'Bob' AND Age > 3";
+            Assert.Equal(new[] { 1 }, view.Select(p => p.Id));
+
+            view.Filter = "Name = 'Bob' OR Age > 6";
+            view.Sort = "Age DESC";
+            Assert.Equal(new[] { 2, 1, 3 }, view.Select(p => p.Id));
+
+            view.Filter = "";
+            view.Sort = "Name, Age";
+            Assert.Equal(new[] { 2, 3, 1, 4 }, view.Select(p => p.Id));
+        }
+
+        [Fact]
+        public void ComputedColumnIsAColumnOfTheView()
+        {
+            var view = People().DefaultView;
+            view.ComputedColumns.Add("Label", typeof(string), row => ((Person)row).Name + "/" + ((Person)row).Age);
+
+            PropertyDescriptor label = view.GetItemProperties(null).Find("Label", false);
+            Assert.True(label.IsReadOnly);
+            Assert.Equal(typeof(string), label.PropertyType);
+            Assert.Equal("Bob/5", label.GetValue(view[0]));
+        }
+
+        [Fact]
+        public void SortDialogAppliesTheChosenSortToTheView()
+        {
+            var view = People().DefaultView;
+            using (var form = new SortForm { View = view })
+            {
+                form.Show();
+                Application.DoEvents();
+                var columns = Control<ListView>(form, "sortColumnsListView");
+                var order = Control<ListView>(form, "sortOrderListView");
+
+                columns.Items.Cast<ListViewItem>().Single(i => i.Text == "Age").Selected = true;
+                Control<Button>(form, "addColumnButton").PerformClick();
+                order.Items[0].Selected = true;
+                Control<RadioButton>(form, "descendingRadioButton").Checked = true;
+                Control<Button>(form, "okButton").PerformClick();
+            }
+
+            Assert.Equal("Age DESC", view.Sort);
+            Assert.Equal(new[] { 2, 1, 4, 3 }, view.Select(p => p.Id));
+        }
+
+        [Fact]
+        public void ColumnsDialogHidesAColumn()
+        {
+            var view = People().DefaultView;
+            using (var form = new CustomizeColumnsForm { View = view })
+            {
+                form.Show();
+                Application.DoEvents();
+                var visible = Control<ListView>(form, "visibleColumnsListView");
+                visible.Items.Cast<ListViewItem>().Single(i => i.Text == "Age").Selected = true;
+                Control<Button>(form, "addColumnButton").PerformClick();
+                Control<Button>(form, "okButton").PerformClick();
+            }
+
+            Assert.False(view.ColumnAttributes["Age"].Browsable);
+            Assert.False(view.GetItemProperties(null).Find("Age", false).IsBrowsable);
+        }
+    }
+}
