@@ -564,9 +564,9 @@ namespace Thinktecture.DataObjectModel
       completeExpression.Replace(">==", ">=");
       completeExpression.Replace("<==", "<=");
       completeExpression.Replace("'", "\"");
-      // LIKE wildcards are removed here; ReplaceLikes has already been given the quoted pattern by
-      // then? No: it runs later, so % is gone before it looks for it.
-      completeExpression.Replace("%", "");
+      // A trailing LIKE wildcard is removed here; a leading one stays for ReplaceLikes, which
+      // runs later and turns it into EndsWith.
+      completeExpression.Replace("%\"", "\"");
       completeExpression.Replace("*", "");
 
       completeExpression.Replace(" True", " true");
@@ -758,7 +758,10 @@ namespace Thinktecture.DataObjectModel
             // A pattern starting with % means "ends with"; any other pattern is treated as "starts
             // with".
             if (expression[newFirstQuote + 1] == '%')
+            {
               funcString = ".EndsWith(";
+              expression = expression.Remove(newFirstQuote + 1, 1);
+            }
 
             expression = expression.Substring(0, index).Trim() + funcString + expression.Substring(newFirstQuote);
           }

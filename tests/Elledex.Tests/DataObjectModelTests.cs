@@ -143,6 +143,11 @@ namespace Elledex.Tests
             view.Filter = "Name = 'Bob' AND Age > 3";
             Assert.Equal(new[] { 1 }, view.Select(p => p.Id));
 
+            view.Filter = "Name like 'B%'";
+            Assert.Equal(new[] { 1, 3 }, view.Select(p => p.Id));
+            view.Filter = "Name like '%y'";
+            Assert.Equal(new[] { 4 }, view.Select(p => p.Id));
+
             view.Filter = "Name = 'Bob' OR Age > 6";
             view.Sort = "Age DESC";
             Assert.Equal(new[] { 2, 1, 3 }, view.Select(p => p.Id));
