@@ -621,10 +621,8 @@ namespace Thinktecture.DataObjectModel
           }
           else
           {
-            // A match at the very end of the expression stops the search for this field without
-            // replacing it.
+            // The end of the expression borders a field name as a separator does.
             secondTokenChecked = true;
-            break;
           }
 
           if (firstTokenChecked)

@@ -148,6 +148,9 @@ namespace Elledex.Tests
             view.Filter = "Name like '%y'";
             Assert.Equal(new[] { 4 }, view.Select(p => p.Id));
 
+            view.Filter = "6 < Age";
+            Assert.Equal(new[] { 2 }, view.Select(p => p.Id));
+
             view.Filter = "Name = 'Bob' OR Age > 6";
             view.Sort = "Age DESC";
             Assert.Equal(new[] { 2, 1, 3 }, view.Select(p => p.Id));
