@@ -17,3 +17,7 @@ if command -v xdg-mime >/dev/null; then
   xdg-mime default ipcall-standin.desktop x-scheme-handler/ipcall
   xdg-mime default ipcall-standin.desktop x-scheme-handler/IPCall
 fi
+# msiexec -> stubs/WindowsInstaller/msiexec (the Windows Installer's stand-in), on PATH
+bindir=/usr/local/bin
+[ -w "$bindir" ] || { bindir="$HOME/.local/bin"; mkdir -p "$bindir"; }
+ln -sf "$here/WindowsInstaller/msiexec" "$bindir/msiexec"

@@ -18,8 +18,8 @@ namespace Elledex.Updater
         internal const string URLUpdateSetupInt = "https://downloads.example/software/intern/OutlookElledexSetup.msi";
         internal const string URLUpdateTXTInt = "https://downloads.example/software/intern/OutlookElledexUpdate.txt";
 
-        internal static string URLUpdateTXT = "https://downloads.example/software/oi/OutlookElledexUpdate.txt";
-        internal static object URLUpdateSetup = "https://downloads.example/software/oi/V{0}/OutlookElledexSetup.msi";
+        internal static string URLUpdateTXT = MySettingsProperty.Settings.URLUpdateTXT;
+        internal static object URLUpdateSetup = MySettingsProperty.Settings.URLUpdateSetup;
         internal const string OIEXEName = "Elledex.Application.exe";
         internal static string InstalledVersionEXE = $@"{MyProject.Application.Info.DirectoryPath}\{OIEXEName}";
 

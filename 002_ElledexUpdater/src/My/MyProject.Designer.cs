@@ -165,6 +165,28 @@ namespace Elledex.Updater.My
                 return defaultInstance;
             }
         }
+
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("https://downloads.example/software/oi/OutlookElledexUpdate.txt")]
+        public string URLUpdateTXT
+        {
+            get
+            {
+                return ((string)(this["URLUpdateTXT"]));
+            }
+        }
+
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("https://downloads.example/software/oi/V{0}/OutlookElledexSetup.msi")]
+        public string URLUpdateSetup
+        {
+            get
+            {
+                return ((string)(this["URLUpdateSetup"]));
+            }
+        }
     }
 }
 #pragma warning restore 1591
