@@ -64,7 +64,6 @@ namespace Elledex.Updater
             // 
             // frmUpdater
             // 
-            this.AcceptButton = this.btnUpdate;
             this.CancelButton = this.btnCancel;
             this.ClientSize = new System.Drawing.Size(480, 337);
             this.Controls.Add(this.lblInfo);
