@@ -83,7 +83,7 @@ namespace Thinktecture.DataObjectModel
                 compilerParams.ReferencedAssemblies.Add("System.Runtime.Serialization.dll");
 
                 AssemblyName[] referencedAssemblies = t.Assembly.GetReferencedAssemblies();
-                GetReferencedAssemblies(compilerParams, referencedAssemblies);
+                GetReferencedAssemblies(compilerParams, referencedAssemblies, Path.GetDirectoryName(exeFile));
 
                 CompilerResults results = provider.CompileAssemblyFromDom(compilerParams, compileUnit);
 
@@ -115,7 +115,7 @@ namespace Thinktecture.DataObjectModel
             }
         }
 
-        private static void GetReferencedAssemblies(CompilerParameters compilerParams, AssemblyName[] names)
+        private static void GetReferencedAssemblies(CompilerParameters compilerParams, AssemblyName[] names, string libDir)
         {
             foreach (AssemblyName name in names)
             {
@@ -133,6 +133,9 @@ namespace Thinktecture.DataObjectModel
                     if (name.CodeBase == null)
                     {
                         assemblyName = name.Name + ".dll";
+                        // a referenced program is found beside it as .exe
+                        if (!File.Exists(Path.Combine(libDir, assemblyName)) && File.Exists(Path.Combine(libDir, name.Name + ".exe")))
+                            assemblyName = name.Name + ".exe";
                     }
                     else
                     {
