@@ -3,6 +3,8 @@ Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Text
 Imports System.Xml.Serialization
 
+' Shared by 006, 009, 011, 012 and 017 as Elledex.Core.SerializationExtension; it lives in 006, the lowest project they all reference.
+Namespace Global.Elledex.Core
 <HideModuleName>
 Public Module SerializationExtension
 
@@ -83,6 +85,12 @@ Public Module SerializationExtension
 
     End Function
 
+    ''' <summary> Laden eines serialisierten Objektes aus der Datei fileName (Nothing, wenn die Datei fehlt) </summary>
+    Public Function LoadFromFile(Of SerializableObject)(fileName As String) As SerializableObject
+        Dim obj As SerializableObject = Nothing
+        Return LoadFromFile(obj, fileName)
+    End Function
+
     <System.Runtime.CompilerServices.Extension()>
     Public Function LoadFromFile(Of SerializableObject)(ByRef obj As SerializableObject, fileName As String, encoding As System.Text.Encoding) As SerializableObject
 
@@ -147,3 +155,4 @@ Public Module SerializationExtension
     End Function
 
 End Module
+End Namespace
