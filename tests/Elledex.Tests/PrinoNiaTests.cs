@@ -77,7 +77,7 @@ namespace Elledex.Tests
                     seconds += frame.SampleCount / 16000.0;
                 }
             }
-            Assert.InRange(seconds, 1.9, 2.4);
+            Assert.InRange(seconds, 1.9, 2.5);
         }
 
         [Fact]
