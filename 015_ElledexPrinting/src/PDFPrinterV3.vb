@@ -133,8 +133,8 @@ Public Class PDFPrinterV3
                         Dim isPrintable As Boolean = False
                         Dim psi As New ProcessStartInfo(file)
                         ' Verbs are matched exactly and also case-insensitively.
-                        If psi.Verbs.Contains("print") Then isPrintable = True
-                        For Each v In psi.Verbs
+                        If psi.ShellVerbs.Contains("print") Then isPrintable = True
+                        For Each v In psi.ShellVerbs
                             If v?.ToLower = "print" Then isPrintable = True
                         Next
                         If Not isPrintable Then Throw New Exception(String.Format("Die Datei '{0}' ist nicht druckbar.", file))
@@ -146,14 +146,14 @@ Public Class PDFPrinterV3
                     cntInProgress = cntInProgress + 1
 
                     Dim psi As New ProcessStartInfo(file)
-                    If psi.Verbs.Contains("print") Then isPrintable = True
+                    If psi.ShellVerbs.Contains("print") Then isPrintable = True
 
-                    For Each v In psi.Verbs
+                    For Each v In psi.ShellVerbs
                         If v?.ToLower = "print" Then isPrintable = True
                     Next
 
                     Dim printer As String = "ElledexPrinter"
-                    Dim p As Process
+                    Dim p As Process = Nothing
                     If isPrintable Then
                         Dim p2 As New ProcessStartInfo
                         p2.Arguments = $"/PrintFile=""{file}"" /PrinterName=""{printer}"""
