@@ -21,3 +21,11 @@ fi
 bindir=/usr/local/bin
 [ -w "$bindir" ] || { bindir="$HOME/.local/bin"; mkdir -p "$bindir"; }
 ln -sf "$here/WindowsInstaller/msiexec" "$bindir/msiexec"
+# On Mono, Process.Start("IPCall:...") only looks for an executable of that name: the scheme folder below
+# (a FUSE file system, stubs/IPCall/ipcall-schemefs) shows each such name; put it on the PATH.
+scheme="$HOME/.local/share/ipcall/scheme"
+mkdir -p "$scheme"
+if ! mountpoint -q "$scheme" && [ -e /dev/fuse ]; then
+  setsid "$here/IPCall/ipcall-schemefs" "$scheme" >/dev/null 2>&1 < /dev/null &
+  for i in 1 2 3 4 5 6 7 8 9 10; do mountpoint -q "$scheme" && break; sleep 0.5; done
+fi
