@@ -172,18 +172,18 @@ Partial Friend Class ADXOlFormModuleTime
     ''' <summary>
     ''' Any change marks the item, so the next save requests a status mail.
     ''' </summary>
-    Private Sub currObj_CustomPropertyChange(Name As String)
+    Private Sub currObj_CustomPropertyChange(Name As String) Handles currObj.CustomPropertyChange
         Me.sendAppointmentReportChanged = True
     End Sub
 
-    Private Sub currObj_PropertyChange(Name As String)
+    Private Sub currObj_PropertyChange(Name As String) Handles currObj.PropertyChange
         Me.sendAppointmentReportChanged = True
     End Sub
 
     ''' <summary>
     ''' Cancel is never set, so the save itself always proceeds.
     ''' </summary>
-    Private Sub currObj_Write(ByRef Cancel As Boolean)
+    Private Sub currObj_Write(ByRef Cancel As Boolean) Handles currObj.Write
         Try
             If Me.sendAppointmentReportChanged Then
                 ' The request is made only while the inspector window handle is positive.

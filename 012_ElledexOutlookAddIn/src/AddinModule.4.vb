@@ -409,7 +409,7 @@ Partial Public Class AddinModule
             ' An unsaved appointment has an empty EntryID, and it is sent as such.
             Dim aItemID As String = axTermin.EntryID
 
-            Task.Run(Sub() AppConnector.StartAddTask("{""AddTaskToAppointment"": true, ""AppointmentID"" : """ & aItemID & """, ""Name"": """ & anam & """}")).IgnoreExceptions()
+            Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.SetAppointmentToActivity(aItemID, anam)).IgnoreExceptions()
         Catch ex As Exception
             ShowError(ex, True, "", "")
         Finally
@@ -446,7 +446,7 @@ Partial Public Class AddinModule
 
                 ' A never-saved appointment has no EntryID, so no report is requested for it.
                 If proID.IsNotEmpty Then
-                    Task.Run(Sub() AppConnector.showReport("{""showTransactionsReport""" & " : " & "{""outlookEntryID"": """ & proID & """}}")).IgnoreExceptions()
+                    Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.CreateHourReport(proID)).IgnoreExceptions()
                 End If
             End If
         Catch ex As Exception
@@ -519,7 +519,7 @@ Partial Public Class AddinModule
             Dim aItemID As String
             aItemID = axTermin.EntryID
 
-            Task.Run(Sub() AppConnector.StartAddTask("{""AddTaskToJournal"": true, ""JournalID"": """ & aItemID & """, ""Phone"": """ & atel & """}")).IgnoreExceptions()
+            Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.SetJournalToActivity(aItemID, atel)).IgnoreExceptions()
         Catch ex As Exception
             ShowError(ex, True, "", "")
         Finally
@@ -543,7 +543,7 @@ Partial Public Class AddinModule
         End Try
     End Sub
 
-    Private Sub AdxRibbonButtonShowDashboard_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButtonShowDashboard.OnClick
+    Private Sub AdxRibbonButtonShowDashboard_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButtonShowDashboard.OnClick, AdxRibbonButtonShowDashboard2.OnClick
         Try
             Dim myAction As System.Action = Sub()
                                                 AppConnector.Start("/dashboard")
@@ -564,6 +564,10 @@ Partial Public Class AddinModule
 
     Private Sub btnNewTask_Click(ByVal sender As Object) Handles btnNewTask.Click
         ShowNewActivity()
+    End Sub
+
+    Private Sub btnNewContact_Click(ByVal sender As Object) Handles btnNewContact.Click
+        ShowNewContact()
     End Sub
 
 #Region "Mail"

@@ -97,42 +97,42 @@ Partial Public Class AddinModule
             ' The work runs on a pool thread so Outlook's UI does not wait for the desktop
             ' application. The surrounding Try only catches errors raised while scheduling, never
             ' those inside the task.
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowNewContactForm(Nothing)).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowNewContactForm(Nothing)).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ShowNewActivity()
         Try
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowNewActivityForm()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowNewActivityForm()).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ShowAppointments()
         Try
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowAppointmentsForm()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowAppointmentsForm()).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ShowActivitiesForm()
         Try
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowActivitiesForm()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowActivitiesForm()).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ShowContactsForm()
         Try
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowContactsForm()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowContactsForm()).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ShowWV()
         Try
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowWV()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowWV()).IgnoreExceptions()
         Catch ex As Exception
         End Try
     End Sub
@@ -285,7 +285,7 @@ Partial Public Class AddinModule
         Try
             ' This is queued on a pool thread. The inspector is reactivated right away without
             ' waiting for it.
-            Task.Run(Sub() CType(AppConnector.GetElledexApplication(False), Elledex.Contracts.IElledexApplication).Outlook.SetMailTempleteProperties()).IgnoreExceptions()
+            Task.Run(Sub() CType(AppConnector.GetElledexApplication(False), Elledex.Contracts.IApplication).Outlook.SetMailTempleteProperties()).IgnoreExceptions()
             Try
                 ' When no inspector is open, ActiveInspector is Nothing, and the resulting error
                 ' is ignored.
@@ -312,7 +312,7 @@ Partial Public Class AddinModule
 
             If flagImport Then
                 ' The import form opens for the folder currently shown in the explorer.
-                Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowImportForm(OutlookApp.ActiveExplorer.CurrentFolder.FolderPath)).IgnoreExceptions()
+                Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowImportForm(OutlookApp.ActiveExplorer.CurrentFolder.FolderPath)).IgnoreExceptions()
             Else
                 ShowModulMSG()
             End If
@@ -351,7 +351,7 @@ Partial Public Class AddinModule
             Dim entrys As List(Of String) = New List(Of String) From {OutlookApp.ActiveInspector.CurrentItem.EntryID}
 
             'send notice to elledexapp
-            Task.Run(Sub() Common.Office.AddMailToTaskEvent(entrys, createNew)).IgnoreExceptions()
+            Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.AddMailsToActivity(entrys, createNew)).IgnoreExceptions()
 
         Catch ex As Exception
         End Try
@@ -373,7 +373,7 @@ Partial Public Class AddinModule
                 entrys.Add(mail.EntryID)
             Next
             'send notice to elledexapp
-            Task.Run(Sub() Common.Office.AddMailToTaskEvent(entrys, createNew)).IgnoreExceptions()
+            Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.AddMailsToActivity(entrys, createNew)).IgnoreExceptions()
 
         Catch ex As Exception
         End Try
@@ -406,7 +406,7 @@ Partial Public Class AddinModule
 
                 If entryId.IsNotEmpty Then
 
-                    Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IElledexApplication).Forms.ShowProfileForm(entryId)).IgnoreExceptions()
+                    Task.Run(Sub() CType(AppConnector.GetElledexApplication(True), Elledex.Contracts.IApplication).Forms.ShowContactForm(entryId, Nothing)).IgnoreExceptions()
 
                     ' The inspector is closed with discard. Changes declined at the prompt are
                     ' lost.

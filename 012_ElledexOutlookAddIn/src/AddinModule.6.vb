@@ -22,19 +22,19 @@ Partial Public Class AddinModule
 			' connect 10 s later.
 			If canConnect Then
 				Await Task.Delay(10000)
-				Await Task.Run(Sub() DoStartup())
+				Await Task.Run(Sub() Inititialize())
 			Else
 				Dim s = Observable _
 					.FromEventPattern(Me.adxOutlookEvents, "NewExplorer") _
 					.Delay(TimeSpan.FromSeconds(4)) _
 					.Where(Function(args)
-											 Return TypeOf args.Sender Is Outlook.Explorer AndAlso TryCast(args.Sender, Outlook.Explorer).CurrentFolder.Name = "Calendar"
+											 Return TypeOf args.EventArgs Is Outlook.Explorer AndAlso TryCast(args.EventArgs, Outlook.Explorer).CurrentFolder.Name = "Calendar"
 									 End Function) _
 					.Take(1)
 
 				s.Do(Sub(args) System.Diagnostics.Debug.Print("Batman")) _
 					.Delay(TimeSpan.FromSeconds(10)) _
-					.Subscribe(Sub(args) DoStartup())
+					.Subscribe(Sub(args) Inititialize())
 			End If
 
 		Catch ex As Exception

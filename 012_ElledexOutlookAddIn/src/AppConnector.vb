@@ -27,6 +27,15 @@ Public NotInheritable Class AppConnector
 									 (System.Diagnostics.Process.GetProcessesByName("Elledex.Application.vshost").Where(Function(proc) System.Diagnostics.Process.GetCurrentProcess().SessionId = proc.SessionId).Count > 0)
 	End Function
 
+	''' <summary>
+	''' Folder item changes are not passed on while HKCU\Software\Outlook Elledex "DisableAutoRefresh" is set.
+	''' </summary>
+	Shared Function GetDisableAutoRefresh() As Boolean
+		Using k As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex")
+			Return k.IsNotNull AndAlso CBool(k.GetValue("DisableAutoRefresh", False))
+		End Using
+	End Function
+
 	Shared Function GetElledexApplication(Optional focus As Boolean = True) As IApplication
 		Try
 			Try
@@ -149,11 +158,11 @@ Public NotInheritable Class AppConnector
 			If _ipcConnector.IsNotNull Then
 				_ipcConnector.Disconnect()
 			End If
-			Start("/q")
+			Start("/close")
 		End If
 	End Sub
 
-	Public Shared Sub Start(args As String)
+	Public Shared Sub Start(Optional args As String = "")
 		Try
 			' Waits at most about 10 s while more than three instances run, then starts anyway.
 			For i = 1 To 10

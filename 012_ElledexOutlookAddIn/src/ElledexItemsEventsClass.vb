@@ -121,7 +121,7 @@ Public Class ElledexItemsEventsClass
                                                                                                                                     End Sub)
                                                                                                                Else
                                                                                                                    Task.Run(Sub()
-                                                                                                                                Dim objApp As IElledexApplication = GetElledexApplication(False)
+                                                                                                                                Dim objApp As IApplication = GetElledexApplication(False)
                                                                                                                                 ' The argument is True when the batch holds at least
                                                                                                                                 ' one moved item.
                                                                                                                                 objApp.Outlook.StartIndexer(toDelete.Any(Function(x) Not x.ItemType.HasValue))
@@ -144,7 +144,7 @@ Public Class ElledexItemsEventsClass
             ' replaced by one index run, and the queue is emptied.
             If refreshQueue.Count > 6 Then
                 Task.Run(Sub()
-                             Dim objApp As IElledexApplication = GetElledexApplication(False)
+                             Dim objApp As IApplication = GetElledexApplication(False)
                              objApp.Outlook.StartIndexer(refreshQueue.Any(Function(x) Not x.ItemType.HasValue))
                          End Sub).IgnoreExceptions()
                 refreshQueue.Clear()
@@ -157,12 +157,12 @@ Public Class ElledexItemsEventsClass
                 ' deleted there.
                 If item.ItemType.HasValue Then
                     Task.Run(Sub()
-                                 Dim objApp As IElledexApplication = GetElledexApplication(False)
+                                 Dim objApp As IApplication = GetElledexApplication(False)
                                  objApp.Outlook.AddItemToRefresh(item.EntryID, item.ItemType)
                              End Sub).IgnoreExceptions()
                 Else
                     Task.Run(Sub()
-                                 Dim objApp As IElledexApplication = GetElledexApplication(False)
+                                 Dim objApp As IApplication = GetElledexApplication(False)
                                  objApp.Outlook.DeleteItem(item.EntryID)
                              End Sub).IgnoreExceptions()
                 End If
