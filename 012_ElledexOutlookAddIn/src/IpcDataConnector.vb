@@ -36,7 +36,8 @@ Friend Class IpcDataConnector(Of T)
         ' and ignore their arguments.
         If _channel Is Nothing Then
             _channel = New System.Runtime.Remoting.Channels.Ipc.IpcChannel(clientChannelName)
-            System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(_channel, True)
+            ' Mono's IpcChannel is not securable (RegisterChannel with True throws there); Windows keeps the secure channel.
+            System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(_channel, Type.GetType("Mono.Runtime") Is Nothing)
 
             Dim url = String.Format("ipc://{0}/{1}", serverChannelName, remoteTypeName)
             ' GetObject only builds a proxy and does not contact the server. A missing server
