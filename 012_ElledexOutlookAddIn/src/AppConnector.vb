@@ -196,6 +196,17 @@ Public NotInheritable Class AppConnector
 	Public Sub Show() Implements IApplication.Show
 	End Sub
 
+	''' <summary>
+	''' The add-in's side has no command line of its own: 008 reads the switches that Start hands it.
+	''' </summary>
+	Public ReadOnly Property CommandLineArgs As ICollection(Of String) = New List(Of String) Implements IApplication.CommandLineArgs
+
+	Public Sub InitializeConfig() Implements IApplication.InitializeConfig
+	End Sub
+
+	Public Sub CheckCommandLineArgs() Implements IApplication.CheckCommandLineArgs
+	End Sub
+
 	Public ReadOnly Property Outlook As IOutlookConnector Implements IApplication.Outlook
 		Get
 			Return _outlookConnector
