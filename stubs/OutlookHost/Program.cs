@@ -3,6 +3,7 @@
 // its ProgId attribute, as COM would), hands it the Outlook application of the shared mail store stand-in,
 // and then does what the user and Outlook would, one command a line (arguments first, then standard input):
 //   click <caption or id>      the user clicks that ribbon control or command bar button
+//   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
 //   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions)
 //   send <entry id>            Outlook sends the mail (ItemSend)
 //   newmail <entry ids>        new mail arrives (NewMailEx)
@@ -42,6 +43,11 @@ namespace OutlookHost
                         dynamic inspector = item.GetInspector;
                         var forms = module.OpenInspector(inspector, (string)item.Parent.FolderPath);
                         Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)");
+                        break;
+                    case "explorer":
+                        dynamic explorer = Activator.CreateInstance(((object)outlook).GetType().Assembly.GetType("Microsoft.Office.Interop.Outlook.Explorer", true));
+                        explorer.CurrentFolder = outlook.Session.GetFolderFromID(arg);
+                        module.OutlookAppEvents.RaiseNewExplorer(explorer);
                         break;
                     case "send": Console.WriteLine(module.OutlookAppEvents.RaiseItemSend(outlook.Session.GetItemFromID(arg)) ? "sent " + arg : "send cancelled"); break;
                     case "newmail": module.OutlookAppEvents.RaiseNewMailEx(arg); break;
