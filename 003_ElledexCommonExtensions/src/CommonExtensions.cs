@@ -86,7 +86,7 @@ namespace Elledex.Common.Extensions
             CommonExtensions.ApiName = "unknown";
         }
 
-        public CommonExtensions(string apiName, elledexProdukt elledexProdukt, string assemblyVersion = "")
+        public CommonExtensions(string apiName, elledexProdukt elledexProdukt = elledexProdukt.OutlookElledex, string assemblyVersion = "")
         {
             if (((string)apiName).IsNotEmptyOrWhiteSpace())
                 CommonExtensions.ApiName = apiName;
@@ -165,9 +165,14 @@ namespace Elledex.Common.Extensions
         /// </summary>
         public string GetLocalPath(string folder = "")
         {
+            return GetLocalPath(this.elledexProduktName, folder);
+        }
+
+        internal static string GetLocalPath(string elledexProduktName, string folder)
+        {
             string path = string.Empty;
-            string localApplicationDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), this.elledexProduktName);
-            path = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Pelnenix Software", this.elledexProduktName);
+            string localApplicationDataPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), elledexProduktName);
+            path = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Pelnenix Software", elledexProduktName);
 
             if (Directory.Exists(localApplicationDataPath))
             {
@@ -189,7 +194,7 @@ namespace Elledex.Common.Extensions
             // Path.Combine drops the base when folder is rooted, so an absolute folder argument
             // replaces the product folder.
             if (folder != "")
-                path = Path.Combine(path, folder);
+                path = Path.Combine(path, folder.Replace('\\', Path.DirectorySeparatorChar));
 
             Directory.CreateDirectory(path);
             return path;

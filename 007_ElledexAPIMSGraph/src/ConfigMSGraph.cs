@@ -45,6 +45,8 @@ namespace Elledex.API.MSGraph
         string[] ScopesDefault = { "Files.ReadWrite.All", "User.ReadBasic.All" };
         public string[] Scopes = { "Files.ReadWrite.All", "User.ReadBasic.All" };
         public bool OldSearch = false;
+        /// <summary>The Microsoft Graph endpoint; a local SharePoint stand-in can be set here.</summary>
+        public string GraphBaseUrl = "https://graph.microsoft.com/v1.0";
 
         public void CheckParameters()
         {

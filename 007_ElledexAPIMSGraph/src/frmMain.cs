@@ -128,7 +128,7 @@ namespace Elledex.API.MSGraph
         /// </summary>
         /// <param name="path"></param>
         /// <returns></returns>
-        private static string GenerateNewFileName(string path)
+        internal static string GenerateNewFileName(string path)
         {
             try
             {
@@ -550,7 +550,7 @@ namespace Elledex.API.MSGraph
                             if (fileNamePart.EndsWith(";")) fileNamePart = fileNamePart.Substring(0, fileNamePart.Length - 1);
                             if (fileNamePart.StartsWith(";")) fileNamePart = fileNamePart.Substring(1);
 
-                            var fileNamePartList = fileNamePart.Split(";");
+                            var fileNamePartList = fileNamePart.Split(';');
                             for (int i = 0; i < fileNamePartList.Length; i++)
                             {
                                 var fileNamePartListPart = string.Empty;

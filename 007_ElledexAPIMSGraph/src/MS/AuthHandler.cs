@@ -35,7 +35,7 @@ namespace Elledex.API.MSGraph.MS
     {
         public static GraphServiceClient GetGraphServiceClient(ConfigMSGraph config)
         {
-            return new GraphServiceClient(CreateAuthorizationProvider(config));
+            return new GraphServiceClient(config.GraphBaseUrl, CreateAuthorizationProvider(config));
         }
 
         private static IAuthenticationProvider CreateAuthorizationProvider(ConfigMSGraph config)

@@ -1,0 +1,49 @@
+// Stand-in for the PGK.Extensions library (extension methods, not served on NuGet).
+// Only the members that the project calls, written from their callers.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace PGK.Extensions
+{
+    public static class StringExtensions
+    {
+        public static bool IsEmptyOrWhiteSpace(this string value) => string.IsNullOrWhiteSpace(value);
+
+        public static bool IsNotEmptyOrWhiteSpace(this string value) => !string.IsNullOrWhiteSpace(value);
+
+        /// <summary>The value, or defaultValue when the value is null or empty.</summary>
+        public static string IfEmpty(this string value, string defaultValue) => string.IsNullOrEmpty(value) ? defaultValue : value;
+
+        public static string IfEmptyOrWhiteSpace(this string value, string defaultValue) => string.IsNullOrWhiteSpace(value) ? defaultValue : value;
+
+        public static string Repeat(this string value, int count) => string.Concat(Enumerable.Repeat(value, Math.Max(count, 0)));
+
+        public static string EnsureStartsWith(this string value, string prefix) => value.StartsWith(prefix) ? value : prefix + value;
+
+        public static string EnsureEndsWith(this string value, string suffix) => value.EndsWith(suffix) ? value : value + suffix;
+
+        /// <summary>Replaces every one of the old values by newValue.</summary>
+        public static string ReplaceAll(this string value, IEnumerable<string> oldValues, string newValue)
+        {
+            foreach (var oldValue in oldValues) value = value.Replace(oldValue, newValue);
+            return value;
+        }
+
+        /// <summary>True when the value contains any of the given parts.</summary>
+        public static bool ContainsAny(this string value, params string[] parts) => parts.Any(value.Contains);
+    }
+
+    public static class ObjectExtensions
+    {
+        public static bool IsNull(this object value) => value == null;
+
+        public static bool IsNotNull(this object value) => value != null;
+    }
+
+    public static class CollectionExtensions
+    {
+        /// <summary>True when the collection is not null and holds at least one item.</summary>
+        public static bool IsNotEmpty<T>(this IEnumerable<T> collection) => collection != null && collection.Any();
+    }
+}
