@@ -69,7 +69,10 @@ namespace Thinktecture.DataObjectModel
                 CompilerParameters compilerParams = new CompilerParameters();
                 compilerParams.GenerateInMemory = true;
 
-                string exeFile = System.Reflection.Assembly.GetEntryAssembly().GetName().Name + ".exe"; ;
+                // The filter is compiled against the data object type's own assembly and its
+                // references, found beside it (there may be no entry program, as in a host's add-in).
+                string exeFile = t.Assembly.Location;
+                compilerParams.CompilerOptions = "/lib:\"" + Path.GetDirectoryName(exeFile) + "\"";
 
                 compilerParams.ReferencedAssemblies.Add(exeFile);
 
@@ -79,8 +82,8 @@ namespace Thinktecture.DataObjectModel
                 compilerParams.ReferencedAssemblies.Add("System.ServiceModel.dll");
                 compilerParams.ReferencedAssemblies.Add("System.Runtime.Serialization.dll");
 
-                AssemblyName[] referencedAssemblies = System.Reflection.Assembly.GetEntryAssembly().GetReferencedAssemblies();
-                GetReferencedAssemblies(compilerParams, referencedAssemblies);
+                AssemblyName[] referencedAssemblies = t.Assembly.GetReferencedAssemblies();
+                GetReferencedAssemblies(compilerParams, referencedAssemblies, Path.GetDirectoryName(exeFile));
 
                 CompilerResults results = provider.CompileAssemblyFromDom(compilerParams, compileUnit);
 
@@ -112,7 +115,7 @@ namespace Thinktecture.DataObjectModel
             }
         }
 
-        private static void GetReferencedAssemblies(CompilerParameters compilerParams, AssemblyName[] names)
+        private static void GetReferencedAssemblies(CompilerParameters compilerParams, AssemblyName[] names, string libDir)
         {
             foreach (AssemblyName name in names)
             {
@@ -130,6 +133,9 @@ namespace Thinktecture.DataObjectModel
                     if (name.CodeBase == null)
                     {
                         assemblyName = name.Name + ".dll";
+                        // a referenced program is found beside it as .exe
+                        if (!File.Exists(Path.Combine(libDir, assemblyName)) && File.Exists(Path.Combine(libDir, name.Name + ".exe")))
+                            assemblyName = name.Name + ".exe";
                     }
                     else
                     {

@@ -564,9 +564,9 @@ namespace Thinktecture.DataObjectModel
       completeExpression.Replace(">==", ">=");
       completeExpression.Replace("<==", "<=");
       completeExpression.Replace("'", "\"");
-      // LIKE wildcards are removed here; ReplaceLikes has already been given the quoted pattern by
-      // then? No: it runs later, so % is gone before it looks for it.
-      completeExpression.Replace("%", "");
+      // A trailing LIKE wildcard is removed here; a leading one stays for ReplaceLikes, which
+      // runs later and turns it into EndsWith.
+      completeExpression.Replace("%\"", "\"");
       completeExpression.Replace("*", "");
 
       completeExpression.Replace(" True", " true");
@@ -621,10 +621,8 @@ namespace Thinktecture.DataObjectModel
           }
           else
           {
-            // A match at the very end of the expression stops the search for this field without
-            // replacing it.
+            // The end of the expression borders a field name as a separator does.
             secondTokenChecked = true;
-            break;
           }
 
           if (firstTokenChecked)
@@ -758,7 +756,10 @@ namespace Thinktecture.DataObjectModel
             // A pattern starting with % means "ends with"; any other pattern is treated as "starts
             // with".
             if (expression[newFirstQuote + 1] == '%')
+            {
               funcString = ".EndsWith(";
+              expression = expression.Remove(newFirstQuote + 1, 1);
+            }
 
             expression = expression.Substring(0, index).Trim() + funcString + expression.Substring(newFirstQuote);
           }
@@ -1022,11 +1023,14 @@ namespace Thinktecture.DataObjectModel
       set;
     }
 
+    /// <summary>
+    /// An empty display name falls back to the property name, as for any property descriptor.
+    /// </summary>
     public override string DisplayName
     {
       get
       {
-        return _displayName;
+        return String.IsNullOrEmpty(_displayName) ? base.DisplayName : _displayName;
       }
     }
 

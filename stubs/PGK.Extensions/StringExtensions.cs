@@ -34,13 +34,6 @@ namespace PGK.Extensions
         public static bool ContainsAny(this string value, params string[] parts) => parts.Any(value.Contains);
     }
 
-    public static class ObjectExtensions
-    {
-        public static bool IsNull(this object value) => value == null;
-
-        public static bool IsNotNull(this object value) => value != null;
-    }
-
     public static class CollectionExtensions
     {
         /// <summary>True when the collection is not null and holds at least one item.</summary>
