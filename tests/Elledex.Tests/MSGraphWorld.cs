@@ -1,0 +1,147 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Security;
+using System.Threading;
+using Elledex.Transfer;
+
+namespace Elledex.Tests
+{
+    /// <summary>
+    /// A user of 007 in a folder of its own: HOME with the registry and the local folder of Outlook Elledex,
+    /// the SharePoint stand-in on 127.0.0.1 over a library folder, the sign-in stand-in's token, a process
+    /// named Elledex.Application for the watchdog, and Elledex.API.MSGraph.exe answering request files.
+    /// </summary>
+    public sealed class MSGraphWorld : IDisposable
+    {
+        public const string ClientId = "6f1c2a9e-0d4b-4c41-9a55-3b1f5d2e8c70";
+        public const string Response = "ResponseFilePath:";
+        public readonly string Dir = Path.Combine(Path.GetTempPath(), "elledex-msgraph-" + Guid.NewGuid().ToString("N"));
+        public string Home => Path.Combine(Dir, "home");
+        /// <summary>The folder of the library "Shared Documents" of the site Elledex; OI root S:\Projekte\ is its folder Projekte.</summary>
+        public string Library => Path.Combine(Dir, "sharepoint", "sites", "Elledex", "Shared Documents");
+        public string LocalFolder => Path.Combine(Home, ".config", "Pelnenix Software", "Outlook Elledex");
+        public string TransferFolder => Path.Combine(LocalFolder, "API", "MSGraph", "MSGraphOI");
+        public Process Api, MainProgram;
+        readonly List<Process> processes = new List<Process>();
+        int requests;
+
+        public MSGraphWorld() : this(false) { }
+
+        internal MSGraphWorld(bool online)
+        {
+            int port = FreePort();
+            string baseUrl = $"http://127.0.0.1:{port}/v1.0";
+            string configFolder = online ? Path.Combine(Library, "Config") : Path.Combine(Dir, "config");
+            Directory.CreateDirectory(Path.Combine(configFolder, "API", "MSGraph"));
+            Directory.CreateDirectory(Path.Combine(Library, "Projekte"));
+            Directory.CreateDirectory(Path.Combine(Dir, "responses"));
+            File.WriteAllText(Path.Combine(configFolder, "Outlook Elledex Config.xml"),
+                "<Config><SharePointConfigs><SharePointConfig>" +
+                "<SharepointRoot>https://contoso.example/sites/Elledex/Shared%20Documents/Forms/AllItems.aspx?id=/sites/Elledex/Shared%20Documents/Projekte</SharepointRoot>" +
+                @"<Root>S:\Projekte\</Root><SharepointSufffix></SharepointSufffix></SharePointConfig></SharePointConfigs></Config>");
+            File.WriteAllText(Path.Combine(configFolder, "API", "MSGraph", "MSGraph.xml"),
+                $"<ConfigMSGraph><ClientId>{ClientId}</ClientId><GraphBaseUrl>{baseUrl}</GraphBaseUrl></ConfigMSGraph>");
+            SetRegistry(@"software\outlook elledex", "OIConfigPath", online
+                ? "https://contoso.example/sites/Elledex/Shared%20Documents/Config/Outlook%20Elledex%20Config.xml"
+                : Path.Combine(configFolder, "Outlook Elledex Config.xml"));
+            if (online)
+            {
+                SetRegistry(@"software\pelnenix software\outlook elledex", "APIMSGraphClientID", ClientId);
+                AddRegistryValue(@"software\pelnenix software\outlook elledex", "APIMSGraphBaseUrl", baseUrl);
+            }
+
+            Start("SharePointStandIn.exe", Path.Combine(Dir, "sharepoint") + " " + port);
+            var signIn = Start("SignInStandIn.exe", ClientId);
+            signIn.WaitForExit(30000);
+            // The watchdog of 007 ends it when no process named Elledex.Application runs.
+            string mainProgram = Path.Combine(Dir, "Elledex.Application");
+            File.Copy("/bin/sleep", mainProgram);
+            MainProgram = Start(mainProgram, "600", mono: false);
+            Api = Start("Elledex.API.MSGraph.exe", "");
+            for (int i = 0; i < 300 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
+            Thread.Sleep(1000);
+        }
+
+        static int FreePort()
+        {
+            var listener = new TcpListener(IPAddress.Loopback, 0);
+            listener.Start();
+            int port = ((IPEndPoint)listener.LocalEndpoint).Port;
+            listener.Stop();
+            return port;
+        }
+
+        // Mono keeps HKEY_CURRENT_USER in files under ~/.mono/registry.
+        string RegistryValues(string key) => Path.Combine(Home, ".mono", "registry", "CurrentUser", key.Replace('\\', '/'), "values.xml");
+
+        void SetRegistry(string key, string name, string value)
+        {
+            Directory.CreateDirectory(Path.GetDirectoryName(RegistryValues(key)));
+            File.WriteAllText(RegistryValues(key), $"<values><value name=\"{name}\" type=\"string\">{SecurityElement.Escape(value)}</value></values>");
+        }
+
+        void AddRegistryValue(string key, string name, string value) =>
+            File.WriteAllText(RegistryValues(key), File.ReadAllText(RegistryValues(key)).Replace("</values>",
+                $"<value name=\"{name}\" type=\"string\">{SecurityElement.Escape(value)}</value></values>"));
+
+        Process Start(string program, string arguments, bool mono = true)
+        {
+            var info = new ProcessStartInfo(mono ? "mono" : program, mono ? $"\"{Path.Combine(TestPaths.Bin, program)}\" {arguments}" : arguments)
+            {
+                UseShellExecute = false, RedirectStandardOutput = true, RedirectStandardError = true, WorkingDirectory = Dir
+            };
+            info.EnvironmentVariables["HOME"] = Home;
+            info.EnvironmentVariables["MONO_IOMAP"] = "all";
+            info.EnvironmentVariables.Remove("XDG_CONFIG_HOME");
+            info.EnvironmentVariables.Remove("XDG_DATA_HOME");
+            var process = Process.Start(info);
+            process.OutputDataReceived += (s, e) => { };
+            process.ErrorDataReceived += (s, e) => { };
+            process.BeginOutputReadLine();
+            process.BeginErrorReadLine();
+            processes.Add(process);
+            return process;
+        }
+
+        /// <summary>Drops a request file; the line "ResponseFilePath:" gets the response file's path. Returns the answer.</summary>
+        public string[] Ask(string command, params string[] lines)
+        {
+            string response = NewResponsePath(command);
+            File.WriteAllLines(Path.Combine(TransferFolder, $"{command}-{requests}"), Array.ConvertAll(lines, l => l == Response ? Response + response : l));
+            return Answer(response);
+        }
+
+        /// <summary>Drops a 006 transfer task that uploads the file (APIOverwrite replaces an existing file).</summary>
+        public string[] Upload(string sourceFile, string destination, bool overwrite)
+        {
+            string response = NewResponsePath("upload");
+            var task = new TransDataTask { OptionResponseFolderPath = response };
+            task.ItemProprties.Add("SourceFilename", sourceFile);
+            task.ItemProprties.Add("DestFilename", destination);
+            task.Save(Path.Combine(TransferFolder, (overwrite ? "APIOverwrite-" : "API-") + requests + TransDataTask.FileExtension));
+            return Answer(response);
+        }
+
+        string NewResponsePath(string command) => Path.Combine(Dir, "responses", $"{command}-{Interlocked.Increment(ref requests)}");
+
+        static string[] Answer(string response)
+        {
+            for (int i = 0; i < 300 && !File.Exists(response); i++) Thread.Sleep(100);
+            Thread.Sleep(200);
+            return File.ReadAllLines(response);
+        }
+
+        public string InLibrary(string relativePath) => Path.Combine(Library, relativePath.Replace('\\', '/'));
+
+        public void Dispose()
+        {
+            foreach (var process in processes)
+                try { if (!process.HasExited) process.Kill(); } catch (InvalidOperationException) { }
+            try { Directory.Delete(Dir, true); } catch (IOException) { }
+        }
+    }
+}
