@@ -183,6 +183,18 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ProgramEndsWithoutItsConfig()
+        {
+            using (var world = new MSGraphWorld())
+            {
+                File.Delete(world.ConfigFile);
+                Assert.True(world.StartApi().WaitForExit(20000));
+                Assert.Contains("Die Konfigurationsdatei von Outlook Elledex konnte nicht gefunden werden.",
+                    File.ReadAllText(Path.Combine(world.LocalFolder, "API", "MSGraph", "ErrorLogFile.txt")));
+            }
+        }
+
+        [Fact]
         public void OnlineFirstStartDownloadsTheConfigFolder()
         {
             using (var world = new MSGraphWorld(online: true))

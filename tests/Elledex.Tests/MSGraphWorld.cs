@@ -60,11 +60,15 @@ namespace Elledex.Tests
             // The watchdog of 007 ends it when no process named Elledex.Application runs.
             string mainProgram = Path.Combine(Dir, "Elledex.Application");
             File.Copy("/bin/sleep", mainProgram);
-            MainProgram = Start(mainProgram, "600", mono: false);
-            Api = Start("Elledex.API.MSGraph.exe", "");
+            MainProgram = Start(mainProgram, "3600", mono: false);
+            Api = StartApi();
             for (int i = 0; i < 300 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
             Thread.Sleep(1000);
         }
+
+        public Process StartApi() => Start("Elledex.API.MSGraph.exe", "");
+
+        public string ConfigFile => Path.Combine(Dir, "config", "Outlook Elledex Config.xml");
 
         static int FreePort()
         {
