@@ -71,9 +71,13 @@ namespace AddinExpress.MSO
         /// context is the window it sits in (an Inspector or Explorer).</summary>
         public void Click(string captionOrId, object context = null)
         {
-            var all = GetContainer()?.Components.Cast<IComponent>().ToList();
-            var control = all?.FirstOrDefault(c => c is ADXRibbonComponent r && r.Visible && (r.Id == captionOrId || r.Caption == captionOrId))
-                       ?? all?.FirstOrDefault(c => c is ADXCommandBarButton b && b.Visible && b.Caption == captionOrId);
+            var all = GetContainer()?.Components.Cast<IComponent>().ToList() ?? new System.Collections.Generic.List<IComponent>();
+            // Only what Outlook shows can be clicked: the enabled controls under visible tabs and context menus.
+            var shown = new System.Collections.Generic.List<ADXRibbonComponent>();
+            void Walk(ADXRibbonComponent c) { if (!c.Visible) return; shown.Add(c); foreach (ADXRibbonComponent child in c.Controls) Walk(child); }
+            foreach (var top in all.OfType<ADXRibbonComponent>().Where(c => c is ADXRibbonTab || c is ADXRibbonContextMenu)) Walk(top);
+            object control = (object)shown.FirstOrDefault(r => r.Enabled && (r.Id == captionOrId || r.Caption == captionOrId))
+                          ?? all.OfType<ADXCommandBarButton>().FirstOrDefault(b => b.Visible && b.Caption == captionOrId);
             switch (control)
             {
                 case ADXRibbonButton button: button.PerformClick(context); break;
