@@ -2,7 +2,7 @@
 // creates the add-in module registered under the ProgId given (a class in an assembly beside it, found by
 // its ProgId attribute, as COM would), hands it the Outlook application of the shared mail store stand-in,
 // and then does what the user and Outlook would, one command a line (arguments first, then standard input):
-//   click <caption or id>      the user clicks that ribbon control or command bar button
+//   click <caption or id>      the user clicks that ribbon control or command bar button (in the last inspector opened)
 //   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
 //   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions)
 //   send <entry id>            Outlook sends the mail (ItemSend)
@@ -31,16 +31,18 @@ namespace OutlookHost
             module.Connect(outlook);
             Console.WriteLine("started " + args[0]);
             var commands = args.Skip(1).Concat(ReadLines(Console.In));
+            object lastInspector = null;
             foreach (var line in commands)
             {
                 var parts = line.Trim().Split(new[] { ' ' }, 2);
                 var arg = parts.Length > 1 ? parts[1] : "";
                 switch (parts[0])
                 {
-                    case "click": module.Click(arg); break;
+                    case "click": module.Click(arg, lastInspector); break;
                     case "open":
                         dynamic item = outlook.Session.GetItemFromID(arg);
                         dynamic inspector = item.GetInspector;
+                        lastInspector = inspector;
                         var forms = module.OpenInspector(inspector, (string)item.Parent.FolderPath);
                         Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)");
                         break;
