@@ -32,7 +32,7 @@ Public Class ActivityEntries
     Public Sub MergeEntries(itemsToMerge As ActivityEntries)
         Try
             If itemsToMerge.IsNull Then Return
-            For Each item In itemsToMerge.Where(Function(x) x.Type <> ActivityEntry.ActivityEntryType.History)
+            For Each item As ActivityEntry In itemsToMerge.Where(Function(x) x.Type <> ActivityEntry.ActivityEntryType.History)
                 Dim foundItems = WhereNotHistoryAndEquals(item)
                 If foundItems.Any Then
                     foundItems.FirstOrDefault.MergeEntry(item)
@@ -50,7 +50,7 @@ Public Class ActivityEntries
     Public Sub RemoveDuplicates()
         Try
             Dim count = Me.Count
-            For Each item In Me.Where(Function(x) x.Type <> ActivityEntry.ActivityEntryType.History)
+            For Each item As ActivityEntry In Me.Where(Function(x) x.Type <> ActivityEntry.ActivityEntryType.History)
                 ' Matches include item itself; groups are met at their earliest member, so
                 ' skipping it leaves only later duplicates.
                 Dim foundItems = WhereNotHistoryAndEquals(item).SkipWhile(Function(x) x Is item)

@@ -727,7 +727,7 @@ Public Class XPOActivity : Inherits XPOBaseItem
     ''' SetLastDatesMailMerge query MailMergeContactsActivities and its MailMergeActivities and
     ''' MailMergeContacts columns by name, so renaming the association breaks them.
     ''' </summary>
-    <Association("MailMergeContactsActivities", UseAssociationNameAsIntermediateTableName:=True), DisplayName("Serienmail Kontakte")> Public ReadOnly Property MailMergeContacts As XPCollection(Of XPOContact)
+    <DevExpress.Xpo.Association("MailMergeContactsActivities", UseAssociationNameAsIntermediateTableName:=True), DisplayName("Serienmail Kontakte")> Public ReadOnly Property MailMergeContacts As XPCollection(Of XPOContact)
         Get
             Return GetCollection(Of XPOContact)("MailMergeContacts")
         End Get

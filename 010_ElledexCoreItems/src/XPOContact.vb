@@ -114,7 +114,7 @@ Public Class XPOContact
     ''' UseAssociationNameAsIntermediateTableName names the link table after the association, so
     ''' renaming it moves the data to a different table.
     ''' </summary>
-    <Association("MailMergeContactsActivities", UseAssociationNameAsIntermediateTableName:=True)>
+    <DevExpress.Xpo.Association("MailMergeContactsActivities", UseAssociationNameAsIntermediateTableName:=True)>
     <DisplayName("Serienmail Vorgänge")>
     Public ReadOnly Property MailMergeActivities As XPCollection(Of XPOActivity)
         Get

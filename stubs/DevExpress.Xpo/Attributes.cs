@@ -87,3 +87,13 @@ namespace DevExpress.Xpo
         public Type ConverterType { get; }
     }
 }
+
+namespace DevExpress.Xpo
+{
+    /// <summary>The caption of a member in grids and editors.</summary>
+    [AttributeUsage(AttributeTargets.Property | AttributeTargets.Field | AttributeTargets.Class)]
+    public sealed class DisplayNameAttribute : System.ComponentModel.DisplayNameAttribute
+    {
+        public DisplayNameAttribute(string displayName) : base(displayName) { }
+    }
+}
