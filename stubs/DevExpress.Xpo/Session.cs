@@ -175,7 +175,7 @@ namespace DevExpress.Xpo
         {
             var ci = obj.ClassInfo;
             var own = new HashSet<string>(ci.PersistentProperties.Select(m => m.Name));
-            obj.BeginLoading();
+            // The object is loading since its constructor ran under IsObjectsLoading; EndLoading closes that.
             try
             {
                 ci.Root.KeyProperty.SetValue(obj, key);

@@ -1,0 +1,97 @@
+Imports System.IO
+Imports DevExpress.Data.Filtering
+Imports DevExpress.Xpo
+Imports DevExpress.Xpo.DB
+Imports Elledex.Core.Items
+Imports Xunit
+
+Public Class CoreItemsTests
+    Private Shared Function NewFile() As String
+        Return Path.Combine(Path.GetTempPath(), "elledex-index-" & Guid.NewGuid().ToString("N") & ".db")
+    End Function
+
+    Private Shared Function Layer(file As String) As IDataLayer
+        Return XpoDefault.GetDataLayer(SQLiteConnectionProvider.GetConnectionString(file), AutoCreateOption.DatabaseAndSchema)
+    End Function
+
+    <Fact>
+    Public Sub ContactAndActivity_SavedFoundChangedDeleted_AndKeptInTheFile()
+        Dim file = NewFile()
+        XPOActivity.IsSQLServerStore = False
+        Using uow As New UnitOfWork(Layer(file))
+            Dim contact As New XPOContact(uow) With {.OIContactID = "C1", .CompanyName = "Muster GmbH", .FileAs = "Muster", .Email1Address = "a@muster.de"}
+            Dim activity As New XPOActivity(uow) With {.OIContactID = "C1", .Subject = "Angebot", .Status = 2, .OIChangedTime = New Date(2024, 3, 5, 10, 0, 0)}
+            Dim other As New XPOActivity(uow) With {.OIContactID = "C2", .Subject = "Rechnung"}
+            uow.CommitChanges()
+            Assert.True(contact.Oid > 0)
+        End Using
+        Using uow As New UnitOfWork(Layer(file))
+            Dim found = uow.FindObject(Of XPOActivity)(CriteriaOperator.Parse("[OIContactID] = ? And [Subject] Like 'Ang%'", "C1"))
+            Assert.Equal("Angebot", found.Subject)
+            Assert.True(found.IsComplete)
+            Dim contact = uow.FindObject(Of XPOContact)(CriteriaOperator.Parse("[CompanyName] = 'Muster GmbH'"))
+            Assert.Equal("Muster | Muster GmbH | a@muster.de", contact.SearchField)
+            ' SetContactLastContactTime ran on the save: the contact carries the activity's change time.
+            Assert.Equal(New Date?(New Date(2024, 3, 5, 10, 0, 0)), contact.LastContactTime)
+            found.Subject = "Angebot 2"
+            uow.Delete(uow.FindObject(Of XPOActivity)(CriteriaOperator.Parse("[OIContactID] = 'C2'")))
+            uow.CommitChanges()
+        End Using
+        Using session As New Session(Layer(file))
+            Assert.Equal({"Angebot 2"}, session.Query(Of XPOActivity)().Select(Function(x) x.Subject).ToArray())
+            Assert.Single(session.Query(Of XPOContact)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TotalWork_SumsTheActivitiesOfTheSameVorgang()
+        Using uow As New UnitOfWork(New SimpleDataLayer(New InMemoryDataStore()))
+            Dim first As New XPOActivity(uow) With {.VorgangID = "V1", .ActualWork = New TimeSpan(1, 30, 0), .OICreationTime = New Date(2024, 1, 1)}
+            Dim second As New XPOActivity(uow) With {.VorgangID = "V1", .ActualWork = New TimeSpan(0, 45, 0), .OICreationTime = New Date(2024, 1, 2)}
+            Dim alone As New XPOActivity(uow) With {.ActualWork = New TimeSpan(0, 10, 0)}
+            uow.CommitChanges()
+            Assert.Equal(New TimeSpan(2, 15, 0), second.TotalWork)
+            Assert.True(first.IsMasterTask)
+            Assert.False(second.IsMasterTask)
+            Assert.Null(alone.TotalWork)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StaleCopy_FailsItsOptimisticLockCheck()
+        Dim file = NewFile()
+        Using uow As New UnitOfWork(Layer(file))
+            Dim c As New XPOContact(uow) With {.OIContactID = "C1"}
+            uow.CommitChanges()
+        End Using
+        Using first As New UnitOfWork(Layer(file)), second As New UnitOfWork(Layer(file))
+            Dim a = first.FindObject(Of XPOContact)(Nothing)
+            Dim b = second.FindObject(Of XPOContact)(Nothing)
+            a.FileAs = "A"
+            first.CommitChanges()
+            b.FileAs = "B"
+            Assert.Throws(Of DevExpress.Xpo.DB.Exceptions.LockingException)(Sub() second.CommitChanges())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MasterData_SavedToXmlAndLoadedBack()
+        Dim file = Path.Combine(Path.GetTempPath(), "elledex-md-" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim md As New MasterData
+        md.Users.Add(New MasterData.User With {.Name = "Anna"})
+        md.Users.Add(New MasterData.User With {.Name = " "})
+        md.Save(file)
+        Dim loaded = MasterData.LoadMasterData(file)
+        Assert.Equal({"Anna"}, loaded.Users.Select(Function(u) u.Name).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ContactItem_EditUndone()
+        Dim item As New ContactItem With {.CompanyName = "Alt"}
+        item.BeginEdit()
+        item.CompanyName = "Neu"
+        Assert.Equal("Neu", item.CompanyName)
+        item.Undo()
+        Assert.Equal("Alt", item.CompanyName)
+    End Sub
+End Class
