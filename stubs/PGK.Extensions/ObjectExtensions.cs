@@ -7,8 +7,8 @@ namespace PGK.Extensions
 {
     public static class ObjectExtensions
     {
-        public static bool IsNull(this object target) => target == null;
-        public static bool IsNotNull(this object target) => target != null;
+        public static bool IsNull<T>(this T target) => target == null;
+        public static bool IsNotNull<T>(this T target) => target != null;
         public static bool IsOfType(this object obj, Type type) => obj != null && obj.GetType() == type;
         public static bool IsOfType<T>(this object obj) => obj != null && obj.GetType() == typeof(T);
         public static T CastTo<T>(this object obj) => (T)obj;
