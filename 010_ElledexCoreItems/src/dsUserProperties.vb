@@ -32,6 +32,8 @@ Public Class dsUserProperties
             Columns.Add("Multiline", GetType(Boolean))
             Columns.Add("CBOValues", GetType(String))
             Columns.Add("Value", GetType(Object))
+            Columns.Add("PropertyName", GetType(String))
+            Columns.Add("ValueString", GetType(String))
         End Sub
 
         Protected Overrides Function CreateInstance() As DataTable
@@ -108,6 +110,22 @@ Public Class dsUserProperties
             End Get
             Set(value As Object)
                 Me("Value") = If(value, DBNull.Value)
+            End Set
+        End Property
+        Public Property PropertyName As String
+            Get
+                Return If(IsNull("PropertyName"), Nothing, CStr(Me("PropertyName")))
+            End Get
+            Set(value As String)
+                Me("PropertyName") = value
+            End Set
+        End Property
+        Public Property ValueString As String
+            Get
+                Return If(IsNull("ValueString"), Nothing, CStr(Me("ValueString")))
+            End Get
+            Set(value As String)
+                Me("ValueString") = value
             End Set
         End Property
         Public Function IsValueNull() As Boolean

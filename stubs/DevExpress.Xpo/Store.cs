@@ -92,9 +92,16 @@ namespace DevExpress.Xpo.DB
             return v;
         }
 
+        static readonly Regex schemaChange = new Regex(@"\b(DROP|ALTER)\s+TABLE\b", RegexOptions.IgnoreCase);
+
         public int ExecuteNonQuery(string sql, IList<string> names = null, IList<object> values = null)
         {
-            lock (SyncRoot) using (var cmd = Command(sql, names, values)) return cmd.ExecuteNonQuery();
+            lock (SyncRoot)
+            {
+                // Tables that the code drops itself are made again on next use.
+                if (schemaChange.IsMatch(sql)) { schemaDone.Clear(); typeIds.Clear(); }
+                using (var cmd = Command(sql, names, values)) return cmd.ExecuteNonQuery();
+            }
         }
 
         public SelectedData ExecuteQuery(string sql, IList<string> names = null, IList<object> values = null)
