@@ -17,10 +17,15 @@ namespace DevExpress.Xpo
         protected List<object> items;
         CriteriaOperator criteria;
 
-        protected XPBaseCollection(Session session, XPClassInfo classInfo) { Session = session ?? XpoDefault.Session; ObjectClassInfo = classInfo; }
+        Session session;
+        protected XPBaseCollection(Session session, XPClassInfo classInfo) { this.session = session; ObjectClassInfo = classInfo; }
 
-        public Session Session { get; }
-        public XPClassInfo ObjectClassInfo { get; }
+        public Session Session
+        {
+            get => session ?? XpoDefault.Session;
+            set { session = value; items = null; }
+        }
+        public XPClassInfo ObjectClassInfo { get; protected set; }
         internal XPBaseObject Owner { get; set; }
         internal XPMemberInfo OwnerMember { get; set; }
         internal bool IsModified { get; set; }
@@ -135,9 +140,19 @@ namespace DevExpress.Xpo
         public void Dispose() { }
     }
 
-    public class XPCollection : XPBaseCollection
+    public class XPCollection : XPBaseCollection, IComponent
     {
         public XPCollection() : this(null, typeof(object)) { }
+        public XPCollection(IContainer container) : this() { container?.Add(this); }
+
+        public Type ObjectType
+        {
+            get => ObjectClassInfo.ClassType;
+            set { ObjectClassInfo = XPClassInfo.Get(value); items = null; }
+        }
+
+        ISite IComponent.Site { get; set; }
+        event EventHandler IComponent.Disposed { add { } remove { } }
         public XPCollection(Session session, Type objType) : base(session, XPClassInfo.Get(objType)) { }
         public XPCollection(Session session, Type objType, CriteriaOperator criteria, params SortProperty[] sortProperties) : this(session, objType)
         { Criteria = criteria; Sorting = new SortingCollection(sortProperties); }

@@ -64,6 +64,7 @@ namespace DevExpress.Xpo
         }
 
         public AutoCreateOption AutoCreateOption { get; set; } = AutoCreateOption.DatabaseAndSchema;
+        public LockingOption LockingOption { get; set; } = LockingOption.Optimistic;
         public string ConnectionString { get; set; }
         public IDbConnection Connection => DataLayer.Connection;
         internal DataStoreBase Store => ((SimpleDataLayer)DataLayer).Store;
@@ -253,6 +254,19 @@ namespace DevExpress.Xpo
 
         public ICollection GetObjects(XPClassInfo classInfo, CriteriaOperator criteria) => GetObjects(classInfo, criteria, null, 0, false, false);
 
+        public int GetObjectsCount(XPClassInfo classInfo, CriteriaOperator criteria) => GetObjects(classInfo, criteria).Count;
+
+        /// <summary>An expression over the objects of a class that fit the criteria, e.g. Count() or [X].Sum() in aggregate form.</summary>
+        public object Evaluate(Type objectType, CriteriaOperator expression, CriteriaOperator criteria)
+        {
+            var objects = GetObjects(XPClassInfo.Get(objectType), criteria).Cast<object>().ToList();
+            if (expression is AggregateOperand a && a.CollectionProperty == null)
+                return Evaluate(objects, new AggregateOperand(new OperandProperty("This"), a.AggregatedExpression, a.AggregateType, a.Condition));
+            return objects.Count == 0 ? null : Evaluate(objects[0], expression);
+        }
+
+        public object Evaluate<T>(CriteriaOperator expression, CriteriaOperator criteria) => Evaluate(typeof(T), expression, criteria);
+
         public T FindObject<T>(CriteriaOperator criteria) => FindObject<T>(criteria, false);
         public T FindObject<T>(CriteriaOperator criteria, bool selectDeleted) => (T)FindObject(typeof(T), criteria, selectDeleted);
         public object FindObject(Type classType, CriteriaOperator criteria, bool selectDeleted = false) =>
@@ -404,7 +418,7 @@ namespace DevExpress.Xpo
                     if (table == root && root.HasObjectType)
                     {
                         sets.Add("OptimisticLockField = COALESCE(OptimisticLockField, 0) + 1");
-                        if (ci.OptimisticLocking) { vals.Add(obj.lockValue); where += " AND COALESCE(OptimisticLockField, 0) = COALESCE(@p" + (vals.Count - 1) + ", 0)"; }
+                        if (ci.OptimisticLocking && LockingOption != LockingOption.None) { vals.Add(obj.lockValue); where += " AND COALESCE(OptimisticLockField, 0) = COALESCE(@p" + (vals.Count - 1) + ", 0)"; }
                     }
                     if (sets.Count == 0) continue;
                     var names = vals.Select((v, i) => "@p" + i).ToArray();
