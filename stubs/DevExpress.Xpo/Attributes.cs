@@ -97,3 +97,21 @@ namespace DevExpress.Xpo
         public DisplayNameAttribute(string displayName) : base(displayName) { }
     }
 }
+
+namespace DevExpress.Xpo
+{
+    [AttributeUsage(AttributeTargets.Property | AttributeTargets.Field | AttributeTargets.Class)]
+    public sealed class MemberDesignTimeVisibilityAttribute : Attribute
+    {
+        public MemberDesignTimeVisibilityAttribute(bool isVisible) { IsVisible = isVisible; }
+        public bool IsVisible { get; }
+    }
+
+    /// <summary>The value a new column gets in rows that exist when the column is added.</summary>
+    [AttributeUsage(AttributeTargets.Property | AttributeTargets.Field)]
+    public sealed class ColumnDefaultValueAttribute : Attribute
+    {
+        public ColumnDefaultValueAttribute(object defaultValue) { DefaultValue = defaultValue; }
+        public object DefaultValue { get; }
+    }
+}

@@ -90,6 +90,23 @@ namespace DevExpress.Xpo
             return true;
         }
 
+        readonly Dictionary<string, object> delayed = new Dictionary<string, object>();
+
+        /// <summary>The value of a [Delayed] property, kept with the object.</summary>
+        protected T GetDelayedPropertyValue<T>(string propertyName)
+        {
+            lock (delayed) return delayed.TryGetValue(propertyName, out var v) ? (T)v : default(T);
+        }
+
+        protected bool SetDelayedPropertyValue<T>(string propertyName, T newValue)
+        {
+            T old = GetDelayedPropertyValue<T>(propertyName);
+            if (EqualityComparer<T>.Default.Equals(old, newValue)) return false;
+            lock (delayed) delayed[propertyName] = newValue;
+            OnChanged(propertyName, old, newValue);
+            return true;
+        }
+
         public object GetMemberValue(string propertyName) => ClassInfo.GetMember(propertyName).GetValue(this);
 
         public void SetMemberValue(string propertyName, object newValue) => ClassInfo.GetMember(propertyName).SetValue(this, newValue);

@@ -94,4 +94,25 @@ Public Class CoreItemsTests
         item.Undo()
         Assert.Equal("Alt", item.CompanyName)
     End Sub
+    <Fact>
+    Public Sub Verteiler_AddressBookEntryAndIndexedContact_StoredAndLoadedBack()
+        XpoDefault.DataLayer = New SimpleDataLayer(New InMemoryDataStore())
+        XpoDefault.Session = Nothing
+        Using uow = UnitOfWorkExtensions.CreateUnitOfWork()
+            Dim c As New XPOContact(uow) With {.OIContactID = "C7", .CompanyName = "Firma", .Categories = "Kunde"}
+            uow.CommitChanges()
+        End Using
+        Dim activity As New ActivityItem
+        Dim list As New VerteilerExtern(activity)
+        list.AddContact(New XPOContact With {.Email1Address = "extern@firma.de"})
+        list.AddContact(XpoDefault.Session.Query(Of XPOContact)().First())
+        Assert.Equal("C7", activity.VerteilerContactIDs)
+        Dim loaded = New VerteilerExtern(activity).Load()
+        Assert.Equal(VerteilerType.OAB, loaded.Single(Function(x) x.Email1Address = "extern@firma.de").VerteilerType)
+        Assert.Equal(VerteilerType.Contact, loaded.Single(Function(x) x.OIContactID = "C7").VerteilerType)
+        ' A category brings in every indexed contact that carries it.
+        activity.VerteilerContactIDs = Nothing
+        activity.VerteilerCategories = "Kunde"
+        Assert.Equal(VerteilerType.Category, New VerteilerExtern(activity).Load().Single(Function(x) x.OIContactID = "C7").VerteilerType)
+    End Sub
 End Class
