@@ -214,12 +214,29 @@ namespace DevExpress.Xpo.Metadata
     /// <summary>Finds the persistent classes in the loaded assemblies.</summary>
     static class XPDictionary
     {
+        static List<XPClassInfo> known;
+        static int knownAssemblies;
+
+        /// <summary>Read again only when the program has loaded more assemblies since the last look.</summary>
         public static IEnumerable<XPClassInfo> PersistentTypes
         {
             get
             {
+                var assemblies = AppDomain.CurrentDomain.GetAssemblies();
+                lock (typeof(XPDictionary))
+                {
+                    if (known != null && knownAssemblies == assemblies.Length) return known;
+                    knownAssemblies = assemblies.Length;
+                    return known = Scan(assemblies);
+                }
+            }
+        }
+
+        static List<XPClassInfo> Scan(System.Reflection.Assembly[] assemblies)
+        {
+            {
                 var result = new List<XPClassInfo>();
-                foreach (var asm in AppDomain.CurrentDomain.GetAssemblies())
+                foreach (var asm in assemblies)
                 {
                     if (asm.IsDynamic || !asm.GetReferencedAssemblies().Any(a => a.Name == "DevExpress.Xpo")) continue;
                     Type[] types;
