@@ -532,6 +532,13 @@ Public Class ActivityItem
   End Property
   Dim _LastModificationTime As Date
 
+  ''' <summary>Set by 009 once the activity is written to Outlook (as ContactItem.HasSaved).</summary>
+  Property HasSaved As Boolean
+  ''' <summary>Set by 009 while it completes the activity.</summary>
+  Property HasCompleted As Boolean
+  ''' <summary>Nothing until 009 has asked the activity's Outlook item.</summary>
+  Property IsReminderSupported As Boolean?
+
   Public Function GetUserpropertyValueByName(valName As String) As Object
     If UserProperties Is Nothing Then Return Nothing
     Dim row As dsUserProperties.UserPropertyRow = UserProperties.Select("Name LIKE '{0}'".FormatWith(valName?.Replace("'", "''"))).FirstOrDefault
