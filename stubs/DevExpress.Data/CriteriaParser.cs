@@ -332,10 +332,10 @@ namespace DevExpress.Data.Filtering
                     {
                         case UnaryOperatorType.Not: return "Not " + Format(u.Operand);
                         case UnaryOperatorType.IsNull: return Format(u.Operand) + " Is Null";
-                        case UnaryOperatorType.Minus: return "-" + Format(u.Operand);
+                        case UnaryOperatorType.Minus: return "-" + Operand(u.Operand);
                         default: return Format(u.Operand);
                     }
-                case BinaryOperator b: return Format(b.LeftOperand) + " " + Symbol(b.OperatorType) + " " + Format(b.RightOperand);
+                case BinaryOperator b: return Operand(b.LeftOperand) + " " + Symbol(b.OperatorType) + " " + Operand(b.RightOperand);
                 case InOperator i: return Format(i.LeftOperand) + " In (" + string.Join(", ", i.Operands.Select(Format)) + ")";
                 case BetweenOperator bt: return Format(bt.TestExpression) + " Between(" + Format(bt.BeginExpression) + ", " + Format(bt.EndExpression) + ")";
                 case FunctionOperator f:
@@ -351,6 +351,9 @@ namespace DevExpress.Data.Filtering
             }
             return op.GetType().Name;
         }
+
+        /// <summary>A nested binary operator keeps its own parentheses, so ([A] + 1) * 2 prints as it reads.</summary>
+        static string Operand(CriteriaOperator op) => op is BinaryOperator ? "(" + Format(op) + ")" : Format(op);
 
         static string Symbol(BinaryOperatorType t)
         {
