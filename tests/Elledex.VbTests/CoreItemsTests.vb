@@ -115,4 +115,19 @@ Public Class CoreItemsTests
         activity.VerteilerCategories = "Kunde"
         Assert.Equal(VerteilerType.Category, New VerteilerExtern(activity).Load().Single(Function(x) x.OIContactID = "C7").VerteilerType)
     End Sub
+    <Fact>
+    Public Sub IsCurrentUser_FiltersActivitiesAndWritesSql()
+        IsCurrentUserFunction.Register()
+        IsCurrentUserFunction.SetUserNames({"Anna", " ", "O'Neil"})
+        Using uow As New UnitOfWork(New SimpleDataLayer(New InMemoryDataStore()))
+            Dim mine As New XPOActivity(uow) With {.VorgangZustaendig = "anna"}
+            Dim other As New XPOActivity(uow) With {.VorgangZustaendig = "Bernd"}
+            uow.CommitChanges()
+            Dim found = New XPCollection(Of XPOActivity)(uow, CriteriaOperator.Parse("IsCurrentUser([VorgangZustaendig])"))
+            Assert.Equal({mine}, found.ToArray())
+        End Using
+        Dim f = CType(CriteriaOperator.GetCustomFunction("IsCurrentUser"), ICustomFunctionOperatorFormattable)
+        Assert.Equal("Zust in ('Anna','O''Neil')", f.Format(Nothing, "Zust"))
+    End Sub
 End Class
+
