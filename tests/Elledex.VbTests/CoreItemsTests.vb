@@ -129,5 +129,19 @@ Public Class CoreItemsTests
         Dim f = CType(CriteriaOperator.GetCustomFunction("IsCurrentUser"), ICustomFunctionOperatorFormattable)
         Assert.Equal("Zust in ('Anna','O''Neil')", f.Format(Nothing, "Zust"))
     End Sub
+    <Fact>
+    Public Sub ActivityEntries_MergeJoinsEqualEntriesAndSkipsHistory()
+        Dim time = New Date(2024, 5, 1, 9, 0, 0)
+        Dim mine As New ActivityEntries
+        mine.Add(New ActivityEntry(ActivityEntry.ActivityEntryType.PhoneCall) With {.CreationTime = time, .User = "Anna"})
+        Dim theirs As New ActivityEntries
+        theirs.Add(New ActivityEntry(ActivityEntry.ActivityEntryType.PhoneCall) With {.CreationTime = time, .User = "ANNA", .Text = "Rückruf"})
+        theirs.Add(New ActivityEntry(ActivityEntry.ActivityEntryType.Text) With {.CreationTime = time.AddHours(1), .User = "Bernd", .Text = "Notiz"})
+        theirs.AddNewHistory("Bernd", "geändert")
+        mine.MergeEntries(theirs)
+        Assert.Equal(2, mine.Count)
+        Assert.Equal("Rückruf", mine(0).Text)
+        Assert.Equal("Notiz", mine(1).Text)
+    End Sub
 End Class
 
