@@ -5,15 +5,19 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Runtime.CompilerServices;
 using DevExpress.Data.Filtering;
+using DevExpress.Xpo.Helpers;
 using DevExpress.Xpo.Metadata;
 
-namespace DevExpress.Xpo
+namespace DevExpress.Xpo.Helpers
 {
     public interface ISessionProvider
     {
         Session Session { get; }
     }
+}
 
+namespace DevExpress.Xpo
+{
     public class ObjectChangeEventArgs : EventArgs
     {
         public ObjectChangeEventArgs(string propertyName, object oldValue, object newValue) { PropertyName = propertyName; OldValue = oldValue; NewValue = newValue; }

@@ -12,6 +12,7 @@ using System.Text;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo.DB;
 using DevExpress.Xpo.DB.Exceptions;
+using DevExpress.Xpo.Helpers;
 using DevExpress.Xpo.Metadata;
 
 namespace DevExpress.Xpo

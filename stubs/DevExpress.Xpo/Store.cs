@@ -298,6 +298,14 @@ namespace DevExpress.Xpo.DB
             "XpoProvider=MSSqlServer;data source=" + server + ";user id=" + userId + ";password=" + password + ";initial catalog=" + database + ";Persist Security Info=true";
     }
 
+    /// <summary>SQL Server Compact is not here either: only its connection string.</summary>
+    public class MSSqlCEConnectionProvider : ConnectionProviderSql
+    {
+        public const string XpoProviderTypeString = "MSSqlServerCE";
+        MSSqlCEConnectionProvider() : base(null, AutoCreateOption.None) { }
+        public static string GetConnectionString(string database) => "XpoProvider=MSSqlServerCE;data source=" + database;
+    }
+
     public class InMemoryDataStore : DataStoreBase
     {
         public InMemoryDataStore() : this(AutoCreateOption.DatabaseAndSchema) { }
