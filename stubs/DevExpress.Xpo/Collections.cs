@@ -31,6 +31,11 @@ namespace DevExpress.Xpo
         internal bool IsModified { get; set; }
         public SortingCollection Sorting { get; set; } = new SortingCollection();
         public int TopReturnedObjects { get; set; }
+        public bool LoadingEnabled { get; set; } = true;
+        /// <summary>Removing an object from the collection deletes it in the session.</summary>
+        public bool DeleteObjectOnRemove { get; set; }
+        public XPClassInfo GetObjectClassInfo() => ObjectClassInfo;
+        public void AddRange(IEnumerable objects) { foreach (var o in objects.Cast<object>().ToList()) Add(o); }
         public bool IsLoaded => items != null;
 
         public CriteriaOperator Criteria
@@ -60,6 +65,7 @@ namespace DevExpress.Xpo
 
         public void Load()
         {
+            if (!LoadingEnabled) { items = items ?? new List<object>(); return; }
             if (Owner == null)
             {
                 items = Session.GetObjects(ObjectClassInfo, criteria, Sorting, TopReturnedObjects, false, false).Cast<object>().ToList();
@@ -124,7 +130,9 @@ namespace DevExpress.Xpo
         public void Remove(object value)
         {
             if (items == null) Load();
-            if (items.Remove(value)) Changed(value, false);
+            if (!items.Remove(value)) return;
+            Changed(value, false);
+            if (DeleteObjectOnRemove) Session.Delete(value);
         }
         public bool Contains(object value) => Items.Contains(value);
         public int IndexOf(object value) => Items.IndexOf(value);
@@ -165,7 +173,7 @@ namespace DevExpress.Xpo
         public XPCollection(CriteriaOperator criteria, params SortProperty[] sortProperties) : this(null, criteria, sortProperties) { }
         public XPCollection(Session session, CriteriaOperator criteria, params SortProperty[] sortProperties) : this(session)
         { Criteria = criteria; Sorting = new SortingCollection(sortProperties); }
-        public XPCollection(Session session, bool loadingEnabled) : this(session) { }
+        public XPCollection(Session session, bool loadingEnabled) : this(session) { LoadingEnabled = loadingEnabled; }
 
         /// <summary>A collection holding the given objects.</summary>
         public XPCollection(Session session, IEnumerable originalCollection) : this(session) { items = originalCollection.Cast<object>().ToList(); }

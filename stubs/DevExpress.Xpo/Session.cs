@@ -99,6 +99,9 @@ namespace DevExpress.Xpo
 
         public void ClearDatabase() => Store.ClearDatabase();
 
+        /// <summary>Writes the XPObjectType rows of the persistent classes (with their tables).</summary>
+        public void CreateObjectTypeRecords(params XPClassInfo[] classes) => UpdateSchema(classes?.Select(c => c.ClassType).ToArray());
+
         /// <summary>Removes for good the rows that deferred deletion only marked.</summary>
         public void PurgeDeletedObjects()
         {
@@ -220,6 +223,9 @@ namespace DevExpress.Xpo
         }
 
         public object GetObjectByKey(XPClassInfo classInfo, object id) => GetObjectByKey(classInfo.ClassType, id);
+
+        public ICollection GetObjectsByKey(XPClassInfo classInfo, ICollection idCollection, bool alwaysGetFromDb) =>
+            idCollection.Cast<object>().Select(id => GetObjectByKey(classInfo.ClassType, id)).Where(o => o != null).ToList();
 
         internal object Evaluate(object context, CriteriaOperator expression) =>
             new CriteriaEvaluator(JoinSource).Evaluate(context, expression);
@@ -356,6 +362,14 @@ namespace DevExpress.Xpo
                 lock (objectsToSave) { objectsToSave.Clear(); objectsToDelete.Clear(); }
             }
             inTransaction = this is UnitOfWork;
+        }
+
+        /// <summary>Forgets the pending saves and deletes; loaded objects get their stored values back.</summary>
+        public void DropChanges()
+        {
+            List<XPBaseObject> pending;
+            lock (objectsToSave) { pending = objectsToSave.Concat(objectsToDelete).ToList(); objectsToSave.Clear(); objectsToDelete.Clear(); }
+            foreach (var o in pending.Where(o => !o.isNew)) Reload(o);
         }
 
         public void RollbackTransaction()
