@@ -59,8 +59,11 @@ namespace DevExpress.Data.Filtering
                 if (prop == null)
                 {
                     var pi = current.GetType().GetProperty(part);
-                    if (pi == null) throw new InvalidPropertyPathException("Property '" + part + "' not found on " + current.GetType().Name);
-                    current = pi.GetValue(current);
+                    // Objects with members beyond their properties (an XPO object's members made at run time) answer GetMemberValue.
+                    var memberValue = pi == null ? current.GetType().GetMethod("GetMemberValue", new[] { typeof(string) }) : null;
+                    if (pi == null && memberValue == null) throw new InvalidPropertyPathException("Property '" + part + "' not found on " + current.GetType().Name);
+                    try { current = pi != null ? pi.GetValue(current) : memberValue.Invoke(current, new object[] { part }); }
+                    catch (System.Reflection.TargetInvocationException e) { throw new InvalidPropertyPathException("Property '" + part + "' not found on " + current.GetType().Name + ": " + e.InnerException?.Message); }
                 }
                 else current = prop.GetValue(current);
             }

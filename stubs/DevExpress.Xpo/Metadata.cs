@@ -60,8 +60,38 @@ namespace DevExpress.Xpo.Metadata
                 && (Converter != null || IsStorable(MemberType) || IsReferenceType);
         }
 
+        readonly List<Attribute> addedAttributes = new List<Attribute>();
+
+        /// <summary>A member made at run time (XPClassInfo.CreateMember): a column of the class's table, its value kept with the object.</summary>
+        internal XPMemberInfo(XPClassInfo owner, string name, Type type, Attribute[] attributes)
+        {
+            Owner = owner;
+            Name = MappingField = name;
+            MemberType = type;
+            IsCustom = true;
+            addedAttributes.AddRange(attributes ?? new Attribute[0]);
+            IsPersistent = IsStorable(type) && !addedAttributes.OfType<NonPersistentAttribute>().Any();
+        }
+
+        public bool IsCustom { get; }
         public string Name { get; }
         public Type MemberType { get; }
+
+        public void AddAttribute(Attribute attribute) { lock (addedAttributes) addedAttributes.Add(attribute); }
+
+        public void RemoveAttribute(Type attributeType) { lock (addedAttributes) addedAttributes.RemoveAll(a => attributeType.IsInstanceOfType(a)); }
+
+        public Attribute FindAttributeInfo(Type attributeType)
+        {
+            lock (addedAttributes)
+            {
+                var added = addedAttributes.LastOrDefault(a => attributeType.IsInstanceOfType(a));
+                if (added != null || IsCustom) return added;
+            }
+            return (Attribute)((MemberInfo)property ?? field).GetCustomAttributes(attributeType, true).FirstOrDefault();
+        }
+
+        public bool HasAttribute(Type attributeType) => FindAttributeInfo(attributeType) != null;
         public string MappingField { get; }
         public XPClassInfo Owner { get; }
         public bool IsPersistent { get; }
@@ -103,11 +133,16 @@ namespace DevExpress.Xpo.Metadata
                 || t == typeof(Guid) || t == typeof(decimal) || t == typeof(byte[]);
         }
 
-        public object GetValue(object theObject) => property != null ? property.GetValue(theObject) : field.GetValue(theObject);
+        public object GetValue(object theObject)
+        {
+            if (IsCustom) return ((XPBaseObject)theObject).GetCustomValue(Name);
+            return property != null ? property.GetValue(theObject) : field.GetValue(theObject);
+        }
 
         public void SetValue(object theObject, object theValue)
         {
-            if (property != null) property.SetValue(theObject, theValue);
+            if (IsCustom) ((XPBaseObject)theObject).SetCustomValue(Name, theValue);
+            else if (property != null) property.SetValue(theObject, theValue);
             else field.SetValue(theObject, theValue);
         }
 
@@ -117,6 +152,11 @@ namespace DevExpress.Xpo.Metadata
     public class XPClassInfo
     {
         static readonly Dictionary<Type, XPClassInfo> cache = new Dictionary<Type, XPClassInfo>();
+        readonly List<XPMemberInfo> customMembers = new List<XPMemberInfo>();
+        int membersVersion = -1;
+
+        /// <summary>Counts the members made at run time, so member lists and store schemas are worked out again.</summary>
+        internal static int MetadataVersion;
         static readonly Type[] baseTypes = { typeof(XPBaseObject), typeof(XPCustomObject), typeof(XPObject), typeof(XPLiteObject) };
         List<XPMemberInfo> members;
 
@@ -170,7 +210,8 @@ namespace DevExpress.Xpo.Metadata
         {
             get
             {
-                if (members != null) return members;
+                if (members != null && membersVersion == MetadataVersion) return members;
+                membersVersion = MetadataVersion;
                 var list = new List<XPMemberInfo>();
                 var seen = new HashSet<string>();
                 const BindingFlags flags = BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.DeclaredOnly;
@@ -178,6 +219,7 @@ namespace DevExpress.Xpo.Metadata
                     if (p.GetIndexParameters().Length == 0 && p.GetGetMethod() != null && seen.Add(p.Name)) list.Add(new XPMemberInfo(this, p));
                 foreach (var f in ClassType.GetFields(flags))
                     if (f.GetCustomAttribute<PersistentAttribute>() != null && seen.Add(f.Name)) list.Add(new XPMemberInfo(this, f));
+                lock (customMembers) list.AddRange(customMembers.Where(m => seen.Add(m.Name)));
                 var b = ClassType.BaseType;
                 if (b != null && b != typeof(object)) list.AddRange(Get(b).Members.Where(m => seen.Add(m.Name)));
                 return members = list;
@@ -196,6 +238,15 @@ namespace DevExpress.Xpo.Metadata
                 var baseMembers = new HashSet<string>((BaseClass?.PersistentProperties ?? Enumerable.Empty<XPMemberInfo>()).Select(m => m.Name));
                 return PersistentProperties.Where(m => !m.IsKey && !baseMembers.Contains(m.Name));
             }
+        }
+
+        /// <summary>Adds a member at run time (as the index does for the user-defined Outlook fields).</summary>
+        public XPMemberInfo CreateMember(string propertyName, Type propertyType, params Attribute[] attributes)
+        {
+            var member = new XPMemberInfo(this, propertyName, propertyType, attributes);
+            lock (customMembers) customMembers.Add(member);
+            System.Threading.Interlocked.Increment(ref MetadataVersion);
+            return member;
         }
 
         public XPMemberInfo FindMember(string memberName) => Members.FirstOrDefault(m => m.Name == memberName);

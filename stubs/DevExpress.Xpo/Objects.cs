@@ -111,6 +111,23 @@ namespace DevExpress.Xpo
             return true;
         }
 
+        readonly Dictionary<string, object> customValues = new Dictionary<string, object>();
+
+        internal object GetCustomValue(string name)
+        {
+            lock (customValues) if (customValues.TryGetValue(name, out var v)) return v;
+            var t = ClassInfo.GetMember(name).MemberType;
+            return t.IsValueType && Nullable.GetUnderlyingType(t) == null ? Activator.CreateInstance(t) : null;
+        }
+
+        internal void SetCustomValue(string name, object value)
+        {
+            var old = GetCustomValue(name);
+            if (Equals(old, value)) return;
+            lock (customValues) customValues[name] = value;
+            OnChanged(name, old, value);
+        }
+
         public object GetMemberValue(string propertyName) => ClassInfo.GetMember(propertyName).GetValue(this);
 
         public void SetMemberValue(string propertyName, object newValue) => ClassInfo.GetMember(propertyName).SetValue(this, newValue);

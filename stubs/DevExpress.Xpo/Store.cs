@@ -45,7 +45,7 @@ namespace DevExpress.Xpo.DB
     {
         readonly HashSet<Type> schemaDone = new HashSet<Type>();
         readonly Dictionary<Type, int> typeIds = new Dictionary<Type, int>();
-        int transactionDepth;
+        int transactionDepth, schemaVersion;
 
         protected DataStoreBase(SqliteConnection connection, AutoCreateOption autoCreateOption)
         {
@@ -175,6 +175,7 @@ namespace DevExpress.Xpo.DB
         {
             lock (SyncRoot)
             {
+                if (schemaVersion != XPClassInfo.MetadataVersion) { schemaDone.Clear(); schemaVersion = XPClassInfo.MetadataVersion; }
                 if (schemaDone.Contains(ci.ClassType)) return;
                 if (CanCreateSchema)
                 {
