@@ -128,6 +128,9 @@ Public Class dsUserProperties
                 Me("ValueString") = value
             End Set
         End Property
+        Public Function IsFormatNull() As Boolean
+            Return IsNull("Format")
+        End Function
         Public Function IsValueNull() As Boolean
             Return IsNull("Value")
         End Function
