@@ -43,6 +43,9 @@ namespace PGK.Extensions
 
     public static class CollectionExtensions
     {
+        /// <summary>True when the collection is not null and holds at least one item.</summary>
+        public static bool IsNotEmpty<T>(this IEnumerable<T> collection) => collection != null && collection.Any();
+
         public static bool AddUnique<T>(this ICollection<T> collection, T value)
         {
             if (collection.Contains(value)) return false;
