@@ -376,9 +376,9 @@ Public Class ActivityItem
   End Property
   Dim _VerteilerExternString As String
 
-  Public Property Status As Integer
-    Set(value As Integer)
-      If value = _Status Then Exit Property
+  Public Property Status As MasterData.Status
+    Set(value As MasterData.Status)
+      If value Is _Status Then Exit Property
       MyBase.OnPropertyChanging("Status")
       _Status = value
       OnPropertyChanged("Status")
@@ -387,7 +387,7 @@ Public Class ActivityItem
       Return _Status
     End Get
   End Property
-  Dim _Status As Integer
+  Dim _Status As MasterData.Status
 
   Public Property Importance As Integer
     Set(value As Integer)
@@ -441,9 +441,9 @@ Public Class ActivityItem
   End Property
   Dim _OIReminder As Boolean
 
-  Public Property OIReminderDateTime As Date
-    Set(value As Date)
-      If value = _OIReminderDateTime Then Exit Property
+  Public Property OIReminderDateTime As Date?
+    Set(value As Date?)
+      If Nullable.Equals(value, _OIReminderDateTime) Then Exit Property
       MyBase.OnPropertyChanging("OIReminderDateTime")
       _OIReminderDateTime = value
       OnPropertyChanged("OIReminderDateTime")
@@ -452,7 +452,7 @@ Public Class ActivityItem
       Return _OIReminderDateTime
     End Get
   End Property
-  Dim _OIReminderDateTime As Date
+  Dim _OIReminderDateTime As Date?
 
   Public Property StartDate As Date
     Set(value As Date)
@@ -538,6 +538,28 @@ Public Class ActivityItem
   Property HasCompleted As Boolean
   ''' <summary>Nothing until 009 has asked the activity's Outlook item.</summary>
   Property IsReminderSupported As Boolean?
+
+  ''' <summary>
+  ''' True when the reminder is on and has a plausible time (year 2000 to 3000); otherwise the reminder
+  ''' is switched off and False comes back.
+  ''' </summary>
+  Public Function ValidateReminder() As Boolean
+    If OIReminder AndAlso OIReminderDateTime.HasValue AndAlso OIReminderDateTime.Value.Year.IsBetween(2000, 3000) Then Return True
+    OIReminder = False
+    Return False
+  End Function
+
+  ''' <summary>
+  ''' The e-mail addresses of the external distribution list ("; "-separated, each once): the first
+  ''' address of every recipient, or with sendMailEmail1 only Email1Address.
+  ''' </summary>
+  Public Function GetVerteilerEmailAddresses(sendMailEmail1 As Boolean) As String
+    Dim recipients = New VerteilerExtern(Me).Load()
+    Return recipients.Select(Function(x) If(sendMailEmail1, x.Email1Address, x.Email1Address.IfEmpty(x.Email2Address.IfEmpty(x.Email3Address)))).
+                      Where(Function(x) x.IsNotEmptyOrWhiteSpace).
+                      Distinct(StringComparer.OrdinalIgnoreCase).
+                      ConcatWith("; ")
+  End Function
 
   Public Function GetUserpropertyValueByName(valName As String) As Object
     If UserProperties Is Nothing Then Return Nothing

@@ -107,6 +107,7 @@ Public Class CoreItemsTests
         list.AddContact(New XPOContact With {.Email1Address = "extern@firma.de"})
         list.AddContact(XpoDefault.Session.Query(Of XPOContact)().First())
         Assert.Equal("C7", activity.VerteilerContactIDs)
+        Assert.Equal("extern@firma.de", activity.GetVerteilerEmailAddresses(True))
         Dim loaded = New VerteilerExtern(activity).Load()
         Assert.Equal(VerteilerType.OAB, loaded.Single(Function(x) x.Email1Address = "extern@firma.de").VerteilerType)
         Assert.Equal(VerteilerType.Contact, loaded.Single(Function(x) x.OIContactID = "C7").VerteilerType)
