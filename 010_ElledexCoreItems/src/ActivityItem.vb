@@ -480,9 +480,9 @@ Public Class ActivityItem
   End Property
   Dim _DueDate As Date
 
-  Public Property DateCompleted As Date?
-    Set(value As Date?)
-      If Nullable.Equals(value, _DateCompleted) Then Exit Property
+  Public Property DateCompleted As Date
+    Set(value As Date)
+      If value = _DateCompleted Then Exit Property
       MyBase.OnPropertyChanging("DateCompleted")
       _DateCompleted = value
       OnPropertyChanged("DateCompleted")
@@ -491,7 +491,7 @@ Public Class ActivityItem
       Return _DateCompleted
     End Get
   End Property
-  Dim _DateCompleted As Date?
+  Dim _DateCompleted As Date
 
   Public Property OICreationTime As Date
     Set(value As Date)

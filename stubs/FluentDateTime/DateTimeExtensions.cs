@@ -6,5 +6,7 @@ namespace FluentDateTime
     public static class DateTimeExtensions
     {
         public static DateTime SetTime(this DateTime current, int hour, int minute) => new DateTime(current.Year, current.Month, current.Day, hour, minute, 0, 0, current.Kind);
+
+        public static DateTime SetTime(this DateTime current, TimeSpan time) => current.Date + time;
     }
 }
