@@ -197,6 +197,7 @@ namespace DevExpress.Xpo.Metadata
         }
 
         public XPClassInfo Root => BaseClass?.Root ?? this;
+        public XPDictionary Dictionary => XPDictionary.Default;
         public bool IsLite => !typeof(XPCustomObject).IsAssignableFrom(ClassType);
         public bool HasObjectType => !IsLite;
         public bool DeferredDeletion => !IsLite && (ClassType.GetCustomAttribute<DeferredDeletionAttribute>(true)?.Enabled ?? true);
@@ -257,13 +258,21 @@ namespace DevExpress.Xpo.Metadata
 
         public bool IsAssignableTo(XPClassInfo other) => other.ClassType.IsAssignableFrom(ClassType);
 
-        internal IEnumerable<XPClassInfo> PersistentSubclasses => XPDictionary.PersistentTypes.Where(t => t.ClassType.IsSubclassOf(ClassType));
+        internal IEnumerable<XPClassInfo> PersistentSubclasses => PersistentClasses.PersistentTypes.Where(t => t.ClassType.IsSubclassOf(ClassType));
 
         public override string ToString() => FullName;
     }
 
+    /// <summary>The classes known to the metadata.</summary>
+    public class XPDictionary
+    {
+        internal static readonly XPDictionary Default = new XPDictionary();
+        public XPClassInfo GetClassInfo(Type classType) => XPClassInfo.Get(classType);
+        public XPClassInfo QueryClassInfo(Type classType) => XPClassInfo.Get(classType);
+    }
+
     /// <summary>Finds the persistent classes in the loaded assemblies.</summary>
-    static class XPDictionary
+    static class PersistentClasses
     {
         static List<XPClassInfo> known;
         static int knownAssemblies;

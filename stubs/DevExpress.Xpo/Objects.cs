@@ -18,6 +18,8 @@ namespace DevExpress.Xpo.Helpers
 
 namespace DevExpress.Xpo
 {
+    public interface IXPObject : ISessionProvider { }
+
     public class ObjectChangeEventArgs : EventArgs
     {
         public ObjectChangeEventArgs(string propertyName, object oldValue, object newValue) { PropertyName = propertyName; OldValue = oldValue; NewValue = newValue; }
@@ -29,7 +31,7 @@ namespace DevExpress.Xpo
     public delegate void ObjectChangeEventHandler(object sender, ObjectChangeEventArgs e);
 
     [NonPersistent]
-    public abstract class XPBaseObject : ISessionProvider, INotifyPropertyChanged
+    public abstract class XPBaseObject : IXPObject, INotifyPropertyChanged
     {
         readonly Dictionary<string, XPBaseCollection> collections = new Dictionary<string, XPBaseCollection>();
         static readonly Dictionary<string, CriteriaOperator> aliases = new Dictionary<string, CriteriaOperator>();

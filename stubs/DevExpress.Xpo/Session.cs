@@ -93,7 +93,7 @@ namespace DevExpress.Xpo
 
         public void UpdateSchema(params Type[] types)
         {
-            var classes = types == null || types.Length == 0 ? XPDictionary.PersistentTypes : types.Select(XPClassInfo.Get);
+            var classes = types == null || types.Length == 0 ? PersistentClasses.PersistentTypes : types.Select(XPClassInfo.Get);
             foreach (var ci in classes) { Store.EnsureSchema(ci); if (ci.Root.HasObjectType) Store.GetTypeId(ci); }
         }
 
@@ -105,7 +105,7 @@ namespace DevExpress.Xpo
         /// <summary>Removes for good the rows that deferred deletion only marked.</summary>
         public void PurgeDeletedObjects()
         {
-            foreach (var root in XPDictionary.PersistentTypes.Where(c => c.BaseClass == null && c.DeferredDeletion && Store.TableExists(c.TableName)))
+            foreach (var root in PersistentClasses.PersistentTypes.Where(c => c.BaseClass == null && c.DeferredDeletion && Store.TableExists(c.TableName)))
             {
                 var key = DataStoreBase.Q(root.KeyProperty.MappingField);
                 foreach (var sub in root.PersistentSubclasses.Where(s => Store.TableExists(s.TableName)))
@@ -232,7 +232,7 @@ namespace DevExpress.Xpo
 
         IEnumerable JoinSource(string typeName)
         {
-            var ci = XPDictionary.FindByName(typeName) ?? throw new InvalidOperationException("No persistent class " + typeName);
+            var ci = PersistentClasses.FindByName(typeName) ?? throw new InvalidOperationException("No persistent class " + typeName);
             return Load(ci);
         }
 

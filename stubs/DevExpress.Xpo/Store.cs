@@ -21,6 +21,34 @@ namespace DevExpress.Xpo.DB
         AutoCreateOption AutoCreateOption { get; }
     }
 
+    public class ModificationResult { }
+
+    /// <summary>A change to the store that a generator prepared; IDataLayer.ModifyData runs it.</summary>
+    public abstract class ModificationStatement
+    {
+        public int RecordsAffected { get; set; }
+        internal abstract void Execute(DataStoreBase store);
+    }
+
+    /// <summary>Deletes rows by key from one table (and the rows of many-to-many links that name them).</summary>
+    public class DeleteStatement : ModificationStatement
+    {
+        internal string Table, KeyColumn;
+        internal object[] Keys;
+        internal List<(string table, string column)> Links = new List<(string, string)>();
+
+        internal override void Execute(DataStoreBase store)
+        {
+            foreach (var key in Keys)
+            {
+                foreach (var link in Links.Where(l => store.TableExists(l.table)))
+                    store.ExecuteNonQuery("DELETE FROM " + DataStoreBase.Q(link.table) + " WHERE " + DataStoreBase.Q(link.column) + " = @k", new[] { "@k" }, new[] { key });
+                if (store.TableExists(Table))
+                    store.ExecuteNonQuery("DELETE FROM " + DataStoreBase.Q(Table) + " WHERE " + DataStoreBase.Q(KeyColumn) + " = @k", new[] { "@k" }, new[] { key });
+            }
+        }
+    }
+
     public class SelectStatementResultRow
     {
         public SelectStatementResultRow(object[] values) { Values = values; }
@@ -248,7 +276,7 @@ namespace DevExpress.Xpo.DB
                 if (hit.Key != null) return hit.Key;
                 var rows = ExecuteQuery("SELECT TypeName FROM XPObjectType WHERE OID = " + id).ResultSet[0].Rows;
                 if (rows.Length == 0) return null;
-                var ci = XPDictionary.FindByName((string)rows[0].Values[0]);
+                var ci = PersistentClasses.FindByName((string)rows[0].Values[0]);
                 if (ci != null) typeIds[ci.ClassType] = id;
                 return ci?.ClassType;
             }
@@ -336,6 +364,7 @@ namespace DevExpress.Xpo
     {
         IDbConnection Connection { get; }
         AutoCreateOption AutoCreateOption { get; }
+        ModificationResult ModifyData(params ModificationStatement[] dmlStatements);
     }
 
     public class SimpleDataLayer : IDataLayer
@@ -348,6 +377,19 @@ namespace DevExpress.Xpo
         public IDbConnection Connection => Store.SqliteConnection;
         public AutoCreateOption AutoCreateOption => Store.AutoCreateOption;
         public void Dispose() { }
+
+        /// <summary>Runs the statements in one transaction on the store.</summary>
+        public ModificationResult ModifyData(params ModificationStatement[] dmlStatements)
+        {
+            Store.Begin();
+            try
+            {
+                foreach (var statement in dmlStatements) statement.Execute(Store);
+                Store.Commit();
+            }
+            catch { Store.Rollback(); throw; }
+            return new ModificationResult();
+        }
     }
 
     public static class XpoDefault
