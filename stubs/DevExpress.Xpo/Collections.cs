@@ -58,7 +58,6 @@ namespace DevExpress.Xpo
             get
             {
                 if (items == null) Load();
-                var evaluator = new CriteriaEvaluator();
                 return ReferenceEquals(Filter, null) ? items : items.Where(o => Session.Evaluate(o, Filter) is bool b && b).ToList();
             }
         }

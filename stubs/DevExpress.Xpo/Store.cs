@@ -424,7 +424,7 @@ namespace DevExpress.Xpo
             parts.TryGetValue("XpoProvider", out var provider);
             DataStoreBase store;
             if (string.Equals(provider, "SQLite", StringComparison.OrdinalIgnoreCase) && parts.TryGetValue("Data Source", out var file))
-                store = new SQLiteConnectionProvider(new SqliteConnection("Data Source=" + file), defaultAutoCreateOption);
+                store = new SQLiteConnectionProvider(new SqliteConnection("Data Source=" + file + ";Default Timeout=30"), defaultAutoCreateOption);
             else if (string.Equals(provider, "InMemoryDataStore", StringComparison.OrdinalIgnoreCase))
                 store = new InMemoryDataStore(defaultAutoCreateOption);
             else
