@@ -561,6 +561,15 @@ Public Class ActivityItem
                       ConcatWith("; ")
   End Function
 
+  ''' <summary>
+  ''' Records the changed fields (as ContactItem lists them, "   Name: old -&gt; new") as a history entry of
+  ''' the user; a new activity (no EntryID yet) and an unchanged one get none.
+  ''' </summary>
+  Public Sub SetHistoryText(userName As String)
+    If EntryID.IsEmpty OrElse ActivityEntries Is Nothing Then Return
+    ActivityEntries.AddNewHistory(userName, ContactItem.CreateHistoryText(Me))
+  End Sub
+
   Public Function GetUserpropertyValueByName(valName As String) As Object
     If UserProperties Is Nothing Then Return Nothing
     Dim row As dsUserProperties.UserPropertyRow = UserProperties.Select("Name LIKE '{0}'".FormatWith(valName?.Replace("'", "''"))).FirstOrDefault

@@ -1333,7 +1333,7 @@ Public Class ContactItem
   ''' ContactAddress objects get the AddressType name in front, so key "X" on a business address
   ''' reads "BusinessX".
   ''' </summary>
-  Private Shared Function CreateHistoryText(item As DataObject) As String
+  Friend Shared Function CreateHistoryText(item As DataObject) As String
     Dim historyText As String = ""
     Dim changedPropsString = Function(propName As String)
                                If TypeOf item Is ContactAddress Then

@@ -144,5 +144,19 @@ Public Class CoreItemsTests
         Assert.Equal("Rückruf", mine(0).Text)
         Assert.Equal("Notiz", mine(1).Text)
     End Sub
+    <Fact>
+    Public Sub ActivityItem_ChangesOfAStoredActivityBecomeHistory()
+        Dim stored As New ActivityItem With {.EntryID = "E1", .Subject = "Alt"}
+        stored.AcceptChanges()
+        stored.BeginEdit()
+        stored.Subject = "Neu"
+        stored.SetHistoryText("Anna")
+        Dim entry = stored.ActivityEntries.Single()
+        Assert.Equal(ActivityEntry.ActivityEntryType.History, entry.Type)
+        Assert.Equal("   Subject: Alt -> Neu", entry.Text.TrimEnd())
+        Dim fresh As New ActivityItem With {.Subject = "Neu"}
+        fresh.SetHistoryText("Anna")
+        Assert.Empty(fresh.ActivityEntries)
+    End Sub
 End Class
 
