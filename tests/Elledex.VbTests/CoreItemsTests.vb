@@ -58,19 +58,21 @@ Public Class CoreItemsTests
     End Sub
 
     <Fact>
-    Public Sub StaleCopy_FailsItsOptimisticLockCheck()
+    Public Sub ContactLoadedBeforeAnActivitySave_FailsItsLockCheck()
+        ' Saving an activity stamps the contact's last contact time by SQL and bumps its lock field,
+        ' so a copy of the contact loaded before cannot overwrite that date.
         Dim file = NewFile()
+        XPOActivity.IsSQLServerStore = False
         Using uow As New UnitOfWork(Layer(file))
             Dim c As New XPOContact(uow) With {.OIContactID = "C1"}
             uow.CommitChanges()
         End Using
-        Using first As New UnitOfWork(Layer(file)), second As New UnitOfWork(Layer(file))
-            Dim a = first.FindObject(Of XPOContact)(Nothing)
-            Dim b = second.FindObject(Of XPOContact)(Nothing)
-            a.FileAs = "A"
-            first.CommitChanges()
-            b.FileAs = "B"
-            Assert.Throws(Of DevExpress.Xpo.DB.Exceptions.LockingException)(Sub() second.CommitChanges())
+        Using stale As New UnitOfWork(Layer(file)), other As New UnitOfWork(Layer(file))
+            Dim copy = stale.FindObject(Of XPOContact)(Nothing)
+            Dim activity As New XPOActivity(other) With {.OIContactID = "C1", .OIChangedTime = New Date(2024, 6, 1)}
+            other.CommitChanges()
+            copy.FileAs = "B"
+            Assert.Throws(Of DevExpress.Xpo.DB.Exceptions.LockingException)(Sub() stale.CommitChanges())
         End Using
     End Sub
 
