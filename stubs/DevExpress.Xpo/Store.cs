@@ -227,6 +227,12 @@ namespace DevExpress.Xpo.DB
                     foreach (var m in ci.Members.Where(m => m.IsManyToMany)) EnsureLinkTable(m);
                 }
                 schemaDone.Add(ci.ClassType);
+                // The classes it refers to and those of its associations come with it, as their tables are joined in SQL.
+                foreach (var m in ci.Members)
+                {
+                    var other = m.IsCollection ? m.CollectionElementType : m.IsPersistent ? m.ReferenceType : null;
+                    if (other != null && other.IsPersistent) EnsureSchema(other);
+                }
             }
         }
 
