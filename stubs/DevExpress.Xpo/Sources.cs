@@ -167,3 +167,15 @@ namespace DevExpress.Xpo
         }
     }
 }
+
+namespace DevExpress.Xpo
+{
+    /// <summary>A member that an object source (such as a dashboard's XPO data source) reads: its name and expression.</summary>
+    public class XPObjectSourceProperty
+    {
+        public string Name { get; set; }
+        public string PropertyString { get; set; }
+    }
+
+    public class XPObjectSourcePropertiesCollection : List<XPObjectSourceProperty> { }
+}
