@@ -83,6 +83,9 @@ namespace DevExpress.Data.Filtering
 
         public override string ToString() => CriteriaFormatter.Format(this);
 
+        /// <summary>True when the object fits this criteria, evaluated in memory.</summary>
+        public bool Fit(object theObject) => new CriteriaEvaluator().Fit(theObject, this);
+
         internal abstract object Accept(CriteriaEvaluator evaluator);
     }
 
