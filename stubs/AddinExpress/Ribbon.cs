@@ -153,6 +153,7 @@ namespace AddinExpress.MSO
         public int FaceID { get; set; }
         public int Image { get; set; } = -1;
         public ImageList ImageList { get; set; }
+        public Color ImageTransparentColor { get; set; }
         public ADXMsoButtonStyle Style { get; set; }
         public ADXOlExplorerItemTypes OlExplorerItemTypes { get; set; }
         public int UpdateCounter { get; set; }
