@@ -7,8 +7,6 @@ namespace Elledex.Forms
     [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class ContactChangerForm : DevExpress.XtraEditors.XtraForm
     {
-        private Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions upRefreshOption;
-
         internal virtual DevExpress.XtraEditors.ProgressBarControl ProgressBarControl1 { get; set; }
         internal virtual DevExpress.XtraEditors.CheckEdit CheckEditTasksNotRefresh { get; set; }
         internal virtual DevExpress.XtraEditors.CheckEdit CheckEditTasksActive { get; set; }

@@ -6,7 +6,6 @@ using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Forms
 {
-	[Microsoft.VisualBasic.CompilerServices.DesignerGenerated]
 	[Log]
 	public partial class ContactChangerForm : XtraForm
 	{

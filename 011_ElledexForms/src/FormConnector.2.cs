@@ -17,11 +17,6 @@ namespace Elledex.Forms
     /// </summary>
     public sealed partial class FormConnector : MarshalByRefObject, IFormConnector
     {
-        public void ShowActivityForm(string entryID, object item = null)
-        {
-            ActivityForm activityForm = new ActivityForm(entryID, item);
-        }
-
         /// <summary>
         /// A call with only entryID and item binds to the synchronous overload, because C# prefers
         /// the candidate that needs no default arguments. As async void, this returns before the
@@ -33,24 +28,14 @@ namespace Elledex.Forms
             activityForm.Show();
         }
 
-        public void ShowActivityFromOITaskID(string oiTaskID)
-        {
-            ActivityForm activityForm = new ActivityForm(oiTaskID, oITaskID: true);
-        }
-
-        public void ShowAddressBook()
-        {
-            AddressBookForm addressBookForm = new AddressBookForm();
-        }
-
         public void ShowAppointmentsForm()
         {
-           AppointmentsForm appointmentsForm = new AppointmentsForm();
+            ShowAppointmentsView();
         }
 
         public void ShowContactForm(string entryID, object item = null)
         {
-            var contactForm = new ContactForm(entryID, item);
+            ShowContactForEntry(entryID, item);
         }
 
         /// <summary>
@@ -65,27 +50,27 @@ namespace Elledex.Forms
 
         public void ShowContactFromOIContactID(string oiContactID)
         {
-            ContactForm contactForm = new ContactForm(oiContactID, oIContactID: true);
+            ShowContactByContactId(oiContactID);
         }
 
         public void ShowContactsForm()
         {
-            ContactsForm contactsForm = new ContactsForm();
+            ShowContactsView();
         }
 
         public void ShowImportForm(string folderPath)
         {
-            var importForm = new ImportForm(folderPath);
+            ShowImportForm2(folderPath);
         }
 
         public void ShowInfo()
         {
-            InfoForm infoForm = new InfoForm();
+            ShowInfoDialog();
         }
 
         public void ShowMDB()
         {
-            ShowMDBForm();
+            ShowMasterDataForm();
         }
 
         private MasterDataForm? mdbForm
@@ -194,26 +179,5 @@ namespace Elledex.Forms
             activityForm.Show();
         }
 
-        public void ShowNewActivityForm(OLFolderConfig folder)
-        {
-            var activityForm = ActivityForm.Create(folder);
-            activityForm.Show();
-        }
-
-        public void ShowNewContactForm(object? contactItem = null)
-        {
-            var contactForm = ContactForm.Create(contactItem);
-            contactForm.Show();
-        }
-
-        public void ShowUserConfig()
-        {
-            UserConfigForm userConfigForm = new UserConfigForm();
-        }
-
-        public void ShowWV()
-        {
-            WvForm wvForm = new WvForm();
-        }
     }
 }

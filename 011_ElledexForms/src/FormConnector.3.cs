@@ -82,10 +82,27 @@ namespace Elledex.Forms
 
         public void CreateHourReport(string entryid)
         {
+            ShowTimesheetReport(entryid);
         }
 
         public void SetJournalToActivity(string entryID, string companyName)
         {
+            SaveJournalToActivity(entryID, companyName);
+        }
+
+        public void SetAppointmentToActivity(string entryID, string companyName)
+        {
+            SetAppointmentToActivity2(entryID, companyName);
+        }
+
+        public void AddMailsToActivity(System.Collections.Generic.ICollection<string> emailEntryIDs, bool createNewActivity, bool showActivity = true)
+        {
+            ShowActivitiesForEntries(emailEntryIDs, createNewActivity, showActivity);
+        }
+
+        public void AddEntryToActivity(object entry, bool createNewActivity, bool showActivity = true, object tmpcontact = null, string oiTaskID = null, bool fileMove = false, string firmaAP = null)
+        {
+            ShowActivityAddEntry(entry, createNewActivity, showActivity, tmpcontact, oiTaskID, fileMove, firmaAP);
         }
 
         public static Form CreateForm()
@@ -101,6 +118,7 @@ namespace Elledex.Forms
 
         public void SetElledexItemPropertyValue(string elledexID, string name, object value, string exitCodeFile)
         {
+            SetElledexProperty(elledexID, name, value, exitCodeFile);
         }
 
     }

@@ -10,7 +10,7 @@ namespace Elledex.Forms;
 
 #nullable enable
 
-public sealed partial class FormSettingsExtensions
+public static partial class FormSettingsExtensions
 {
     /// <summary>
     /// The form argument is not used; only the contact/task choice and the folder flag decide the

@@ -5,7 +5,6 @@ using Elledex.Core;
 
 namespace Elledex.Forms
 {
-    [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
     {
         // Form overrides dispose to clean up the component list.

@@ -8,7 +8,6 @@ namespace Elledex.Forms
 {
     public partial class MasterDataForm : global::DevExpress.XtraBars.Ribbon.RibbonForm
     {
-        internal virtual global::System.Windows.Forms.BindingSource MasterDataBindingSource { get; set; }
 
         private void btnIndex6_ItemClick(object sender, global::DevExpress.XtraBars.ItemClickEventArgs e)
         {

@@ -10,10 +10,6 @@ public partial class ReportDesignerForm : DevExpress.XtraBars.Ribbon.RibbonForm
 {
     internal virtual DevExpress.XtraReports.UserDesigner.XRDesignRibbonController XrDesignRibbonController1 { get; set; }
 
-    internal virtual DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroupSaveToTask { get; set; }
-
-    private System.Windows.Forms.Timer tmptimer { get; set; }
-
     private DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView _TabbedView11;
 
     internal virtual DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView TabbedView11

@@ -2,7 +2,6 @@
 
 namespace Elledex.Forms
 {
-    [global::Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class ReportDesignerForm : DevExpress.XtraBars.Ribbon.RibbonForm
     {
         internal virtual DevExpress.XtraReports.UserDesigner.XRDesignRibbonPage XrDesignRibbonPage1 { get; [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)] set; }

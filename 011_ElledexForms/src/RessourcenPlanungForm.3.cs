@@ -19,30 +19,6 @@ namespace Elledex.Forms
         private DevExpress.XtraBars.BarEditItem _BarEditItemSetDuration;
         private DevExpress.XtraBars.BarButtonItem _BarButtonItemOpenAppointment;
 
-        internal virtual DevExpress.XtraScheduler.SchedulerControl SchedulerControl1
-        {
-            get
-            {
-                return _SchedulerControl1;
-            }
-
-            set
-            {
-                // Unhooking the old control first keeps reassignment from leaving a stale or
-                // duplicate handler.
-                if (_SchedulerControl1 != null)
-                {
-                    _SchedulerControl1.PopupMenuShowing -= SchedulerControl1_PopupMenuShowing;
-                }
-
-                _SchedulerControl1 = value;
-                if (_SchedulerControl1 != null)
-                {
-                    _SchedulerControl1.PopupMenuShowing += SchedulerControl1_PopupMenuShowing;
-                }
-            }
-        }
-
         internal virtual DevExpress.XtraBars.BarEditItem BarEditItemSetDuration
         {
             get

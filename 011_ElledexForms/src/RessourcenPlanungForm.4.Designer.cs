@@ -10,8 +10,6 @@ namespace Elledex.Forms
 {
     public partial class RessourcenPlanungForm : global::DevExpress.XtraBars.Ribbon.RibbonForm
     {
-        internal virtual global::DevExpress.XtraScheduler.SchedulerControl SchedulerControl1 { get; set; }
-
         internal virtual global::DevExpress.XtraBars.Docking.DockManager DockManager1 { get; set; }
 
         private void SaveSettings()

@@ -9,7 +9,6 @@ using System.Linq;
 using System.Windows.Forms;
 
 namespace Elledex.Forms;
-[DesignerGenerated()]
 public partial class RessourcenPlanungForm : RibbonForm
 {
 

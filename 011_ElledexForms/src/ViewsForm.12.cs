@@ -9,9 +9,6 @@ namespace Elledex.Forms
 {
     public partial class ViewsForm
     {
-        internal virtual DevExpress.XtraGrid.Columns.GridColumn colIndex1 { get; set; }
-internal virtual DevExpress.XtraGrid.Columns.GridColumn colIndex2 { get; set; }
-internal virtual DevExpress.XtraGrid.Columns.GridColumn colStatusOL { get; set; }
 
         private void BarEditItemIndex2_EditValueChanged(object sender, EventArgs e)
         {

@@ -845,12 +845,6 @@ namespace Elledex.Forms
         private BarButtonItem _BarButtonItemSupport;
         [AccessedThroughProperty("BarButtonItemShowMasterData")]
         private BarButtonItem _BarButtonItemShowMasterData;
-        [AccessedThroughProperty("BarButtonItemShowUserConfig")]
-        private BarButtonItem _BarButtonItemShowUserConfig;
-        [AccessedThroughProperty("BarButtonItemShowConfig")]
-        private BarButtonItem _BarButtonItemShowConfig;
-        [AccessedThroughProperty("BarButtonItemCheckUpdate")]
-        private BarButtonItem _BarButtonItemCheckUpdate;
         [AccessedThroughProperty("PopupMenuOther")]
         private PopupMenu _PopupMenuOther;
         [AccessedThroughProperty("NewTaskItemController")]
@@ -863,14 +857,6 @@ namespace Elledex.Forms
         private PopupMenuOutlookFolderConfig _PopupMenuOutlookFolderConfigContacts;
         [AccessedThroughProperty("colVerteilerIntern")]
         private GridColumn _colVerteilerIntern;
-        [AccessedThroughProperty("BarButtonItemMultiDocument")]
-        private BarButtonItem _BarButtonItemMultiDocument;
-        [AccessedThroughProperty("BarButtonItemAppointment")]
-        private BarButtonItem _BarButtonItemAppointment;
-        [AccessedThroughProperty("BarButtonItemChangeActivities")]
-        private BarButtonItem _BarButtonItemChangeActivities;
-        [AccessedThroughProperty("BarButtonItemCleanUPContactIDs")]
-        private BarButtonItem _BarButtonItemCleanUPContactIDs;
         [AccessedThroughProperty("colIsUnderage")]
         private GridColumn _colIsUnderage;
         [AccessedThroughProperty("colNickname")]
@@ -892,16 +878,10 @@ namespace Elledex.Forms
         /// </summary>
         [AccessedThroughProperty("XpServerCollectionSourceTasks")]
         private XPServerCollectionSource _XpServerCollectionSourceTasks;
-        [AccessedThroughProperty("BarButtonItemShowMailMergeContacts")]
-        private BarButtonItem _BarButtonItemShowMailMergeContacts;
         [AccessedThroughProperty("colSelectedMailingAddress")]
         private GridColumn _colSelectedMailingAddress;
         [AccessedThroughProperty("colMailMergeType")]
         private GridColumn _colMailMergeType;
-        [AccessedThroughProperty("BarButtonItemAddressbookSelectionApply")]
-        private BarButtonItem _BarButtonItemAddressbookSelectionApply;
-        [AccessedThroughProperty("BarButtonItemRefreshAndMDBRefresh")]
-        private BarButtonItem _BarButtonItemRefreshAndMDBRefresh;
         [AccessedThroughProperty("colReferredBy")]
         private GridColumn _colReferredBy;
         [AccessedThroughProperty("ContainerFixComponent1")]
@@ -921,8 +901,6 @@ namespace Elledex.Forms
         private DevExpress.XtraBars.Docking2010.Views.NoDocuments.NoDocumentsView _NoDocumentsView1;
         [AccessedThroughProperty("TabbedView1")]
         private DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView _TabbedView1;
-        [AccessedThroughProperty("GridViewAPI")]
-        private GridView _GridViewAPI;
         [AccessedThroughProperty("GridColumnAPIViewExtensionIcon")]
         private GridColumn _GridColumnAPIViewExtensionIcon;
         [AccessedThroughProperty("GridColumnAPIViewExtension")]
@@ -937,12 +915,6 @@ namespace Elledex.Forms
         private GridColumn _GridColumnAPIViewDateModified;
         [AccessedThroughProperty("GridColumnAPIViewFilePath")]
         private GridColumn _GridColumnAPIViewFilePath;
-        [AccessedThroughProperty("CheckEditSearchFulltext")]
-        private CheckEdit _CheckEditSearchFulltext;
-        [AccessedThroughProperty("CheckEditSearchAdditionalProterties")]
-        private CheckEdit _CheckEditSearchAdditionalProterties;
-        [AccessedThroughProperty("ToolStripMenuItemOrdnerÖffnen")]
-        private ToolStripMenuItem _ToolStripMenuItemOrdnerÖffnen;
         [AccessedThroughProperty("ToolStripSeparator1")]
         private ToolStripSeparator _ToolStripSeparator1;
         [AccessedThroughProperty("TaskViewFolge")]
@@ -953,8 +925,6 @@ namespace Elledex.Forms
         private TaskViewControl _TaskViewCompany;
         [AccessedThroughProperty("colDeadline")]
         private GridColumn _colDeadline;
-        [AccessedThroughProperty("ToolStripMenuItemOpenWithAPI")]
-        private ToolStripMenuItem _ToolStripMenuItemOpenWithAPI;
         [AccessedThroughProperty("RepositoryItemImageComboBoxOutlookStatus")]
         private RepositoryItemImageComboBox _RepositoryItemImageComboBoxOutlookStatus;
         [AccessedThroughProperty("ColMarked")]

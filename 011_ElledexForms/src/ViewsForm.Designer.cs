@@ -4,7 +4,6 @@ using System;
 using System.Runtime.CompilerServices;
 namespace Elledex.Forms
 {
-    [DesignerGenerated]
     public partial class ViewsForm : RibbonForm
     {
         internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemNewContact { get; [MethodImpl(MethodImplOptions.Synchronized)] set; }

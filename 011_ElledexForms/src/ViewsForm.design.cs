@@ -5,7 +5,6 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Forms
 {
-    [DesignerGenerated]
     public partial class ViewsForm : RibbonForm
     {
         private GridCheckMarksSelection selection { get; set; }
