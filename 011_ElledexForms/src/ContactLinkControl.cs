@@ -9,6 +9,12 @@ namespace Elledex.Forms
     public partial class ContactLinkControl : XtraUserControl
     {
 
+        public ContactLinkControl()
+        {
+            InitializeComponent();
+            Load += ContactLinkControl_Load;
+        }
+
         // NOTE: The following procedure is required by the Windows Form Designer
         // It can be modified using the Windows Form Designer.  
         // Do not modify it using the code editor.

@@ -5,6 +5,46 @@ namespace Elledex.Forms
 {
     public partial class FileCreationForm : DevExpress.XtraEditors.XtraForm
     {
+        public FileCreationForm()
+        {
+            InitializeComponent();
+            FormClosed += FileCreationForm_FormClosed;
+            FormClosing += FileCreationForm_FormClosing;
+            Load += FileCreationForm_Load;
+            Shown += FileCreationForm_Shown;
+            IndexIsFirmaPopupContainerEdit.ButtonClick += IndexIsFirmaPopupContainerEdit_ButtonClick;
+            IndexIsFirmaPopupContainerEdit.EditValueChanged += IndexIsFirmaPopupContainerEdit_EditValueChanged;
+            IndexIsFirmaPopupContainerEdit.KeyDown += IndexIsFirmaPopupContainerEdit_KeyDown;
+            IndexIsFirmaPopupContainerEdit.QueryCloseUp += IndexIsFirmaPopupContainerEdit_QueryCloseUp;
+            IndexIsFirmaPopupContainerEdit.QueryPopUp += IndexIsFirmaPopupContainerEdit_QueryPopUp;
+            PopupGridViewContacts.DoubleClick += PopupGridViewContacts_DoubleClick;
+            SimpleButtonCancel.Click += SimpleButtonCancel_Click;
+            SimpleButtonOKAndIndexToActivity.Click += SimpleButtonOKAndIndexToActivity_Click;
+            SimpleButtonUseForAll.Click += SimpleButtonUseForAll_Click;
+            TextEditFileName.EditValueChanged += TextEditFileName_Subject_EditValueChanged;
+            TextEditSubject.ButtonClick += TextEditSubject_ButtonClick;
+            XpInstantFeedbackSourceContact.DismissSession += XpInstantFeedbackSourceContact_DismissSession;
+            XpInstantFeedbackSourceContact.ResolveSession += XpInstantFeedbackSourceContact_ResolveSession;
+            Index1GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index1GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index1GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+            Index2GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index2GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index2GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+            Index3GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index3GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index3GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+            Index4GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index4GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index4GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+            Index5GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index5GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index5GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+            Index6GridLookUpEdit.KeyDown += GridLookUpEdit_KeyDown;
+            Index6GridLookUpEdit.KeyUp += GridLookUpEdit_KeyUp;
+            Index6GridLookUpEdit.Validating += IndexGridLookUpEdit_Validating;
+        }
+
         [global::System.Diagnostics.DebuggerStepThrough()]
         private void InitializeComponent()
         {

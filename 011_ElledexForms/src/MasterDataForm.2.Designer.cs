@@ -6,6 +6,19 @@ namespace Elledex.Forms
 {
 	public partial class MasterDataForm : DevExpress.XtraBars.Ribbon.RibbonForm
 	{
+        public MasterDataForm()
+        {
+            InitializeComponent();
+            BarButtonItemActivityBtnColor.ItemClick += BarButtonItemActivityBtnColor_ItemClick;
+            BarButtonItemNew.ItemClick += BarButtonItemNew_ItemClick;
+            BarButtonItemSaveAndClose.ItemClick += BarButtonItemSaveAndClose_ItemClick;
+            BarButtonItemSave.ItemClick += BarButtonItemSave_ItemClick;
+            BarButtonItemTimerBtns.ItemClick += BarButtonItemTimerBtns_ItemClick;
+            FormClosing += MasterDataForm_FormClosing;
+            Shown += MasterDataForm_Shown;
+            btnStates.ItemClick += btnStates_ItemClick;
+        }
+
         //HINWEIS: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
         //Sie kann mit dem Windows Form-Designer geändert werden.  
         //Verwenden Sie nicht die Codeeditor zum Ändern es.

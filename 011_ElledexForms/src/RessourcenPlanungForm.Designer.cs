@@ -6,6 +6,59 @@ namespace Elledex.Forms
 {
     public partial class RessourcenPlanungForm : DevExpress.XtraBars.Ribbon.RibbonForm
     {
+        internal virtual DevExpress.Xpo.UnitOfWork UnitOfWork1 { get; set; }
+        internal virtual DevExpress.XtraBars.Ribbon.ApplicationMenu ApplicationMenu1 { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemShowMasterData { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemShowUserConfig { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemShowConfig { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemSupportanfrage { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemFernwartung { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemCheckUpdate { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemInfo { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemCloseApp { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemClose { get; set; }
+        internal virtual DevExpress.XtraScheduler.UI.SwitchToGanttViewItem SwitchToGanttViewItem1 { get; set; }
+        internal virtual DevExpress.XtraScheduler.UI.SwitchToAgendaViewItem SwitchToAgendaViewItem1 { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemResetWindowSettings { get; set; }
+        internal virtual DevExpress.XtraEditors.Repository.RepositoryItemTimeSpanEdit RepositoryItemTimeSpanEdit1 { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemRefresh { get; set; }
+        internal virtual DevExpress.XtraBars.PopupMenu PopupMenuRefresh { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemReloadAppointments { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemReloadAllAppointments { get; set; }
+        internal virtual DevExpress.XtraBars.BarEditItem BarEditItemMarquee { get; set; }
+        internal virtual DevExpress.XtraEditors.Repository.RepositoryItemMarqueeProgressBar RepositoryItemMarqueeProgressBarWaitForAppointments { get; set; }
+        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemHelp { get; set; }
+        internal virtual DevExpress.XtraBars.BarEditItem BarEditItemProgressBar { get; set; }
+        internal virtual DevExpress.XtraEditors.Repository.RepositoryItemProgressBar RepositoryItemProgressBar1 { get; set; }
+        internal virtual DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroupEdit { get; set; }
+        internal virtual DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroupAdditional { get; set; }
+        internal virtual DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroup2 { get; set; }
+        internal virtual DevExpress.XtraScheduler.UI.RepositoryItemDayOfWeek RepositoryItemDayOfWeek1 { get; set; }
+        internal virtual DevExpress.XtraBars.Ribbon.RibbonStatusBar RibbonStatusBar1 { get; set; }
+        internal virtual DevExpress.XtraBars.Docking.DockPanel DockPanelResources { get; set; }
+        internal virtual DevExpress.XtraBars.Docking.ControlContainer DockPanel1_Container { get; set; }
+        internal virtual DevExpress.XtraEditors.ImageListBoxControl ImageListBoxControlLegend { get; set; }
+        internal virtual DevExpress.XtraBars.Docking.DockPanel DockPanelPreview { get; set; }
+        internal virtual DevExpress.XtraBars.Docking.ControlContainer DockPanel2_Container { get; set; }
+        internal virtual PreviewControl PreviewControl1 { get; set; }
+
+        public RessourcenPlanungForm()
+        {
+            InitializeComponent();
+            BarButtonItemCheckUpdate.ItemClick += BarButtonItemCheckUpdate_ItemClick;
+            BarButtonItemCloseApp.ItemClick += BarButtonItemCloseAPP_ItemClick;
+            BarButtonItemClose.ItemClick += BarButtonItemClose_ItemClick;
+            BarButtonItemFernwartung.ItemClick += BarButtonItemFernwartung_ItemClick;
+            BarButtonItemInfo.ItemClick += BarButtonItemInfo_ItemClick;
+            BarButtonItemOpenActivity.ItemClick += BarButtonItemOpenActivity_ItemClick;
+            BarButtonItemRefresh.ItemClick += BarButtonItemRefresh_ItemClick;
+            BarButtonItemShowConfig.ItemClick += BarButtonItemShowConfig_ItemClick;
+            BarButtonItemShowMasterData.ItemClick += BarButtonItemShowMasterData_ItemClick;
+            BarButtonItemShowUserConfig.ItemClick += BarButtonItemShowUserConfig_ItemClick;
+            BarButtonItemSupportanfrage.ItemClick += BarButtonItemSupportanfrage_ItemClick;
+            DockPanelPreview.Expanding += DockPanelPreview_Expanding;
+        }
+
         [global::System.Diagnostics.DebuggerStepThrough()]
         private void InitializeComponent()
         {
