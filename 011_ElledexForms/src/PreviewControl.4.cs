@@ -58,8 +58,8 @@ public partial class PreviewControl
         // Every switch away from the web view calls TryDisposeWebView before hiding it.
         // ShowWebView is the only switch that leaves it in place.
         TryDisposeWebView();
-        WebView1.Visible = false;
-        WebView1.SendToBack();
+        WebView21.Visible = false;
+        WebView21.SendToBack();
 
         // PdfViewer1 is created only on the first call to ShowPdfViewer, so it can still be null
         // here.
@@ -89,8 +89,8 @@ public partial class PreviewControl
         SpreadsheetControl1.SendToBack();
 
         TryDisposeWebView();
-        WebView1.Visible = false;
-        WebView1.SendToBack();
+        WebView21.Visible = false;
+        WebView21.SendToBack();
 
         if (PdfViewer1 is not null)
         {
@@ -124,8 +124,8 @@ public partial class PreviewControl
                 PdfViewer1.SendToBack();
             }
 
-            WebView1.Visible = true;
-            WebView1.BringToFront();
+            WebView21.Visible = true;
+            WebView21.BringToFront();
         }
         catch (Exception ex)
         {
@@ -159,8 +159,8 @@ public partial class PreviewControl
             SpreadsheetControl1.SendToBack();
 
             TryDisposeWebView();
-            WebView1.Visible = false;
-            WebView1.SendToBack();
+            WebView21.Visible = false;
+            WebView21.SendToBack();
 
             PdfViewer1.Visible = true;
             PdfViewer1.BringToFront();
@@ -183,8 +183,8 @@ public partial class PreviewControl
         }
 
         TryDisposeWebView();
-        WebView1.Visible = false;
-        WebView1.SendToBack();
+        WebView21.Visible = false;
+        WebView21.SendToBack();
 
         if (PdfViewer1 is not null)
         {
