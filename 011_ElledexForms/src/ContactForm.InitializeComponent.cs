@@ -396,6 +396,7 @@ namespace Elledex.Forms
             _BarButtonItemShowConfig = new DevExpress.XtraBars.BarButtonItem();
             _BarButtonItemCheckUpdate = new DevExpress.XtraBars.BarButtonItem();
             _BarButtonItemSupport = new DevExpress.XtraBars.BarButtonItem();
+            _PopupMenuOutlookFolderConfigTasks = new PopupMenuOutlookFolderConfig();
             NewTaskItemController = new NewItemController();
             _BarButtonItemInfoDokument = new DevExpress.XtraBars.BarButtonItem();
             _RibbonPageGroupDocs = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
@@ -406,6 +407,8 @@ namespace Elledex.Forms
             _TabbedView1 = new DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView();
             DockPanelTasksAp = new DevExpress.XtraBars.Docking.DockPanel();
             _ControlContainer4 = new DevExpress.XtraBars.Docking.ControlContainer();
+            TaskViewAp = new TaskViewControl();
+            TaskViewCompany = new TaskViewControl();
             _TextEdit1 = new DevExpress.XtraEditors.TextEdit();
             _LayoutControlItem1 = new DevExpress.XtraLayout.LayoutControlItem();
             _CheckEditTerminCreateReport = new DevExpress.XtraEditors.CheckEdit();
@@ -414,10 +417,12 @@ namespace Elledex.Forms
             ImageCollectionAttachments = new DevExpress.Utils.ImageCollection();
             RibbonPageGroupMoveActivity = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
             _BarButtonItemMoveContact = new DevExpress.XtraBars.BarButtonItem();
+            ArchiveMoveContactPopupMenu = new PopupMenuOutlookFolderConfig();
             _BarButtonItemAddCertificate = new DevExpress.XtraBars.BarButtonItem();
             _PopUpMenuCertificates = new DevExpress.XtraBars.PopupMenu();
             _BarButtonItemShowCertificates = new DevExpress.XtraBars.BarButtonItem();
             NewContactItemController = new NewItemController();
+            _PopupMenuOutlookFolderConfigContacts = new PopupMenuOutlookFolderConfig();
             _ContactItem = new Elledex.Core.Items.ContactItem();
             adrFieldControl = new DevExpress.XtraEditors.GridLookUpEdit();
             ContactItem = new Elledex.Core.Items.ContactItem();
@@ -558,7 +563,10 @@ namespace Elledex.Forms
             _PopupMenuAdrFields.Ribbon = RibbonControl1;
             PopupMenuRefreshClipboard.Ribbon = RibbonControl1;
             PopupMenuSaveAndNewActivity.Ribbon = RibbonControl1;
+            _PopupMenuOutlookFolderConfigTasks.Ribbon = RibbonControl1;
+            ArchiveMoveContactPopupMenu.Ribbon = RibbonControl1;
             _PopUpMenuCertificates.Ribbon = RibbonControl1;
+            _PopupMenuOutlookFolderConfigContacts.Ribbon = RibbonControl1;
             PopupMenuIndexFields.Ribbon = RibbonControl1;
             RibbonStatusBar.Ribbon = RibbonControl1;
             Controls.Add(RibbonStatusBar);
@@ -852,6 +860,10 @@ namespace Elledex.Forms
             CategoriesControl1.Dock = System.Windows.Forms.DockStyle.Fill;
             ControlContainer2.Controls.Add(ContactLinkControl1);
             ContactLinkControl1.Dock = System.Windows.Forms.DockStyle.Fill;
+            _DockPanel1_Container.Controls.Add(TaskViewAp);
+            TaskViewAp.Dock = System.Windows.Forms.DockStyle.Fill;
+            ControlContainer3.Controls.Add(TaskViewCompany);
+            TaskViewCompany.Dock = System.Windows.Forms.DockStyle.Fill;
             _BarButtonItemCheckUpdate.ItemClick += BarButtonItemCheckUpdate_ItemClick;
             _BarButtonItemClose.ItemClick += BarButtonItemClose_ItemClick;
             _BarButtonItemDesignReport.ItemClick += BarButtonItemDesignReport_ItemClick;

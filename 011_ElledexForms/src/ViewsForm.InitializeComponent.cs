@@ -328,9 +328,11 @@ namespace Elledex.Forms
             BarButtonItemSyncClearFilter = new DevExpress.XtraBars.BarButtonItem();
             BarButtonItemArchiveExport = new DevExpress.XtraBars.BarButtonItem();
             RibbonPageGroupArchiveTool = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
+            ArchiveExportFoldersPopupMenu = new PopupMenuOutlookFolderConfig();
             BarButtonItemMoveActivities = new DevExpress.XtraBars.BarButtonItem();
             RibbonPageArchiveTool = new DevExpress.XtraBars.Ribbon.RibbonPage();
             RibbonPageGroupArchiveToolFilterTask = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
+            ArchiveMoveActivitiesPopupMenu = new PopupMenuOutlookFolderConfig();
             RibbonPageGroupArchiveToolRefresh = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
             BarButtonItemLoadArchiveFolder = new DevExpress.XtraBars.BarButtonItem();
             BarButtonItemExportExcel = new DevExpress.XtraBars.BarButtonItem();
@@ -347,6 +349,7 @@ namespace Elledex.Forms
             BarButtonItemTouchMode = new DevExpress.XtraBars.BarButtonItem();
             BarButtonItemMouseMode = new DevExpress.XtraBars.BarButtonItem();
             RibbonPageGroupTouchMouseMode = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
+            IndexerConnector1 = new IndexerConnector();
             BarEditItemProgressIndexer = new DevExpress.XtraBars.BarEditItem();
             RepositoryItemProgressBarIndexer = new DevExpress.XtraEditors.Repository.RepositoryItemProgressBar();
             PopupMenuRefresh = new DevExpress.XtraBars.PopupMenu();
@@ -387,7 +390,9 @@ namespace Elledex.Forms
             BarButtonItemShowMasterData = new DevExpress.XtraBars.BarButtonItem();
             PopupMenuOther = new DevExpress.XtraBars.PopupMenu();
             NewTaskItemController = new NewItemController();
+            PopupMenuOutlookFolderConfigTasks = new PopupMenuOutlookFolderConfig();
             NewContactItemController = new NewItemController();
+            PopupMenuOutlookFolderConfigContacts = new PopupMenuOutlookFolderConfig();
             colVerteilerIntern = new DevExpress.XtraGrid.Columns.GridColumn();
             colIsUnderage = new DevExpress.XtraGrid.Columns.GridColumn();
             colNickname = new DevExpress.XtraGrid.Columns.GridColumn();
@@ -413,6 +418,9 @@ namespace Elledex.Forms
             GridColumnAPIViewDateModified = new DevExpress.XtraGrid.Columns.GridColumn();
             GridColumnAPIViewFilePath = new DevExpress.XtraGrid.Columns.GridColumn();
             ToolStripSeparator1 = new System.Windows.Forms.ToolStripSeparator();
+            TaskViewFolge = new TaskViewControl();
+            TaskViewAp = new TaskViewControl();
+            TaskViewCompany = new TaskViewControl();
             colDeadline = new DevExpress.XtraGrid.Columns.GridColumn();
             RepositoryItemImageComboBoxOutlookStatus = new DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox();
             ColMarked = new DevExpress.XtraGrid.Columns.GridColumn();
@@ -693,10 +701,14 @@ namespace Elledex.Forms
             ApplicationMenu1.Ribbon = RibbonControl1;
             PopupMenuNewMail.Ribbon = RibbonControl1;
             PopupMenuContacts.Ribbon = RibbonControl1;
+            ArchiveExportFoldersPopupMenu.Ribbon = RibbonControl1;
+            ArchiveMoveActivitiesPopupMenu.Ribbon = RibbonControl1;
             PopupMenuShowWV.Ribbon = RibbonControl1;
             PopupMenuActivities.Ribbon = RibbonControl1;
             PopupMenuRefresh.Ribbon = RibbonControl1;
             PopupMenuOther.Ribbon = RibbonControl1;
+            PopupMenuOutlookFolderConfigTasks.Ribbon = RibbonControl1;
+            PopupMenuOutlookFolderConfigContacts.Ribbon = RibbonControl1;
             PopupMenuAppointments.Ribbon = RibbonControl1;
             RibbonStatusBar1.Ribbon = RibbonControl1;
             Controls.Add(RibbonStatusBar1);
@@ -1163,6 +1175,12 @@ namespace Elledex.Forms
             PreviewControl1.Dock = System.Windows.Forms.DockStyle.Fill;
             Controls.Add(LabelControlSearchPathFilter);
             Controls.Add(CheckEditSearchOnlyOIDocs);
+            ControlContainer2.Controls.Add(TaskViewFolge);
+            TaskViewFolge.Dock = System.Windows.Forms.DockStyle.Fill;
+            ControlContainer5.Controls.Add(TaskViewAp);
+            TaskViewAp.Dock = System.Windows.Forms.DockStyle.Fill;
+            ControlContainer6.Controls.Add(TaskViewCompany);
+            TaskViewCompany.Dock = System.Windows.Forms.DockStyle.Fill;
             Controls.Add(SimpleButtonSearchResetFilter);
             Controls.Add(DashboardControl1);
             Controls.Add(CheckEditSearchFulltext);
