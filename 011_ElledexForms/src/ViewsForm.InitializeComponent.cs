@@ -39,7 +39,22 @@ namespace Elledex.Forms
         internal virtual bool FilterVorgangIDIsNull { get => _FilterVorgangIDIsNull; set => _FilterVorgangIDIsNull = value; }
         internal virtual bool IsShown { get => _IsShown; set => _IsShown = value; }
         internal virtual Elledex.Core.ContactPropertiesHelper contactPropertiesChanger { get => _contactPropertiesChanger; set => _contactPropertiesChanger = value; }
-        internal virtual Elledex.SearchEngine.WindowsSearch search { get => _search; set => _search = value; }
+        internal virtual Elledex.SearchEngine.WindowsSearch search
+        {
+            get => _search;
+            set
+            {
+                if (_search != null)
+                {
+                    _search.ExecludedFolder -= search_ExecludedFolder;
+                }
+                _search = value;
+                if (_search != null)
+                {
+                    _search.ExecludedFolder += search_ExecludedFolder;
+                }
+            }
+        }
         internal virtual Throttle<Action> throttlePreview { get => _throttlePreview; set => _throttlePreview = value; }
         internal virtual MailMergeForm frmMailMerge { get => _frmMailMerge; set => _frmMailMerge = value; }
         internal virtual bool AddressbookSelection { get => _AddressbookSelection; set => _AddressbookSelection = value; }
@@ -1200,8 +1215,6 @@ namespace Elledex.Forms
             Activated += frmViews_Activated;
             FormClosing += frmViews_FormClosing;
             Load += frmViews_Load;
-            search.ExecludedFolder += search_ExecludedFolder;
-            selection.SelectionCountChanged += selection_SelectionCountChanged;
 
             Name = "ViewsForm";
             ClientSize = new System.Drawing.Size(1000, 700);
