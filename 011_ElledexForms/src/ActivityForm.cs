@@ -1,0 +1,193 @@
+using System;
+using System.Linq;
+using System.Threading.Tasks;
+using System.Windows.Forms;
+using DevExpress.XtraBars;
+using DevExpress.XtraEditors;
+using DevExpress.XtraLayout;
+using Elledex.Core;
+using Elledex.Core.Configuration.Config.OutlookConfig;
+using Elledex.Core.Items;
+using Elledex.Core.OutlookHelper;
+
+namespace Elledex.Forms
+{
+    /// <summary>
+    /// The activity editor that FormConnector, ActivityFormController and the views open: subject, dates,
+    /// state, categories and entries of one ActivityItem, saved back to its Outlook task.
+    /// </summary>
+    public class ActivityForm : DevExpress.XtraBars.Ribbon.RibbonForm
+    {
+        private System.ComponentModel.IContainer components;
+        private ActivityItem _ActivityItem;
+
+        internal DevExpress.Utils.ImageCollection imageCollection1;
+        internal DevExpress.XtraBars.Ribbon.RibbonControl RibbonControl1;
+        internal DevExpress.XtraBars.Ribbon.RibbonPage RibbonPageActivity;
+        internal DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroupActions;
+        internal BarButtonItem BarButtonItemSave;
+        internal BarButtonItem BarButtonItemSaveAndClose;
+        internal LayoutControl LayoutControl1;
+        internal TextEdit SubjectTextEdit;
+        internal DateEdit StartDateDateEdit;
+        internal DateEdit DueDateDateEdit;
+        internal CheckEdit CompleteCheckEdit;
+        internal TextEdit CategoriesTextEdit;
+        internal ListBoxControl ActivityEntriesListBoxControl;
+
+        public ActivityForm() : this(false)
+        {
+        }
+
+        public ActivityForm(bool customize)
+        {
+            IsCustomize = customize;
+            InitializeComponent();
+        }
+
+        public string EntryID { get; set; }
+
+        public bool IsCustomize { get; }
+
+        public ActivityItem ActivityItem
+        {
+            get => _ActivityItem;
+            set
+            {
+                _ActivityItem = value;
+                BindItem();
+            }
+        }
+
+        /// <summary>Opens the activity with this entry ID (a new one when it is empty), away from the caller's thread.</summary>
+        public static async Task<ActivityForm> Create(string entryID, object item = null, string storeID = null)
+        {
+            var activityItem = item as ActivityItem;
+            if (activityItem is null && !string.IsNullOrEmpty(entryID))
+            {
+                activityItem = await Task.Run(() => OutlookController.GetActivityItemFromOlTask(entryID, null, true, storeID));
+            }
+            return Create(activityItem, entryID);
+        }
+
+        /// <summary>A new activity in a folder the user picks.</summary>
+        public static ActivityForm Create()
+        {
+            return Create(ActivityFormController.CreateActivityItem(), null);
+        }
+
+        private static ActivityForm Create(ActivityItem activityItem, string entryID)
+        {
+            return new ActivityForm
+            {
+                EntryID = string.IsNullOrEmpty(activityItem?.EntryID) ? entryID : activityItem.EntryID,
+                ActivityItem = activityItem ?? new ActivityItem()
+            };
+        }
+
+        public void SetContactItem(ContactItem contactItem)
+        {
+            ActivityItem.ContactItem = contactItem;
+        }
+
+        /// <summary>Adds a web page to the activity's entries as a link, titled as the page.</summary>
+        public void AddLinkToActivities(string url, string title)
+        {
+            ActivityEntry entry = ActivityItem.ActivityEntries.AddNewLink(url);
+            entry.Subject = title;
+            BindItem();
+        }
+
+        /// <summary>Adds a document to the activity's entries; a subject given replaces the file name.</summary>
+        public void AddDocumentToActivities(string path, bool fileMove, string subject = null, string oiContactID = null)
+        {
+            ActivityEntry entry = ActivityItem.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.None, path);
+            if (!string.IsNullOrEmpty(subject)) entry.Subject = subject;
+            if (!string.IsNullOrEmpty(oiContactID)) entry.OIContactID = oiContactID;
+            BindItem();
+        }
+
+        public bool SaveItem()
+        {
+            Validate();
+            OutlookController.SaveActivityItem(ActivityItem);
+            EntryID = ActivityItem.EntryID;
+            return true;
+        }
+
+        private void BindItem()
+        {
+            if (_ActivityItem is null || SubjectTextEdit is null) return;
+            Text = _ActivityItem.Subject;
+            foreach (Control control in new Control[] { SubjectTextEdit, StartDateDateEdit, DueDateDateEdit, CompleteCheckEdit, CategoriesTextEdit })
+            {
+                control.DataBindings.Clear();
+            }
+            SubjectTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Subject", true, DataSourceUpdateMode.OnPropertyChanged);
+            StartDateDateEdit.DataBindings.Add("EditValue", _ActivityItem, "StartDate", true, DataSourceUpdateMode.OnPropertyChanged);
+            DueDateDateEdit.DataBindings.Add("EditValue", _ActivityItem, "DueDate", true, DataSourceUpdateMode.OnPropertyChanged);
+            CompleteCheckEdit.DataBindings.Add("EditValue", _ActivityItem, "Complete", true, DataSourceUpdateMode.OnPropertyChanged);
+            CategoriesTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Categories", true, DataSourceUpdateMode.OnPropertyChanged);
+            ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject).ToList();
+        }
+
+        private void BarButtonItemSave_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            SaveItem();
+        }
+
+        private void BarButtonItemSaveAndClose_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            if (SaveItem()) Close();
+        }
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) components?.Dispose();
+            base.Dispose(disposing);
+        }
+
+        private void InitializeComponent()
+        {
+            components = new System.ComponentModel.Container();
+            imageCollection1 = new DevExpress.Utils.ImageCollection();
+            imageCollection1.Images.Add(new System.Drawing.Bitmap(16, 16));
+            imageCollection1.Images.Add(new System.Drawing.Bitmap(16, 16));
+            RibbonControl1 = new DevExpress.XtraBars.Ribbon.RibbonControl();
+            RibbonPageActivity = new DevExpress.XtraBars.Ribbon.RibbonPage { Text = "Vorgang" };
+            RibbonPageGroupActions = new DevExpress.XtraBars.Ribbon.RibbonPageGroup { Text = "Aktionen" };
+            BarButtonItemSave = new BarButtonItem { Caption = "Speichern" };
+            BarButtonItemSaveAndClose = new BarButtonItem { Caption = "Speichern && Schließen" };
+            LayoutControl1 = new LayoutControl { Dock = DockStyle.Fill };
+            SubjectTextEdit = new TextEdit();
+            StartDateDateEdit = new DateEdit();
+            DueDateDateEdit = new DateEdit();
+            CompleteCheckEdit = new CheckEdit { Text = "Erledigt" };
+            CategoriesTextEdit = new TextEdit();
+            ActivityEntriesListBoxControl = new ListBoxControl();
+
+            RibbonControl1.Items.Add(BarButtonItemSave);
+            RibbonControl1.Items.Add(BarButtonItemSaveAndClose);
+            RibbonPageGroupActions.ItemLinks.Add(BarButtonItemSaveAndClose);
+            RibbonPageGroupActions.ItemLinks.Add(BarButtonItemSave);
+            RibbonPageActivity.Groups.Add(RibbonPageGroupActions);
+            RibbonControl1.Pages.Add(RibbonPageActivity);
+            BarButtonItemSave.ItemClick += BarButtonItemSave_ItemClick;
+            BarButtonItemSaveAndClose.ItemClick += BarButtonItemSaveAndClose_ItemClick;
+
+            var root = new LayoutControlGroup();
+            LayoutControl1.Root = root;
+            foreach (var (text, control) in new (string, Control)[] { ("Betreff", SubjectTextEdit), ("Beginn", StartDateDateEdit), ("Fällig", DueDateDateEdit), ("", CompleteCheckEdit), ("Kategorien", CategoriesTextEdit), ("Einträge", ActivityEntriesListBoxControl) })
+            {
+                LayoutControl1.Controls.Add(control);
+                root.AddItem(new LayoutControlItem { Text = text, Control = control });
+            }
+
+            Controls.Add(LayoutControl1);
+            Controls.Add(RibbonControl1);
+            Ribbon = RibbonControl1;
+            Name = "ActivityForm";
+            ClientSize = new System.Drawing.Size(800, 600);
+        }
+    }
+}
