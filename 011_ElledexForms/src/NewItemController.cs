@@ -1,0 +1,63 @@
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using DevExpress.XtraBars;
+using Elledex.Core.Configuration.Config.OutlookConfig;
+
+namespace Elledex.Forms
+{
+    /// <summary>
+    /// A "new item" split button: its drop-down lists the working folders, a click on one creates the
+    /// item there; the button itself creates it in the preselected folder (or the first).
+    /// </summary>
+    public class NewItemController : Component
+    {
+        private IList<OLFolderConfig> folders = new List<OLFolderConfig>();
+        private Action<OLFolderConfig> createItem;
+        private string preselectedFolderPath;
+
+        public NewItemController()
+        {
+        }
+
+        public NewItemController(IContainer container) : this()
+        {
+            container?.Add(this);
+        }
+
+        public PopupMenuOutlookFolderConfig PopupMenu { get; set; }
+
+        public BarButtonItem SplittButton { get; set; }
+
+        public void Initialize(IEnumerable<OLFolderConfig> workingFolders, Action<OLFolderConfig> action, string preselectedPath, string caption)
+        {
+            folders = workingFolders?.ToList() ?? new List<OLFolderConfig>();
+            createItem = action;
+            preselectedFolderPath = preselectedPath;
+            if (SplittButton != null)
+            {
+                SplittButton.Caption = string.IsNullOrEmpty(caption) ? SplittButton.Caption : caption;
+                SplittButton.ButtonStyle = BarButtonStyle.DropDown;
+                SplittButton.DropDownControl = PopupMenu;
+                SplittButton.ItemClick -= SplittButton_ItemClick;
+                SplittButton.ItemClick += SplittButton_ItemClick;
+            }
+            if (PopupMenu == null) return;
+            PopupMenu.ItemLinks.Clear();
+            foreach (OLFolderConfig folder in folders)
+            {
+                var item = new BarButtonItem { Caption = folder.FolderPath, Tag = folder };
+                item.ItemClick += (sender, e) => createItem?.Invoke((OLFolderConfig)e.Item.Tag);
+                PopupMenu.Ribbon?.Items.Add(item);
+                PopupMenu.ItemLinks.Add(item);
+            }
+        }
+
+        private void SplittButton_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            OLFolderConfig folder = folders.FirstOrDefault(f => !string.IsNullOrEmpty(preselectedFolderPath) && string.Equals(f.FolderPath, preselectedFolderPath, StringComparison.OrdinalIgnoreCase)) ?? folders.FirstOrDefault();
+            createItem?.Invoke(folder);
+        }
+    }
+}
