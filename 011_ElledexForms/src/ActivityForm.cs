@@ -6,7 +6,7 @@ using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 using DevExpress.XtraLayout;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Elledex.Core.OutlookHelper;
 

@@ -3,7 +3,7 @@ using System.Linq;
 using System.Windows.Forms;
 using DevExpress.Xpo;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Elledex.Core.OutlookHelper;
 

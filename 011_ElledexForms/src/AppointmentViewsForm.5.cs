@@ -1,5 +1,4 @@
 using DevExpress.XtraBars;
-using Elledex.Core.Factories;
 using Elledex.Core.Items;
 using PostSharp.Patterns.Diagnostics;
 

@@ -18,8 +18,6 @@ using Elledex.PreviewHandler.PreviewHandlerHost;
 using DevExpress.Spreadsheet;
 using Microsoft.Web.WebView2.Core;
 using DevExpress.XtraRichEdit;
-using Windows.Media.PlayTo;
-using Elledex.Forms.MainDevEx.Views;
 using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Forms

@@ -11,7 +11,6 @@ namespace Elledex.Forms
     using DevExpress.XtraEditors;
     using DevExpress.XtraNavBar;
     using DevExpress.XtraBars.Ribbon;
-    using Elledex.Core.eTable;
     using DevExpress.XtraScheduler;
 
     [DesignerGenerated()]

@@ -10,7 +10,6 @@ using Elledex.Core;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 
 namespace Elledex.Forms
 {

@@ -17,14 +17,9 @@ namespace Elledex.Forms
     using Elledex.Core;
     using Elledex.Core.Configuration;
     using Elledex.Core.Configuration.Config;
-    using Elledex.Core.Configuration.Config.ContactFormConfig;
-    using Elledex.Core.Constants.Contact;
+    using static Elledex.Core.Configuration.Config.ContactFormConfig;
     using Elledex.Core.Items;
-    using Elledex.Core.LanguageSetting;
     using Elledex.Core.OutlookHelper;
-    using Elledex.Core.SyncFusion;
-    using Elledex.Core.Tasks;
-    using Elledex.Core.Xpo;
     using Elledex.Enums;
 
     public partial class ContactForm

@@ -6,7 +6,6 @@ using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraRichEdit.API.Native;
 using Microsoft.Win32;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Forms.ValidationRules;

@@ -9,7 +9,6 @@ using static Elledex.Core.Items.MasterData;
 using Elledex.Core.Items;
 using System.ComponentModel;
 using DevExpress.Utils.Extensions;
-using Elledex.Contracts.Settings;
 
 namespace Elledex.Forms
 {

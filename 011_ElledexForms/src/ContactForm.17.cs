@@ -3,7 +3,6 @@ using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraLayout.Utils;
 using DevExpress.XtraTreeList;
 using Elledex.Core;
-using Elledex.Core.Log;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Elledex.Forms;

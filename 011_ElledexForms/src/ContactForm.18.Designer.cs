@@ -9,7 +9,7 @@ using DevExpress.Data.Filtering;
 using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
 using Elledex.Core.Common;
-using Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
+using static Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
 using Elledex.Core.Items;
 using Elledex.Core.Items.MasterData;
 using Elledex.Enums;

@@ -4,7 +4,6 @@ using System.Diagnostics.CodeAnalysis;
 using System.Linq;
 using PGK.Extensions;
 using Elledex.Core;
-using Elledex.Core.Utilities;
 using DevExpress.XtraEditors;
 
 

@@ -18,24 +18,19 @@ using DevExpress.XtraLayout;
 using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Enums;
-using Elledex.Localization.Contacts;
 using Elledex.SearchEngine.Partner;
-using Elledex.UteisPartner;
 using Microsoft.Web.WebView2.WinForms;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 using Thinktecture.DataObjectModel.Validation;
 using Elledex.SearchEngine;
 using static Elledex.SearchEngine.Partner.Partner;
 using static Elledex.SearchEngine.PartnerAddress.Partner;
-using Elledex.Transfer.PartnerTransfer;
 using DataObjectModel = Thinktecture.DataObjectModel;
 using AddressSearchEngine = Elledex.SearchEngine.PartnerAddress.Partner;
 using TelefonInDto = Elledex.Contracts.Phones.TelefonInDto;
 using PostSharp;
 using PostSharp.Patterns.Diagnostics;
 using EntityNotValidException = Thinktecture.DataObjectModel.EntityNotValidException;
-using Elledex.Dialogs.Select;
 
 namespace Elledex.Forms
 {

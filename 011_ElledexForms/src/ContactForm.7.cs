@@ -1,5 +1,4 @@
 using System;
-using Elledex.Controls;
 using Elledex.Core;
 using Elledex.Core.Items;
 

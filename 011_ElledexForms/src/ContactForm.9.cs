@@ -1,10 +1,8 @@
 using DevExpress.XtraEditors;
 using Elledex.Core.Items;
 using Elledex.Enums;
-using Elledex.Extensions;
-using Elledex.Forms.Interfaces;
 using Microsoft.VisualBasic.CompilerServices;
-using PGK.Extensions.Windows.Forms;
+using PGK.Extensions;
 using System;
 using System.Reactive.Linq;
 using System.Reactive.Threading.Tasks;

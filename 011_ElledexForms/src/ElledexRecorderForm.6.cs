@@ -1,11 +1,9 @@
-using Elledex.Extensions;
 using System;
 using PGK.Extensions;
 using System.Reactive.Linq;
 using Elledex;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraBars;
-using Elledex.Extensions.Windows.Forms;
 using PostSharp.Patterns.Diagnostics;
 
 [assembly: Log(AttributeTargetTypes = "Elledex.Forms.*",

@@ -3,9 +3,8 @@ using System.IO;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 using Elledex.Contracts;
-using Elledex.Contracts.Enums;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
 

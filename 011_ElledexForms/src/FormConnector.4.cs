@@ -7,7 +7,6 @@ using Elledex.Core.Configuration;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
-using MsgRoundUpdatePaket.AppCode;
 using PGK.Extensions;
 using System;
 using System.Collections.Generic;

@@ -1,5 +1,5 @@
 using Elledex.Core;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using PostSharp.Patterns.Diagnostics;
 using System;
 

@@ -6,8 +6,6 @@ using Thinktecture;
 using DevExpress.XtraEditors;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
-using static Elledex.Core.FileExtension;
-using static Elledex.Core.StringExtensions;
 
 
 

@@ -1,7 +1,5 @@
 using System.Windows.Forms;
 
-using Elledex.Core.UI.Menu;
-using Elledex.Core.UI.Menu.MenuItems;
 
 namespace Elledex.Forms
 {

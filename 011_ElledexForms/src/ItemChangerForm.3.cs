@@ -11,7 +11,6 @@ using DevExpress.XtraLayout;
 using Elledex.Core;
 using Elledex.Core.Configuration.Config;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 
 namespace Elledex.Forms
 {

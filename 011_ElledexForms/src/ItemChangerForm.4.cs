@@ -14,19 +14,16 @@ using DevExpress.XtraVerticalGrid.Rows;
 using Elledex.Core;
 using Elledex.Core.Common;
 using Elledex.Core.Configuration.Config;
-using Elledex.Core.Extensions;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 using static System.Windows.Forms.LinkLabel;
-using PGK.Extensions.Windows.Forms;
 using MiscellaneousExtension = Elledex.Core.MiscellaneousExtension;
 using DevExpress.XtraEditors.DXErrorProvider;
 using DevExpress.XtraBars;
 using DevExpress.Xpo;
-using Elledex.Core.Services;
 using DevExpress.Xpo.DB;
 
 namespace Elledex.Forms

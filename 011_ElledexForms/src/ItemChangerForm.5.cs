@@ -7,7 +7,7 @@ using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraGrid.Views.Grid.Drawing;
 using Elledex.Core;
 using Elledex.Core.Common;
-using Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
+using static Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
 using Elledex.Core.Items;
 using PGK.Extensions;
 using System;

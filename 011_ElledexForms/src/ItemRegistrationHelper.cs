@@ -1,7 +1,6 @@
 using DevExpress.XtraBars.Painters;
 using DevExpress.XtraBars.Styles;
 using DevExpress.XtraBars.ViewInfo;
-using Elledex.Core.Controls;
 using Elledex.Core.Items;
 using PostSharp.Patterns.Diagnostics;
 

@@ -9,7 +9,6 @@ using System;
 using System.Linq;
 using System.Runtime.CompilerServices;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 namespace Elledex.Forms
 {
     public partial class MailCreationForm

@@ -1,4 +1,3 @@
-using Elledex.Core.Extensions;
 using Elledex.Core.Items;
 
 namespace Elledex.Forms;

@@ -9,9 +9,7 @@ namespace Elledex.Forms
     using DevExpress.XtraEditors;
     using DevExpress.XtraLayout;
     using Elledex.Core;
-    using Elledex.Core.DataStorage;
     using Elledex.Core.Items;
-    using Elledex.Core.Recipients;
 
     using PGK.Extensions;
 

@@ -11,7 +11,6 @@ using DevExpress.XtraEditors.DXErrorProvider;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraSplashScreen;
-using Elledex.Business;
 using Elledex.Core;
 using Elledex.Core.Items;
 

@@ -30,14 +30,9 @@ using DevExpress.XtraScheduler;
 using Elledex.PreviewHandler.PreviewHandlerHost;
 using DevExpress.XtraGrid;
 
-using static Elledex.Core.AlertExtension;
-using static Elledex.Core.ControlExtensions;
 using static Elledex.Core.FileExtensions;
-using static Elledex.Core.GridControlExtensions;
 using static Elledex.Core.GridViewExtensions;
-using static Elledex.Core.ListExtensions;
 using static Elledex.Core.MiscellaneousExtension;
-using static Elledex.Core.ObjectExtensions;
 using static System.Math;
 
 using Elledex.Core;
@@ -45,7 +40,6 @@ using Elledex.Core.Items;
 using System.Runtime.Remoting.Contexts;
 using DevExpress.XtraGrid.Views.Grid;
 using PostSharp.Aspects;
-using Elledex.Contracts.Services;
 
  
 

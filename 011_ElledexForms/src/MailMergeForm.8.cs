@@ -12,7 +12,7 @@ using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraRichEdit.API.Native;
 using DevExpress.XtraSplashScreen;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Documents;
 using Elledex.Core.Items;
 using Elledex.Core.Items.MasterData;

@@ -9,9 +9,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Windows.Forms;
-using static Elledex.Core.FileLock;
 using static Elledex.Core.MiscellaneousExtension;
-using static Elledex.Core.ValueTypeExtension;
 
 namespace Elledex.Forms
 {

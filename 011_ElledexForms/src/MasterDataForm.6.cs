@@ -6,7 +6,6 @@ using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System.Windows.Forms;
-using Elledex.Controls;
 using Elledex.Forms.My.Resources;
 using System.Drawing;
 using System.Linq;

@@ -3,7 +3,6 @@ using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Linq;
 using Elledex.Core;
-using Elledex.Extensions;
 using Elledex.Contracts;
 
 namespace Elledex.Forms

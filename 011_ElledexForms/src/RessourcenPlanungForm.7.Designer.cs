@@ -9,8 +9,6 @@ using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 using DevExpress.XtraScheduler;
 using Elledex.Core;
 using Elledex.Core.OutlookHelper;
-using Elledex.Transfer.DependencyInjection;
-using Elledex.Transfer.RestClient;
 using Redemption;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;

@@ -1,4 +1,4 @@
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 
 namespace Elledex.Forms

@@ -4,7 +4,6 @@ using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using Elledex.Core;
 using Elledex.Core.APIOI;
-using Elledex.Core.APISignius;
 using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Forms

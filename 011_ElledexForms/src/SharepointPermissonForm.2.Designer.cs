@@ -11,7 +11,6 @@ using DevExpress.XtraBars.ToastNotifications;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.Controls;
 using DevExpress.XtraEditors.Repository;
-using Elledex.Forms.Controls;
 using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Views.Grid;
 using System.Diagnostics.CodeAnalysis;

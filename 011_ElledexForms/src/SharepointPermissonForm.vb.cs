@@ -17,7 +17,6 @@ using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 using ResourcesOwnCloud = Elledex.Forms.My.Resources.Resources;
 
 namespace Elledex.Forms

@@ -6,7 +6,6 @@ using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 using DevExpress.Map.Native;
 using DevExpress.Xpo;
-using Elledex.Db;
 using DevExpress.XtraEditors;
 using System.Reactive.Linq;
 using PGK.Extensions;

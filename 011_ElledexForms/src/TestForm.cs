@@ -6,7 +6,7 @@ using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraTreeList.Nodes;
 using Elledex.Core;
 using Elledex.Core.Common;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Forms

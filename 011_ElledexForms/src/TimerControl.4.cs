@@ -1,18 +1,15 @@
 using DevExpress.Dashboard.Commands;
 using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
-using Elledex.Contracts.Datagrid;
 using Elledex.Core;
-using Elledex.Core.Datagrid;
 using Elledex.Core.Items.MasterData;
-using Elledex.Core.Listen;
 using PGK.Extensions.ObjectExtensions;
 using PGK.Extensions.StringExtensions;
 using System;
 using System.ComponentModel;
 using System.Linq;
 using System.Windows.Forms;
-using PGK.Extensions.IntegerExtensions;
+using PGK.Extensions;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 

@@ -5,11 +5,9 @@ namespace Elledex.Forms
     using DevExpress.XtraLayout;
     using DevExpress.XtraScheduler.UI;
     using Elledex.Contracts;
-    using Elledex.Contracts.AppointmentNs;
     using Elledex.Core;
     using Elledex.Enums;
     using PGK.Extensions;
-    using PGK.Extensions.Windows.Forms;
     using System.ComponentModel;
     using System.Diagnostics;
     using System.Runtime.CompilerServices;

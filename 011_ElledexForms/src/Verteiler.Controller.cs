@@ -6,7 +6,6 @@ using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Forms.Session.Core;
 using Elledex.SearchEngine;
 using DevExpress.Map;
 using DevExpress.XtraSplashScreen; 

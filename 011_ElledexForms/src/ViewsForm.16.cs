@@ -11,8 +11,7 @@ using DevExpress.XtraGrid.Columns;
 using System.Collections.Generic;
 using Microsoft.VisualBasic;
 using mySettingsProperty = Elledex.Forms.My.MySettingsProperty;
-using PGK_Extensions;
-using PGK_Extensions.VBHelper;
+using PGK.Extensions;
 using Elledex.Core;
 using Elledex.Core.Items;
 

@@ -1,4 +1,3 @@
-using Elledex.Forms.FSXPO;
 using Elledex.Forms.FSXtraGrid;
 using System;
 using System.Collections.Generic;

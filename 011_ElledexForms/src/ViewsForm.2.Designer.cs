@@ -14,7 +14,6 @@ using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Grid;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 
 namespace Elledex.Forms
 {

@@ -7,7 +7,7 @@ using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Forms.FSXtraGrid;
 using Elledex.Transfer;
-using PGK.Extensions.Windows.Forms;
+using PGK.Extensions;
 
 namespace Elledex.Forms
 {

@@ -9,7 +9,6 @@ using DevExpress.Utils.Extensions;
 using DevExpress.XtraVerticalGrid;
 using DevExpress.XtraVerticalGrid.Rows;
 using System.ComponentModel;
-using Elledex.Forms.Util;
 using Thinktecture.DataObjectModel;
 
 namespace Elledex.Forms;

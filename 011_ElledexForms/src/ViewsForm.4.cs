@@ -23,7 +23,6 @@ using Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
-using PGK.Extensions.Windows.Forms;
 using System;
 using System.Diagnostics.CodeAnalysis;
 using System.Linq;

@@ -1,5 +1,4 @@
 using System.Runtime.CompilerServices;
-using Elledex.Controls.Map;
 using Elledex.Enums;
 using Elledex.VisualStudioHelper;
 using DevExpress.XtraGrid;
