@@ -43,8 +43,9 @@ namespace Elledex.Forms
         /// </summary>
         public async void ShowContactForm(string entryID, object? item = null, string storeID = null)
         {
-            var contactForm = await ContactForm.Create(entryID, item, storeID);
-            contactForm.Show();
+            // ContactFormController opens (or brings forward) the contact's form.
+            if (item is Elledex.Core.Items.ContactItem contactItem) ContactFormController.ShowForm(entryID, contactItem);
+            else ContactFormController.ShowForm(entryID, storeID);
         }
 
         public void ShowContactFromOIContactID(string oiContactID)
