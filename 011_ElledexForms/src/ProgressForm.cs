@@ -16,5 +16,17 @@ namespace Elledex.Forms
             ClientSize = new System.Drawing.Size(400, 80);
             FormBorderStyle = FormBorderStyle.FixedToolWindow;
         }
+
+        /// <summary>Shows a message under the bar; a system message is set apart by its text only.</summary>
+        public void SetMessage(string message, LogicalOperationCodes code)
+        {
+            LabelControlMessage.Text = message;
+        }
+    }
+
+    /// <summary>The kinds of message the progress window shows.</summary>
+    public enum LogicalOperationCodes
+    {
+        SystemMessage
     }
 }

@@ -15,7 +15,7 @@ namespace Elledex.Forms
         /// confirmed with OK. Cancel or any exception yields a new empty list, never null, so
         /// callers cannot tell cancel from failure.
         /// </summary>
-        public static List<PermissionSharepoint> GetSharepointPermissionsViaDialog(List<PermissionSharepoint> list, string displayFilePath = "", [Optional, DateTimeConstant(0L)] DateTime deadline, bool skippedContactsDisplay = false)
+        public static List<PermissionSharepoint> GetSharepointPermissionsViaDialog(List<PermissionSharepoint> list, string displayFilePath = "", DateTime deadline = default, bool skippedContactsDisplay = false)
         {
             try
             {
@@ -44,7 +44,7 @@ namespace Elledex.Forms
         /// <summary>
         /// Same dialog in signing mode; also returns the session type chosen in the bar editor.
         /// </summary>
-        public static (SessionTyp typ, List<PermissionSharepoint> list) GetSigneesViaDialog(List<PermissionSharepoint> list, string displayFilePath = "", [Optional, DateTimeConstant(0L)] DateTime deadline, bool skippedContactsDisplay = false)
+        public static (SessionTyp typ, List<PermissionSharepoint> list) GetSigneesViaDialog(List<PermissionSharepoint> list, string displayFilePath = "", DateTime deadline = default, bool skippedContactsDisplay = false)
         {
             try
             {
