@@ -43,7 +43,6 @@ using Elledex.Core.Items;
 using Elledex.Core.Configuration;
 using Elledex.Enums;
 using Elledex.SearchEngine;
-using Elledex.SearchEngine.Items;
 using Elledex.Contracts;
 
 using PostSharp.Patterns.Diagnostics;

@@ -3,7 +3,6 @@ using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Elledex.SearchEngine;
-using Elledex.SearchEngine.Search;
 using Elledex.Transfer;
 using PGK.Extensions;
 using Microsoft.VisualBasic;

@@ -23,8 +23,6 @@ using Elledex.Core.Configuration.Views;
 using Elledex.Core.Items;
 using Elledex.Forms;
 using Elledex.Enums;
-using Elledex.SearchEngine.Search.Gui.Settings;
-using Elledex.SearchEngine.Search.Gui;
 
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;

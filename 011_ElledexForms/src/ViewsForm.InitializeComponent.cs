@@ -47,11 +47,13 @@ namespace Elledex.Forms
                 if (_search != null)
                 {
                     _search.ExecludedFolder -= search_ExecludedFolder;
+                    _search.SearchCompleted -= search_SearchCompleted;
                 }
                 _search = value;
                 if (_search != null)
                 {
                     _search.ExecludedFolder += search_ExecludedFolder;
+                    _search.SearchCompleted += search_SearchCompleted;
                 }
             }
         }

@@ -37,3 +37,14 @@ namespace Elledex.Forms.My
         public static MySettings Settings => MySettings.Default;
     }
 }
+
+namespace Elledex.Forms.My
+{
+    /// <summary>The computer (registry, keyboard) and the program's information as Visual Basic's My gives them.</summary>
+    internal static class MyProject
+    {
+        public static Microsoft.VisualBasic.Devices.Computer Computer { get; } = new Microsoft.VisualBasic.Devices.Computer();
+
+        public static Microsoft.VisualBasic.ApplicationServices.ApplicationBase Application { get; } = new Microsoft.VisualBasic.ApplicationServices.ApplicationBase();
+    }
+}
