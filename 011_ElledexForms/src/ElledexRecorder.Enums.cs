@@ -20,8 +20,17 @@ namespace Elledex.Forms
             Speichere
         }
 
+        public delegate void NewRecModeEventHandler(RecMode mode);
+        public delegate void NewRecButtonStateEventHandler(RecState state);
+        public delegate void NewStateEventHandler(string state);
+        public delegate void PlayModusStateChangedEventHandler(bool playmodus);
+        public delegate void FileReadyEventHandler(string filepath);
+        public delegate void CloseFormEventHandler();
+
         internal partial class Devices
         {
+            internal delegate void DeviceButtonPressedEventHandler(HotkeyButton button);
+
             /// <summary>The dictation device's buttons.</summary>
             public enum HotkeyButton
             {
