@@ -38,7 +38,24 @@ namespace Elledex.Forms
         internal virtual DateEditDueDateController DueDateController { get => _DueDateController; set => _DueDateController = value; }
         internal virtual bool FilterVorgangIDIsNull { get => _FilterVorgangIDIsNull; set => _FilterVorgangIDIsNull = value; }
         internal virtual bool IsShown { get => _IsShown; set => _IsShown = value; }
-        internal virtual Elledex.Core.ContactPropertiesHelper contactPropertiesChanger { get => _contactPropertiesChanger; set => _contactPropertiesChanger = value; }
+        internal virtual Elledex.Core.ContactPropertiesHelper contactPropertiesChanger
+        {
+            get => _contactPropertiesChanger;
+            set
+            {
+                if (_contactPropertiesChanger != null)
+                {
+                    _contactPropertiesChanger.Completed -= contactPropertiesHelper_Completed;
+                    _contactPropertiesChanger.MessageSaved -= contactPropertiesHelper_MessageSaved;
+                }
+                _contactPropertiesChanger = value;
+                if (_contactPropertiesChanger != null)
+                {
+                    _contactPropertiesChanger.Completed += contactPropertiesHelper_Completed;
+                    _contactPropertiesChanger.MessageSaved += contactPropertiesHelper_MessageSaved;
+                }
+            }
+        }
         internal virtual Elledex.SearchEngine.WindowsSearch search
         {
             get => _search;
@@ -1209,8 +1226,6 @@ namespace Elledex.Forms
             BarCheckItemGridBandedRows.CheckedChanged += BarCheckItemGridBandedRows_CheckedChanged;
             RepositoryItemSearchControl1.ButtonClick += RepositoryItemSearchControl1_ButtonClick;
             RepositoryItemSearchControl1.EditValueChanged += RepositoryItemSearchControl1_EditValueChanged;
-            // no control declared for contactPropertiesHelper_Completed
-            // no control declared for contactPropertiesHelper_MessageSaved
             Closed += frmMailMerge_Closed;
             FormClosed += frmProgressBar_FormClosed;
             FormClosing += frmProgressBar_FormClosing;
