@@ -474,9 +474,6 @@ namespace Elledex.Forms
             RepositoryItemSearchControl1 = new DevExpress.XtraEditors.Repository.RepositoryItemSearchControl();
             BarCheckItemGridBandedRows = new DevExpress.XtraBars.BarCheckItem();
             SimpleButtonSearchResetFilter = new DevExpress.XtraEditors.SimpleButton();
-            currentView = new Views.View();
-            contactExportView = new Views.View();
-            DashboardControl1 = new DevExpress.DashboardWin.DashboardControl();
             BarButtonItemShowUserConfig = new DevExpress.XtraBars.BarButtonItem();
             BarButtonItemShowConfig = new DevExpress.XtraBars.BarButtonItem();
             BarButtonItemCheckUpdate = new DevExpress.XtraBars.BarButtonItem();
@@ -1216,7 +1213,6 @@ namespace Elledex.Forms
             ControlContainer6.Controls.Add(TaskViewCompany);
             TaskViewCompany.Dock = System.Windows.Forms.DockStyle.Fill;
             Controls.Add(SimpleButtonSearchResetFilter);
-            Controls.Add(DashboardControl1);
             Controls.Add(CheckEditSearchFulltext);
             Controls.Add(CheckEditSearchAdditionalProterties);
             Controls.Add(RepositoryItemButtonEdit);
