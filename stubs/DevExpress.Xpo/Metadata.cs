@@ -92,6 +92,24 @@ namespace DevExpress.Xpo.Metadata
         }
 
         public bool HasAttribute(Type attributeType) => FindAttributeInfo(attributeType) != null;
+
+        /// <summary>The caption: the one set last, else the DisplayName attribute's, else the name.</summary>
+        public string DisplayName
+        {
+            get => ((System.ComponentModel.DisplayNameAttribute)FindAttributeInfo(typeof(System.ComponentModel.DisplayNameAttribute)))?.DisplayName ?? Name;
+            set => AddAttribute(new DisplayNameAttribute(value));
+        }
+
+        /// <summary>The type of the column's values: the converter's, else the member's own.</summary>
+        public Type StorageType => Converter?.StorageType ?? MemberType;
+
+        /// <summary>True when the member has a column in the store.</summary>
+        public bool IsDbVisible => IsPersistent;
+
+        /// <summary>A string column's size: the Size attribute's (SizeAttribute.Unlimited is -1), else 100; 0 for other columns.</summary>
+        public int MappingFieldSize => StorageType != typeof(string) ? 0
+            : ((SizeAttribute)FindAttributeInfo(typeof(SizeAttribute)))?.Size ?? SizeAttribute.DefaultStringMappingFieldSize;
+
         public string MappingField { get; }
         public XPClassInfo Owner { get; }
         public bool IsPersistent { get; }
@@ -153,6 +171,7 @@ namespace DevExpress.Xpo.Metadata
     {
         static readonly Dictionary<Type, XPClassInfo> cache = new Dictionary<Type, XPClassInfo>();
         readonly List<XPMemberInfo> customMembers = new List<XPMemberInfo>();
+        readonly Dictionary<string, XPMemberInfo> ownMembers = new Dictionary<string, XPMemberInfo>();
         int membersVersion = -1;
 
         /// <summary>Counts the members made at run time, so member lists and store schemas are worked out again.</summary>
@@ -216,10 +235,12 @@ namespace DevExpress.Xpo.Metadata
                 var list = new List<XPMemberInfo>();
                 var seen = new HashSet<string>();
                 const BindingFlags flags = BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.DeclaredOnly;
+                // A member keeps its object when the list is worked out again, so captions and attributes set at run time stay.
+                XPMemberInfo Own(MemberInfo m) { lock (ownMembers) return ownMembers.TryGetValue(m.Name, out var x) ? x : ownMembers[m.Name] = new XPMemberInfo(this, m); }
                 foreach (var p in ClassType.GetProperties(flags))
-                    if (p.GetIndexParameters().Length == 0 && p.GetGetMethod() != null && seen.Add(p.Name)) list.Add(new XPMemberInfo(this, p));
+                    if (p.GetIndexParameters().Length == 0 && p.GetGetMethod() != null && seen.Add(p.Name)) list.Add(Own(p));
                 foreach (var f in ClassType.GetFields(flags))
-                    if (f.GetCustomAttribute<PersistentAttribute>() != null && seen.Add(f.Name)) list.Add(new XPMemberInfo(this, f));
+                    if (f.GetCustomAttribute<PersistentAttribute>() != null && seen.Add(f.Name)) list.Add(Own(f));
                 lock (customMembers) list.AddRange(customMembers.Where(m => seen.Add(m.Name)));
                 var b = ClassType.BaseType;
                 if (b != null && b != typeof(object)) list.AddRange(Get(b).Members.Where(m => seen.Add(m.Name)));
@@ -254,7 +275,10 @@ namespace DevExpress.Xpo.Metadata
 
         public XPMemberInfo GetMember(string memberName) => FindMember(memberName) ?? throw new Exceptions.PropertyMissingException(FullName, memberName);
 
-        public object CreateNewObject(Session session) => Activator.CreateInstance(ClassType, session);
+        public object CreateObject(Session session) => Activator.CreateInstance(ClassType, session);
+
+        /// <summary>The number of attributes the class carries (its ancestors' included).</summary>
+        public int AttributeCount => ClassType.GetCustomAttributes(true).Length;
 
         public bool IsAssignableTo(XPClassInfo other) => other.ClassType.IsAssignableFrom(ClassType);
 
