@@ -9,6 +9,30 @@ namespace PGK.Extensions
     {
         public static bool IsNull<T>(this T target) => target == null;
         public static bool IsNotNull<T>(this T target) => target != null;
+        public static T IfNull<T>(this T value, T defaultValue) => value == null ? defaultValue : value;
+        public static T IfNull<T>(this T value, Func<T> defaultValue) => value == null ? defaultValue() : value;
+        public static bool In<T>(this T value, params T[] values) => values.Contains(value);
+        public static T CastAs<T>(this object obj) => obj is T t ? t : default(T);
+        public static T ConvertTo<T>(this object value) => (T)Convert.ChangeType(value, typeof(T));
+
+        /// <summary>A deep copy (through serialization: the type is [Serializable]).</summary>
+        public static T Clone<T>(this T obj)
+        {
+            using (var stream = new System.IO.MemoryStream())
+            {
+                var formatter = new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter();
+                formatter.Serialize(stream, obj);
+                stream.Position = 0;
+                return (T)formatter.Deserialize(stream);
+            }
+        }
+
+        /// <summary>Throws an ArgumentNullException (message, parameter name) when the value is null or an empty string.</summary>
+        public static void ExceptionIfNullOrEmpty(this object value, string message, string name)
+        {
+            if (value == null || value is string s && s.Length == 0) throw new ArgumentNullException(name, message);
+        }
+
         public static bool IsOfType(this object obj, Type type) => obj != null && obj.GetType() == type;
         public static bool IsOfType<T>(this object obj) => obj != null && obj.GetType() == typeof(T);
         public static T CastTo<T>(this object obj) => (T)obj;
@@ -37,8 +61,17 @@ namespace PGK.Extensions
 
         public static IEnumerable<T> IgnoreNulls<T>(this IEnumerable<T> source) => source.Where(x => x != null);
 
-        public static IEnumerable<TResult> Select<TSource, TResult>(this IEnumerable<TSource> source, Func<TSource, TResult> selector, bool allowNull) =>
-            allowNull ? source.Select(selector) : source.Select(selector).Where(x => x != null);
+        /// <summary>The selected values, as a list (taken at once, so the source may change afterwards) and/or sorted.</summary>
+        public static IEnumerable<TResult> Select<TSource, TResult>(this IEnumerable<TSource> source, Func<TSource, TResult> selector, bool returnAsList = false, bool sortResult = false)
+        {
+            var result = Enumerable.Select(source, selector);
+            if (sortResult) result = result.OrderBy(x => x);
+            return returnAsList ? result.ToList() : result;
+        }
+
+        /// <summary>The items (each formatted with formatString when one is given) joined by the separator.</summary>
+        public static string ConcatWith<T>(this IEnumerable<T> items, string separator, string formatString) =>
+            string.Join(separator, items.Select(x => string.IsNullOrEmpty(formatString) ? Convert.ToString(x) : string.Format(formatString, x)));
     }
 
     public static class CollectionExtensions

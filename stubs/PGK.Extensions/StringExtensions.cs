@@ -47,6 +47,40 @@ namespace PGK.Extensions
             int i = value.IndexOf(x, StringComparison.Ordinal);
             return i < 0 ? string.Empty : value.Substring(0, i);
         }
+        public static string GetAfter(this string value, string x)
+        {
+            int i = value.IndexOf(x, StringComparison.Ordinal);
+            return i < 0 ? string.Empty : value.Substring(i + x.Length);
+        }
+        public static bool ContainsAll(this string value, params string[] parts) => parts.All(value.Contains);
+        public static bool EqualsAny(this string value, StringComparison comparisonType, params string[] values) => values.Any(v => string.Equals(value, v, comparisonType));
+        public static bool Contains(this string value, string part, StringComparison comparisonType) => value.IndexOf(part, comparisonType) >= 0;
+        public static bool IsNullOrWhiteSpace(this string value) => string.IsNullOrWhiteSpace(value);
+        public static string Right(this string value, int length) => value.Length <= length ? value : value.Substring(value.Length - length);
+        public static string TrimToMaxLength(this string value, int maxLength) => value == null || value.Length <= maxLength ? value : value.Substring(0, maxLength);
+        public static string ToUpperFirstLetter(this string value) => string.IsNullOrEmpty(value) ? value : char.ToUpper(value[0]) + value.Substring(1);
+        public static bool IsNumeric(this string value) => double.TryParse(value, out _);
+        /// <summary>The number, or 0 when the text is none.</summary>
+        public static int ToInteger(this string value) => int.TryParse(value, out var i) ? i : 0;
+        /// <summary>Only the letters and digits of the value.</summary>
+        public static string RemoveAllSpecialCharacters(this string value) => new string(value.Where(char.IsLetterOrDigit).ToArray());
+        /// <summary>A space before each capital that follows another character: "MaxMuster" gives "Max Muster".</summary>
+        public static string SpaceOnUpper(this string value) => System.Text.RegularExpressions.Regex.Replace(value, "(?<=.)(?=\\p{Lu})", " ");
+        public static System.Text.RegularExpressions.MatchCollection GetMatches(this string value, string regexPattern) => System.Text.RegularExpressions.Regex.Matches(value, regexPattern);
+        /// <summary>The parts between the matches of the regular expression.</summary>
+        public static string[] Split(this string value, string regexPattern) => System.Text.RegularExpressions.Regex.Split(value, regexPattern);
+        /// <summary>Throws an ArgumentNullException (null) or ArgumentException (empty) with the message and the parameter name.</summary>
+        public static void ExceptionIfNullOrEmpty(this string value, string message, string name)
+        {
+            if (value == null) throw new ArgumentNullException(name, message);
+            if (value.Length == 0) throw new ArgumentException(message, name);
+        }
+
+        // The text as stored by WriteCryptedFile and read back by ReadCryptedFile. The key names a key
+        // container of the machine; the stand-in keeps none, so the text round-trips as Base64 of its UTF-8.
+        public static string EncryptToString(this string value, string key = "") => Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(value));
+        public static string DecryptFromString(this string value, string key = "") => System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(value));
+
         public static string ConcatWith(this IEnumerable<string> values, string separator) => string.Join(separator, values);
         public static string JoinNotNullOrEmpty(this string[] values, string separator) => string.Join(separator, values.Where(v => !string.IsNullOrEmpty(v)));
     }
