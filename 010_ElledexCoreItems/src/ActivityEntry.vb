@@ -97,7 +97,32 @@ Imports System.Xml.Serialization
         History
         Recorder
         Post
+        ' The names 009 uses for the same kinds.
+        Notiz = [Text]
+        Mail = Email
+        Termin = Appointment
+        FileWebLink = Link
     End Enum
+
+    ''' <summary>How a file goes with a mail: not at all, as it is, as PDF, as a SharePoint link, …</summary>
+    Public Enum AttachmentType
+        None
+        Original
+        PDF
+        Sharepoint
+        Attachment
+        Folder
+        Email
+        EMLFile
+        Information
+    End Enum
+
+    ''' <summary>True when the entry names a file (its FilePath is set).</summary>
+    <XmlIgnore, Browsable(False)> Public ReadOnly Property HasFile As Boolean
+        Get
+            Return FilePath.IsNotEmptyOrWhiteSpace
+        End Get
+    End Property
 
     Public Enum ActivityEntryDirectionType
         None
@@ -105,6 +130,8 @@ Imports System.Xml.Serialization
         Outgoing
         Intern
         Clarification
+        Ein = Incoming
+        ausgehend = Outgoing
     End Enum
 
     Private _text As String

@@ -14,6 +14,11 @@ Public Class ActivityItem
   Sub New()
   End Sub
 
+  ''' <summary>A new activity of the user (SetCreationProperties).</summary>
+  Sub New(userName As String)
+    SetCreationProperties(userName)
+  End Sub
+
   Private Sub ActivityItem_BeginEditItem(sender As Object, e As EventArgs) Handles MyBase.BeginEditItem
     For Each value In {AdrFields, Index, ConferenceInfo}
       If value IsNot Nothing Then value.BeginEdit()
@@ -532,6 +537,42 @@ Public Class ActivityItem
   End Property
   Dim _LastModificationTime As Date
 
+  Public Property Deadline As Date?
+    Set(value As Date?)
+      If Nullable.Equals(value, _Deadline) Then Exit Property
+      MyBase.OnPropertyChanging("Deadline")
+      _Deadline = value
+      OnPropertyChanged("Deadline")
+    End Set
+    Get
+      Return _Deadline
+    End Get
+  End Property
+  Dim _Deadline As Date?
+
+  Public Property ResourcesPlanned As Boolean
+    Set(value As Boolean)
+      If value = _ResourcesPlanned Then Exit Property
+      MyBase.OnPropertyChanging("ResourcesPlanned")
+      _ResourcesPlanned = value
+      OnPropertyChanged("ResourcesPlanned")
+    End Set
+    Get
+      Return _ResourcesPlanned
+    End Get
+  End Property
+  Dim _ResourcesPlanned As Boolean
+
+  ''' <summary>The size of the activity's Outlook item in bytes, as 009 reads it.</summary>
+  Property Size As Integer
+
+  ''' <summary>The task ID (OITaskID) by which 009 finds the activity's open form.</summary>
+  Public ReadOnly Property TaskID As String
+    Get
+      Return OITaskID
+    End Get
+  End Property
+
   ''' <summary>Set by 009 once the activity is written to Outlook (as ContactItem.HasSaved).</summary>
   Property HasSaved As Boolean
   ''' <summary>Set by 009 while it completes the activity.</summary>
@@ -569,6 +610,38 @@ Public Class ActivityItem
     If EntryID.IsEmpty OrElse ActivityEntries Is Nothing Then Return
     ActivityEntries.AddNewHistory(userName, ContactItem.CreateHistoryText(Me))
   End Sub
+
+  ''' <summary>A new activity: the user is its creator and last editor, now its creation and change time.</summary>
+  Public Sub SetCreationProperties(userName As String)
+    OICreator = userName
+    OIChangedBy = userName
+    OICreationTime = Date.Now
+    OIChangedTime = OICreationTime
+  End Sub
+
+  ''' <summary>Before a save: now is the activity's change time.</summary>
+  Public Sub SetLastDateProperties()
+    OIChangedTime = Date.Now
+  End Sub
+
+  ''' <summary>
+  ''' Writes the contact's name (ContactItem.GetContactNameIndexValue) into the index field that
+  ''' indexIsFirma names (Index1 … Index6); none when indexIsFirma is 0 or less.
+  ''' </summary>
+  Public Sub SetContactNameToIndex(indexIsFirma As Integer, indexIs As Integer)
+    If indexIsFirma <= 0 OrElse ContactItem Is Nothing OrElse Index Is Nothing Then Return
+    CallByName(Index, "Index" & indexIsFirma, CallType.Set, ContactItem.GetContactNameIndexValue(indexIsFirma, indexIs))
+  End Sub
+
+  ''' <summary>Notes in this activity's entries that the follow-up activity was made from it (its OITaskID).</summary>
+  Public Function AddEntryFolgeVorgangCreated(followUp As ActivityItem, userName As String) As ActivityEntry
+    Dim entry = ActivityEntries.AddNew()
+    entry.Type = Items.ActivityEntry.ActivityEntryType.Notiz
+    entry.User = userName
+    entry.ElledexID = followUp.OITaskID
+    entry.Text = "Folgevorgang {0} wurde erstellt".FormatWith(followUp.OITaskID)
+    Return entry
+  End Function
 
   Public Function GetUserpropertyValueByName(valName As String) As Object
     If UserProperties Is Nothing Then Return Nothing

@@ -440,11 +440,18 @@ Public Class ContactItem
   End Property
   Dim _SelectedMailingAddress As MailingAddressSelection
 
+  ''' <summary>
+  ''' Which address the mailing address is taken from. Default is None (the first address that is
+  ''' there); with Mailing and ContactPerson SetMailingAddress leaves the mailing address as it stands.
+  ''' </summary>
   Public Enum MailingAddressSelection
     None
     Home
     Business
     Other
+    Mailing
+    ContactPerson
+    [Default] = None
   End Enum
 
   Public Property Suffix As String

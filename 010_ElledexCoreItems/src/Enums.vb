@@ -44,6 +44,9 @@ Public Enum OutlookTaskStatus
     <DisplayString("Erledigt")> Complete = 2
     <DisplayString("Wartet auf jemand anderen")> Waiting = 3
     <DisplayString("Zurückgestellt")> Deferred = 4
+    ' The names 009 uses for the same states.
+    <DisplayString("Erledigt")> Completed = Complete
+    <DisplayString("In Bearbeitung")> Active = InProgress
 End Enum
 
 ''' <summary>

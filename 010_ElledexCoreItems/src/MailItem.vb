@@ -99,6 +99,49 @@ Public Class MailItem
         VerteilerExternStatus = 14
         VerteilerExternStatusBCC = 15
         FaxConfirmation = 16
+        ' The names 009 uses: where one names a kind above, it shares its value.
+        Complete = ActivityComplete
+        Completed = ActivityComplete
+        Update = ActivityChanged
+        Normal = Email
+        NewEntry = 17
+        NoMoreReponsibility = 18
+        DocumentAdd = 19
+        SetAttnd = 20
+        SetMyWork = 21
+        ResetMyWork = 22
+        StatusInfo = 23
+        StatusNew = 24
+        StatusChange = 25
+        StatusPersonChange = 26
+        Statusmail = 27
+        Template = 28
+        SendTemplate = 29
+        ReplyTemplate = 30
+        SmsTemplate = 31
+        FaxTemplate = 32
+        FaxSendTemplate = 33
+        AbsenceTemplate = 34
+        AbsenceSaveTemplate = 35
+        VerteilerTemplate = 36
+        VerteilerSaveTemplate = 37
+        Verteiler = 38
+        WebMail = 39
+        NotutMail = 40
+        Anfrage = 41
+        Anfragebeantwortung = 42
+        Benachrichtigung = 43
+        Nachbestellung = 44
+        InternAnPartner = 45
+        ContactMailFolderSettings = 46
+        CONTACT_CREATED = 47
+        CONTACT_CHANGED = 48
+        CONTACT_ADR_CHANGED = 49
+        CONTACT_ADR_CHANGE_NEW_ZUSTAENDIG = 50
+        CONTACT_ADR_CHANGE_ALTER_ZUSTAENDIG = 51
+        CONTACT_NO_ZUSTAENDIG = 52
+        CONTACT_INFO_CREATOR = 53
+        CONTACT_INFO_ZUSTAENDIG = 54
     End Enum
 
 End Class

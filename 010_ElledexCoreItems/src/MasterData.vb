@@ -741,6 +741,9 @@ Public Class MasterData
         Public Property IsSelected As Boolean
         <DisplayName("Outlook Ordnerpfad Filter")>
         Public Property OutlookFolderPathFilter As String
+        ''' <summary>An inactive entry is no longer offered (as a salutation).</summary>
+        <DisplayName("Inaktiv")>
+        Public Property IsInactive As Boolean
 
         Public Overrides Function ToString() As String
             Return Name
@@ -875,6 +878,13 @@ Public Class MasterData
         Public Property WithOutPreSelectionInvisible As Boolean
         Public Property StartElledexTimer As Boolean
         Public Property UseActualWorkTimer As Boolean
+        ''' <summary>The entry's name, as 009 looks it up.</summary>
+        <Xml.Serialization.XmlIgnore>
+        Public ReadOnly Property Indexname As String
+            Get
+                Return Name
+            End Get
+        End Property
     End Class
     <System.Serializable()>
     Public Class IndexBase
@@ -1009,6 +1019,26 @@ Public Class MasterData
         Public Property Name As String
         Public Property Text As String
         Public Property ShortCutSTRG As Integer
+
+        ' The red, green and blue parts of Color.
+        <Xml.Serialization.XmlIgnore>
+        Public ReadOnly Property Cheader As Integer
+            Get
+                Return Drawing.Color.FromArgb(Color).R
+            End Get
+        End Property
+        <Xml.Serialization.XmlIgnore>
+        Public ReadOnly Property Centry As Integer
+            Get
+                Return Drawing.Color.FromArgb(Color).G
+            End Get
+        End Property
+        <Xml.Serialization.XmlIgnore>
+        Public ReadOnly Property Cfooter As Integer
+            Get
+                Return Drawing.Color.FromArgb(Color).B
+            End Get
+        End Property
 
         Public Overrides Function ToString() As String
             Return Name

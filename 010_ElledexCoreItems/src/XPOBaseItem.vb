@@ -288,6 +288,16 @@ Public Class XPOBaseItem
             SetPropertyValue("FolderPath", _folderPath, value)
         End Set
     End Property
+    Private _folder As XPOBaseFolder
+    ''' <summary>The indexed folder the item lies in (set by the index when it knows the folder).</summary>
+    Public Property Folder As XPOBaseFolder
+        Get
+            Return _folder
+        End Get
+        Set(value As XPOBaseFolder)
+            SetPropertyValue("Folder", _folder, value)
+        End Set
+    End Property
     Private _fullName As String
     Public Property FullName As String
         Get

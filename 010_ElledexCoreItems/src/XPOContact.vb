@@ -134,6 +134,20 @@ Public Class XPOContact
         End Get
     End Property
 
+    ' The names 009 reads for the contact's ID and first address (of a distribution list's contacts).
+    <NonPersistent, ComponentModel.Browsable(False)>
+    Public ReadOnly Property ContactID As String
+        Get
+            Return OIContactID
+        End Get
+    End Property
+    <NonPersistent, ComponentModel.Browsable(False)>
+    Public ReadOnly Property EMailAddress1 As String
+        Get
+            Return Email1Address
+        End Get
+    End Property
+
     Private _referredBy As String
     <Size(500)>
     <DisplayName("Empfohlen von")>

@@ -36,6 +36,11 @@ Public Class dsUserProperties
             Columns.Add("ValueString", GetType(String))
         End Sub
 
+        ''' <summary>True when a property of the table holds a value.</summary>
+        Public Function HasValues() As Boolean
+            Return Me.Any(Function(row) row.Value IsNot Nothing)
+        End Function
+
         Protected Overrides Function CreateInstance() As DataTable
             Return New UserPropertyDataTable
         End Function
@@ -72,6 +77,9 @@ Public Class dsUserProperties
                 Me("Caption") = value
             End Set
         End Property
+        Public Function IsTypeNull() As Boolean
+            Return IsNull("Type")
+        End Function
         Public Property Type As Integer
             Get
                 Return If(IsNull("Type"), 0, CInt(Me("Type")))
