@@ -61,6 +61,9 @@ namespace PGK.Extensions
 
         public static IEnumerable<T> IgnoreNulls<T>(this IEnumerable<T> source) => source.Where(x => x != null);
 
+        /// <summary>The first item of each key, in the order of the source.</summary>
+        public static IEnumerable<T> Distinct<T, TKey>(this IEnumerable<T> source, Func<T, TKey> keySelector) => source.GroupBy(keySelector).Select(g => g.First());
+
         /// <summary>The selected values, as a list (taken at once, so the source may change afterwards) and/or sorted.</summary>
         public static IEnumerable<TResult> Select<TSource, TResult>(this IEnumerable<TSource> source, Func<TSource, TResult> selector, bool returnAsList = false, bool sortResult = false)
         {
@@ -78,6 +81,7 @@ namespace PGK.Extensions
     {
         /// <summary>True when the collection is not null and holds at least one item.</summary>
         public static bool IsNotEmpty<T>(this IEnumerable<T> collection) => collection != null && collection.Any();
+        public static bool IsNullOrEmpty<T>(this IEnumerable<T> collection) => collection == null || !collection.Any();
 
         public static bool AddUnique<T>(this ICollection<T> collection, T value)
         {

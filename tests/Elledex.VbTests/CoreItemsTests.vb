@@ -160,5 +160,40 @@ Public Class CoreItemsTests
         fresh.SetHistoryText("Anna")
         Assert.Empty(fresh.ActivityEntries)
     End Sub
+    ' A folder as 009 makes it: its own class on XPOBaseFolder.
+    Public Class TestFolder
+        Inherits XPOBaseFolder
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub IndexedItem_KeepsItsFolder_FoundByEntryIDInANewSession()
+        Dim file = NewFile()
+        XPOActivity.IsSQLServerStore = False
+        Using uow As New UnitOfWork(Layer(file))
+            Dim folder As New TestFolder(uow) With {.EntryID = "F1", .FolderType = XPOBaseFolder.FolderTypes.Vorgaenge}
+            Dim activity As New XPOActivity(uow) With {.Subject = "Angebot", .Folder = folder}
+            uow.CommitChanges()
+        End Using
+        Using session As New Session(Layer(file))
+            Dim activity = session.FindObject(Of XPOActivity)(CriteriaOperator.Parse("[Folder.EntryID] = 'F1'"))
+            Assert.Equal("Angebot", activity.Subject)
+            Assert.IsType(Of TestFolder)(activity.Folder)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SetContactNameToIndex_WritesTheContactIntoTheCompanyIndexField()
+        Dim activity As New ActivityItem("Anna")
+        activity.ContactItem = New ContactItem With {.CompanyName = "Muster GmbH", .LastName = "Muster"}
+        activity.Index.Index2 = "alt"
+        activity.SetContactNameToIndex(0, 0)
+        Assert.Equal("alt", activity.Index.Index2)
+        activity.SetContactNameToIndex(2, 0)
+        Assert.Equal("Muster GmbH", activity.Index.Index2)
+        Assert.Equal("Anna", activity.OICreator)
+    End Sub
 End Class
 
