@@ -3,15 +3,12 @@ using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Linq;
 using Elledex.Core;
-using Elledex.Extensions;
 using Elledex.Contracts;
 
 namespace Elledex.Forms
 {
     public partial class RessourcenPlanungForm : global::DevExpress.XtraBars.Ribbon.RibbonForm
     {
-        internal virtual global::DevExpress.XtraScheduler.SchedulerControl SchedulerControl1 { get; set; }
-
         internal virtual global::DevExpress.XtraBars.Docking.DockManager DockManager1 { get; set; }
 
         private void SaveSettings()
