@@ -224,7 +224,7 @@ Partial Public Class MainForm
 
         gpTerminImport.Visible = OIConfig.EnableTimeImport
     End Sub
-    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If isFormOpen Then
             Try
                 Select Case ShowMsgBox(Me, $"Möchten Sie die Konfiguration speichern?{vbNewLine & vbNewLine}Starten Sie Outlook zur Übernahme der neuen Einstellungen neu!", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -465,7 +465,7 @@ Partial Public Class MainForm
             End If
         Next
     End Sub
-    Private Sub cmdAdresse_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAdresse_Click(sender As Object, e As EventArgs) Handles cmdAdresse.Click
         AddOLFolder(OIConfig.Outlook.Adresse)
         ' Runs after AddOLFolder so the chosen address folder is taken out of AdresseArray and not
         ' listed twice.

@@ -374,7 +374,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub CheckBoxOIContactIDisPath_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxOIContactIDisPath_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxOIContactIDisPath.CheckedChanged
         If CheckBoxOIContactIDisPath.Checked Then
             NumericUpDownOIContactIDisPath.Enabled = True
             If isFormOpen Then MsgBox("HINWEIS!" & vbNewLine & vbNewLine & "Wenn Sie diese Option wählen, kann es sein, dass Sie sehr schnell die maximale Pfadlänge von 255 Zeichen erreichen.", MsgBoxStyle.Information)

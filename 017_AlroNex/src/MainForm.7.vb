@@ -208,7 +208,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub txtUPCBOValues_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtUPCBOValues_TextChanged(sender As Object, e As EventArgs) Handles txtUPCBOValues.TextChanged
         Try
             If flagUPCaption Then Exit Sub
             If lstUP.SelectedItems.Count > 0 Then
@@ -374,7 +374,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub cboSendOptionsContact_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cboSendOptionsContact_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboSendOptionsContact.SelectedIndexChanged
         If isFormOpen Then
             OIConfig.SendOptions.SendContactChange = cboSendOptionsContact.SelectedIndex
         End If

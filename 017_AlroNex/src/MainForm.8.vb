@@ -225,7 +225,7 @@ Partial Public Class MainForm
         End Select
     End Sub
 
-    Private Sub cbolblPdfConvertDocType_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbolblPdfConvertDocType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboPdfConvertDocType.SelectedIndexChanged
         Select Case cboPdfConvertDocType.Text
             Case "Standard"
                 Common.OIConfig.Documents.DocPDFConvert = Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Standard
@@ -311,7 +311,7 @@ Partial Public Class MainForm
         End With
     End Sub
 
-    Private Sub JournalFolderFolderPathButtonEdit_ButtonPressed(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+    Private Sub JournalFolderFolderPathButtonEdit_ButtonPressed(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles JournalFolderFolderPathButtonEdit.ButtonPressed
         Try
 
             With TryCast(Me.ElledexPhoneConfigBindingSource.DataSource, Core.ElledexPhone.Config)
@@ -330,7 +330,7 @@ Partial Public Class MainForm
             ex.Show($"Es ist ein Fehler aufgetreten!{vbCrLf}{vbCrLf}Bitte versuchen Sie es erneut oder wenden sich an Ihren Administrator.")
         End Try
     End Sub
-    Private Sub JournalFolderFolderPathButtonEdit_TextChanged(sender As Object, e As EventArgs)
+    Private Sub JournalFolderFolderPathButtonEdit_TextChanged(sender As Object, e As EventArgs) Handles JournalFolderFolderPathButtonEdit.TextChanged
         Try
             If Me.JournalFolderFolderPathButtonEdit.Text.IsEmptyOrWhiteSpace Then
                 Me.CheckEditCreateJournal.Checked = False
