@@ -165,11 +165,11 @@ Partial Public Class MainForm
         For Each refreshOption As Core.Configuration.Config.UserPageOptions.RefreshOptions In [Enum].GetValues(GetType(Core.Configuration.Config.UserPageOptions.RefreshOptions))
             Dim OptionString As String = ""
             Select Case refreshOption
-                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.DataRefresh
+                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.Always
                     OptionString = "Werte immer aus der Adresse aktualisieren"
-                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.DataRefreshWithMessageBox
+                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.Ask
                     OptionString = "Werte aus der Adresse auf Nachfrage aktualisieren"
-                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.NoDataRefresh
+                Case Core.Configuration.Config.UserPageOptions.RefreshOptions.None
                     OptionString = "Werte nie aus Adresse übernehmen"
             End Select
             RadioGroupUPRefreshOptions.Properties.Items.Add(New DevExpress.XtraEditors.Controls.RadioGroupItem(refreshOption, OptionString))
@@ -182,7 +182,7 @@ Partial Public Class MainForm
         ' character for character. Otherwise a loaded value shows no text, or a selection is not
         ' saved.
         Select Case Common.OIConfig.Documents.SaveFormatDecryptedMSG
-            Case Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.AskUser
+            Case Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.Ask
                 CboDecryptedEMailSaveOptions.Text = "Nachfragen"
 
             Case Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.Encrypted
@@ -196,7 +196,7 @@ Partial Public Class MainForm
     Private Sub InitCboPdfConvertDocType()
         ' An unknown DocPDFConvert value leaves the combo text unchanged.
         Select Case Common.OIConfig.Documents.DocPDFConvert
-            Case Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Standard
+            Case Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Devex
                 cboPdfConvertDocType.Text = "Standard"
 
             Case Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Office
@@ -221,14 +221,14 @@ Partial Public Class MainForm
             Case "Entschlüsselt"
                 Common.OIConfig.Documents.SaveFormatDecryptedMSG = Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.Encrypted
             Case "Nachfragen"
-                Common.OIConfig.Documents.SaveFormatDecryptedMSG = Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.AskUser
+                Common.OIConfig.Documents.SaveFormatDecryptedMSG = Core.Configuration.Config.DocumentConfig.SaveFormatDecryptedMessage.Ask
         End Select
     End Sub
 
     Private Sub cbolblPdfConvertDocType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboPdfConvertDocType.SelectedIndexChanged
         Select Case cboPdfConvertDocType.Text
             Case "Standard"
-                Common.OIConfig.Documents.DocPDFConvert = Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Standard
+                Common.OIConfig.Documents.DocPDFConvert = Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Devex
 
             Case "Office"
                 Common.OIConfig.Documents.DocPDFConvert = Core.Configuration.Config.DocumentConfig.DocPDFConvertTyp.Office
