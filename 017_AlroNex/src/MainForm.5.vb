@@ -69,9 +69,8 @@ Partial Public Class MainForm
 
             settings.Load(Me, isSPOOnlineModus, spoLocalConfigFolder)
             ' Puts ElledexImport.xml beside the configuration file, e.g. C:\OI\Config.xml gives
-            ' C:\OI\ElledexImport.xml. ConfigPath must contain a backslash, or Substring(0, -1)
-            ' throws.
-            pathElledexImport = OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("\")) & "\ElledexImport.xml"
+            ' C:\OI\ElledexImport.xml.
+            pathElledexImport = IO.Path.Combine(IO.Path.GetDirectoryName(OIConfig.ConfigPath), "ElledexImport.xml")
             If isSPOOnlineModus Then
                 pathElledexImport = System.IO.Path.Combine(spoLocalConfigFolder, "ElledexImport.xml")
             End If

@@ -477,7 +477,7 @@ Partial Public Class MainForm
             For Each f In IO.Directory.GetDirectories(pathSource)
                 ' The substring keeps the leading backslash. Example: "...\Signatures\Firma" gives
                 ' "\Firma", appended to pathDest.
-                Dim newDirectoryPath As String = pathDest & f.Substring(f.LastIndexOf("\"))
+                Dim newDirectoryPath As String = pathDest & f.Substring(f.Replace("/", "\").LastIndexOf("\"))
                 If Not IO.Directory.Exists(newDirectoryPath) Then
                     IO.Directory.CreateDirectory(newDirectoryPath)
                 End If
@@ -486,7 +486,7 @@ Partial Public Class MainForm
 
             ' Dateien kopieren
             For Each f In IO.Directory.GetFiles(pathSource)
-                IO.File.Copy(f, pathDest & f.Substring(f.LastIndexOf("\")), True)
+                IO.File.Copy(f, pathDest & f.Substring(f.Replace("/", "\").LastIndexOf("\")), True)
             Next
 
         Catch ex As Exception
