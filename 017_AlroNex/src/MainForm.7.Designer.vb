@@ -506,7 +506,7 @@ Partial Public Class MainForm
         Me.PanelControl1.Name = "PanelControl1"
         Me.cmdRefreshOLProperties.Name = "cmdRefreshOLProperties"
         Me.cmdRefreshOLProperties.Text = "Felder aktualisieren"
-        Me.cmdRefreshOLProperties.Size = New System.Drawing.Size(120, 23)
+        Me.cmdRefreshOLProperties.Size = New System.Drawing.Size(150, 23)
         Me.gpcFormMailOption.Name = "gpcFormMailOption"
         Me.gpcFormMailOption.Text = "Formular-E-Mail"
         Me.LabelControlRunAutom.Name = "LabelControlRunAutom"
@@ -519,7 +519,7 @@ Partial Public Class MainForm
         Me.cmdDeletedItemsFolderPath.Size = New System.Drawing.Size(120, 23)
         Me.LabelControl4.Name = "LabelControl4"
         Me.LabelControl4.Text = "Ordner für gelöschte Elemente"
-        Me.LabelControl4.Size = New System.Drawing.Size(170, 20)
+        Me.LabelControl4.Size = New System.Drawing.Size(200, 20)
         Me.txtDeletedItemsFolderPath.Name = "txtDeletedItemsFolderPath"
         Me.txtDeletedItemsFolderPath.Size = New System.Drawing.Size(260, 20)
         Me.lblBetreffFormMail.Name = "lblBetreffFormMail"
@@ -534,7 +534,7 @@ Partial Public Class MainForm
         Me.lblSeperator.Size = New System.Drawing.Size(170, 20)
         Me.cmdReadFormMail.Name = "cmdReadFormMail"
         Me.cmdReadFormMail.Text = "Formular-E-Mail einlesen"
-        Me.cmdReadFormMail.Size = New System.Drawing.Size(120, 23)
+        Me.cmdReadFormMail.Size = New System.Drawing.Size(180, 23)
         Me.gpcProfileOption.Name = "gpcProfileOption"
         Me.gpcProfileOption.Text = "Profil"
         Me.TabCtrlElledexImort.Name = "TabCtrlElledexImort"
@@ -542,7 +542,7 @@ Partial Public Class MainForm
         Me.pElledexImportContact.Text = "Kontakt"
         Me.LabelControl1.Name = "LabelControl1"
         Me.LabelControl1.Text = "Vorhandenen Kontakt aktualisieren"
-        Me.LabelControl1.Size = New System.Drawing.Size(170, 20)
+        Me.LabelControl1.Size = New System.Drawing.Size(220, 20)
         Me.RadioGroupAskRefreshContact.Name = "RadioGroupAskRefreshContact"
         Me.RadioGroupAskRefreshContact.Size = New System.Drawing.Size(300, 70)
         Me.chkCreateContact.Name = "chkCreateContact"
@@ -577,7 +577,7 @@ Partial Public Class MainForm
         Me.txtElledexImportSubjectSeminar.Size = New System.Drawing.Size(260, 20)
         Me.lblElledexImportSubjectSeminar.Name = "lblElledexImportSubjectSeminar"
         Me.lblElledexImportSubjectSeminar.Text = "Betreff des Seminars"
-        Me.lblElledexImportSubjectSeminar.Size = New System.Drawing.Size(170, 20)
+        Me.lblElledexImportSubjectSeminar.Size = New System.Drawing.Size(200, 20)
         Me.chkCreateTaskSeminar.Name = "chkCreateTaskSeminar"
         Me.chkCreateTaskSeminar.Text = "Seminar-Vorgang anlegen"
         Me.chkCreateTaskSeminar.Size = New System.Drawing.Size(300, 22)
@@ -1004,10 +1004,10 @@ Partial Public Class MainForm
         Me.GroupBox1.Text = "SQL-Server"
         Me.SimpleButtonCheckConnection.Name = "SimpleButtonCheckConnection"
         Me.SimpleButtonCheckConnection.Text = "Verbindung testen"
-        Me.SimpleButtonCheckConnection.Size = New System.Drawing.Size(120, 23)
+        Me.SimpleButtonCheckConnection.Size = New System.Drawing.Size(150, 23)
         Me.LabelControl6.Name = "LabelControl6"
         Me.LabelControl6.Text = "SQL-Server / Verbindungszeichenfolge"
-        Me.LabelControl6.Size = New System.Drawing.Size(170, 20)
+        Me.LabelControl6.Size = New System.Drawing.Size(260, 20)
         Me.SQLConnectionStringTextEdit.Name = "SQLConnectionStringTextEdit"
         Me.SQLConnectionStringTextEdit.Size = New System.Drawing.Size(400, 20)
         Me.SQLServerNameTextEdit.Name = "SQLServerNameTextEdit"
@@ -1507,7 +1507,7 @@ Partial Public Class MainForm
         Me.TextEditFileImportFolders.Size = New System.Drawing.Size(600, 20)
         Me.SimpleButtonShowSharepointOnlineSettings.Name = "SimpleButtonShowSharepointOnlineSettings"
         Me.SimpleButtonShowSharepointOnlineSettings.Text = "App-Registrierung öffnen"
-        Me.SimpleButtonShowSharepointOnlineSettings.Size = New System.Drawing.Size(120, 23)
+        Me.SimpleButtonShowSharepointOnlineSettings.Size = New System.Drawing.Size(200, 23)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(120, 20)
         Me.Label20.Name = "Label20"
@@ -1545,7 +1545,7 @@ Partial Public Class MainForm
         Me.GroupBoxActiivtyDueDate.Text = "Fälligkeit von Vorgängen"
         Me.SimpleButtonAddAutoResponse.Name = "SimpleButtonAddAutoResponse"
         Me.SimpleButtonAddAutoResponse.Text = "Automatische Antwort ..."
-        Me.SimpleButtonAddAutoResponse.Size = New System.Drawing.Size(120, 23)
+        Me.SimpleButtonAddAutoResponse.Size = New System.Drawing.Size(200, 23)
         Me.CheckBox10.Name = "CheckBox10"
         Me.CheckBox10.Text = "Prozentual berechnen"
         Me.CheckBox10.Size = New System.Drawing.Size(300, 22)
@@ -1725,7 +1725,10 @@ Partial Public Class MainForm
         Me.TextBox1.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", Me.CheckBox8, "Checked", True))
         Me.lblUPBeschreibung.AutoSize = False
         Me.OpenFileDialog1.FileName = "MasterData.xml"
-        ' Bindings
+        ' Bindings (the sources carry the type of their data until Settings.Load and the tabs set the objects)
+        Me.ConfigBindingSource.DataSource = GetType(Elledex.Core.Configuration.Config)
+        Me.ElledexPhoneConfigBindingSource.DataSource = GetType(Elledex.Core.ElledexPhone.Config)
+        Me.SharepointConfigBindingSource.DataSource = GetType(Elledex.API.MSGraph.ConfigMSGraph)
         Me.RadioButtonLocalFolder.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "UseLocalFolder", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckEditAutoUpdate.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "EnableAutoUpdate", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.IntervallAutoUpdateComboBoxEdit.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "IntervallAutoUpdate", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
@@ -1739,11 +1742,11 @@ Partial Public Class MainForm
         Me.IndexerAutoStartIntervalTrackBarControl.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "IndexerAutoStartInterval", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.NumericUpDown2.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "AppointmentMonthsToIndex", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtEMailSupport.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "SupportMailAdresse", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtVorwahlLand.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Telefon.VorwahlLand", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtVorwahl.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Telefon.Vorwahl", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkVorwahlKlammern.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Telefon.Klammern", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.txtVorwahlLand, "Text", "Telefon.VorwahlLand", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.txtVorwahl, "Text", "Telefon.Vorwahl", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkVorwahlKlammern, "Checked", "Telefon.Klammern", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.chkUseOLDialingHelp.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "UseOutlookDialingHelp", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkDeactivateNumberformating.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Telefon.DeactivateNumberformating", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.chkDeactivateNumberformating, "Checked", "Telefon.DeactivateNumberformating", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.CheckBoxIgnoreUserNameInUserConfig.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "IgnoreUserNameInUserConfig", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckBoxDisableUPTab.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "DisableUPTab", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.UseConversationTopicFilterCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "UseConversationTopicFilter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
@@ -1774,29 +1777,29 @@ Partial Public Class MainForm
         Me.CheckBox15.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "SigniusAPIUseDemoServer", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.AddPublicFoldersToFavoritesCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AddPublicFoldersToFavorites", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtStammdaten.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "MasterDataPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtDokumente.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Documents.RootPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtVorlagen.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Documents.TemplatePath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtBetreff.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Documents.Betreff", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.numUDBetreffIsPath.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "Documents.SubjectIsPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.numUDIndexIstFirma.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "Documents.IndexIsFirma", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkRefreshIndex.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.RefreshIndex", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkLinux.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.Linux", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.NumericUpDownOIContactIDisPath.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "Documents.OIContactIDIsPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.NumericUpDownOITaskIDisPath.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "Documents.OITaskIDIsPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.SharePointReplaceUndCheckBox1.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.SharePointReplaceUnd", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.AllowSpaceInDocPathCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.AllowSpaceInDocPath", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.CheckBoxDocLenAutoCut.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.DocLenAutoCut", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.ComboBox1.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Documents.DatumFormat", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.MailSubjectStartWithSubjectCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.MailSubjectStartWithSubject", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.MailSubjectIndexSplitterTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Documents.MailSubjectIndexSplitter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.DocSubjectShowDialogCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.DocSubjectShowDialog", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.DocIndexShowDialogCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.DocIndexShowDialog", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.DocNameShowDialogCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Documents.DocNameShowDialog", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.txtDokumente, "Text", "Documents.RootPath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.txtVorlagen, "Text", "Documents.TemplatePath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.txtBetreff, "Text", "Documents.Betreff", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.numUDBetreffIsPath, "Value", "Documents.SubjectIsPath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.numUDIndexIstFirma, "Value", "Documents.IndexIsFirma", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkRefreshIndex, "Checked", "Documents.RefreshIndex", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkLinux, "Checked", "Documents.Linux", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.NumericUpDownOIContactIDisPath, "Value", "Documents.OIContactIDIsPath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.NumericUpDownOITaskIDisPath, "Value", "Documents.OITaskIDIsPath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.SharePointReplaceUndCheckBox1, "Checked", "Documents.SharePointReplaceUnd", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.AllowSpaceInDocPathCheckBox, "Checked", "Documents.AllowSpaceInDocPath", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.CheckBoxDocLenAutoCut, "Checked", "Documents.DocLenAutoCut", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.ComboBox1, "Text", "Documents.DatumFormat", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.MailSubjectStartWithSubjectCheckEdit, "Checked", "Documents.MailSubjectStartWithSubject", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.MailSubjectIndexSplitterTextBox, "Text", "Documents.MailSubjectIndexSplitter", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.DocSubjectShowDialogCheckEdit, "Checked", "Documents.DocSubjectShowDialog", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.DocIndexShowDialogCheckEdit, "Checked", "Documents.DocIndexShowDialog", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.DocNameShowDialogCheckEdit, "Checked", "Documents.DocNameShowDialog", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.HideHistoryCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "HideHistory", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CanDeleteHistoryCheckEdit.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "CanDeleteHistory", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.numUDDeferredDeliveryTime.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ConfigBindingSource, "SendOptions.DeferredDeliveryTime", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.numUDDeferredDeliveryTime, "Value", "SendOptions.DeferredDeliveryTime", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.DeleteMailCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "DeleteMail", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.DeleteAfterSubmitCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "SendOptions.DeleteAfterSubmit", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.DeleteAfterSubmitCheckBox, "Checked", "SendOptions.DeleteAfterSubmit", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.CheckBoxModifyEntryAllUsers.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "ModifyEntryAllUsers", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckBoxSetInternViaDomain.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "SetInternViaDomain", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckBoxCopyContactCategoriesToActivity.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "CopyContactCategoriesToActivity", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
@@ -1808,30 +1811,30 @@ Partial Public Class MainForm
         Me.CheckBoxDisableSubjectForFolgeVorgang.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "DisableSubjectForFolgeVorgang", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckEditDisableSubjectForMail.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "DisableSubjectForMail", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CheckBoxEnableSetUPsInSendFolder.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "EnableSetUPsInSendFolder", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.CheckBox1.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "SendOptions.SendOnlyContactADRChanges", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkTerminVerteilerIntern.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Termin.AddVerteilerIntern", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkTerminVerteilerExtern.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Termin.AddVerteilerExtern", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkTerminEMailAP.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Termin.AddEMail", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.CheckBoxCopyActivityCategoriesToAppontment.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "Termin.CopyActivityCategoriesToAppontment", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.CheckBox1, "Checked", "SendOptions.SendOnlyContactADRChanges", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkTerminVerteilerIntern, "Checked", "Termin.AddVerteilerIntern", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkTerminVerteilerExtern, "Checked", "Termin.AddVerteilerExtern", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.chkTerminEMailAP, "Checked", "Termin.AddEMail", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.CheckBoxCopyActivityCategoriesToAppontment, "Checked", "Termin.CopyActivityCategoriesToAppontment", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.CheckEditIgnoreSharedAppointmentFolders.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "IgnoreSharedAppointmentFolders", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.chkTimerAuto.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "ElledexTime.TimerAuto", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.CheckBoxZNInPerFolder.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "ElledexTime.UsePrivateCalender", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtTerminImport.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Termin.TerminImportKategorie", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.chkTimerAuto, "Checked", "ElledexTime.TimerAuto", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.CheckBoxZNInPerFolder, "Checked", "ElledexTime.UsePrivateCalender", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.txtTerminImport, "Text", "Termin.TerminImportKategorie", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.cboMailTemplates.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "Signature", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.SalutionCeckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.SalutionCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.JobTitleCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.JobTitleCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.ProfessionCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.ProfessionCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.TitlePredicateCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.TitlePredicateCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.TitleAcademicCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.TitleAcademicCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.SuffixCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.ConfigBindingSource, "AdrFeld.SuffixCheck", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.RadioGroupUPRefreshOptions.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "UserPage.RefreshOption", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        BindConfigMember(Me.SalutionCeckBox, "Checked", "AdrFeld.SalutionCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.JobTitleCheckBox, "Checked", "AdrFeld.JobTitleCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.ProfessionCheckBox, "Checked", "AdrFeld.ProfessionCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.TitlePredicateCheckBox, "Checked", "AdrFeld.TitlePredicateCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.TitleAcademicCheckBox, "Checked", "AdrFeld.TitleAcademicCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.SuffixCheckBox, "Checked", "AdrFeld.SuffixCheck", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
+        BindConfigMember(Me.RadioGroupUPRefreshOptions, "EditValue", "UserPage.RefreshOption", System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged)
         Me.txtLizenzname.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "LizenzName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtLizenzcode.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ConfigBindingSource, "LizenzCodeV13", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
-        Me.txtAdresse.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "Outlook.Adresse.FolderPath", True, System.Windows.Forms.DataSourceUpdateMode.Never))
-        Me.txtVorgang.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "Outlook.Vorgang.FolderPath", True, System.Windows.Forms.DataSourceUpdateMode.Never))
-        Me.txtTermin.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "Outlook.Termin.FolderPath", True, System.Windows.Forms.DataSourceUpdateMode.Never))
-        Me.FolderPathTextEdit.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "Outlook.Root.FolderPath", True, System.Windows.Forms.DataSourceUpdateMode.Never))
-        Me.txtFolderPathZN.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ConfigBindingSource, "Outlook.TerminZN.FolderPath", True, System.Windows.Forms.DataSourceUpdateMode.Never))
+        BindConfigMember(Me.txtAdresse, "EditValue", "Outlook.Adresse.FolderPath", System.Windows.Forms.DataSourceUpdateMode.Never)
+        BindConfigMember(Me.txtVorgang, "EditValue", "Outlook.Vorgang.FolderPath", System.Windows.Forms.DataSourceUpdateMode.Never)
+        BindConfigMember(Me.txtTermin, "EditValue", "Outlook.Termin.FolderPath", System.Windows.Forms.DataSourceUpdateMode.Never)
+        BindConfigMember(Me.FolderPathTextEdit, "EditValue", "Outlook.Root.FolderPath", System.Windows.Forms.DataSourceUpdateMode.Never)
+        BindConfigMember(Me.txtFolderPathZN, "EditValue", "Outlook.TerminZN.FolderPath", System.Windows.Forms.DataSourceUpdateMode.Never)
         Me.OpenContactImageComboBoxEdit.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ElledexPhoneConfigBindingSource, "OpenContact", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.OpenJournalImageComboBoxEdit.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ElledexPhoneConfigBindingSource, "OpenJournal", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.ShowMonitorImageComboBoxEdit.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ElledexPhoneConfigBindingSource, "ShowMonitor", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
