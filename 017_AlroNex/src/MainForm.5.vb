@@ -355,7 +355,7 @@ Partial Public Class MainForm
                     path = spoLocalConfigFolder & "\API\MSGraph\" & path.Substring(path.Replace("/", "\").LastIndexOf("\"))
                 End If
                 If IO.File.Exists(path) Then
-                    configSharePoint.LoadFromFile(path)
+                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(configSharePoint, path)
                 End If
                 SharepointConfigBindingSource.DataSource = configSharePoint
 
@@ -377,7 +377,7 @@ Partial Public Class MainForm
                 End If
                 ' Creates the API\MSGraph folder if missing. It is a no-op when the folder exists.
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(path))
-                configSharePoint.SaveToFile(path)
+                Global.Elledex.Common.Extensions.Extensions.SaveToFile(configSharePoint, path)
             End If
         Catch ex As Exception
             ex.Show($"Die Sharepoint-Konfiguration konnte nicht gespeichert werden.{vbNewLine & vbNewLine}Bitte überprüfen Sie Ihre Berechtigungen oder wenden sich an Ihren Administrator!")
