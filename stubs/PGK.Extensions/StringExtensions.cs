@@ -32,11 +32,22 @@ namespace PGK.Extensions
 
         /// <summary>True when the value contains any of the given parts.</summary>
         public static bool ContainsAny(this string value, params string[] parts) => parts.Any(value.Contains);
-    }
 
-    public static class CollectionExtensions
-    {
-        /// <summary>True when the collection is not null and holds at least one item.</summary>
-        public static bool IsNotEmpty<T>(this IEnumerable<T> collection) => collection != null && collection.Any();
+        public static bool IsEmpty(this string value) => string.IsNullOrEmpty(value);
+        public static bool IsNotEmpty(this string value) => !string.IsNullOrEmpty(value);
+        public static bool IsNullOrEmpty(this string value) => string.IsNullOrEmpty(value);
+        public static string FormatWith(this string format, params object[] args) => string.Format(format, args);
+        public static bool EquivalentTo(this string value, string whateverCaseString) => string.Equals(value, whateverCaseString, StringComparison.OrdinalIgnoreCase);
+        public static bool ContainsEquivalenceTo(this string inputValue, string comparisonValue) =>
+            inputValue != null && comparisonValue != null && inputValue.IndexOf(comparisonValue, StringComparison.OrdinalIgnoreCase) >= 0;
+        public static bool ContainsAny(this string value, StringComparison comparisonType, params string[] values) =>
+            value != null && values != null && values.Any(v => v != null && value.IndexOf(v, comparisonType) >= 0);
+        public static string GetBefore(this string value, string x)
+        {
+            int i = value.IndexOf(x, StringComparison.Ordinal);
+            return i < 0 ? string.Empty : value.Substring(0, i);
+        }
+        public static string ConcatWith(this IEnumerable<string> values, string separator) => string.Join(separator, values);
+        public static string JoinNotNullOrEmpty(this string[] values, string separator) => string.Join(separator, values.Where(v => !string.IsNullOrEmpty(v)));
     }
 }
