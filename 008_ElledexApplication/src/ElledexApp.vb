@@ -659,7 +659,7 @@ Public NotInheritable Class ElledexApp
     ''' <summary>
     ''' Same as ExitApplication, exposed on the instance.
     ''' </summary>
-    Public Sub ShutDown()
+    Public Sub ShutDown() Implements IApplication.ShutDown
         ExitApplication()
     End Sub
 
@@ -1043,6 +1043,8 @@ Public NotInheritable Class ElledexApp
                     Forms.CreateSupportMail()
                 ElseIf item.Equals("/sata", StringComparison.CurrentCultureIgnoreCase) Then
                     Forms.SetAppointmentToActivity(activityId, companyName)
+                ElseIf item.Equals("/sjta", StringComparison.CurrentCultureIgnoreCase) Then
+                    Forms.SetJournalToActivity(activityId, companyName)
                 ElseIf item.Equals("/sasf", StringComparison.CurrentCultureIgnoreCase) Then
                     Forms.ShowActivitiesForm()
                 ElseIf item.Equals("/saf", StringComparison.CurrentCultureIgnoreCase) Then
@@ -1287,7 +1289,7 @@ Public NotInheritable Class ElledexApp
     ''' TopMost is set only briefly to bring the main form to the front. Finally always resets
     ''' it, so the form does not stay above other windows.
     ''' </summary>
-    Public Sub Show()
+    Public Sub Show() Implements IApplication.Show
         Try
             With My.Forms.MainForm
                 .TopMost = True

@@ -107,6 +107,8 @@ Partial Class MainForm
         Me.ThumbnailButtonActivities = New DevExpress.Utils.Taskbar.ThumbnailButton()
         Me.ThumbnailButtonAppointment = New DevExpress.Utils.Taskbar.ThumbnailButton()
         Me.ThumbnailButtonWV = New DevExpress.Utils.Taskbar.ThumbnailButton()
+        Me.ThumbnailButtonDashboard = New DevExpress.Utils.Taskbar.ThumbnailButton()
+        Me.ThumbnailButtonClose = New DevExpress.Utils.Taskbar.ThumbnailButton()
         Me.NewTaskItemController = New Elledex.Forms.NewItemController(Me.components)
         Me.PopupMenuOutlookFolderConfigTasks = New Elledex.Forms.PopupMenuOutlookFolderConfig(Me.components)
         Me.PopupMenuOutlookFolderConfigContacts = New Elledex.Forms.PopupMenuOutlookFolderConfig(Me.components)
@@ -645,6 +647,8 @@ Partial Class MainForm
         Me.TaskbarAssistant1.ThumbnailButtons.Add(Me.ThumbnailButtonActivities)
         Me.TaskbarAssistant1.ThumbnailButtons.Add(Me.ThumbnailButtonAppointment)
         Me.TaskbarAssistant1.ThumbnailButtons.Add(Me.ThumbnailButtonWV)
+        Me.TaskbarAssistant1.ThumbnailButtons.Add(Me.ThumbnailButtonDashboard)
+        Me.TaskbarAssistant1.ThumbnailButtons.Add(Me.ThumbnailButtonClose)
         '
         'JumpListItemTaskNewActivity
         '
@@ -735,6 +739,16 @@ Partial Class MainForm
         '
         Me.ThumbnailButtonWV.Image = CType(resources.GetObject("ThumbnailButtonWV.Image"), System.Drawing.Bitmap)
         Me.ThumbnailButtonWV.Tooltip = "Wiedervorlage anzeigen"
+        '
+        'ThumbnailButtonDashboard
+        '
+        Me.ThumbnailButtonDashboard.Image = CType(resources.GetObject("ThumbnailButtonDashboard.Image"), System.Drawing.Bitmap)
+        Me.ThumbnailButtonDashboard.Tooltip = "Dashboard anzeigen"
+        '
+        'ThumbnailButtonClose
+        '
+        Me.ThumbnailButtonClose.Image = CType(resources.GetObject("ThumbnailButtonClose.Image"), System.Drawing.Bitmap)
+        Me.ThumbnailButtonClose.Tooltip = "Elledex beenden"
         '
         'NewTaskItemController
         '
@@ -841,6 +855,8 @@ Partial Class MainForm
     Friend WithEvents RepositoryItemProgressBar1 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
     Friend WithEvents TaskbarAssistant1 As DevExpress.Utils.Taskbar.TaskbarAssistant
     Friend WithEvents ThumbnailButtonWV As DevExpress.Utils.Taskbar.ThumbnailButton
+    Friend WithEvents ThumbnailButtonDashboard As DevExpress.Utils.Taskbar.ThumbnailButton
+    Friend WithEvents ThumbnailButtonClose As DevExpress.Utils.Taskbar.ThumbnailButton
     Friend WithEvents ThumbnailButtonActivities As DevExpress.Utils.Taskbar.ThumbnailButton
     Friend WithEvents ThumbnailButtonContacts As DevExpress.Utils.Taskbar.ThumbnailButton
     Friend WithEvents JumpListItemTaskNewActivity As DevExpress.Utils.Taskbar.JumpListItemTask

@@ -555,11 +555,11 @@ Public Class MainForm
         ElledexApp.GetInstance.Forms.ShowWV()
     End Sub
 
-    Private Sub JumpListItemTaskExitApp_Click(sender As Object, e As EventArgs)
+    Private Sub JumpListItemTaskExitApp_Click(sender As Object, e As EventArgs) Handles JumpListItemTaskClose.Click
         ElledexApp.ExitApplication()
     End Sub
 
-    Private Sub JumpListItemTaskNewActivity_Click(sender As Object, e As EventArgs)
+    Private Sub JumpListItemTaskNewActivity_Click(sender As Object, e As EventArgs) Handles JumpListItemTaskNewActivity.Click
         ElledexApp.GetInstance.Forms.ShowNewActivityForm()
     End Sub
 
@@ -584,12 +584,20 @@ Public Class MainForm
         End Try
     End Sub
 
-    Private Sub ThumbnailButtonDashboard_Click(sender As Object, e As ThumbButtonClickEventArgs)
+    Private Sub ThumbnailButtonDashboard_Click(sender As Object, e As ThumbButtonClickEventArgs) Handles ThumbnailButtonDashboard.Click
         If Me.WindowState = FormWindowState.Minimized Then Me.WindowState = FormWindowState.Normal
         Me.Show()
         Me.Activate()
         Me.Focus()
 
+    End Sub
+
+    ''' <summary>
+    ''' "Event Management" is the seminar page of the activities view (shown there with the seminar
+    ''' module), so the button opens the activities view.
+    ''' </summary>
+    Private Sub BarButtonItemShowEvents_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemShowEvents.ItemClick
+        ElledexApp.GetInstance.Forms.ShowActivitiesForm()
     End Sub
 
     Private Sub ThumbnailButtonWV_Click(sender As Object, e As ThumbButtonClickEventArgs) Handles ThumbnailButtonWV.Click
@@ -600,7 +608,7 @@ Public Class MainForm
         ElledexApp.GetInstance.Forms.ShowActivitiesForm()
     End Sub
 
-    Private Sub ThumbnailButtonClose_Click(sender As Object, e As ThumbButtonClickEventArgs)
+    Private Sub ThumbnailButtonClose_Click(sender As Object, e As ThumbButtonClickEventArgs) Handles ThumbnailButtonClose.Click
         ElledexApp.ExitApplication()
     End Sub
 
