@@ -988,7 +988,7 @@ Public NotInheritable Class ElledexApp
                         Case "in", "incoming"
                             eA_EntryDirection = Core.Items.ActivityEntry.ActivityEntryDirectionType.Incoming
                         Case "int", "intern"
-                            eA_EntryDirection = Core.Items.ActivityEntry.ActivityEntryDirectionType.Internal
+                            eA_EntryDirection = Core.Items.ActivityEntry.ActivityEntryDirectionType.Intern
                         Case "none"
                             eA_EntryDirection = Core.Items.ActivityEntry.ActivityEntryDirectionType.None
                         Case "out", "outgoing"
