@@ -227,6 +227,12 @@ namespace DevExpress.Xpo.DB
                     foreach (var m in ci.Members.Where(m => m.IsManyToMany)) EnsureLinkTable(m);
                 }
                 schemaDone.Add(ci.ClassType);
+                // The classes it refers to and those of its associations come with it, as their tables are joined in SQL.
+                foreach (var m in ci.Members)
+                {
+                    var other = m.IsCollection ? m.CollectionElementType : m.IsPersistent ? m.ReferenceType : null;
+                    if (other != null && other.IsPersistent) EnsureSchema(other);
+                }
             }
         }
 
@@ -424,7 +430,7 @@ namespace DevExpress.Xpo
             parts.TryGetValue("XpoProvider", out var provider);
             DataStoreBase store;
             if (string.Equals(provider, "SQLite", StringComparison.OrdinalIgnoreCase) && parts.TryGetValue("Data Source", out var file))
-                store = new SQLiteConnectionProvider(new SqliteConnection("Data Source=" + file), defaultAutoCreateOption);
+                store = new SQLiteConnectionProvider(new SqliteConnection("Data Source=" + file + ";Default Timeout=30"), defaultAutoCreateOption);
             else if (string.Equals(provider, "InMemoryDataStore", StringComparison.OrdinalIgnoreCase))
                 store = new InMemoryDataStore(defaultAutoCreateOption);
             else

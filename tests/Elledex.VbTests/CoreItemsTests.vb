@@ -58,19 +58,21 @@ Public Class CoreItemsTests
     End Sub
 
     <Fact>
-    Public Sub StaleCopy_FailsItsOptimisticLockCheck()
+    Public Sub ContactLoadedBeforeAnActivitySave_FailsItsLockCheck()
+        ' Saving an activity stamps the contact's last contact time by SQL and bumps its lock field,
+        ' so a copy of the contact loaded before cannot overwrite that date.
         Dim file = NewFile()
+        XPOActivity.IsSQLServerStore = False
         Using uow As New UnitOfWork(Layer(file))
             Dim c As New XPOContact(uow) With {.OIContactID = "C1"}
             uow.CommitChanges()
         End Using
-        Using first As New UnitOfWork(Layer(file)), second As New UnitOfWork(Layer(file))
-            Dim a = first.FindObject(Of XPOContact)(Nothing)
-            Dim b = second.FindObject(Of XPOContact)(Nothing)
-            a.FileAs = "A"
-            first.CommitChanges()
-            b.FileAs = "B"
-            Assert.Throws(Of DevExpress.Xpo.DB.Exceptions.LockingException)(Sub() second.CommitChanges())
+        Using stale As New UnitOfWork(Layer(file)), other As New UnitOfWork(Layer(file))
+            Dim copy = stale.FindObject(Of XPOContact)(Nothing)
+            Dim activity As New XPOActivity(other) With {.OIContactID = "C1", .OIChangedTime = New Date(2024, 6, 1)}
+            other.CommitChanges()
+            copy.FileAs = "B"
+            Assert.Throws(Of DevExpress.Xpo.DB.Exceptions.LockingException)(Sub() stale.CommitChanges())
         End Using
     End Sub
 
@@ -143,6 +145,20 @@ Public Class CoreItemsTests
         Assert.Equal(2, mine.Count)
         Assert.Equal("Rückruf", mine(0).Text)
         Assert.Equal("Notiz", mine(1).Text)
+    End Sub
+    <Fact>
+    Public Sub ActivityItem_ChangesOfAStoredActivityBecomeHistory()
+        Dim stored As New ActivityItem With {.EntryID = "E1", .Subject = "Alt"}
+        stored.AcceptChanges()
+        stored.BeginEdit()
+        stored.Subject = "Neu"
+        stored.SetHistoryText("Anna")
+        Dim entry = stored.ActivityEntries.Single()
+        Assert.Equal(ActivityEntry.ActivityEntryType.History, entry.Type)
+        Assert.Equal("   Subject: Alt -> Neu", entry.Text.TrimEnd())
+        Dim fresh As New ActivityItem With {.Subject = "Neu"}
+        fresh.SetHistoryText("Anna")
+        Assert.Empty(fresh.ActivityEntries)
     End Sub
 End Class
 
