@@ -171,15 +171,15 @@ Public Class EntryForm
                 ' Only exact matches are mapped. Any other text leaves Direction as it was.
                 Select Case Me.ComboBoxEditDirection.Text
                     Case "Keine"
-                        .Direction = ActivityDirections.No
+                        .Direction = OI.ActivityEntry.ActivityEntryDirectionType.None
                     Case "Eingehend"
-                        .Direction = ActivityDirections.Incoming
+                        .Direction = OI.ActivityEntry.ActivityEntryDirectionType.Incoming
                     Case "Ausgehend"
-                        .Direction = ActivityDirections.Outgoing
+                        .Direction = OI.ActivityEntry.ActivityEntryDirectionType.Outgoing
                     Case "Intern"
-                        .Direction = ActivityDirections.Intern
+                        .Direction = OI.ActivityEntry.ActivityEntryDirectionType.Intern
                     Case "Klärung"
-                        .Direction = ActivityDirections.Clarification
+                        .Direction = OI.ActivityEntry.ActivityEntryDirectionType.Clarification
                 End Select
             Catch ex As Exception
 

@@ -9,7 +9,6 @@ Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports Elledex.Postbuch.Items
-Imports Elledex.Postbuch.OI
 Imports Microsoft.Win32
 
 Partial Public Class MainForm
@@ -120,7 +119,7 @@ Partial Public Class MainForm
 
             Try
                 If configOI.LizenzName.Contains("MELVIRA Systemhaus GmbH & Co. KG") OrElse My.Computer.Name = "devpc.example" Then
-                    RibbonPageGroupMelvira.Visible = True
+                    RibbonPageGroupHummel.Visible = True
                 End If
             Catch ex As Exception
             End Try

@@ -352,8 +352,6 @@ Partial Public Class MainForm
 	Dim WithEvents fileIndexer As FileCheck
 	Dim WithEvents fileWorker1 As FileCheck
 
-	Dim WithEvents bwFileWorker1 As BackgroundWorker
-
 	Private Sub BarButtonItemIndexDocs_ItemClick(ByVal sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemIndexDocs.ItemClick
 		Try
 			' The flag and the disabled ribbon group keep a second run from starting until
