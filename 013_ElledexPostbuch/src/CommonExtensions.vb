@@ -18,6 +18,7 @@ Module CommonExtensions
     Return XtraMessageBox.Show(text, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
   End Function
 
+  <Runtime.CompilerServices.Extension>
   Public Function ShowMsgBox(text As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
     XtraMessageBox.AllowCustomLookAndFeel = True
     Return XtraMessageBox.Show(text, My.Application.Info.ProductName, buttons, icon)
@@ -135,6 +136,7 @@ Module CommonExtensions
     End Try
   End Sub
 
+  <Runtime.CompilerServices.Extension>
   Public Sub Show(ByVal ex As Exception, Optional ByVal show As Boolean = True, Optional ByVal msg As String = "")
     ' During unattended indexing, errors are only logged and never shown.
     If Common.IndexAutomatic Then show = False
@@ -144,6 +146,7 @@ Module CommonExtensions
   ''' <summary>
   ''' Logs without ever showing a dialog.
   ''' </summary>
+  <Runtime.CompilerServices.Extension>
   Public Sub [Save](ByVal ex As Exception, Optional ByVal msg As String = "")
     WriteErrorLog(ex, False, msg)
   End Sub

@@ -113,11 +113,13 @@ Public Class ConnectionHelper
                 My.Computer.Registry.CurrentUser.CreateSubKey("Software\Elledex Postbuch").SetValue("ConnectionString", foundLocal)
             End If
 
-            ' Strings with ";" get the XPO provider prefix unless it is present
+            ' Strings with ";" get the XPO provider prefix unless they name a provider
             ' (case-insensitive): "data source=HOST;..." becomes "XpoProvider=MSSqlServer;data
-            ' source=HOST;...".
-            If config.GetValue("ConnectionString").ToString().Contains(";") AndAlso ((config.GetValue("ConnectionString").ToString().ToLower().Contains("xpoprovider=mssqlserver;") = False)) Then
+            ' source=HOST;...", "XpoProvider=SQLite;Data Source=<file>" stays as it is.
+            If config.GetValue("ConnectionString").ToString().Contains(";") AndAlso ((config.GetValue("ConnectionString").ToString().ToLower().Contains("xpoprovider=") = False)) Then
                 Return "XpoProvider=MSSqlServer;" + config.GetValue("ConnectionString")
+            ElseIf config.GetValue("ConnectionString").ToString().Contains(";") Then
+                Return config.GetValue("ConnectionString")
             Else
                 Return ConnectionString.Replace("SERVER\INSTANZNAME", config.GetValue("ConnectionString"))
             End If
@@ -151,7 +153,7 @@ Public Class ConnectionHelper
 
             ' Full strings get the XPO provider prefix, but LocalDB strings go without it; a
             ' prefix on a LocalDB string is stripped below.
-            If connection.Contains(";") AndAlso ((connection.ToLower().Contains("xpoprovider=mssqlserver;") = False) AndAlso (connection.ToLower().Contains("(localdb)") = False)) Then
+            If connection.Contains(";") AndAlso ((connection.ToLower().Contains("xpoprovider=") = False) AndAlso (connection.ToLower().Contains("(localdb)") = False)) Then
                 connection = "XpoProvider=MSSqlServer;" + connection
             End If
             If connection.ToLower().Contains("(localdb)") AndAlso connection.StartsWith("XpoProvider=MSSqlServer;") Then

@@ -37,7 +37,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub bwFileWorkerStark_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs
-                                     ) Handles bwFileWorkerStark.DoWork
+                                     ) Handles bwFileWorkerStark.DoWork, bwFileWorkerHummel.DoWork
 
         Try
 
@@ -61,7 +61,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub bwFileWorkerStark_RunWorkerCompleted(ByVal sender As Object,
                                                ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs
-                                                 ) Handles bwFileWorkerStark.RunWorkerCompleted
+                                                 ) Handles bwFileWorkerStark.RunWorkerCompleted, bwFileWorkerHummel.RunWorkerCompleted
 
         ShowMsgBox("Operation abgeschlossen !")
         RepositoryItemProgressBar1.Maximum = 100

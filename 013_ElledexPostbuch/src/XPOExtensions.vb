@@ -207,7 +207,8 @@ Module XPOExtensions
 	Public Function GetActivityEntryType(obj As UnitOfWork, entryType As OI.ActivityEntry.ActivityEntryType) As ActivityEntryType
 		' The match is on the enum member's name, for example Post gives "Post". The result is
 		' Nothing if no such row exists.
-		Return obj.Query(Of ActivityEntryType).FirstOrDefault(Function(x) x.Name = entryType.ToString)
+		' Case and a hyphen aside: Email is the row "E-Mail", Pdf the row "PDF".
+		Return obj.Query(Of ActivityEntryType).ToList.FirstOrDefault(Function(x) String.Equals(x.Name?.Replace("-", ""), entryType.ToString, StringComparison.OrdinalIgnoreCase))
 	End Function
 
 	<Runtime.CompilerServices.Extension>
