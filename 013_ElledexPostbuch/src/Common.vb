@@ -23,7 +23,7 @@ Public Module Common
   ''' </summary>
   Public Sub SetRegOIPreSelectionAndCaption(uow As UnitOfWork)
     Try
-      Dim cfg As Configuration = uow.GetConfiguration
+      Dim cfg As Items.Configuration = uow.GetConfiguration
 
       Using key As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex", True)
         If key.IsNotNull Then

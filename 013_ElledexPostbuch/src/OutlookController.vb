@@ -112,8 +112,8 @@ Public Class OutlookController
         Finally
             ' Both objects are released on every path. The returned string has already been read
             ' by then.
-            ReleaseComObject(rdoMail)
-            ReleaseComObject(rs)
+            OutlookExtension.ReleaseComObject(rdoMail)
+            OutlookExtension.ReleaseComObject(rs)
         End Try
         Return ""
     End Function
@@ -153,7 +153,7 @@ Public Class OutlookController
         Finally
             ' This undoes the read-only flag set at the start, even when reading fails.
             SetMSGFileReadOnly(filePath, False)
-            ReleaseComObject(rdoMail)
+            OutlookExtension.ReleaseComObject(rdoMail)
         End Try
         Return ""
     End Function

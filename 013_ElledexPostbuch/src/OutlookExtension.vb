@@ -45,19 +45,21 @@ Public Module OutlookExtension
         Return False
     End Function
 
+    ''' <summary>
+    ''' Releases a COM object (nothing to release for a managed one) and clears the reference.
+    ''' </summary>
     <Extension>
-    Public Sub ReleaseCom(Of T)(ByRef obj As T)
-        Dim o As Object = obj
-        ReleaseComObject(o)
-        obj = Nothing
-    End Sub
-
-    Public Sub ReleaseComObject(ByRef obj As Object)
+    Public Sub ReleaseComObject(Of T)(ByRef obj As T)
         Try
             If obj IsNot Nothing AndAlso Marshal.IsComObject(obj) Then Marshal.ReleaseComObject(obj)
         Catch ex As Exception
         End Try
         obj = Nothing
+    End Sub
+
+    <Extension>
+    Public Sub ReleaseCom(Of T)(ByRef obj As T)
+        obj.ReleaseComObject()
     End Sub
 
     Public Function GetOITaskID(item As RDOMail) As String
@@ -124,9 +126,9 @@ Public Module OutlookExtension
     ''' </summary>
     Private ReadOnly Property EntriesSerializer As XmlSerializer
         Get
-            Dim overrides As New XmlAttributeOverrides()
-            overrides.Add(GetType(OI.MailItem), "Attachments", New XmlAttributes With {.XmlIgnore = True})
-            Return New XmlSerializer(GetType(List(Of OI.ActivityEntry)), overrides)
+            Dim attributeOverrides As New XmlAttributeOverrides()
+            attributeOverrides.Add(GetType(OI.MailItem), "Attachments", New XmlAttributes With {.XmlIgnore = True})
+            Return New XmlSerializer(GetType(List(Of OI.ActivityEntry)), attributeOverrides)
         End Get
     End Property
 

@@ -95,24 +95,24 @@ Module XPOExtensions
 				' throws. Each field has its own Try, so a missing row, a missing column or a
 				' DBNull value leaves only that property unchanged.
 				If rows.IsNotNull Then
-					Try : contactInfo.LastName = CStr(rows.Item(0)("LastName")) : Catch ex As Exception : End Try
-					Try : contactInfo.FirstName = CStr(rows.Item(0)("FirstName")) : Catch ex As Exception : End Try
-					Try : contactInfo.CompanyName = CStr(rows.Item(0)("CompanyName")) : Catch ex As Exception : End Try
-					Try : contactInfo.CompanyName = CStr(rows.Item(0)("CompanyName")) : Catch ex As Exception : End Try
-					Try : contactInfo.FileAs = CStr(rows.Item(0)("FileAs")) : Catch ex As Exception : End Try
-					Try : contactInfo.AdrZustaendig = CStr(rows.Item(0)("VorgangZustaendig")) : Catch ex As Exception : End Try
-					Try : contactInfo.CustomerID = CStr(rows.Item(0)("CustomerID")) : Catch ex As Exception : End Try
-					Try : contactInfo.City = CStr(rows.Item(0)("MailingAddressCity")) : Catch ex As Exception : End Try
-					Try : contactInfo.Street = CStr(rows.Item(0)("MailingAddressStreet")) : Catch ex As Exception : End Try
-					Try : contactInfo.PostalCode = CStr(rows.Item(0)("MailingAddressPostalCode")) : Catch ex As Exception : End Try
-					Try : contactInfo.Email1Address = CStr(rows.Item(0)("Email1Address")) : Catch ex As Exception : End Try
+					Try : contactInfo.LastName = CStr(rows(0)("LastName")) : Catch ex As Exception : End Try
+					Try : contactInfo.FirstName = CStr(rows(0)("FirstName")) : Catch ex As Exception : End Try
+					Try : contactInfo.CompanyName = CStr(rows(0)("CompanyName")) : Catch ex As Exception : End Try
+					Try : contactInfo.CompanyName = CStr(rows(0)("CompanyName")) : Catch ex As Exception : End Try
+					Try : contactInfo.FileAs = CStr(rows(0)("FileAs")) : Catch ex As Exception : End Try
+					Try : contactInfo.AdrZustaendig = CStr(rows(0)("VorgangZustaendig")) : Catch ex As Exception : End Try
+					Try : contactInfo.CustomerID = CStr(rows(0)("CustomerID")) : Catch ex As Exception : End Try
+					Try : contactInfo.City = CStr(rows(0)("MailingAddressCity")) : Catch ex As Exception : End Try
+					Try : contactInfo.Street = CStr(rows(0)("MailingAddressStreet")) : Catch ex As Exception : End Try
+					Try : contactInfo.PostalCode = CStr(rows(0)("MailingAddressPostalCode")) : Catch ex As Exception : End Try
+					Try : contactInfo.Email1Address = CStr(rows(0)("Email1Address")) : Catch ex As Exception : End Try
 
-					Try : contactInfo.Title = CStr(rows.Item(0)("Title")) : Catch ex As Exception : End Try
+					Try : contactInfo.Title = CStr(rows(0)("Title")) : Catch ex As Exception : End Try
 
-					Try : contactInfo.UPTitle = CStr(rows.Item(0)("UPTitle")) : Catch ex As Exception : End Try
-					Try : contactInfo.UPFirstName = CStr(rows.Item(0)("UPFirstName")) : Catch ex As Exception : End Try
-					Try : contactInfo.UPLastName = CStr(rows.Item(0)("UPLastName")) : Catch ex As Exception : End Try
-					Try : contactInfo.UPABSOpend = CDate(rows.Item(0)("UPABSOpened")) : Catch ex As Exception : End Try
+					Try : contactInfo.UPTitle = CStr(rows(0)("UPTitle")) : Catch ex As Exception : End Try
+					Try : contactInfo.UPFirstName = CStr(rows(0)("UPFirstName")) : Catch ex As Exception : End Try
+					Try : contactInfo.UPLastName = CStr(rows(0)("UPLastName")) : Catch ex As Exception : End Try
+					Try : contactInfo.UPABSOpend = CDate(rows(0)("UPABSOpened")) : Catch ex As Exception : End Try
 				End If
 			End If
 		Catch ex As Exception
@@ -134,8 +134,8 @@ Module XPOExtensions
 	End Function
 
 	<Runtime.CompilerServices.Extension>
-	Public Function GetConfiguration(obj As UnitOfWork) As Configuration
-		Return obj.Query(Of Configuration).FirstOrDefault
+	Public Function GetConfiguration(obj As UnitOfWork) As Items.Configuration
+		Return obj.Query(Of Items.Configuration).FirstOrDefault
 	End Function
 
 	<Runtime.CompilerServices.Extension>

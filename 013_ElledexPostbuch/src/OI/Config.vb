@@ -321,7 +321,7 @@ Public Class Config
             ' created is released in every case.
             ex.Save("")
         Finally
-            ReleaseComObject(currentUser)
+            OutlookExtension.ReleaseComObject(currentUser)
         End Try
         Return Nothing
     End Function
@@ -333,7 +333,7 @@ Public Class Config
     Private Shared Function Load(configPath As String) As Config
         UserConfig = Configuration.UserConfig.Load(OIConfigXmlPathUser)
         If IO.File.Exists(configPath) Then
-            Return Serialization(Of Config).LoadFromFile(configPath)
+            Return Core.Serialization(Of Config).LoadFromFile(configPath)
         Else
             ' OIConfig stays null after this, so the next public Load tries the file again.
             ShowMsgBox("Die Konfiguration konnte nicht gefunden. Bitte überprüfen Sie den Pfad: {0}{0}{1}".FormatWith(vbCrLf, configPath), MessageBoxButtons.OK, MessageBoxIcon.Error)
