@@ -116,6 +116,86 @@ Public Class FileCheck
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Adds each file missing in the activities to the activity its keywords name (the OITaskID), as
+    ''' a new activity entry of the type its extension gives. Each file is logged in "Elledex Postbuch
+    ''' Recover Entries ….log" on the desktop; the lists are filled anew by the next check.
+    ''' </summary>
+    Public Sub RepairEntries()
+        Dim log As New List(Of String)
+        Using uow As New UnitOfWork
+            For Each file In uow.Query(Of FileMissingInAcivities).ToList
+                Dim taskID = file.OITaskID
+                Dim entryID = If(taskID.IsEmptyOrWhiteSpace, Nothing, uow.Query(Of ActivityEntry).Where(Function(x) x.OITaskID = taskID AndAlso x.EntryID <> "").Select(Function(x) x.EntryID).FirstOrDefault)
+                Dim mail = If(entryID.IsEmptyOrWhiteSpace, Nothing, OutlookController.GetRDOItem(entryID))
+                If mail Is Nothing Then
+                    log.Add("Kein Vorgang gefunden ({0}): {1}".FormatWith(taskID, file.FilePath))
+                Else
+                    Dim oiEntries = mail.GetOIActivityEntries
+                    If Not oiEntries.Any(Function(x) String.Equals(x.FilePath, file.FilePath, StringComparison.OrdinalIgnoreCase)) Then
+                        Dim type As OI.ActivityEntry.ActivityEntryType = OI.ActivityEntry.ActivityEntryType.Document
+                        [Enum].TryParse(If(uow.GetActivityEntryTypeByFileExtension(Path.GetExtension(file.FilePath).TrimStart("."c).ToLower)?.Name, "").Replace("-", ""), True, type)
+                        oiEntries.Add(New OI.ActivityEntry With {.CreationTime = Date.Now, .EntryDate = file.ChangeDate, .Type = type, .FilePath = file.FilePath,
+                            .Subject = Path.GetFileName(file.FilePath), .User = Environment.UserName, .OIContactID = file.OIContactID})
+                        mail.SetOIActivityEntries(oiEntries)
+                        mail.Save()
+                    End If
+                    log.Add("Wiederhergestellt ({0}): {1}".FormatWith(taskID, file.FilePath))
+                End If
+                RaiseEvent StepDone()
+            Next
+        End Using
+        IO.File.WriteAllLines(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop),
+            "Elledex Postbuch Recover Entries {0:yyyy-MM-dd HH-mm-ss}.log".FormatWith(Date.Now)), log)
+    End Sub
+
+    ''' <summary>
+    ''' Moves listed files to another root folder in the register and in the activities: asks for the
+    ''' old and the new root; a path under the old root is changed to the same path under the new one
+    ''' (a file missing in the file system), a file under the new root is found by its old path (a file
+    ''' missing in the activities). Only where the file exists at the new path.
+    ''' </summary>
+    Public Sub ChangeEntries(entries As IEnumerable)
+        Dim oldRoot = InputBox("Alter Stammpfad (wird ersetzt):", "Stammpfade ändern").TrimEnd("\"c)
+        If oldRoot.IsEmptyOrWhiteSpace Then Return
+        Dim newRoot = InputBox("Neuer Stammpfad:", "Stammpfade ändern").TrimEnd("\"c)
+        If newRoot.IsEmptyOrWhiteSpace Then Return
+        Using uow As New UnitOfWork
+            For Each item As Object In entries
+                Dim filePath As String = item.FilePath
+                Dim oldPath As String = Nothing, newPath As String = Nothing
+                If filePath.StartsWith(oldRoot & "\", StringComparison.OrdinalIgnoreCase) Then
+                    oldPath = filePath
+                    newPath = newRoot & filePath.Substring(oldRoot.Length)
+                ElseIf filePath.StartsWith(newRoot & "\", StringComparison.OrdinalIgnoreCase) Then
+                    oldPath = oldRoot & filePath.Substring(newRoot.Length)
+                    newPath = filePath
+                End If
+                If newPath IsNot Nothing AndAlso File.Exists(newPath) Then ChangeFilePath(uow, oldPath, newPath)
+                RaiseEvent StepDone()
+            Next
+            uow.CommitChanges()
+        End Using
+    End Sub
+
+    Private Shared Sub ChangeFilePath(uow As UnitOfWork, oldPath As String, newPath As String)
+        For Each entry In uow.Query(Of ActivityEntry).Where(Function(x) x.FilePath = oldPath).ToList
+            entry.FilePath = newPath
+            Dim mail = If(entry.EntryID.IsEmptyOrWhiteSpace, Nothing, OutlookController.GetRDOItem(entry.EntryID))
+            If mail Is Nothing Then Continue For
+            Dim oiEntries = mail.GetOIActivityEntries
+            Dim changed = False
+            For Each oiEntry In oiEntries.Where(Function(x) String.Equals(x.FilePath, oldPath, StringComparison.OrdinalIgnoreCase))
+                oiEntry.FilePath = newPath
+                changed = True
+            Next
+            If changed Then
+                mail.SetOIActivityEntries(oiEntries)
+                mail.Save()
+            End If
+        Next
+    End Sub
+
     Private Shared Sub AddIfMissingInFileSystem(uow As UnitOfWork, entry As ActivityEntry)
         If File.Exists(entry.FilePath) Then Return
         Dim missing As New FileMissingInFileSystem(uow) With {.FilePath = entry.FilePath, .OITaskID = entry.OITaskID, .OIContactID = entry.ContactInfo?.OIContactID,
