@@ -175,7 +175,7 @@ Partial Public Class MainForm
     ''' or the OIContactID.
     ''' </summary>
     Private Sub OpenInElledex(id As String)
-        Process.Start(Path.Combine(Application.StartupPath, "Elledex.Application.exe"), "oiopen:" & id)
+        Process.Start(New ProcessStartInfo(Path.Combine(Application.StartupPath, "Elledex.Application.exe"), "oiopen:" & id) With {.UseShellExecute = False})
     End Sub
 
     Private Sub BarButtonItemOpenActivity_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemOpenActivity.ItemClick
