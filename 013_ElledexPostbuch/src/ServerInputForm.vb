@@ -7,8 +7,8 @@ Imports DevExpress.XtraEditors
 Public Class ServerInputForm
     Inherits XtraForm
 
-    Private ReadOnly labelServer As New LabelControl With {.Location = New Point(12, 12), .AutoSizeMode = LabelAutoSizeMode.None, .Size = New Size(456, 34),
-        .Text = "Bitte geben Sie den SQL-Server (z.B. SERVER\INSTANZ) oder eine vollständige Verbindungszeichenfolge für die Datenbank des Elledex Postbuchs ein:"}
+    Private ReadOnly labelServer As New LabelControl With {.Location = New Point(12, 12),
+        .Text = "Datenbank des Elledex Postbuchs: SQL-Server (z.B. SERVER\INSTANZ)" & vbCrLf & "oder eine vollständige Verbindungszeichenfolge"}
     Private ReadOnly textEditConnection As New TextEdit With {.Location = New Point(12, 52), .Size = New Size(456, 20)}
     Private ReadOnly buttonOK As New SimpleButton With {.Location = New Point(312, 84), .Size = New Size(75, 23), .Text = "OK", .DialogResult = DialogResult.OK}
     Private ReadOnly buttonCancel As New SimpleButton With {.Location = New Point(393, 84), .Size = New Size(75, 23), .Text = "Abbrechen", .DialogResult = DialogResult.Cancel}
