@@ -67,13 +67,13 @@ Partial Public Class MainForm
         Try
             Using uow As New UnitOfWork
                 ' The user is looked up (and made) first: making one commits the unit of work.
-                Dim user = OI.Config.GetCurrentUser(uow)
+                Dim currentUser = OI.Config.GetCurrentUser(uow)
                 Dim entry As New Items.ActivityEntry(uow) With {
                     .EntryType = uow.GetActivityEntryTypePost,
                     .EntryDate = Date.Today,
                     .CreateDate = Date.Now,
                     .MailInfo = New MailInfo(uow),
-                    .User = user
+                    .User = currentUser
                 }
                 Dim frm As New EntryForm(uow) With {.ActivityEntry = entry}
                 frm.cboIndex1.Properties.DataSource = configOI.Indexes1
@@ -93,7 +93,7 @@ Partial Public Class MainForm
                 For Each item In uow.Query(Of User)
                     If item.Name.IsNotEmptyOrWhiteSpace Then frm.ComboboxEditUser.Properties.Items.Add(item.Name)
                 Next
-                For Each item In If(configOI.Subjects, {})
+                For Each item In If(configOI.Subjects, New String() {})
                     If item.IsNotEmptyOrWhiteSpace Then frm.cboSubject.Properties.Items.Add(item)
                 Next
                 frm.cboContact.Properties.DataSource = GetContactDataSource()
