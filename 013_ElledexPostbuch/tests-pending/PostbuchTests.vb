@@ -76,6 +76,8 @@ Public Class PostbuchTests
 
     <Fact>
     Public Sub EntriesAreCreatedProtectedAndDeletedThroughMainForm()
+        ' MainForm reads the Outlook Elledex configuration when it is made (the report path).
+        OutlookController.OIConfig = New OI.Config()
         Using form As New MainForm
             ' What MainForm_Load reads after the licence check: the Outlook Elledex configuration.
             form.configOI = New OI.Config()
