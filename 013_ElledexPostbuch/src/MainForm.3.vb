@@ -144,9 +144,10 @@ Partial Public Class MainForm
 
                                 Dim rdomail = OutlookController.GetRDOItem(entry.EntryID)
                                 Dim oientrys = rdomail.GetOIActivityEntries
-                                ' The Outlook activity entry is matched to this database entry by
-                                ' OITaskID.
-                                Dim oientry = oientrys.Where(Function(x) x.OItaskID = entry.OITaskID).FirstOrDefault
+                                ' The activity (the item with the entry's OITaskID) is opened by its
+                                ' EntryID; in it the entry is the one created when the database entry
+                                ' was, as the indexer matches them.
+                                Dim oientry = oientrys.Where(Function(x) x.CreationTime = entry.CreateDate).FirstOrDefault
                                 If oientry.IsNull Then
                                     MsgBox("Der Eintrag konnte nicht in dem Vorgang gefunden werden. Die Operation wird abgebrochen!")
                                     disableindexer = oldDisableIndexerValue
