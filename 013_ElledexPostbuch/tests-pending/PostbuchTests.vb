@@ -117,6 +117,44 @@ Public Class PostbuchTests
     End Sub
 
     <Fact>
+    Public Sub TheIndexerImportsTheEntriesOfAnActivity()
+        ' An activity in the stand-in mail store: its OITaskID, an index field and one entry in "OIActivityEntries".
+        Dim session = OutlookExtension.RDOSession
+        Dim folder = session.GetDefaultFolder(Redemption.rdoDefaultFolders.olFolderTasks)
+        Dim taskID = "T" & Date.Now.Ticks
+        Dim item = folder.Items.Add()
+        item.Subject = "Bauantrag Müller"
+        item.UserProperties.Add("OITaskID", Redemption.rdoUserPropertyType.olText).Value = taskID
+        item.UserProperties.Add("Index1", Redemption.rdoUserPropertyType.olText).Value = "Akte 7"
+        item.SetOIActivityEntries(New List(Of OI.ActivityEntry) From {New OI.ActivityEntry With {
+            .CreationTime = Date.Now.AddMinutes(-5), .Text = "Antrag gestellt", .Type = OI.ActivityEntry.ActivityEntryType.Pdf,
+            .Direction = OI.ActivityEntry.ActivityEntryDirectionType.Outgoing, .FilePath = Path.Combine(Me.folder, "Antrag.pdf")}})
+        item.Save()
+        Using uow As New UnitOfWork
+            Dim folderInfo As New FolderInfo(uow) With {.FolderPath = folder.FolderPath, .EntryID = folder.EntryID}
+            uow.CommitChanges()
+        End Using
+        OutlookController.OIConfig = New OI.Config()
+
+        Dim indexer = Elledex.Postbuch.Indexer.GetInstance()
+        indexer.Start(True)
+        Dim until = Date.Now.AddSeconds(30)
+        Threading.Thread.Sleep(500)
+        While indexer.IsWorking AndAlso Date.Now < until
+            Threading.Thread.Sleep(200)
+        End While
+
+        Using uow As New UnitOfWork
+            Dim entry = uow.Query(Of Items.ActivityEntry).Single(Function(x) x.OITaskID = taskID)
+            Assert.Equal("Antrag gestellt", entry.EntryText)
+            Assert.Equal("PDF", entry.EntryType.Name)
+            Assert.Equal(2, entry.Direction)
+            Assert.Equal("Akte 7", entry.Index1)
+            Assert.Equal("Bauantrag Müller", entry.SubjectTask)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileCheckFindsAFileMissingInTheActivitiesAndOneMissingInTheFileSystem()
         Dim onDisk = Path.Combine(folder, "Angebot.pdf")
         File.WriteAllText(onDisk, "%PDF")
