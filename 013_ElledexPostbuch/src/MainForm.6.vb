@@ -24,6 +24,8 @@ Partial Public Class MainForm
     Private restoreOids As New List(Of Long)
 
     Private Sub MainForm_HandleCreated(sender As Object, e As EventArgs) Handles Me.HandleCreated
+        ' RunInUIThread (Elledex.Core) posts to the UI context taken here, in the main window.
+        SynchronizationContextManager.Initialize()
         If defaultLayout.Length = 0 Then
             GridView1.SaveLayoutToStream(defaultLayout)
             DockManager1.SaveLayoutToStream(defaultLayout2)
