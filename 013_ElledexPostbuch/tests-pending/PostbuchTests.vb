@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports DevExpress.Xpo
 Imports Elledex.Postbuch
 Imports Elledex.Postbuch.Items
@@ -7,7 +8,8 @@ Imports Microsoft.Win32
 Imports Xunit
 
 ' 013's tests. They go into tests/Elledex.VbTests (with a ProjectReference to
-' 013_ElledexPostbuch/src/ElledexPostbuch.vbproj) once 013 builds; until then this folder is compiled by nothing.
+' 013_ElledexPostbuch/src/ElledexPostbuch.vbproj and a Reference to System.Windows.Forms) once 013 builds; until then
+' this folder is compiled by nothing.
 
 ''' <summary>
 ''' The register in an SQLite file named by the connection string in HKCU, as the program finds it.
