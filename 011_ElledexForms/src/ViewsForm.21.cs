@@ -21,15 +21,8 @@ using Elledex.Core;
 using Elledex.Core.Configuration;
 using Elledex.Core.Configuration.Views;
 using Elledex.Core.Items;
-using Elledex.Core.Setting;
-using Elledex.Core.Windows;
 using Elledex.Forms;
-using Elledex.Transfer.Apis;
-using Elledex.Transfer.Schema.Designer;
-using Elledex.Transfer.Schema.Sync;
 using Elledex.Enums;
-using Elledex.SearchEngine.Search.Gui.Settings;
-using Elledex.SearchEngine.Search.Gui;
 
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -39,8 +32,6 @@ using DevExpress.XtraBars.Ribbon;
 using DevExpress.DashboardCommon;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraVerticalGrid;
-using Elledex.Forms.Dashboard;
-using Elledex.Transfer.Schema;
 using Thinktecture.DataObjectModel;
 using DevExpress.DashboardWin;
 using Elledex.Transfer;
@@ -48,8 +39,6 @@ using DevExpress.Export;
 using DevExpress.XtraPrintingLinks;
 using System.Collections.Concurrent;
 using DevExpress.XtraSpreadsheet.Commands;
-using Elledex.Contracts.Import;
-using Elledex.Contracts.Backup;
 using System.Runtime.CompilerServices;
 
 namespace Elledex.Forms
