@@ -1,0 +1,64 @@
+// Stand-in for Outlook's object model (Microsoft.Office.Interop.Outlook): the application, its MAPI
+// namespace and folders over the shared file mail store of stubs/Outlook.MailStore. There is no COM
+// here: CreateObject("Outlook.Application") and New Outlook.Application make this class.
+using System.Linq;
+using System.Runtime.InteropServices;
+using MailStore;
+
+namespace Microsoft.Office.Interop.Outlook
+{
+    [ProgId("Outlook.Application")]
+    public class Application
+    {
+        public NameSpace Session => new NameSpace(this);
+        public NameSpace GetNamespace(string type) => Session;
+        public string Version => "16.0.0.0";
+        public string Name => "Outlook";
+        public Application Parent => this;
+
+        public object CreateItem(OlItemType itemType)
+        {
+            var kind = (ItemKind)(int)itemType;
+            var folder = itemType == OlItemType.olMailItem
+                ? Store.GetDefaultFolder((int)OlDefaultFolders.olFolderDrafts)
+                : Store.AllFolders().First(f => f.DefaultId != 0 && f.DefaultItemKind == kind);
+            return OutlookItem.Wrap(folder.NewItem(kind));
+        }
+
+        public Explorer ActiveExplorer() => null;
+        public Inspector ActiveInspector() => null;
+        public Explorers Explorers { get; } = new Explorers();
+        public Inspectors Inspectors { get; } = new Inspectors();
+        public void Quit() { }
+    }
+
+    public class NameSpace
+    {
+        public NameSpace(Application app) { Application = app; }
+        public Application Application { get; }
+        public Application Parent => Application;
+        public string Type => "MAPI";
+        public string CurrentProfileName => Store.StoreName;
+        public Recipient CurrentUser => new Recipient(System.Environment.UserName, System.Environment.UserName + "@localhost");
+        public bool Offline => false;
+        public object MAPIOBJECT => this;
+        public void Logon(object profile = null, object password = null, object showDialog = null, object newSession = null) { }
+        public void Logoff() { }
+        public MAPIFolder GetDefaultFolder(OlDefaultFolders folder) => new Folder(Store.GetDefaultFolder((int)folder));
+        public Folders Folders => new Folders(null);
+        public object GetItemFromID(string entryIDItem, object entryIDStore = null)
+        {
+            var item = Store.FindItem(entryIDItem);
+            if (item == null) throw new COMException("Item not found: " + entryIDItem);
+            return OutlookItem.Wrap(item);
+        }
+        public MAPIFolder GetFolderFromID(string entryIDFolder, object entryIDStore = null)
+        {
+            var folder = Store.FindFolder(entryIDFolder);
+            if (folder == null) throw new COMException("Folder not found: " + entryIDFolder);
+            return new Folder(folder);
+        }
+        public MAPIFolder PickFolder() => null;
+        public Categories Categories { get; } = new Categories();
+    }
+}

@@ -1,0 +1,259 @@
+// Stand-in for Outlook's items (Microsoft.Office.Interop.Outlook): mail, contact, task, appointment and
+// journal items, their user properties, recipients and attachments, kept in the file mail store of
+// stubs/Outlook.MailStore. Each property is stored under its Outlook name.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using MailStore;
+
+namespace Microsoft.Office.Interop.Outlook
+{
+    public abstract class OutlookItem
+    {
+        internal StoreItem item;
+        internal OutlookItem(StoreItem item) { this.item = item; }
+
+        internal static object Wrap(StoreItem item)
+        {
+            switch (item.Kind)
+            {
+                case ItemKind.Contact: return new ContactItem(item);
+                case ItemKind.Task: return new TaskItem(item);
+                case ItemKind.Appointment: return new AppointmentItem(item);
+                case ItemKind.Journal: return new JournalItem(item);
+                default: return new MailItem(item);
+            }
+        }
+
+        protected T Get<T>(string name, T fallback = default(T)) => item.Get(name, fallback);
+        protected void Set(string name, object value) => item[name] = value;
+
+        public string EntryID => item.EntryID;
+        public bool Saved => item.Saved;
+        public Application Application => new Application();
+        public NameSpace Session => new NameSpace(Application);
+        public object Parent => new Folder(item.Folder);
+        public string MessageClass { get => Get<string>("MessageClass"); set => Set("MessageClass", value); }
+        public string Subject { get => Get("Subject", ""); set => Set("Subject", value); }
+        public string Body { get => Get("Body", ""); set => Set("Body", value); }
+        public string Categories { get => Get("Categories", ""); set => Set("Categories", value); }
+        public DateTime CreationTime => Get("CreationTime", DateTime.Now);
+        public DateTime LastModificationTime => Get("LastModificationTime", DateTime.Now);
+        public OlImportance Importance { get => (OlImportance)Get("Importance", 1); set => Set("Importance", (int)value); }
+        public UserProperties UserProperties => new UserProperties(item);
+        public Attachments Attachments => new Attachments(item);
+        public object MAPIOBJECT => this;
+        public void Save() => item.Save();
+        public void Delete() => item.Delete();
+        public object Move(MAPIFolder destFldr) => Wrap(item.MoveTo(destFldr.folder));
+        public object Copy() => Wrap(item.CopyTo(item.Folder));
+        public void Display(object modal = null) { }
+        public void Close(OlInspectorClose saveMode) { if (saveMode == OlInspectorClose.olSave) Save(); }
+        public Inspector GetInspector => new Inspector(this);
+
+        public void SaveAs(string path, object type = null) =>
+            File.WriteAllText(path, "Subject: " + Subject + Environment.NewLine + Environment.NewLine + Body);
+    }
+
+    public class MailItem : OutlookItem
+    {
+        internal MailItem(StoreItem item) : base(item) { }
+        public string HTMLBody { get => Get("HTMLBody", ""); set => Set("HTMLBody", value); }
+        public OlBodyFormat BodyFormat { get => (OlBodyFormat)Get("BodyFormat", 1); set => Set("BodyFormat", (int)value); }
+        public string To { get => Get("To", ""); set => Set("To", value); }
+        public string CC { get => Get("CC", ""); set => Set("CC", value); }
+        public string BCC { get => Get("BCC", ""); set => Set("BCC", value); }
+        public string SenderName { get => Get("SenderName", ""); set => Set("SenderName", value); }
+        public string SenderEmailAddress { get => Get("SenderEmailAddress", ""); set => Set("SenderEmailAddress", value); }
+        public DateTime ReceivedTime { get => Get("ReceivedTime", CreationTime); set => Set("ReceivedTime", value); }
+        public DateTime SentOn => Get("SentOn", CreationTime);
+        public bool Sent => Get("Sent", false);
+        public bool UnRead { get => Get("UnRead", false); set => Set("UnRead", value); }
+        public Recipients Recipients => new Recipients(item);
+
+        /// <summary>Sending files the mail under "Gesendete Elemente" (sent items) with its send time.</summary>
+        public void Send()
+        {
+            Set("Sent", true);
+            Set("SentOn", DateTime.Now);
+            item.MoveTo(Store.GetDefaultFolder((int)OlDefaultFolders.olFolderSentMail));
+        }
+    }
+
+    public class ContactItem : OutlookItem
+    {
+        internal ContactItem(StoreItem item) : base(item) { }
+        public string FirstName { get => Get("FirstName", ""); set => Set("FirstName", value); }
+        public string LastName { get => Get("LastName", ""); set => Set("LastName", value); }
+        public string FullName => (FirstName + " " + LastName).Trim();
+        public string CompanyName { get => Get("CompanyName", ""); set => Set("CompanyName", value); }
+        public string FileAs { get => Get("FileAs", FullName); set => Set("FileAs", value); }
+        public string Email1Address { get => Get("Email1Address", ""); set => Set("Email1Address", value); }
+        public string BusinessTelephoneNumber { get => Get("BusinessTelephoneNumber", ""); set => Set("BusinessTelephoneNumber", value); }
+        public string MobileTelephoneNumber { get => Get("MobileTelephoneNumber", ""); set => Set("MobileTelephoneNumber", value); }
+    }
+
+    public class TaskItem : OutlookItem
+    {
+        internal TaskItem(StoreItem item) : base(item) { }
+        public DateTime DueDate { get => Get("DueDate", DateTime.MaxValue); set => Set("DueDate", value); }
+        public DateTime StartDate { get => Get("StartDate", DateTime.MaxValue); set => Set("StartDate", value); }
+        public OlTaskStatus Status { get => (OlTaskStatus)Get("Status", 0); set => Set("Status", (int)value); }
+        public bool Complete { get => Get("Complete", false); set => Set("Complete", value); }
+    }
+
+    public class AppointmentItem : OutlookItem
+    {
+        internal AppointmentItem(StoreItem item) : base(item) { }
+        public DateTime Start { get => Get("Start", DateTime.Now); set => Set("Start", value); }
+        public DateTime End { get => Get("End", DateTime.Now); set => Set("End", value); }
+        public string Location { get => Get("Location", ""); set => Set("Location", value); }
+        public bool AllDayEvent { get => Get("AllDayEvent", false); set => Set("AllDayEvent", value); }
+        public OlMeetingStatus MeetingStatus { get => (OlMeetingStatus)Get("MeetingStatus", 0); set => Set("MeetingStatus", (int)value); }
+        public Recipients Recipients => new Recipients(item);
+    }
+
+    public class JournalItem : OutlookItem
+    {
+        internal JournalItem(StoreItem item) : base(item) { }
+        public string Type { get => Get("Type", ""); set => Set("Type", value); }
+        public DateTime Start { get => Get("Start", DateTime.Now); set => Set("Start", value); }
+        public int Duration { get => Get("Duration", 0); set => Set("Duration", value); }
+    }
+
+    public class UserProperties : IEnumerable
+    {
+        readonly StoreItem item;
+        internal UserProperties(StoreItem item) { this.item = item; }
+        public int Count => item.UserProperties.Count;
+        public UserProperty this[object index] =>
+            new UserProperty(index is string n ? item.FindUserProperty(n) : item.UserProperties[Convert.ToInt32(index) - 1]);
+        public UserProperty Find(string name, object custom = null)
+        {
+            var p = item.FindUserProperty(name);
+            return p == null ? null : new UserProperty(p);
+        }
+        public UserProperty Add(string name, OlUserPropertyType type, object addToFolderFields = null, object displayFormat = null) =>
+            new UserProperty(item.AddUserProperty(name, (int)type));
+        public void Remove(int index) => item.UserProperties.RemoveAt(index - 1);
+        public IEnumerator GetEnumerator() => item.UserProperties.Select(p => new UserProperty(p)).GetEnumerator();
+    }
+
+    public class UserProperty
+    {
+        readonly StoreItem.UserProp prop;
+        internal UserProperty(StoreItem.UserProp prop) { this.prop = prop; }
+        public string Name => prop.Name;
+        public OlUserPropertyType Type => (OlUserPropertyType)prop.Type;
+        public object Value { get => prop.Value; set => prop.Value = value; }
+    }
+
+    public class Recipients : IEnumerable
+    {
+        readonly StoreItem item;
+        internal Recipients(StoreItem item) { this.item = item; }
+        List<string> Addresses =>
+            item.Get("To", "").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries).Select(s => s.Trim()).ToList();
+        public int Count => Addresses.Count;
+        public Recipient this[object index] { get { var a = Addresses[Convert.ToInt32(index) - 1]; return new Recipient(a, a); } }
+        public Recipient Add(string name)
+        {
+            var to = item.Get("To", "");
+            item["To"] = to.Length == 0 ? name : to + "; " + name;
+            return new Recipient(name, name);
+        }
+        public bool ResolveAll() => true;
+        public IEnumerator GetEnumerator() => Addresses.Select(a => new Recipient(a, a)).GetEnumerator();
+    }
+
+    public class Recipient
+    {
+        internal Recipient(string name, string address) { Name = name; Address = address; }
+        public string Name { get; }
+        public string Address { get; }
+        public bool Resolved => true;
+        public bool Resolve() => true;
+        public int Type { get; set; } = 1;
+    }
+
+    public class Attachments : IEnumerable
+    {
+        readonly StoreItem item;
+        internal Attachments(StoreItem item) { this.item = item; }
+        public int Count => item.Attachments.Count;
+        public Attachment this[object index] => new Attachment(item.Attachments[Convert.ToInt32(index) - 1]);
+        public Attachment Add(object source, object type = null, object position = null, object displayName = null)
+        {
+            var path = Convert.ToString(source);
+            var a = new StoreItem.StoreAttachment { FileName = displayName as string ?? Path.GetFileName(path), Data = File.ReadAllBytes(path) };
+            item.Attachments.Add(a);
+            return new Attachment(a);
+        }
+        public IEnumerator GetEnumerator() => item.Attachments.Select(a => new Attachment(a)).GetEnumerator();
+    }
+
+    public class Attachment
+    {
+        readonly StoreItem.StoreAttachment attachment;
+        internal Attachment(StoreItem.StoreAttachment attachment) { this.attachment = attachment; }
+        public string FileName => attachment.FileName;
+        public string DisplayName => attachment.FileName;
+        public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
+    }
+
+    /// <summary>Outlook's windows: none are shown here.</summary>
+    public class Inspector
+    {
+        internal Inspector(object item) { CurrentItem = item; }
+        public object CurrentItem { get; }
+        public void Close(OlInspectorClose saveMode) { }
+    }
+
+    public class Explorer
+    {
+        public Selection Selection { get; } = new Selection();
+        public MAPIFolder CurrentFolder { get; set; }
+    }
+
+    public class Selection : IEnumerable
+    {
+        readonly List<object> items = new List<object>();
+        public int Count => items.Count;
+        public object this[object index] => items[Convert.ToInt32(index) - 1];
+        public IEnumerator GetEnumerator() => items.GetEnumerator();
+    }
+
+    public class Explorers : IEnumerable
+    {
+        public int Count => 0;
+        public IEnumerator GetEnumerator() { yield break; }
+    }
+
+    public class Inspectors : IEnumerable
+    {
+        public int Count => 0;
+        public IEnumerator GetEnumerator() { yield break; }
+    }
+
+    public class Categories : IEnumerable
+    {
+        readonly List<Category> list = new List<Category>();
+        public int Count => list.Count;
+        public Category this[object index] => index is string n ? list.FirstOrDefault(c => c.Name == n) : list[Convert.ToInt32(index) - 1];
+        public Category Add(string name, object color = null, object shortcutKey = null)
+        {
+            var c = new Category { Name = name };
+            list.Add(c);
+            return c;
+        }
+        public IEnumerator GetEnumerator() => list.GetEnumerator();
+    }
+
+    public class Category
+    {
+        public string Name { get; set; }
+        public OlCategoryShortcutKey ShortcutKey { get; set; }
+    }
+}

@@ -1,0 +1,112 @@
+// Stand-in for MAPI property addressing in Outlook's mail store (see Store.cs): property tags, DASL names
+// and named properties (GetIDsFromNames) resolved to the names under which a StoreItem keeps its values.
+// Named properties in PS_PUBLIC_STRINGS are the item's user properties, as in Outlook.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+
+namespace MailStore
+{
+    public static class PropertyTags
+    {
+        public const string PublicStrings = "{00020329-0000-0000-C000-000000000046}";
+
+        // Property ids (upper 16 bits of a tag) of the MAPI properties that Outlook shows by name.
+        static readonly Dictionary<int, string> Known = new Dictionary<int, string>
+        {
+            [0x001A] = "MessageClass", [0x0037] = "Subject", [0x0E1D] = "Subject", [0x1000] = "Body",
+            [0x1013] = "HTMLBody", [0x3001] = "FullName", [0x3007] = "CreationTime", [0x3008] = "LastModificationTime",
+            [0x0C1A] = "SenderName", [0x0C1F] = "SenderEmailAddress", [0x0E06] = "ReceivedTime", [0x0039] = "SentOn",
+            [0x0E04] = "To", [0x0E03] = "CC", [0x0E02] = "BCC", [0x3A06] = "FirstName", [0x3A11] = "LastName",
+            [0x3A16] = "CompanyName", [0x0FFF] = "EntryID", [0x3613] = "ContainerClass",
+        };
+
+        static string NamesFile => Path.Combine(Store.RootPath, ".names");
+
+        static List<string> Names() =>
+            File.Exists(NamesFile) ? File.ReadAllLines(NamesFile).ToList() : new List<string>();
+
+        /// <summary>Id (0x8000 and up) of a named property, as a tag with type 0; made on first use.</summary>
+        public static int GetIDsFromNames(string guid, object nameOrId)
+        {
+            var key = guid.ToUpperInvariant() + "/" + Convert.ToString(nameOrId, CultureInfo.InvariantCulture);
+            var names = Names();
+            var i = names.IndexOf(key);
+            if (i < 0)
+            {
+                Directory.CreateDirectory(Store.RootPath);
+                File.AppendAllLines(NamesFile, new[] { key });
+                i = names.Count;
+            }
+            return (0x8000 + i) << 16;
+        }
+
+        /// <summary>The key under which an item keeps the property: a property name, or "user:Name" for a user property.</summary>
+        public static string KeyOf(object tagOrDasl)
+        {
+            if (tagOrDasl is string s)
+            {
+                if (int.TryParse(s, out var n)) return KeyOf(n);
+                const string proptag = "http://schemas.microsoft.com/mapi/proptag/0x";
+                const string str = "http://schemas.microsoft.com/mapi/string/";
+                const string id = "http://schemas.microsoft.com/mapi/id/";
+                if (s.StartsWith(proptag, StringComparison.OrdinalIgnoreCase))
+                    return KeyOf(int.Parse(s.Substring(proptag.Length), NumberStyles.HexNumber));
+                if (s.StartsWith(str, StringComparison.OrdinalIgnoreCase) || s.StartsWith(id, StringComparison.OrdinalIgnoreCase))
+                {
+                    var rest = s.Substring(s.StartsWith(str, StringComparison.OrdinalIgnoreCase) ? str.Length : id.Length);
+                    var slash = rest.IndexOf('/');
+                    var guid = rest.Substring(0, slash);
+                    var name = rest.Substring(slash + 1);
+                    if (s.StartsWith(id, StringComparison.OrdinalIgnoreCase))
+                        name = int.Parse(name.Substring(0, 4), NumberStyles.HexNumber).ToString(CultureInfo.InvariantCulture);
+                    return NamedKey(guid, name);
+                }
+                if (s.StartsWith("urn:schemas:httpmail:", StringComparison.OrdinalIgnoreCase))
+                    return s.Substring("urn:schemas:httpmail:".Length);
+                return "user:" + s;
+            }
+            var tag = Convert.ToInt32(tagOrDasl);
+            var pid = (tag >> 16) & 0xFFFF;
+            if (pid >= 0x8000)
+            {
+                var names = Names();
+                var i = pid - 0x8000;
+                if (i < names.Count)
+                {
+                    var slash = names[i].IndexOf('/');
+                    return NamedKey(names[i].Substring(0, slash), names[i].Substring(slash + 1));
+                }
+            }
+            return Known.TryGetValue(pid, out var known) ? known : "0x" + pid.ToString("X4");
+        }
+
+        static string NamedKey(string guid, string name) =>
+            string.Equals(guid, PublicStrings, StringComparison.OrdinalIgnoreCase) ? "user:" + name : guid.ToUpperInvariant() + "/" + name;
+
+        /// <summary>Reads a property by tag or DASL name.</summary>
+        public static object Read(StoreItem item, object tagOrDasl)
+        {
+            var key = KeyOf(tagOrDasl);
+            if (key == "EntryID") return item.EntryID;
+            if (key.StartsWith("user:")) return item.FindUserProperty(key.Substring(5))?.Value;
+            return item[key];
+        }
+
+        /// <summary>Writes a property by tag or DASL name; null removes it.</summary>
+        public static void Write(StoreItem item, object tagOrDasl, object value)
+        {
+            var key = KeyOf(tagOrDasl);
+            if (key.StartsWith("user:"))
+            {
+                var name = key.Substring(5);
+                if (value == null) item.UserProperties.RemoveAll(p => p.Name == name);
+                else item.AddUserProperty(name, 1).Value = value;
+            }
+            else if (value == null) item.Properties.Remove(key);
+            else item[key] = value;
+        }
+    }
+}

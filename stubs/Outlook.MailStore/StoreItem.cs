@@ -1,0 +1,166 @@
+// Stand-in for an item of Outlook's mail store (see Store.cs): mail, contact, task, appointment or journal
+// entry, kept as "<EntryID>.item", an XML file of its properties, user properties and attachments.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Xml.Linq;
+
+namespace MailStore
+{
+    public class StoreItem
+    {
+        public const string Extension = ".item";
+
+        public StoreFolder Folder { get; private set; }
+        public string EntryID { get; private set; }
+        public ItemKind Kind { get; }
+        public bool Saved { get; private set; }
+
+        /// <summary>Properties by name (Outlook's property names; MAPI tags as "0x0037001F" and the like).</summary>
+        public Dictionary<string, object> Properties { get; } = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+
+        /// <summary>User properties in the order they were added.</summary>
+        public List<UserProp> UserProperties { get; } = new List<UserProp>();
+
+        public List<StoreAttachment> Attachments { get; } = new List<StoreAttachment>();
+
+        public class UserProp
+        {
+            public string Name;
+            public int Type;   // OlUserPropertyType numbers
+            public object Value;
+        }
+
+        public class StoreAttachment
+        {
+            public string FileName;
+            public byte[] Data;
+        }
+
+        internal StoreItem(StoreFolder folder, ItemKind kind)
+        {
+            Folder = folder;
+            Kind = kind;
+            Properties["MessageClass"] = DefaultMessageClass(kind);
+            Properties["CreationTime"] = DateTime.Now;
+        }
+
+        public static string DefaultMessageClass(ItemKind kind)
+        {
+            switch (kind)
+            {
+                case ItemKind.Appointment: return "IPM.Appointment";
+                case ItemKind.Contact: return "IPM.Contact";
+                case ItemKind.Task: return "IPM.Task";
+                case ItemKind.Journal: return "IPM.Activity";
+                case ItemKind.Note: return "IPM.StickyNote";
+                case ItemKind.Post: return "IPM.Post";
+                case ItemKind.DistList: return "IPM.DistList";
+                default: return "IPM.Note";
+            }
+        }
+
+        string FilePath => Path.Combine(Folder.DirectoryPath, EntryID + Extension);
+
+        public object this[string name]
+        {
+            get => Properties.TryGetValue(name, out var v) ? v : null;
+            set => Properties[name] = value;
+        }
+
+        public T Get<T>(string name, T fallback = default(T))
+        {
+            var v = this[name];
+            if (v == null) return fallback;
+            if (v is T t) return t;
+            return (T)Convert.ChangeType(v, Nullable.GetUnderlyingType(typeof(T)) ?? typeof(T), CultureInfo.InvariantCulture);
+        }
+
+        public UserProp FindUserProperty(string name) =>
+            UserProperties.FirstOrDefault(p => string.Equals(p.Name, name, StringComparison.OrdinalIgnoreCase));
+
+        public UserProp AddUserProperty(string name, int type)
+        {
+            var p = FindUserProperty(name);
+            if (p == null) UserProperties.Add(p = new UserProp { Name = name, Type = type });
+            return p;
+        }
+
+        public void Save()
+        {
+            if (EntryID == null) EntryID = Store.NewEntryID();
+            Properties["LastModificationTime"] = DateTime.Now;
+            var doc = new XElement("item", new XAttribute("kind", (int)Kind),
+                Properties.Select(p => ValueElement("prop", p.Key, p.Value)),
+                UserProperties.Select(p => ValueElement("user", p.Name, p.Value, new XAttribute("usertype", p.Type))),
+                Attachments.Select(a => new XElement("attachment", new XAttribute("name", a.FileName), Convert.ToBase64String(a.Data ?? new byte[0]))));
+            doc.Save(FilePath);
+            Saved = true;
+        }
+
+        static XElement ValueElement(string tag, string name, object value, params object[] more)
+        {
+            var e = new XElement(tag, new XAttribute("name", name), more);
+            if (value == null) return e;
+            e.Add(new XAttribute("type", value is byte[] ? "Bytes" : Type.GetTypeCode(value.GetType()).ToString()));
+            e.Value = value is byte[] b ? Convert.ToBase64String(b)
+                : value is DateTime d ? d.ToString("o", CultureInfo.InvariantCulture)
+                : Convert.ToString(value, CultureInfo.InvariantCulture);
+            return e;
+        }
+
+        static object ReadValue(XElement e)
+        {
+            var type = (string)e.Attribute("type");
+            if (type == null) return null;
+            if (type == "Bytes") return Convert.FromBase64String(e.Value);
+            if (type == "DateTime") return DateTime.Parse(e.Value, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
+            var code = (TypeCode)Enum.Parse(typeof(TypeCode), type);
+            if (code == TypeCode.Object) return e.Value;
+            return Convert.ChangeType(e.Value, code, CultureInfo.InvariantCulture);
+        }
+
+        public static StoreItem Load(string file)
+        {
+            var doc = XElement.Load(file);
+            var item = new StoreItem(new StoreFolder(Path.GetDirectoryName(file)), (ItemKind)(int)doc.Attribute("kind"))
+            {
+                EntryID = Path.GetFileNameWithoutExtension(file),
+                Saved = true
+            };
+            item.Properties.Clear();
+            foreach (var p in doc.Elements("prop")) item.Properties[(string)p.Attribute("name")] = ReadValue(p);
+            foreach (var p in doc.Elements("user"))
+                item.UserProperties.Add(new UserProp { Name = (string)p.Attribute("name"), Type = (int)p.Attribute("usertype"), Value = ReadValue(p) });
+            foreach (var a in doc.Elements("attachment"))
+                item.Attachments.Add(new StoreAttachment { FileName = (string)a.Attribute("name"), Data = Convert.FromBase64String(a.Value) });
+            return item;
+        }
+
+        public void Delete()
+        {
+            if (EntryID != null && File.Exists(FilePath)) File.Delete(FilePath);
+        }
+
+        /// <summary>Moves the item to the folder; Outlook gives a moved item a new entry id.</summary>
+        public StoreItem MoveTo(StoreFolder target)
+        {
+            Delete();
+            Folder = target;
+            EntryID = null;
+            Save();
+            return this;
+        }
+
+        public StoreItem CopyTo(StoreFolder target)
+        {
+            var copy = new StoreItem(target, Kind);
+            foreach (var p in Properties) copy.Properties[p.Key] = p.Value;
+            copy.UserProperties.AddRange(UserProperties.Select(p => new UserProp { Name = p.Name, Type = p.Type, Value = p.Value }));
+            copy.Attachments.AddRange(Attachments);
+            return copy;
+        }
+    }
+}

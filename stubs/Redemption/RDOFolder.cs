@@ -1,0 +1,146 @@
+// Stand-in for Redemption's folders and item collections over the file mail store of stubs/Outlook.MailStore.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Linq;
+using MailStore;
+
+namespace Redemption
+{
+    /// <summary>Any MAPI object with properties addressed by tag or DASL name.</summary>
+    public abstract class _MAPIProp
+    {
+        public abstract object this[object propTag] { get; set; }
+        public object get_Fields(object propTag) => this[propTag];
+        public void set_Fields(object propTag, object value) => this[propTag] = value;
+        public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
+        public object MAPIOBJECT => this;
+    }
+
+    public interface IRDOFolder
+    {
+        object this[object propTag] { get; set; }
+        string EntryID { get; }
+        string Name { get; set; }
+        RDOItems Items { get; }
+        RDOFolders Folders { get; }
+    }
+
+    public class RDOFolder : _MAPIProp, IRDOFolder
+    {
+        internal readonly RDOSession session;
+        internal readonly StoreFolder folder;
+        readonly Dictionary<string, object> props = new Dictionary<string, object>();
+        internal RDOFolder(RDOSession session, StoreFolder folder) { this.session = session; this.folder = folder; }
+
+        public override object this[object propTag]
+        {
+            get => props.TryGetValue(PropertyTags.KeyOf(propTag), out var v) ? v : null;
+            set => props[PropertyTags.KeyOf(propTag)] = value;
+        }
+
+        public string EntryID => folder.EntryID;
+        public string StoreID => folder.StoreID;
+        public string Name { get => folder.Name; set => folder.Name = value; }
+        public string Description { get => folder.Description; set => folder.Description = value; }
+        public string FolderPath => folder.FolderPath;
+        public rdoItemType DefaultItemType => (rdoItemType)(int)folder.DefaultItemKind;
+        public string DefaultMessageClass => StoreItem.DefaultMessageClass(folder.DefaultItemKind);
+        public rdoFolderKind FolderKind => rdoFolderKind.fkGeneric;
+        public RDOFolder Parent => folder.Parent == null ? null : new RDOFolder2(session, folder.Parent);
+        public RDOStore Store => new RDOStore(session);
+        public RDOSession Session => session;
+        public RDOFolders Folders => new RDOFolders(session, folder);
+        public RDOItems Items => new RDOItems(session, folder);
+        public void Delete() => folder.Delete();
+        public void MoveTo(RDOFolder destination) => folder.MoveTo(destination.folder);
+        public override bool Equals(object obj) => obj is RDOFolder f && f.folder.Equals(folder);
+        public override int GetHashCode() => folder.GetHashCode();
+    }
+
+    public class RDOFolder2 : RDOFolder
+    {
+        internal RDOFolder2(RDOSession session, StoreFolder folder) : base(session, folder) { }
+    }
+
+    public class RDOFolders : IEnumerable
+    {
+        readonly RDOSession session;
+        readonly StoreFolder parent;
+        internal RDOFolders(RDOSession session, StoreFolder parent) { this.session = session; this.parent = parent; }
+        List<StoreFolder> List => parent.SubFolders().ToList();
+        public int Count => List.Count;
+        public RDOFolder this[object index] =>
+            index is string name
+                ? List.Where(f => string.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase)).Select(f => (RDOFolder)new RDOFolder2(session, f)).FirstOrDefault()
+                : new RDOFolder2(session, List[Convert.ToInt32(index) - 1]);
+        public RDOFolder Add(string name, object folderType = null) =>
+            new RDOFolder2(session, parent.AddFolder(name, folderType == null ? parent.DefaultItemKind : (ItemKind)Convert.ToInt32(folderType)));
+        public IEnumerator GetEnumerator() => List.Select(f => (RDOFolder)new RDOFolder2(session, f)).GetEnumerator();
+    }
+
+    public class RDOItems : IEnumerable
+    {
+        readonly RDOSession session;
+        readonly StoreFolder folder;
+        List<RDOMail> list;
+        int pos;
+        internal RDOItems(RDOSession session, StoreFolder folder) { this.session = session; this.folder = folder; }
+        List<RDOMail> List => list ?? (list = folder.Items().Select(i => RDOMail.Wrap(session, i)).ToList());
+        public int Count => List.Count;
+        public RDOMail this[object index] => List[Convert.ToInt32(index) - 1];
+        public RDOMail Add(object type = null)
+        {
+            var kind = folder.DefaultItemKind;
+            if (type is string messageClass)
+            {
+                var item = RDOMail.Wrap(session, folder.NewItem(KindOf(messageClass, kind)));
+                item.MessageClass = messageClass;
+                return item;
+            }
+            if (type != null) kind = (ItemKind)Convert.ToInt32(type);
+            return RDOMail.Wrap(session, folder.NewItem(kind));
+        }
+        static ItemKind KindOf(string messageClass, ItemKind fallback)
+        {
+            foreach (ItemKind k in Enum.GetValues(typeof(ItemKind)))
+                if (messageClass.StartsWith(StoreItem.DefaultMessageClass(k), StringComparison.OrdinalIgnoreCase)) return k;
+            return fallback;
+        }
+        public RDOMail GetFirst() { pos = 0; return GetNext(); }
+        public RDOMail GetNext() => pos < List.Count ? List[pos++] : null;
+        /// <summary>Restrict and Find take a filter as [Property] = 'value' parts joined with AND.</summary>
+        public RDOMail Find(string filter) => List.FirstOrDefault(m => Filter.Matches(m, filter));
+        public RDOItems Restrict(string filter) => new RDOItems(session, folder) { list = List.Where(m => Filter.Matches(m, filter)).ToList() };
+        public void Remove(int index) { List[index - 1].Delete(); list = null; }
+        public MAPITable MAPITable => new MAPITable(this);
+        public IEnumerator GetEnumerator() => List.GetEnumerator();
+    }
+
+    static class Filter
+    {
+        public static bool Matches(RDOMail mail, string filter)
+        {
+            foreach (var part in System.Text.RegularExpressions.Regex.Split(filter ?? "", @"\s+AND\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+            {
+                var m = System.Text.RegularExpressions.Regex.Match(part.Trim(), @"^\(?\s*(?:\[(?<p>[^\]]+)\]|""(?<p>[^""]+)""|(?<p>\S+))\s*(?<op>=|<>)\s*'(?<v>[^']*)'\s*\)?$");
+                if (!m.Success) continue;
+                var value = Convert.ToString(mail[m.Groups["p"].Value.StartsWith("http") ? m.Groups["p"].Value : PropName(mail, m.Groups["p"].Value)]);
+                var equal = string.Equals(value ?? "", m.Groups["v"].Value, StringComparison.OrdinalIgnoreCase);
+                if (equal != (m.Groups["op"].Value == "=")) return false;
+            }
+            return true;
+        }
+
+        static object PropName(RDOMail mail, string name) =>
+            mail.item.Properties.ContainsKey(name) || mail.item.FindUserProperty(name) == null ? "urn:schemas:httpmail:" + name : name;
+    }
+
+    /// <summary>A folder's contents table.</summary>
+    public class MAPITable
+    {
+        readonly RDOItems items;
+        internal MAPITable(RDOItems items) { this.items = items; }
+        public object ExecSQL(string sql) => throw new NotSupportedException("MAPITable.ExecSQL returns an ADO recordset, which this stand-in has not.");
+    }
+}

@@ -1,0 +1,137 @@
+// Stand-in for Redemption's RDO library (Extended MAPI for .NET): the session, stores and folders over
+// the same file mail store as the Outlook stand-in (stubs/Outlook.MailStore). There is no COM here:
+// CreateObject("Redemption.RDOSession") and New RDOSession make this class.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Runtime.InteropServices;
+using MailStore;
+
+namespace Redemption
+{
+    public interface IRDOSession
+    {
+        RDOFolder GetDefaultFolder(rdoDefaultFolders folderType);
+        RDOMail GetMessageFromID(string entryIDMessage, object entryIDStore = null, object flags = null);
+        RDOFolder GetFolderFromID(string entryIDFolder, object entryIDStore = null, object flags = null);
+    }
+
+    [ProgId("Redemption.RDOSession")]
+    public class RDOSession : IRDOSession
+    {
+        public bool LoggedOn { get; private set; }
+        public object MAPIOBJECT { get; set; }
+        public bool Offline => false;
+        public rdoExchangeConnectionMode ExchangeConnectionMode => rdoExchangeConnectionMode.olNoExchange;
+        public string ProfileName => Store.StoreName;
+        public RDOAddressEntry CurrentUser => new RDOAddressEntry(Environment.UserName, Environment.UserName + "@localhost");
+        public RDOStores Stores => new RDOStores(this);
+        public RDOStore DefaultStore => new RDOStore(this);
+        public RDOAddressBook AddressBook => new RDOAddressBook();
+        public RDOAccounts Accounts => new RDOAccounts();
+        public int OutlookVersion => 16;
+
+        public void Logon(object profileName = null, object password = null, object showDialog = null, object newSession = null, object parentWindowHandle = null, object noMailbox = null) => LoggedOn = true;
+        public void Logoff() => LoggedOn = false;
+
+        public RDOFolder GetDefaultFolder(rdoDefaultFolders folderType) => new RDOFolder2(this, Store.GetDefaultFolder((int)folderType));
+
+        public RDOMail GetMessageFromID(string entryIDMessage, object entryIDStore = null, object flags = null)
+        {
+            var item = Store.FindItem(entryIDMessage);
+            if (item == null) throw new COMException("MAPI_E_NOT_FOUND: " + entryIDMessage);
+            return RDOMail.Wrap(this, item);
+        }
+
+        public RDOFolder GetFolderFromID(string entryIDFolder, object entryIDStore = null, object flags = null)
+        {
+            var folder = Store.FindFolder(entryIDFolder);
+            if (folder == null) throw new COMException("MAPI_E_NOT_FOUND: " + entryIDFolder);
+            return new RDOFolder2(this, folder);
+        }
+
+        public RDOFolder GetFolderFromPath(string path)
+        {
+            var folder = Store.FindFolderByPath(path);
+            if (folder == null) throw new COMException("MAPI_E_NOT_FOUND: " + path);
+            return new RDOFolder2(this, folder);
+        }
+
+        /// <summary>Opens a .msg file; here a message file is a store item file that lives outside the store.</summary>
+        public RDOMail GetMessageFromMsgFile(string fileName, object createNew = null)
+        {
+            if (createNew is bool b && b || !File.Exists(fileName))
+                return new RDOMail(this, Store.GetDefaultFolder(16).NewItem(ItemKind.Mail)) { msgFile = fileName };
+            var item = StoreItem.Load(fileName);
+            return new RDOMail(this, item) { msgFile = fileName };
+        }
+
+        public RDOAddressEntry GetAddressEntryFromID(string entryID, object flags = null) => new RDOAddressEntry(entryID, entryID);
+        public RDOFolder PickFolder() => null;
+    }
+
+    public class RDOStore
+    {
+        readonly RDOSession session;
+        internal RDOStore(RDOSession session) { this.session = session; }
+        public string EntryID => Store.StoreID;
+        public string StoreID => Store.StoreID;
+        public string Name => Store.StoreName;
+        public rdoStoreKind StoreKind => rdoStoreKind.skPstUnicode;
+        public RDOFolder RootFolder => new RDOFolder2(session, Store.Root);
+        public RDOFolder IPMRootFolder => RootFolder;
+        public RDOFolder GetDefaultFolder(rdoDefaultFolders folderType) => session.GetDefaultFolder(folderType);
+        public object Session => session;
+    }
+
+    public class RDOStores : IEnumerable
+    {
+        readonly RDOSession session;
+        internal RDOStores(RDOSession session) { this.session = session; }
+        public int Count => 1;
+        public RDOStore this[object index] => new RDOStore(session);
+        public RDOStore DefaultStore => new RDOStore(session);
+        public IEnumerator GetEnumerator() { yield return new RDOStore(session); }
+    }
+
+    public class RDOAddressEntry
+    {
+        internal RDOAddressEntry(string name, string address) { Name = name; Address = address; SMTPAddress = address; }
+        public string Name { get; }
+        public string Address { get; }
+        public string SMTPAddress { get; }
+        public string Type => "SMTP";
+        public string EntryID => Address;
+    }
+
+    public class RDOAddressBook
+    {
+        public RDOAddressEntry ResolveName(string name) => new RDOAddressEntry(name, name);
+    }
+
+    public class RDOAccounts : IEnumerable
+    {
+        public int Count => 0;
+        public IEnumerator GetEnumerator() { yield break; }
+    }
+
+    /// <summary>Extended MAPI helpers.</summary>
+    [ProgId("Redemption.MAPIUtils")]
+    public class MAPIUtils
+    {
+        public object MAPIOBJECT { get; set; }
+        public int GetIDsFromNames(object obj, string guid, object id, bool create = true) => PropertyTags.GetIDsFromNames(guid, id);
+        public object HrGetOneProp(object obj, int propTag) => obj is _MAPIProp p ? p[propTag] : null;
+        public void HrSetOneProp(object obj, int propTag, object value, bool save = false)
+        {
+            if (obj is _MAPIProp p)
+            {
+                p[propTag] = value;
+                if (save && p is RDOMail m) m.Save();
+            }
+        }
+        public void Cleanup() { }
+    }
+}
