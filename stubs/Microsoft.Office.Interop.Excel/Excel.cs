@@ -88,14 +88,26 @@ namespace Microsoft.Office.Interop.Excel
             Saved = true;
         }
 
+        /// <summary>Writes the workbook's text as a PDF (through Word's plain PDF writer's format: one text line a row).</summary>
+        public void ExportAsFixedFormat(XlFixedFormatType Type, object Filename = null, object Quality = null, object IncludeDocProperties = null,
+            object IgnorePrintAreas = null, object From = null, object To = null, object OpenAfterPublish = null, object FixedFormatExtClassPtr = null)
+        {
+            var doc = new Microsoft.Office.Interop.Word.Application().Documents.Add();
+            doc.Content.Text = Text;
+            doc.ExportAsFixedFormat(Convert.ToString(Filename), Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF);
+        }
+
         public void Close(object SaveChanges = null, object Filename = null, object RouteWorkbook = null)
         {
-            if (SaveChanges is bool save && save) Save();
+            if (SaveChanges is bool save && save || SaveChanges is XlSaveAction a && a == XlSaveAction.xlSaveChanges) Save();
             Application.Workbooks.list.Remove(this);
         }
     }
 
     public enum XlFileFormat { xlCSV = 6, xlHtml = 44, xlUnicodeText = 42, xlExcel8 = 56, xlOpenXMLWorkbook = 51, xlOpenXMLWorkbookMacroEnabled = 52, xlWorkbookDefault = 51 }
+    public enum XlFixedFormatQuality { xlQualityStandard = 0, xlQualityMinimum = 1 }
+    public enum XlSaveAction { xlSaveChanges = 1, xlDoNotSaveChanges = 2 }
+    public enum XlFixedFormatType { xlTypePDF = 0, xlTypeXPS = 1 }
     public enum XlSaveAsAccessMode { xlNoChange = 1, xlShared = 2, xlExclusive = 3 }
     public enum XlWindowState { xlMaximized = -4137, xlMinimized = -4140, xlNormal = -4143 }
 }

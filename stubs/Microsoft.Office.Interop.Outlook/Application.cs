@@ -10,7 +10,8 @@ namespace Microsoft.Office.Interop.Outlook
     [ProgId("Outlook.Application")]
     public class Application
     {
-        public NameSpace Session => new NameSpace(this);
+        public NameSpace Session => session ?? (session = new NameSpace(this));
+        NameSpace session;
         public NameSpace GetNamespace(string type) => Session;
         public string Version => "16.0.0.0";
         public string Name => "Outlook";
@@ -32,7 +33,15 @@ namespace Microsoft.Office.Interop.Outlook
         public void Quit() { }
     }
 
-    public class NameSpace
+    public interface _NameSpace
+    {
+        Accounts Accounts { get; }
+        Categories Categories { get; }
+        MAPIFolder GetDefaultFolder(OlDefaultFolders folder);
+        object GetItemFromID(string entryIDItem, object entryIDStore = null);
+    }
+
+    public class NameSpace : _NameSpace
     {
         public NameSpace(Application app) { Application = app; }
         public Application Application { get; }
@@ -60,5 +69,32 @@ namespace Microsoft.Office.Interop.Outlook
         }
         public MAPIFolder PickFolder() => null;
         public Categories Categories { get; } = new Categories();
+        public Accounts Accounts { get; } = new Accounts();
+    }
+
+    /// <summary>The mail accounts: one, the local user's, delivering into the store.</summary>
+    public class Accounts : System.Collections.IEnumerable
+    {
+        readonly Account account = new Account();
+        public int Count => 1;
+        public Account this[object index] => account;
+        public System.Collections.IEnumerator GetEnumerator() { yield return account; }
+    }
+
+    public class Account
+    {
+        public string DisplayName => System.Environment.UserName;
+        public string SmtpAddress => System.Environment.UserName + "@localhost";
+        public string UserName => System.Environment.UserName;
+        public OutlookStore DeliveryStore { get; } = new OutlookStore();
+    }
+
+    /// <summary>Outlook's Store object for the file store.</summary>
+    public class OutlookStore
+    {
+        public string StoreID => Store.StoreID;
+        public string DisplayName => Store.StoreName;
+        public MAPIFolder GetDefaultFolder(OlDefaultFolders folder) => new Folder(Store.GetDefaultFolder((int)folder));
+        public MAPIFolder GetRootFolder() => new Folder(Store.Root);
     }
 }

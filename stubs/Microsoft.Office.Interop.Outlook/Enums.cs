@@ -12,5 +12,9 @@ namespace Microsoft.Office.Interop.Outlook
     public enum OlCategoryShortcutKey { olCategoryShortcutKeyNone = 0 }
     public enum OlFormatDateTime { olFormatDateTimeShortDate = 4, olFormatDateTimeLongDate = 1, olFormatDateTimeShortDateTime = 2 }
     public enum OlFolderDisplayMode { olFolderDisplayNormal = 0, olFolderDisplayFolderOnly = 1, olFolderDisplayNoNavigation = 2 }
+    public enum OlViewType { olTableView = 0, olCardView = 1, olCalendarView = 2, olIconView = 3, olTimelineView = 4 }
+    public enum OlViewSaveOption { olViewSaveOptionThisFolderEveryone = 0, olViewSaveOptionThisFolderOnlyMe = 1, olViewSaveOptionAllFoldersOfType = 2 }
+    public enum OlWindowState { olMaximized = 0, olMinimized = 1, olNormalWindow = 2 }
+    public enum OlCategoryColor { olCategoryColorNone = -1 }
     public enum OlObjectClass { olAppointment = 26, olContact = 40, olJournal = 42, olMail = 43, olTask = 48 }
 }

@@ -25,9 +25,35 @@ namespace Microsoft.Office.Interop.Outlook
         public object MAPIOBJECT => this;
         public void Delete() => folder.Delete();
         public void Display() { }
+        public Views Views { get; } = new Views();
+        public Explorer GetExplorer(object displayMode = null) => new Explorer { CurrentFolder = this };
         public MAPIFolder MoveTo(MAPIFolder target) => new Folder(folder.MoveTo(target.folder));
         public override bool Equals(object obj) => obj is MAPIFolder f && f.folder.Equals(folder);
         public override int GetHashCode() => folder.GetHashCode();
+    }
+
+    /// <summary>A folder's views, kept while the folder object lives.</summary>
+    public class Views : IEnumerable
+    {
+        readonly List<View> list = new List<View>();
+        public int Count => list.Count;
+        public View this[object index] => index is string n ? list.FirstOrDefault(v => v.Name == n) : list[System.Convert.ToInt32(index) - 1];
+        public View Add(string Name, OlViewType ViewType, OlViewSaveOption SaveOption = OlViewSaveOption.olViewSaveOptionThisFolderEveryone)
+        {
+            var view = new View { Name = Name, ViewType = ViewType };
+            list.Add(view);
+            return view;
+        }
+        public IEnumerator GetEnumerator() => list.GetEnumerator();
+    }
+
+    public class View
+    {
+        public string Name { get; set; }
+        public OlViewType ViewType { get; internal set; }
+        public string XML { get; set; } = "";
+        public void Save() { }
+        public void Apply() { }
     }
 
     public class Folder : MAPIFolder

@@ -72,13 +72,25 @@ namespace Microsoft.Office.Interop.Outlook
         public bool Sent => Get("Sent", false);
         public bool UnRead { get => Get("UnRead", false); set => Set("UnRead", value); }
         public Recipients Recipients => new Recipients(item);
+        public Account SendUsingAccount { get; set; }
+        public MAPIFolder SaveSentMessageFolder { get; set; }
+        public MailItem Reply() => Answer("AW: ", SenderEmailAddress);
+        public MailItem ReplyAll() => Answer("AW: ", string.Join("; ", new[] { SenderEmailAddress, CC }.Where(s => s.Length > 0)));
+        public MailItem Forward() => Answer("WG: ", "");
+
+        MailItem Answer(string prefix, string to)
+        {
+            var answer = new MailItem(Store.GetDefaultFolder((int)OlDefaultFolders.olFolderDrafts).NewItem(ItemKind.Mail))
+            { Subject = prefix + Subject, Body = Body, HTMLBody = HTMLBody, To = to };
+            return answer;
+        }
 
         /// <summary>Sending files the mail under "Gesendete Elemente" (sent items) with its send time.</summary>
         public void Send()
         {
             Set("Sent", true);
             Set("SentOn", DateTime.Now);
-            item.MoveTo(Store.GetDefaultFolder((int)OlDefaultFolders.olFolderSentMail));
+            item.MoveTo(SaveSentMessageFolder?.folder ?? Store.GetDefaultFolder((int)OlDefaultFolders.olFolderSentMail));
         }
     }
 
@@ -200,6 +212,7 @@ namespace Microsoft.Office.Interop.Outlook
         internal Attachment(StoreItem.StoreAttachment attachment) { this.attachment = attachment; }
         public string FileName => attachment.FileName;
         public string DisplayName => attachment.FileName;
+        public int Position => 0;
         public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
     }
 
@@ -215,11 +228,17 @@ namespace Microsoft.Office.Interop.Outlook
     {
         public Selection Selection { get; } = new Selection();
         public MAPIFolder CurrentFolder { get; set; }
+        public View CurrentView { get; set; }
+        public OlWindowState WindowState { get; set; }
+        public object ActiveInlineResponseWordEditor => null;
+        public void Activate() { }
+        public void ClearSelection() => Selection.items.Clear();
+        public void AddToSelection(object item) => Selection.items.Add(item);
     }
 
     public class Selection : IEnumerable
     {
-        readonly List<object> items = new List<object>();
+        internal readonly List<object> items = new List<object>();
         public int Count => items.Count;
         public object this[object index] => items[Convert.ToInt32(index) - 1];
         public IEnumerator GetEnumerator() => items.GetEnumerator();
@@ -239,12 +258,13 @@ namespace Microsoft.Office.Interop.Outlook
 
     public class Categories : IEnumerable
     {
+        public void Remove(object index) => list.Remove(this[index]);
         readonly List<Category> list = new List<Category>();
         public int Count => list.Count;
         public Category this[object index] => index is string n ? list.FirstOrDefault(c => c.Name == n) : list[Convert.ToInt32(index) - 1];
         public Category Add(string name, object color = null, object shortcutKey = null)
         {
-            var c = new Category { Name = name };
+            var c = new Category { Name = name, Color = color == null ? 0 : (OlCategoryColor)System.Convert.ToInt32(color), ShortcutKey = shortcutKey == null ? 0 : (OlCategoryShortcutKey)System.Convert.ToInt32(shortcutKey) };
             list.Add(c);
             return c;
         }
@@ -255,5 +275,6 @@ namespace Microsoft.Office.Interop.Outlook
     {
         public string Name { get; set; }
         public OlCategoryShortcutKey ShortcutKey { get; set; }
+        public OlCategoryColor Color { get; set; }
     }
 }

@@ -12,5 +12,7 @@ namespace Microsoft.Office.Interop.Word
     public enum WdConstants { wdUndefined = 9999999, wdToggle = 9999998, wdForward = 1073741823, wdBackward = -1073741823 }
     public enum WdAlertLevel { wdAlertsNone = 0, wdAlertsMessageBox = -2, wdAlertsAll = -1 }
     public enum WdWindowState { wdWindowStateNormal = 0, wdWindowStateMaximize = 1, wdWindowStateMinimize = 2 }
+    public enum WdRecoveryType { wdPasteDefault = 0, wdFormatOriginalFormatting = 16, wdFormatPlainText = 22, wdUseDestinationStylesRecovery = 19, wdFormatSurroundingFormattingWithEmphasis = 20 }
+    public enum WdColorIndex { wdAuto = 0, wdBlack = 1, wdWhite = 8 }
     public enum WdReplace { wdReplaceNone = 0, wdReplaceOne = 1, wdReplaceAll = 2 }
 }

@@ -76,6 +76,8 @@ namespace Microsoft.Office.Interop.Word
         public Microsoft.Office.Core.DocumentProperties BuiltInDocumentProperties { get; } = new Microsoft.Office.Core.DocumentProperties();
         public MailMerge MailMerge { get; } = new MailMerge();
         public Range Range(object Start = null, object End = null) => Content;
+        public Paragraphs Paragraphs => Content.Paragraphs;
+        public InlineShapes InlineShapes { get; } = new InlineShapes();
 
         internal static string ReadText(string path)
         {
@@ -155,7 +157,41 @@ namespace Microsoft.Office.Interop.Word
         public Find Find => new Find(this);
         public void InsertBefore(string Text) => text = Text + text;
         public void InsertAfter(string Text) => text += Text;
+        public void InsertParagraphAfter() => text += Environment.NewLine;
+        public void InsertParagraphBefore() => text = Environment.NewLine + text;
+        public int Start => 0;
+        public int End => text.Length;
+        public Font Font { get; } = new Font();
+        public Paragraphs Paragraphs => new Paragraphs(this);
+        public void Select() { }
+        /// <summary>Pastes the text that Selection.Copy took.</summary>
+        public void Paste() => text += Clipboard.Text;
     }
+
+    static class Clipboard { internal static string Text = ""; }
+
+    /// <summary>The paragraphs of a range; the last one is the text after the last line break.</summary>
+    public class Paragraphs
+    {
+        readonly Range range;
+        internal Paragraphs(Range range) { this.range = range; }
+        public int Count => range.text.Split('\n').Length;
+        public Paragraph Last => new Paragraph(range);
+        public Paragraph First => new Paragraph(range);
+    }
+
+    public class Paragraph
+    {
+        // The last paragraph ends the owner range, so writing after it writes at the owner's end.
+        internal Paragraph(Range owner) { Range = owner; }
+        public Range Range { get; }
+        public ParagraphFormat Format { get; } = new ParagraphFormat();
+    }
+
+    public class ParagraphFormat { public Shading Shading { get; } = new Shading(); }
+    public class Shading { public WdColorIndex BackgroundPatternColorIndex { get; set; } = WdColorIndex.wdAuto; }
+    public class Font { public WdColorIndex ColorIndex { get; set; } public float Size { get; set; } = 11; }
+    public class InlineShapes : IEnumerable { public int Count => 0; public IEnumerator GetEnumerator() { yield break; } }
 
     public class Selection
     {
@@ -164,6 +200,13 @@ namespace Microsoft.Office.Interop.Word
         public Find Find => new Find(document?.Content);
         public Range Range => document?.Content;
         public string Text { get => document?.Content.Text; set { if (document != null) document.Content.Text = value; } }
+        public int Start { get; set; }
+        public int End { get => document?.Content.text.Length ?? 0; set { } }
+        public InlineShapes InlineShapes => document?.InlineShapes;
+        public void WholeStory() { }
+        public void Copy() => Clipboard.Text = Text ?? "";
+        public void InsertAfter(string Text) => document?.Content.InsertAfter(Text);
+        public void PasteAndFormat(WdRecoveryType Type) => document?.Content.Paste();
     }
 
     public class Find

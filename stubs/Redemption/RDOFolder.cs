@@ -7,20 +7,19 @@ using MailStore;
 
 namespace Redemption
 {
-    /// <summary>Any MAPI object with properties addressed by tag or DASL name.</summary>
-    public abstract class _MAPIProp
+    /// <summary>Any MAPI object with properties addressed by tag or DASL name (Fields).</summary>
+    public interface _MAPIProp
     {
-        public abstract object this[object propTag] { get; set; }
-        public object get_Fields(object propTag) => this[propTag];
-        public void set_Fields(object propTag, object value) => this[propTag] = value;
-        public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
-        public object MAPIOBJECT => this;
+        object this[object propTag] { get; set; }
+        int GetIDsFromNames(string guid, object id);
+        object MAPIOBJECT { get; }
     }
 
     public interface IRDOFolder
     {
         object this[object propTag] { get; set; }
         string EntryID { get; }
+        rdoItemType DefaultItemType { get; }
         string Name { get; set; }
         RDOItems Items { get; }
         RDOFolders Folders { get; }
@@ -33,18 +32,21 @@ namespace Redemption
         readonly Dictionary<string, object> props = new Dictionary<string, object>();
         internal RDOFolder(RDOSession session, StoreFolder folder) { this.session = session; this.folder = folder; }
 
-        public override object this[object propTag]
+        public object this[object propTag]
         {
             get => props.TryGetValue(PropertyTags.KeyOf(propTag), out var v) ? v : null;
             set => props[PropertyTags.KeyOf(propTag)] = value;
         }
+        public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
+        public object MAPIOBJECT => this;
 
         public string EntryID => folder.EntryID;
         public string StoreID => folder.StoreID;
         public string Name { get => folder.Name; set => folder.Name = value; }
         public string Description { get => folder.Description; set => folder.Description = value; }
         public string FolderPath => folder.FolderPath;
-        public rdoItemType DefaultItemType => (rdoItemType)(int)folder.DefaultItemKind;
+        public int DefaultItemType => (int)folder.DefaultItemKind;
+        rdoItemType IRDOFolder.DefaultItemType => (rdoItemType)DefaultItemType;
         public string DefaultMessageClass => StoreItem.DefaultMessageClass(folder.DefaultItemKind);
         public rdoFolderKind FolderKind => rdoFolderKind.fkGeneric;
         public RDOFolder Parent => folder.Parent == null ? null : new RDOFolder2(session, folder.Parent);
@@ -53,6 +55,7 @@ namespace Redemption
         public RDOFolders Folders => new RDOFolders(session, folder);
         public RDOItems Items => new RDOItems(session, folder);
         public void Delete() => folder.Delete();
+        public void Save() { }
         public void MoveTo(RDOFolder destination) => folder.MoveTo(destination.folder);
         public override bool Equals(object obj) => obj is RDOFolder f && f.folder.Equals(folder);
         public override int GetHashCode() => folder.GetHashCode();
@@ -70,6 +73,8 @@ namespace Redemption
         internal RDOFolders(RDOSession session, StoreFolder parent) { this.session = session; this.parent = parent; }
         List<StoreFolder> List => parent.SubFolders().ToList();
         public int Count => List.Count;
+        public RDOFolder Item(object index) => this[index];
+        [System.Runtime.CompilerServices.IndexerName("Index")]
         public RDOFolder this[object index] =>
             index is string name
                 ? List.Where(f => string.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase)).Select(f => (RDOFolder)new RDOFolder2(session, f)).FirstOrDefault()
@@ -88,7 +93,9 @@ namespace Redemption
         internal RDOItems(RDOSession session, StoreFolder folder) { this.session = session; this.folder = folder; }
         List<RDOMail> List => list ?? (list = folder.Items().Select(i => RDOMail.Wrap(session, i)).ToList());
         public int Count => List.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
         public RDOMail this[object index] => List[Convert.ToInt32(index) - 1];
+        public RDOMail Item(object index) => this[index];
         public RDOMail Add(object type = null)
         {
             var kind = folder.DefaultItemKind;
@@ -110,7 +117,20 @@ namespace Redemption
         public RDOMail GetFirst() { pos = 0; return GetNext(); }
         public RDOMail GetNext() => pos < List.Count ? List[pos++] : null;
         /// <summary>Restrict and Find take a filter as [Property] = 'value' parts joined with AND.</summary>
-        public RDOMail Find(string filter) => List.FirstOrDefault(m => Filter.Matches(m, filter));
+        string lastFilter;
+        public RDOMail Find(string filter)
+        {
+            lastFilter = filter;
+            pos = List.FindIndex(m => Filter.Matches(m, filter)) + 1;
+            return pos > 0 ? List[pos - 1] : null;
+        }
+        public RDOMail FindNext()
+        {
+            var next = List.Skip(pos).ToList().FindIndex(m => Filter.Matches(m, lastFilter));
+            if (next < 0) { pos = List.Count; return null; }
+            pos += next + 1;
+            return List[pos - 1];
+        }
         public RDOItems Restrict(string filter) => new RDOItems(session, folder) { list = List.Where(m => Filter.Matches(m, filter)).ToList() };
         public void Remove(int index) { List[index - 1].Delete(); list = null; }
         public MAPITable MAPITable => new MAPITable(this);

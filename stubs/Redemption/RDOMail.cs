@@ -42,11 +42,13 @@ namespace Redemption
         protected T Get<T>(string name, T fallback = default(T)) => item.Get(name, fallback);
         protected void Set(string name, object value) => item[name] = value;
 
-        public override object this[object propTag]
+        public object this[object propTag]
         {
             get => PropertyTags.Read(item, propTag);
             set => PropertyTags.Write(item, propTag, value);
         }
+        public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
+        public object MAPIOBJECT => this;
 
         public string EntryID => item.EntryID;
         public RDOSession Session => session;
@@ -76,6 +78,9 @@ namespace Redemption
         public bool ReminderSet { get => Get("ReminderSet", false); set => Set("ReminderSet", value); }
         public DateTime ReminderTime { get => Get("ReminderTime", DateTime.MaxValue); set => Set("ReminderTime", value); }
         public bool ReadReceiptRequested { get => Get("ReadReceiptRequested", false); set => Set("ReadReceiptRequested", value); }
+        public int BodyFormat { get => Get("BodyFormat", 1); set => Set("BodyFormat", value); }
+        public string ReceivedByEntryID => Get("ReceivedByEntryID", "");
+        public RDOConflicts Conflicts => new RDOConflicts();
         public RDOUserProperties UserProperties => new RDOUserProperties(item);
         public RDORecipients Recipients => new RDORecipients(item);
         public RDOAttachments Attachments => new RDOAttachments(item);
@@ -138,6 +143,27 @@ namespace Redemption
         public override int GetHashCode() => (EntryID ?? "").GetHashCode();
     }
 
+    /// <summary>An S/MIME message; the store keeps none, so no item is one.</summary>
+    public class RDOEncryptedMessage : RDOMail
+    {
+        internal RDOEncryptedMessage(RDOSession session, StoreItem item) : base(session, item) { }
+        public RDOMail GetDecryptedMessage() => this;
+        public rdoEncryptionKind EncryptionKind => rdoEncryptionKind.ecUnknown;
+    }
+
+    /// <summary>Conflicting versions of an item: the file store keeps one version only.</summary>
+    public class RDOConflicts : IEnumerable
+    {
+        public int Count => 0;
+        public RDOConflict Item(object index) => throw new ArgumentOutOfRangeException(nameof(index));
+        public IEnumerator GetEnumerator() { yield break; }
+    }
+
+    public class RDOConflict
+    {
+        public RDOMail Item { get; internal set; }
+    }
+
     public class RDOContactItem : RDOMail
     {
         internal RDOContactItem(RDOSession session, StoreItem item) : base(session, item) { }
@@ -159,6 +185,18 @@ namespace Redemption
         public string MobileTelephoneNumber { get => Get("MobileTelephoneNumber", ""); set => Set("MobileTelephoneNumber", value); }
         public string HomeTelephoneNumber { get => Get("HomeTelephoneNumber", ""); set => Set("HomeTelephoneNumber", value); }
         public string BusinessFaxNumber { get => Get("BusinessFaxNumber", ""); set => Set("BusinessFaxNumber", value); }
+        public string Email1DisplayName { get => Get("Email1DisplayName", ""); set => Set("Email1DisplayName", value); }
+        public string Email2DisplayName { get => Get("Email2DisplayName", ""); set => Set("Email2DisplayName", value); }
+        public string Email3DisplayName { get => Get("Email3DisplayName", ""); set => Set("Email3DisplayName", value); }
+        public string Initials { get => Get("Initials", ""); set => Set("Initials", value); }
+        public string HomeAddress { get => Get("HomeAddress", ""); set => Set("HomeAddress", value); }
+        public string HomeAddressStreet { get => Get("HomeAddressStreet", ""); set => Set("HomeAddressStreet", value); }
+        public string HomeAddressPostalCode { get => Get("HomeAddressPostalCode", ""); set => Set("HomeAddressPostalCode", value); }
+        public string HomeAddressCity { get => Get("HomeAddressCity", ""); set => Set("HomeAddressCity", value); }
+        public string OtherAddress { get => Get("OtherAddress", ""); set => Set("OtherAddress", value); }
+        public string OtherAddressStreet { get => Get("OtherAddressStreet", ""); set => Set("OtherAddressStreet", value); }
+        public string OtherAddressPostalCode { get => Get("OtherAddressPostalCode", ""); set => Set("OtherAddressPostalCode", value); }
+        public string OtherAddressCity { get => Get("OtherAddressCity", ""); set => Set("OtherAddressCity", value); }
         public string BusinessAddress { get => Get("BusinessAddress", ""); set => Set("BusinessAddress", value); }
         public string BusinessAddressStreet { get => Get("BusinessAddressStreet", ""); set => Set("BusinessAddressStreet", value); }
         public string BusinessAddressPostalCode { get => Get("BusinessAddressPostalCode", ""); set => Set("BusinessAddressPostalCode", value); }
@@ -173,6 +211,7 @@ namespace Redemption
         public void AddPicture(string path) => item.Attachments.Add(new StoreItem.StoreAttachment { FileName = "ContactPicture.jpg", Data = File.ReadAllBytes(path) });
         public void RemovePicture() => item.Attachments.RemoveAll(a => a.FileName == "ContactPicture.jpg");
         public string BusinessCardLayoutXml { get => Get("BusinessCardLayoutXml", ""); set => Set("BusinessCardLayoutXml", value); }
+        public rdoFileUnderId FileUnderId { get => (rdoFileUnderId)Get("FileUnderId", 0); set => Set("FileUnderId", (int)value); }
         public void ResetBusinessCard() => item.Properties.Remove("BusinessCardLayoutXml");
         public void AddBusinessCardLogoPicture(string path) => item.Attachments.Add(new StoreItem.StoreAttachment { FileName = "BusinessCardLogo" + Path.GetExtension(path), Data = File.ReadAllBytes(path) });
     }
@@ -199,13 +238,38 @@ namespace Redemption
         public rdoBusyStatus BusyStatus { get => (rdoBusyStatus)Get("BusyStatus", 2); set => Set("BusyStatus", (int)value); }
         public int MeetingStatus { get => Get("MeetingStatus", 0); set => Set("MeetingStatus", value); }
         public string Organizer { get => Get("Organizer", ""); set => Set("Organizer", value); }
+        public bool IsRecurring => Get("IsRecurring", false);
+        /// <summary>The store keeps single appointments: the pattern has no occurrences beyond the appointment.</summary>
+        public RDORecurrencePattern GetRecurrencePattern() => new RDORecurrencePattern(this);
     }
 
-    public class RDOUserProperties : IEnumerable
+    public class RDORecurrencePattern
+    {
+        readonly RDOAppointmentItem appointment;
+        internal RDORecurrencePattern(RDOAppointmentItem appointment) { this.appointment = appointment; }
+        public DateTime StartTime => appointment.Start;
+        public DateTime EndTime => appointment.End;
+        public DateTime PatternStartDate => appointment.Start.Date;
+        public DateTime PatternEndDate => appointment.End.Date;
+        public bool NoEndDate => false;
+        public int Occurrences => 1;
+        public RDOAppointmentItem GetOccurrence(object dateOrIndex) =>
+            dateOrIndex is DateTime d && d.Date != appointment.Start.Date || !(dateOrIndex is DateTime) && Convert.ToInt32(dateOrIndex) != 1
+                ? throw new ArgumentException("No occurrence " + dateOrIndex) : appointment;
+    }
+
+    public interface IRDOUserProperties
+    {
+        RDOUserProperty Find(string name, object custom = null);
+        RDOUserProperty Add(string name, rdoUserPropertyType type, object addToFolderFields = null, object displayFormat = null);
+    }
+
+    public class RDOUserProperties : IRDOUserProperties, IEnumerable
     {
         readonly StoreItem item;
         internal RDOUserProperties(StoreItem item) { this.item = item; }
         public int Count => item.UserProperties.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
         public RDOUserProperty this[object index] =>
             index is string n ? Find(n) : new RDOUserProperty(item.UserProperties[Convert.ToInt32(index) - 1]);
         public RDOUserProperty Find(string name, object custom = null)
@@ -243,6 +307,7 @@ namespace Redemption
                 .Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries)
                 .Select(a => new RDORecipient(a.Trim(), i + 1))).ToList();
         public int Count => List.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
         public RDORecipient this[object index] => List[Convert.ToInt32(index) - 1];
         public RDORecipient Add(string name, int type = 1)
         {
@@ -271,6 +336,7 @@ namespace Redemption
         readonly StoreItem item;
         internal RDOAttachments(StoreItem item) { this.item = item; }
         public int Count => item.Attachments.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
         public RDOAttachment this[object index] => new RDOAttachment(item.Attachments[Convert.ToInt32(index) - 1]);
         public RDOAttachment Add(object source, object type = null, object position = null, object displayName = null)
         {
@@ -289,6 +355,8 @@ namespace Redemption
         public string FileName => attachment.FileName;
         public string DisplayName => attachment.FileName;
         public int Size => attachment.Data?.Length ?? 0;
+        public string ContentID => "";
+        public bool Hidden => false;
         public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
     }
 }

@@ -16,6 +16,9 @@ namespace Redemption
         RDOFolder GetDefaultFolder(rdoDefaultFolders folderType);
         RDOMail GetMessageFromID(string entryIDMessage, object entryIDStore = null, object flags = null);
         RDOFolder GetFolderFromID(string entryIDFolder, object entryIDStore = null, object flags = null);
+        RDOMail GetMessageFromMsgFile(string fileName, object createNew = null);
+        RDOAddressBook AddressBook { get; }
+        rdoExchangeConnectionMode ExchangeConnectionMode { get; }
     }
 
     [ProgId("Redemption.RDOSession")]
@@ -28,7 +31,8 @@ namespace Redemption
         public string ProfileName => Store.StoreName;
         public RDOAddressEntry CurrentUser => new RDOAddressEntry(Environment.UserName, Environment.UserName + "@localhost");
         public RDOStores Stores => new RDOStores(this);
-        public RDOStore DefaultStore => new RDOStore(this);
+        public RDOStore DefaultStore => new RDOStore2(this);
+        public RDOCategories Categories { get; } = new RDOCategories();
         public RDOAddressBook AddressBook => new RDOAddressBook();
         public RDOAccounts Accounts => new RDOAccounts();
         public int OutlookVersion => 16;
@@ -74,16 +78,24 @@ namespace Redemption
 
     public class RDOStore
     {
-        readonly RDOSession session;
+        protected readonly RDOSession session;
         internal RDOStore(RDOSession session) { this.session = session; }
         public string EntryID => Store.StoreID;
         public string StoreID => Store.StoreID;
         public string Name => Store.StoreName;
-        public rdoStoreKind StoreKind => rdoStoreKind.skPstUnicode;
+        public TxStoreKind StoreKind => TxStoreKind.skPstUnicode;
         public RDOFolder RootFolder => new RDOFolder2(session, Store.Root);
         public RDOFolder IPMRootFolder => RootFolder;
         public RDOFolder GetDefaultFolder(rdoDefaultFolders folderType) => session.GetDefaultFolder(folderType);
         public object Session => session;
+        public RDOFolder SearchRootFolder => RootFolder;
+        public RDOMail GetMessageFromID(string entryID, object flags = null) => session.GetMessageFromID(entryID);
+        public RDOFolder GetFolderFromPath(string path) => session.GetFolderFromPath(path);
+    }
+
+    public class RDOStore2 : RDOStore
+    {
+        internal RDOStore2(RDOSession session) : base(session) { }
     }
 
     public class RDOStores : IEnumerable
@@ -91,9 +103,11 @@ namespace Redemption
         readonly RDOSession session;
         internal RDOStores(RDOSession session) { this.session = session; }
         public int Count => 1;
-        public RDOStore this[object index] => new RDOStore(session);
+        [System.Runtime.CompilerServices.IndexerName("Index")]
+        public RDOStore this[object index] => new RDOStore2(session);
+        public RDOStore Item(object index, object unused = null) => this[index];
         public RDOStore DefaultStore => new RDOStore(session);
-        public IEnumerator GetEnumerator() { yield return new RDOStore(session); }
+        public IEnumerator GetEnumerator() { yield return new RDOStore2(session); }
     }
 
     public class RDOAddressEntry
@@ -104,17 +118,64 @@ namespace Redemption
         public string SMTPAddress { get; }
         public string Type => "SMTP";
         public string EntryID => Address;
+        public string Alias => Name;
+        public string FirstName => Name.Split(' ')[0];
+        public string LastName => Name.Contains(" ") ? Name.Substring(Name.IndexOf(' ') + 1) : "";
+        public string CompanyName => "";
+        public string Department => "";
+        public string BusinessTelephoneNumber => "";
+        public string MobileTelephoneNumber => "";
+        public string StreetAddress => "";
+        public string PostalCode => "";
+        public string City => "";
+        /// <summary>The contact in the store whose e-mail address is this entry's, or null.</summary>
+        public RDOContactItem GetContact()
+        {
+            var session = new RDOSession();
+            var item = Store.AllFolders().Where(f => f.DefaultItemKind == ItemKind.Contact).SelectMany(f => f.Items())
+                .FirstOrDefault(i => string.Equals(i.Get("Email1Address", ""), Address, StringComparison.OrdinalIgnoreCase));
+            return item == null ? null : (RDOContactItem)RDOMail.Wrap(session, item);
+        }
     }
 
     public class RDOAddressBook
     {
-        public RDOAddressEntry ResolveName(string name) => new RDOAddressEntry(name, name);
+        public RDOAddressEntry ResolveName(string name, object showDialog = null, object parentWnd = null) => new RDOAddressEntry(name, name);
+        /// <summary>The address book dialog: nobody picks anyone here, so it returns no recipients.</summary>
+        public RDORecipients ShowAddressBook(object recipients = null, object title = null, object oneAddress = null, object forceResolution = null,
+            object recipLists = null, object toLabel = null, object ccLabel = null, object bccLabel = null, object parentWindow = null) => null;
     }
 
     public class RDOAccounts : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }
+    }
+
+    /// <summary>Outlook's master category list.</summary>
+    public class RDOCategories : IEnumerable
+    {
+        readonly List<RDOCategory> list = new List<RDOCategory>();
+        public int Count => list.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
+        public RDOCategory this[object index] =>
+            index is string n ? list.FirstOrDefault(c => string.Equals(c.Name, n, StringComparison.OrdinalIgnoreCase)) : list[Convert.ToInt32(index) - 1];
+        public RDOCategory Item(object index) => this[index];
+        public RDOCategory Add(string name, object color = null, object shortcutKey = null)
+        {
+            var c = this[name];
+            if (c == null) list.Add(c = new RDOCategory { Name = name });
+            return c;
+        }
+        public void Remove(object index) => list.Remove(this[index]);
+        public IEnumerator GetEnumerator() => list.GetEnumerator();
+    }
+
+    public class RDOCategory
+    {
+        public string Name { get; set; }
+        public int Color { get; set; }
+        public rdoCategoryShortcutKey ShortcutKey { get; set; }
     }
 
     /// <summary>Extended MAPI helpers.</summary>
