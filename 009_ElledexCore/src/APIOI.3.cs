@@ -10,7 +10,7 @@ using Path = System.IO.Path;
 
 namespace Elledex.Core
 {
-    public sealed partial class APIOI{
+    public static partial class APIOI{
         public static MoveToAPIResult MoveToAPI(ActivityItem activityitem, Documents.FileNameOptions options, string sourceFileName, string destFileName, ContactItem contact = null, bool openDocument = false, bool createvars = false, ActivityEntry entry = null, bool doNotShowErrors = false, int maxCountOverRide = 0, bool overrideFile = false)
         {
  

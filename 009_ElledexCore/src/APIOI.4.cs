@@ -5,7 +5,6 @@ using System.Linq;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Reflection;
 
 namespace Elledex.Core
 {

@@ -11,7 +11,7 @@ using System.Windows.Forms;
 
 namespace Elledex.Core {
 
-    public sealed partial class APIOI
+    public static partial class APIOI
     {
         /// <summary>
         /// Runs the whole set-up once; any failure inside the outer try ends it quietly by setting

@@ -11,7 +11,7 @@ using System.Threading.Tasks;
 
 namespace Elledex.Core
 {
-    public sealed partial class APIOI
+    public static partial class APIOI
     {
         public static bool CheckIfAPIDrive(string path, bool checkIfinRootFolder = false)
         {

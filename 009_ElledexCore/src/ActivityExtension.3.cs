@@ -3,15 +3,13 @@ using System.Windows.Forms;
 using Elledex.Core;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Core.OutlookHelper;
-using Elledex.Core.Views;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraSplashScreen;
 using Microsoft.VisualBasic;
-using Microsoft.WindowsAPICodePack.Dialogs;
 using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core

@@ -7,7 +7,7 @@ using PGK.Extensions;
 using Activity = Elledex.Core.Items.ActivityItem;
 using TaskStatus = Elledex.Core.Items.OutlookTaskStatus;
 using Outlook = Common.Outlook;
-using APIOI;
+using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 
 namespace Elledex.Core

@@ -1,16 +1,12 @@
-using Common;
-using Common.Extensions;
+using static Elledex.Core.Common;
 using DevExpress.XtraReports;
 using DevExpress.XtraReports.Parameters;
 using DevExpress.XtraReports.UI;
-using Elledex.Core.Extensions;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
-using Elledex.ScriptingAssembly;
+using static Elledex.Core.Items.MasterData;
 using NLog;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Diagnostics.Backends.NLog;
 using System;
 using System.Linq;
 

@@ -7,7 +7,7 @@ using MDBCore = Elledex.Core.Items.MasterData;
 
 namespace Elledex.Core
 {
-    public class AppointmentController
+    public partial class AppointmentController
     {
         /// <summary>
         /// The group EndZahl takes the digits at the end of the text.

@@ -8,13 +8,8 @@ using System.Reactive.Subjects;
 using System.Runtime.InteropServices;
 using DevExpress.Printing.Core.Native;
 using Elledex.Core.Items;
-using Elledex.Diagnostics;
-using Elledex.Documentation;
 using Elledex.Printing;
 using Elledex.Transfer;
-using Elledex.Windows;
-using Elledex.Windows.Forms;
-using Elledex.Windows.Forms.PostmasterExtension;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -22,15 +17,11 @@ using Microsoft.Win32;
 using Newtonsoft.Json;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Model;
-using PostSharp.Reflection;
-using SecurityManager.Client.Engine;
-using System.Backup.Support;
 
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
 
         public static bool IsOLx64()

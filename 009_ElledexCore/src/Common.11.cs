@@ -21,7 +21,7 @@ using System.Collections.Concurrent;
 using DevExpress.XtraBars.Docking;
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
 
 

@@ -5,14 +5,13 @@ using System.Linq;
 using DevExpress.XtraEditors;
 using Microsoft.Win32;
 using Microsoft.VisualBasic.CompilerServices;
-using Microsoft.WindowsAPICodePack.Shell;
 
 namespace Elledex.Core
 {
     /// <summary>
     /// The main class with all common function for Outlook Elledex
     /// </summary>
-    public sealed partial class Common
+    public static partial class Common
     {
         /// <summary>
         /// Checks for Updates.

@@ -5,7 +5,7 @@ using Elledex.Core.Items;
 
 namespace Elledex.Core;
 
-public sealed partial class Common
+public static partial class Common
 {
 	/// <summary>
 	/// Prefix matching is ordinal-by-culture StartsWith and case-sensitive; a null subject throws.

@@ -11,7 +11,7 @@ using System.Linq;
 
 namespace Elledex.Core
 {
-	public sealed partial class Common
+	public static partial class Common
 	{
 		/// <summary>
 		/// Logs the text with the user and a timestamp, then optionally shows only the plain text

@@ -5,16 +5,13 @@ using Microsoft.VisualBasic;
 using System.Linq;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
-using Elledex.Core.Enums;
-using Elledex.Core.Extensions;
 using PostSharp.Patterns.Diagnostics;
 using System.Data.OleDb;
 using Elledex.Core.My;
-using ALM512;
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
 
         #region Public Methods

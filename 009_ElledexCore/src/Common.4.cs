@@ -6,7 +6,7 @@ using Microsoft.VisualBasic;
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
         // collect GC            
         public static void GCCollect(int delay = 0)

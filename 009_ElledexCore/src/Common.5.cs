@@ -6,11 +6,10 @@ using System.Threading;
 namespace Elledex.Core
 {
     #region Namespace direktives
-    using PostSharp.ImplementationDetails.GeneratedAspects;
     using static Microsoft.VisualBasic.Interaction;
     #endregion
         
-    public sealed partial class Common
+    public static partial class Common
     {
         #region Methods Listening
 

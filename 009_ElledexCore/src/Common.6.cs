@@ -6,7 +6,7 @@ using System.Windows.Input;
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
         internal static void SetLicenceInfo(LicenceInfo li)
         {

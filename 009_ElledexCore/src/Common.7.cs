@@ -4,7 +4,7 @@ using Microsoft.VisualBasic;
 
 namespace Elledex.Core;
 
-public sealed partial class Common
+public static partial class Common
 {
     #region Table Managing
 

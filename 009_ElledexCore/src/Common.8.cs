@@ -6,7 +6,7 @@ using System.Windows.Forms;
 
 namespace Elledex.Core {
 
-public sealed partial class Common {
+public static partial class Common {
 
 	/// <summary>
 	/// Reads each indexed entry's body text once per distinct EntryID, advancing progress one step

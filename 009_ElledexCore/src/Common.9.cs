@@ -1,7 +1,4 @@
 using Elledex.Core.Configuration;
-using Elledex.Core.Enums;
-using Elledex.Core.Extensions;
-using Elledex.Core.Incubator;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using PGK.Extensions.Controls;
@@ -17,7 +14,7 @@ using System.Windows.Forms;
 namespace Elledex.Core
 {
 
-    public sealed partial class Common
+    public static partial class Common
     {
 
         /// <summary>

@@ -9,7 +9,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
         public static int GetOutlookVersion()
         {

@@ -1,9 +1,9 @@
 using System;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
-using Elledex.Core.Configuration.Config;
+using static Elledex.Core.Configuration.Config;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;
 

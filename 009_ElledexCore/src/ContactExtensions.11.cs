@@ -1,4 +1,4 @@
-using Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;

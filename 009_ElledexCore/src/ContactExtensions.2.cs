@@ -6,7 +6,7 @@ using PostSharp.Patterns.Diagnostics;
 namespace Elledex.Core
 {
     [Microsoft.VisualBasic.CompilerServices.StandardModule]
-    public sealed partial class ContactExtensions
+    public static partial class ContactExtensions
     {
         /// <summary>
         /// Compares country, city, postal code and street as exact, case-sensitive text (binary

@@ -3,7 +3,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Text.RegularExpressions;
-using Extensions;
 using System.Windows.Forms;
 using Elledex.Core;
 using static Elledex.Core.GlobalFunctions;

@@ -5,7 +5,7 @@ using Elledex.Core.Items;
 
 namespace Elledex.Core
 {
-    public sealed partial class ContactExtensions
+    public static partial class ContactExtensions
     {
 
         public static void SetTitleFromIndex(ContactItem obj)

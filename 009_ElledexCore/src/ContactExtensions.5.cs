@@ -15,8 +15,7 @@ using Common = Elledex.Core.My.Common;
 
 namespace Elledex.Core;
 
-[StandardModule]
-public sealed class ContactExtensions
+public static partial class ContactExtensions
 {
     
     /// <summary>

@@ -7,7 +7,7 @@ using System.Threading;
 
 namespace Elledex.Core
 {
-    public sealed partial class ContactExtensions
+    public static partial class ContactExtensions
     {
 
         private static NominatimSearchResults.placeRow GetNominatimSearchResult(string country, string plz, string city, string street)

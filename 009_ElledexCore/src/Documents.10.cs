@@ -1,10 +1,8 @@
 using DevExpress.XtraReports.Design;
 using Elledex.Common;
-using Elledex.Core.ExtensionMethods;
 using Elledex.Core.Items;
 using Elledex.Core.My;
 using Elledex.Forms;
-using Elledex.Core.Properties;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Newtonsoft.Json.Linq;

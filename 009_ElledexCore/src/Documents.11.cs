@@ -6,7 +6,6 @@ using System.Linq;
 using System.Reflection;
 using Elledex.Core.Items;
 using Elledex.Core.Items.Properties;
-using PostSharp.ImplementationDetails.GeneratedAspects;
 
 namespace Elledex.Core;
 

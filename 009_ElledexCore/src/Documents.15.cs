@@ -1,5 +1,4 @@
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Reflection;
 using System.Runtime.InteropServices;
 namespace Elledex.Core
 {

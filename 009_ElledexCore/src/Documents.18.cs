@@ -2,18 +2,9 @@
 
 using DevExpress.Utils.Locations;
 using DevExpress.XtraRichEdit.Import.Doc;
-using Elledex.Core.Enums.OptionSets;
-using Elledex.Core.Scripting;
-using Elledex.Core.Security.Signatures;
 using Elledex.Enums;
-using Elledex.Export;
 using Microsoft.Office.Interop.Word;
-using Microsoft.Vbe.Interop;
 using Microsoft.VisualBasic;
-using Microsoft.WindowsAPICodePack.Dialogs.Physical;
-using PostSharp.Patterns.Diagnostics.ImplementationDetails;
-using PostSharp.Reflection;
-using printing;
 using System;
 using System.DirectoryServices.ActiveDirectory;
 using System.Drawing.Printing;
@@ -29,7 +20,6 @@ using System.Security.Cryptography;
 using System.Security.Policy;
 using System.Windows.Forms;
 using System.Xml.Schema;
-using ZXing;
 using Path = System.IO.Path;
 
 #endregion

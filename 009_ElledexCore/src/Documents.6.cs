@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using System.IO;
-using Elledex.Items;
 
 using Microsoft.VisualBasic;
 using PGK.Extensions;

@@ -1,10 +1,9 @@
 using DevExpress.Xpo;
 using DevExpress.XtraGrid.Views.Grid;
-using Elledex.Core.Enums;
 using Elledex.Core.Items;
 using System;
 using System.Collections.Generic;
-using Elledex.Core.Configuration.Views;
+using static Elledex.Core.Configuration.Views;
 using Microsoft.VisualBasic.CompilerServices;
 using System.Drawing.Design;
 using System.Linq;

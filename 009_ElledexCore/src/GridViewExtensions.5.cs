@@ -10,7 +10,7 @@ using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core
 {
-    public sealed partial class GridViewExtensions
+    public static partial class GridViewExtensions
     {
         public static void SetColumnNamesToFieldNames(ColumnView view)
         {

@@ -9,7 +9,7 @@ using DevExpress.XtraGrid.Views.Grid;
 
 namespace Elledex.Core
 {
-	public sealed partial class GridViewExtensions
+	public static partial class GridViewExtensions
 	{
 		/// <summary>
 		/// An existing column is reused, so repeated calls add no duplicates.

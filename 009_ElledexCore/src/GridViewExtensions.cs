@@ -11,7 +11,7 @@ namespace Elledex.Core;
 /// <summary>
 /// This is a Module
 /// </summary>
-public sealed partial class GridViewExtensions
+public static partial class GridViewExtensions
 {
 
     #region Accessors

@@ -1,4 +1,3 @@
-using Elledex.Core.Items.DbAnbindung;
 using Elledex.Core.Items;
 using Elledex.Core;
 using Microsoft.VisualBasic;

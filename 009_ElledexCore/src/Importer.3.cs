@@ -8,7 +8,7 @@ using Redemption;
 using System.Linq;
 using System.Reflection;
 using Elledex.Core.Items;
-using Elledex.Core.Configuration.Config;
+using static Elledex.Core.Configuration.Config;
 using PostSharp.Patterns.Diagnostics;
 using System.Threading;
 

@@ -1,6 +1,6 @@
 using DevExpress.XtraSplashScreen;
-using Elledex.Core.Configuration.Config;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;

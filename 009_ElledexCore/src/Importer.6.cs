@@ -1,6 +1,4 @@
-using Elledex.Core.Extensions;
 using Elledex.Core.Items;
-using ElledexImportSettings.Profile;
 using Microsoft.VisualBasic;
 using PostSharp.Patterns.Diagnostics;
 using System;
@@ -22,7 +20,7 @@ namespace Elledex.Core
         /// when the item is null or any step throws; the error is then shown to the user and the
         /// import goes on.
         /// </summary>
-        private T GetImportItem<T>(T item, ICollection<Mapping> importMappings, ICollection<Mapping> mailImportPropValues) where T : Thinktecture.DataObjectModel.DataObject
+        private T GetImportItem<T>(T item, ICollection<ElledexImportSettings.Profile.Mapping> importMappings, ICollection<ElledexImportSettings.Profile.Mapping> mailImportPropValues) where T : Thinktecture.DataObjectModel.DataObject
         {
             // The state carries the current property name so the match delegates and the error
             // message can both see it.
@@ -201,7 +199,7 @@ namespace Elledex.Core
         /// Sets the value on each user property row that has a mapping with a non-empty value;
         /// dates and yes/no values are converted as in field mapping.
         /// </summary>
-        private static void SetUserProperties(ref dsUserProperties.UserPropertyDataTable ups, ICollection<Mapping> mailImportPropValues)
+        private static void SetUserProperties(ref dsUserProperties.UserPropertyDataTable ups, ICollection<ElledexImportSettings.Profile.Mapping> mailImportPropValues)
         {
             UserPropertyMatcher matcher = default;
 

@@ -13,7 +13,6 @@ using DevExpress.Xpo;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Redemption;
-using SecurityManager.Security;
 
 namespace Elledex.Core
 {

@@ -3,7 +3,7 @@ using System.Collections.Concurrent;
 using System.Runtime.CompilerServices;
 using System.Threading;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Thinktecture.DataObjectModel;

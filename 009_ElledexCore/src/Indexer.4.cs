@@ -2,7 +2,6 @@ using System;
 using System.Data;
 using System.IO;
 using Microsoft.VisualBasic.CompilerServices;
-using System.Data.SqlServerCe;
 using DevExpress.Xpo;
 using DevExpress.Xpo.DB;
 using DevExpress.Xpo.Metadata;

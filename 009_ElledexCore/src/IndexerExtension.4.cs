@@ -23,14 +23,14 @@ using System.Runtime.Versioning;
 
 using PGK.Extensions.StringExtension;
 using PGK.Extensions.OutlookExtension;
-using PGK.Extensions.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 using PGK.Extensions.UnitOfWorkExtension;
 using PGK.Extensions.TypeExtension;
 using PGK.Extensions.IndexerExtension;
 
 namespace Elledex.Core;
 
-internal sealed partial class IndexerExtension
+internal static partial class IndexerExtension
 {
 
     public static void SaveItemToIndexByEntryID<XPO>(RDOSession session, string entryID) where XPO : XPOBaseItem

@@ -9,7 +9,6 @@ using Redemption;
 using static PGK.Extensions.EnumerableExtensions;
 using static PGK.Extensions.StringExtensions;
 using static Elledex.Core.MappingExtensions;
-using Elledex.Practice.Core;
 
 namespace Elledex.Core
 {

@@ -13,7 +13,6 @@ using DevExpress.Xpo.Metadata;
 using Redemption;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
-using Elledex.Core.Items.Entities;
 using PostSharp.Patterns.Diagnostics;
 
 

@@ -26,7 +26,7 @@ using Elledex.Core.Items;
 
 namespace Elledex.Core
 {
-  internal sealed partial class IndexerExtension
+  internal static partial class IndexerExtension
   {
     [Log]
     private static void DeleteVerteilerItems(IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders)

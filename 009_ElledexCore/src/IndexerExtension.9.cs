@@ -1,5 +1,5 @@
 using DevExpress.Xpo;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using System;

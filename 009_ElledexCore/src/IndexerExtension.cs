@@ -12,7 +12,7 @@ using Elledex.Core;
 namespace Elledex.Core
 {
     [StandardModule]
-    internal sealed partial class IndexerExtension
+    internal static partial class IndexerExtension
     {
         /// <summary>
         /// Copies distribution-list and mail-merge values from items in the folder into their

@@ -8,7 +8,6 @@ using System.Collections.Generic;
 using System.Linq;
 using Microsoft.VisualBasic.CompilerServices;
 using Microsoft.Win32;
-using Elledex.ZE.ReportingEngine;
 using OlBodyFormat = Microsoft.Office.Interop.Outlook.OlBodyFormat;
 using NLog;
 using PostSharp.Patterns.Diagnostics;

@@ -1,22 +1,13 @@
-using Elledex.Core.TransactionProcessing;
-using Elledex.Core.UIConstraint;
-using Elledex.Core.SearchControls;
 using Elledex.Core.Items;
 using PGK.Extensions;
 using System;
 using System.Collections.Generic;
 using System.Runtime.CompilerServices;
 using System.Threading;
-using Elledex.Core.Services;
-using Elledex.Core.Login;
 using NLog;
 using Elledex.Enums;
-using System.Data.SqlServerCe;
-using Elledex.Core.UIConstraint.UIConstraints;
 using Microsoft.VisualBasic.ApplicationServices;
 using PostSharp.Patterns.Diagnostics;
-using Elledex.Core.EventHandlers;
-using Elledex.Core.Events;
 
 namespace Elledex.Core
 {

@@ -1,14 +1,11 @@
 using DevExpress.XtraPrinting;
-using Elledex.Core.Managers;
 using Elledex.Core.Configuration;
-using Elledex.Core.Printing;
 using Microsoft.VisualBasic;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;
 using System;
 using System.ComponentModel.Design;
 using System.Data.SqlClient;
-using System.Data.SqlServerCe;
 using System.IO;
 using System.Net.Http;
 using System.Reactive.Linq;
@@ -17,9 +14,6 @@ using System.Web;
 using System.Xml.Serialization;
 using Elledex.Contracts;
 using System.Threading.Tasks;
-using GPOClasses;
-using Microsoft.WindowsAPICodePack.Shell;
-using SecurityManager_2005;
 
 namespace Elledex.Core
 {

@@ -1,4 +1,3 @@
-using Elledex.Items;
 
 using System.Collections.Generic;
 using System.Linq;

@@ -1,12 +1,10 @@
 using Elledex.Core;
-using Elledex.Core.ExtensionMethods;
 using Elledex.Enums;
 using Newtonsoft.Json;
 using Redemption;
 using System.Collections.Generic;
 using System.Linq;
 using System.Xml.Serialization;
-using CoreProject.ExtensionMethods;
 
 namespace Elledex.Core
 {

@@ -1,5 +1,3 @@
-using Elledex.DataAccess.Outlook.Config.Mapping.Property;
-using Elledex.DataAccess.Outlook.Config.Profile.Property;
 
 using System;
 using System.Collections.Generic;

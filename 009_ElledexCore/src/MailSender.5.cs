@@ -1,9 +1,7 @@
 using System;
 using Word = Microsoft.Office.Interop.Word;
 using Microsoft.Office.Interop.Outlook;
-using Documents;
-using Extensions.Miscellaneous;
-using Extensions.Outlook;
+using static Elledex.Core.Documents;
 using NLog;
 using Elledex.Core.Configuration;
 using System.Windows.Forms;

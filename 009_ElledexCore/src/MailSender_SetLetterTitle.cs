@@ -2,12 +2,11 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
-using Common;
+using static Elledex.Core.Common;
 using DevExpress.Xpo;
 using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Core.OutlookHelper;
-using Elledex.Core.PGKUtilitys;
 using Microsoft.VisualBasic.CompilerServices;
 using Outlook = Microsoft.Office.Interop.Outlook;
 

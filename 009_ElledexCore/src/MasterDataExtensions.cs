@@ -8,7 +8,6 @@ using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraGrid.Views.Grid;
-using ExtensionDictionary;
 using Microsoft.VisualBasic.CompilerServices;
 using Elledex.Core.Items;
 using static Elledex.Core.Common;

@@ -8,7 +8,7 @@ using System.Linq;
 
 namespace Elledex.Core
 {
-public sealed partial class RDOExtension
+public static partial class RDOExtension
 {
     /// <summary>
     /// Get the contact photo

@@ -7,7 +7,7 @@ using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         // ***
         // *** Holt den Typ des Speicherorts (also PST, TEMP etc.)

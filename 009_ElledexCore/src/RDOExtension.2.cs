@@ -3,14 +3,13 @@ using Elledex.Core.Configuration;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Redemption;
-using ReflectionExtension;
 using System.Collections.Generic;
 
 namespace Elledex.Core
 {
     [StandardModule]
     [HideModuleName]
-    public static class RDOExtension
+    public static partial class RDOExtension
     {
         /// <summary>
         /// Each element is released, and afterwards the sequence is cast to List&lt;T&gt; and

@@ -8,12 +8,11 @@ using System.Runtime.CompilerServices;
 using Folders = Elledex.Core.Configuration.Config.OutlookConfig.OLFolderConfig;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;
-using Elledex.Core.Windows.Forms;
 using Elledex.Core.Items;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         [Log]
         public static RDOContactItem CreateContactItem(RDOSession session, string folderPath = "")

@@ -12,7 +12,7 @@ using System.Runtime.CompilerServices;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         [Log]
         public static void SaveElledexItem(RDOSession obj, ActivityItem item, bool writeAll = false)

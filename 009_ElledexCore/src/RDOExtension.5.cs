@@ -5,7 +5,6 @@ using System.Data.OleDb;
 using System.Linq;
 using System.Runtime.CompilerServices;
 using Elledex.Core;
-using Elledex.General;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
@@ -13,7 +12,7 @@ using Redemption;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         public static int GetCount(MAPITable mtbl, string whereStatement)
         {

@@ -6,7 +6,7 @@ using Redemption;
 
 namespace Elledex.Core;
 
-public sealed partial class RDOExtension
+public static partial class RDOExtension
 {
     /// <summary>
     /// Returns true for any RDOEncryptedMessage, which includes clear-signed mail; pass

@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using Elledex.Core;
-using Elledex.Core.Options;
 using Redemption;
 using static Elledex.Core.OutlookExtension;
 

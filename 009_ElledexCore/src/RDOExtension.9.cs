@@ -7,7 +7,7 @@ using Redemption;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         /// <summary>
         /// Writes the entries onto the mail through the controller's task-item path; the mail is

@@ -2,12 +2,11 @@ using System;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Diagnostics.Backends.NLog;
 using Redemption;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         /// <summary>
         /// Builds the quoted schema form used in a DASL filter; the quotes are part of the string

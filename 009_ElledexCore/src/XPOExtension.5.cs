@@ -6,7 +6,7 @@ using System.Runtime.CompilerServices;
 
 namespace Elledex.Core
 {
-	public sealed partial class XPOExtension
+	public static partial class XPOExtension
 	{
 		public static XPOContact ReloadContactByKey(Session obj, int oid)
 		{

@@ -1,4 +1,4 @@
-using Common;
+using static Elledex.Core.Common;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo;
 using Elledex.Core.Items;

@@ -1,7 +1,4 @@
 using System.Xml.Serialization;
-using Elledex.Core.Enums;
-using Elledex.Core.Models.Intern;
-using Elledex.Core.Models.IT4_2;
 using Elledex.Enums;
 using PostSharp.Patterns.Diagnostics;
 using VerteilerEnums = Elledex.Core.Enums.Verteiler;

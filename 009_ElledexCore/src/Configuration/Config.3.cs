@@ -1,4 +1,3 @@
-using Elledex.Core.Controls;
 using Elledex.Enums;
 using Newtonsoft.Json;
 

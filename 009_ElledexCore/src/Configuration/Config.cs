@@ -1,5 +1,4 @@
 using Elledex.Core.Configuration;
-using Elledex.Core.Outlook;
 using Elledex.Enums;
 using PGK.Extensions;
 using PostSharp.Patterns.Diagnostics;

@@ -1,8 +1,7 @@
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
-using Elledex.Extensions;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 using Redemption;
@@ -15,7 +14,7 @@ using Categories = Microsoft.Office.Interop.Outlook.Categories;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         /// <summary>
         /// For each entry ID, this collects stored contacts matching the sender or, for sent mail,

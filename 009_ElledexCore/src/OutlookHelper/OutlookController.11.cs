@@ -1,7 +1,5 @@
-using Elledex.Core.CrmController;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
-using Elledex.Core.WebServiceContactProvider;
+using static Elledex.Core.Items.MasterData;
 using Redemption;
 using System;
 using System.Collections.Generic;
@@ -11,7 +9,7 @@ using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         /// <summary>
         /// Fügt die Outlook Kategorien mit der Versandart der Kontakt Kategorien zusammen

@@ -9,9 +9,9 @@ namespace Elledex.Core.OutlookHelper
     using Microsoft.Win32;
     using Redemption;
 
-    using Elledex.Core.Items.MasterData;
+    using static Elledex.Core.Items.MasterData;
 
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         public static void ModifyShortcutCategorie(Category cat)
         {

@@ -1,4 +1,4 @@
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using PostSharp.Patterns.Diagnostics;
 using Redemption;
@@ -7,7 +7,7 @@ using System.Reflection;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         [Log]
         public static User GetUserFromRDOAddressEntry(RDOAddressEntry item)

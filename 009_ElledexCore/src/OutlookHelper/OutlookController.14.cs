@@ -10,7 +10,7 @@ using Redemption;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         /// <summary>
         /// Es wird die Outlook-Adresse aus der X400- Adresse ausgelesen.

@@ -7,7 +7,6 @@ using Thinktecture.DataObjectModel;
 using static Elledex.Core.OutlookHelper.OutlookExtension;
 using static Elledex.Core.Configuration.OIConfiguration;
 using System.Runtime.CompilerServices;
-using GH.Extensions;
 using static Elledex.Core.Helper.MiscellaneousExtension;
 using static Elledex.Core.OutlookHelper.RDOExtension;
 using static Elledex.Core.OutlookHelper.ContactItemExtension;
@@ -19,7 +18,7 @@ using Elledex.Core.Items.Properties;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         #region #AUFGABE#
         /// <summary>

@@ -2,16 +2,9 @@ using System.Threading;
 using PGK.Extensions.BasicExtensions;
 using PGK.Extensions.ValueTypeExtensions;
 using PGK.Extensions.ReferenceTypeExtensions;
-using Elledex.Core.ListExtensions;
-using Elledex.Core.EnumerableExtensions;
-using Elledex.Core.Extensions;
 using Elledex.Core.MyOutlook;
-using Elledex.Core.DataBase;
 using Elledex.Core.Items;
-using Elledex.Main;
 using Elledex.Enums;
-using Maintenance.Updates;
-using OIInterfaces;
 using Redemption;
 using System;
 using System.Drawing;
@@ -26,7 +19,7 @@ using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         public static void SaveContactItem(ContactItem item, bool writeAll, RDOSession session = null)
         {

@@ -1,23 +1,20 @@
 using System;
 using System.Data.SqlClient;
 using System.Runtime.CompilerServices;
-using Elledex.Contracts.Workflow;
 using Elledex.Core.Items;
 using Elledex.Core.My;
 using Elledex.Enums;
 using Elledex.Transfer;
-using Elledex.Transfer.Model;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.VisualBasic.CompilerServices;
 using Microsoft.Win32;
 using PGK.Extensions;
 using Redemption;
-using SecurityManager;
 using Exception = System.Exception;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         /// <summary>
         /// Deletes the conflicting copies of a contact and their entries in the Conflicts folder.

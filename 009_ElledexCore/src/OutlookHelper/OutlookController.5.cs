@@ -6,7 +6,7 @@ using System.Threading.Tasks;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         [Log]
         public static void DeleteFormDescription()

@@ -7,7 +7,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Core.OutlookHelper;
 
-public partial class OutlookController
+public static partial class OutlookController
 {
     public static bool CheckFolderIsMail(string folderName)
     {

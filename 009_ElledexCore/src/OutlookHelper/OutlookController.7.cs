@@ -6,13 +6,13 @@ using DevExpress.XtraSplashScreen;
 using PGK.Extensions;
 using Redemption;
 using Outlook = Microsoft.Office.Interop.Outlook;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 
 
 namespace Elledex.Core.OutlookHelper
 {
 
-    public partial class OutlookController
+    public static partial class OutlookController
 
     {
 

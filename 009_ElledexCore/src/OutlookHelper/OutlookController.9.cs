@@ -8,7 +8,7 @@ using Thinktecture.DataObjectModel;
 using Outlook = Microsoft.Office.Interop.Outlook;
 namespace Elledex.Core.OutlookHelper
 {
-  public partial class OutlookController
+  public static partial class OutlookController
   {
     
     public static string GetSubjectByEntryID(string eid)

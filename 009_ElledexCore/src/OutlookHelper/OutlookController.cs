@@ -6,7 +6,7 @@ using System.Collections.Generic;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         
 public static ActivityItem GetActivityItemFromOlTask(string entryId, ActivityItem item = null, bool showErrorMsg = true, string storeID = null)

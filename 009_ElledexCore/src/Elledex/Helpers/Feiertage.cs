@@ -1,12 +1,8 @@
-using Elledex.Contracts.Helpers;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Elledex.Core.ExtensionMethods;
-using Elledex.Core.Classes.Collections;
-using Elledex.Gui.X;
 
 namespace Elledex.Helpers
 {
