@@ -1,0 +1,276 @@
+// Stand-in for DevExpress.XtraGrid (DevExpress's data grid): GridControl is a Windows Forms DataGridView
+// that shows its DataSource's rows and its main view's visible columns; the views read rows, cells and
+// the selection from it, and save their columns as layout XML.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using System.Xml.Linq;
+using DevExpress.Utils;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
+using DevExpress.XtraGrid.Views.Grid;
+
+namespace DevExpress.XtraGrid
+{
+    public class GridControl : UserControl
+    {
+        internal readonly DataGridView Grid = new DataGridView
+        {
+            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect, AutoGenerateColumns = false
+        };
+        object dataSource;
+        BaseView mainView;
+
+        public GridControl()
+        {
+            Controls.Add(Grid);
+            MainView = new GridView();
+        }
+
+        public object DataSource
+        {
+            get => dataSource;
+            set { dataSource = value; Refresh(); }
+        }
+
+        public BaseView MainView
+        {
+            get => mainView;
+            set { mainView = value; if (value != null) value.GridControl = this; Refresh(); }
+        }
+
+        public void ForceInitialize() => Refresh();
+
+        /// <summary>Binds the rows and shows the view's visible columns (all properties when the view has none).</summary>
+        public override void Refresh()
+        {
+            Grid.Columns.Clear();
+            Grid.DataSource = dataSource;
+            var view = mainView as ColumnView;
+            var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
+            if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
+            foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
+                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption });
+            base.Refresh();
+        }
+
+        internal IList Rows => dataSource == null ? new object[0] : ListBindingHelper.GetList(dataSource) as IList ?? new object[0];
+    }
+}
+
+namespace DevExpress.XtraGrid.Columns
+{
+    public class GridColumn
+    {
+        public string Name { get; set; } = "";
+        public string FieldName { get; set; } = "";
+        string caption;
+        public string Caption { get => caption ?? FieldName; set => caption = value; }
+        public bool Visible { get; set; } = true;
+        public int VisibleIndex { get; set; }
+        public int Width { get; set; } = 75;
+        public OptionsColumn OptionsColumn { get; } = new OptionsColumn();
+        public OptionsColumnFilter OptionsFilter { get; } = new OptionsColumnFilter();
+        public ColumnFilterInfo FilterInfo { get; set; } = new ColumnFilterInfo("");
+    }
+
+    public class OptionsColumn
+    {
+        public bool ShowInCustomizationForm { get; set; } = true;
+        public bool AllowEdit { get; set; } = true;
+    }
+
+    public class OptionsColumnFilter
+    {
+        public AutoFilterCondition AutoFilterCondition { get; set; }
+    }
+
+    public class ColumnFilterInfo
+    {
+        public ColumnFilterInfo(string filterString) { FilterString = filterString ?? ""; }
+        public string FilterString { get; }
+    }
+
+    public enum AutoFilterCondition { Default, Like, Equals, Contains, BeginsWith }
+
+    public class GridColumnCollection : IEnumerable<GridColumn>
+    {
+        readonly List<GridColumn> list = new List<GridColumn>();
+        public int Count => list.Count;
+        public GridColumn this[int index] => list[index];
+        public GridColumn this[string fieldName] => ColumnByFieldName(fieldName);
+        public GridColumn ColumnByFieldName(string fieldName) => list.FirstOrDefault(c => c.FieldName == fieldName);
+        public GridColumn ColumnByName(string name) => list.FirstOrDefault(c => c.Name == name);
+        public GridColumn AddField(string fieldName)
+        {
+            var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName, VisibleIndex = list.Count };
+            list.Add(c);
+            return c;
+        }
+        public void Add(GridColumn column) { column.VisibleIndex = list.Count; list.Add(column); }
+        public void Clear() => list.Clear();
+        public IEnumerator<GridColumn> GetEnumerator() => list.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.Base
+{
+    public abstract class BaseView : Component
+    {
+        public string Name { get; set; } = "";
+        public GridControl GridControl { get; internal set; }
+        public bool IsDisposing { get; private set; }
+        protected override void Dispose(bool disposing) { IsDisposing = true; base.Dispose(disposing); }
+        public T CastTo<T>() where T : BaseView => (T)this;
+        public abstract void SaveLayoutToStream(Stream stream, OptionsLayoutBase options = null);
+        public abstract void RestoreLayoutFromStream(Stream stream, OptionsLayoutBase options = null);
+    }
+
+    /// <summary>A view of columns over the grid's rows; row handles are row indexes.</summary>
+    public class ColumnView : BaseView
+    {
+        public GridColumnCollection Columns { get; } = new GridColumnCollection();
+        public OptionsLayoutBase OptionsLayout { get; } = new OptionsLayoutGrid();
+        public string ActiveFilterString { get; set; } = "";
+
+        DataGridView Grid => GridControl?.Grid;
+        IList Rows => GridControl?.Rows ?? new object[0];
+
+        public int RowCount => Rows.Count;
+        public int FocusedRowHandle
+        {
+            get => Grid?.CurrentRow?.Index ?? (Rows.Count > 0 ? 0 : -1);
+            set { if (Grid != null && value >= 0 && value < Grid.Rows.Count) Grid.CurrentCell = Grid.Rows[value].Cells.Cast<DataGridViewCell>().FirstOrDefault(c => c.Visible); }
+        }
+        public int SelectedRowsCount => GetSelectedRows().Length;
+
+        public int[] GetSelectedRows()
+        {
+            var rows = Grid?.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index).OrderBy(i => i).ToArray();
+            return rows != null && rows.Length > 0 ? rows : FocusedRowHandle >= 0 ? new[] { FocusedRowHandle } : new int[0];
+        }
+
+        public object GetRow(int rowHandle) => rowHandle >= 0 && rowHandle < Rows.Count ? Rows[rowHandle] : null;
+
+        public object GetRowCellValue(int rowHandle, string fieldName)
+        {
+            var row = GetRow(rowHandle);
+            if (row == null) return null;
+            var property = TypeDescriptor.GetProperties(row).Find(fieldName, true);
+            return property?.GetValue(row);
+        }
+
+        public object GetRowCellValue(int rowHandle, GridColumn column) => GetRowCellValue(rowHandle, column.FieldName);
+        public object GetListSourceRowCellValue(int listSourceRowIndex, string fieldName) => GetRowCellValue(listSourceRowIndex, fieldName);
+
+        public void DeleteRow(int rowHandle)
+        {
+            if (rowHandle >= 0 && rowHandle < Rows.Count && !Rows.IsReadOnly && !Rows.IsFixedSize) Rows.RemoveAt(rowHandle);
+            GridControl?.Refresh();
+        }
+
+        /// <summary>One column for each property of the rows.</summary>
+        public void PopulateColumns()
+        {
+            Columns.Clear();
+            foreach (PropertyDescriptor p in ListBindingHelper.GetListItemProperties(GridControl?.DataSource))
+                Columns.AddField(p.Name);
+        }
+
+        public void BestFitColumns() => Grid?.AutoResizeColumns();
+
+        /// <summary>The layout: each column's field name, caption, visibility, position and width, as XML.</summary>
+        public override void SaveLayoutToStream(Stream stream, OptionsLayoutBase options = null)
+        {
+            new XElement("Layout", new XAttribute("Version", OptionsLayout.LayoutVersion ?? ""),
+                Columns.Select(c => new XElement("Column", new XAttribute("FieldName", c.FieldName), new XAttribute("Name", c.Name),
+                    new XAttribute("Caption", c.Caption), new XAttribute("Visible", c.Visible), new XAttribute("VisibleIndex", c.VisibleIndex),
+                    new XAttribute("Width", c.Width)))).Save(stream);
+        }
+
+        public override void RestoreLayoutFromStream(Stream stream, OptionsLayoutBase options = null)
+        {
+            var layout = XElement.Load(stream);
+            OptionsLayout.LayoutVersion = (string)layout.Attribute("Version") ?? "";
+            var addNew = (OptionsLayout as OptionsLayoutGrid)?.Columns.AddNewColumns ?? true;
+            var saved = layout.Elements("Column").ToList();
+            foreach (var e in saved)
+            {
+                var c = Columns.ColumnByFieldName((string)e.Attribute("FieldName"));
+                if (c == null)
+                {
+                    if (!addNew) continue;
+                    c = Columns.AddField((string)e.Attribute("FieldName"));
+                }
+                c.Name = (string)e.Attribute("Name");
+                c.Caption = (string)e.Attribute("Caption");
+                c.Visible = (bool)e.Attribute("Visible");
+                c.VisibleIndex = (int)e.Attribute("VisibleIndex");
+                c.Width = (int)e.Attribute("Width");
+            }
+            GridControl?.Refresh();
+        }
+    }
+
+    public class OptionsLayoutGrid : OptionsLayoutBase
+    {
+        public OptionsLayoutColumns Columns { get; } = new OptionsLayoutColumns();
+    }
+
+    public class OptionsLayoutColumns
+    {
+        public bool AddNewColumns { get; set; } = true;
+        public bool RemoveOldColumns { get; set; } = true;
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.Grid
+{
+    using DevExpress.XtraGrid.Views.Base;
+
+    /// <summary>The grid's table view.</summary>
+    public class GridView : ColumnView
+    {
+        public GridOptionsView OptionsView { get; } = new GridOptionsView();
+        public GridOptionsSelection OptionsSelection { get; } = new GridOptionsSelection();
+        public GridViewAppearances Appearance { get; } = new GridViewAppearances();
+        public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
+        public bool IsFindPanelVisible { get; private set; }
+        public void ShowFindPanel() => IsFindPanelVisible = true;
+    }
+
+    public class GridOptionsView
+    {
+        public bool ShowColumnHeaders { get; set; } = true;
+        public bool ShowAutoFilterRow { get; set; }
+        public bool ShowGroupPanel { get; set; } = true;
+    }
+
+    public class GridOptionsSelection
+    {
+        public bool EnableAppearanceFocusedRow { get; set; } = true;
+        public bool EnableAppearanceFocusedCell { get; set; } = true;
+        public bool MultiSelect { get; set; }
+    }
+
+    public class GridViewAppearances
+    {
+        public AppearanceObject SelectedRow { get; } = new AppearanceObject();
+        public AppearanceObject HideSelectionRow { get; } = new AppearanceObject();
+        public AppearanceObject FocusedRow { get; } = new AppearanceObject();
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.Card
+{
+    /// <summary>The grid's card view: the same rows and columns as cards.</summary>
+    public class CardView : DevExpress.XtraGrid.Views.Base.ColumnView
+    {
+    }
+}
