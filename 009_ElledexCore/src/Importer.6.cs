@@ -8,7 +8,6 @@ using System.Data;
 using System.Diagnostics.CodeAnalysis;
 using System.Linq;
 using System.Threading;
-using Logger = PostSharp.Patterns.Diagnostics.Logger;
 
 namespace Elledex.Core
 {

@@ -1,5 +1,4 @@
 using System;
-using Elledex.Contracts.Services.Common;
 using PostSharp.Aspects;
 using PostSharp.Serialization;
 
@@ -28,7 +27,7 @@ namespace Elledex.Core
         {
             // Post does not wait: the caller continues before the body runs and gets no return
             // value. Before IsAppInitialized is true, the call is dropped.
-            if (Elledex.Common.IsAppInitialized)
+            if (Common.IsAppInitialized)
                 SynchronizationContextManager.GetInstance().RunInUIThread(() => base.OnInvoke(args), args.Instance);
         }
         #region Custom attribute serializer
