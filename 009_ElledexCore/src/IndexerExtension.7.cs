@@ -40,9 +40,9 @@ namespace Elledex.Core
                 List<string> allIndexEntries = new List<string>();
 
                 if (Common.OIConfig?.UseMapiSessionForIndexer == true)
-                    rdoSession = RDOExtension.CreateRDOSession(adjustOfflineMode: false);
+                    rdoSession = RDOExtension.CreateRDOSession(useOutlookSession: false);
                 else
-                    rdoSession = RDOExtension.CreateRDOSession(adjustOfflineMode: true);
+                    rdoSession = RDOExtension.CreateRDOSession(useOutlookSession: true);
 
                 // Folders without a FolderIndex need the server, so an offline session cancels the
                 // whole indexing run instead of checking a partial set.

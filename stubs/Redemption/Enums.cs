@@ -14,7 +14,7 @@ namespace Redemption
     public enum rdoTaskStatus { olTaskNotStarted = 0, olTaskInProgress = 1, olTaskComplete = 2, olTaskWaiting = 3, olTaskDeferred = 4 }
     public enum rdoBusyStatus { olFree = 0, olTentative = 1, olBusy = 2, olOutOfOffice = 3, olWorkingElsewhere = 4 }
     public enum rdoMailingAddress { olNone = 0, olHome = 1, olBusiness = 2, olOther = 3 }
-    public enum TxStoreKind { skUnknown = 0, skPstAnsi = 1, skPstUnicode = 2, skPrimaryExchangeMailbox = 3, skDelegateExchangeMailbox = 4, skPublicFolders = 5 }
+    public enum TxStoreKind { skUnknown = 0, skBCM = 7, skPstAnsi = 1, skPstUnicode = 2, skPrimaryExchangeMailbox = 3, skDelegateExchangeMailbox = 4, skPublicFolders = 5 }
     public enum rdoFolderKind { fkGeneric = 1, fkSearch = 2 }
     public enum rdoFileUnderId { fasAdHoc = 0, fasLastFirst = 1, fasFirstLast = 2, fasCompany = 3 }
 }

@@ -1,0 +1,23 @@
+using System.Runtime.InteropServices;
+
+namespace Elledex.Core
+{
+    /// <summary>Lets go of the COM objects of Outlook, Redemption and Office.</summary>
+    public static partial class OutlookExtension
+    {
+        /// <summary>Releases a COM object (other objects are only dropped) and clears the reference.</summary>
+        public static void ReleaseComObject(ref object obj)
+        {
+            if (obj != null && Marshal.IsComObject(obj))
+                Marshal.ReleaseComObject(obj);
+            obj = null;
+        }
+
+        public static void ReleaseCom<T>(ref T obj) where T : class
+        {
+            object o = obj;
+            ReleaseComObject(ref o);
+            obj = null;
+        }
+    }
+}
