@@ -1,0 +1,23 @@
+using System;
+using Microsoft.Office.Interop.Outlook;
+
+namespace Elledex.Core
+{
+    /// <summary>The appointment that one controller creates and the activity it belongs to.</summary>
+    public partial class AppointmentController
+    {
+        public enum AppointmentTyp { None, Normal, Meeting, MeetingOnline, Statusmail, Rechnung }
+
+        private AppointmentItem olAppointmentItem;
+        private Items.ActivityItem activity;
+        private string appointmentID;
+
+        public class AppointmentSavedEventArgs : EventArgs
+        {
+            public Items.ActivityItem Activity { get; set; }
+        }
+
+        /// <summary>Raised when the appointment has been saved and filed in its activity.</summary>
+        public event EventHandler<AppointmentSavedEventArgs> AppointmentSavedEvent;
+    }
+}
