@@ -1,0 +1,63 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace Elledex.Core.Configuration
+{
+    public partial class Config
+    {
+        /// <summary>
+        /// The Outlook folders of the configuration: the main contact (Adresse), activity (Vorgang) and
+        /// appointment (Termin) folders, the further folders of each kind, the time-recording calendar
+        /// (TerminZN), the archive and the root folder.
+        /// </summary>
+        [Serializable]
+        public class OutlookConfig
+        {
+            public OLFolderConfig Root { get; set; } = new OLFolderConfig();
+            public OLFolderConfig Adresse { get; set; } = new OLFolderConfig();
+            public List<OLFolderConfig> AdresseArray { get; set; } = new List<OLFolderConfig>();
+            public OLFolderConfig Vorgang { get; set; } = new OLFolderConfig();
+            public List<OLFolderConfig> VorgangArray { get; set; } = new List<OLFolderConfig>();
+            public OLFolderConfig VorgangArchiv { get; set; } = new OLFolderConfig();
+            public OLFolderConfig Termin { get; set; } = new OLFolderConfig();
+            public List<OLFolderConfig> TerminArray { get; set; } = new List<OLFolderConfig>();
+            public OLFolderConfig TerminZN { get; set; } = new OLFolderConfig();
+
+            static IEnumerable<OLFolderConfig> MainAndFurther(OLFolderConfig main, IEnumerable<OLFolderConfig> further) =>
+                new[] { main }.Concat(further ?? Enumerable.Empty<OLFolderConfig>()).Where(f => !string.IsNullOrEmpty(f?.FolderPath));
+
+            public IEnumerable<OLFolderConfig> GetContactFolders() => MainAndFurther(Adresse, AdresseArray);
+            public IEnumerable<OLFolderConfig> GetTaskFolders() => MainAndFurther(Vorgang, VorgangArray);
+            public IEnumerable<OLFolderConfig> GetAppointmentFolders() => MainAndFurther(Termin, TerminArray);
+
+            public IEnumerable<OLFolderConfig> GetAllFolders() =>
+                GetContactFolders().Concat(GetTaskFolders()).Concat(GetAppointmentFolders())
+                    .Concat(new[] { VorgangArchiv, TerminZN }.Where(f => !string.IsNullOrEmpty(f?.FolderPath)));
+
+            /// <summary>
+            /// The configured folder with this Outlook path (letter case aside); with
+            /// ignoreLeadingBackslashes the path may come with or without the leading \\.
+            /// </summary>
+            public OLFolderConfig GetFolderByFolderPath(string folderPath, bool ignoreLeadingBackslashes)
+            {
+                string Norm(string p) => ignoreLeadingBackslashes ? (p ?? "").TrimStart('\\') : p ?? "";
+                return GetAllFolders().FirstOrDefault(f => string.Equals(Norm(f.FolderPath), Norm(folderPath), StringComparison.OrdinalIgnoreCase));
+            }
+
+            /// <summary>One configured Outlook folder: the phone's folder entry plus Elledex's settings for it.</summary>
+            [Serializable]
+            public class OLFolderConfig : ElledexPhone.OLFolderConfig
+            {
+                public string DisplayName { get; set; }
+                public string FolderDisplayName => string.IsNullOrEmpty(DisplayName) ? (FolderPath ?? "").Split('\\').LastOrDefault() : DisplayName;
+                public string DocPath { get; set; }
+                public bool IsArchiv { get; set; }
+                public bool HideArchiv { get; set; }
+                public bool AlwaysArchiv { get; set; }
+                public bool ArchivNewTasksOnly { get; set; }
+                public bool FilterDateTypeDone { get; set; } = true;
+            }
+        }
+    }
+}
