@@ -12,7 +12,7 @@ namespace Elledex.Core
         /// Builds the quoted schema form used in a DASL filter; the quotes are part of the string
         /// because a filter names the property as a quoted identifier.
         /// </summary>
-        public static string GetDASLPropFilter(MAPITags tag)
+        public static string GetDASLPropFilter(this MAPITags tag)
         {
             string schemaDASLFilter;
             try

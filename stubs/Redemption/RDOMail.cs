@@ -329,6 +329,8 @@ namespace Redemption
         public bool Resolved => true;
         public bool Resolve(object showDialog = null, object parentWndHandle = null) => true;
         public RDOAddressEntry AddressEntry => new RDOAddressEntry(Name, Address);
+        /// <summary>A recipient's fields: its address and address type.</summary>
+        public object this[object propTag] => AddressEntry[propTag];
     }
 
     public class RDOAttachments : IEnumerable

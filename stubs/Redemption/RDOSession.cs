@@ -119,6 +119,20 @@ namespace Redemption
         public string Type => "SMTP";
         public string EntryID => Address;
         public string Alias => Name;
+        /// <summary>An entry's fields: display name, address, address type and SMTP address.</summary>
+        public object this[object propTag]
+        {
+            get
+            {
+                switch (PropertyTags.KeyOf(propTag))
+                {
+                    case "FullName": return Name;
+                    case "0x3002": return Type;
+                    case "0x3003": case "0x39FE": return SMTPAddress;
+                    default: return null;
+                }
+            }
+        }
         public string FirstName => Name.Split(' ')[0];
         public string LastName => Name.Contains(" ") ? Name.Substring(Name.IndexOf(' ') + 1) : "";
         public string CompanyName => "";
