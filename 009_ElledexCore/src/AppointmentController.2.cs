@@ -1,7 +1,6 @@
+using PGK.Extensions;
 using Elledex.Core.Items;
 using Microsoft.Office.Interop.Outlook;
-using PGK.Framework.Contracts;
-using PGK.Framework.Contracts.Class;
 using PGK.LN2.IS.Framework;
 using System;
 using System.Linq;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Linq;
 using System.Reflection;
@@ -8,11 +9,7 @@ using static Elledex.Core.Configuration.Config.OutlookConfig;
 using static Elledex.Core.Configuration.UserConfig;
 using Elledex.Core.Items;
 using Microsoft.Office.Interop.Outlook;
-using PGK.Extensions.BindingListExtensions;
-using PGK.Extensions.ObjectExtensions;
-using PGK.Extensions.ObjectExtensions.General;
 using static PGK.Extensions.StringExtensions;
-using PGK.Extensions.ThreadsExtension.ThreadsExtension;
 using AppointmentItem = Microsoft.Office.Interop.Outlook.AppointmentItem;
 using Exception = System.Exception;
 using Task = System.Threading.Tasks.Task;

@@ -1,8 +1,7 @@
+using PGK.Extensions;
 using Elledex.Core.Configuration;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
-using PGK.Extensions.Controls;
-using PGK.Extensions.General;
 using Redemption;
 using System;
 using System.Data;

@@ -5,7 +5,6 @@ using System.Linq;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using Elledex.Core;
-using static Elledex.Core.GlobalFunctions;
 
 namespace Elledex.Core
 {

@@ -1,14 +1,10 @@
 using DevExpress.XtraReports.Design;
-using Elledex.Common;
 using Elledex.Core.Items;
 using Elledex.Core.My;
-using Elledex.Forms;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Newtonsoft.Json.Linq;
 using PGK.Extensions;
-using PGK.Extensions.Form;
-using PGK.Extensions.IO;
 using Elledex.Contracts;
 using System;
 using System.Diagnostics;

@@ -1,16 +1,10 @@
+using PGK.Extensions;
 using DevExpress.Xpo;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Newtonsoft.Json;
-using PGK.Extensions.ArrayExtension;
-using PGK.Extensions.BooleanExtension;
-using PGK.Extensions.ComparableExtension;
-using PGK.Extensions.DateTimeExtension;
-using PGK.Extensions.ObjectExtension;
-using PGK.Extensions.RDOItemExtension;
-using PGK.Extensions.XPOExtension;
 using Redemption;
 using System;
 using System.Collections;
@@ -21,12 +15,7 @@ using System.Reflection;
 using System.Runtime.InteropServices;
 using System.Runtime.Versioning;
 
-using PGK.Extensions.StringExtension;
-using PGK.Extensions.OutlookExtension;
 using static PGK.Extensions.MiscellaneousExtension;
-using PGK.Extensions.UnitOfWorkExtension;
-using PGK.Extensions.TypeExtension;
-using PGK.Extensions.IndexerExtension;
 
 namespace Elledex.Core;
 

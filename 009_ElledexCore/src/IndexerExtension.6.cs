@@ -8,7 +8,6 @@ using PGK.Extensions;
 using Redemption;
 using static PGK.Extensions.EnumerableExtensions;
 using static PGK.Extensions.StringExtensions;
-using static Elledex.Core.MappingExtensions;
 
 namespace Elledex.Core
 {

@@ -5,7 +5,6 @@ using Redemption;
 using System;
 using System.IO;
 using System.Windows.Forms;
-using static Elledex.Core.FieldSearchParameter;
 
 namespace Elledex.Core;
 

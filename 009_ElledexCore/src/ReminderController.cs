@@ -4,8 +4,6 @@ namespace Elledex.Core
     using System.Linq;
     using Microsoft.VisualBasic.CompilerServices;
     using Microsoft.VisualBasic;
-    using PGK.Extensions.Collections.Generic.KeyValuePairExtension;
-    using PGK.Extensions.ObjectExtension;
     using PGK.Extensions;
     using Redemption;
     using PostSharp.Patterns.Diagnostics;

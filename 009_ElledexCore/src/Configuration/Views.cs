@@ -1,7 +1,6 @@
 using Elledex.Transfer;
 using System.IO;
 using PGK.Extensions;
-using PGK;
 using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;

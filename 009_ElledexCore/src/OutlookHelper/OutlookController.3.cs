@@ -1,8 +1,5 @@
+using PGK.Extensions;
 using System.Threading;
-using PGK.Extensions.BasicExtensions;
-using PGK.Extensions.ValueTypeExtensions;
-using PGK.Extensions.ReferenceTypeExtensions;
-using Elledex.Core.MyOutlook;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Redemption;
