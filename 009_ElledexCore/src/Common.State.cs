@@ -94,6 +94,12 @@ namespace Elledex.Core
         public static bool IPTKNameContainsSkype { get; set; }
         public static dsTermin.TerminDataTable TblAppointments { get; set; }
         public static DateTime? TblAppointmentsLastRefresh { get; set; }
+        /// <summary>The mailing types and special features of the register (defaults or the registry's), with their captions.</summary>
+        public static string[] MailingTypes { get; set; } = new string[0];
+        public static string[] SpecialFeatures { get; set; } = new string[0];
+        public static string MailingTypesCaption { get; set; }
+        public static string SpecialFeaturesCaption { get; set; }
+        public static string DataContentCaption { get; set; }
         private static string lastShownErrorText = "";
         private static DateTime lastShownErrorDate = DateTime.MinValue;
 
@@ -115,6 +121,12 @@ namespace Elledex.Core
         public static string LocalSignaturePath => GetLocalPath("Signature");
         public static string LocalPicturesPath => GetLocalPath("Pictures");
         public static string LocalTemplatesPath => GetLocalPath("Templates");
+
+        public static void SetCreationFileTime(string path, DateTime creationTime) => File.SetCreationTime(path, creationTime);
+
+        /// <summary>Two mail addresses are the same address when they match apart from letter case and spaces.</summary>
+        public static bool IsMatchingMailAddress(string address, string other) =>
+            !string.IsNullOrWhiteSpace(address) && string.Equals(address.Trim(), (other ?? "").Trim(), StringComparison.OrdinalIgnoreCase);
 
         public static string GetLocalPath(string path) => Path.Combine(LocalWorkingPath, path ?? "");
 
