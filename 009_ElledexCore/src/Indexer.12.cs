@@ -16,7 +16,8 @@ namespace Elledex.Core
         {
             SQLCE = 0,
             LocalDB = 1,
-            SQL = 2
+            SQL = 2,
+            SQLITE = 3
         }
 
         /// <summary>

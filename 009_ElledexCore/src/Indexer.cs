@@ -244,6 +244,8 @@ namespace Elledex.Core
         {
             get
             {
+                if (_store is SQLiteConnectionProvider)
+                    return StoreKind.SQLITE;
                 var providerSQL = GetMSSqlConnectionProvider();
 
                 if (ObjectExtensions.IsNull<MSSqlConnectionProvider>(providerSQL))
