@@ -1,7 +1,6 @@
 using PGK.Extensions;
 using Elledex.Core.Items;
 using Microsoft.Office.Interop.Outlook;
-using PGK.LN2.IS.Framework;
 using System;
 using System.Linq;
 using System.Threading.Tasks;

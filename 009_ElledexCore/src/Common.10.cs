@@ -6,7 +6,6 @@ using System.Linq;
 using System.Reactive.Linq;
 using System.Reactive.Subjects;
 using System.Runtime.InteropServices;
-using DevExpress.Printing.Core.Native;
 using Elledex.Core.Items;
 using Elledex.Printing;
 using Elledex.Transfer;

@@ -10,7 +10,6 @@ using System.Windows.Media.Animation;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.Win32;
 using System.Drawing.Printing;
-using DevExpress.XtraRichEdit.Model;
 using System.CodeDom;
 using Microsoft.VisualBasic.CompilerServices;
 using DevExpress.XtraBars;

@@ -6,7 +6,6 @@ using System.IO;
 using System.Runtime.CompilerServices;
 using System.Text.RegularExpressions;
 using DataObjectModel = Thinktecture.DataObjectModel.DataObject;
-using DevExpress.Utils.Gestures;
 using DevExpress.Xpo;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;

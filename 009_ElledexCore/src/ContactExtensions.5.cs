@@ -11,7 +11,6 @@ using Elledex.Core.My;
 using Elledex.Core.Items;
 using Elledex.Core.Items.Properties;
 using static Elledex.Core.Items.ContactItem;
-using Common = Elledex.Core.My.Common;
 
 namespace Elledex.Core;
 

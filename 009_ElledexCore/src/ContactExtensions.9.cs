@@ -2,8 +2,6 @@ using System;
 using System.Linq;
 using System.Runtime.CompilerServices;
 using Microsoft.VisualBasic.CompilerServices;
-using DevExpress.Diagnostics.Core.Native;
-using DevExpress.XtraTreeList.Native;
 using System.Text.RegularExpressions;
 using Elledex.Core.Items;
 

@@ -1,4 +1,3 @@
-using DevExpress.XtraReports.Design;
 using Elledex.Core.Items;
 using Elledex.Core.My;
 using Microsoft.VisualBasic;

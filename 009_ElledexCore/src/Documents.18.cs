@@ -1,7 +1,5 @@
 #region "Imports"
 
-using DevExpress.Utils.Locations;
-using DevExpress.XtraRichEdit.Import.Doc;
 using Elledex.Enums;
 using Microsoft.Office.Interop.Word;
 using Microsoft.VisualBasic;

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using Elledex.Core;
 using Microsoft.Office.Interop.Word;
-using DevExpress.Office.History;
 using System.IO;
 using PGK.Extensions;
 using Microsoft.Win32;

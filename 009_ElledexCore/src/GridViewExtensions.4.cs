@@ -7,7 +7,6 @@ using static Elledex.Core.Configuration.Views;
 using Microsoft.VisualBasic.CompilerServices;
 using System.Drawing.Design;
 using System.Linq;
-using DevExpress.XtraTreeList.Menu;
 
 namespace Elledex.Core
 {

@@ -8,7 +8,6 @@ using Elledex.Core.Items;
 using System.Data;
 using System.Reactive.Linq;
 using System.Xml.Serialization;
-using DevExpress.Pdf.Native;
 using Redemption;
 using Thinktecture;
 

@@ -15,13 +15,11 @@ using DevExpress.Data.Filtering;
 using DevExpress.Xpo.DB.Exceptions;
 using DevExpress.Data.Filtering.Exceptions;
 using DevExpress.Data.Linq;
-using DevExpress.Data.Linq.Helpers;
 using static Elledex.Core.Indexer;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
 using System.ComponentModel.DataAnnotations;
 using DevExpress.XtraEditors;
-using DevExpress.Xpo.Providers;
 using Elledex.Core.Items;
 
 namespace Elledex.Core

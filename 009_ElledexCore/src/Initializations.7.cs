@@ -5,8 +5,6 @@ using Elledex.Transfer;
 using Microsoft.Win32;
 using PostSharp.Patterns.Diagnostics;
 using Elledex.Core.My.Resources;
-using DevExpress.Utils.Internal;
-using DevExpress.XtraBars.Docking2010.ViewInfo;
 using System.Security.Cryptography;
 using System.Diagnostics;
 using System.Reflection;

@@ -1,7 +1,6 @@
 using System.Xml.Serialization;
 using Elledex.Enums;
 using PostSharp.Patterns.Diagnostics;
-using VerteilerEnums = Elledex.Core.Enums.Verteiler;
 
 namespace Elledex.Core.Configuration
 {

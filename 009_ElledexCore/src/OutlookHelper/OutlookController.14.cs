@@ -5,7 +5,6 @@ using System.Runtime.InteropServices;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
-using PGK.Extensions.System_Extensions;
 using Redemption;
 
 namespace Elledex.Core.OutlookHelper

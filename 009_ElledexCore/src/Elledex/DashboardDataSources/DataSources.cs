@@ -1,4 +1,3 @@
-using DevExpress.DataAccess.ObjectBinding;
 using Elledex.Core;
 using System;
 
