@@ -7,7 +7,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using Redemption;
-using static Common;
+using static Elledex.Core.Common;
 using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core

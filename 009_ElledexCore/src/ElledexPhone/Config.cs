@@ -4,6 +4,8 @@ using System.ComponentModel.DataAnnotations;
 using System.Xml.Serialization;
 using PostSharp.Patterns.Diagnostics;
 
+using AutoUpdateIntervall = Elledex.Core.Configuration.Config.AutoUpdateIntervall;
+
 namespace Elledex.Core.ElledexPhone
 {
 	/// <summary>
