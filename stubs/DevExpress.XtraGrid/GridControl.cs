@@ -185,6 +185,16 @@ namespace DevExpress.XtraGrid.Views.Base
 
         public void BestFitColumns() => Grid?.AutoResizeColumns();
 
+        public bool IsFindPanelVisible { get; private set; }
+
+        /// <summary>Shows the find panel above the rows.</summary>
+        public void ShowFindPanel()
+        {
+            IsFindPanelVisible = true;
+            if (GridControl != null && GridControl.Controls.Find("FindControl", true).Length == 0)
+                GridControl.Controls.Add(new DevExpress.XtraGrid.Controls.FindControl { Dock = DockStyle.Top });
+        }
+
         /// <summary>The layout: each column's field name, caption, visibility, position and width, as XML.</summary>
         public override void SaveLayoutToStream(Stream stream, OptionsLayoutBase options = null)
         {
@@ -241,8 +251,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public GridOptionsSelection OptionsSelection { get; } = new GridOptionsSelection();
         public GridViewAppearances Appearance { get; } = new GridViewAppearances();
         public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
-        public bool IsFindPanelVisible { get; private set; }
-        public void ShowFindPanel() => IsFindPanelVisible = true;
     }
 
     public class GridOptionsView
@@ -272,5 +280,15 @@ namespace DevExpress.XtraGrid.Views.Card
     /// <summary>The grid's card view: the same rows and columns as cards.</summary>
     public class CardView : DevExpress.XtraGrid.Views.Base.ColumnView
     {
+    }
+}
+
+namespace DevExpress.XtraGrid.Controls
+{
+    /// <summary>The grid's find panel: a text box whose text filters the rows.</summary>
+    public class FindControl : System.Windows.Forms.UserControl
+    {
+        public System.Windows.Forms.TextBox FindEdit { get; } = new System.Windows.Forms.TextBox();
+        public FindControl() { Name = "FindControl"; Controls.Add(FindEdit); }
     }
 }
