@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Concurrent;
 using Redemption;
 
 namespace Elledex.Core
@@ -18,8 +19,21 @@ namespace Elledex.Core
         public event Action<string> NewStatusEvent;
 
         private RDOSession session;
+        /// <summary>The folder whose mails a run imports; empty: the queued entry ids.</summary>
+        private string EMailFolderPath;
+        /// <summary>Entry ids of new mails waiting for the automatic import.</summary>
+        private static readonly ConcurrentQueue<string> entryIDs = new ConcurrentQueue<string>();
 
         public void Dispose() => OutlookExtension.ReleaseCom(ref session);
+
+        /// <summary>What the import reads of a mail before it takes it on.</summary>
+        public class MailInfo
+        {
+            public string EntryID { get; set; }
+            public string Subject { get; set; }
+            public string Body { get; set; }
+            public string SenderAddress { get; set; }
+        }
 
         public class MailsCountEventArgs : EventArgs
         {
