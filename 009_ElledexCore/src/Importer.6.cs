@@ -46,7 +46,7 @@ namespace Elledex.Core
                     propList = ItemPropList.GetTaskMapping();
                 }
 
-                foreach (Mapping mapping in importMappings.Where(FilterDelegateCache<T>.Instance.IncludeMapping))
+                foreach (ElledexImportSettings.Profile.Mapping mapping in importMappings.Where(FilterDelegateCache<T>.Instance.IncludeMapping))
                 {
                     if (mapping.FieldName.IsNotEmptyOrWhiteSpace())
                     {
@@ -225,7 +225,7 @@ namespace Elledex.Core
                     matcher = new UserPropertyMatcher(matcher);
                     matcher.Name = row.Name;
 
-                    Mapping mapping = mailImportPropValues.FirstOrDefault(matcher.Matches);
+                    ElledexImportSettings.Profile.Mapping mapping = mailImportPropValues.FirstOrDefault(matcher.Matches);
                     if (mapping.IsNull())
                     {
                         continue;
