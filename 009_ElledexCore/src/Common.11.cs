@@ -12,12 +12,10 @@ using Microsoft.Win32;
 using System.Drawing.Printing;
 using System.CodeDom;
 using Microsoft.VisualBasic.CompilerServices;
-using DevExpress.XtraBars;
 using DevExpress.XtraGrid;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraGrid.Views.Card;
 using System.Collections.Concurrent;
-using DevExpress.XtraBars.Docking;
 namespace Elledex.Core
 {
     public static partial class Common

@@ -14,7 +14,6 @@ using DevExpress.Data;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo.DB.Exceptions;
 using DevExpress.Data.Filtering.Exceptions;
-using DevExpress.Data.Linq;
 using static Elledex.Core.Indexer;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;

@@ -1,6 +1,5 @@
 using System;
 using PostSharp.Aspects;
-using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 
 namespace Elledex.Core {

@@ -6,7 +6,6 @@ using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using Microsoft.Win32;
 using System.Runtime.CompilerServices;
-using DevExpress.XtraEditors.Controls;
 using DevExpress.XtraEditors;
 using Elledex.Transfer;
 using System.Windows.Forms;
