@@ -1,4 +1,3 @@
-using PGK.Extensions;
 using Elledex.Core.Items;
 using Microsoft.Office.Interop.Outlook;
 using System;

@@ -1,4 +1,3 @@
-using PGK.Extensions;
 using System;
 using System.Linq;
 using System.Reflection;

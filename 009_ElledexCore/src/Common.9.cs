@@ -1,4 +1,3 @@
-using PGK.Extensions;
 using Elledex.Core.Configuration;
 using Elledex.Enums;
 using Microsoft.VisualBasic;

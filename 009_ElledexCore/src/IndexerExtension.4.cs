@@ -1,4 +1,3 @@
-using PGK.Extensions;
 using DevExpress.Xpo;
 using Elledex.Core.Items;
 using Elledex.Enums;

@@ -1,4 +1,3 @@
-using PGK.Extensions;
 using System.Threading;
 using Elledex.Core.Items;
 using Elledex.Enums;
