@@ -26,6 +26,7 @@ namespace Microsoft.Office.Interop.Outlook
             return OutlookItem.Wrap(folder.NewItem(kind));
         }
 
+        public Microsoft.Office.Core.COMAddIns COMAddIns { get; } = new Microsoft.Office.Core.COMAddIns();
         public Explorer ActiveExplorer() => null;
         public Inspector ActiveInspector() => null;
         public Explorers Explorers { get; } = new Explorers();
@@ -68,6 +69,9 @@ namespace Microsoft.Office.Interop.Outlook
             return new Folder(folder);
         }
         public MAPIFolder PickFolder() => null;
+
+        /// <summary>Opens a saved item file (.msg): here a store item file kept outside the store.</summary>
+        public object OpenSharedItem(string path) => OutlookItem.Wrap(StoreItem.Load(path));
         public Categories Categories { get; } = new Categories();
         public Accounts Accounts { get; } = new Accounts();
     }

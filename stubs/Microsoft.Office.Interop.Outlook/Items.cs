@@ -44,6 +44,8 @@ namespace Microsoft.Office.Interop.Outlook
         public OlImportance Importance { get => (OlImportance)Get("Importance", 1); set => Set("Importance", (int)value); }
         public UserProperties UserProperties => new UserProperties(item);
         public Attachments Attachments => new Attachments(item);
+        public PropertyAccessor PropertyAccessor => new PropertyAccessor(item);
+        public string Mileage { get => Get<string>("Mileage"); set => Set("Mileage", value); }
         public object MAPIOBJECT => this;
         public void Save() => item.Save();
         public void Delete() => item.Delete();
@@ -65,6 +67,7 @@ namespace Microsoft.Office.Interop.Outlook
         public string To { get => Get("To", ""); set => Set("To", value); }
         public string CC { get => Get("CC", ""); set => Set("CC", value); }
         public string BCC { get => Get("BCC", ""); set => Set("BCC", value); }
+        public bool DeleteAfterSubmit { get => Get("DeleteAfterSubmit", false); set => Set("DeleteAfterSubmit", value); }
         public string SenderName { get => Get("SenderName", ""); set => Set("SenderName", value); }
         public string SenderEmailAddress { get => Get("SenderEmailAddress", ""); set => Set("SenderEmailAddress", value); }
         public DateTime ReceivedTime { get => Get("ReceivedTime", CreationTime); set => Set("ReceivedTime", value); }
@@ -102,6 +105,23 @@ namespace Microsoft.Office.Interop.Outlook
         public string FullName => (FirstName + " " + LastName).Trim();
         public string CompanyName { get => Get("CompanyName", ""); set => Set("CompanyName", value); }
         public string FileAs { get => Get("FileAs", FullName); set => Set("FileAs", value); }
+        public string Title { get => Get("Title", ""); set => Set("Title", value); }
+
+        /// <summary>A new mail with the contact's card (its text) attached.</summary>
+        public MailItem ForwardAsVcard()
+        {
+            var mail = new MailItem(Store.GetDefaultFolder((int)OlDefaultFolders.olFolderDrafts).NewItem(ItemKind.Mail)) { Subject = FullName };
+            item.Save();
+            mail.item.Attachments.Add(new StoreItem.StoreAttachment
+            {
+                FileName = FullName + ".vcf",
+                Data = System.Text.Encoding.UTF8.GetBytes("BEGIN:VCARD\r\nVERSION:3.0\r\nN:" + LastName + ";" + FirstName + "\r\nFN:" + FullName +
+                    "\r\nORG:" + CompanyName + "\r\nEMAIL:" + Email1Address + "\r\nEND:VCARD\r\n")
+            });
+            return mail;
+        }
+
+        public MailItem ForwardAsBusinessCard() => ForwardAsVcard();
         public string Email1Address { get => Get("Email1Address", ""); set => Set("Email1Address", value); }
         public string BusinessTelephoneNumber { get => Get("BusinessTelephoneNumber", ""); set => Set("BusinessTelephoneNumber", value); }
         public string MobileTelephoneNumber { get => Get("MobileTelephoneNumber", ""); set => Set("MobileTelephoneNumber", value); }
@@ -124,6 +144,8 @@ namespace Microsoft.Office.Interop.Outlook
         public string Location { get => Get("Location", ""); set => Set("Location", value); }
         public bool AllDayEvent { get => Get("AllDayEvent", false); set => Set("AllDayEvent", value); }
         public OlMeetingStatus MeetingStatus { get => (OlMeetingStatus)Get("MeetingStatus", 0); set => Set("MeetingStatus", (int)value); }
+        public bool ReminderSet { get => Get("ReminderSet", false); set => Set("ReminderSet", value); }
+        public byte[] RTFBody { get => Get<byte[]>("RTFBody") ?? new byte[0]; set => Set("RTFBody", value); }
         public Recipients Recipients => new Recipients(item);
     }
 
@@ -133,6 +155,16 @@ namespace Microsoft.Office.Interop.Outlook
         public string Type { get => Get("Type", ""); set => Set("Type", value); }
         public DateTime Start { get => Get("Start", DateTime.Now); set => Set("Start", value); }
         public int Duration { get => Get("Duration", 0); set => Set("Duration", value); }
+    }
+
+    /// <summary>An item's properties by DASL name (proptag, id or string names).</summary>
+    public class PropertyAccessor
+    {
+        readonly StoreItem item;
+        internal PropertyAccessor(StoreItem item) { this.item = item; }
+        public object GetProperty(string schemaName) => PropertyTags.Read(item, schemaName);
+        public void SetProperty(string schemaName, object value) => PropertyTags.Write(item, schemaName, value);
+        public void DeleteProperty(string schemaName) => PropertyTags.Write(item, schemaName, null);
     }
 
     public class UserProperties : IEnumerable
@@ -221,6 +253,10 @@ namespace Microsoft.Office.Interop.Outlook
     {
         internal Inspector(object item) { CurrentItem = item; }
         public object CurrentItem { get; }
+        public Microsoft.Office.Core.CommandBars CommandBars { get; } = new Microsoft.Office.Core.CommandBars();
+        /// <summary>Word's editor of the window: there is no Word here.</summary>
+        public object WordEditor => null;
+        public void Activate() { }
         public void Close(OlInspectorClose saveMode) { }
     }
 
