@@ -41,7 +41,7 @@ namespace Elledex.Core
             return htmlPath;
         }
 
-        public static string ExportToRtf(ActivityItem obj, bool testReport = false)
+        public static string ExportToRtf(this ActivityItem obj, bool testReport = false)
         {
             string rtfPath = null;
             try

@@ -13,7 +13,7 @@ namespace Elledex.Core
             OutlookHelper.OutlookController.SaveActivityItem(obj, writeAll, session, true);
         }
 
-        public static void SetReminder(ActivityItem obj, RDOTaskItem task)
+        public static void SetReminder(this ActivityItem obj, RDOTaskItem task)
         {
             ReminderController.SetReminder(obj, task);
         }

@@ -74,7 +74,7 @@ namespace Elledex.Core
         }
 
         
-        public static void ShowError(Exception ex, bool show = true, string DebugInfo = "")
+        public static void ShowError(this Exception ex, bool show = true, string DebugInfo = "")
         {
             try
             {

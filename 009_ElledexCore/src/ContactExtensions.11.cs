@@ -46,7 +46,7 @@ namespace Elledex.Core
             }
         }
 
-        public static string GetMailToStringAndCheckGKonfig(ContactItem obj)
+        public static string GetMailToStringAndCheckGKonfig(this ContactItem obj)
         {
             // The setting picks the first mail address as is; otherwise the contact's own mailto
             // string is used.

@@ -125,7 +125,7 @@ namespace Elledex.Core
         /// Speichern eines Kontakts in Outlook
         /// </summary>
         public static void SaveToOutlook(
-            ContactItem obj,
+            this ContactItem obj,
             bool writeAll = false, RDOSession session = null)
         {
             OutlookController.SaveContactItem(obj, writeAll, session);

@@ -15,7 +15,7 @@ namespace Elledex.Core
         /// unless ignoreExpressions is true or the template is blank; otherwise the built-in order
         /// applies: company, department and office location, then the person.
         /// </summary>
-        public static string GetCompanyNameTotal(ContactItem obj, bool ignoreExpressions = false)
+        public static string GetCompanyNameTotal(this ContactItem obj, bool ignoreExpressions = false)
         {
             try
             {
@@ -270,7 +270,7 @@ namespace Elledex.Core
         /// Sets LetterTitle from the configured default template. If the template is blank, or
         /// fallback is true, the built-in wording is used instead.
         /// </summary>
-        public static void SetLetterTitle(ContactItem obj, bool fallback = false)
+        public static void SetLetterTitle(this ContactItem obj, bool fallback = false)
         {
             try
             {

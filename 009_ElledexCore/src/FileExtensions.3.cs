@@ -54,7 +54,7 @@ namespace Elledex.Core
         /// <summary>
         /// Create a FileInfo instance to avoid Execution Engine Exceptions with .Length due to subst.
         /// </summary>
-        public static FileInfo CreateFileInfo(string fileName)
+        public static FileInfo CreateFileInfo(this string fileName)
         {
             return new FileInfo(fileName);
         }

@@ -47,7 +47,7 @@ namespace Elledex.Core
             return copied;
         }
 
-        public static void SetMSGFileReadOnlyToFalse(string filePath)
+        public static void SetMSGFileReadOnlyToFalse(this string filePath)
         {
             try
             {

@@ -120,7 +120,7 @@ namespace Elledex.Core
             }
         }
 
-        public static void SaveToIndex(RDOTaskItem obj)
+        public static void SaveToIndex(this RDOTaskItem obj)
         {
             SaveToIndex<XPOActivity>((Redemption.RDOMail)obj);
         }

@@ -12,7 +12,7 @@ namespace Elledex.Core;
 internal static partial class IndexerExtension
 {
     [Log]
-    public static void SaveToIndex(Redemption.RDOContactItem obj)
+    public static void SaveToIndex(this Redemption.RDOContactItem obj)
     {
         SaveToIndex<XPOContact>((Redemption.RDOMail)obj);
     }

@@ -139,7 +139,7 @@ internal static partial class IndexerExtension
     /// <param name="rdoItem"></param>
     /// <param name="xpoItem"></param>
     /// <returns>Das gemappte XPO Item</returns>
-    public static XPO ConvertRdoItemToXPObject<XPO>(RDOMail rdoItem, XPO xpoItem) where XPO : XPOBaseItem
+    public static XPO ConvertRdoItemToXPObject<XPO>(this RDOMail rdoItem, XPO xpoItem) where XPO : XPOBaseItem
     {
         // EntryID and categories are copied directly. All other fields come from the mapping list,
         // and only entries that have an Outlook property name are used.

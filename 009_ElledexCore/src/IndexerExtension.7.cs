@@ -26,7 +26,7 @@ namespace Elledex.Core
         /// Gelöschte (also nicht existierende) Elemente werden aus der DB entfernt.
         /// </summary>
         /// <param name="folders">The folders.</param>
-        public static void CheckDeletedItems<T>(IEnumerable<Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
+        public static void CheckDeletedItems<T>(this IEnumerable<Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
         {
             RDOSession rdoSession = null;
 

@@ -54,7 +54,7 @@ namespace Elledex.Core
     }
 
     [Log]
-    public static void CheckMultipleEntryIDs<T>(IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
+    public static void CheckMultipleEntryIDs<T>(this IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
     {
       try
       {

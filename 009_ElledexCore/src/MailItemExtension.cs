@@ -25,7 +25,7 @@ namespace Elledex.Core;
 internal static class MailItemExtension
 {
     [Log]
-    public static void SetLetterTitleMail(MailItem olMailItem, string letterTitle, bool trennLinie = false)
+    public static void SetLetterTitleMail(this MailItem olMailItem, string letterTitle, bool trennLinie = false)
     {
         // Configuration switch that skips all salutation handling.
         if (Common.OIConfig.DisableAutoMailTitle)

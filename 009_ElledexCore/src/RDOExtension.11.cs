@@ -54,7 +54,7 @@ public static partial class RDOExtension
   }
 
   [Log]
-  public static void SetOIChangedProperties<T>(T obj, string user) where T : IRDOMail
+  public static void SetOIChangedProperties<T>(this T obj, string user) where T : IRDOMail
   {
     // The change time is stored in UTC.
     SetFieldValue((_MAPIProp)(object)obj, "OIChangedTime", DateTime.UtcNow, TagTypes.TypeSysTime);

@@ -42,7 +42,7 @@ namespace Elledex.Core
         // *** Prüft, ob die Reminderfunktion korrekt verwendet werden kann!
         // ***
         [Log]
-        public static bool IsReminderSupported<T>(T obj) where T : Redemption.IRDOMail, Redemption._MAPIProp
+        public static bool IsReminderSupported<T>(this T obj) where T : Redemption.IRDOMail, Redemption._MAPIProp
         {
             RDOStore store = default;
             RDOFolder searchrootfolder = default;

@@ -191,7 +191,7 @@ namespace Elledex.Core
         }
 
 
-        public static RDOTaskItem CreateTaskItem(RDOSession session,
+        public static RDOTaskItem CreateTaskItem(this RDOSession session,
             string folderPath = "")
         {
             var oiFolder = OlFolderSelectionForm.ShowOlFolderSelectionForm(

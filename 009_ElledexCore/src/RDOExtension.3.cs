@@ -15,7 +15,7 @@ namespace Elledex.Core
     public static partial class RDOExtension
     {
         [Log]
-        public static RDOContactItem CreateContactItem(RDOSession session, string folderPath = "")
+        public static RDOContactItem CreateContactItem(this RDOSession session, string folderPath = "")
         {
             // The user picks the target contact folder in a dialog, starting from folderPath when
             // one is given.
@@ -84,7 +84,7 @@ namespace Elledex.Core
         /// <param name="obj"></param>
         /// <param name="msgfile">Pfad der Mailnachricht Msgdatei</param>
         [Log]
-        public static void ConvertPictureLinksToEmbedded(RDOSession obj, string msgfile)
+        public static void ConvertPictureLinksToEmbedded(this RDOSession obj, string msgfile)
         {
             RDOMail? msg = null;
 

@@ -57,7 +57,7 @@ namespace Elledex.Core
             return 0;
         }
 
-        public static DataTable GetItemsAsDataTable<T>(T folder, string sqlCommand)
+        public static DataTable GetItemsAsDataTable<T>(this T folder, string sqlCommand)
           where T : IRDOFolder
         {
             DataTable dataTable = new DataTable("Result");

@@ -35,7 +35,7 @@ namespace Elledex.Core
             return address;
         }
 
-        public static string GetSenderSMTPAddress(RDOMail mail)
+        public static string GetSenderSMTPAddress(this RDOMail mail)
         {
             string address = null;
             RDOAddressEntry sender = null;

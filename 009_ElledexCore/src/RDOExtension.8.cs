@@ -31,7 +31,7 @@ namespace Elledex.Core
             }
         }
 
-        public static bool IsSentMail(RDOMail mail)
+        public static bool IsSentMail(this RDOMail mail)
         {
             RDOFolder parentFolder = null;
             RDOStore store = null;

@@ -14,7 +14,7 @@ namespace Elledex.Core
     /// <summary>
     /// Make sure the specified code snippet runs inside the UI thread.
     /// </summary>
-    public static void RunInUIThread<T>(T obj, Action action)
+    public static void RunInUIThread<T>(this T obj, Action action)
             {
                 // The manager takes the action first and the object second, the reverse of this
                 // method's parameters.
@@ -24,7 +24,7 @@ namespace Elledex.Core
         /// <summary>
         /// Make sure the specified code snippet runs inside the UI thread.
         /// </summary>
-        public static void RunInUIThread<T>(T obj, Action<T> action)
+        public static void RunInUIThread<T>(this T obj, Action<T> action)
             {
                 SynchronizationContextManager.GetInstance().RunInUIThread(action, obj);
             }
@@ -32,7 +32,7 @@ namespace Elledex.Core
             /// <summary>
             /// Same as the other overloads, but for an action that produces a value.
             /// </summary>
-            public static void RunInUIThread<T>(T obj, Func<T> action)
+            public static void RunInUIThread<T>(this T obj, Func<T> action)
             {
                 SynchronizationContextManager.GetInstance().RunInUIThread(action, obj);
             }
