@@ -19,7 +19,7 @@ namespace Elledex.Core
         /// Saves each entry ID through one shared RDO session. Nothing happens when the list is
         /// empty or the index connection is not open.
         /// </summary>
-        public static void SaveToIndex<XPO>(IEnumerable<string> entryIDs) where XPO : XPOBaseItem
+        public static void SaveToIndex<XPO>(this IEnumerable<string> entryIDs) where XPO : XPOBaseItem
         {
             RDOSession olSession = null;
             try

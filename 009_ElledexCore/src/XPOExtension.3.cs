@@ -91,7 +91,7 @@ namespace Elledex.Core
 
         /// <summary>Get contact item</summary>
         /// <param name="obj">item whose contact to get</param>
-        public static ContactItem TryGetContactItem(XPOBaseItem obj)
+        public static ContactItem TryGetContactItem(this XPOBaseItem obj)
         {
             // Returns null when the item is null or has no entry ID; otherwise, if no stored
             // contact matches OIContactID, a contact is created from the Outlook entry ID.

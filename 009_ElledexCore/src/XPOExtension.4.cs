@@ -15,7 +15,7 @@ namespace Elledex.Core
     /// Returns null without contacting Outlook when the item is null or has no EntryID; otherwise
     /// the Outlook task is looked up by that EntryID.
     /// </summary>
-    public static ActivityItem TryGetActivityItem(XPOBaseItem obj, bool showErrorMsg = true)
+    public static ActivityItem TryGetActivityItem(this XPOBaseItem obj, bool showErrorMsg = true)
     {
       return obj.IsNull() || obj.EntryID.IsEmpty() 
         ? null 

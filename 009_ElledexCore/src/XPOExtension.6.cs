@@ -60,7 +60,7 @@ namespace Elledex.Core
             }
             return session.DataLayer.ModifyData(l.ToArray());
         }
-        public static ICollection<XPOContact> GetContacts(Session obj, string filter)
+        public static ICollection<XPOContact> GetContacts(this Session obj, string filter)
         {
             // The filter is parsed as XPO criteria text, and the list is copied out before the
             // collection is disposed.

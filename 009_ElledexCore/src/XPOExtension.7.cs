@@ -11,14 +11,14 @@ namespace Elledex.Core;
 public static partial class XPOExtension
 {
     [Log]
-    public static ICollection<XPOActivity> GetActivities(Session obj, string filter)
+    public static ICollection<XPOActivity> GetActivities(this Session obj, string filter)
     {
         using var x = new XPCollection<XPOActivity>(obj, CriteriaOperator.Parse(filter));
         return x.ToList();
     }
 
     [Log]
-    public static ICollection<XPOContact> GetContactsByEmailAddress(Session obj, string email, bool contains = false)
+    public static ICollection<XPOContact> GetContactsByEmailAddress(this Session obj, string email, bool contains = false)
     {
         try
         {
@@ -51,7 +51,7 @@ public static partial class XPOExtension
     }
 
     [Log]
-    public static string GetContactByTitle(Session obj, string firstname)
+    public static string GetContactByTitle(this Session obj, string firstname)
     {
         try
         {

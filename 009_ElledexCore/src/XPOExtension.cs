@@ -26,7 +26,7 @@ namespace Elledex.Core
         /// Same lookup keyed on OITaskID; an empty task identifier short-circuits to null before
         /// any database query.
         /// </summary>
-        public static XPOActivity GetActivityByTaskID(Session obj, string taskID)
+        public static XPOActivity GetActivityByTaskID(this Session obj, string taskID)
         {
             if (taskID.IsEmpty())
             {
