@@ -139,6 +139,13 @@ namespace DevExpress.XtraGrid.Views.Base
         public OptionsLayoutBase OptionsLayout { get; } = new OptionsLayoutGrid();
         public string ActiveFilterString { get; set; } = "";
 
+        /// <summary>The view's filter as a criteria object; it is kept as its text.</summary>
+        public DevExpress.Data.Filtering.CriteriaOperator ActiveFilterCriteria
+        {
+            get => string.IsNullOrEmpty(ActiveFilterString) ? null : DevExpress.Data.Filtering.CriteriaOperator.Parse(ActiveFilterString);
+            set => ActiveFilterString = value?.ToString() ?? "";
+        }
+
         DataGridView Grid => GridControl?.Grid;
         IList Rows => GridControl?.Rows ?? new object[0];
 

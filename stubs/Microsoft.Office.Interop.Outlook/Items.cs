@@ -68,6 +68,8 @@ namespace Microsoft.Office.Interop.Outlook
         public string CC { get => Get("CC", ""); set => Set("CC", value); }
         public string BCC { get => Get("BCC", ""); set => Set("BCC", value); }
         public bool DeleteAfterSubmit { get => Get("DeleteAfterSubmit", false); set => Set("DeleteAfterSubmit", value); }
+        public bool ReadReceiptRequested { get => Get("ReadReceiptRequested", false); set => Set("ReadReceiptRequested", value); }
+        public string SentOnBehalfOfName { get => Get("SentOnBehalfOfName", ""); set => Set("SentOnBehalfOfName", value); }
         public string SenderName { get => Get("SenderName", ""); set => Set("SenderName", value); }
         public string SenderEmailAddress { get => Get("SenderEmailAddress", ""); set => Set("SenderEmailAddress", value); }
         public DateTime ReceivedTime { get => Get("ReceivedTime", CreationTime); set => Set("ReceivedTime", value); }

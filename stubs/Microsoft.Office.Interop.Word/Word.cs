@@ -62,6 +62,7 @@ namespace Microsoft.Office.Interop.Word
     public interface _Document
     {
         void Close(object SaveChanges = null, object OriginalFormat = null, object RouteDocument = null);
+        Range Range(object Start = null, object End = null);
     }
 
     public class Document : _Document
@@ -166,6 +167,7 @@ namespace Microsoft.Office.Interop.Word
         public void Select() { }
         /// <summary>Pastes the text that Selection.Copy took.</summary>
         public void Paste() => text += Clipboard.Text;
+        public void PasteAndFormat(WdRecoveryType Type) => Paste();
     }
 
     static class Clipboard { internal static string Text = ""; }
