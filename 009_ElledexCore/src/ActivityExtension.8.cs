@@ -71,7 +71,7 @@ namespace Elledex.Core
         }
 
         [Log()]
-        public static bool CreateMailWithOutIndexDialog(Activity obj, string subjectPräfix = null,
+        public static bool CreateMailWithOutIndexDialog(this Activity obj, string subjectPräfix = null,
             string bodyToAdd = "anbei erhalten Sie die gewünschten Unterlagen.", string[] attachments = null,
             string[] oitaskids = null, bool showEmail = false)
         {
@@ -127,7 +127,7 @@ namespace Elledex.Core
         }
 
         [Log()]
-        public static async void CreateAppointmentReport(Activity obj, string eid, bool force = false)
+        public static async void CreateAppointmentReport(this Activity obj, string eid, bool force = false)
         {
             try
             {
