@@ -1,6 +1,4 @@
-using Elledex.Core.Extensions;
 using Elledex.Core.Items;
-using ElledexImportSettings.Profile;
 using Microsoft.VisualBasic;
 using PostSharp.Patterns.Diagnostics;
 using System;
@@ -10,7 +8,6 @@ using System.Data;
 using System.Diagnostics.CodeAnalysis;
 using System.Linq;
 using System.Threading;
-using Logger = PostSharp.Patterns.Diagnostics.Logger;
 
 namespace Elledex.Core
 {
@@ -22,7 +19,7 @@ namespace Elledex.Core
         /// when the item is null or any step throws; the error is then shown to the user and the
         /// import goes on.
         /// </summary>
-        private T GetImportItem<T>(T item, ICollection<Mapping> importMappings, ICollection<Mapping> mailImportPropValues) where T : Thinktecture.DataObjectModel.DataObject
+        private T GetImportItem<T>(T item, ICollection<ElledexImportSettings.Profile.Mapping> importMappings, ICollection<ElledexImportSettings.Profile.Mapping> mailImportPropValues) where T : Thinktecture.DataObjectModel.DataObject
         {
             // The state carries the current property name so the match delegates and the error
             // message can both see it.
@@ -49,7 +46,7 @@ namespace Elledex.Core
                     propList = ItemPropList.GetTaskMapping();
                 }
 
-                foreach (Mapping mapping in importMappings.Where(FilterDelegateCache<T>.Instance.IncludeMapping))
+                foreach (ElledexImportSettings.Profile.Mapping mapping in importMappings.Where(FilterDelegateCache<T>.Instance.IncludeMapping))
                 {
                     if (mapping.FieldName.IsNotEmptyOrWhiteSpace())
                     {
@@ -201,7 +198,7 @@ namespace Elledex.Core
         /// Sets the value on each user property row that has a mapping with a non-empty value;
         /// dates and yes/no values are converted as in field mapping.
         /// </summary>
-        private static void SetUserProperties(ref dsUserProperties.UserPropertyDataTable ups, ICollection<Mapping> mailImportPropValues)
+        private static void SetUserProperties(ref dsUserProperties.UserPropertyDataTable ups, ICollection<ElledexImportSettings.Profile.Mapping> mailImportPropValues)
         {
             UserPropertyMatcher matcher = default;
 
@@ -228,7 +225,7 @@ namespace Elledex.Core
                     matcher = new UserPropertyMatcher(matcher);
                     matcher.Name = row.Name;
 
-                    Mapping mapping = mailImportPropValues.FirstOrDefault(matcher.Matches);
+                    ElledexImportSettings.Profile.Mapping mapping = mailImportPropValues.FirstOrDefault(matcher.Matches);
                     if (mapping.IsNull())
                     {
                         continue;

@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using Elledex.Core;
-using Elledex.Core.Options;
 using Redemption;
 using static Elledex.Core.OutlookExtension;
 
@@ -32,7 +31,7 @@ namespace Elledex.Core
             }
         }
 
-        public static bool IsSentMail(RDOMail mail)
+        public static bool IsSentMail(this RDOMail mail)
         {
             RDOFolder parentFolder = null;
             RDOStore store = null;
