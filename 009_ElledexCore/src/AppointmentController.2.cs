@@ -1,8 +1,5 @@
 using Elledex.Core.Items;
 using Microsoft.Office.Interop.Outlook;
-using PGK.Framework.Contracts;
-using PGK.Framework.Contracts.Class;
-using PGK.LN2.IS.Framework;
 using System;
 using System.Linq;
 using System.Threading.Tasks;

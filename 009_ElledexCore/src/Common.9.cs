@@ -1,11 +1,6 @@
 using Elledex.Core.Configuration;
-using Elledex.Core.Enums;
-using Elledex.Core.Extensions;
-using Elledex.Core.Incubator;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
-using PGK.Extensions.Controls;
-using PGK.Extensions.General;
 using Redemption;
 using System;
 using System.Data;
@@ -17,7 +12,7 @@ using System.Windows.Forms;
 namespace Elledex.Core
 {
 
-    public sealed partial class Common
+    public static partial class Common
     {
 
         /// <summary>

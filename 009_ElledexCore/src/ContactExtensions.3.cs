@@ -3,10 +3,8 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Text.RegularExpressions;
-using Extensions;
 using System.Windows.Forms;
 using Elledex.Core;
-using static Elledex.Core.GlobalFunctions;
 
 namespace Elledex.Core
 {

@@ -11,12 +11,10 @@ using Elledex.Core.My;
 using Elledex.Core.Items;
 using Elledex.Core.Items.Properties;
 using static Elledex.Core.Items.ContactItem;
-using Common = Elledex.Core.My.Common;
 
 namespace Elledex.Core;
 
-[StandardModule]
-public sealed class ContactExtensions
+public static partial class ContactExtensions
 {
     
     /// <summary>

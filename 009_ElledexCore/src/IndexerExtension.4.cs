@@ -4,13 +4,6 @@ using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Newtonsoft.Json;
-using PGK.Extensions.ArrayExtension;
-using PGK.Extensions.BooleanExtension;
-using PGK.Extensions.ComparableExtension;
-using PGK.Extensions.DateTimeExtension;
-using PGK.Extensions.ObjectExtension;
-using PGK.Extensions.RDOItemExtension;
-using PGK.Extensions.XPOExtension;
 using Redemption;
 using System;
 using System.Collections;
@@ -21,16 +14,11 @@ using System.Reflection;
 using System.Runtime.InteropServices;
 using System.Runtime.Versioning;
 
-using PGK.Extensions.StringExtension;
-using PGK.Extensions.OutlookExtension;
-using PGK.Extensions.MiscellaneousExtension;
-using PGK.Extensions.UnitOfWorkExtension;
-using PGK.Extensions.TypeExtension;
-using PGK.Extensions.IndexerExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 
 namespace Elledex.Core;
 
-internal sealed partial class IndexerExtension
+internal static partial class IndexerExtension
 {
 
     public static void SaveItemToIndexByEntryID<XPO>(RDOSession session, string entryID) where XPO : XPOBaseItem
@@ -151,7 +139,7 @@ internal sealed partial class IndexerExtension
     /// <param name="rdoItem"></param>
     /// <param name="xpoItem"></param>
     /// <returns>Das gemappte XPO Item</returns>
-    public static XPO ConvertRdoItemToXPObject<XPO>(RDOMail rdoItem, XPO xpoItem) where XPO : XPOBaseItem
+    public static XPO ConvertRdoItemToXPObject<XPO>(this RDOMail rdoItem, XPO xpoItem) where XPO : XPOBaseItem
     {
         // EntryID and categories are copied directly. All other fields come from the mapping list,
         // and only entries that have an Outlook property name are used.

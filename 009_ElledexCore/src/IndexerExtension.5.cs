@@ -8,7 +8,6 @@ using Elledex.Core.Items;
 using System.Data;
 using System.Reactive.Linq;
 using System.Xml.Serialization;
-using DevExpress.Pdf.Native;
 using Redemption;
 using Thinktecture;
 
@@ -20,7 +19,7 @@ namespace Elledex.Core
         /// Saves each entry ID through one shared RDO session. Nothing happens when the list is
         /// empty or the index connection is not open.
         /// </summary>
-        public static void SaveToIndex<XPO>(IEnumerable<string> entryIDs) where XPO : XPOBaseItem
+        public static void SaveToIndex<XPO>(this IEnumerable<string> entryIDs) where XPO : XPOBaseItem
         {
             RDOSession olSession = null;
             try

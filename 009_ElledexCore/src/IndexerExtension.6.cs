@@ -8,8 +8,6 @@ using PGK.Extensions;
 using Redemption;
 using static PGK.Extensions.EnumerableExtensions;
 using static PGK.Extensions.StringExtensions;
-using static Elledex.Core.MappingExtensions;
-using Elledex.Practice.Core;
 
 namespace Elledex.Core
 {

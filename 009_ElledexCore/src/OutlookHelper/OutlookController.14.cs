@@ -5,12 +5,11 @@ using System.Runtime.InteropServices;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
-using PGK.Extensions.System_Extensions;
 using Redemption;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         /// <summary>
         /// Es wird die Outlook-Adresse aus der X400- Adresse ausgelesen.

@@ -4,22 +4,14 @@ using Redemption;
 using System;
 using System.Threading;
 using Thinktecture.DataObjectModel;
-using static Elledex.Core.OutlookHelper.OutlookExtension;
-using static Elledex.Core.Configuration.OIConfiguration;
 using System.Runtime.CompilerServices;
-using GH.Extensions;
-using static Elledex.Core.Helper.MiscellaneousExtension;
-using static Elledex.Core.OutlookHelper.RDOExtension;
-using static Elledex.Core.OutlookHelper.ContactItemExtension;
-using static Elledex.Core.OutlookHelper.FolderExtension;
-using static Elledex.Core.OutlookHelper.MainItemPropList;
 using Elledex.Core.OutlookHelper;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items.Properties;
 
 namespace Elledex.Core.OutlookHelper
 {
-    public partial class OutlookController
+    public static partial class OutlookController
     {
         #region #AUFGABE#
         /// <summary>
