@@ -97,6 +97,7 @@ Imports System.Xml.Serialization
         History
         Recorder
         Post
+        Journal
         ' The names 009 uses for the same kinds.
         Notiz = [Text]
         Mail = Email

@@ -12,6 +12,9 @@ namespace PGK.Extensions
         public static T IfNull<T>(this T value, T defaultValue) => value == null ? defaultValue : value;
         public static T IfNull<T>(this T value, Func<T> defaultValue) => value == null ? defaultValue() : value;
         public static bool In<T>(this T value, params T[] values) => values.Contains(value);
+        public static bool IsNotTrue(this bool? value) => value != true;
+        /// <summary>True for a date not set (DateTime.MinValue).</summary>
+        public static bool IsEmpty(this DateTime value) => value == DateTime.MinValue;
         public static T CastAs<T>(this object obj) => obj is T t ? t : default(T);
         public static T ConvertTo<T>(this object value) => (T)Convert.ChangeType(value, typeof(T));
 

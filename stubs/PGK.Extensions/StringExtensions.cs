@@ -53,6 +53,10 @@ namespace PGK.Extensions
             return i < 0 ? string.Empty : value.Substring(i + x.Length);
         }
         public static bool ContainsAll(this string value, params string[] parts) => parts.All(value.Contains);
+        public static bool EqualsOrdinal(this string value, string other) => string.Equals(value, other, StringComparison.Ordinal);
+        public static bool IsNeitherNullNorWhitespace(this string value) => !string.IsNullOrWhiteSpace(value);
+        public static string DefaultIfNullOrEmpty(this string value, string defaultValue) => string.IsNullOrEmpty(value) ? defaultValue : value;
+        public static byte[] EncodeToUTF8ByteArray(this string value) => System.Text.Encoding.UTF8.GetBytes(value);
         public static bool EqualsAny(this string value, StringComparison comparisonType, params string[] values) => values.Any(v => string.Equals(value, v, comparisonType));
         public static bool Contains(this string value, string part, StringComparison comparisonType) => value.IndexOf(part, comparisonType) >= 0;
         public static bool IsNullOrWhiteSpace(this string value) => string.IsNullOrWhiteSpace(value);
