@@ -74,6 +74,13 @@ Public Class ContactItem
   End Property
   Dim _OIContactID As String
 
+  ''' <summary>The ID by which 009 finds the contact's open form (as ActivityItem.TaskID): the OIContactID.</summary>
+  Public ReadOnly Property TaskID As String
+    Get
+      Return OIContactID
+    End Get
+  End Property
+
   Public Property OIContactsIDS As String
     Set(value As String)
       If value = _OIContactsIDS Then Exit Property
