@@ -7,7 +7,7 @@ using PGK.Extensions;
 using Activity = Elledex.Core.Items.ActivityItem;
 using TaskStatus = Elledex.Core.Items.OutlookTaskStatus;
 using Outlook = Common.Outlook;
-using APIOI;
+using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 
 namespace Elledex.Core
@@ -71,7 +71,7 @@ namespace Elledex.Core
         }
 
         [Log()]
-        public static bool CreateMailWithOutIndexDialog(Activity obj, string subjectPräfix = null,
+        public static bool CreateMailWithOutIndexDialog(this Activity obj, string subjectPräfix = null,
             string bodyToAdd = "anbei erhalten Sie die gewünschten Unterlagen.", string[] attachments = null,
             string[] oitaskids = null, bool showEmail = false)
         {
@@ -127,7 +127,7 @@ namespace Elledex.Core
         }
 
         [Log()]
-        public static async void CreateAppointmentReport(Activity obj, string eid, bool force = false)
+        public static async void CreateAppointmentReport(this Activity obj, string eid, bool force = false)
         {
             try
             {

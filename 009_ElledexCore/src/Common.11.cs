@@ -10,18 +10,15 @@ using System.Windows.Media.Animation;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.Win32;
 using System.Drawing.Printing;
-using DevExpress.XtraRichEdit.Model;
 using System.CodeDom;
 using Microsoft.VisualBasic.CompilerServices;
-using DevExpress.XtraBars;
 using DevExpress.XtraGrid;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraGrid.Views.Card;
 using System.Collections.Concurrent;
-using DevExpress.XtraBars.Docking;
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
 
 

@@ -9,7 +9,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Core
 {
-    public sealed partial class Common
+    public static partial class Common
     {
         public static int GetOutlookVersion()
         {
@@ -74,7 +74,7 @@ namespace Elledex.Core
         }
 
         
-        public static void ShowError(Exception ex, bool show = true, string DebugInfo = "")
+        public static void ShowError(this Exception ex, bool show = true, string DebugInfo = "")
         {
             try
             {

@@ -1,4 +1,4 @@
-using Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -46,7 +46,7 @@ namespace Elledex.Core
             }
         }
 
-        public static string GetMailToStringAndCheckGKonfig(ContactItem obj)
+        public static string GetMailToStringAndCheckGKonfig(this ContactItem obj)
         {
             // The setting picks the first mail address as is; otherwise the contact's own mailto
             // string is used.

@@ -1,16 +1,9 @@
-using DevExpress.XtraReports.Design;
-using Elledex.Common;
-using Elledex.Core.ExtensionMethods;
 using Elledex.Core.Items;
 using Elledex.Core.My;
-using Elledex.Forms;
-using Elledex.Core.Properties;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Newtonsoft.Json.Linq;
 using PGK.Extensions;
-using PGK.Extensions.Form;
-using PGK.Extensions.IO;
 using Elledex.Contracts;
 using System;
 using System.Diagnostics;

@@ -13,7 +13,6 @@ using DevExpress.Xpo.Metadata;
 using Redemption;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
-using Elledex.Core.Items.Entities;
 using PostSharp.Patterns.Diagnostics;
 
 
@@ -27,7 +26,7 @@ namespace Elledex.Core
         /// Gelöschte (also nicht existierende) Elemente werden aus der DB entfernt.
         /// </summary>
         /// <param name="folders">The folders.</param>
-        public static void CheckDeletedItems<T>(IEnumerable<Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
+        public static void CheckDeletedItems<T>(this IEnumerable<Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
         {
             RDOSession rdoSession = null;
 
@@ -41,9 +40,9 @@ namespace Elledex.Core
                 List<string> allIndexEntries = new List<string>();
 
                 if (Common.OIConfig?.UseMapiSessionForIndexer == true)
-                    rdoSession = RDOExtension.CreateRDOSession(adjustOfflineMode: false);
+                    rdoSession = RDOExtension.CreateRDOSession(useOutlookSession: false);
                 else
-                    rdoSession = RDOExtension.CreateRDOSession(adjustOfflineMode: true);
+                    rdoSession = RDOExtension.CreateRDOSession(useOutlookSession: true);
 
                 // Folders without a FolderIndex need the server, so an offline session cancels the
                 // whole indexing run instead of checking a partial set.

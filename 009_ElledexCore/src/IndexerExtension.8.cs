@@ -14,19 +14,16 @@ using DevExpress.Data;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo.DB.Exceptions;
 using DevExpress.Data.Filtering.Exceptions;
-using DevExpress.Data.Linq;
-using DevExpress.Data.Linq.Helpers;
 using static Elledex.Core.Indexer;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
 using System.ComponentModel.DataAnnotations;
 using DevExpress.XtraEditors;
-using DevExpress.Xpo.Providers;
 using Elledex.Core.Items;
 
 namespace Elledex.Core
 {
-  internal sealed partial class IndexerExtension
+  internal static partial class IndexerExtension
   {
     [Log]
     private static void DeleteVerteilerItems(IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders)
@@ -57,7 +54,7 @@ namespace Elledex.Core
     }
 
     [Log]
-    public static void CheckMultipleEntryIDs<T>(IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
+    public static void CheckMultipleEntryIDs<T>(this IEnumerable<Configuration.Config.OutlookConfig.OLFolderConfig> folders) where T : XPOBaseItem
     {
       try
       {

@@ -1,5 +1,5 @@
 using DevExpress.Xpo;
-using Elledex.Core.Configuration.Config.OutlookConfig;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
@@ -7,7 +7,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using Redemption;
-using static Common;
+using static Elledex.Core.Common;
 using PostSharp.Patterns.Diagnostics;
 
 namespace Elledex.Core

@@ -2,18 +2,17 @@ using System;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Diagnostics.Backends.NLog;
 using Redemption;
 
 namespace Elledex.Core
 {
-    public sealed partial class RDOExtension
+    public static partial class RDOExtension
     {
         /// <summary>
         /// Builds the quoted schema form used in a DASL filter; the quotes are part of the string
         /// because a filter names the property as a quoted identifier.
         /// </summary>
-        public static string GetDASLPropFilter(MAPITags tag)
+        public static string GetDASLPropFilter(this MAPITags tag)
         {
             string schemaDASLFilter;
             try

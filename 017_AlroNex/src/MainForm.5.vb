@@ -69,9 +69,8 @@ Partial Public Class MainForm
 
             settings.Load(Me, isSPOOnlineModus, spoLocalConfigFolder)
             ' Puts ElledexImport.xml beside the configuration file, e.g. C:\OI\Config.xml gives
-            ' C:\OI\ElledexImport.xml. ConfigPath must contain a backslash, or Substring(0, -1)
-            ' throws.
-            pathElledexImport = OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("\")) & "\ElledexImport.xml"
+            ' C:\OI\ElledexImport.xml.
+            pathElledexImport = IO.Path.Combine(IO.Path.GetDirectoryName(OIConfig.ConfigPath), "ElledexImport.xml")
             If isSPOOnlineModus Then
                 pathElledexImport = System.IO.Path.Combine(spoLocalConfigFolder, "ElledexImport.xml")
             End If
@@ -224,7 +223,7 @@ Partial Public Class MainForm
 
         gpTerminImport.Visible = OIConfig.EnableTimeImport
     End Sub
-    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If isFormOpen Then
             Try
                 Select Case ShowMsgBox(Me, $"Möchten Sie die Konfiguration speichern?{vbNewLine & vbNewLine}Starten Sie Outlook zur Übernahme der neuen Einstellungen neu!", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -356,7 +355,7 @@ Partial Public Class MainForm
                     path = spoLocalConfigFolder & "\API\MSGraph\" & path.Substring(path.Replace("/", "\").LastIndexOf("\"))
                 End If
                 If IO.File.Exists(path) Then
-                    configSharePoint.LoadFromFile(path)
+                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(configSharePoint, path)
                 End If
                 SharepointConfigBindingSource.DataSource = configSharePoint
 
@@ -378,7 +377,7 @@ Partial Public Class MainForm
                 End If
                 ' Creates the API\MSGraph folder if missing. It is a no-op when the folder exists.
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(path))
-                configSharePoint.SaveToFile(path)
+                Global.Elledex.Common.Extensions.Extensions.SaveToFile(configSharePoint, path)
             End If
         Catch ex As Exception
             ex.Show($"Die Sharepoint-Konfiguration konnte nicht gespeichert werden.{vbNewLine & vbNewLine}Bitte überprüfen Sie Ihre Berechtigungen oder wenden sich an Ihren Administrator!")
@@ -465,7 +464,7 @@ Partial Public Class MainForm
             End If
         Next
     End Sub
-    Private Sub cmdAdresse_Click(sender As Object, e As EventArgs)
+    Private Sub cmdAdresse_Click(sender As Object, e As EventArgs) Handles cmdAdresse.Click
         AddOLFolder(OIConfig.Outlook.Adresse)
         ' Runs after AddOLFolder so the chosen address folder is taken out of AdresseArray and not
         ' listed twice.
