@@ -412,7 +412,7 @@ namespace DevExpress.Xpo
                     store.ExecuteNonQuery("INSERT INTO " + DataStoreBase.Q(table.TableName) + (cols.Count == 0 ? " DEFAULT VALUES" : " (" + string.Join(", ", cols) + ") VALUES (" + string.Join(", ", names) + ")"), names, vals.ToArray());
                     if (autoKey)
                     {
-                        var newKey = Convert.ToInt32(store.ExecuteQuery("SELECT last_insert_rowid()").ResultSet[0].Rows[0].Values[0]);
+                        var newKey = Convert.ChangeType(store.ExecuteQuery("SELECT last_insert_rowid()").ResultSet[0].Rows[0].Values[0], key.GetType());
                         obj.BeginLoading();
                         try { keyMember.SetValue(obj, newKey); } finally { obj.EndLoading(); }
                     }

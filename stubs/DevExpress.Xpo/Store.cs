@@ -213,8 +213,10 @@ namespace DevExpress.Xpo.DB
                     {
                         var key = c.Root.KeyProperty;
                         var cols = new List<KeyValuePair<string, string>>();
-                        bool auto = c == c.Root && key.IsAutoGenerate && SqlType(key.MemberType, null) == "INTEGER";
-                        cols.Add(new KeyValuePair<string, string>(key.MappingField, SqlType(key.MemberType, null) + (auto ? " PRIMARY KEY AUTOINCREMENT" : " PRIMARY KEY")));
+                        string keyType = SqlType(key.MemberType, null);
+                        // SQLite numbers only an INTEGER key by itself; its integers are 64-bit, so Long keys are INTEGER too.
+                        bool auto = c == c.Root && key.IsAutoGenerate && (keyType == "INTEGER" || keyType == "BIGINT");
+                        cols.Add(new KeyValuePair<string, string>(key.MappingField, auto ? "INTEGER PRIMARY KEY AUTOINCREMENT" : keyType + " PRIMARY KEY"));
                         if (c == c.Root && c.HasObjectType)
                         {
                             cols.Add(new KeyValuePair<string, string>("ObjectType", "INTEGER"));
