@@ -158,7 +158,7 @@ Public NotInheritable Class AppConnector
 			If _ipcConnector.IsNotNull Then
 				_ipcConnector.Disconnect()
 			End If
-			Start("/close")
+			Start("/q")
 		End If
 	End Sub
 
