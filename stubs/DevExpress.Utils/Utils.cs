@@ -44,3 +44,9 @@ namespace DevExpress.Utils
         public string LayoutVersion { get; set; } = "";
     }
 }
+
+namespace DevExpress.Utils
+{
+    /// <summary>A setting that is on, off, or left to the default.</summary>
+    public enum DefaultBoolean { True, False, Default }
+}
