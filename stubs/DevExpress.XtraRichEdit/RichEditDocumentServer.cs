@@ -100,6 +100,17 @@ namespace DevExpress.XtraRichEdit
         public Document Document => server.Document;
         public string RtfText { get => server.RtfText; set { server.RtfText = value; base.Text = server.Text; } }
         public string HtmlText { get => server.HtmlText; set { server.HtmlText = value; base.Text = server.Text; } }
+        public RichEditViewType ActiveViewType { get; set; }
+        public RichEditControlOptions Options { get; } = new RichEditControlOptions();
+
+        public void LoadDocument(string path) => LoadDocument(path, DocumentFormat.Undefined);
+
+        public void LoadDocument(string path, DocumentFormat format)
+        {
+            if (format == DocumentFormat.Undefined) server.LoadDocument(path);
+            else server.LoadDocument(path, format);
+            base.Text = server.Text;
+        }
 
         protected override void OnTextChanged(EventArgs e)
         {
