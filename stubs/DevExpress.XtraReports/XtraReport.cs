@@ -49,10 +49,11 @@ namespace DevExpress.XtraReports.UI
         public void LoadLayoutFromXml(string path)
         {
             var root = XDocument.Load(path).Root;
-            Name = (string)root.Attribute("Name") ?? Name;
-            DisplayName = (string)root.Attribute("DisplayName") ?? DisplayName;
-            DataMember = (string)root.Attribute("DataMember") ?? DataMember;
-            FilterString = (string)root.Attribute("FilterString") ?? FilterString;
+            string Attribute(string name, string current) => string.IsNullOrEmpty((string)root.Attribute(name)) ? current : (string)root.Attribute(name);
+            Name = Attribute("Name", Name);
+            DisplayName = Attribute("DisplayName", DisplayName);
+            DataMember = Attribute("DataMember", DataMember);
+            FilterString = Attribute("FilterString", FilterString);
             if (Enum.TryParse((string)root.Attribute("ScriptLanguage"), out ScriptLanguage language)) ScriptLanguage = language;
             ScriptsSource = (string)root.Element("ScriptsSource") ?? ScriptsSource;
             foreach (var p in root.Elements("Parameter"))
