@@ -53,3 +53,35 @@ namespace DevExpress.XtraRichEdit
         public MailMergeOptions MailMerge { get; } = new MailMergeOptions();
     }
 }
+
+namespace DevExpress.XtraRichEdit
+{
+    public class RichEditView
+    {
+        public float ZoomFactor { get; set; } = 1f;
+    }
+
+    public class PrintLayoutView : RichEditView
+    {
+        public bool AllowDisplayLineNumbers { get; set; }
+    }
+
+    public class SimpleView : RichEditView
+    {
+    }
+
+    public class RichEditViewRepository
+    {
+        public PrintLayoutView PrintLayoutView { get; } = new PrintLayoutView();
+        public SimpleView SimpleView { get; } = new SimpleView();
+    }
+
+    /// <summary>Asked for when a protected file is loaded; the stand-in reads no protected files, so it is not raised.</summary>
+    public class EncryptedFilePasswordRequestedEventArgs : System.ComponentModel.HandledEventArgs
+    {
+    }
+
+    public class EncryptedFilePasswordCheckFailedEventArgs : System.ComponentModel.HandledEventArgs
+    {
+    }
+}

@@ -102,6 +102,12 @@ namespace DevExpress.XtraRichEdit
         public string HtmlText { get => server.HtmlText; set { server.HtmlText = value; base.Text = server.Text; } }
         public RichEditViewType ActiveViewType { get; set; }
         public RichEditControlOptions Options { get; } = new RichEditControlOptions();
+        public RichEditViewRepository Views { get; } = new RichEditViewRepository();
+
+        public event EventHandler DocumentLoaded;
+        // No protected files are read, so these are never raised.
+        public event EventHandler<EncryptedFilePasswordRequestedEventArgs> EncryptedFilePasswordRequested { add { } remove { } }
+        public event EventHandler<EncryptedFilePasswordCheckFailedEventArgs> EncryptedFilePasswordCheckFailed { add { } remove { } }
 
         public void LoadDocument(string path) => LoadDocument(path, DocumentFormat.Undefined);
 
@@ -110,6 +116,7 @@ namespace DevExpress.XtraRichEdit
             if (format == DocumentFormat.Undefined) server.LoadDocument(path);
             else server.LoadDocument(path, format);
             base.Text = server.Text;
+            DocumentLoaded?.Invoke(this, EventArgs.Empty);
         }
 
         protected override void OnTextChanged(EventArgs e)
