@@ -25,14 +25,25 @@ namespace DevExpress.Spreadsheet
             lines.Clear();
             string ext = Path.GetExtension(path).ToLowerInvariant();
             if (ext == ".csv") lines.AddRange(File.ReadAllLines(path).Select(l => l.Replace(';', '\t')));
-            else if (ext == ".xlsx" || ext == ".xlsm") ReadXlsx(path);
+            else if (ext == ".xlsx" || ext == ".xlsm") using (var file = File.OpenRead(path)) ReadXlsx(file);
             else throw new NotSupportedException("The spreadsheet stand-in reads XLSX and CSV: " + path);
             return true;
         }
 
-        void ReadXlsx(string path)
+        /// <summary>Reads an XLSX workbook from its bytes.</summary>
+        public bool LoadDocument(byte[] data)
         {
-            using (var zip = ZipFile.OpenRead(path))
+            lines.Clear();
+            using (var stream = new MemoryStream(data)) ReadXlsx(stream);
+            return true;
+        }
+
+        /// <summary>The sheets' names and rows, cells separated by tabs.</summary>
+        public string Text => string.Join("\r\n", lines);
+
+        void ReadXlsx(Stream file)
+        {
+            using (var zip = new ZipArchive(file, ZipArchiveMode.Read))
             {
                 XDocument Load(string name) { var e = zip.GetEntry(name); if (e == null) return null; using (var s = e.Open()) return XDocument.Load(s); }
                 var shared = Load("xl/sharedStrings.xml")?.Root.Elements(S + "si").Select(si => string.Concat(si.Descendants(S + "t").Select(t => t.Value))).ToList() ?? new List<string>();
