@@ -35,6 +35,19 @@ namespace Elledex.Core
             public string SenderAddress { get; set; }
         }
 
+        /// <summary>A contact the import is about to make, handed to the duplicate check; it may swap or drop the contact.</summary>
+        public class DuplicateCheckerItem
+        {
+            public bool AskRefresh { get; set; }
+            public Elledex.Core.Items.ContactItem Contact { get; set; }
+            public string MailBody { get; set; }
+        }
+
+        /// <summary>The duplicate check a run was started with (none: every contact is made).</summary>
+        private Action<DuplicateCheckerItem> duplicateCheckerAction;
+
+        private void OnCheckDuplicate(DuplicateCheckerItem item) => duplicateCheckerAction?.Invoke(item);
+
         public class MailsCountEventArgs : EventArgs
         {
             public int Count { get; set; }
