@@ -175,7 +175,7 @@ namespace Elledex.Core
             var received = spResult[0].Received;
 
             // Only the first result row is used.
-            return (new dsTermin.TerminRow(spResult.Rows[0]), company, user, received);
+            return (dsTermin.TerminRow.FromRow(spResult.Rows[0]), company, user, received);
         }
     }
 }

@@ -92,7 +92,7 @@ namespace Elledex.Core
         public static bool ModulCategories { get; set; }
         public static bool IPTKNameContainsTeams { get; set; }
         public static bool IPTKNameContainsSkype { get; set; }
-        public static dsTermin.TerminDataTable TblAppointments { get; set; }
+        public static dsTermin.TerminDataTable TblAppointments { get; set; } = new dsTermin().Termin;
         public static DateTime? TblAppointmentsLastRefresh { get; set; }
         /// <summary>The mailing types and special features of the register (defaults or the registry's), with their captions.</summary>
         public static string[] MailingTypes { get; set; } = new string[0];
