@@ -6,7 +6,7 @@ using Microsoft.VisualBasic;
 using PGK.Extensions;
 using Activity = Elledex.Core.Items.ActivityItem;
 using TaskStatus = Elledex.Core.Items.OutlookTaskStatus;
-using Outlook = Common.Outlook;
+using Outlook = Elledex.Core.Common.Outlook;
 using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 
