@@ -28,10 +28,10 @@ namespace Elledex.Core
             // Assigns the captured result. Any failure leaves it null.
             FolderAction<OLFolderConfig> addToFolder = folderConfig =>
             {
-                Folder configFolder = null;
+                Microsoft.Office.Interop.Outlook.Folder configFolder = null;
                 try
                 {
-                    configFolder = (Folder)Common.OutlookInstance.Session.GetFolderFromID(folderConfig.EntryID, folderConfig.StoreID);
+                    configFolder = (Microsoft.Office.Interop.Outlook.Folder)Common.OutlookInstance.Session.GetFolderFromID(folderConfig.EntryID, folderConfig.StoreID);
                     olAppointmentItem = (AppointmentItem)configFolder.Items.Add(Missing.Value);
                 }
                 catch (Exception ex) {}
@@ -47,10 +47,10 @@ namespace Elledex.Core
                 Common.OIConfig.Outlook.TerminZN.EntryID.IsNotEmptyOrWhiteSpace() &&
                 Common.OIConfig.Outlook.TerminZN.StoreID.IsNotEmptyOrWhiteSpace())
             {
-                Folder folder = null;
+                Microsoft.Office.Interop.Outlook.Folder folder = null;
                 try
                 {
-                    folder = (Folder)Common.OutlookInstance.Session.GetFolderFromID(Common.OIConfig.Outlook.TerminZN.EntryID, Common.OIConfig.Outlook.TerminZN.StoreID);
+                    folder = (Microsoft.Office.Interop.Outlook.Folder)Common.OutlookInstance.Session.GetFolderFromID(Common.OIConfig.Outlook.TerminZN.EntryID, Common.OIConfig.Outlook.TerminZN.StoreID);
                     // A configured folder that now lies under Deleted Items is not used, so the
                     // code falls back to the global Termin folder.
                     if (!folder.FolderPath.Contains("\\Deleted Items\\")) olAppointmentItem = (AppointmentItem)folder.Items.Add(Missing.Value);
@@ -65,11 +65,11 @@ namespace Elledex.Core
             }
             else if (zn && Common.OIConfig.ElledexTime.UsePrivateCalender)
             {
-                Folder folder = null;
+                Microsoft.Office.Interop.Outlook.Folder folder = null;
 
                 try
                 {
-                    folder = (Folder)Common.OutlookInstance.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar);
+                    folder = (Microsoft.Office.Interop.Outlook.Folder)Common.OutlookInstance.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar);
                     if (!folder.FolderPath.Contains("\\Deleted Items\\")) olAppointmentItem = (AppointmentItem)folder.Items.Add(Missing.Value);
                 }
                 catch (Exception ex) {}

@@ -3,6 +3,9 @@ using Microsoft.Office.Interop.Outlook;
 
 namespace Elledex.Core
 {
+    /// <summary>Something done with a configured folder.</summary>
+    public delegate void FolderAction<T>(T folder);
+
     /// <summary>The appointment that one controller creates and the activity it belongs to.</summary>
     public partial class AppointmentController
     {

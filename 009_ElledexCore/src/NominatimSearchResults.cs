@@ -50,6 +50,14 @@ namespace Elledex.Core
             public string state { get => Get("state"); set => this["state"] = value; }
             public string postcode { get => Get("postcode"); set => this["postcode"] = value; }
             public string country { get => Get("country"); set => this["country"] = value; }
+            public string county { get => Get("county"); set => this["county"] = value; }
+            public bool IscityNull() => IsNull("city");
+            public bool IscountyNull() => IsNull("county");
+            public bool IsstateNull() => IsNull("state");
+            public bool IstownNull() => IsNull("town");
+            public bool IsvillageNull() => IsNull("village");
+            public bool IsroadNull() => IsNull("road");
+            public bool IspostcodeNull() => IsNull("postcode");
         }
     }
 }

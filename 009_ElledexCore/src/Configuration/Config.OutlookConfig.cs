@@ -57,6 +57,20 @@ namespace Elledex.Core.Configuration
                 public bool AlwaysArchiv { get; set; }
                 public bool ArchivNewTasksOnly { get; set; }
                 public bool FilterDateTypeDone { get; set; } = true;
+
+                /// <summary>The index's record of this folder (found by its EntryID); null while the folder is not in the index.</summary>
+                public Folder Folder
+                {
+                    get
+                    {
+                        if (string.IsNullOrEmpty(EntryID) || DevExpress.Xpo.XpoDefault.DataLayer == null) return null;
+                        var session = new DevExpress.Xpo.Session(DevExpress.Xpo.XpoDefault.DataLayer);
+                        return XPOExtension.FindObject<Folder>(session, nameof(Folder.EntryID), EntryID, false);
+                    }
+                }
+
+                /// <summary>The key of the index's record of this folder, by which indexed items point to it; null while not indexed.</summary>
+                public int? FolderIndex => Folder?.Oid;
             }
         }
     }
