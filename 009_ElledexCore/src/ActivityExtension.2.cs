@@ -191,7 +191,7 @@ namespace Elledex.Core
         /// Applies the same subject, recipient and storage rules as CreateStatusMailAsyc. The
         /// filter only reaches the body builder, and any change must be made in both methods.
         /// </summary>
-        public static MailItem CreateStatusMail(ActivityItem activity, MailWorkerItem options, string filter = "")
+        public static MailItem CreateStatusMail(this ActivityItem activity, MailWorkerItem options, string filter = "")
         {
             var entity = new MailItem();
 
