@@ -6,6 +6,9 @@ namespace Elledex.Core
     /// <summary>Something done with a configured folder.</summary>
     public delegate void FolderAction<T>(T folder);
 
+    /// <summary>A step that takes and gives nothing.</summary>
+    public delegate void VoidAction();
+
     /// <summary>The appointment that one controller creates and the activity it belongs to.</summary>
     public partial class AppointmentController
     {

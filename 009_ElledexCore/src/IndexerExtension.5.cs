@@ -9,6 +9,7 @@ using System.Data;
 using System.Reactive.Linq;
 using System.Xml.Serialization;
 using Redemption;
+using OlItemType = Microsoft.Office.Interop.Outlook.OlItemType;
 using Thinktecture;
 
 namespace Elledex.Core
