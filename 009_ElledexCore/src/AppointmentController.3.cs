@@ -4,6 +4,7 @@ using Microsoft.Office.Interop.Outlook;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Exception = System.Exception;
+using UserProperty = Microsoft.Office.Interop.Outlook.UserProperty;
 
 // ReSharper disable InconsistentNaming
 

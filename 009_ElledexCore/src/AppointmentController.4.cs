@@ -11,6 +11,7 @@ using PostSharp.Patterns.Diagnostics;
 using Thinktecture.DataObjectModel;
 using ContactItem = Elledex.Core.Items.ContactItem;
 using Exception = System.Exception;
+using UserProperty = Microsoft.Office.Interop.Outlook.UserProperty;
 
 namespace Elledex.Core {
 	public partial class AppointmentController {

@@ -9,6 +9,7 @@ using Elledex.Enums;
 using Microsoft.Office.Interop.Outlook;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
+using UserProperty = Microsoft.Office.Interop.Outlook.UserProperty;
 
 namespace Elledex.Core
 {

@@ -1,0 +1,77 @@
+using System;
+using System.Drawing;
+using System.Runtime.InteropServices;
+
+namespace Elledex.Core
+{
+    /// <summary>The Windows (user32) calls that bring a program's window to the front.</summary>
+    internal static class NativeWindowMethods
+    {
+        [DllImport("user32.dll")]
+        internal static extern IntPtr GetForegroundWindow();
+
+        [DllImport("user32.dll")]
+        [return: MarshalAs(UnmanagedType.Bool)]
+        internal static extern bool SetForegroundWindow(IntPtr hWnd);
+
+        [DllImport("user32.dll")]
+        [return: MarshalAs(UnmanagedType.Bool)]
+        internal static extern bool ShowWindow(IntPtr hWnd, int nCmdShow);
+
+        [DllImport("user32.dll", SetLastError = true)]
+        [return: MarshalAs(UnmanagedType.Bool)]
+        internal static extern bool GetWindowPlacement(IntPtr hWnd, ref Common.WINDOWPLACEMENT lpwndpl);
+    }
+
+    public static partial class Common
+    {
+        /// <summary>The state a window is in (WINDOWPLACEMENT.showCmd).</summary>
+        public enum GetWindowEnum
+        {
+            Hide = 0,
+            ShowNormal = 1,
+            ShowMinimized = 2,
+            ShowMaximized = 3
+        }
+
+        /// <summary>The commands of ShowWindow.</summary>
+        public enum ShowWindowEnum
+        {
+            Hide = 0,
+            ShowNormal = 1,
+            ShowMinimized = 2,
+            ShowMaximized = 3,
+            Maximize = 3,
+            ShowNormalNoActivate = 4,
+            Show = 5,
+            Minimize = 6,
+            ShowMinNoActivate = 7,
+            ShowNoActivate = 8,
+            Restore = 9,
+            ShowDefault = 10,
+            ForceMinimized = 11
+        }
+
+        [StructLayout(LayoutKind.Sequential)]
+        public struct WINDOWPLACEMENT
+        {
+            public int length;
+            public int flags;
+            public GetWindowEnum showCmd;
+            public Point ptMinPosition;
+            public Point ptMaxPosition;
+            public Rectangle rcNormalPosition;
+        }
+
+        private static bool ShowWindow(IntPtr hWnd, ShowWindowEnum command) => NativeWindowMethods.ShowWindow(hWnd, (int)command);
+
+        /// <summary>The window's placement; a failure is written to the log.</summary>
+        private static bool GetWindowPlacementWithLogging(IntPtr hWnd, ref WINDOWPLACEMENT placement)
+        {
+            bool result = NativeWindowMethods.GetWindowPlacement(hWnd, ref placement);
+            if (!result)
+                NLog.LogManager.GetCurrentClassLogger().Warn("GetWindowPlacement failed: {0}", Marshal.GetLastWin32Error());
+            return result;
+        }
+    }
+}
