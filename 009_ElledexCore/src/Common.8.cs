@@ -3,6 +3,7 @@ using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
+using TagTypes = Redemption.TagTypes;
 
 namespace Elledex.Core {
 

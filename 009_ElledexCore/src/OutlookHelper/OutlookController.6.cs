@@ -4,6 +4,7 @@ using System.IO;
 using System.Reflection;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
+using TagTypes = Redemption.TagTypes;
 
 namespace Elledex.Core.OutlookHelper;
 

@@ -1,0 +1,49 @@
+using System;
+using Microsoft.Office.Interop.Outlook;
+using Redemption;
+
+namespace Elledex.Core
+{
+    public static partial class RDOExtension
+    {
+        private const string PublicStrings = "{00020329-0000-0000-C000-000000000046}";
+
+        /// <summary>The DASL name of a user property (a public-strings named property) of the given type, as SetDASLProperty writes it.</summary>
+        public static string GetDASLProp(string name, TagTypes type) =>
+            "http://schemas.microsoft.com/mapi/string/{0}/{1}/0x{2}".FormatWith(PublicStrings, name, ((Enum)type).ToString("X"));
+
+        /// <summary>The same name quoted, as a DASL filter names a property.</summary>
+        public static string GetDASLPropFilter(string name, TagTypes type) => "\"" + GetDASLProp(name, type) + "\"";
+
+        public static string GetDASLPropFilter(TagTypes type, string name) => GetDASLPropFilter(name, type);
+
+        /// <summary>The MAPI type of an Outlook user property type.</summary>
+        public static TagTypes AsTagTypes(OlUserPropertyType type)
+        {
+            switch (type)
+            {
+                case OlUserPropertyType.olNumber:
+                case OlUserPropertyType.olPercent:
+                    return TagTypes.TypeDouble;
+                case OlUserPropertyType.olCurrency:
+                    return TagTypes.TypeCurrency;
+                case OlUserPropertyType.olDateTime:
+                    return TagTypes.TypeSysTime;
+                case OlUserPropertyType.olYesNo:
+                    return TagTypes.TypeBoolean;
+                case OlUserPropertyType.olInteger:
+                case OlUserPropertyType.olDuration:
+                    return TagTypes.TypeInt32;
+                default:
+                    return TagTypes.TypeUnicode;
+            }
+        }
+
+        /// <summary>A field of the item (by DASL name, tag or user property name); null when it is not set.</summary>
+        public static object GetFieldValue(this RDOMail mail, string name, TagTypes type) =>
+            mail[name.StartsWith("http://", StringComparison.OrdinalIgnoreCase) ? name : GetDASLProp(name, type)];
+
+        /// <summary>A field of the item as text; "" when it is not set.</summary>
+        public static string GetFieldValueString(this RDOMail mail, string name) => Convert.ToString(mail[name]) ?? "";
+    }
+}
