@@ -48,7 +48,7 @@ namespace Elledex.Core
             }
         }
 
-        public static void SetActivityEntriesToOlTaskItem(ActivityEntries entries, RDOMail mail)
+        public static void SetActivityEntriesToOlTaskItem(this ActivityEntries entries, RDOMail mail)
         {
             using (var writer = new StringWriter())
             {

@@ -19,6 +19,8 @@ namespace Elledex.Core
         public event Action<string> NewStatusEvent;
 
         private RDOSession session;
+        /// <summary>Whether the user has automatic import profiles (null: not looked up yet).</summary>
+        private static bool? IsAutoProfilesExsists;
         /// <summary>The folder whose mails a run imports; empty: the queued entry ids.</summary>
         private string EMailFolderPath;
         /// <summary>Entry ids of new mails waiting for the automatic import.</summary>

@@ -43,6 +43,13 @@ namespace Elledex.Core
         public static object GetFieldValue(this RDOMail mail, string name, TagTypes type) =>
             mail[name.StartsWith("http://", StringComparison.OrdinalIgnoreCase) ? name : GetDASLProp(name, type)];
 
+        /// <summary>Sets a field of the item (by DASL name, tag or user property name); null clears it.</summary>
+        public static void SetFieldValue(this _MAPIProp item, string name, object value, TagTypes type) =>
+            item[name.StartsWith("http://", StringComparison.OrdinalIgnoreCase) ? name : GetDASLProp(name, type)] = value;
+
+        /// <summary>Sets a text field of the item.</summary>
+        public static void SetFieldValue(this _MAPIProp item, string name, object value) => SetFieldValue(item, name, value, TagTypes.TypeUnicode);
+
         /// <summary>A field of the item as text; "" when it is not set.</summary>
         public static string GetFieldValueString(this RDOMail mail, string name) => Convert.ToString(mail[name]) ?? "";
     }

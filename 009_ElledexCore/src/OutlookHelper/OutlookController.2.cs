@@ -1,6 +1,8 @@
 using Elledex.Core.Items;
 using PostSharp.Patterns.Diagnostics;
 using Redemption;
+using static Elledex.Core.RDOExtension;
+using static Elledex.Core.OutlookExtension;
 using System;
 using System.Threading;
 using Thinktecture.DataObjectModel;
