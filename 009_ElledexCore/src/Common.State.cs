@@ -93,6 +93,8 @@ namespace Elledex.Core
         public static bool IPTKNameContainsTeams { get; set; }
         public static bool IPTKNameContainsSkype { get; set; }
         public static dsTermin.TerminDataTable TblAppointments { get; set; } = new dsTermin().Termin;
+        /// <summary>Whether MasterData.xml may hold folder filters; false once a look found none, so the file isn't read again.</summary>
+        private static bool MDBContainsOutlookFolderPathFilter = true;
         public static DateTime? TblAppointmentsLastRefresh { get; set; }
         /// <summary>The mailing types and special features of the register (defaults or the registry's), with their captions.</summary>
         public static string[] MailingTypes { get; set; } = new string[0];
