@@ -5,6 +5,7 @@ using System.Runtime.InteropServices;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
 using Redemption;
 
 namespace Elledex.Core.OutlookHelper
