@@ -34,6 +34,12 @@ namespace Elledex.Core
 
         private void OnInitializiationAborted() => InitializiationAbortedEvent?.Invoke(this, EventArgs.Empty);
 
+        /// <summary>The start-up is done: configuration, licence, master data and index are loaded.</summary>
+        public event EventHandler InitializiationCompleted;
+
+        private void OnShowInstallWizard() => ShowInstallWizardEvent?.Invoke(this, EventArgs.Empty);
+        private void OnInitializiationComplete() => InitializiationCompleted?.Invoke(this, EventArgs.Empty);
+
         /// <summary>Loads the user's own settings from the local folder.</summary>
         private static void LoadOIConfigUser() => Common.OIConfigUser = UserConfig.Load(Common.LocalUserConfigPath);
     }
