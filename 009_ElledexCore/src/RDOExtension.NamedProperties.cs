@@ -17,6 +17,10 @@ namespace Elledex.Core
 
         public static string GetDASLPropFilter(TagTypes type, string name) => GetDASLPropFilter(name, type);
 
+        /// <summary>The DASL name of the item's entry id (PR_ENTRYID), or of its long-term entry id (PR_LONGTERM_ENTRYID_FROM_TABLE).</summary>
+        public static string GetDASLEntryID(_MAPIProp item, bool longTerm) =>
+            "http://schemas.microsoft.com/mapi/proptag/0x" + (longTerm ? "66700102" : "0FFF0102");
+
         /// <summary>The MAPI type of an Outlook user property type.</summary>
         public static TagTypes AsTagTypes(OlUserPropertyType type)
         {
