@@ -15,6 +15,9 @@ namespace Elledex.Core
         public enum AppointmentTyp { None, Normal, Meeting, MeetingOnline, Statusmail, Rechnung }
 
         private AppointmentItem olAppointmentItem;
+
+        /// <summary>The user working with the appointment: the current user.</summary>
+        private static Items.MasterData.User GetUser() => Common.BenutzerAbs;
         private Items.ActivityItem activity;
         private string appointmentID;
 

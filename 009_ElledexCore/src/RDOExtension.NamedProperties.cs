@@ -21,6 +21,9 @@ namespace Elledex.Core
         public static string GetDASLEntryID(_MAPIProp item, bool longTerm) =>
             "http://schemas.microsoft.com/mapi/proptag/0x" + (longTerm ? "66700102" : "0FFF0102");
 
+        /// <summary>The id of the store that holds the item.</summary>
+        public static string GetStoreID(this RDOMail mail) => mail.Store.StoreID;
+
         /// <summary>The MAPI type of an Outlook user property type.</summary>
         public static TagTypes AsTagTypes(OlUserPropertyType type)
         {
