@@ -108,6 +108,8 @@ namespace Elledex.Core
             public bool Succsess { get; set; }
             public string DocumentPath { get; set; }
             public string ForeignID { get; set; }
+            /// <summary>Why the hand-over failed.</summary>
+            public string Errormsg { get; set; }
         }
 
         /// <summary>One line of the API's file list: path;id;drive;created;user.</summary>

@@ -24,6 +24,10 @@ namespace Elledex.Core
         /// <summary>The id of the store that holds the item.</summary>
         public static string GetStoreID(this RDOMail mail) => mail.Store.StoreID;
 
+        /// <summary>The mapping for the item's kind: a contact's, else an activity's (task's).</summary>
+        public static ItemPropList GetItemPropList(this RDOMail item) =>
+            item is RDOContactItem ? ItemPropList.GetContactMapping() : ItemPropList.GetTaskMapping();
+
         /// <summary>The MAPI type of an Outlook user property type.</summary>
         public static TagTypes AsTagTypes(OlUserPropertyType type)
         {
