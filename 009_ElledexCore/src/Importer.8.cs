@@ -35,12 +35,12 @@ namespace Elledex.Core
       {
         try
         {
-          var importMapping = profile.TaskMappings.Where(m => m.ColumnName == "Vorgang Nr.").FirstOrDefault();
+          var importMapping = profile.TaskMappings.Where(m => m.FieldName == "Vorgang Nr.").FirstOrDefault();
           if (importMapping.IsNotNull())
           {
             var taskNr = Conversions.ToString((
               from x in mailImportPropValues
-              where x.ColumnName == importMapping.ColumnName
+              where x.FieldName == importMapping.FieldName
               select x).FirstOrDefault()?.StandardValue);
             if (taskNr.IsNotEmptyOrWhiteSpace())
             {
@@ -109,7 +109,7 @@ namespace Elledex.Core
         {
           // The seminar match reuses the raw "Vorgang Nr." value, untrimmed and not cut by the
           // T-number pattern.
-          var mapping = mailImportPropValues.FirstOrDefault(m => m.ColumnName == "Vorgang Nr.");
+          var mapping = mailImportPropValues.FirstOrDefault(m => m.FieldName == "Vorgang Nr.");
           if (mapping.IsNotNull() && (mapping.StandardValue as string).IsNotEmpty())
           {
             var xpCollection = new XPQuery<XPOActivity>(XpoDefault.Session);
@@ -141,7 +141,7 @@ namespace Elledex.Core
           actTask.Subject = mailImportSubject.Replace(profile.SubjectSeminar, "Teilnehmeranmeldung");
         else
         {
-          var mapping = mailImportPropValues.FirstOrDefault((m => m.ColumnName == "Betreff"));
+          var mapping = mailImportPropValues.FirstOrDefault((m => m.FieldName == "Betreff"));
           var subjectValue = "";
           if (mapping.IsNotNull())
             subjectValue = Conversions.ToString(mapping.StandardValue);

@@ -33,7 +33,7 @@ namespace Elledex.Core.OutlookHelper
         /// The activity of an Outlook task item, its fields read through the task mapping into the
         /// given activity (else a new one); loadUserProperties false leaves the user properties out.
         /// </summary>
-        public static ActivityItem GetActivityItemFromOlTask(RDOTaskItem olTask, ActivityItem item, bool loadUserProperties, bool showErrorMsg)
+        public static ActivityItem GetActivityItemFromOlTask(RDOTaskItem olTask, ActivityItem item = null, bool loadUserProperties = true, bool showErrorMsg = false)
         {
             try
             {
