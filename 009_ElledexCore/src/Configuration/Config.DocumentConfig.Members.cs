@@ -45,6 +45,10 @@ public partial class Config
             public bool IsDocPath { get; set; }
             public bool IsNotBlank { get; set; }
             public bool InUse => !string.IsNullOrEmpty(Name);
+            /// <summary>The index's column in the index store (Index1 to Index6).</summary>
+            public string Field => "Index" + Index;
+            /// <summary>The index's label (its name).</summary>
+            public string Text => Name;
 
             /// <summary>The activity's value in this index field.</summary>
             public string GetIndexValue(Items.ActivityItem activity)
