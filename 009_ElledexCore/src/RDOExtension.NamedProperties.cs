@@ -28,6 +28,15 @@ namespace Elledex.Core
         public static ItemPropList GetItemPropList(this RDOMail item) =>
             item is RDOContactItem ? ItemPropList.GetContactMapping() : ItemPropList.GetTaskMapping();
 
+        /// <summary>The Outlook path of the folder that holds the item.</summary>
+        public static string GetFolderPath(this RDOMail item) => (item.Parent as RDOFolder)?.FolderPath ?? "";
+
+        /// <summary>The contact mapping, for a folder's items.</summary>
+        public static ItemPropList GetContactMapping(this RDOFolder folder) => ItemPropList.GetContactMapping();
+
+        /// <summary>The task (activity) mapping, for a folder's items.</summary>
+        public static ItemPropList GetTaskMapping(this RDOFolder folder) => ItemPropList.GetTaskMapping();
+
         /// <summary>The MAPI type of an Outlook user property type.</summary>
         public static TagTypes AsTagTypes(OlUserPropertyType type)
         {
