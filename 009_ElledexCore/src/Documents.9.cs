@@ -61,7 +61,7 @@ namespace Elledex.Core
                     }
                     else
                     {
-                        CreateFileInfo(mail.Path).Move(filename);
+                        mail.Path.CreateFileInfo().Move(filename);
                     }
 
                     // Reached after a local move, or after a successful upload without backup

@@ -50,5 +50,12 @@ namespace Elledex.Core.OutlookHelper
                 return item;
             }
         }
+
+        /// <summary>The text of a saved mail (.msg) as HTML: its HTML body, else its plain text.</summary>
+        public static string GetHtmlFromMSG(string filePath, bool isDraftMail)
+        {
+            RDOMail mail = RDOExtension.CreateRDOSession(true).GetMessageFromMsgFile(filePath);
+            return string.IsNullOrEmpty(mail.HTMLBody) ? "<pre>" + System.Net.WebUtility.HtmlEncode(mail.Body) + "</pre>" : mail.HTMLBody;
+        }
     }
 }
