@@ -3,12 +3,21 @@ using Microsoft.Office.Interop.Outlook;
 
 namespace Elledex.Core
 {
+    /// <summary>Something done with a configured folder.</summary>
+    public delegate void FolderAction<T>(T folder);
+
+    /// <summary>A step that takes and gives nothing.</summary>
+    public delegate void VoidAction();
+
     /// <summary>The appointment that one controller creates and the activity it belongs to.</summary>
     public partial class AppointmentController
     {
         public enum AppointmentTyp { None, Normal, Meeting, MeetingOnline, Statusmail, Rechnung }
 
         private AppointmentItem olAppointmentItem;
+
+        /// <summary>The user working with the appointment: the current user.</summary>
+        private static Items.MasterData.User GetUser() => Common.BenutzerAbs;
         private Items.ActivityItem activity;
         private string appointmentID;
 

@@ -19,6 +19,8 @@ namespace Elledex.Core
         public event Action<string> NewStatusEvent;
 
         private RDOSession session;
+        /// <summary>Whether the user has automatic import profiles (null: not looked up yet).</summary>
+        private static bool? IsAutoProfilesExsists;
         /// <summary>The folder whose mails a run imports; empty: the queued entry ids.</summary>
         private string EMailFolderPath;
         /// <summary>Entry ids of new mails waiting for the automatic import.</summary>
@@ -34,6 +36,19 @@ namespace Elledex.Core
             public string Body { get; set; }
             public string SenderAddress { get; set; }
         }
+
+        /// <summary>A contact the import is about to make, handed to the duplicate check; it may swap or drop the contact.</summary>
+        public class DuplicateCheckerItem
+        {
+            public bool AskRefresh { get; set; }
+            public Elledex.Core.Items.ContactItem Contact { get; set; }
+            public string MailBody { get; set; }
+        }
+
+        /// <summary>The duplicate check a run was started with (none: every contact is made).</summary>
+        private Action<DuplicateCheckerItem> duplicateCheckerAction;
+
+        private void OnCheckDuplicate(DuplicateCheckerItem item) => duplicateCheckerAction?.Invoke(item);
 
         public class MailsCountEventArgs : EventArgs
         {
