@@ -61,7 +61,7 @@ namespace Elledex.Core
             }
 
             oEntry.EntryDate = data.TaskEntryDate.Value;
-            oEntry.Direction = data.TaskEntryDirection;
+            oEntry.Direction = (ActivityEntry.ActivityEntryDirectionType)data.TaskEntryDirection;
             oEntry.FilePath = data.TaskEntryFilePath;
             oEntry.Subject = data.TaskEntrySubject;
 
@@ -88,7 +88,7 @@ namespace Elledex.Core
                 }
             }
 
-            oEntry.Type = data.TaskEntryType;
+            oEntry.Type = (ActivityEntry.ActivityEntryType)data.TaskEntryType;
             oEntry.OIContactID = data.OIContactID;
 
             if (data.PhoneCallNumber.IsNotEmpty())

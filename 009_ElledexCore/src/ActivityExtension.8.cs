@@ -21,9 +21,9 @@ namespace Elledex.Core
         {
             try
             {
-                if (obj.Status.OutlookStatus == TaskStatus.NotStarted)
+                if ((TaskStatus)obj.Status.OutlookStatus == TaskStatus.NotStarted)
                 {
-                    obj.PercentComplete = 0.0D;
+                    obj.PercentComplete = 0;
                 }
 
                 obj.DateCompleted = DateTime.MinValue;
@@ -33,7 +33,7 @@ namespace Elledex.Core
                 // NotStarted status has already forced 0 above.
                 if (obj.PercentComplete == 100.0D)
                 {
-                    obj.PercentComplete = 75.0D;
+                    obj.PercentComplete = 75;
                 }
             }
             catch (Exception ex)
@@ -48,7 +48,7 @@ namespace Elledex.Core
             try
             {
                 // The status is replaced only when it is not already Completed.
-                if (obj.Status.OutlookStatus != TaskStatus.Completed)
+                if ((TaskStatus)obj.Status.OutlookStatus != TaskStatus.Completed)
                     obj.Status = Common.MDB.GetOutlookTaskStatus(TaskStatus.Completed);
                 // The existing completion date is kept only if its year is between 2000 and 3000
                 // and it is not before the start date. Otherwise it becomes now. A null completion
@@ -62,7 +62,7 @@ namespace Elledex.Core
                     obj.DateCompleted = DateAndTime.Now;
                 obj.HasCompleted = true;
                 obj.Complete = true;
-                obj.PercentComplete = 100.0D;
+                obj.PercentComplete = 100;
             }
             catch (Exception ex)
             {

@@ -21,7 +21,7 @@ namespace Elledex.Core
         {
             if (contact.HasSaved)
             {
-                var options = new MailWorkerItem { MailType = MailItem.MailType.NONE };
+                var options = new MailWorkerItem { MailType = MailItem.MailType.None };
                 var org = contact.AdrZustaendigOrg;
 
                 // An explicit zustaendig argument overrides the one stored on the contact. The
@@ -79,7 +79,7 @@ namespace Elledex.Core
                     {
                         // This is always NONE here unless the no-holder branch above set a type
                         // and no mail was sent.
-                        if (options.MailType == MailItem.MailType.NONE)
+                        if (options.MailType == MailItem.MailType.None)
                         {
                             options.MailType = MailItem.MailType.CONTACT_ADR_CHANGE_NEW_ZUSTAENDIG;
                             options.SendTo = Common.MDB.GetUserFromName(zustaendig).EMail;
@@ -112,7 +112,7 @@ namespace Elledex.Core
                             }
                         }
                     }
-                    else if (options.MailType == MailItem.MailType.NONE)
+                    else if (options.MailType == MailItem.MailType.None)
                     {
                         // Responsibility moved to the current user, so only the previous holder is
                         // a candidate for a mail.
@@ -156,7 +156,7 @@ namespace Elledex.Core
                 // configuration allows mails for more than address changes.
                 if (Common.OIConfig.SendOptions.SendOnlyContactADRChanges == false)
                 {
-                    if (options.MailType == MailItem.MailType.NONE || options.MailType == MailItem.MailType.CONTACT_NO_ZUSTAENDIG)
+                    if (options.MailType == MailItem.MailType.None || options.MailType == MailItem.MailType.CONTACT_NO_ZUSTAENDIG)
                     {
                         // The holder is unchanged and is not the current user, so the holder is
                         // told about the edit.
@@ -205,7 +205,7 @@ namespace Elledex.Core
             try
             {
                 MailItem.MailType t = options.MailType;
-                if (t == MailItem.MailType.NONE)
+                if (t == MailItem.MailType.None)
                     return null;
 
                 var m = new MailItem

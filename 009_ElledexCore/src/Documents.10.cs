@@ -73,7 +73,7 @@ namespace Elledex.Core
             {
                 if (options.EntryToCopy != null)
                 {
-                    if (options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.MAIL)
+                    if (options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.Mail)
                     {
                         if (!string.IsNullOrWhiteSpace(options.DocumentSubject)) ChangeOfficeDocumentProperty(tmpPath, "Subject", options.DocumentSubject);
                     }
@@ -206,7 +206,7 @@ namespace Elledex.Core
                         var withBlock3 = options;
                         if (withBlock3.EntryToCopy is object)
                         {
-                            if (withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.MAIL)
+                            if (withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.Mail)
                             {
                                 if (!string.IsNullOrWhiteSpace(withBlock3.DocumentSubject)) ChangeOfficeDocumentProperty(tmpPath, "Subject", withBlock3.DocumentSubject);
                             }
@@ -262,7 +262,7 @@ namespace Elledex.Core
             // Without an entry the activate callback never runs; only ActivateDocument is called.
             if (createActivityEntry)
             {
-                newEntry = activity.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.OUTGOING, docPath);
+                newEntry = activity.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.Outgoing, docPath);
                 activate();
             }
 

@@ -28,7 +28,7 @@ namespace Elledex.Core
 					// records not loaded in the grid still count.
 					col.Filter = view.ActiveFilterCriteria;
 					taskIDs = (from c in col
-							   select c.OITASKID)
+							   select c.OITaskID)
 							   .ToList();
 				}
 			}

@@ -196,10 +196,10 @@ public partial class ItemPropList : List<MappingItem>
         {
             var ele = (ActivityItem)item;
             // An item that is not complete is never left at 100 percent; it is lowered to 75.
-            if (ele.Status.OutlookStatus != OutlookTaskStatus.Complete && ele.PercentComplete == 100)
+            if ((OutlookTaskStatus)ele.Status.OutlookStatus != OutlookTaskStatus.Complete && ele.PercentComplete == 100)
                 ele.PercentComplete = 75;
 
-            if (ele.Status.OutlookStatus == OutlookTaskStatus.Complete)
+            if ((OutlookTaskStatus)ele.Status.OutlookStatus == OutlookTaskStatus.Complete)
             {
                 // A completed item with a completion year outside 2000 to 3000, or one marked
                 // Complete at under 100 percent, is set back to NotStarted.

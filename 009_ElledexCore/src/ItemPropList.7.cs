@@ -61,7 +61,7 @@ public partial class ItemPropList : List<MappingItem>
                     OlPropertyName = "EntryID",
                     Name = "EntryID",
                     IsIndexProperty = true,
-                    OlUserPropertyType = (int?) Redemption.rdoUserPropertyType.rdoTypeText,
+                    OlUserPropertyType = (int) Redemption.rdoUserPropertyType.rdoTypeText,
                     OlPropertyIsReadOnly = true
                 };
             }
@@ -82,7 +82,7 @@ public partial class ItemPropList : List<MappingItem>
                     OlPropertyName = "LastModificationTime",
                     Name = "LastModificationTime",
                     IsIndexProperty = true,
-                    OlUserPropertyType = (int?) Redemption.rdoUserPropertyType.rdoTypeDateTime,
+                    OlUserPropertyType = (int) Redemption.rdoUserPropertyType.rdoTypeDateTime,
                     OlPropertyIsReadOnly = true,
                     OlIsUserProperty = false,
                     OlTagName = "PR_LastModificationTime",

@@ -8,6 +8,7 @@ using PostSharp.Patterns.Diagnostics;
 using Microsoft.Office.Interop.Outlook;
 using PGK.Extensions;
 using Redemption;
+using ContactItem = Elledex.Core.Items.ContactItem;
 
 namespace Elledex.Core
 {

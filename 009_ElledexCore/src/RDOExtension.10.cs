@@ -5,6 +5,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 
 namespace Elledex.Core
 {
@@ -98,6 +99,22 @@ public static partial class RDOExtension
     {
         // All stops at the first attachment with size zero or less; its result is discarded.
         AddAndGetAttachments(mail, path, hidden).All((x) => x.FileSize > 0);
+    }
+
+    /// <summary>
+    /// Attaches each file as it is enumerated and yields the new attachment; a hidden one is
+    /// marked hidden (as RDOExtension.6 does for linked files). Nothing is attached until the
+    /// sequence is read.
+    /// </summary>
+    public static IEnumerable<RDOAttachment> AddAndGetAttachments(RDOMail mail, IEnumerable<string> paths, bool hidden = false)
+    {
+        foreach (string path in paths)
+        {
+            RDOAttachment attachment = mail.Attachments.Add(path, Missing.Value, Missing.Value, Missing.Value);
+            if (hidden)
+                attachment.Hidden = true;
+            yield return attachment;
+        }
     }
 }
 }

@@ -40,8 +40,11 @@ namespace Elledex.Core
             GetUserPropertiesTable().Rows.Cast<dsUserProperties.UserPropertyRow>().ToList();
 
         /// <summary>The property's name as a column of the index: without blanks, '-', '%', '&amp;', umlauts spelt out.</summary>
-        public static string GetNormalizedUPName(dsUserProperties.UserPropertyRow up) =>
-            (up.Name ?? "").Replace(" ", "").Replace("-", "").Replace("%", "").Replace("&", "")
+        public static string GetNormalizedUPName(dsUserProperties.UserPropertyRow up) => up.Name.GetNormalizedUPName();
+
+        /// <summary>A user property's name as a column of the index (see above).</summary>
+        public static string GetNormalizedUPName(this string name) =>
+            (name ?? "").Replace(" ", "").Replace("-", "").Replace("%", "").Replace("&", "")
                 .Replace("ä", "ae").Replace("Ä", "Ae").Replace("ö", "oe").Replace("Ö", "Oe").Replace("ü", "ue").Replace("Ü", "Ue").Replace("ß", "ss");
     }
 }

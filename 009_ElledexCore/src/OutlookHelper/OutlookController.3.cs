@@ -198,7 +198,7 @@ namespace Elledex.Core.OutlookHelper
                 {
                     // On failure the item is marked unchanged and the error is shown;
                     // ThreadAbortException is caught without a message.
-                    withBlock.SetState(DataObjectStateType.UnChanged);
+                    withBlock.SetState(Thinktecture.DataObjectModel.DataObjectStateType.Unchanged);
                     Common.ShowError($"Der Kontakt konnte nicht gespeichert werden!{Constants.vbCrLf}{Constants.vbCrLf}{ex.Message}", ex);
                 }
                 finally

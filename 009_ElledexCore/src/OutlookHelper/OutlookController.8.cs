@@ -7,6 +7,7 @@ using System;
 using System.Collections;
 using System.IO;
 using static Elledex.Core.OutlookExtension;
+using ContactItem = Elledex.Core.Items.ContactItem;
 
 namespace Elledex.Core.OutlookHelper;
 
