@@ -10,6 +10,34 @@ namespace Elledex.Core
 {
     public static partial class ActivityExtension
     {
+        /// <summary>
+        /// The activity's status report (GetReport with the filter and report file) as HTML for a
+        /// status mail's body; the files the options attach go onto the mail.
+        /// </summary>
+        public static string GetStatusReportAsHTMLString(this ActivityItem activity, ref MailItem entity, MailWorkerItem options, string filter = "", string reportFileName = "")
+        {
+            if (options?.Attachments != null)
+                entity.Attachments.AddRange(options.Attachments);
+
+            using (var report = GetReport(activity, filter, reportFileName: reportFileName))
+            {
+                CreateDocumentSafely(report);
+                string htmlPath = Path.GetTempFileName();
+                try
+                {
+                    report.ExportToHtml(htmlPath);
+                    return File.ReadAllText(htmlPath);
+                }
+                finally
+                {
+                    File.Delete(htmlPath);
+                }
+            }
+        }
+
+        public static Task<string> GetStatusReportAsHTMLStringAsync(ActivityItem activity, MailItem entity, MailWorkerItem options) =>
+            Task.Run(() => GetStatusReportAsHTMLString(activity, ref entity, options));
+
         public static string ExportToHtml(ActivityItem obj, string filter = "")
         {
             string htmlPath = null;
