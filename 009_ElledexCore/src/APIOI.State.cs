@@ -64,7 +64,7 @@ namespace Elledex.Core
         /// Waits up to maxCount seconds for the API's answer file, then returns its lines and deletes
         /// it. Throws with <see cref="Timeoutmsg"/> when no answer comes.
         /// </summary>
-        public static (bool, string[]) CheckResponseAPI(string responsePath, int maxCount, string path)
+        public static (bool, string[]) CheckResponseAPI(string responsePath, int maxCount, string path = "")
         {
             for (var i = 0; i <= maxCount; i++)
             {

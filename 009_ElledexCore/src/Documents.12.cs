@@ -23,7 +23,7 @@ namespace Elledex.Core
         /// properties, subject and indices. Failures in the individual layers are swallowed, so
         /// partial lists are returned.
         /// </summary>
-        public static Dictionary<string, object> CreateDocumentPropList(DataObject item, FileNameOptions options, string userName = "")
+        public static Dictionary<string, object> CreateDocumentPropList(DataObject item, FileNameOptions options = null, string userName = "")
         {
             Dictionary<string, object> propList;
             try

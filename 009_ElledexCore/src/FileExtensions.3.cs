@@ -37,6 +37,10 @@ namespace Elledex.Core
         /// </summary>
         /// <param name="path">The path to convt</param>
         /// <returns>The converted path</returns>
+        /// <summary>The target of an MS-DOS device name such as "X:" (QueryDosDevice).</summary>
+        [System.Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint = "QueryDosDevice", CharSet = System.Runtime.InteropServices.CharSet.Unicode)]
+        private static extern uint auf(string lpDeviceName, StringBuilder lpTargetPath, int ucchMax);
+
         public static string GetRealPathFromSubstedPath(string path)
         {
             var result = path;

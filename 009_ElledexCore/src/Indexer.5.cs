@@ -52,7 +52,7 @@ public sealed partial class Indexer : IDisposable
                 // The continuation runs whether the indexing action succeeds, faults or is
                 // cancelled, and IgnoreExceptions keeps a failed run from raising unobserved task
                 // exceptions.
-                indexerTask = Task.Factory.StartNewDelayed(delay, new Action<object>(bfs), (object)CancelToken).ContinueWith(new Action<Task>(bfv)).IgnoreExceptions();
+                indexerTask = Task.Factory.StartNewDelayed(delay, new Action<object>(StartIndex), (object)CancelToken).ContinueWith(new Action<Task>(OnRestartCompleted)).IgnoreExceptions();
             }
             catch (AccessViolationException ex)
             {
@@ -101,7 +101,7 @@ public sealed partial class Indexer : IDisposable
             {
                 indexerTask.Dispose();
             }
-            indexerTask = Task.Run(new Action(bfx), CancelToken).IgnoreExceptions();
+            indexerTask = Task.Run(new Action(IndexTaskFolders), CancelToken).IgnoreExceptions();
         }
         catch (AccessViolationException ex)
         {

@@ -62,7 +62,7 @@ namespace Elledex.Core
                     item.AsEnumerable().ForEach(delegate (DataRow row)
                     {
                         if (row["Gelesen"].GetType().Name == "String")
-                            row["Gelesen"] = Module2.ConvertTo(row["Gelesen"], typeof(bool));
+                            row["Gelesen"] = Microsoft.VisualBasic.CompilerServices.Conversions.ChangeType(row["Gelesen"], typeof(bool));
                     });
                     item.Columns.Add("_End", typeof(DateTime));
                     // _End stays DBNull when both the end day and end time equal the start ones.

@@ -206,7 +206,7 @@ namespace Elledex.Core.OutlookHelper
                             lOlFolder.Activate();
                             lOlFolder.WindowState = OlWindowState.olMaximized;
                             // Selection is changed only for versions newer than Outlook 2007.
-                            if (Common.OutlookVersion > OutlookVersions.Outlook2007)
+                            if (Common.OutlookVersion > Common.OutlookVersions.Outlook2007)
                             {
                                 lOlFolder.ClearSelection();
                                 lOlFolder.AddToSelection(olItem);
