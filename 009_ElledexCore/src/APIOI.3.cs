@@ -11,6 +11,9 @@ using Path = System.IO.Path;
 namespace Elledex.Core
 {
     public static partial class APIOI{
+        /// <summary>Moves a file that belongs to no activity onto the API drive.</summary>
+        public static MoveToAPIResult MoveToAPI(string source, string destination) => MoveToAPI(null, null, source, destination);
+
         public static MoveToAPIResult MoveToAPI(ActivityItem activityitem, Documents.FileNameOptions options, string sourceFileName, string destFileName, ContactItem contact = null, bool openDocument = false, bool createvars = false, ActivityEntry entry = null, bool doNotShowErrors = false, int maxCountOverRide = 0, bool overrideFile = false)
         {
  

@@ -145,6 +145,10 @@ namespace Elledex.Core
             return (NominatimSearchResults.placeRow)null;
         }
 
+        /// <summary>The coordinates of an address's country, postal code, city and street.</summary>
+        public static Coordinates GetCoordinatesAddress(Elledex.Core.Items.Properties.ContactAddress address) =>
+            GetCoordinatesAddress(address.AddressCountry, address.AddressPostalCode, address.AddressCity, address.AddressStreet);
+
         public static Coordinates GetCoordinatesAddress(string country, string plz, string city, string street)
         {
             try

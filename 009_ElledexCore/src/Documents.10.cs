@@ -61,7 +61,7 @@ namespace Elledex.Core
                     if (!openDocumentInitial || !ActivateWindow(activity.Handle))
                     {
                         // Passt der Handle-Wert der Position nicht mehr, wird das Fenster mit dem Applikationsnamen aktiviert.
-                        ActivateApp(AppName);
+                        ActivateDocument(AppName);
                     }
                 }
             });

@@ -19,6 +19,10 @@ namespace Elledex.Core
         /// <param name="targetDirectory"></param>
         /// <param name="overwriteOption"></param>
         /// <remarks>Files are copied in parallel. After that, the sub directories are copied in parallel as well.</remarks>
+        /// <summary>Copies one of CopyTo's chosen files into the target folder, replacing the file there.</summary>
+        private static void CopyToImplementation(FileInfo file, string targetDirectory) =>
+            file.CopyTo(Path.Combine(targetDirectory, file.Name), true);
+
         public static void CopyTo(DirectoryInfo sourceDirectory, DirectoryInfo targetDirectory, OverwriteOption overwriteOption)
         {
             IEnumerable<FileInfo> files = Enumerable.Empty<FileInfo>();

@@ -5,7 +5,7 @@ namespace Elledex.Core
 {
     public sealed partial class Indexer:IDisposable
     {
-        public static void AddItemToRefresh(string eid, bool isContact)
+        public static void AddItemToRefresh(string eid, bool isContact = false)
         {
             try
             {

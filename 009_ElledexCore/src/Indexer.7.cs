@@ -6,7 +6,7 @@ namespace Elledex.Core
 {
 	public sealed partial class Indexer : IDisposable
 	{
-		internal static void OnNextCurrentFolderCompleted(string value)
+		internal static void OnNextCurrentFolderCompleted(string value = "")
 		{
 			// Reset the running count and path before notifying, so subscribers reacting to
 			// completion already see the cleared state rather than the finished folder's values.

@@ -204,7 +204,7 @@ namespace Elledex.Core
                             else
                             {
                                 string errStr = $"Die maximal Anzahl von {maxDeletedItemsCount} zu löschenden Elementen wurde überschritten! Es wurden keine Elemente aus dem Index gelöscht. Wenden Sie sich an ihren Administrator um das Problem zu lösen.";
-                                Common.ShowError(new ArgumentOutOfRangeException("MaxDeletedItemsCount", dicIndexEntries.Count, errStr), showMsg: Indexer.ShowMsgCheckDeletedItems);
+                                Common.ShowError(new ArgumentOutOfRangeException("MaxDeletedItemsCount", dicIndexEntries.Count, errStr), show: Indexer.ShowMsgCheckDeletedItems);
                             }
                         }
 

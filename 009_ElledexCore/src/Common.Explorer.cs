@@ -1,0 +1,28 @@
+using System;
+using System.Diagnostics;
+
+namespace Elledex.Core
+{
+    public static partial class Common
+    {
+        /// <summary>
+        /// Opens an Explorer window on a folder and closes it again, so a network folder that
+        /// was not yet reachable gets connected (Initializations.CopyOIConfig checks it again after).
+        /// </summary>
+        public static void OpenAndCloseExplorerWindow(string path)
+        {
+            try
+            {
+                using (var explorer = Process.Start("explorer.exe", "\"" + path + "\""))
+                {
+                    if (explorer != null && !explorer.WaitForExit(3000))
+                        explorer.Kill();
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.SaveIfDebugmodus();
+            }
+        }
+    }
+}
