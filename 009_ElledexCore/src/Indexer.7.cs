@@ -6,6 +6,10 @@ namespace Elledex.Core
 {
 	public sealed partial class Indexer : IDisposable
 	{
+		/// <summary>An appointment row's end, from its end day and fraction of a day as the start is read.</summary>
+		internal static DateTime GetEndTimeFromRow(System.Data.DataRow row) =>
+			DateTime.FromOADate((double)row["AppointmentEndWhole"] + (double)row["AppointmentEndTime"]);
+
 		internal static void OnNextCurrentFolderCompleted(string value = "")
 		{
 			// Reset the running count and path before notifying, so subscribers reacting to

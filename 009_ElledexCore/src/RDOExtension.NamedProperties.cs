@@ -72,5 +72,30 @@ namespace Elledex.Core
 
         /// <summary>A field of the item as text; "" when it is not set.</summary>
         public static string GetFieldValueString(this RDOMail mail, string name) => Convert.ToString(mail[name]) ?? "";
+
+        /// <summary>The activity id (the OITaskID field) an Outlook item carries; "" when it has none.</summary>
+        public static string GetOITaskID(RDOMail item) => item.GetFieldValueString("OITaskID");
+
+        /// <summary>The .NET type an index column of a user property of this Outlook type holds.</summary>
+        public static Type AsSystemType(OlUserPropertyType type)
+        {
+            switch (type)
+            {
+                case OlUserPropertyType.olNumber:
+                case OlUserPropertyType.olPercent:
+                    return typeof(double?);
+                case OlUserPropertyType.olCurrency:
+                    return typeof(decimal?);
+                case OlUserPropertyType.olInteger:
+                case OlUserPropertyType.olDuration:
+                    return typeof(int?);
+                case OlUserPropertyType.olDateTime:
+                    return typeof(DateTime?);
+                case OlUserPropertyType.olYesNo:
+                    return typeof(bool?);
+                default:
+                    return typeof(string);
+            }
+        }
     }
 }

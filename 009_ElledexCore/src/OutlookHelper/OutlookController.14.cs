@@ -1,4 +1,6 @@
 using System;
+using System.Collections.Generic;
+using DevExpress.Xpo;
 using System.Linq;
 using System.Reflection;
 using System.Runtime.InteropServices;
@@ -111,6 +113,46 @@ namespace Elledex.Core.OutlookHelper
             {
                 return convertX400ToSmtpAddress;
             }
+        }
+
+        /// <summary>
+        /// The indexed contacts with an X400 address (one holding a '/') get their SMTP addresses
+        /// in Outlook through CheckX400AndSMTP, are saved there and indexed again.
+        /// </summary>
+        public static void CheckX400AndSMTPInIndex()
+        {
+            List<string> entryIDs;
+            using (var uow = UnitOfWorkExtensions.CreateUnitOfWork())
+            {
+                entryIDs = uow.Query<XPOContact>().ToList()
+                    .Where(c => new[] { c.Email1Address, c.Email2Address, c.Email3Address }.Any(a => a != null && a.Contains("/")))
+                    .Select(c => c.EntryID).ToList();
+            }
+            if (!entryIDs.Any())
+                return;
+
+            RDOSession session = RDOExtension.CreateRDOSession(true);
+            try
+            {
+                foreach (string entryID in entryIDs)
+                {
+                    try
+                    {
+                        var contact = (RDOContactItem)session.GetMessageFromID(entryID, Missing.Value, Missing.Value);
+                        CheckX400AndSMTP(contact);
+                        contact.Save();
+                    }
+                    catch (Exception ex)
+                    {
+                        ex.SaveIfDebugmodus();
+                    }
+                }
+            }
+            finally
+            {
+                OutlookExtension.ReleaseCom(ref session);
+            }
+            entryIDs.SaveToIndex<XPOContact>();
         }
 
         /// <summary>
