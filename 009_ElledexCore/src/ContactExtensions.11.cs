@@ -56,6 +56,24 @@ namespace Elledex.Core
                 return obj.GetMailToString();
         }
 
+        /// <summary>
+        /// The certificates stored on an Outlook contact (PR_USER_X509_CERTIFICATE, a list of DER
+        /// blobs); none when the contact has no such property.
+        /// </summary>
+        public static List<X509Certificate2> GetCertificatesFromOLContact(Microsoft.Office.Interop.Outlook.ContactItem olContact)
+        {
+            object value;
+            try
+            {
+                value = olContact.PropertyAccessor.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x3A701102");
+            }
+            catch (System.Runtime.InteropServices.COMException)
+            {
+                return new List<X509Certificate2>();
+            }
+            return ((value as object[]) ?? new object[0]).OfType<byte[]>().Select(raw => new X509Certificate2(raw)).ToList();
+        }
+
         public static void AddCertificateToContactItem(Microsoft.Office.Interop.Outlook.ContactItem olContact, string filePath)
         {
             RawDataTransform<byte[], byte[]> customFuncVariable = x => x;
