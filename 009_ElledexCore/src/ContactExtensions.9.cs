@@ -83,6 +83,25 @@ namespace Elledex.Core
 			}
 		}
 
+		/// <summary>
+		/// Each {Key} of the expression replaced by the contact's value: a UP… key by its user
+		/// property, any other by the property of that name in either casing ({LastName} or
+		/// {Lastname}); a key the contact has no value for stays as written.
+		/// </summary>
+		internal static string TryResolveValueExpressions(ContactItem obj, string expression)
+		{
+			if (expression.IsEmptyOrWhiteSpace())
+				return expression;
+			return Regex.Replace(expression, @"\{(?<key>\w+)\}", match =>
+			{
+				string key = match.Groups["key"].Value;
+				object value = key.StartsWith("UP")
+					? obj.GetUserpropertyValueByName(key)
+					: obj.GetType().GetProperty(key, System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.IgnoreCase)?.GetValue(obj);
+				return value == null ? match.Value : Convert.ToString(value);
+			});
+		}
+
 		private static string TryResolveExpressions(ContactItem obj, string expression)
 		{
 			string result = default;

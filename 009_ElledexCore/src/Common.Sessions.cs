@@ -5,6 +5,12 @@ namespace Elledex.Core
 {
     public static partial class Common
     {
+        /// <summary>A new MAPI session in place of Common.RDOSession, after the old one lost its connection.</summary>
+        public static void InitializeMAPISession()
+        {
+            RDOSession = RDOExtension.CreateRDOSession(true);
+        }
+
         /// <summary>
         /// Opens an Explorer window on a folder and closes it again, so a network folder that
         /// was not yet reachable gets connected (Initializations.CopyOIConfig checks it again after).
