@@ -46,6 +46,41 @@ namespace Elledex.Core
             }
         }
 
+        /// <summary>
+        /// The reminder kept apart from the task (the item GetReminder reads back): the old reminder
+        /// items of the activity in the default task folder (WVAsTask) or calendar go, and while the
+        /// activity is open with a valid reminder a new one is written with its VorgangEntryID.
+        /// </summary>
+        private static void SetUserReminder(Core.Items.ActivityItem item, RDOTaskItem task)
+        {
+            RDOFolder2 folder = null;
+            try
+            {
+                folder = (RDOFolder2)task.Session.GetDefaultFolder(Common.OIConfigUser.WVAsTask ? rdoDefaultFolders.olFolderTasks : rdoDefaultFolders.olFolderCalendar);
+                var restrict = string.Format("{0} = '{1}' ORDER BY LastModificationTime",
+                    RDOExtension.GetDASLPropFilter(TagTypes.TypeUnicode, "VorgangEntryID"),
+                    item.EntryID.Replace("'", "''"));
+                foreach (RDOMail mail in folder.GetItems<RDOFolder2, RDOMail>(restrict, true).ToList())
+                    mail.Delete();
+                item.ReminderID = null;
+
+                if (item.Status.OutlookStatus != Shared.OIStatusOutlook.ocStatusClosed && item.OIReminder == true && item.ValidateReminder())
+                {
+                    RDOMail reminder = folder.Items.Add();
+                    reminder.Subject = item.Subject;
+                    reminder.SetFieldValue("VorgangEntryID", item.EntryID);
+                    reminder.ReminderTime = (DateTime)item.OIReminderDateTime;
+                    reminder.ReminderSet = true;
+                    reminder.Save();
+                    item.ReminderID = reminder.EntryID;
+                }
+            }
+            finally
+            {
+                OutlookExtension.ReleaseCom(ref folder);
+            }
+        }
+
         public static void GetReminder(Core.Items.ActivityItem item, RDOTaskItem task)
         {
             RDOFolder2 taskfolder = null;
