@@ -14,6 +14,9 @@ namespace Elledex.Core
 {
     public static partial class RDOExtension
     {
+        /// <summary>The number of the folder's items that match the filter (see GetCount).</summary>
+        public static int GetCount<T>(T folder, string whereStatement) where T : RDOFolder => GetCount(folder.Items.MAPITable, whereStatement);
+
         /// <summary>The number of the folder's subfolders that match the filter (see GetCount).</summary>
         public static int GetFolderCount(RDOFolder folder, string whereStatement) => GetCount(folder.Folders.MAPITable, whereStatement);
 
