@@ -262,6 +262,9 @@ namespace Elledex.Core.OutlookHelper
         }
 
         // ReSharper disable once UnusedMember.Global
+        /// <summary>Runs one step of the conflict check on the task item.</summary>
+        private static void TaskEntry(Action<RDOMail> step, RDOTaskItem olItem) => step(olItem);
+
         public static void CheckOlTaskItemIsConflict(RDOTaskItem olItem, ActivityEntries entries)
         {
             bool oldListHasChanged = false;
