@@ -15,6 +15,8 @@ namespace Elledex.Core
         public enum AppointmentTyp { None, Normal, Meeting, MeetingOnline, Statusmail, Rechnung }
 
         private AppointmentItem olAppointmentItem;
+        /// <summary>The shown appointment's window (CreateAppointment keeps it).</summary>
+        private Inspector inspector;
 
         /// <summary>The user working with the appointment: the current user.</summary>
         private static Items.MasterData.User GetUser() => Common.BenutzerAbs;

@@ -324,7 +324,7 @@ namespace Elledex.Core
                     // of the subject once; the Contains check prevents a second prefix.
                     if (Common.OIConfig.LizenzName.ContainsEquivalenceTo("MUSTERKUNDE") && activity.IsNotNull())
                     {
-                        var kw = activity.GetUserpropertyValueByName("UPKWPNR");
+                        var kw = Convert.ToString(activity.GetUserpropertyValueByName("UPKWPNR"));
                         if (kw.IsNotEmptyOrWhiteSpace() && !olAppointmentItem.Subject.Contains(kw))
                         {
                             olAppointmentItem.Subject = kw + " | " + olAppointmentItem.Subject;
