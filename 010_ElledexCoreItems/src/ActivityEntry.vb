@@ -98,6 +98,10 @@ Imports System.Xml.Serialization
         Recorder
         Post
         Journal
+        ''' <summary>A mail filed into a folder; reports leave these entries out.</summary>
+        Foldermail
+        ''' <summary>Cancels the activity that the entry's ElledexID names.</summary>
+        StornoNewActivity
         ' The names 009 uses for the same kinds.
         Notiz = [Text]
         Mail = Email
@@ -195,6 +199,8 @@ Imports System.Xml.Serialization
     <DisplayName("Typ")> Public Property Type As ActivityEntryType Implements IVersion.Type
     Public Property User As String Implements IVersion.User
     Public Property ElledexID As String
+    ''' <summary>Whether the entry belongs to a Vorgang (own or a third party's).</summary>
+    Public Property OIState As EnumState
     Public Property EntryID As String
     Public Property NotDelete As Boolean
     Public Property HasAttachment As Boolean

@@ -68,3 +68,12 @@ Public Enum VerteilerType
     OAB
     Category
 End Enum
+
+''' <summary>
+''' The state of an activity entry: none, or part of a Vorgang (own or a third party's).
+''' </summary>
+Public Enum EnumState
+    None = 0
+    Vorgang = 1
+    VorgangDritter = 2
+End Enum

@@ -23,6 +23,13 @@ namespace DevExpress.Xpo.DB
 
     public class ModificationResult { }
 
+    /// <summary>A cache node in front of a data store. The stores here answer every query from the
+    /// database itself, so the node holds no rows and Reset has nothing to drop.</summary>
+    public class DataCacheNode
+    {
+        public void Reset() { }
+    }
+
     /// <summary>A change to the store that a generator prepared; IDataLayer.ModifyData runs it.</summary>
     public abstract class ModificationStatement
     {

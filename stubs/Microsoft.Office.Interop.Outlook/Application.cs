@@ -39,6 +39,7 @@ namespace Microsoft.Office.Interop.Outlook
         Accounts Accounts { get; }
         Categories Categories { get; }
         MAPIFolder GetDefaultFolder(OlDefaultFolders folder);
+        OutlookStore DefaultStore { get; }
         object GetItemFromID(string entryIDItem, object entryIDStore = null);
     }
 
@@ -55,6 +56,7 @@ namespace Microsoft.Office.Interop.Outlook
         public void Logon(object profile = null, object password = null, object showDialog = null, object newSession = null) { }
         public void Logoff() { }
         public MAPIFolder GetDefaultFolder(OlDefaultFolders folder) => new Folder(Store.GetDefaultFolder((int)folder));
+        public OutlookStore DefaultStore { get; } = new OutlookStore();
         public Folders Folders => new Folders(null);
         public object GetItemFromID(string entryIDItem, object entryIDStore = null)
         {

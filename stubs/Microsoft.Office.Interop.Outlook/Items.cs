@@ -106,6 +106,8 @@ namespace Microsoft.Office.Interop.Outlook
         public string LastName { get => Get("LastName", ""); set => Set("LastName", value); }
         public string FullName => (FirstName + " " + LastName).Trim();
         public string CompanyName { get => Get("CompanyName", ""); set => Set("CompanyName", value); }
+        /// <summary>The company, then the full name, each where set.</summary>
+        public string CompanyAndFullName => string.Join(" ", new[] { CompanyName, FullName }.Where(x => x != "").ToArray());
         public string FileAs { get => Get("FileAs", FullName); set => Set("FileAs", value); }
         public string Title { get => Get("Title", ""); set => Set("Title", value); }
 
@@ -246,7 +248,7 @@ namespace Microsoft.Office.Interop.Outlook
         internal Attachment(StoreItem.StoreAttachment attachment) { this.attachment = attachment; }
         public string FileName => attachment.FileName;
         public string DisplayName => attachment.FileName;
-        public int Position => 0;
+        public int Position { get => attachment.Position; set => attachment.Position = value; }
         public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
     }
 

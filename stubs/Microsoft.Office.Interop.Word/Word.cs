@@ -14,8 +14,13 @@ using System.Text.RegularExpressions;
 
 namespace Microsoft.Office.Interop.Word
 {
+    public interface _Application
+    {
+        void Quit(object SaveChanges = null, object OriginalFormat = null, object RouteDocument = null);
+    }
+
     [ProgId("Word.Application")]
-    public class Application
+    public class Application : _Application
     {
         public Application() { Documents = new Documents(this); }
         public Documents Documents { get; }
@@ -165,6 +170,7 @@ namespace Microsoft.Office.Interop.Word
         public Font Font { get; } = new Font();
         public Paragraphs Paragraphs => new Paragraphs(this);
         public void Select() { }
+        public void Copy() => Clipboard.Text = text ?? "";
         /// <summary>Pastes the text that Selection.Copy took.</summary>
         public void Paste() => text += Clipboard.Text;
         public void PasteAndFormat(WdRecoveryType Type) => Paste();
@@ -193,7 +199,24 @@ namespace Microsoft.Office.Interop.Word
     public class ParagraphFormat { public Shading Shading { get; } = new Shading(); }
     public class Shading { public WdColorIndex BackgroundPatternColorIndex { get; set; } = WdColorIndex.wdAuto; }
     public class Font { public WdColorIndex ColorIndex { get; set; } public float Size { get; set; } = 11; }
-    public class InlineShapes : IEnumerable { public int Count => 0; public IEnumerator GetEnumerator() { yield break; } }
+    /// <summary>The shapes set in a document's text: only the horizontal lines added to it.</summary>
+    public class InlineShapes : IEnumerable
+    {
+        readonly List<InlineShape> shapes = new List<InlineShape>();
+        public int Count => shapes.Count;
+        public InlineShape this[int Index] => shapes[Index - 1];
+        public InlineShape AddHorizontalLineStandard(object Range = null) { var line = new InlineShape(shapes); shapes.Add(line); return line; }
+        public IEnumerator GetEnumerator() => shapes.GetEnumerator();
+    }
+
+    /// <summary>A shape in the text; it holds no text of its own.</summary>
+    public class InlineShape
+    {
+        readonly List<InlineShape> owner;
+        internal InlineShape(List<InlineShape> owner) { this.owner = owner; }
+        public Range Range { get; } = new Range(null) { text = "" };
+        public void Delete() => owner.Remove(this);
+    }
 
     public class Selection
     {

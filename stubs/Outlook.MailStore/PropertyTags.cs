@@ -60,6 +60,9 @@ namespace MailStore
                     var slash = rest.IndexOf('/');
                     var guid = rest.Substring(0, slash);
                     var name = rest.Substring(slash + 1);
+                    // A typed name (".../Name/0x0000001F") addresses the same property as the plain one.
+                    if (s.StartsWith(str, StringComparison.OrdinalIgnoreCase) && name.Length > 11 && name[name.Length - 11] == '/' && name.Substring(name.Length - 10).StartsWith("0x", StringComparison.OrdinalIgnoreCase))
+                        name = name.Substring(0, name.Length - 11);
                     if (s.StartsWith(id, StringComparison.OrdinalIgnoreCase))
                         name = int.Parse(name.Substring(0, 4), NumberStyles.HexNumber).ToString(CultureInfo.InvariantCulture);
                     return NamedKey(guid, name);

@@ -37,6 +37,9 @@ namespace MailStore
         {
             public string FileName;
             public byte[] Data;
+            public string ContentID = "";
+            public bool Hidden;
+            public int Position;
         }
 
         internal StoreItem(StoreFolder folder, ItemKind kind)
@@ -95,7 +98,7 @@ namespace MailStore
             var doc = new XElement("item", new XAttribute("kind", (int)Kind),
                 Properties.Select(p => ValueElement("prop", p.Key, p.Value)),
                 UserProperties.Select(p => ValueElement("user", p.Name, p.Value, new XAttribute("usertype", p.Type))),
-                Attachments.Select(a => new XElement("attachment", new XAttribute("name", a.FileName), Convert.ToBase64String(a.Data ?? new byte[0]))));
+                Attachments.Select(a => new XElement("attachment", new XAttribute("name", a.FileName), new XAttribute("cid", a.ContentID ?? ""), new XAttribute("hidden", a.Hidden), new XAttribute("position", a.Position), Convert.ToBase64String(a.Data ?? new byte[0]))));
             doc.Save(FilePath);
             Saved = true;
         }
@@ -135,7 +138,7 @@ namespace MailStore
             foreach (var p in doc.Elements("user"))
                 item.UserProperties.Add(new UserProp { Name = (string)p.Attribute("name"), Type = (int)p.Attribute("usertype"), Value = ReadValue(p) });
             foreach (var a in doc.Elements("attachment"))
-                item.Attachments.Add(new StoreAttachment { FileName = (string)a.Attribute("name"), Data = Convert.FromBase64String(a.Value) });
+                item.Attachments.Add(new StoreAttachment { FileName = (string)a.Attribute("name"), ContentID = (string)a.Attribute("cid") ?? "", Hidden = (bool?)a.Attribute("hidden") ?? false, Position = (int?)a.Attribute("position") ?? 0, Data = Convert.FromBase64String(a.Value) });
             return item;
         }
 

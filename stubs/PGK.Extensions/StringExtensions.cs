@@ -68,6 +68,8 @@ namespace PGK.Extensions
         public static int ToInteger(this string value) => int.TryParse(value, out var i) ? i : 0;
         /// <summary>Only the letters and digits of the value.</summary>
         public static string RemoveAllSpecialCharacters(this string value) => new string(value.Where(char.IsLetterOrDigit).ToArray());
+
+        public static string ExtractDigits(this string value) => new string(value.Where(char.IsDigit).ToArray());
         /// <summary>A space before each capital that follows another character: "MaxMuster" gives "Max Muster".</summary>
         public static string SpaceOnUpper(this string value) => System.Text.RegularExpressions.Regex.Replace(value, "(?<=.)(?=\\p{Lu})", " ");
         public static System.Text.RegularExpressions.MatchCollection GetMatches(this string value, string regexPattern) => System.Text.RegularExpressions.Regex.Matches(value, regexPattern);

@@ -175,6 +175,8 @@ namespace Redemption
         public string JobTitle { get => Get("JobTitle", ""); set => Set("JobTitle", value); }
         public string Department { get => Get("Department", ""); set => Set("Department", value); }
         public string CompanyName { get => Get("CompanyName", ""); set => Set("CompanyName", value); }
+        /// <summary>The company, then the full name, each where set.</summary>
+        public string CompanyAndFullName => string.Join(" ", new[] { CompanyName, FullName }.Where(x => x != "").ToArray());
         public string FileAs { get => Get("FileAs", FullName); set => Set("FileAs", value); }
         public string OfficeLocation { get => Get("OfficeLocation", ""); set => Set("OfficeLocation", value); }
         public string WebPage { get => Get("WebPage", ""); set => Set("WebPage", value); }
@@ -357,8 +359,9 @@ namespace Redemption
         public string FileName => attachment.FileName;
         public string DisplayName => attachment.FileName;
         public int Size => attachment.Data?.Length ?? 0;
-        public string ContentID => "";
-        public bool Hidden => false;
+        public int FileSize => Size;
+        public string ContentID { get => attachment.ContentID; set => attachment.ContentID = value; }
+        public bool Hidden { get => attachment.Hidden; set => attachment.Hidden = value; }
         public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
     }
 }
