@@ -1,9 +1,16 @@
 // Stand-in for DevExpress.Pdf's PdfDocumentProcessor (called by 004 Fileproperty): loads a PDF with
 // PDFsharp, exposes its document information (title, subject, author, keywords) and form fields,
-// and writes the changed information back with SaveDocument.
+// and writes the changed information back with SaveDocument. AppendDocument adds another PDF's pages;
+// PdfGraphics writes text onto a page's foreground in the standard Helvetica font.
 using System;
 using System.Collections.Generic;
+using System.Drawing;
+using System.Globalization;
 using System.IO;
+using System.Linq;
+using System.Text;
+using PdfSharp.Pdf;
+using PdfSharp.Pdf.Advanced;
 using PdfSharp.Pdf.IO;
 
 namespace DevExpress.Pdf
@@ -25,9 +32,20 @@ namespace DevExpress.Pdf
                 Subject = info.Subject,
                 Author = info.Author,
                 Keywords = info.Keywords,
-                AcroForm = !_pdf.Internals.Catalog.Elements.ContainsKey("/AcroForm") ? null : new PdfAcroForm { Fields = new List<string>(_pdf.AcroForm.Fields.Names) }
+                AcroForm = !_pdf.Internals.Catalog.Elements.ContainsKey("/AcroForm") ? null : new PdfAcroForm { Fields = new List<string>(_pdf.AcroForm.Fields.Names) },
+                Pages = _pdf.Pages.Cast<PdfSharp.Pdf.PdfPage>().Select(p => new PdfPage(p)).ToList()
             };
         }
+
+        /// <summary>Adds the pages of another PDF after the loaded document's.</summary>
+        public void AppendDocument(string path)
+        {
+            using (var other = PdfReader.Open(new MemoryStream(File.ReadAllBytes(path)), PdfDocumentOpenMode.Import))
+                foreach (PdfSharp.Pdf.PdfPage page in other.Pages)
+                    Document.Pages.Add(new PdfPage(_pdf.AddPage(page)));
+        }
+
+        public PdfGraphics CreateGraphics() => new PdfGraphics();
 
         public void SaveDocument(string path)
         {
@@ -56,6 +74,7 @@ namespace DevExpress.Pdf
         public string Subject { get; set; }
         public string Author { get; set; }
         public string Keywords { get; set; }
+        public IList<PdfPage> Pages { get; set; } = new List<PdfPage>();
         /// <summary>The PDF's form, or null when it has none.</summary>
         public PdfAcroForm AcroForm { get; set; }
     }
@@ -64,5 +83,59 @@ namespace DevExpress.Pdf
     {
         /// <summary>Names of the form's fields.</summary>
         public IList<string> Fields { get; set; }
+    }
+
+    public class PdfPage
+    {
+        internal readonly PdfSharp.Pdf.PdfPage Page;
+        internal PdfPage(PdfSharp.Pdf.PdfPage page) { Page = page; }
+        public PdfRectangle CropBox => new PdfRectangle(Page.Width.Point, Page.Height.Point);
+    }
+
+    public class PdfRectangle
+    {
+        internal PdfRectangle(double width, double height) { TopRight = new PdfPoint(width, height); }
+        public PdfPoint TopRight { get; }
+    }
+
+    public struct PdfPoint
+    {
+        public PdfPoint(double x, double y) { X = x; Y = y; }
+        public double X { get; }
+        public double Y { get; }
+    }
+
+    /// <summary>Collects text drawn in page units (origin top left) and writes it onto a page's foreground.</summary>
+    public class PdfGraphics : IDisposable
+    {
+        readonly List<(string text, float size, float x, float y)> texts = new List<(string, float, float, float)>();
+
+        public void DrawString(string text, Font font, SolidBrush brush, float x, float y) => texts.Add((text, font.SizeInPoints, x, y));
+
+        public void AddToPageForeground(PdfPage page, float dpiX, float dpiY)
+        {
+            var pdfPage = page.Page;
+            var fonts = pdfPage.Resources.Elements.GetDictionary("/Font");
+            if (fonts == null) { fonts = new PdfDictionary(pdfPage.Owner); pdfPage.Resources.Elements["/Font"] = fonts; }
+            var helvetica = new PdfDictionary(pdfPage.Owner);
+            helvetica.Elements["/Type"] = new PdfName("/Font");
+            helvetica.Elements["/Subtype"] = new PdfName("/Type1");
+            helvetica.Elements["/BaseFont"] = new PdfName("/Helvetica");
+            helvetica.Elements["/Encoding"] = new PdfName("/WinAnsiEncoding");
+            fonts.Elements["/FgText"] = helvetica;
+            var height = pdfPage.Height.Point;
+            var content = new StringBuilder();
+            foreach (var (text, size, x, y) in texts)
+            {
+                var escaped = text.Replace("\\", "\\\\").Replace("(", "\\(").Replace(")", "\\)");
+                content.AppendFormat(CultureInfo.InvariantCulture, "q BT /FgText {0} Tf {1} {2} Td ({3}) Tj ET Q\n",
+                    size, x * 72 / dpiX, height - y * 72 / dpiY - size, escaped);
+            }
+            var stream = pdfPage.Contents.AppendContent();
+            stream.CreateStream(Encoding.GetEncoding(1252).GetBytes(content.ToString()));
+            texts.Clear();
+        }
+
+        public void Dispose() => texts.Clear();
     }
 }

@@ -10,6 +10,14 @@ namespace DevExpress.XtraEditors
     {
     }
 
+    /// <summary>The application-wide editor settings: no touch screen here, so touch mode stays off.</summary>
+    public static class WindowsFormsSettings
+    {
+        public static TouchUIMode TouchUIMode { get; set; } = TouchUIMode.False;
+    }
+
+    public enum TouchUIMode { Default, True, False }
+
     public static class XtraMessageBox
     {
         public static DialogResult Show(string text) => MessageBox.Show(text);

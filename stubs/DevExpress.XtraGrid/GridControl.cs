@@ -16,6 +16,25 @@ using DevExpress.XtraGrid.Views.Grid;
 
 namespace DevExpress.XtraGrid
 {
+    /// <summary>A view's format rules: each colours the cells, or the row, whose values meet its expression.</summary>
+    public class GridFormatRuleCollection : List<GridFormatRule>
+    {
+        public GridFormatRule AddExpressionRule(GridColumn column, AppearanceDefault appearance, string expression)
+        {
+            var rule = new GridFormatRule { Column = column, Appearance = appearance, Expression = expression };
+            Add(rule);
+            return rule;
+        }
+    }
+
+    public class GridFormatRule
+    {
+        public GridColumn Column { get; set; }
+        public AppearanceDefault Appearance { get; set; }
+        public string Expression { get; set; }
+        public bool ApplyToRow { get; set; }
+    }
+
     public class GridControl : UserControl
     {
         internal readonly DataGridView Grid = new DataGridView
@@ -121,6 +140,8 @@ namespace DevExpress.XtraGrid.Columns
 
 namespace DevExpress.XtraGrid.Views.Base
 {
+    public enum ShowFilterPanelMode { Default, ShowAlways, Never }
+
     public abstract class BaseView : Component
     {
         public string Name { get; set; } = "";
@@ -255,6 +276,7 @@ namespace DevExpress.XtraGrid.Views.Grid
     public class GridView : ColumnView
     {
         public GridOptionsView OptionsView { get; } = new GridOptionsView();
+        public GridFormatRuleCollection FormatRules { get; } = new GridFormatRuleCollection();
         public GridOptionsSelection OptionsSelection { get; } = new GridOptionsSelection();
         public GridViewAppearances Appearance { get; } = new GridViewAppearances();
         public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
@@ -265,6 +287,9 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool ShowColumnHeaders { get; set; } = true;
         public bool ShowAutoFilterRow { get; set; }
         public bool ShowGroupPanel { get; set; } = true;
+        public ShowFilterPanelMode ShowFilterPanelMode { get; set; }
+        public bool ColumnAutoWidth { get; set; } = true;
+        public DefaultBoolean ShowErrorPanel { get; set; } = DefaultBoolean.Default;
     }
 
     public class GridOptionsSelection
