@@ -52,7 +52,8 @@ namespace Redemption
 
         public string EntryID => item.EntryID;
         public RDOSession Session => session;
-        public object Parent => new RDOFolder2(session, item.Folder);
+        /// <summary>The item's folder; late bound, as the COM interop hands it to C#.</summary>
+        public dynamic Parent => new RDOFolder2(session, item.Folder);
         public RDOStore Store => new RDOStore(session);
         public string MessageClass { get => Get<string>("MessageClass"); set => Set("MessageClass", value); }
         public string Subject { get => Get("Subject", ""); set => Set("Subject", value); }
