@@ -143,6 +143,13 @@ namespace Redemption
         {
             foreach (var part in System.Text.RegularExpressions.Regex.Split(filter ?? "", @"\s+AND\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
             {
+                var isNull = System.Text.RegularExpressions.Regex.Match(part.Trim(), @"^\(?\s*(?:\[(?<p>[^\]]+)\]|""(?<p>[^""]+)""|(?<p>\S+))\s+IS\s+(?<not>NOT\s+)?NULL\s*\)?$", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+                if (isNull.Success)
+                {
+                    var p = isNull.Groups["p"].Value;
+                    if ((mail[p.StartsWith("http") ? p : PropName(mail, p)] == null) == isNull.Groups["not"].Success) return false;
+                    continue;
+                }
                 var m = System.Text.RegularExpressions.Regex.Match(part.Trim(), @"^\(?\s*(?:\[(?<p>[^\]]+)\]|""(?<p>[^""]+)""|(?<p>\S+))\s*(?<op>=|<>)\s*'(?<v>[^']*)'\s*\)?$");
                 if (!m.Success) continue;
                 var value = Convert.ToString(mail[m.Groups["p"].Value.StartsWith("http") ? m.Groups["p"].Value : PropName(mail, m.Groups["p"].Value)]);
@@ -161,6 +168,42 @@ namespace Redemption
     {
         readonly RDOItems items;
         internal MAPITable(RDOItems items) { this.items = items; }
-        public object ExecSQL(string sql) => throw new NotSupportedException("MAPITable.ExecSQL returns an ADO recordset, which this stand-in has not.");
+        /// <summary>Runs "SELECT Count(*) | columns FROM Folder [WHERE filter]" over the items; the filter as Restrict takes it,
+        /// with "property IS [NOT] NULL" parts too. The answer is a recordset as ADO's: BOF, EOF, MoveNext, Fields(name or index).Value.</summary>
+        public object ExecSQL(string sql)
+        {
+            var m = System.Text.RegularExpressions.Regex.Match(sql ?? "", @"^\s*SELECT\s+(?<cols>.+?)\s+FROM\s+Folder(?:\s+WHERE\s+(?<where>.*?))?\s*$",
+                System.Text.RegularExpressions.RegexOptions.IgnoreCase | System.Text.RegularExpressions.RegexOptions.Singleline);
+            if (!m.Success) throw new ArgumentException("Not a query on the folder: " + sql);
+            var rows = items.Cast<RDOMail>().Where(i => Filter.Matches(i, m.Groups["where"].Value)).ToList();
+            var cols = m.Groups["cols"].Value.Split(',').Select(c => c.Trim().Trim('"')).ToList();
+            if (cols.Count == 1 && cols[0].Replace(" ", "").Equals("Count(*)", StringComparison.OrdinalIgnoreCase))
+                return new Recordset(cols, new List<object[]> { new object[] { rows.Count } });
+            return new Recordset(cols, rows.Select(i => cols.Select(c => c.Equals("EntryID", StringComparison.OrdinalIgnoreCase) ? i.EntryID : i[c]).ToArray()).ToList());
+        }
+    }
+
+    /// <summary>The rows a MAPITable query answers, read as an ADO recordset is.</summary>
+    public class Recordset
+    {
+        readonly List<string> columns;
+        readonly List<object[]> rows;
+        int pos;
+        internal Recordset(List<string> columns, List<object[]> rows) { this.columns = columns; this.rows = rows; }
+        public bool BOF => rows.Count == 0 || pos < 0;
+        public bool EOF => pos >= rows.Count;
+        public int RecordCount => rows.Count;
+        public void MoveNext() => pos++;
+        public Field Fields(object index)
+        {
+            var i = index is string name ? columns.FindIndex(c => c.Equals(name, StringComparison.OrdinalIgnoreCase)) : Convert.ToInt32(index);
+            return new Field(rows[pos][i]);
+        }
+    }
+
+    public class Field
+    {
+        internal Field(object value) { Value = value; }
+        public object Value { get; }
     }
 }
