@@ -12,8 +12,10 @@ namespace Elledex.Tests
     /// <summary>
     /// 001 PrinoNia against the stand-in devices of stubs/NAudio, which play WAV files named by the
     /// settings NAUDIO_CAPTURE_DEVICES and NAUDIO_RENDER_DEVICES. The library's state is static, so
-    /// these tests stay in one class and run one after another.
+    /// these tests stay in one class and run one after another; they run alone, since the library
+    /// makes its temp folder on a pool thread and gives it one second.
     /// </summary>
+    [Collection("PrinoNia")]
     public class PrinoNiaTests
     {
         private readonly string dir = Path.Combine(Path.GetTempPath(), "PrinoNiaTests");
@@ -108,4 +110,7 @@ namespace Elledex.Tests
             return results[0];
         }
     }
+
+    [CollectionDefinition("PrinoNia", DisableParallelization = true)]
+    public class PrinoNiaCollection { }
 }
