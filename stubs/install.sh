@@ -24,6 +24,8 @@ ln -sf "$here/WindowsInstaller/msiexec" "$bindir/msiexec"
 # On Mono, Process.Start("IPCall:...") only looks for an executable of that name: the scheme folder below
 # (a FUSE file system, stubs/IPCall/ipcall-schemefs) shows each such name; put it on the PATH.
 scheme="$HOME/.local/share/ipcall/scheme"
+# a mount left behind by a file system that has ended can't be read: let it go first
+ls "$scheme" >/dev/null 2>&1 || fusermount -uz "$scheme" 2>/dev/null || umount -l "$scheme" 2>/dev/null || true
 mkdir -p "$scheme"
 if ! mountpoint -q "$scheme" && [ -e /dev/fuse ]; then
   setsid "$here/IPCall/ipcall-schemefs" "$scheme" >/dev/null 2>&1 < /dev/null &
