@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Defines a <see cref="IWin32Window"/> that wraps a Outlook window handle.
 ''' </summary>
-Friend Class OutlookWin32Window : Implements IWin32Window
+Public Class OutlookWin32Window : Implements IWin32Window
 
     ''' <summary>
     ''' The handle is never validated, so IntPtr.Zero can be wrapped.
