@@ -17,7 +17,7 @@ namespace Elledex.Core
         public static string GetStatusReportAsHTMLString(this ActivityItem activity, ref MailItem entity, MailWorkerItem options, string filter = "", string reportFileName = "")
         {
             if (options?.Attachments != null)
-                entity.Attachments.AddRange(options.Attachments);
+                entity.Attachments.AddRange(System.Linq.Enumerable.Select(options.Attachments, a => a.Path));
 
             using (var report = GetReport(activity, filter, reportFileName: reportFileName))
             {

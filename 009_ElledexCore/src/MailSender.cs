@@ -75,7 +75,7 @@ namespace Elledex.Core
 							bool flag3 = false;
 							// One link is created per distinct user. If any of them fails, flag3
 							// keeps the path so the file is still attached.
-							foreach (string current in sharepointpermissions.Select((PermissionSharepoint i) => i.User, true))
+							foreach (string current in sharepointpermissions.Select((PermissionSharepoint i) => i.EMail, true))
 							{
 								string filepath = current2.Item1;
 								string user = current;
@@ -182,7 +182,7 @@ namespace Elledex.Core
 					{
 						Index = index;
 						BindingList<Elledex.Core.Items.MasterData.Index> propertyValue = (BindingList<Elledex.Core.Items.MasterData.Index>)ObjectExtensions.GetPropertyValue(Common.MDB, "Index{0}".FormatWith(Index.ToString()));
-						email = propertyValue.FirstOrDefault((Elledex.Core.Items.MasterData.Index i) => i.Index == Index)?.Description;
+						email = propertyValue.FirstOrDefault((Elledex.Core.Items.MasterData.Index i) => i.Name == Convert.ToString(ObjectExtensions.GetPropertyValue(activity?.Index, "Index{0}".FormatWith(Index.ToString()))))?.Description;
 						if (email.IsNotEmptyOrWhiteSpace())
 						{
 							// Only the first address-shaped part of the description is kept, so

@@ -33,7 +33,7 @@ namespace Elledex.Core
         public bool SendVerteilerAnonym { get; set; }
         public bool SetLetterTitle { get; set; }
         public bool ReadReceiptRequested { get; set; }
-        public List<string> Attachments { get; set; } = new List<string>();
+        public List<(string Path, ActivityEntry.AttachmentType Value)> Attachments { get; set; } = new List<(string Path, ActivityEntry.AttachmentType Value)>();
         public Documents.FileNameOptions FileNameOptions { get; set; }
         /// <summary>A saved draft (.msg) the mail is opened from.</summary>
         public string DraftMailPath { get; set; }
@@ -45,6 +45,6 @@ namespace Elledex.Core
         public string SearchKey { get; set; }
         public string SaveSentMessageFolderPath { get; set; }
 
-        public void AddAttachment(string path) => Attachments.Add(path);
+        public void AddAttachment(string path) => Attachments.Add((path, ActivityEntry.AttachmentType.Original));
     }
 }

@@ -17,6 +17,31 @@ namespace Elledex.Core
             obj = null;
         }
 
+        /// <summary>True when the folder's items can be read (a folder without read rights throws on access).</summary>
+        public static bool CanRead(Redemption.RDOFolder folder)
+        {
+            try
+            {
+                return folder != null && folder.Items.Count >= 0;
+            }
+            catch (System.Exception ex)
+            {
+                ex.SaveIfDebugmodus();
+                return false;
+            }
+        }
+
+        /// <summary>The store (mailbox) of the session named after the e-mail address; the default store when
+        /// no store carries that name or no address is given.</summary>
+        public static Redemption.RDOStore GetSubjectStore(string emailAddress)
+        {
+            if (!string.IsNullOrEmpty(emailAddress))
+                foreach (Redemption.RDOStore store in Common.RDOSession.Stores)
+                    if (store.Name.IndexOf(emailAddress, System.StringComparison.OrdinalIgnoreCase) >= 0)
+                        return store;
+            return Common.RDOSession.DefaultStore;
+        }
+
         public static void ReleaseCom<T>(ref T obj) where T : class
         {
             object o = obj;

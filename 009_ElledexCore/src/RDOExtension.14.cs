@@ -32,7 +32,7 @@ namespace Elledex.Core
             {
                 try
                 {
-                    oRDOSession = CreateRDOSession(forceUnicode: true);
+                    oRDOSession = CreateRDOSession(useOutlookSession: true);
                     try
                     {
                         rdomail = oRDOSession.GetMessageFromID(entryID, Missing.Value, Missing.Value);
@@ -160,7 +160,7 @@ namespace Elledex.Core
             {
                 try
                 {
-                    rdoSessionCloseWithOutlook = CreateRDOSession(forceUnicode: true);
+                    rdoSessionCloseWithOutlook = CreateRDOSession(useOutlookSession: true);
                     foreach (var mailItem in obj)
                     {
                         RDOMail rDOMail = null;

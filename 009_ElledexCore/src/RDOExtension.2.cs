@@ -55,7 +55,7 @@ namespace Elledex.Core
             {
                 if (useOutlookSession)
                     Session.MAPIOBJECT = Common.OutlookInstance
-                        .GetMAPIOBJECT();
+                        .Session.MAPIOBJECT;
                 else
                     Session.Logon(Common.OlProfileName, Type.Missing,
                         Type.Missing, Type.Missing,
@@ -71,7 +71,7 @@ namespace Elledex.Core
                     // exception here is not caught.
                     if (!useOutlookSession)
                         Session.MAPIOBJECT = Common.OutlookInstance
-                            .GetMAPIOBJECT();
+                            .Session.MAPIOBJECT;
                     else
                         Session.Logon(Common.OlProfileName,
                             Type.Missing, Type.Missing, Type.Missing,
@@ -115,7 +115,7 @@ namespace Elledex.Core
                                 // Folders whose default class is this custom contact class get
                                 // plain IPM.Contact items. Other contact folders get their own
                                 // default class.
-                                if (Strings.Compare(
+                                if (string.Compare(
                                         Folder.DefaultMessageClass,
                                         "IPM.Contact.Outlook Elledex Adresse",
                                         false) == 0)

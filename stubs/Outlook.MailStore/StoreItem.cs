@@ -48,6 +48,7 @@ namespace MailStore
             Kind = kind;
             Properties["MessageClass"] = DefaultMessageClass(kind);
             Properties["CreationTime"] = DateTime.Now;
+            Properties["0x300B"] = Guid.NewGuid().ToByteArray();   // PR_SEARCH_KEY: kept by moves and copies
         }
 
         public static string DefaultMessageClass(ItemKind kind)

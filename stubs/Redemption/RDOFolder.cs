@@ -81,6 +81,8 @@ namespace Redemption
                 : new RDOFolder2(session, List[Convert.ToInt32(index) - 1]);
         public RDOFolder Add(string name, object folderType = null) =>
             new RDOFolder2(session, parent.AddFolder(name, folderType == null ? parent.DefaultItemKind : (ItemKind)Convert.ToInt32(folderType)));
+        /// <summary>The subfolders as a table (see MAPITable).</summary>
+        public MAPITable MAPITable => new MAPITable(() => this.Cast<_MAPIProp>());
         public IEnumerator GetEnumerator() => List.Select(f => (RDOFolder)new RDOFolder2(session, f)).GetEnumerator();
     }
 
@@ -133,13 +135,13 @@ namespace Redemption
         }
         public RDOItems Restrict(string filter) => new RDOItems(session, folder) { list = List.Where(m => Filter.Matches(m, filter)).ToList() };
         public void Remove(int index) { List[index - 1].Delete(); list = null; }
-        public MAPITable MAPITable => new MAPITable(this);
+        public MAPITable MAPITable => new MAPITable(() => this.Cast<_MAPIProp>());
         public IEnumerator GetEnumerator() => List.GetEnumerator();
     }
 
     static class Filter
     {
-        public static bool Matches(RDOMail mail, string filter)
+        public static bool Matches(_MAPIProp row, string filter)
         {
             foreach (var part in System.Text.RegularExpressions.Regex.Split(filter ?? "", @"\s+AND\s+", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
             {
@@ -147,16 +149,32 @@ namespace Redemption
                 if (isNull.Success)
                 {
                     var p = isNull.Groups["p"].Value;
-                    if ((mail[p.StartsWith("http") ? p : PropName(mail, p)] == null) == isNull.Groups["not"].Success) return false;
+                    if ((Value(row, p) == null) == isNull.Groups["not"].Success) return false;
                     continue;
                 }
                 var m = System.Text.RegularExpressions.Regex.Match(part.Trim(), @"^\(?\s*(?:\[(?<p>[^\]]+)\]|""(?<p>[^""]+)""|(?<p>\S+))\s*(?<op>=|<>)\s*'(?<v>[^']*)'\s*\)?$");
                 if (!m.Success) continue;
-                var value = Convert.ToString(mail[m.Groups["p"].Value.StartsWith("http") ? m.Groups["p"].Value : PropName(mail, m.Groups["p"].Value)]);
+                var value = Convert.ToString(Value(row, m.Groups["p"].Value));
                 var equal = string.Equals(value ?? "", m.Groups["v"].Value, StringComparison.OrdinalIgnoreCase);
                 if (equal != (m.Groups["op"].Value == "=")) return false;
             }
             return true;
+        }
+
+        /// <summary>A column of a row: an item's property, or a folder's name, path, entry id or own property.</summary>
+        public static object Value(_MAPIProp row, string p)
+        {
+            if (row is RDOFolder f)
+                switch (p.Replace("urn:schemas:httpmail:", "").ToLowerInvariant())
+                {
+                    case "entryid": return f.EntryID;
+                    case "name": case "displayname": return f.Name;
+                    case "folderpath": return f.FolderPath;
+                    default: return f[p];
+                }
+            var mail = (RDOMail)row;
+            if (p.Equals("EntryID", StringComparison.OrdinalIgnoreCase)) return mail.EntryID;
+            return mail[p.StartsWith("http") ? p : PropName(mail, p)];
         }
 
         static object PropName(RDOMail mail, string name) =>
@@ -166,8 +184,8 @@ namespace Redemption
     /// <summary>A folder's contents table.</summary>
     public class MAPITable
     {
-        readonly RDOItems items;
-        internal MAPITable(RDOItems items) { this.items = items; }
+        readonly Func<IEnumerable<_MAPIProp>> rowsOf;
+        internal MAPITable(Func<IEnumerable<_MAPIProp>> rowsOf) { this.rowsOf = rowsOf; }
         /// <summary>Runs "SELECT Count(*) | columns FROM Folder [WHERE filter]" over the items; the filter as Restrict takes it,
         /// with "property IS [NOT] NULL" parts too. The answer is a recordset as ADO's: BOF, EOF, MoveNext, Fields(name or index).Value.</summary>
         public object ExecSQL(string sql)
@@ -175,11 +193,11 @@ namespace Redemption
             var m = System.Text.RegularExpressions.Regex.Match(sql ?? "", @"^\s*SELECT\s+(?<cols>.+?)\s+FROM\s+Folder(?:\s+WHERE\s+(?<where>.*?))?\s*$",
                 System.Text.RegularExpressions.RegexOptions.IgnoreCase | System.Text.RegularExpressions.RegexOptions.Singleline);
             if (!m.Success) throw new ArgumentException("Not a query on the folder: " + sql);
-            var rows = items.Cast<RDOMail>().Where(i => Filter.Matches(i, m.Groups["where"].Value)).ToList();
+            var rows = rowsOf().Where(i => Filter.Matches(i, m.Groups["where"].Value)).ToList();
             var cols = m.Groups["cols"].Value.Split(',').Select(c => c.Trim().Trim('"')).ToList();
             if (cols.Count == 1 && cols[0].Replace(" ", "").Equals("Count(*)", StringComparison.OrdinalIgnoreCase))
                 return new Recordset(cols, new List<object[]> { new object[] { rows.Count } });
-            return new Recordset(cols, rows.Select(i => cols.Select(c => c.Equals("EntryID", StringComparison.OrdinalIgnoreCase) ? i.EntryID : i[c]).ToArray()).ToList());
+            return new Recordset(cols, rows.Select(i => cols.Select(c => Filter.Value(i, c)).ToArray()).ToList());
         }
     }
 

@@ -17,6 +17,8 @@ namespace Redemption
         string Subject { get; set; }
         string MessageClass { get; set; }
         RDOUserProperties UserProperties { get; }
+        RDOStore Store { get; }
+        dynamic Parent { get; }
         void Save();
         void SaveAs(string path, object type = null);
     }

@@ -57,6 +57,8 @@ namespace Elledex.Core.Configuration
                 public bool AlwaysArchiv { get; set; }
                 public bool ArchivNewTasksOnly { get; set; }
                 public bool FilterDateTypeDone { get; set; } = true;
+                /// <summary>The id of the folder's store, by which an item of the folder is opened.</summary>
+                public string UID => StoreID;
 
                 /// <summary>The index's record of this folder (found by its EntryID); null while the folder is not in the index.</summary>
                 public Folder Folder

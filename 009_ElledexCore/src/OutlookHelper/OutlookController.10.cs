@@ -41,7 +41,7 @@ namespace Elledex.Core.OutlookHelper
                         {
                             // The folder is read only when a lookup by address finds nothing. It
                             // is stored in the outer variable, which is shared across all mails.
-                            selectedFolder = selectedMail.ParentFolder;
+                            selectedFolder = (RDOFolder)selectedMail.Parent;
                             var foundContacts = new List<XPOContact>();
                             // Try first Counter
                             if (Common.TryFindSMTPAddressCountersCriteria(selectedFolder, true, out CriteriaOperator smtpCriteria))

@@ -104,7 +104,7 @@ namespace Elledex.Core.OutlookHelper
 
                     if (withBlock.GetOriginalValues().ContainsKey("Picture"))
                     {
-                        olItem.AddPicture((Bitmap)withBlock.Picture);
+                        RDOExtension.AddPicture(olItem, (Bitmap)withBlock.Picture);
                     }
 
                     withBlock.SetHistoryText(Common.Benutzer);
@@ -344,7 +344,7 @@ namespace Elledex.Core.OutlookHelper
                             string infoText;
 
                             // Search in Exchange "Kalender Administration" for newer Items that cannot be synced for fraud
-                            RDOStore store = OutlookExtension.GetSubjectStore(Common.Benutzer.EmailAdresse);
+                            RDOStore store = OutlookExtension.GetSubjectStore(Common.BenutzerAbs?.EMail);
                             RDOFolder folder = store.GetFolderFromPath(@"\" + mail.Parent.Name);
                             RDOItems items = folder.Items;
 

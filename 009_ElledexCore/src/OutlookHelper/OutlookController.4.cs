@@ -184,7 +184,7 @@ namespace Elledex.Core.OutlookHelper
                                 new object[0], null, null,
                                 null))).GetExplorer(
                         RuntimeHelpers.GetObjectValue(Type.Missing));
-                    var lViews = ((Folder) olItem.Parent).Views;
+                    var lViews = lOlFolder.CurrentFolder.Views;
                     View lView = null;
                     try
                     {
