@@ -27,6 +27,9 @@ internal static class MailItemExtension
     /// <summary>The Word document of the mail's editor; null when the mail has no Word editor.</summary>
     public static Document GetWordDocumentBody(this MailItem olMailItem) => olMailItem.GetInspector?.WordEditor as Document;
 
+    /// <summary>The Word document of the appointment's editor; null when it has no Word editor.</summary>
+    public static Document GetWordDocumentBody(this AppointmentItem olAppointmentItem) => olAppointmentItem.GetInspector?.WordEditor as Document;
+
     /// <summary>The mail's search key (PR_SEARCH_KEY) as hex text; it stays the same when the mail is sent and moved.</summary>
     public static string Searchkey(this MailItem olMailItem) =>
         olMailItem.PropertyAccessor.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x300B0102") is byte[] key

@@ -8,6 +8,7 @@ using System.Windows.Forms;
 using Microsoft.Office.Core;
 using Microsoft.Win32;
 using Exception = System.Exception;
+using App = System.Windows.Forms.Application;
 
 namespace Elledex.Core
 {
@@ -321,7 +322,7 @@ namespace Elledex.Core
                 // im Adressbuch ablegen
                 Common.MainForm.RunInUIThread(() =>
                 {
-                    Func<MAPIFolderWrapper, AddressItemWrapper> createAdress = delegate (MAPIFolderWrapper fld) { AddressItemWrapper ai = activity.CreateAdress(mailWorkerItem.BPOrgClientAddress, mailWorkerItem.FileNameOptions.FileName.GetFileNameWithoutExtension(), fld, mailWorkerItem.CreationTime); ai.AddIsDraft(true); return ai; };
+                    Func<MAPIFolderWrapper, AddressItemWrapper> createAdress = delegate (MAPIFolderWrapper fld) { AddressItemWrapper ai = activity.CreateAdress(mailWorkerItem.BPOrgClientAddress, System.IO.Path.GetFileNameWithoutExtension(mailWorkerItem.FileNameOptions.FileName), fld, mailWorkerItem.CreationTime); ai.AddIsDraft(true); return ai; };
 
                     try
                     {

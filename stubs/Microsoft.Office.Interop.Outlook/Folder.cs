@@ -73,19 +73,7 @@ namespace Microsoft.Office.Interop.Outlook
                 ? List.Where(f => f.Name == name).Select(f => new Folder(f)).FirstOrDefault()
                 : new Folder(List[System.Convert.ToInt32(index) - 1]);
         public MAPIFolder Add(string name, object type = null) =>
-            new Folder(parent.AddFolder(name, type == null ? parent.DefaultItemKind : (ItemKind)ItemTypeOfFolder(System.Convert.ToInt32(type))));
-        static int ItemTypeOfFolder(int olDefaultFolder)
-        {
-            switch (olDefaultFolder)
-            {
-                case 9: return 1;
-                case 10: return 2;
-                case 11: return 4;
-                case 12: return 5;
-                case 13: return 3;
-                default: return 0;
-            }
-        }
+            new Folder(parent.AddFolder(name, type == null ? parent.DefaultItemKind : Store.KindOfFolderType(System.Convert.ToInt32(type))));
         public IEnumerator GetEnumerator() => List.Select(f => (MAPIFolder)new Folder(f)).GetEnumerator();
     }
 

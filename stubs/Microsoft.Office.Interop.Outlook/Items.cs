@@ -28,7 +28,13 @@ namespace Microsoft.Office.Interop.Outlook
         }
 
         protected T Get<T>(string name, T fallback = default(T)) => item.Get(name, fallback);
-        protected void Set(string name, object value) => item[name] = value;
+        /// <summary>Raised with a property's name when it is set (an item's PropertyChange event).</summary>
+        protected event ItemEvents_10_PropertyChangeEventHandler PropertyChanged;
+        protected void Set(string name, object value)
+        {
+            item[name] = value;
+            PropertyChanged?.Invoke(name);
+        }
 
         public string EntryID => item.EntryID;
         public bool Saved => item.Saved;
@@ -59,9 +65,22 @@ namespace Microsoft.Office.Interop.Outlook
             File.WriteAllText(path, "Subject: " + Subject + Environment.NewLine + Environment.NewLine + Body);
     }
 
-    public class MailItem : OutlookItem
+    public delegate void ItemEvents_10_SendEventHandler(ref bool Cancel);
+    public delegate void ItemEvents_10_PropertyChangeEventHandler(string Name);
+
+    /// <summary>A mail's events: Send before it goes (Cancel keeps it), PropertyChange when a property is set.</summary>
+    public interface ItemEvents_10_Event
+    {
+        event ItemEvents_10_SendEventHandler Send;
+        event ItemEvents_10_PropertyChangeEventHandler PropertyChange;
+    }
+
+    public class MailItem : OutlookItem, ItemEvents_10_Event
     {
         internal MailItem(StoreItem item) : base(item) { }
+        ItemEvents_10_SendEventHandler sendHandlers;
+        event ItemEvents_10_SendEventHandler ItemEvents_10_Event.Send { add => sendHandlers += value; remove => sendHandlers -= value; }
+        event ItemEvents_10_PropertyChangeEventHandler ItemEvents_10_Event.PropertyChange { add => PropertyChanged += value; remove => PropertyChanged -= value; }
         public string HTMLBody { get => Get("HTMLBody", ""); set => Set("HTMLBody", value); }
         public OlBodyFormat BodyFormat { get => (OlBodyFormat)Get("BodyFormat", 1); set => Set("BodyFormat", (int)value); }
         public string To { get => Get("To", ""); set => Set("To", value); }
@@ -93,6 +112,9 @@ namespace Microsoft.Office.Interop.Outlook
         /// <summary>Sending files the mail under "Gesendete Elemente" (sent items) with its send time.</summary>
         public void Send()
         {
+            var cancel = false;
+            sendHandlers?.Invoke(ref cancel);
+            if (cancel) return;
             Set("Sent", true);
             Set("SentOn", DateTime.Now);
             item.MoveTo(SaveSentMessageFolder?.folder ?? Store.GetDefaultFolder((int)OlDefaultFolders.olFolderSentMail));

@@ -61,6 +61,10 @@ namespace MailStore
             new DefaultFolder { Id = 16, Name = "Entwürfe", Kind = ItemKind.Mail },
         };
 
+        /// <summary>The item kind of a new folder of the given default folder type (olFolderContacts makes a contact folder).</summary>
+        public static ItemKind KindOfFolderType(int olDefaultFolder) =>
+            DefaultFolders.FirstOrDefault(d => d.Id == olDefaultFolder)?.Kind ?? ItemKind.Mail;
+
         public static StoreFolder GetDefaultFolder(int id)
         {
             var folder = AllFolders().FirstOrDefault(f => f.DefaultId == id);

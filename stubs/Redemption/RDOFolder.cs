@@ -80,7 +80,7 @@ namespace Redemption
                 ? List.Where(f => string.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase)).Select(f => (RDOFolder)new RDOFolder2(session, f)).FirstOrDefault()
                 : new RDOFolder2(session, List[Convert.ToInt32(index) - 1]);
         public RDOFolder Add(string name, object folderType = null) =>
-            new RDOFolder2(session, parent.AddFolder(name, folderType == null ? parent.DefaultItemKind : (ItemKind)Convert.ToInt32(folderType)));
+            new RDOFolder2(session, parent.AddFolder(name, folderType == null ? parent.DefaultItemKind : Store.KindOfFolderType(Convert.ToInt32(folderType))));
         /// <summary>The subfolders as a table (see MAPITable).</summary>
         public MAPITable MAPITable => new MAPITable(() => this.Cast<_MAPIProp>());
         public IEnumerator GetEnumerator() => List.Select(f => (RDOFolder)new RDOFolder2(session, f)).GetEnumerator();
