@@ -25,12 +25,15 @@ namespace Elledex.Core
                     .OrderByDescending(p => p.Length).FirstOrDefault();
                 if (own == null)
                     return false;
-                criteria = new BinaryOperator("FolderPath", own);
+                criteria = new BinaryOperator("FolderPath", IndexedFolderPath(own));
                 return true;
             }
             if (contactFolders.Any())
-                criteria = new InOperator("FolderPath", contactFolders);
+                criteria = new InOperator("FolderPath", contactFolders.Select(IndexedFolderPath).ToList());
             return true;
         }
+
+        /// <summary>A folder path as the index keeps it with its items (without the leading \\).</summary>
+        private static string IndexedFolderPath(string folderPath) => folderPath.Replace(@"\\", "");
     }
 }

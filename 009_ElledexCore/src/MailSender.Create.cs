@@ -51,13 +51,11 @@ namespace Elledex.Core
                 ((ItemEvents_10_Event)olMail).Send += mail_Send;
                 ((ItemEvents_10_Event)olMail).PropertyChange += olMail_PropertyChange;
                 MailItemController.SetMailTemplatePropertiesEvent += SetMailTemplatePropertiesHandler;
+                olInsp = olMail.GetInspector;
                 if (send)
                     olMail.Send();
                 else
-                {
-                    olInsp = olMail.GetInspector;
                     olMail.Display(false);
-                }
             }
             catch (Exception ex)
             {
