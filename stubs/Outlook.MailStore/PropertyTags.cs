@@ -89,6 +89,25 @@ namespace MailStore
         static string NamedKey(string guid, string name) =>
             string.Equals(guid, PublicStrings, StringComparison.OrdinalIgnoreCase) ? "user:" + name : guid.ToUpperInvariant() + "/" + name;
 
+        /// <summary>The tags of the properties an item has (user properties as named properties), typed by their values.</summary>
+        public static List<int> TagsOf(StoreItem item)
+        {
+            int Typed(int pid, object v) => (pid << 16) | (v is string ? 0x001F : v is bool ? 0x000B : v is int ? 0x0003 : v is DateTime ? 0x0040
+                : v is byte[] ? 0x0102 : v is double || v is float ? 0x0005 : v is long ? 0x0014 : 0x001F);
+            var tags = new List<int>();
+            foreach (var p in item.Properties)
+            {
+                var known = Known.Where(k => k.Value == p.Key).Select(k => (int?)k.Key).FirstOrDefault();
+                var slash = p.Key.IndexOf('/');
+                if (known.HasValue) tags.Add(Typed(known.Value, p.Value));
+                else if (p.Key.StartsWith("0x") && int.TryParse(p.Key.Substring(2), NumberStyles.HexNumber, CultureInfo.InvariantCulture, out var pid)) tags.Add(Typed(pid, p.Value));
+                else if (slash > 0) tags.Add(Typed(GetIDsFromNames(p.Key.Substring(0, slash), p.Key.Substring(slash + 1)) >> 16, p.Value));
+            }
+            foreach (var u in item.UserProperties)
+                tags.Add(Typed(GetIDsFromNames(PublicStrings, u.Name) >> 16, u.Value));
+            return tags.Distinct().ToList();
+        }
+
         /// <summary>Reads a property by tag or DASL name.</summary>
         public static object Read(StoreItem item, object tagOrDasl)
         {

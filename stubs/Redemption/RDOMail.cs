@@ -98,6 +98,11 @@ namespace Redemption
             File.Delete(saved);
         }
 
+        /// <summary>The tags of the properties the item has.</summary>
+        public PropList GetPropList(object flags = null) => new PropList(PropertyTags.TagsOf(item));
+        /// <summary>The values of the given tags, in their order; null where a property is not set.</summary>
+        public object[] GetProps(object propTags) => ((IEnumerable)propTags).Cast<object>().Select(t => this[t]).ToArray();
+
         public void Delete(object flags = null) => item.Delete();
         public RDOMail Move(RDOFolder destFolder) => Wrap(session, item.MoveTo(destFolder.folder));
         public RDOMail CopyTo(object destination)
@@ -144,6 +149,16 @@ namespace Redemption
 
         public override bool Equals(object obj) => obj is RDOMail m && m.EntryID != null && m.EntryID == EntryID;
         public override int GetHashCode() => (EntryID ?? "").GetHashCode();
+    }
+
+    /// <summary>A list of property tags, 1-based.</summary>
+    public class PropList
+    {
+        readonly List<int> tags;
+        internal PropList(List<int> tags) { this.tags = tags; }
+        public int Count => tags.Count;
+        [System.Runtime.CompilerServices.IndexerName("Index")]
+        public int this[int index] => tags[index - 1];
     }
 
     /// <summary>An S/MIME message; the store keeps none, so no item is one.</summary>
