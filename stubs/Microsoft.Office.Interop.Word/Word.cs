@@ -157,16 +157,35 @@ namespace Microsoft.Office.Interop.Word
     public class Range
     {
         readonly Document document;
-        internal string text;
+        string own;
+        // A range within another (a paragraph): its text is that part of the parent's text.
+        readonly Range parent;
+        readonly int from;
+        int length;
         internal Range(Document document) { this.document = document; }
+        internal Range(Range parent, int from, int length) : this(parent.document) { this.parent = parent; this.from = from; this.length = length; }
+        internal string text
+        {
+            get => parent == null ? own : parent.text.Substring(from, length);
+            set
+            {
+                if (parent == null) { own = value; return; }
+                var whole = parent.text;
+                parent.text = whole.Substring(0, from) + value + whole.Substring(from + length);
+                length = value.Length;
+            }
+        }
         public string Text { get => text; set => text = value; }
         public Find Find => new Find(this);
         public void InsertBefore(string Text) => text = Text + text;
         public void InsertAfter(string Text) => text += Text;
         public void InsertParagraphAfter() => text += Environment.NewLine;
         public void InsertParagraphBefore() => text = Environment.NewLine + text;
-        public int Start => 0;
-        public int End => text.Length;
+        public int Start => parent == null ? 0 : parent.Start + from;
+        public int End => Start + text.Length;
+        /// <summary>Puts the text of the file (a text file or a .docx) at the start of the range.</summary>
+        public void InsertFile(string FileName, object Range = null, object ConfirmConversions = null, object Link = null, object Attachment = null) =>
+            InsertBefore(Document.ReadText(FileName));
         public Font Font { get; } = new Font();
         public Paragraphs Paragraphs => new Paragraphs(this);
         public void Select() { }
@@ -184,6 +203,17 @@ namespace Microsoft.Office.Interop.Word
         readonly Range range;
         internal Paragraphs(Range range) { this.range = range; }
         public int Count => range.text.Split('\n').Length;
+        /// <summary>The paragraph (1-based) with its line break.</summary>
+        [System.Runtime.CompilerServices.IndexerName("Item")]
+        public Paragraph this[int index]
+        {
+            get
+            {
+                var parts = range.text.Split('\n');
+                var from = parts.Take(index - 1).Sum(p => p.Length + 1);
+                return new Paragraph(new Range(range, from, parts[index - 1].Length + (index < parts.Length ? 1 : 0)));
+            }
+        }
         public Paragraph Last => new Paragraph(range);
         public Paragraph First => new Paragraph(range);
     }
