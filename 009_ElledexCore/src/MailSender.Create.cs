@@ -24,8 +24,10 @@ namespace Elledex.Core
             {
                 mailWorkerItem = item;
                 activity = item.Activity;
-                if (activity?.EntryID.IsNotEmpty() == true)
-                    itemPropList = OutlookHelper.OutlookController.GetRDOItem(activity.EntryID)?.GetItemPropList();
+                // The activity's fields, with the values of its Outlook item, for the mail's placeholders and user properties.
+                var olActivity = activity?.EntryID.IsNotEmpty() == true ? OutlookHelper.OutlookController.GetRDOItem(activity.EntryID) : null;
+                if (olActivity != null)
+                    itemPropList = olActivity.GetItemPropList().LoadValuesByOlItem(olActivity);
                 InitializeOlMail();
                 if (olMail == null)
                     return;
