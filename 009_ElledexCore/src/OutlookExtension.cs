@@ -35,11 +35,12 @@ namespace Elledex.Core
         /// no store carries that name or no address is given.</summary>
         public static Redemption.RDOStore GetSubjectStore(string emailAddress)
         {
+            var session = Common.RDOSession ?? RDOExtension.CreateRDOSession(true);
             if (!string.IsNullOrEmpty(emailAddress))
-                foreach (Redemption.RDOStore store in Common.RDOSession.Stores)
+                foreach (Redemption.RDOStore store in session.Stores)
                     if (store.Name.IndexOf(emailAddress, System.StringComparison.OrdinalIgnoreCase) >= 0)
                         return store;
-            return Common.RDOSession.DefaultStore;
+            return session.DefaultStore;
         }
 
         public static void ReleaseCom<T>(ref T obj) where T : class
