@@ -32,6 +32,11 @@ namespace Elledex.Core
 
         public void Save(string path) => this.SaveToFile(path);
 
+        /// <summary>The profiles that run automatically for the user (named in their RunAutomaticUser list, case ignored).</summary>
+        public IEnumerable<Profile> GetRunAutomaticProfiles(string user) =>
+            Profiles.Where(p => (p.RunAutomaticUser ?? "").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries)
+                .Any(u => string.Equals(u.Trim(), user, StringComparison.OrdinalIgnoreCase)));
+
         /// <summary>The subject settings as the configuration editor lists them, in the order of their values.</summary>
         public static string[] GetTaskSubjectSettingsToArray() =>
             Enum.GetNames(typeof(eTaskSubjectSettings))
@@ -69,7 +74,7 @@ namespace Elledex.Core
             {
                 public string FieldName { get; set; } = "";
                 public string ItemProperty { get; set; } = "";
-                public string StandardValue { get; set; } = "";
+                public object StandardValue { get; set; } = "";
             }
         }
     }

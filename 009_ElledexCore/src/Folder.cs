@@ -17,6 +17,15 @@ namespace Elledex.Core
             get => _folderPath;
             set => SetPropertyValue(nameof(FolderPath), ref _folderPath, value);
         }
+
+        /// <summary>Takes the configured folder's entry id, path and type.</summary>
+        public Folder SyncXPO(Config.OutlookConfig.OLFolderConfig config)
+        {
+            EntryID = config.EntryID;
+            FolderPath = config.FolderPath;
+            FolderType = config.FolderType;
+            return this;
+        }
     }
 
     public static partial class XPOExtension
@@ -25,10 +34,8 @@ namespace Elledex.Core
         public static Folder GetOrCreateFolder(this Session session, Config.OutlookConfig.OLFolderConfig config)
         {
             if (config == null || string.IsNullOrEmpty(config.EntryID)) return null;
-            var folder = FindObject<Folder>(session, nameof(Folder.EntryID), config.EntryID, false) ?? new Folder(session) { EntryID = config.EntryID };
-            folder.FolderPath = config.FolderPath;
-            folder.FolderType = config.FolderType;
-            return folder;
+            var folder = FindObject<Folder>(session, nameof(Folder.EntryID), config.EntryID, false) ?? new Folder(session);
+            return folder.SyncXPO(config);
         }
     }
 }

@@ -39,6 +39,17 @@ public partial class Importer : IDisposable
 		ReadProfiles(false);
 	}
 
+	/// <summary>Runs the user's automatic profiles over the inbox of each store, with the given duplicate check.</summary>
+	public void StartAutoImport(Action<DuplicateCheckerItem> duplicateChecker)
+	{
+		duplicateCheckerAction = duplicateChecker;
+		InitRDOSession();
+		foreach (RDOStore store in session.Stores)
+		{
+			ReadProfiles(true, (RDOFolder2)store.GetDefaultFolder(rdoDefaultFolders.olFolderInbox));
+		}
+	}
+
 	/// <summary>
 	/// Manual and automatic runs share this path; auto limits the profiles to those set to run
 	/// automatically for the current user.

@@ -25,7 +25,7 @@ namespace Elledex.Core
 				if (contactItem.IsNotNull())
 				{
 					contactItem.FolderPath = profile.ContactFolderPath;
-					ElledexImportSettings.Profile.Mapping mapping = mailImportPropValues.FirstOrDefault((ElledexImportSettings.Profile.Mapping q) => q.ElledexName == new Elledex.Core.UnicodeString("MailBody"));
+					ElledexImportSettings.Profile.Mapping mapping = mailImportPropValues.FirstOrDefault((ElledexImportSettings.Profile.Mapping q) => q.ItemProperty == "MailBody");
 					string mailBody = null;
 					if (mapping.IsNotNull())
 					{

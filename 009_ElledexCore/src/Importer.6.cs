@@ -39,7 +39,7 @@ namespace Elledex.Core
                 ItemPropList propList;
                 if (item.IsOfType<ContactItem>())
                 {
-                    propList = ObjectExtensions.Cast<ContactItem>(item).GetItemPropList(session);
+                    propList = ObjectExtensions.CastTo<ContactItem>(item).GetItemPropList(session);
                 }
                 else
                 {

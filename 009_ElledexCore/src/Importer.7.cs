@@ -16,7 +16,7 @@ namespace Elledex.Core
 
                 if (fieldName.IsNotEmpty())
                 {
-                    var filteredMailImportPropValue = mailImportPropValues.FirstOrDefault(p => p.ItemProperty == fieldName);
+                    var filteredMailImportPropValue = mailImportPropValues.FirstOrDefault(p => p.FieldName == fieldName);
                     if (filteredMailImportPropValue.IsNotNull())
                     {
                         value = filteredMailImportPropValue.StandardValue;
@@ -34,8 +34,8 @@ namespace Elledex.Core
                         }
 
                         // The matched entry is changed in place: it takes this mapping's
-                        // ItemProperty and the resolved value. If the two property names differ, a
-                        // later lookup by the same field name will no longer find it.
+                        // ItemProperty and the resolved value, by which SetUserProperties and the
+                        // mail body lookup find it.
                         filteredMailImportPropValue.ItemProperty = mappingItem.ItemProperty;
                         filteredMailImportPropValue.StandardValue = value;
                     }

@@ -105,7 +105,8 @@ namespace Elledex.Core
                 using (var Uow = Items.UnitOfWorkExtensions.CreateUnitOfWork())
                 {
                     // One folder config object is created and synced per contact and task folder.
-                    withBlock.ForEach(FolderConfig => Uow.CreateObject<Configuration.Config.OutlookConfig.OLFolderConfig>().SyncXPO(FolderConfig));
+                    withBlock.ForEach(FolderConfig => Uow.CreateObject<Folder>().SyncXPO(FolderConfig));
+                    Uow.CommitChanges();
                 }
             }
         }

@@ -57,9 +57,9 @@ namespace Elledex.Core
                         {
                             foreach (Config.AdrFeldBezAndUser.AdrFeldConfig idx2 in OIConfig.AdrFeld.AdrFeldBez)
                             {
-                                if (member.Name.Equals(idx2.Name))
+                                if (member.Name.Equals("AdrFeld" + idx2.Index))
                                 {
-                                    member.DisplayName = idx2.Text;
+                                    member.DisplayName = idx2.Name;
                                 }
                             }
                         }
@@ -74,9 +74,9 @@ namespace Elledex.Core
                         {
                             foreach (Config.AdrFeldBezAndUser.AdrFeldConfig @object in OIConfig.AdrFeld.AdrUser)
                             {
-                                if (member.Name.Equals(@object.Name))
+                                if (member.Name.Equals("User" + @object.Index))
                                 {
-                                    member.DisplayName = @object.Text;
+                                    member.DisplayName = @object.Name;
                                 }
                             }
                         }
@@ -140,14 +140,9 @@ namespace Elledex.Core
         {
             try
             {
-                using var engine = new SqlCeEngine();
-                // The cached index file lives under the local cache path and opens with the fixed
-                // password.
-                var ConnectionString = $"data source={Path.Combine(Common.LocalCachePath, "Elledex.sdf")};password=<password>";
-                engine.LocalConnectionString = ConnectionString;
-                // Shrink reclaims empty pages in place. Errors are shown to the user and not
-                // thrown.
-                engine.Shrink();
+                // The index file is the SQLite store InitDataLayer opened; VACUUM reclaims its
+                // empty pages in place. Errors are shown to the user and not thrown.
+                ((ConnectionProviderSql)_store).ExecuteNonQuery("VACUUM");
             }
             catch (Exception ex)
             {

@@ -79,8 +79,8 @@ namespace Elledex.Core
                         else if (TCInfo.ClassType is Type _tCls && _tCls == typeof(XPOActivity))
                             folders = Common.OIConfig.GetWorkingTaskFolders();
 
-                        folders.Select(x => new Folder(x), true)
-                               .ForEach(x => x.UpdateItems());
+                        folders.Select(x => new FolderIndexWorker(x), true)
+                               .ForEach(x => { using (x) x.DoWork(); });
                     }
                 }
             }

@@ -113,7 +113,7 @@ namespace Elledex.Core
         {
             try
             {
-                Common.MainForm.RunInUIThread(delegate
+                Common.MainForm.RunInUIThread(delegate ()
                 {
                     // An entry is added only when an activity is set and the item is saved or
                     // force is true.

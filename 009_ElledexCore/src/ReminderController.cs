@@ -19,7 +19,7 @@ namespace Elledex.Core
                 {
                     SetItemReminder(item, task);
                 }
-                else if (item.Status.OutlookStatus == Shared.OIStatusOutlook.ocStatusClosed || item.GetOriginalValues().Any(x => x.Key.EqualsAny("OIReminder", "OIReminderDateTime")) || item.OIReminder == true && Common.OIConfigUser.WVNotizen == true)
+                else if (item.Status.OutlookStatus == (int)Items.OutlookTaskStatus.Complete || item.GetOriginalValues().Any(x => x.Key.EqualsAny("OIReminder", "OIReminderDateTime")) || item.OIReminder == true && Common.OIConfigUser.WVNotizen == true)
                 {
                     // A separate user reminder is written when the activity is closed, either
                     // reminder field has changed, or a reminder is on while WVNotizen is enabled.
@@ -64,7 +64,7 @@ namespace Elledex.Core
                     mail.Delete();
                 item.ReminderID = null;
 
-                if (item.Status.OutlookStatus != Shared.OIStatusOutlook.ocStatusClosed && item.OIReminder == true && item.ValidateReminder())
+                if (item.Status.OutlookStatus != (int)Items.OutlookTaskStatus.Complete && item.OIReminder == true && item.ValidateReminder())
                 {
                     RDOMail reminder = folder.Items.Add();
                     reminder.Subject = item.Subject;
@@ -122,7 +122,7 @@ namespace Elledex.Core
                                     // Only the first item with a reminder set (oldest change
                                     // first, per the sort) is kept. Every later one is deleted,
                                     // and when the activity is closed all of them are.
-                                    if (!foundItem && mail.ReminderSet == true && (item.Status.OutlookStatus != Shared.OIStatusOutlook.ocStatusClosed))
+                                    if (!foundItem && mail.ReminderSet == true && (item.Status.OutlookStatus != (int)Items.OutlookTaskStatus.Complete))
                                     {
                                         item.ReminderID = mail.EntryID;
                                         item.OIReminder = mail.ReminderSet;

@@ -19,7 +19,7 @@ namespace Elledex.Core
 			return xPOContact;
 		}
 
-		public static XPO CreateObject<XPO>(Session obj) where XPO : XPObject
+		public static XPO CreateObject<XPO>(this Session obj) where XPO : XPObject
 		{
 			// Creation goes through the class info so the object is bound to this session.
 			return Conversions.ToGenericParameter<XPO>(obj.GetClassInfo<XPO>().CreateObject(obj));

@@ -28,7 +28,7 @@ namespace Elledex.Core
         /// Deletes straight through the data layer without loading objects, so session caches and
         /// object delete logic are bypassed.
         /// </summary>
-        public static ModificationResult Delete<T>(Session session, CriteriaOperator criteria = null) where T:IXPObject
+        public static ModificationResult Delete<T>(this Session session, CriteriaOperator criteria = null) where T:IXPObject
         {
             // A null criteria becomes "True", so omitting it deletes every stored record of T.
             if(object.ReferenceEquals(criteria,null))

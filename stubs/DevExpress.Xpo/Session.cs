@@ -103,15 +103,17 @@ namespace DevExpress.Xpo
         public void CreateObjectTypeRecords(params XPClassInfo[] classes) => UpdateSchema(classes?.Select(c => c.ClassType).ToArray());
 
         /// <summary>Removes for good the rows that deferred deletion only marked.</summary>
-        public void PurgeDeletedObjects()
+        public PurgeResult PurgeDeletedObjects()
         {
+            var purged = 0;
             foreach (var root in PersistentClasses.PersistentTypes.Where(c => c.BaseClass == null && c.DeferredDeletion && Store.TableExists(c.TableName)))
             {
                 var key = DataStoreBase.Q(root.KeyProperty.MappingField);
                 foreach (var sub in root.PersistentSubclasses.Where(s => Store.TableExists(s.TableName)))
                     Store.ExecuteNonQuery("DELETE FROM " + DataStoreBase.Q(sub.TableName) + " WHERE " + key + " IN (SELECT " + key + " FROM " + DataStoreBase.Q(root.TableName) + " WHERE GCRecord IS NOT NULL)");
-                Store.ExecuteNonQuery("DELETE FROM " + DataStoreBase.Q(root.TableName) + " WHERE GCRecord IS NOT NULL");
+                purged += Store.ExecuteNonQuery("DELETE FROM " + DataStoreBase.Q(root.TableName) + " WHERE GCRecord IS NOT NULL");
             }
+            return new PurgeResult(purged, purged, 0, 0);
         }
 
         // ---- loading ----
@@ -485,6 +487,17 @@ namespace DevExpress.Xpo
             lock (identityMap) identityMap.Clear();
             base.Dispose(disposing);
         }
+    }
+
+    /// <summary>What PurgeDeletedObjects did: rows looked at, removed, kept, and kept because others refer to them.</summary>
+    public class PurgeResult
+    {
+        public PurgeResult(int processed, int purged, int nonPurged, int referencedByNonDeletedObjects)
+        { Processed = processed; Purged = purged; NonPurged = nonPurged; ReferencedByNonDeletedObjects = referencedByNonDeletedObjects; }
+        public int Processed { get; }
+        public int Purged { get; }
+        public int NonPurged { get; }
+        public int ReferencedByNonDeletedObjects { get; }
     }
 
     public class UnitOfWork : Session
