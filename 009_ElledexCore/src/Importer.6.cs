@@ -39,7 +39,7 @@ namespace Elledex.Core
                 ItemPropList propList;
                 if (item.IsOfType<ContactItem>())
                 {
-                    propList = ObjectExtensions.CastTo<ContactItem>(item).GetItemPropList(session);
+                    propList = ContactExtensions.GetItemPropList(ObjectExtensions.CastTo<ContactItem>(item), session);
                 }
                 else
                 {

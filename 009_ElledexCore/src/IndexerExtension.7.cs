@@ -190,7 +190,7 @@ namespace Elledex.Core
                                         if (ErrorAusgabe.Purged > 0)
                                         {
                                             var ErrStr = "NonPurged: " + ErrorAusgabe.NonPurged + "\r\n" + "Processed: " + ErrorAusgabe.Processed + "\r\n" + "Purged: " + ErrorAusgabe.Purged + "\r\n" + "ReferencedByNonDeletedObjects: " + ErrorAusgabe.ReferencedByNonDeletedObjects + "\r\n";
-                                            Common.ShowError(exceptMsg: ErrStr);
+                                            Common.ShowError(text: ErrStr);
                                         }
                                     }
                                     catch (Exception ex)

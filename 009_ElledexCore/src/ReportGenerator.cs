@@ -6,6 +6,7 @@ using System.IO;
 using System.Linq;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo;
+using DevExpress.Xpo.DB.Helpers;
 using DevExpress.XtraReports.UI;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
@@ -325,6 +326,22 @@ namespace Elledex.Core
         }
 
         /// <summary>
+        /// Readies each loaded report on the data, filter and parameters and builds its document;
+        /// returns the first (the main report) and all of them.
+        /// </summary>
+        private Tuple<XtraReport, List<XtraReport>> GenerateReportWorkAround(object datasource, string filterString, Parameter[] parameters)
+        {
+            foreach (XtraReport report in ReportObjectList)
+            {
+                report.DataSource = datasource;
+                report.SetNewFilterString(filterString);
+                (parameters ?? new Parameter[0]).ForEach(x => report.AddParamter(x));
+                report.CreateDocument();
+            }
+            return Tuple.Create(ReportObjectList.FirstOrDefault(), ReportObjectList.ToList());
+        }
+
+        /// <summary>
         /// Creates and mails one report per task (Activity) or per contact or company (Company),
         /// starting from the given report's layout. Returns a message for every item that was
         /// skipped or could not be sent.
@@ -551,7 +568,7 @@ namespace Elledex.Core
                                             return;
                                         }
 
-                                        UserPropertiesExtension.GetUPProps().ForEach(x => parameters.Add(new Parameter { Name = x.Name, Value = activityItem.GetUserpropertyValueByName(x.Name), AddIfNotInReport = true }));
+                                        UserPropertiesExtension.GetUPProps().ForEach(x => parameters.Add(new Parameter { Name = x.Name, Value = Conversions.ToString(activityItem.GetUserpropertyValueByName(x.Name)), AddIfNotInReport = true }));
                                         parameters.Add(new Parameter { Name = "CustomerID", Value = activityItem.ContactItem.CustomerID, AddIfNotInReport = true });
                                     }
                                 }

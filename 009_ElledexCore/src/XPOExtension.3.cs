@@ -94,8 +94,10 @@ namespace Elledex.Core
         public static ContactItem TryGetContactItem(this XPOBaseItem obj)
         {
             // Returns null when the item is null or has no entry ID; otherwise, if no stored
-            // contact matches OIContactID, a contact is created from the Outlook entry ID.
-            return obj.IsNull() || obj.EntryID.IsEmpty() ? null : GetContactByContactID(obj.Session, obj.OIContactID).IfNull(() => XPOContact.CreateByOutlookEntryID(obj.Session, obj.EntryID, true, "")).Then(r=>r.ToContactItem());
+            // contact matches OIContactID, the contact is read from Outlook by the entry ID.
+            if (obj.IsNull() || obj.EntryID.IsEmpty()) return null;
+            XPOContact contact = GetContactByContactID(obj.Session, obj.OIContactID);
+            return contact.IsNotNull() ? ContactExtensions.AsContactItem(contact) : Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(obj.EntryID, obj.GetStoreID());
         }
 
         /// <summary>Get activity contact item</summary>
@@ -104,7 +106,7 @@ namespace Elledex.Core
         {
             // Returns null for a null item or empty entry ID; otherwise the contact comes from the
             // Outlook task with that entry ID.
-            return obj.IsNull() || obj.EntryID.IsEmpty() ? null : Elledex.Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(obj.EntryID).Then(r=>r.ToContactItem());
+            return obj.IsNull() || obj.EntryID.IsEmpty() ? null : Elledex.Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(obj.EntryID)?.FindContactFromActivityContact();
         }
     }
 }

@@ -22,6 +22,13 @@ namespace Elledex.Core
         : OutlookController.GetActivityItemFromOlTask(obj.EntryID, null, showErrorMsg);
     }
 
+    /// <summary>The activity of the index entry with this task ID, read from Outlook; null when there is none.</summary>
+    public static ActivityItem TryGetActivityItemFromOITaskID(this string oiTaskID)
+    {
+      using (var uow = UnitOfWorkExtensions.CreateUnitOfWork())
+        return uow.GetActivityByTaskID(oiTaskID).TryGetActivityItem();
+    }
+
     public static XPOActivity ReloadActivityByKey(Session obj, int oid)
     {
       var entry = GetActivityByKey(obj, oid);
