@@ -74,7 +74,7 @@ namespace Elledex.Core
             {
                 public string FieldName { get; set; } = "";
                 public string ItemProperty { get; set; } = "";
-                public object StandardValue { get; set; } = "";
+                public string StandardValue { get; set; } = "";
             }
         }
     }

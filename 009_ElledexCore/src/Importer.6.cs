@@ -87,7 +87,7 @@ namespace Elledex.Core
                     {
                         // The subject value is added back into the import values for later
                         // lookups, and it is also mapped to the item below.
-                        mapping.StandardValue = value;
+                        mapping.StandardValue = Convert.ToString(value);
                         mailImportPropValues.Add(mapping);
                     }
                     else

@@ -140,9 +140,10 @@ namespace Elledex.Core
         {
             try
             {
-                // The index file is the SQLite store InitDataLayer opened; VACUUM reclaims its
-                // empty pages in place. Errors are shown to the user and not thrown.
-                ((ConnectionProviderSql)_store).ExecuteNonQuery("VACUUM");
+                // The local index file is the SQLite store InitDataLayer opened; VACUUM reclaims
+                // its empty pages in place. Errors are shown to the user and not thrown.
+                if (_store is SQLiteConnectionProvider store)
+                    store.ExecuteNonQuery("VACUUM");
             }
             catch (Exception ex)
             {
