@@ -327,18 +327,20 @@ namespace Elledex.Core
 
         /// <summary>
         /// Readies each loaded report on the data, filter and parameters and builds its document;
-        /// returns the first (the main report) and all of them.
+        /// returns the first (the main report) and the pages of all of them, in order, as one document.
         /// </summary>
-        private Tuple<XtraReport, List<XtraReport>> GenerateReportWorkAround(object datasource, string filterString, Parameter[] parameters)
+        public (XtraReport report, DevExpress.XtraPrinting.Page[] printingDocument) GenerateReportWorkAround(object datasource, string filterString, Parameter[] parameters)
         {
+            var pages = new List<DevExpress.XtraPrinting.Page>();
             foreach (XtraReport report in ReportObjectList)
             {
                 report.DataSource = datasource;
                 report.SetNewFilterString(filterString);
                 (parameters ?? new Parameter[0]).ForEach(x => report.AddParamter(x));
                 report.CreateDocument();
+                pages.AddRange(report.Pages);
             }
-            return Tuple.Create(ReportObjectList.FirstOrDefault(), ReportObjectList.ToList());
+            return (ReportObjectList.FirstOrDefault(), pages.ToArray());
         }
 
         /// <summary>

@@ -114,6 +114,10 @@ namespace DevExpress.XtraReports.UI
             return document;
         }
 
+        /// <summary>The document's pages (the document is built when it is not there yet).</summary>
+        public List<Page> Pages => Document().Select((line, index) => (line, index)).GroupBy(x => x.index / Page.LinesPerPage)
+            .Select(g => new Page(g.Select(x => x.line))).ToList();
+
         string Title => string.IsNullOrEmpty(DisplayName) ? Name : DisplayName;
 
         public void ExportToPdf(string path, PdfExportOptions options = null) => PlainOutput.WritePdf(path, Title, new[] { Title }.Concat(Document()), options ?? ExportOptions.Pdf);
