@@ -33,6 +33,25 @@ namespace Elledex.Core
         public static void AddParamter(this XtraReport report, ReportGenerator.Parameter parameter) =>
             report.AddParamter(parameter.Name, parameter.Value, parameter.AddIfNotInReport, parameter.DoNotAddIfValueIsEmpty);
 
+        /// <summary>
+        /// The settings and parameters every report has: it asks nobody for parameters when it prints,
+        /// "Benutzer" holds the user, and a given title becomes the report's name.
+        /// </summary>
+        public static void AddGlobalParametersAndSettings(this XtraReport report, string title)
+        {
+            report.RequestParameters = false;
+            report.AddParamter("Benutzer", Common.Benutzer, true);
+            if (!string.IsNullOrWhiteSpace(title))
+                report.DisplayName = title;
+        }
+
+        /// <summary>The activity's user properties as report parameters of their names (added where the report lacks them).</summary>
+        public static void AddUserProperties(this XtraReport report, Items.ActivityItem activity)
+        {
+            foreach (var up in UserPropertiesExtension.GetUPProps())
+                report.AddParamter(up.Name, activity.GetUserpropertyValueByName(up.Name), true);
+        }
+
         /// <summary>Replaces the report's filter (a criteria string over its rows).</summary>
         public static void SetNewFilterString(this XtraReport report, string filterString) => report.FilterString = filterString;
 
