@@ -39,7 +39,7 @@ namespace Elledex.Core
                 ItemPropList propList;
                 if (item.IsOfType<ContactItem>())
                 {
-                    propList = ObjectExtensions.Cast<ContactItem>(item).GetItemPropList(session);
+                    propList = ContactExtensions.GetItemPropList(ObjectExtensions.CastTo<ContactItem>(item), session);
                 }
                 else
                 {
@@ -87,7 +87,7 @@ namespace Elledex.Core
                     {
                         // The subject value is added back into the import values for later
                         // lookups, and it is also mapped to the item below.
-                        mapping.StandardValue = value;
+                        mapping.StandardValue = Convert.ToString(value);
                         mailImportPropValues.Add(mapping);
                     }
                     else
