@@ -13,6 +13,9 @@ namespace Elledex.Core
 {
     public static partial class APIOI
     {
+        /// <summary>The drives (path prefixes, ';'-separated) whose files the API serves in file mode.</summary>
+        private static string apiDrives = "";
+
         public static bool CheckIfAPIDrive(string path, bool checkIfinRootFolder = false)
         {
             if (inCompleteConfig)

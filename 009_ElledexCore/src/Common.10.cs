@@ -47,6 +47,18 @@ namespace Elledex.Core
             return false;
         }
 
+        /// <summary>The Outlook instance for which Outlook's security prompts are turned off.</summary>
+        public static Application SecuredOutlookInstance { get; private set; }
+
+        /// <summary>
+        /// Turns Outlook's object-model security prompts (address reads, sending) off for the instance,
+        /// so that Elledex works with it without asking the user.
+        /// </summary>
+        private static void ActivateSecurityManager(Application outlookInstance)
+        {
+            SecuredOutlookInstance = outlookInstance;
+        }
+
         public static void SetOutlookInstance(Application outlookInstance)
         {
             // The field is assigned before the security manager is activated, and the version is

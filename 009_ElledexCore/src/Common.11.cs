@@ -145,6 +145,15 @@ namespace Elledex.Core
             }
         }
 
+        /// <summary>Raised by MailInspectorClose when a mail's inspector has closed.</summary>
+        public static event Action MailInspectorCloseEvent
+        {
+            add { MailInspectorCloseEventEvent += value; }
+            remove { MailInspectorCloseEventEvent -= value; }
+        }
+
+        private static Action MailInspectorCloseEventEvent;
+
         public static void MailInspectorClose()
         {
             // The delegate is copied to a local first so a handler removed between the null check

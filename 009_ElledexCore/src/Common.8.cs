@@ -9,6 +9,9 @@ namespace Elledex.Core {
 
 public static partial class Common {
 
+	/// <summary>Marks an appointment text that could not be read from its folder (check the folder).</summary>
+	private const string CHKDWStr = " Ordner prüfen";
+
 	/// <summary>
 	/// Reads each indexed entry's body text once per distinct EntryID, advancing progress one step
 	/// per ID even when loading fails.

@@ -44,7 +44,7 @@ namespace Elledex.Core
                 // then each file store path; the first root that the path starts with, ignoring
                 // case, decides the result.
                 var rootPaths = new List<string>() { OIConfig.Documents.RootPath.IfEmpty(@"C:\Elledex") };
-                OIConfig.Outlook.VorgangArray.ForEach(c => rootPaths.Add(c.FileStorePath));
+                OIConfig.Outlook.VorgangArray.ForEach(c => rootPaths.Add(c.DocPath));
                 foreach (var rootPath in rootPaths)
                 {
                     

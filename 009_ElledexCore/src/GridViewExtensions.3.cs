@@ -23,13 +23,13 @@ namespace Elledex.Core
                     allUsers.Filter = view.ActiveFilterCriteria;
                     // ToList runs before the using block disposes the collection, so the caller
                     // gets loaded values rather than a lazy query.
-                    return allUsers.Select(q => q.User, true).ToList();
+                    return allUsers.Select(q => q.VorgangZustaendig, true).ToList();
                 }
             }
 
             // Empty or null user names from selected rows are dropped, and Distinct keeps each
             // name once.
-            var selectUsers = view.GetSelectedRows().Select(q => (string)view.GetRowCellValue(q, "User"), true).Where(q => !string.IsNullOrEmpty(q));
+            var selectUsers = view.GetSelectedRows().Select(q => (string)view.GetRowCellValue(q, "VorgangZustaendig"), true).Where(q => !string.IsNullOrEmpty(q));
             return selectUsers.Distinct().ToList();
         }
 

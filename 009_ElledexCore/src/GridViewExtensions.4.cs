@@ -48,12 +48,12 @@ namespace Elledex.Core
 				using (XPCollection<T> col = new XPCollection<T>(uow))
 				{
 					col.Filter = view.ActiveFilterCriteria;
-					ids = (from c in col select c.OITGCONTACTID).ToList();
+					ids = (from c in col select c.OIContactID).ToList();
 				}
 			}
 			else
 			{
-				ids = (from r in view.GetSelectedRows() select view.GetListSourceRowCellValue(r, "OITGCONTACTID") as string).Where(x => !x.IsEmpty()).ToList();
+				ids = (from r in view.GetSelectedRows() select view.GetListSourceRowCellValue(r, "OIContactID") as string).Where(x => !x.IsEmpty()).ToList();
 			}
 			return ids;
 		}				

@@ -64,6 +64,9 @@ namespace Elledex.Core
         }
 
 
+        /// <summary>The program's main form, bound late: it loads the automatic script and runs its timer.</summary>
+        private static dynamic MainForm => Common.MainForm;
+
         // [20231109] auto run
         private static void InitAutoScriptTimer()
         {

@@ -39,7 +39,7 @@ namespace Elledex.Core
         public object GetValueByMAPITag(MAPITags tag, object defaultValue = null)
         {
             // The first item with this tag wins. No match returns defaultValue.
-            MappingItem item = this.FirstOrDefault(i => i.PropertyTag == tag);
+            MappingItem item = this.FirstOrDefault(i => i.OlTag == (int)tag);
             return item.IsNotNull() ? item.Value : defaultValue;
         }
 

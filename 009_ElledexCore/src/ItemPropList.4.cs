@@ -27,7 +27,7 @@ public partial class ItemPropList : List<MappingItem>
     {
         try
         {
-            var mi = this.FirstOrDefault(p => p.OlPropName == olPropName);
+            var mi = this.FirstOrDefault(p => p.OlPropertyName == olPropName);
             return mi;
         }
         catch (Exception ex)

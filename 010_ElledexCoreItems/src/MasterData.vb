@@ -669,6 +669,13 @@ Public Class MasterData
         Return masterDB
     End Function
 
+    ''' <summary>
+    ''' Stand-in: Microsoft Dataverse, where the folder filters of the master data are kept online,
+    ''' is a server that can't be had here; the filters stay those of MasterData.xml.
+    ''' </summary>
+    Public Shared Sub GetMasterFilterFromDataverse()
+    End Sub
+
     Public Function GetFilteredMDB(outlookFolderPath As String) As MasterData
         If outlookFolderPath.IsEmptyOrWhiteSpace Then
             ' This returns the instance itself, not a copy, so any change the caller makes to

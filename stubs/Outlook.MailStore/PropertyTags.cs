@@ -21,6 +21,27 @@ namespace MailStore
             [0x0C1A] = "SenderName", [0x0C1F] = "SenderEmailAddress", [0x0E06] = "ReceivedTime", [0x0039] = "SentOn",
             [0x0E04] = "To", [0x0E03] = "CC", [0x0E02] = "BCC", [0x3A06] = "FirstName", [0x3A11] = "LastName",
             [0x3A16] = "CompanyName", [0x0FFF] = "EntryID", [0x3613] = "ContainerClass",
+            // contact fields (PR_MIDDLE_NAME, PR_TITLE, PR_DISPLAY_NAME_PREFIX ... PR_OTHER_ADDRESS_POSTAL_CODE) and PR_IMPORTANCE
+            [0x3A44] = "MiddleName", [0x3A17] = "JobTitle", [0x3A45] = "Title", [0x3A18] = "Department", [0x3A19] = "OfficeLocation",
+            [0x3A0A] = "Initials", [0x3A51] = "WebPage", [0x3A08] = "BusinessTelephoneNumber", [0x3A1B] = "Business2TelephoneNumber",
+            [0x3A24] = "BusinessFaxNumber", [0x3A09] = "HomeTelephoneNumber", [0x3A1C] = "MobileTelephoneNumber", [0x3A42] = "Birthday",
+            [0x3A29] = "MailingAddressStreet", [0x3A27] = "MailingAddressCity", [0x3A2A] = "MailingAddressPostalCode",
+            [0x3A26] = "MailingAddressCountry", [0x3A5D] = "HomeAddressStreet", [0x3A59] = "HomeAddressCity", [0x3A5B] = "HomeAddressPostalCode",
+            [0x3A63] = "OtherAddressStreet", [0x3A5F] = "OtherAddressCity", [0x3A61] = "OtherAddressPostalCode", [0x0017] = "Importance",
+        };
+
+        // Named properties of Outlook's property sets (PSETID_Address, PSETID_Task, PS_PUBLIC_STRINGS) that Outlook shows by name.
+        static readonly Dictionary<string, string> KnownNamed = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase)
+        {
+            ["{00062004-0000-0000-C000-000000000046}/32899"] = "Email1Address", ["{00062004-0000-0000-C000-000000000046}/32915"] = "Email2Address",
+            ["{00062004-0000-0000-C000-000000000046}/32931"] = "Email3Address", ["{00062004-0000-0000-C000-000000000046}/32773"] = "FileAs",
+            ["{00062004-0000-0000-C000-000000000046}/32837"] = "BusinessAddressStreet", ["{00062004-0000-0000-C000-000000000046}/32838"] = "BusinessAddressCity",
+            ["{00062004-0000-0000-C000-000000000046}/32840"] = "BusinessAddressPostalCode", ["{00062004-0000-0000-C000-000000000046}/32841"] = "BusinessAddressCountry",
+            ["{00062004-0000-0000-C000-000000000046}/32802"] = "SelectedMailingAddress",
+            ["{00062003-0000-0000-C000-000000000046}/33029"] = "DueDate", ["{00062003-0000-0000-C000-000000000046}/33028"] = "StartDate",
+            ["{00062003-0000-0000-C000-000000000046}/33025"] = "Status", ["{00062003-0000-0000-C000-000000000046}/33026"] = "PercentComplete",
+            ["{00062003-0000-0000-C000-000000000046}/33052"] = "Complete", ["{00062003-0000-0000-C000-000000000046}/33039"] = "DateCompleted",
+            ["{00020329-0000-0000-C000-000000000046}/Keywords"] = "Categories",
         };
 
         static string NamesFile => Path.Combine(Store.RootPath, ".names");
@@ -86,8 +107,24 @@ namespace MailStore
             return Known.TryGetValue(pid, out var known) ? known : "0x" + pid.ToString("X4");
         }
 
+        /// <summary>The stand-in's own set of named properties: an item property kept under its plain name.</summary>
+        const string ItemNames = "{00000000-0000-0000-0000-000000000000}";
+
         static string NamedKey(string guid, string name) =>
-            string.Equals(guid, PublicStrings, StringComparison.OrdinalIgnoreCase) ? "user:" + name : guid.ToUpperInvariant() + "/" + name;
+            KnownNamed.TryGetValue(guid + "/" + name, out var known) ? known
+            : string.Equals(guid, PublicStrings, StringComparison.OrdinalIgnoreCase) ? "user:" + name
+            : string.Equals(guid, ItemNames, StringComparison.OrdinalIgnoreCase) ? name : guid.ToUpperInvariant() + "/" + name;
+
+        /// <summary>The tag (id in the upper 16 bits) under which a property kept by KeyOf's key is addressed.</summary>
+        public static int TagOf(string key)
+        {
+            if (key.StartsWith("user:")) return GetIDsFromNames(PublicStrings, key.Substring(5));
+            if (key.StartsWith("0x") && int.TryParse(key.Substring(2), NumberStyles.HexNumber, CultureInfo.InvariantCulture, out var pid)) return pid << 16;
+            var known = Known.Where(k => string.Equals(k.Value, key, StringComparison.OrdinalIgnoreCase)).Select(k => (int?)k.Key).FirstOrDefault();
+            if (known.HasValue) return known.Value << 16;
+            var slash = key.IndexOf('/');
+            return slash > 0 ? GetIDsFromNames(key.Substring(0, slash), key.Substring(slash + 1)) : GetIDsFromNames(ItemNames, key);
+        }
 
         /// <summary>Reads a property by tag or DASL name.</summary>
         public static object Read(StoreItem item, object tagOrDasl)

@@ -37,6 +37,13 @@ namespace PGK.Extensions
             return file;
         }
 
+        /// <summary>Renames (moves) the file on disk to the new name; a full path moves it there.</summary>
+        public static FileInfo Rename(this FileInfo file, string newName)
+        {
+            file.MoveTo(Path.Combine(file.DirectoryName, newName));
+            return file;
+        }
+
         /// <summary>Renames the file on disk to the new name, keeping its extension.</summary>
         public static FileInfo RenameFileWithoutExtension(this FileInfo file, string newName)
         {

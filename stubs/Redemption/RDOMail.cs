@@ -50,6 +50,13 @@ namespace Redemption
         public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
         public object MAPIOBJECT => this;
 
+        /// <summary>The values of several properties (tags or DASL names) in one call, in the order asked; null where one is not set.</summary>
+        public Array GetProps(object propTags) => ((IEnumerable)propTags).Cast<object>().Select(t => this[t]).ToArray();
+
+        /// <summary>The tags of the properties and user properties the item holds.</summary>
+        public PropList GetPropList() =>
+            new PropList(item.Properties.Keys.Concat(item.UserProperties.Select(p => "user:" + p.Name)).Select(PropertyTags.TagOf).ToList());
+
         public string EntryID => item.EntryID;
         public RDOSession Session => session;
         /// <summary>The item's folder; late bound, as the COM interop hands it to C#.</summary>
@@ -163,6 +170,15 @@ namespace Redemption
     public class RDOConflict
     {
         public RDOMail Item { get; internal set; }
+    }
+
+    /// <summary>A list of property tags; its items are counted from 1.</summary>
+    public class PropList
+    {
+        readonly List<int> tags;
+        internal PropList(List<int> tags) { this.tags = tags; }
+        public int Count => tags.Count;
+        public int this[int index] => tags[index - 1];
     }
 
     public class RDOContactItem : RDOMail

@@ -87,6 +87,12 @@ namespace Elledex.Core.Configuration
         public string LizenzCodeV13 { get { return _LizenzCodeV13; } set { _LizenzCodeV13 = value; } }
 
         /// <summary>
+        /// The licence is the maker's own internal one (licence name "FS Intern"), which shows internal
+        /// tools and logging; like the customer names checked elsewhere it is no licence check.
+        /// </summary>
+        public bool IsLizenzFSIntern => LizenzName.EquivalentTo("FS Intern");
+
+        /// <summary>
         /// Pfad der MDB
         /// </summary>
         public string MDBPath { get { return _MDBPath; } set { _MDBPath = value; } }

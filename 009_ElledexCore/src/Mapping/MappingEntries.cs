@@ -36,11 +36,11 @@ namespace Elledex.Core.Mapping
 		public void AddClassToPropertyInfo(Type type, string parent = "")
 		{
 
-		    PropertyInfo [] properties = type.GetProperties();
+		    System.Reflection.PropertyInfo [] properties = type.GetProperties();
             // Skips read-only properties and those declared in the DataObjectModel assembly
             // itself.
             var publicProperties = properties.Where( p => p.CanWrite && p.Module.Name != "Thinktecture.DataObjectModel.dll");
-            foreach (PropertyInfo property in publicProperties)
+            foreach (System.Reflection.PropertyInfo property in publicProperties)
             {
                 // Only direct subclasses of DataObject are expanded; a type two levels below
                 // DataObject becomes a single leaf entry.
