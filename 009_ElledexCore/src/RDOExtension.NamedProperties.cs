@@ -25,8 +25,11 @@ namespace Elledex.Core
         public static string GetStoreID(this RDOMail mail) => mail.Store.StoreID;
 
         /// <summary>The mapping for the item's kind: a contact's, else an activity's (task's).</summary>
-        public static ItemPropList GetItemPropList(this RDOMail item) =>
+        private static ItemPropList GetMapping(RDOMail item) =>
             item is RDOContactItem ? ItemPropList.GetContactMapping() : ItemPropList.GetTaskMapping();
+
+        /// <summary>The item's mapping (by its kind) holding the item's values.</summary>
+        public static ItemPropList GetItemPropList(this RDOMail item) => GetMapping(item).LoadValuesByOlItem(item);
 
         /// <summary>The Outlook path of the folder that holds the item.</summary>
         public static string GetFolderPath(this RDOMail item) => (item.Parent as RDOFolder)?.FolderPath ?? "";

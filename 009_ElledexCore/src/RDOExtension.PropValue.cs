@@ -6,6 +6,6 @@ namespace Elledex.Core
     {
         /// <summary>The value of the item's property with this Outlook name, read through the item's mapping; null when the mapping has none.</summary>
         public static object GetPropValue(this RDOMail item, string olPropertyName) =>
-            GetValueByMappingItem(item, item.GetItemPropList().GetMappingItemByOlPropName(olPropertyName));
+            GetValueByMappingItem(item, GetMapping(item).GetMappingItemByOlPropName(olPropertyName));
     }
 }

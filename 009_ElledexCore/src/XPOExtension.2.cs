@@ -49,7 +49,7 @@ public static partial class XPOExtension
         {
             // Task folders are searched before contact folders, and the first folder whose
             // upper-cased path contains the item's SessionPath wins.
-            return Common.OIConfig.Outlook.GetTaskFolders().Concat(Common.OIConfig.Outlook.GetContactFolders()).FirstOrDefault(folder => folder.Path.ToUpper().Contains(obj.SessionPath.ToUpper()))?.StoreID;
+            return Common.OIConfig.Outlook.GetTaskFolders().Concat(Common.OIConfig.Outlook.GetContactFolders()).FirstOrDefault(folder => folder.FolderPath.ToUpper().Contains(obj.SessionPath.ToUpper()))?.StoreID;
         }
         catch (Exception ex)
         {

@@ -77,7 +77,7 @@ namespace Elledex.Core.OutlookHelper
 
         // Each distinct task folder is tried in turn; a failed lookup is ignored and the next
         // folder is tried.
-        foreach (string folder in Common.OIConfig.Outlook.GetTaskFolders().Distinct(c => c.UID).Select(cc => cc.UID, true))
+        foreach (string folder in Common.OIConfig.Outlook.GetTaskFolders().Distinct(c => c.StoreID).Select(cc => cc.StoreID, true))
         {
           try
           {
