@@ -251,6 +251,9 @@ public partial class Config
                     _Index = value;
                 }
             }
+
+            /// <summary>The field's label (its name).</summary>
+            public string Text => Name;
         }
     }
 }
