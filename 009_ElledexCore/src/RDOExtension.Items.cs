@@ -14,15 +14,5 @@ namespace Elledex.Core
 
         /// <summary>Switches the item's reminder off.</summary>
         public static void ClearReminder(this RDOMail item) => item.ReminderSet = false;
-
-        /// <summary>The value of the item's Outlook property of this name (as the object model names it); else its
-        /// field (user property, DASL name) of this name; null when it has neither.</summary>
-        public static object GetPropValue(this RDOMail item, string olPropertyName)
-        {
-            if (olPropertyName.IsEmpty())
-                return null;
-            var property = item.GetType().GetProperty(olPropertyName);
-            return property != null && property.GetIndexParameters().Length == 0 ? property.GetValue(item, null) : item[olPropertyName];
-        }
     }
 }

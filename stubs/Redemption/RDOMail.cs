@@ -52,13 +52,6 @@ namespace Redemption
         public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
         public object MAPIOBJECT => this;
 
-        /// <summary>The values of several properties (tags or DASL names) in one call, in the order asked; null where one is not set.</summary>
-        public Array GetProps(object propTags) => ((IEnumerable)propTags).Cast<object>().Select(t => this[t]).ToArray();
-
-        /// <summary>The tags of the properties and user properties the item holds.</summary>
-        public PropList GetPropList() =>
-            new PropList(item.Properties.Keys.Concat(item.UserProperties.Select(p => "user:" + p.Name)).Select(PropertyTags.TagOf).ToList());
-
         public string EntryID => item.EntryID;
         public RDOSession Session => session;
         /// <summary>The item's folder; late bound, as the COM interop hands it to C#.</summary>
@@ -156,16 +149,6 @@ namespace Redemption
 
         public override bool Equals(object obj) => obj is RDOMail m && m.EntryID != null && m.EntryID == EntryID;
         public override int GetHashCode() => (EntryID ?? "").GetHashCode();
-    }
-
-    /// <summary>A list of property tags, 1-based.</summary>
-    public class PropList
-    {
-        readonly List<int> tags;
-        internal PropList(List<int> tags) { this.tags = tags; }
-        public int Count => tags.Count;
-        [System.Runtime.CompilerServices.IndexerName("Index")]
-        public int this[int index] => tags[index - 1];
     }
 
     /// <summary>An S/MIME message; the store keeps none, so no item is one.</summary>
