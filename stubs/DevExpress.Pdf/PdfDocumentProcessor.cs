@@ -1,7 +1,8 @@
 // Stand-in for DevExpress.Pdf's PdfDocumentProcessor (called by 004 Fileproperty): loads a PDF with
 // PDFsharp, exposes its document information (title, subject, author, keywords) and form fields,
 // and writes the changed information back with SaveDocument. AppendDocument adds another PDF's pages;
-// PdfGraphics writes text onto a page's foreground in the standard Helvetica font.
+// PdfGraphics writes text onto a page's foreground in the standard Helvetica font. GetFormData and
+// ApplyFormData read and fill the AcroForm's fields (called by 009 Documents.CreatePDFDocument).
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -47,6 +48,63 @@ namespace DevExpress.Pdf
 
         public PdfGraphics CreateGraphics() => new PdfGraphics();
 
+        /// <summary>The form's terminal fields by full name ("parent.child"), read from the PDF's own dictionaries.</summary>
+        IEnumerable<(string name, PdfDictionary field, string type)> FormFields(PdfArray kids = null, string prefix = null, string type = null)
+        {
+            kids = kids ?? _pdf.Internals.Catalog.Elements.GetDictionary("/AcroForm")?.Elements.GetArray("/Fields");
+            if (kids == null) yield break;
+            foreach (var item in kids.Elements)
+            {
+                if (!((item is PdfReference r ? r.Value : item) is PdfDictionary field)) continue;
+                var part = field.Elements.GetString("/T");
+                var name = prefix == null ? part : part == "" ? prefix : prefix + "." + part;
+                var fieldType = field.Elements.GetName("/FT") is string t && t != "" ? t : type;
+                var children = field.Elements.GetArray("/Kids");
+                if (children != null && children.Elements.Any(k => ((k as PdfReference)?.Value as PdfDictionary ?? k as PdfDictionary)?.Elements.ContainsKey("/T") == true))
+                    foreach (var child in FormFields(children, name, fieldType)) yield return child;
+                else
+                    yield return (name, field, fieldType);
+            }
+        }
+
+        /// <summary>The values of the form's fields (none when the PDF has no form), by their full names; a check box's is a bool.</summary>
+        public PdfFormData GetFormData()
+        {
+            var data = new PdfFormData();
+            foreach (var (name, field, type) in FormFields())
+            {
+                var value = field.Elements["/V"];
+                data.Add(name, type == "/Btn" ? (object)(value is PdfName n && n.Value != "/Off")
+                    : value is PdfString s ? s.Value : value is PdfName v ? v.Value.TrimStart('/') : value?.ToString());
+            }
+            return data;
+        }
+
+        /// <summary>Writes the values into the form's fields; viewers draw the fields anew from them.</summary>
+        public void ApplyFormData(PdfFormData data)
+        {
+            var names = new HashSet<string>(data.GetFieldNames());
+            foreach (var (name, field, type) in FormFields().Where(f => names.Contains(f.name)).ToList())
+            {
+                var value = data[name].Value;
+                var widgets = field.Elements.GetArray("/Kids")?.Elements.Select(k => (k as PdfReference)?.Value as PdfDictionary).Where(k => k != null).ToList() ?? new List<PdfDictionary> { field };
+                if (type == "/Btn")
+                {
+                    var on = value is bool b ? b : new[] { "true", "yes", "ja", "on", "1", "x" }.Contains(Convert.ToString(value)?.Trim().ToLowerInvariant());
+                    var onName = widgets.Select(w => w.Elements.GetDictionary("/AP")?.Elements.GetDictionary("/N")?.Elements.Keys.FirstOrDefault(k => k != "/Off")).FirstOrDefault(k => k != null) ?? "/Yes";
+                    field.Elements["/V"] = new PdfName(on ? onName : "/Off");
+                    foreach (var widget in widgets) widget.Elements["/AS"] = new PdfName(on ? onName : "/Off");
+                }
+                else
+                {
+                    field.Elements["/V"] = new PdfString(Convert.ToString(value) ?? "", PdfStringEncoding.Unicode);
+                    foreach (var widget in widgets) widget.Elements.Remove("/AP");
+                }
+            }
+            var form = _pdf.Internals.Catalog.Elements.GetDictionary("/AcroForm");
+            if (form != null) form.Elements["/NeedAppearances"] = new PdfBoolean(true);
+        }
+
         public void SaveDocument(string path)
         {
             var info = _pdf.Info;
@@ -83,6 +141,20 @@ namespace DevExpress.Pdf
     {
         /// <summary>Names of the form's fields.</summary>
         public IList<string> Fields { get; set; }
+    }
+
+    /// <summary>A form's field values: the form's data holds one entry per field, each with its Value.</summary>
+    public class PdfFormData
+    {
+        readonly Dictionary<string, PdfFormData> fields = new Dictionary<string, PdfFormData>();
+
+        public object Value { get; set; }
+
+        public IEnumerable<string> GetFieldNames() => fields.Keys.ToList();
+
+        public PdfFormData this[string name] => fields[name];
+
+        internal void Add(string name, object value) => fields[name] = new PdfFormData { Value = value };
     }
 
     public class PdfPage
