@@ -136,10 +136,10 @@ namespace Elledex.Core
                 // Unless forced, nothing is reported when this check returns true.
                 if (force == false && Common.DataLayer.SQLStatements.CheckIfMeetingToReport(eid))
                     return;
-                var log = await Common.Outlook.GetAppointmentLogInfoByEIDAsync(eid, obj.ChangedDate);
+                var log = await Common.Outlook.GetAppointmentLogInfoByEIDAsync(eid, obj.OIChangedTime);
                 if (log.IsNull())
                     return;
-                Outlook.ReportMeetingLog(obj.ExtID, text: log.MessageSubject, html: log.Html);
+                Outlook.ReportMeetingLog(obj.ForeignID, text: log.MessageSubject, html: log.Html);
             }
             catch (Exception ex)
             {

@@ -10,6 +10,17 @@ namespace Elledex.Core
 {
     public partial class AppointmentController
     {        
+        /// <summary>
+        /// The appointment's subject from the activity: "[AB]: Company Name - Subject", without a
+        /// contact "[AB]: Subject".
+        /// </summary>
+        private void SetSubjectFromActivity(Items.ContactItem contact)
+        {
+            olAppointmentItem.Subject = contact.IsNull()
+                ? string.Format("[{0}]: {1}", Common.BenutzerAbs.ShortSign, activity.Subject)
+                : string.Format("[{0}]: {1} - {2}", Common.BenutzerAbs.ShortSign, contact.GetCompanyAndFullName(), activity.Subject);
+        }
+
         private void AddDetailsAppointment(Items.ContactItem contact, string präTxt = "Termin erstellt aus", bool addContactBodyToAppointment = false, bool doNotAddBody = false, bool checkRecipients = false)
         {
             VoidAction trySetOl = delegate
@@ -25,7 +36,7 @@ namespace Elledex.Core
                 {
                     // For mail contacts the intro, the sender address and the mail text go before
                     // the existing body, each block separated by a blank line.
-                    olAppointmentItem.Body = präTxt + Environment.NewLine + Environment.NewLine + "Von: " + contact.EMail + Environment.NewLine + Environment.NewLine + contact.Text + Environment.NewLine + Environment.NewLine + olAppointmentItem.Body;
+                    olAppointmentItem.Body = präTxt + Environment.NewLine + Environment.NewLine + "Von: " + contact.Email1Address + Environment.NewLine + Environment.NewLine + contact.Body + Environment.NewLine + Environment.NewLine + olAppointmentItem.Body;
                 }
                 else
                 {

@@ -295,6 +295,9 @@ namespace Elledex.Core
                         olAppointmentItem.Location = "Online";
                     }
 
+                    OIHelper.attList.ForEach(path => olAppointmentItem.Attachments.Add(path));
+                    OIHelper.attList.Clear();
+
                     // The appointment is displayed before the subject is set, and its inspector is
                     // kept in the field.
                     olAppointmentItem.Display(Missing.Value);

@@ -102,6 +102,24 @@ namespace Elledex.Core
 			});
 		}
 
+		/// <summary>
+		/// Each title condition {$"Herr"|"Mr";"r";""$} replaced by its second part when the contact's
+		/// title is one of the quoted values of the first (case ignored), else by its third: "Sehr
+		/// geehrte{$"Herr"|"Mr";"r";""$}" gives "Sehr geehrter" for Herr.
+		/// </summary>
+		internal static string TryResolveTitleConditionExpressions(ContactItem obj, string expression)
+		{
+			if (expression.IsEmptyOrWhiteSpace())
+				return expression;
+			return Regex.Replace(expression, @"\{\$(?<titles>[^;]*);""(?<then>[^""]*)"";""(?<else>[^""]*)""\$\}", match =>
+			{
+				var title = (obj.Title ?? "").Trim();
+				bool isTitle = Regex.Matches(match.Groups["titles"].Value, @"""(?<title>[^""]*)""").Cast<Match>()
+					.Any(m => string.Equals(m.Groups["title"].Value, title, StringComparison.OrdinalIgnoreCase));
+				return match.Groups[isTitle ? "then" : "else"].Value;
+			});
+		}
+
 		private static string TryResolveExpressions(ContactItem obj, string expression)
 		{
 			string result = default;

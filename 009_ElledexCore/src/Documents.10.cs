@@ -194,7 +194,7 @@ namespace Elledex.Core
                         {
                             if (FileExtensions.Move(FileExtensions.CreateFileInfo(templatePath), tmpPath).Exists == false) throw new System.IO.FileNotFoundException("Es gab ein Problem beim Einfügen der Datei!", docPath);
                         }
-                        else if (FileExtensions.CopyToAndCompareSize(FileExtensions.CreateFileInfo(templatePath), tmpPath) == false) throw new System.IO.FileNotFoundException("Es gab ein Problem beim Einfügen der Datei!", docPath);
+                        else if (FileExtensions.CopyToAndCompareSize(FileExtensions.CreateFileInfo(templatePath), tmpPath).Exists == false) throw new System.IO.FileNotFoundException("Es gab ein Problem beim Einfügen der Datei!", docPath);
                     }
 
                     // The activity IDs are written into the temp file before it reaches its final
@@ -228,7 +228,7 @@ namespace Elledex.Core
                         // the SharePoint path instead of Process.Start.
                         if (!System.IO.File.Exists(docPath))
                         {
-                            GetOrOpenSharePointPath(docPath, true, false, false, activity.Type, false);
+                            GetOrOpenSharePointPath(docPath, true, doNotShowErrors: true);
                             if (!string.IsNullOrWhiteSpace(docPath)) AppName = "";
                         }
                         else

@@ -193,7 +193,7 @@ Der Vorgang wird nun abgebrochen!")
                                 {
                                     // pageWidth is assigned but not used when the text is
                                     // positioned.
-                                    pageWidth = page.CropBox.TopRight.X;
+                                    pageWidth = (float)page.CropBox.TopRight.X;
 
                                     // Add page numbers.
                                     if (pageIndex < 9)

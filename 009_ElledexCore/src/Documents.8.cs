@@ -20,8 +20,8 @@ namespace Elledex.Core
         public static string CreateDocumentPathFromIndexAndSubject(ActivityItem activity, FileNameOptions options)
         {
             var strDocumentPath = Common.OIConfig.Documents.Index
-                                                        .Where(i => i.Value > 0)
-                                                        .Select(x => x.Key.FoldernameForSignType(activity, options.SignType), true)
+                                                        .Where(i => i.IsDocPath)
+                                                        .Select(x => x.GetIndexValue(activity).IfEmpty("").ReplaceAll(new[] { ":", "/", "\\" }, "-"), true)
                                                         .ToList();
 
             var subdirectories = new Dictionary<int, string>();

@@ -109,7 +109,7 @@ namespace Elledex.Core
                     entry.NotDelete = true;
                     options.ActivityIDs.ForEach(id =>
                     {
-                        var newEntry = Activities.activities.ActivityEntries.NewItem(Guid.Parse(id));
+                        var newEntry = Activities.activities.ActivityEntries.NewItem(id);
                         var thisActivity = newEntry.Activity;
                         newEntry.FilePath = entry.FilePath;
                         newEntry.Direction = entry.Direction;

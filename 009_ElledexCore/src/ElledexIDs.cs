@@ -45,7 +45,7 @@ namespace Elledex.Core
         }
 
         /// <summary>The contact's id, given one first when it has none.</summary>
-        public static string GetOIContactID(ContactItem item)
+        public static string GetOIContactID(this ContactItem item)
         {
             if (string.IsNullOrEmpty(item.OIContactID))
                 item.OIContactID = NewID("K");

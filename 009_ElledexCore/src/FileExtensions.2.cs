@@ -7,6 +7,9 @@ namespace Elledex.Core
 {
     public static partial class FileExtensions
     {
+        /// <summary>The path with the folder added as its last level.</summary>
+        public static string AddDir(this string path, string directory) => path.TrimEnd('\\') + "\\" + directory.Trim('\\');
+
         /// <summary>
         /// Keeps only the last lastSegmentsCount parts of a backslash path, e.g. "C:\a\b\c" with 2
         /// gives "b\c".
@@ -26,7 +29,7 @@ namespace Elledex.Core
                 lastSegmentsCount = 1;
             }
 
-            return pathSegments.Reverse()
+            return pathSegments.AsEnumerable().Reverse()
                 .Take(lastSegmentsCount)
                 .Reverse()
                 .ToCSV('\\');

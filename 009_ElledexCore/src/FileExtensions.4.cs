@@ -113,7 +113,7 @@ namespace Elledex.Core
             {
                 // Sub directories are copied in finally, so they are still visited when a file
                 // copy throws; the exception still propagates afterwards.
-                Parallel.ForEach(EnumerateDirectoriesSave(sourceDirectory), source => source.CopyTo(targetDirectory));
+                Parallel.ForEach(EnumerateDirectoriesSave(sourceDirectory), source => CopyTo(source, new DirectoryInfo(Path.Combine(targetDirectory.FullName, source.Name)), overwriteOption));
             }
 
             // Even that DIR can't exist itself, their sub folder may contain files

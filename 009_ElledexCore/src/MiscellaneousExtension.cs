@@ -25,6 +25,15 @@ namespace PGK.Extensions
 
         public static void Save(this Exception obj, string txt = "") => Common.ShowError(obj, false, txt);
 
+        /// <summary>The exception again, its message followed by the messages of its inner exceptions, with it as inner exception.</summary>
+        public static Exception ErrorDetails(this Exception obj)
+        {
+            var text = new System.Text.StringBuilder(obj.Message);
+            for (var inner = obj.InnerException; inner != null; inner = inner.InnerException)
+                text.Append("\r\n").Append(inner.GetType().Name).Append(": ").Append(inner.Message);
+            return new Exception(text.ToString(), obj);
+        }
+
         public static void WriteLogEntry<T>(this T obj, string txt = "", string customBaseFileName = "elledex", [CallerMemberName] string memberName = null, [CallerFilePath] string sourcefilePath = null, [CallerLineNumber] int sourceLineNumber = 0)
         {
             try

@@ -107,6 +107,7 @@ Imports System.Xml.Serialization
         Mail = Email
         Termin = Appointment
         FileWebLink = Link
+        OUTLOOK_MAIL = Email
     End Enum
 
     ''' <summary>How a file goes with a mail: not at all, as it is, as PDF, as a SharePoint link, …</summary>
@@ -207,6 +208,10 @@ Imports System.Xml.Serialization
     Public Property MailingType As String
     Public Property SpecialFeature As String
     Public Property DataContent As String
+    ''' <summary>The document's classification, copied with the entry.</summary>
+    Public Property DocClassification As String
+    ''' <summary>The activity the entry was made in (009's Activities.NewItem), when it was made for another activity.</summary>
+    <XmlIgnore, Browsable(False)> Public Property Activity As ActivityItem
 
     Private _marked As Boolean
     Public Property Marked As Boolean
@@ -327,6 +332,30 @@ Imports System.Xml.Serialization
             Return (VersionID.IsEmpty() OrElse DirectCast(Versions.LastOrDefault, ActivityEntry) = Me)
         End Get
     End Property
+
+    ''' <summary>
+    ''' Takes over the roles of the source entry, what it is and whom it concerns: its type, subject,
+    ''' user, contacts (OIContactID, OIContactIDs) and mail ("Email"); with keepOwnValues a role this
+    ''' entry has already stays, withMarks takes Marked and NotDelete too. Roles named in except are
+    ''' left out.
+    ''' </summary>
+    Public Sub CopyRolesFrom(source As ActivityEntry, keepOwnValues As Boolean, withMarks As Boolean, ParamArray except As String())
+        Dim roles As New Dictionary(Of String, Action) From {
+            {"Type", Sub() Type = source.Type},
+            {"Subject", Sub() If Not keepOwnValues OrElse Subject.IsEmpty Then Subject = source.Subject},
+            {"User", Sub() If Not keepOwnValues OrElse User.IsEmpty Then User = source.User},
+            {"OIContactID", Sub() If Not keepOwnValues OrElse OIContactID.IsEmpty Then OIContactID = source.OIContactID},
+            {"OIContactIDs", Sub() If Not keepOwnValues OrElse OIContactIDs.IsEmpty Then OIContactIDs = source.OIContactIDs},
+            {"Email", Sub() If Not keepOwnValues OrElse Mail Is Nothing Then Mail = source.Mail}}
+        If keepOwnValues Then roles.Remove("Type")
+        For Each role In roles.Where(Function(x) Not except.Contains(x.Key, StringComparer.OrdinalIgnoreCase))
+            role.Value.Invoke()
+        Next
+        If withMarks Then
+            Marked = source.Marked
+            NotDelete = source.NotDelete
+        End If
+    End Sub
 
     Public Function SetTypeFromPath() As ActivityEntryType
         Try

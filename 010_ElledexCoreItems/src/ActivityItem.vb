@@ -580,6 +580,59 @@ Public Class ActivityItem
   ''' <summary>Nothing until 009 has asked the activity's Outlook item.</summary>
   Property IsReminderSupported As Boolean?
 
+  ''' <summary>The window of the activity's form, which 009 brings to the front after a document is made (IntPtr.Zero: none).</summary>
+  <Xml.Serialization.XmlIgnore> Property Handle As IntPtr
+
+  ''' <summary>The activity's contact, under the name 009's document filing uses.</summary>
+  <Xml.Serialization.XmlIgnore> Public Property ActivityContact As ContactItem
+    Get
+      Return ContactItem
+    End Get
+    Set(value As ContactItem)
+      ContactItem = value
+    End Set
+  End Property
+
+  ''' <summary>The activity's index fields (its properties), under the name 009's document filing uses.</summary>
+  <Xml.Serialization.XmlIgnore> Public Property ActivityProperty As IndexFields
+    Get
+      Return Index
+    End Get
+    Set(value As IndexFields)
+      Index = value
+    End Set
+  End Property
+
+  ''' <summary>Where a backup of the activity's tasks lies, handed on with its documents.</summary>
+  Property TasksBackup As String
+  ''' <summary>The archive file the activity was filed into, handed on with its documents.</summary>
+  Property ArchiveFilePath As String
+
+  ''' <summary>The entry that gave the activity its result (AddResult); Nothing while it has none.</summary>
+  <Xml.Serialization.XmlIgnore> Public ReadOnly Property Result As ActivityEntry
+    Get
+      Return _Result
+    End Get
+  End Property
+  Dim _Result As ActivityEntry
+
+  ''' <summary>
+  ''' Gives the activity its result: an entry of the type with the description; a finished result
+  ''' completes the activity (100 percent, completed now).
+  ''' </summary>
+  Public Function AddResult(entryType As ActivityEntry.ActivityEntryType, state As Global.Elledex.Core.Enumerations.ElledexEnums.ActivityState, Optional Description As String = "") As Task
+    Dim entry = ActivityEntries.AddNew()
+    entry.Type = entryType
+    entry.Text = Description
+    _Result = entry
+    If state = Global.Elledex.Core.Enumerations.ElledexEnums.ActivityState.Finished Then
+      Complete = True
+      PercentComplete = 100
+      DateCompleted = Date.Now
+    End If
+    Return Task.CompletedTask
+  End Function
+
   ''' <summary>
   ''' True when the reminder is on and has a plausible time (year 2000 to 3000); otherwise the reminder
   ''' is switched off and False comes back.

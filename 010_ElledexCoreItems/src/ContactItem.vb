@@ -574,6 +574,9 @@ Public Class ContactItem
   End Property
   Dim _OtherAddress As New ContactAddress(ContactAddress.AddressTypeSelection.Other)
 
+  ''' <summary>The kind of item the contact was made from ("M": a mail, whose text is the contact's Body); "" for a plain contact.</summary>
+  <Xml.Serialization.XmlIgnore> Property Typ As String = ""
+
   Public Property CopyBody As Boolean
     Set(value As Boolean)
       MyBase.OnPropertyChanging("CopyBody")

@@ -1,5 +1,15 @@
 Imports System.ComponentModel.DataAnnotations
 
+Namespace Global.Elledex.Core.Enumerations
+    ''' <summary>The states of an activity that its result gives (ActivityItem.AddResult).</summary>
+    Public Class ElledexEnums
+        Public Enum ActivityState
+            Open
+            Finished
+        End Enum
+    End Class
+End Namespace
+
 ''' <summary>
 ''' Brief, Email, None, List, Personal,
 ''' </summary>

@@ -88,7 +88,7 @@ namespace Elledex.Forms
         {
             try
             {
-                ReportExtension.ShowDesigner(this?.GetReport() ?? new XtraReport(), this.ContactItemBindingSource, this.GetReportFilePath());
+                ReportDesignerExtension.ShowDesigner(this?.GetReport() ?? new XtraReport(), this.ContactItemBindingSource, this.GetReportFilePath());
             }
             catch (Exception ex)
             {

@@ -159,6 +159,19 @@ namespace Microsoft.Office.Interop.Word
         readonly Document document;
         internal string text;
         internal Range(Document document) { this.document = document; }
+        // A paragraph's range: the point in the owner range where the paragraph starts.
+        readonly Range owner;
+        readonly int position;
+        internal Range(Range owner, int position) { this.owner = owner; this.position = position; document = owner.document; text = ""; }
+        /// <summary>Puts a file's text (an HTML file's without its markup) into the range; a paragraph's range takes it at the paragraph's start.</summary>
+        public void InsertFile(string FileName, object Range = null, object ConfirmConversions = null, object Link = null, object Attachment = null)
+        {
+            var content = File.ReadAllText(FileName);
+            if (Regex.IsMatch(Path.GetExtension(FileName), @"^\.html?$", RegexOptions.IgnoreCase))
+                content = System.Net.WebUtility.HtmlDecode(Regex.Replace(Regex.Replace(content, @"<(script|style|head)\b.*?</\1>", "", RegexOptions.Singleline | RegexOptions.IgnoreCase), "<[^>]+>", ""));
+            if (owner != null) owner.text = (owner.text ?? "").Insert(position, content);
+            else text += content;
+        }
         public string Text { get => text; set => text = value; }
         public Find Find => new Find(this);
         public void InsertBefore(string Text) => text = Text + text;
@@ -186,6 +199,16 @@ namespace Microsoft.Office.Interop.Word
         public int Count => range.text.Split('\n').Length;
         public Paragraph Last => new Paragraph(range);
         public Paragraph First => new Paragraph(range);
+        /// <summary>The paragraph of this number (from 1); its range is where it starts.</summary>
+        public Paragraph this[int Index]
+        {
+            get
+            {
+                var lines = (range.text ?? "").Split('\n');
+                if (Index < 1 || Index > lines.Length) throw new ArgumentOutOfRangeException(nameof(Index));
+                return new Paragraph(new Range(range, lines.Take(Index - 1).Sum(l => l.Length + 1)));
+            }
+        }
     }
 
     public class Paragraph

@@ -15,6 +15,7 @@ namespace PGK.Extensions
         public static bool IsNotTrue(this bool? value) => value != true;
         /// <summary>True for a date not set (DateTime.MinValue).</summary>
         public static bool IsEmpty(this DateTime value) => value == DateTime.MinValue;
+        public static bool IsEmpty(this double value) => value == 0;
         public static T CastAs<T>(this object obj) => obj is T t ? t : default(T);
         public static T ConvertTo<T>(this object value) => (T)Convert.ChangeType(value, typeof(T));
 
@@ -74,6 +75,9 @@ namespace PGK.Extensions
             if (sortResult) result = result.OrderBy(x => x);
             return returnAsList ? result.ToList() : result;
         }
+
+        /// <summary>The items' texts joined by the separator.</summary>
+        public static string ToCSV<T>(this IEnumerable<T> source, char separator = ',') => string.Join(separator.ToString(), source);
 
         /// <summary>The items (each formatted with formatString when one is given) joined by the separator.</summary>
         public static string ConcatWith<T>(this IEnumerable<T> items, string separator, string formatString) =>
