@@ -10,8 +10,8 @@ namespace Elledex.Core
         /// <summary>
         /// The SharePoint address (https) of a file or folder on the API drive, as the API's APIFileLink
         /// answer gives it; "" for a path elsewhere or when the API has none. open opens it: an Office
-        /// file in its program (ms-word:/ms-excel:/ms-powerpoint: "ofe|u|" link), anything else, and
-        /// everything with openBrowserAlways, in the browser.
+        /// file in its program (ms-word:/ms-excel:/ms-powerpoint: "ofe|u|" link), anything else in the
+        /// browser; openBrowserAlways opens it, whatever it is, in the browser.
         /// </summary>
         public static string GetOrOpenSharePointPath(string path, bool open = false, bool openBrowserAlways = false, bool doNotShowErrors = false)
         {
@@ -34,7 +34,7 @@ namespace Elledex.Core
                 return "";
             }
 
-            if (open && url.IsNotEmptyOrWhiteSpace())
+            if ((open || openBrowserAlways) && url.IsNotEmptyOrWhiteSpace())
             {
                 string program = null;
                 switch (Path.GetExtension(path).ToLower())
