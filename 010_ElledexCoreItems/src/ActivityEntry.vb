@@ -212,6 +212,14 @@ Imports System.Xml.Serialization
     Public Property DocClassification As String
     ''' <summary>The activity the entry was made in (009's Activities.NewItem), when it was made for another activity.</summary>
     <XmlIgnore, Browsable(False)> Public Property Activity As ActivityItem
+        Get
+            Return _activity
+        End Get
+        Set(value As ActivityItem)
+            _activity = value
+        End Set
+    End Property
+    <NonSerialized> Private _activity As ActivityItem
 
     Private _marked As Boolean
     Public Property Marked As Boolean
