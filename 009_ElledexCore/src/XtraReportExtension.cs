@@ -7,10 +7,6 @@ namespace Elledex.Core
     /// <summary>The reports' files, parameters, filter and PDF export as ReportGenerator and the screens use them.</summary>
     public static class XtraReportExtension
     {
-        /// <summary>The report stored in the file; null when there is none.</summary>
-        public static XtraReport GetReportFromFile(this string path) =>
-            File.Exists(path) ? XtraReport.FromFile(path, true) : null;
-
         /// <summary>
         /// Sets the report's parameter of that name; one the report lacks is added (hidden) only with
         /// addIfNotInReport, and with doNotAddIfValueIsEmpty an empty value changes nothing.
@@ -32,25 +28,6 @@ namespace Elledex.Core
 
         public static void AddParamter(this XtraReport report, ReportGenerator.Parameter parameter) =>
             report.AddParamter(parameter.Name, parameter.Value, parameter.AddIfNotInReport, parameter.DoNotAddIfValueIsEmpty);
-
-        /// <summary>
-        /// The settings and parameters every report has: it asks nobody for parameters when it prints,
-        /// "Benutzer" holds the user, and a given title becomes the report's name.
-        /// </summary>
-        public static void AddGlobalParametersAndSettings(this XtraReport report, string title)
-        {
-            report.RequestParameters = false;
-            report.AddParamter("Benutzer", Common.Benutzer, true);
-            if (!string.IsNullOrWhiteSpace(title))
-                report.DisplayName = title;
-        }
-
-        /// <summary>The activity's user properties as report parameters of their names (added where the report lacks them).</summary>
-        public static void AddUserProperties(this XtraReport report, Items.ActivityItem activity)
-        {
-            foreach (var up in UserPropertiesExtension.GetUPProps())
-                report.AddParamter(up.Name, activity.GetUserpropertyValueByName(up.Name), true);
-        }
 
         /// <summary>Replaces the report's filter (a criteria string over its rows).</summary>
         public static void SetNewFilterString(this XtraReport report, string filterString) => report.FilterString = filterString;

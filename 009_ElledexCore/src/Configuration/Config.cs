@@ -90,7 +90,6 @@ namespace Elledex.Core.Configuration
         /// The licence is the maker's own internal one (licence name "FS Intern"), which shows internal
         /// tools and logging; like the customer names checked elsewhere it is no licence check.
         /// </summary>
-        public bool IsLizenzFSIntern => LizenzName.EquivalentTo("FS Intern");
 
         /// <summary>
         /// Pfad der MDB
