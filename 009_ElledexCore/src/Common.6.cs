@@ -26,7 +26,12 @@ namespace Elledex.Core
         {
             try
             {
-                return Tablet.TabletDevices.Cast<object>().Select(td => (TabletDevice)td).Any(td => td.Type == TabletDeviceType.Touch);
+                // A loop, not lambdas: their cached delegates would sit in Common's closure class and make the whole
+                // class need WPF's PresentationCore, which Mono lacks.
+                foreach (TabletDevice td in Tablet.TabletDevices)
+                    if (td.Type == TabletDeviceType.Touch)
+                        return true;
+                return false;
             }
             catch { throw; }
         }

@@ -47,6 +47,8 @@ namespace Elledex.Core.Configuration
 
             /// <summary>One configured Outlook folder: the phone's folder entry plus Elledex's settings for it.</summary>
             [Serializable]
+            // Its own XML type name: the phone's folder entry it builds on is named OLFolderConfig too.
+            [System.Xml.Serialization.XmlType("OutlookFolderConfig")]
             public class OLFolderConfig : ElledexPhone.OLFolderConfig
             {
                 public string DisplayName { get; set; }

@@ -1,0 +1,88 @@
+using System;
+using System.IO;
+using Elledex.Core;
+using Elledex.Core.Configuration;
+using Elledex.Core.Items;
+using Elledex.Helpers;
+using Redemption;
+using Xunit;
+
+namespace Elledex.Tests
+{
+    // 009's jobs as the programs run them, on a mail store (MAILSTORE_PATH) and files in a temp folder.
+    [Collection("Core")]
+    public class CoreTests : IDisposable
+    {
+        private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-core-" + Guid.NewGuid().ToString("N"));
+
+        public CoreTests()
+        {
+            Directory.CreateDirectory(_dir);
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", Path.Combine(_dir, "store"));
+            Core.Common.OIConfig = Config.Load(Path.Combine(_dir, "Outlook Elledex Config.xml"));
+        }
+
+        public void Dispose()
+        {
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
+            Directory.Delete(_dir, true);
+        }
+
+        [Fact]
+        public void LicenceCheckRefusesAWrongCode()
+        {
+            Core.Common.OIConfig.LizenzName = "Muster GmbH";
+            Core.Common.OIConfig.LizenzCodeV13 = "1234567890142-987654321";
+            var licence = LicenceInfo.GetLicenceInfo();
+            Assert.Equal(0, licence.LicenceUser);
+            Assert.False(licence.Check(false));
+        }
+
+        [Fact]
+        public void LicenceCheckRefusesAnExpiredTrial()
+        {
+            // The trial's end date is kept on the inbox; one that has passed ends the trial.
+            var session = RDOExtension.CreateRDOSession(true);
+            var inbox = session.GetDefaultFolder(rdoDefaultFolders.olFolderInbox);
+            inbox[RDOExtension.GetDASLProp("DS240678", TagTypes.TypeSysTime)] = DateTime.Today.AddDays(-1);
+            inbox.Save();
+            Core.Common.OIConfig.LizenzName = "";
+            Assert.False(LicenceInfo.GetLicenceInfo().Check(false));
+        }
+
+        [Fact]
+        public void ConfigSurvivesSaveAndLoad()
+        {
+            var path = Path.Combine(_dir, "Config", "Outlook Elledex Config.xml");
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            var config = Config.Load(path);
+            config.Bundesland = "Bayern";
+            config.IgnoredEMailDomains = "example.org,example.net";
+            config.Save(path);
+
+            var read = Config.Load(path);
+            Assert.Equal("Bayern", read.Bundesland);
+            Assert.Equal("example.org,example.net", read.IgnoredEMailDomains);
+        }
+
+        [Fact]
+        public void FeiertageOf2025()
+        {
+            // The fixed dates are read as German dates, as on the program's machines.
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            Assert.Equal("Ostermontag", Feiertage.GetFeiertag(new DateTime(2025, 4, 21), Bundesland.Berlin).Name);
+            Assert.Equal("Christi Himmelfahrt", Feiertage.GetFeiertag(new DateTime(2025, 5, 29), Bundesland.Hamburg).Name);
+            Assert.True(Feiertage.IsFeiertag(new DateTime(2025, 6, 19), Bundesland.Bayern));
+            Assert.False(Feiertage.IsFeiertag(new DateTime(2025, 6, 19), Bundesland.Berlin));
+            Assert.False(Feiertage.IsFeiertag(new DateTime(2025, 4, 22), Bundesland.Bayern));
+        }
+
+        [Fact]
+        public void EasterSundayTakesTheLateCorrection()
+        {
+            Assert.Equal(new DateTime(2024, 3, 31), Feiertage.GetOsterSonntag(2024));
+            Assert.Equal(new DateTime(2049, 4, 18), Feiertage.GetOsterSonntag(2049));
+            Assert.Equal(new DateTime(2076, 4, 19), Feiertage.GetOsterSonntag(2076));
+        }
+    }
+}
