@@ -21,8 +21,8 @@ namespace Elledex.Core
         {
             var drive = Path.GetPathRoot(GetRealPathFromSubstedPath(source));
             // Only roots whose second character is a colon count as local drives, so UNC roots
-            // return false here.
-            if (drive.IsEmptyOrWhiteSpace() || drive[1].ToString() != ":")
+            // and a Unix root "/" return false here.
+            if (drive.IsEmptyOrWhiteSpace() || drive.Length < 2 || drive[1].ToString() != ":")
                 return false;
 
             var destinationDrive = Path.GetPathRoot(GetRealPathFromSubstedPath(destination));
@@ -47,7 +47,14 @@ namespace Elledex.Core
             var tempStringBuilder = new StringBuilder(250);
             // The root is trimmed to a bare drive letter and colon, e.g. "X:\" becomes "X:"; the
             // buffer capacity and the passed size are both 250.
-            auf(Path.GetPathRoot(result).Replace("\\", ""), tempStringBuilder, 250);
+            try
+            {
+                auf(Path.GetPathRoot(result).Replace("\\", ""), tempStringBuilder, 250);
+            }
+            catch (EntryPointNotFoundException)
+            {
+                // A system without MS-DOS device names (Mono off Windows) has no substed drives.
+            }
             // Only a result with the "\??\" prefix is treated as a mapped drive; for any other
             // result the path is returned unchanged.
             if (tempStringBuilder.ToString().Contains("\\??\\"))

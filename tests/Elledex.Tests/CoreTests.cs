@@ -66,6 +66,21 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void DocumentFromATemplateTakesTheContactsFields()
+        {
+            Core.Common.MDB = new MasterData();
+            var template = Path.Combine(_dir, "Brief.dotx");
+            File.WriteAllText(template, "Sehr geehrte/r {DOCPROPERTY FirstName} {DOCPROPERTY LastName},\nvon {DOCPROPERTY CompanyName}");
+            var contact = new ContactItem { FirstName = "Erika", LastName = "Mustermann", CompanyName = "Muster GmbH" };
+            var doc = Path.Combine(_dir, "Brief Mustermann.docx");
+
+            Assert.True(Documents.CreateDocument(template, doc, contact));
+            var text = File.ReadAllText(doc);
+            Assert.Contains("Sehr geehrte/r Erika Mustermann,", text);
+            Assert.Contains("von Muster GmbH", text);
+        }
+
+        [Fact]
         public void FeiertageOf2025()
         {
             // The fixed dates are read as German dates, as on the program's machines.
