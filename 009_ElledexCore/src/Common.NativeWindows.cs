@@ -25,6 +25,16 @@ namespace Elledex.Core
 
     public static partial class Common
     {
+        /// <summary>Brings this program's window of the handle to the front with the focus.</summary>
+        public static void SetFocus(IntPtr handle)
+        {
+            var control = System.Windows.Forms.Control.FromHandle(handle);
+            if (control is System.Windows.Forms.Form form)
+                form.Activate();
+            else
+                control?.Focus();
+        }
+
         /// <summary>The state a window is in (WINDOWPLACEMENT.showCmd).</summary>
         public enum GetWindowEnum
         {

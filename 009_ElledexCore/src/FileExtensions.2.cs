@@ -14,7 +14,7 @@ namespace Elledex.Core
         /// Keeps only the last lastSegmentsCount parts of a backslash path, e.g. "C:\a\b\c" with 2
         /// gives "b\c".
         /// </summary>
-        public static string GetPathSegments(string path, int lastSegmentsCount = 2)
+        public static string GetPathSegments(this string path, int lastSegmentsCount = 2)
         {
             var pathSegments = path.IfEmpty("").Split(@"\\");
 

@@ -107,7 +107,7 @@ Public Class frmOlFolders
     Private Sub frmOlFolders_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' While the dialog is shown, the wait form is taken off the top level; closing the dialog
         ' puts it back.
-        DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(DevExpress.XtraSplashScreen.ProgressWaitForm.WaitFormCommand.ChangeTopLevel, False)
+        DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(Elledex.Core.ProgressWaitForm.WaitFormCommand.ChangeTopLevel, False)
         Common.SetFocus(Me.Handle)
     End Sub
 
@@ -131,7 +131,7 @@ Public Class frmOlFolders
                 End If
                 ' If the path does not match a folder's own path, it is tried against its public
                 ' folder path.
-                foundFolder = olFolders.FirstOrDefault(Function(x) x.PublicFolder.FolderPath.EquivalentTo(folderPath))
+                foundFolder = olFolders.FirstOrDefault(Function(x) x.PublicFolder?.FolderPath.EquivalentTo(folderPath))
                 If foundFolder.IsNotNull() Then
                     Return foundFolder
                 End If
@@ -152,7 +152,7 @@ Public Class frmOlFolders
     End Function
 
     Private Sub frmOlFolders_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(DevExpress.XtraSplashScreen.ProgressWaitForm.WaitFormCommand.ChangeTopLevel, True)
+        DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(Elledex.Core.ProgressWaitForm.WaitFormCommand.ChangeTopLevel, True)
     End Sub
 End Class
 End Namespace

@@ -54,6 +54,8 @@ namespace Elledex.Core.Configuration
                 public string DisplayName { get; set; }
                 public string FolderDisplayName => string.IsNullOrEmpty(DisplayName) ? (FolderPath ?? "").Split('\\').LastOrDefault() : DisplayName;
                 public string DocPath { get; set; }
+                /// <summary>The same folder as it stands under the public folders, where it is shared there (frmOlFolders finds a folder by either path).</summary>
+                public OLFolderConfig PublicFolder { get; set; }
                 public bool IsArchiv { get; set; }
                 public bool HideArchiv { get; set; }
                 public bool AlwaysArchiv { get; set; }
