@@ -13,10 +13,9 @@ namespace DevExpress.XtraEditors
     /// <summary>The application-wide editor settings: no touch screen here, so touch mode stays off.</summary>
     public static class WindowsFormsSettings
     {
-        public static TouchUIMode TouchUIMode { get; set; } = TouchUIMode.False;
+        public static DevExpress.LookAndFeel.TouchUIMode TouchUIMode { get; set; } = DevExpress.LookAndFeel.TouchUIMode.False;
     }
 
-    public enum TouchUIMode { Default, True, False }
 
     public static class XtraMessageBox
     {

@@ -1,0 +1,405 @@
+// Stand-in for DevExpress.XtraBars.Ribbon (DevExpress's ribbon): the ribbon is a Windows Forms tab
+// control docked at the top of its form; each page is a tab holding one tool strip with its groups'
+// items (separated by group), so each button raises its item's ItemClick. The status bar is a status
+// strip, the application menu a context menu.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.Utils;
+
+namespace DevExpress.XtraBars.Ribbon
+{
+    [Flags] public enum RibbonItemStyles { Default = 0, Large = 1, SmallWithText = 2, SmallWithoutText = 4, All = 7 }
+    public enum RibbonControlStyle { Default, Office2007, Office2010, Office2013, MacOffice, TabletOffice, OfficeUniversal, Office2019, Office365 }
+    public enum RibbonPageGroupItemsLayout { Default, OneRow, TwoRows, ThreeRows }
+    public enum RibbonPageGroupState { Auto, Expanded, Collapsed }
+    public enum RibbonQuickAccessToolbarLocation { Default, Above, Below, Hidden }
+    public enum ShowPageHeadersMode { Default, Show, Hide, ShowOnMultiplePages }
+    public enum RibbonMinimizedState_ { Normal }
+    public enum ShowPageKeyTipsMode { Default, Show, Hide }
+
+    /// <summary>The form that carries a ribbon and a status bar.</summary>
+    public class RibbonForm : DevExpress.XtraEditors.XtraForm
+    {
+        public RibbonControl Ribbon { get; set; }
+        public RibbonStatusBar StatusBar { get; set; }
+        public bool AllowFormGlass { get; set; }
+        public bool AllowMdiBar { get; set; }
+    }
+
+    /// <summary>The ribbon: pages as tabs, each showing its groups' items on a tool strip.</summary>
+    public class RibbonControl : Control
+    {
+        readonly TabControl tabs = new TabControl { Dock = DockStyle.Fill };
+        readonly ToolStrip quickAccess = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden };
+        bool built, selecting;
+
+        public RibbonControl()
+        {
+            Dock = DockStyle.Top;
+            Height = 120;
+            Controls.Add(tabs);
+            Controls.Add(quickAccess);
+            Pages.Changed += (s, e) => Rebuild();
+            tabs.Selecting += (s, e) =>
+            {
+                if (selecting) return;
+                var page = (e.TabPage?.Tag as RibbonPage);
+                var a = new RibbonPageChangingEventArgs(SelectedPage, page);
+                SelectedPageChanging?.Invoke(this, a);
+                e.Cancel = a.Cancel;
+            };
+            tabs.Selected += (s, e) => { if (!selecting) SelectedPageChanged?.Invoke(this, EventArgs.Empty); };
+            Toolbar.ItemLinks.Changed += (s, e) => { if (built) FillQuickAccess(); };
+        }
+
+        public RibbonPageCollection Pages { get; } = new RibbonPageCollection();
+        public RibbonPageCategoryCollection PageCategories { get; } = new RibbonPageCategoryCollection();
+        public RibbonBarItems Items { get; } = new RibbonBarItems();
+        public RibbonQuickAccessToolbar Toolbar { get; } = new RibbonQuickAccessToolbar();
+        public BarItemLinkCollection PageHeaderItemLinks { get; } = new BarItemLinkCollection();
+        public BarButtonItem ExpandCollapseItem { get; } = new BarButtonItem();
+        public BarButtonItem SearchEditItem { get; } = new BarButtonItem();
+        public RibbonStatusBar StatusBar { get; set; }
+        public IComponent ApplicationButtonDropDownControl { get; set; }
+        public string ApplicationButtonText { get; set; } = "";
+        public DefaultBoolean ShowApplicationButton { get; set; }
+        public RibbonControlStyle RibbonStyle { get; set; }
+        public ShowPageHeadersMode ShowPageHeadersMode { get; set; }
+        public RibbonQuickAccessToolbarLocation ToolbarLocation { get; set; }
+        public bool ShowToolbarCustomizeItem { get; set; } = true;
+        public bool ShowExpandCollapseButton_ { get; set; }
+        public DefaultBoolean ShowExpandCollapseButton { get; set; }
+        public DefaultBoolean ShowDisplayOptionsMenuButton { get; set; }
+        public DefaultBoolean ShowSearchItem { get; set; }
+        public bool ShowCategoryInCaption { get; set; } = true;
+        public bool ShowShortcutInScreenTips_ { get; set; }
+        public DefaultBoolean ShowQatLocationSelector { get; set; }
+        public DefaultBoolean ShowItemCaptionsInPageHeader { get; set; }
+        public DefaultBoolean ShowItemCaptionsInQAT { get; set; }
+        public ShowPageKeyTipsMode ShowPageKeyTips { get; set; }
+        public bool ShowMoreCommandsButton { get; set; }
+        public bool Minimized { get; set; }
+        public int MaxItemId { get; set; }
+        public object Images { get; set; }
+        public object LargeImages { get; set; }
+        public bool AllowMinimizeRibbon { get; set; } = true;
+        public bool AllowKeyTips { get; set; } = true;
+        public bool AllowCustomization { get; set; }
+        public bool AutoSizeItems { get; set; }
+        public bool AllowTrimPageText { get; set; }
+        public bool DrawGroupCaptions_ { get; set; }
+        public DefaultBoolean DrawGroupCaptions { get; set; }
+        public DefaultBoolean DrawGroupsBorder { get; set; }
+        public int SearchItemPosition_ { get; set; }
+        public RibbonOptionsTouch OptionsTouch { get; } = new RibbonOptionsTouch();
+        public RibbonOptionsLayout OptionsLayout { get; } = new RibbonOptionsLayout();
+        public RibbonOptionsMenuMinWidth OptionsMenuMinWidth_ { get; } = new RibbonOptionsMenuMinWidth();
+        public int OptionsMenuMinWidth { get; set; }
+        public RibbonOptionsExpandCollapseMenu OptionsExpandCollapseMenu { get; } = new RibbonOptionsExpandCollapseMenu();
+        public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
+        public BarAndDockingController Controller { get; set; }
+        public BarManager Manager { get; } = new BarManager();
+        public RibbonControl MergeOwner { get; set; }
+        public ToolTipController ToolTipController { get; set; }
+        public string ApplicationCaption { get; set; }
+        public string ApplicationDocumentCaption { get; set; }
+
+        public RibbonPage SelectedPage
+        {
+            get => tabs.SelectedTab?.Tag as RibbonPage ?? Pages.FirstOrDefault(p => p.Visible);
+            set { var tab = tabs.TabPages.Cast<TabPage>().FirstOrDefault(t => t.Tag == value); if (tab != null) tabs.SelectedTab = tab; }
+        }
+
+        /// <summary>All pages of the ribbon: its own and those of its categories.</summary>
+        public IEnumerable<RibbonPage> TotalPageCategory_Pages => Pages.Concat(PageCategories.SelectMany(c => c.Pages));
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (!built) { built = true; Rebuild(); FillQuickAccess(); }
+        }
+
+        protected override void OnParentChanged(EventArgs e)
+        {
+            base.OnParentChanged(e);
+            if (FindForm() is RibbonForm f && f.Ribbon == null) f.Ribbon = this;
+        }
+
+        /// <summary>Builds one tab for each visible page, keeping the selected page.</summary>
+        internal void Rebuild()
+        {
+            if (!built) return;
+            var selected = SelectedPage;
+            selecting = true;
+            try
+            {
+                tabs.TabPages.Clear();
+                foreach (var page in TotalPageCategory_Pages.Where(p => p.Visible))
+                {
+                    var tab = new TabPage(page.Text) { Tag = page };
+                    var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, ImageScalingSize = new Size(24, 24), AutoSize = false };
+                    foreach (var group in page.Groups.Where(g => g.Visible))
+                    {
+                        if (strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());
+                        group.ItemLinks.Fill(strip.Items, false);
+                    }
+                    tab.Controls.Add(strip);
+                    tabs.TabPages.Add(tab);
+                    page.Owner = this;
+                }
+                if (selected != null) SelectedPage = selected;
+            }
+            finally { selecting = false; }
+        }
+
+        void FillQuickAccess()
+        {
+            quickAccess.Items.Clear();
+            if (ApplicationButtonDropDownControl is PopupMenu menu)
+            {
+                var app = new ToolStripDropDownButton(ApplicationButtonText == "" ? "Datei" : ApplicationButtonText);
+                app.DropDownItems.Add(new ToolStripMenuItem(""));
+                app.DropDownOpening += (s, e) => menu.Fill(app.DropDownItems);
+                quickAccess.Items.Add(app);
+            }
+            Toolbar.ItemLinks.Fill(quickAccess.Items, false);
+            PageHeaderItemLinks.Fill(quickAccess.Items, false);
+            quickAccess.Visible = quickAccess.Items.Count > 0;
+        }
+
+        public void ForceInitialize() { if (!built) { built = true; Rebuild(); FillQuickAccess(); } }
+        public void BeginInit() { }
+        public void EndInit() { }
+        public void BeginUpdate() { }
+        public void EndUpdate() => Rebuild();
+        public void Refresh_() => Rebuild();
+        public void MergeRibbon(RibbonControl other) { }
+        public void UnMergeRibbon() { }
+        public void SaveLayoutToXml(string file) { }
+        public void RestoreLayoutFromXml(string file)
+        {
+            var e = new LayoutAllowEventArgs("");
+            BeforeLoadLayout?.Invoke(this, e);
+        }
+        public void SaveLayoutToStream(System.IO.Stream stream) { }
+        public void RestoreLayoutFromStream(System.IO.Stream stream) { var e = new LayoutAllowEventArgs(""); BeforeLoadLayout?.Invoke(this, e); }
+        public RibbonPage GetPageByName(string name) => TotalPageCategory_Pages.FirstOrDefault(p => p.Name == name);
+        public IEnumerable<RibbonPageGroup> GetGroups() => TotalPageCategory_Pages.SelectMany(p => p.Groups);
+        internal void OnCommandLayoutChanged(CommandLayoutChangedEventArgs e) => CommandLayoutChanged?.Invoke(this, e);
+
+        public event RibbonPageChangingEventHandler SelectedPageChanging;
+        public event EventHandler SelectedPageChanged;
+        public event LayoutAllowEventHandler BeforeLoadLayout;
+        public event CommandLayoutChangedEventHandler CommandLayoutChanged;
+        public event ItemClickEventHandler ItemClick;
+        public event EventHandler MinimizedChanged;
+        public event EventHandler Merge;
+        public event EventHandler UnMerge;
+        public event ShowCustomizationMenuEventHandler ShowCustomizationMenu;
+    }
+
+    public class RibbonOptionsTouch { public bool ShowTouchUISelectorInQAT { get; set; } public bool ShowTouchUISelectorVisibilityItemInQATMenu { get; set; } public DefaultBoolean TouchUI { get; set; } }
+    public class RibbonOptionsLayout : OptionsLayoutBase { }
+    public class RibbonOptionsMenuMinWidth { }
+    public class RibbonOptionsExpandCollapseMenu { public DefaultBoolean EnableExpandCollapseMenu { get; set; } public DefaultBoolean ShowRibbonLayoutGroup { get; set; } }
+
+    public class ShowCustomizationMenuEventArgs : EventArgs
+    {
+        public PopupMenu CustomizationMenu { get; } = new PopupMenu();
+        public BarItemLink Link { get; set; }
+        public bool ShowCustomizationMenu { get; set; } = true;
+    }
+    public delegate void ShowCustomizationMenuEventHandler(object sender, ShowCustomizationMenuEventArgs e);
+
+    public class RibbonPageChangingEventArgs : CancelEventArgs
+    {
+        public RibbonPageChangingEventArgs(RibbonPage prevPage, RibbonPage page) { PrevPage = prevPage; Page = page; }
+        public RibbonPage PrevPage { get; }
+        public RibbonPage Page { get; }
+    }
+    public delegate void RibbonPageChangingEventHandler(object sender, RibbonPageChangingEventArgs e);
+
+    public enum CommandLayout { Classic, Simplified }
+    public class CommandLayoutChangedEventArgs : EventArgs
+    {
+        public CommandLayoutChangedEventArgs(CommandLayout layout) { CommandLayout = layout; }
+        public CommandLayout CommandLayout { get; }
+    }
+    public delegate void CommandLayoutChangedEventHandler(object sender, CommandLayoutChangedEventArgs e);
+
+    /// <summary>The items a ribbon knows; adding one gives it the ribbon's manager.</summary>
+    public class RibbonBarItems : BarItems
+    {
+        public new void Add(BarItem item) => base.Add(item);
+        public BarItem FindById(int id) => Find(i => i.Id == id);
+    }
+
+    public class RibbonQuickAccessToolbar
+    {
+        public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
+        public bool ShowCustomizeItem { get; set; } = true;
+        public void SaveLayoutToXml(string file) { }
+        public void RestoreLayoutFromXml(string file) { }
+        public void SaveLayoutToStream(System.IO.Stream s) { }
+        public void RestoreLayoutFromStream(System.IO.Stream s) { }
+    }
+
+    /// <summary>A ribbon page: a tab of groups.</summary>
+    public class RibbonPage : Component
+    {
+        string text = "";
+        bool visible = true;
+        public RibbonPage() { Groups.Changed += (s, e) => Owner?.Rebuild(); }
+        public RibbonPage(string text) : this() { Text = text; }
+        internal RibbonControl Owner { get; set; }
+        public string Name { get; set; } = "";
+        public string Text { get => text; set { text = value ?? ""; Owner?.Rebuild(); } }
+        public bool Visible { get => visible; set { visible = value; Owner?.Rebuild(); } }
+        public object Tag { get; set; }
+        public string KeyTip { get; set; }
+        public RibbonPageGroupCollection Groups { get; } = new RibbonPageGroupCollection();
+        public RibbonPageAppearance Appearance { get; } = new RibbonPageAppearance();
+        public ImageOptions ImageOptions { get; } = new ImageOptions();
+        public RibbonControl Ribbon => Owner;
+        public RibbonPageCategory Category { get; internal set; }
+        public bool MergeOrder_ { get; set; }
+        public int MergeOrder { get; set; }
+        public RibbonPageGroup GetGroupByName(string name) => Groups.FirstOrDefault(g => g.Name == name);
+    }
+
+    public class RibbonPageAppearance { public AppearanceObject Page { get; } = new AppearanceObject(); }
+
+    public class RibbonPageCollection : IEnumerable<RibbonPage>
+    {
+        readonly List<RibbonPage> pages = new List<RibbonPage>();
+        internal event EventHandler Changed;
+        internal RibbonPageCategory Category;
+        void Change() => Changed?.Invoke(this, EventArgs.Empty);
+        public int Count => pages.Count;
+        public RibbonPage this[int index] => pages[index];
+        public RibbonPage this[string text] => pages.FirstOrDefault(p => p.Text == text);
+        public void Add(RibbonPage page) { page.Category = Category; pages.Add(page); Change(); }
+        public void AddRange(RibbonPage[] list) { foreach (var p in list) { p.Category = Category; pages.Add(p); } Change(); }
+        public void Insert(int index, RibbonPage page) { pages.Insert(index, page); Change(); }
+        public void Remove(RibbonPage page) { pages.Remove(page); Change(); }
+        public void Clear() { pages.Clear(); Change(); }
+        public bool Contains(RibbonPage page) => pages.Contains(page);
+        public int IndexOf(RibbonPage page) => pages.IndexOf(page);
+        public IEnumerator<RibbonPage> GetEnumerator() => pages.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    /// <summary>A group of items on a page.</summary>
+    public class RibbonPageGroup : Component
+    {
+        bool visible = true;
+        public RibbonPageGroup() { ItemLinks.Changed += (s, e) => Page?.Owner?.Rebuild(); }
+        public RibbonPageGroup(string text) : this() { Text = text; }
+        internal RibbonPage Page { get; set; }
+        public string Name { get; set; } = "";
+        public string Text { get; set; } = "";
+        public bool Visible { get => visible; set { visible = value; Page?.Owner?.Rebuild(); } }
+        public bool Enabled { get; set; } = true;
+        public bool AllowTextClipping { get; set; } = true;
+        public bool ShowCaptionButton { get; set; } = true;
+        public DefaultBoolean CaptionButtonVisible { get; set; }
+        public RibbonPageGroupItemsLayout ItemsLayout { get; set; }
+        public RibbonPageGroupState State { get; set; }
+        public object Tag { get; set; }
+        public string KeyTip { get; set; }
+        public ImageOptions ImageOptions { get; } = new ImageOptions();
+        public Image Glyph { get => ImageOptions.Image; set => ImageOptions.Image = value; }
+        public RibbonPageGroupItemLinkCollection ItemLinks { get; } = new RibbonPageGroupItemLinkCollection();
+        public RibbonPage Page_ => Page;
+        public event RibbonPageGroupEventHandler CaptionButtonClick;
+    }
+
+    public class RibbonPageGroupItemLinkCollection : BarItemLinkCollection { }
+
+    public class RibbonPageGroupEventArgs : EventArgs { public RibbonPageGroupEventArgs(RibbonPageGroup group) { PageGroup = group; } public RibbonPageGroup PageGroup { get; } }
+    public delegate void RibbonPageGroupEventHandler(object sender, RibbonPageGroupEventArgs e);
+
+    public class RibbonPageGroupCollection : IEnumerable<RibbonPageGroup>
+    {
+        readonly List<RibbonPageGroup> groups = new List<RibbonPageGroup>();
+        readonly RibbonPage owner;
+        internal event EventHandler Changed;
+        internal RibbonPageGroupCollection(RibbonPage owner = null) { this.owner = owner; }
+        void Change() => Changed?.Invoke(this, EventArgs.Empty);
+        public int Count => groups.Count;
+        public RibbonPageGroup this[int index] => groups[index];
+        public void Add(RibbonPageGroup group) { groups.Add(group); Change(); }
+        public void AddRange(RibbonPageGroup[] list) { groups.AddRange(list); Change(); }
+        public void Insert(int index, RibbonPageGroup group) { groups.Insert(index, group); Change(); }
+        public void Remove(RibbonPageGroup group) { groups.Remove(group); Change(); }
+        public void Clear() { groups.Clear(); Change(); }
+        public bool Contains(RibbonPageGroup group) => groups.Contains(group);
+        public RibbonPageGroup GetGroupByName(string name) => groups.FirstOrDefault(g => g.Name == name);
+        public IEnumerator<RibbonPageGroup> GetEnumerator() => groups.GetEnumerator();
+        IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+    }
+
+    /// <summary>A coloured category of pages (its pages show as tabs while it is visible).</summary>
+    public class RibbonPageCategory : Component
+    {
+        public RibbonPageCategory() { Pages.Category = this; }
+        public RibbonPageCategory(string text, Color color) : this() { Text = text; Color = color; }
+        public RibbonPageCategory(string text, Color color, bool visible) : this(text, color) { Visible = visible; }
+        public string Name { get; set; } = "";
+        public string Text { get; set; } = "";
+        public Color Color { get; set; }
+        public bool Visible { get; set; } = true;
+        public bool AutoStretchPageHeaders { get; set; }
+        public RibbonPageCollection Pages { get; } = new RibbonPageCollection();
+        public RibbonPageCategoryAppearance Appearance { get; } = new RibbonPageCategoryAppearance();
+        public RibbonControl Ribbon { get; internal set; }
+    }
+
+    public class RibbonPageCategoryAppearance { public AppearanceObject Header { get; } = new AppearanceObject(); }
+
+    public class RibbonPageCategoryCollection : List<RibbonPageCategory>
+    {
+        public void AddRange(RibbonPageCategory[] list) => base.AddRange(list);
+        public RibbonPageCategory this[string text] => Find(c => c.Text == text);
+    }
+
+    /// <summary>The status bar under a ribbon form: a Windows Forms status strip.</summary>
+    public class RibbonStatusBar : StatusStrip
+    {
+        bool built;
+        public RibbonStatusBar()
+        {
+            Dock = DockStyle.Bottom;
+            ItemLinks.Changed += (s, e) => { if (built) Fill(); };
+        }
+        public RibbonControl Ribbon { get; set; }
+        public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
+        public bool ShowSizeGrip { get; set; } = true;
+        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); built = true; Fill(); }
+        void Fill() { Items.Clear(); ItemLinks.Fill(Items, false); }
+    }
+
+    /// <summary>The ribbon's application menu.</summary>
+    public class ApplicationMenu : PopupMenu
+    {
+        public ApplicationMenu() { }
+        public ApplicationMenu(IContainer container) : base(container) { }
+        public bool ShowRightPane { get; set; }
+        public int RightPaneWidth { get; set; }
+        public Control RightPaneControlContainer { get; set; }
+        public Control BottomPaneControlContainer { get; set; }
+    }
+
+    /// <summary>A drop-down gallery of items: a bar item with a menu.</summary>
+    public class RibbonGalleryBarItem : BarItem { public object Gallery { get; } = new object(); }
+    public class GalleryDropDown : PopupMenu { public GalleryDropDown() { } public GalleryDropDown(IContainer container) : base(container) { } }
+    public class BackstageViewControl : Control { }
+}
+
+namespace DevExpress.XtraBars.Ribbon.Gallery { internal class NamespaceMarker { } }
+namespace DevExpress.XtraBars.Ribbon.ViewInfo { internal class NamespaceMarker { } }
