@@ -151,16 +151,6 @@ namespace Redemption
         public override int GetHashCode() => (EntryID ?? "").GetHashCode();
     }
 
-    /// <summary>A list of property tags, 1-based.</summary>
-    public class PropList
-    {
-        readonly List<int> tags;
-        internal PropList(List<int> tags) { this.tags = tags; }
-        public int Count => tags.Count;
-        [System.Runtime.CompilerServices.IndexerName("Index")]
-        public int this[int index] => tags[index - 1];
-    }
-
     /// <summary>An S/MIME message; the store keeps none, so no item is one.</summary>
     public class RDOEncryptedMessage : RDOMail
     {
@@ -180,6 +170,15 @@ namespace Redemption
     public class RDOConflict
     {
         public RDOMail Item { get; internal set; }
+    }
+
+    /// <summary>A list of property tags; its items are counted from 1.</summary>
+    public class PropList
+    {
+        readonly List<int> tags;
+        internal PropList(List<int> tags) { this.tags = tags; }
+        public int Count => tags.Count;
+        public int this[int index] => tags[index - 1];
     }
 
     public class RDOContactItem : RDOMail
