@@ -148,7 +148,7 @@ namespace DevExpress.XtraBars.Docking
                     if (e.Cancel) return;
                 }
                 expanded = value;
-                if (value) { if (fullSize != Size.Empty) Size = fullSize; Expanded_?.Invoke(this, new DockPanelEventArgs(this)); }
+                if (value) { if (fullSize != Size.Empty) Size = fullSize; ExpandedPanel?.Invoke(this, new DockPanelEventArgs(this)); }
                 else { fullSize = Size; if (dock == DockingStyle.Top || dock == DockingStyle.Bottom) Height = caption.Height; else Width = 24; Collapsed?.Invoke(this, new DockPanelEventArgs(this)); }
             }
         }
@@ -164,7 +164,7 @@ namespace DevExpress.XtraBars.Docking
         public DockPanel AddPanel() => new DockPanel();
 
         public event DockPanelCancelEventHandler Expanding;
-        public event DockPanelEventHandler Expanded_;
+        public event DockPanelEventHandler ExpandedPanel;
         public event DockPanelEventHandler Collapsed;
         public event DockPanelCancelEventHandler ClosingPanel;
         public event DockPanelEventHandler ClosedPanel;
@@ -258,7 +258,6 @@ namespace DevExpress.XtraBars.Docking2010
         public Views.BaseView View { get => view; set { view = value; if (value != null) value.Manager = this; } }
         public ViewCollection ViewCollection { get; } = new ViewCollection();
         public BarManager MenuManager { get; set; }
-        public bool ShowThumbnailsInTaskBar_ { get; set; }
         public DevExpress.Utils.DefaultBoolean ShowThumbnailsInTaskBar { get; set; }
         public void BeginInit() { }
         public void EndInit() { }
@@ -319,8 +318,6 @@ namespace DevExpress.XtraBars.Docking2010.Views.Tabbed
     {
         public TabbedView() { }
         public TabbedView(IContainer container) { container?.Add(this); }
-        public DevExpress.Utils.DefaultBoolean AllowHotkeyNavigation_ { get; set; }
-        public TabbedViewOptions OptionsLayout_ { get; } = new TabbedViewOptions();
         public DocumentGroupProperties DocumentGroupProperties { get; } = new DocumentGroupProperties();
         public DocumentProperties DocumentProperties { get; } = new DocumentProperties();
     }

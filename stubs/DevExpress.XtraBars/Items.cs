@@ -232,11 +232,9 @@ namespace DevExpress.XtraBars
     /// <summary>Text on a bar or status bar.</summary>
     public class BarStaticItem : BarItem
     {
-        public bool AutoSize_ { get; set; }
         public BarStaticItemSize AutoSize { get; set; }
         public int Width { get; set; }
         public StringAlignment TextAlignment { get; set; }
-        public bool LeftIndent_ { get; set; }
         protected internal override ToolStripItem CreateView(BarItemLink link, bool inMenu)
         {
             var label = new ToolStripLabel { Tag = this };
@@ -525,14 +523,12 @@ namespace DevExpress.XtraBars
     public class BarDockControl : Control
     {
         public BarManager Manager { get; set; }
-        public bool CausesValidation_ { get; set; }
         public BarDockControl() { Size = Size.Empty; }
     }
 
     public class StandaloneBarDockControl : BarDockControl
     {
         public StandaloneBarDockControl() { Height = 28; }
-        public bool AutoSize_ { get; set; }
     }
 
     /// <summary>A context menu of bar items: ShowPopup raises BeforePopup and shows the items' links.</summary>
@@ -601,5 +597,5 @@ namespace DevExpress.XtraBars
     }
 
     public class BarPaintStyleCollection : List<object> { public object this[string name] => null; }
-    public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; public int ScaleEditors_ { get; set; } }
+    public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; }
 }

@@ -19,7 +19,6 @@ namespace DevExpress.XtraBars.Ribbon
     public enum RibbonPageGroupState { Auto, Expanded, Collapsed }
     public enum RibbonQuickAccessToolbarLocation { Default, Above, Below, Hidden }
     public enum ShowPageHeadersMode { Default, Show, Hide, ShowOnMultiplePages }
-    public enum RibbonMinimizedState_ { Normal }
     public enum ShowPageKeyTipsMode { Default, Show, Hide }
 
     /// <summary>The form that carries a ribbon and a status bar.</summary>
@@ -72,12 +71,10 @@ namespace DevExpress.XtraBars.Ribbon
         public ShowPageHeadersMode ShowPageHeadersMode { get; set; }
         public RibbonQuickAccessToolbarLocation ToolbarLocation { get; set; }
         public bool ShowToolbarCustomizeItem { get; set; } = true;
-        public bool ShowExpandCollapseButton_ { get; set; }
         public DefaultBoolean ShowExpandCollapseButton { get; set; }
         public DefaultBoolean ShowDisplayOptionsMenuButton { get; set; }
         public DefaultBoolean ShowSearchItem { get; set; }
         public bool ShowCategoryInCaption { get; set; } = true;
-        public bool ShowShortcutInScreenTips_ { get; set; }
         public DefaultBoolean ShowQatLocationSelector { get; set; }
         public DefaultBoolean ShowItemCaptionsInPageHeader { get; set; }
         public DefaultBoolean ShowItemCaptionsInQAT { get; set; }
@@ -92,13 +89,10 @@ namespace DevExpress.XtraBars.Ribbon
         public bool AllowCustomization { get; set; }
         public bool AutoSizeItems { get; set; }
         public bool AllowTrimPageText { get; set; }
-        public bool DrawGroupCaptions_ { get; set; }
         public DefaultBoolean DrawGroupCaptions { get; set; }
         public DefaultBoolean DrawGroupsBorder { get; set; }
-        public int SearchItemPosition_ { get; set; }
         public RibbonOptionsTouch OptionsTouch { get; } = new RibbonOptionsTouch();
         public RibbonOptionsLayout OptionsLayout { get; } = new RibbonOptionsLayout();
-        public RibbonOptionsMenuMinWidth OptionsMenuMinWidth_ { get; } = new RibbonOptionsMenuMinWidth();
         public int OptionsMenuMinWidth { get; set; }
         public RibbonOptionsExpandCollapseMenu OptionsExpandCollapseMenu { get; } = new RibbonOptionsExpandCollapseMenu();
         public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
@@ -177,7 +171,6 @@ namespace DevExpress.XtraBars.Ribbon
         public void EndInit() { }
         public void BeginUpdate() { }
         public void EndUpdate() => Rebuild();
-        public void Refresh_() => Rebuild();
         public void MergeRibbon(RibbonControl other) { }
         public void UnMergeRibbon() { }
         public void SaveLayoutToXml(string file) { }
@@ -267,7 +260,6 @@ namespace DevExpress.XtraBars.Ribbon
         public ImageOptions ImageOptions { get; } = new ImageOptions();
         public RibbonControl Ribbon => Owner;
         public RibbonPageCategory Category { get; internal set; }
-        public bool MergeOrder_ { get; set; }
         public int MergeOrder { get; set; }
         public RibbonPageGroup GetGroupByName(string name) => Groups.FirstOrDefault(g => g.Name == name);
     }

@@ -24,7 +24,7 @@ namespace DevExpress.XtraEditors
     public class BaseEdit : Control
     {
         object editValue;
-        internal bool Updating;
+        protected internal bool Updating;
         protected internal Control Inner { get; private set; }
         RepositoryItem properties;
 

@@ -35,7 +35,7 @@ namespace DevExpress.XtraGrid
         public bool ApplyToRow { get; set; }
     }
 
-    public class GridControl : UserControl
+    public partial class GridControl : UserControl
     {
         internal readonly DataGridView Grid = new DataGridView
         {
@@ -84,7 +84,7 @@ namespace DevExpress.XtraGrid
 
 namespace DevExpress.XtraGrid.Columns
 {
-    public class GridColumn
+    public partial class GridColumn
     {
         public string Name { get; set; } = "";
         public string FieldName { get; set; } = "";
@@ -98,7 +98,7 @@ namespace DevExpress.XtraGrid.Columns
         public ColumnFilterInfo FilterInfo { get; set; } = new ColumnFilterInfo("");
     }
 
-    public class OptionsColumn
+    public partial class OptionsColumn
     {
         public bool ShowInCustomizationForm { get; set; } = true;
         public bool AllowEdit { get; set; } = true;
@@ -117,7 +117,7 @@ namespace DevExpress.XtraGrid.Columns
 
     public enum AutoFilterCondition { Default, Like, Equals, Contains, BeginsWith }
 
-    public class GridColumnCollection : IEnumerable<GridColumn>
+    public partial class GridColumnCollection : IEnumerable<GridColumn>
     {
         readonly List<GridColumn> list = new List<GridColumn>();
         public int Count => list.Count;
@@ -142,7 +142,7 @@ namespace DevExpress.XtraGrid.Views.Base
 {
     public enum ShowFilterPanelMode { Default, ShowAlways, Never }
 
-    public abstract class BaseView : Component
+    public abstract partial class BaseView : Component
     {
         public string Name { get; set; } = "";
         public GridControl GridControl { get; internal set; }
@@ -154,7 +154,7 @@ namespace DevExpress.XtraGrid.Views.Base
     }
 
     /// <summary>A view of columns over the grid's rows; row handles are row indexes.</summary>
-    public class ColumnView : BaseView
+    public partial class ColumnView : BaseView
     {
         public GridColumnCollection Columns { get; } = new GridColumnCollection();
         public OptionsLayoutBase OptionsLayout { get; } = new OptionsLayoutGrid();
@@ -273,7 +273,7 @@ namespace DevExpress.XtraGrid.Views.Grid
     using DevExpress.XtraGrid.Views.Base;
 
     /// <summary>The grid's table view.</summary>
-    public class GridView : ColumnView
+    public partial class GridView : ColumnView
     {
         public GridOptionsView OptionsView { get; } = new GridOptionsView();
         public GridFormatRuleCollection FormatRules { get; } = new GridFormatRuleCollection();
@@ -282,7 +282,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
     }
 
-    public class GridOptionsView
+    public partial class GridOptionsView
     {
         public bool ShowColumnHeaders { get; set; } = true;
         public bool ShowAutoFilterRow { get; set; }
@@ -292,14 +292,14 @@ namespace DevExpress.XtraGrid.Views.Grid
         public DefaultBoolean ShowErrorPanel { get; set; } = DefaultBoolean.Default;
     }
 
-    public class GridOptionsSelection
+    public partial class GridOptionsSelection
     {
         public bool EnableAppearanceFocusedRow { get; set; } = true;
         public bool EnableAppearanceFocusedCell { get; set; } = true;
         public bool MultiSelect { get; set; }
     }
 
-    public class GridViewAppearances
+    public partial class GridViewAppearances
     {
         public AppearanceObject SelectedRow { get; } = new AppearanceObject();
         public AppearanceObject HideSelectionRow { get; } = new AppearanceObject();

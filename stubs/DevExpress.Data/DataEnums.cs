@@ -1,0 +1,82 @@
+// Stand-in for DevExpress.Data (DevExpress's data layer): the sort, summary and unbound-column kinds the
+// grids use, the selection event, and RealTimeSource, which hands a grid a snapshot of its data source's
+// rows (each row a proxy holding its property values) and takes a new one on Reload.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Windows.Forms;
+
+namespace DevExpress.Data
+{
+    public enum ColumnSortOrder { None, Ascending, Descending }
+    public enum SummaryItemType { Sum, Min, Max, Count, Average, Custom, None }
+    public enum UnboundColumnType { Bound, Integer, Decimal, DateTime, String, Boolean, Object }
+
+    public class SelectionChangedEventArgs : EventArgs
+    {
+        public SelectionChangedEventArgs() { }
+        public SelectionChangedEventArgs(CollectionChangeAction action, int controllerRow) { Action = action; ControllerRow = controllerRow; }
+        public CollectionChangeAction Action { get; }
+        public int ControllerRow { get; } = -1;
+    }
+    public delegate void SelectionChangedEventHandler(object sender, SelectionChangedEventArgs e);
+
+    /// <summary>A property of a real-time row.</summary>
+    public class RealTimePropertyDescriptor : PropertyDescriptor
+    {
+        readonly PropertyDescriptor source;
+        public RealTimePropertyDescriptor(PropertyDescriptor source) : base(source.Name, null) { this.source = source; }
+        public override Type ComponentType => typeof(RealTimeProxyForObject);
+        public override bool IsReadOnly => true;
+        public override Type PropertyType => source.PropertyType;
+        public override bool CanResetValue(object component) => false;
+        public override object GetValue(object component) => ((RealTimeProxyForObject)component).Content.TryGetValue(this, out var v) ? v : null;
+        public override void ResetValue(object component) { }
+        public override void SetValue(object component, object value) { }
+        public override bool ShouldSerializeValue(object component) => false;
+    }
+
+    /// <summary>A row of a RealTimeSource: the values its object had when the snapshot was taken.</summary>
+    public class RealTimeProxyForObject : CustomTypeDescriptor
+    {
+        internal RealTimeProxyForObject(Dictionary<RealTimePropertyDescriptor, object> content) { Content = content; }
+        public Dictionary<RealTimePropertyDescriptor, object> Content { get; }
+        public override PropertyDescriptorCollection GetProperties() => new PropertyDescriptorCollection(Content.Keys.Cast<PropertyDescriptor>().ToArray());
+        public override PropertyDescriptorCollection GetProperties(Attribute[] attributes) => GetProperties();
+    }
+
+    /// <summary>Gives a grid snapshots of its data source's rows.</summary>
+    public class RealTimeSource : Component, IListSource
+    {
+        object dataSource;
+        IList rows;
+        public RealTimeSource() { }
+        public RealTimeSource(IContainer container) { container?.Add(this); }
+        public object DataSource { get => dataSource; set { dataSource = value; rows = null; } }
+        public string DisplayableProperties { get; set; }
+        public bool UseWeakEventHandler { get; set; }
+        public bool IgnoreItemEvents { get; set; }
+        public bool ContainsListCollection => false;
+        public IList GetList() => rows ?? (rows = Snapshot());
+        public void Reload() { rows = null; Reloaded?.Invoke(this, EventArgs.Empty); }
+        public event EventHandler Reloaded;
+
+        IList Snapshot()
+        {
+            var list = new BindingList<RealTimeProxyForObject>();
+            if (dataSource == null) return list;
+            var names = string.IsNullOrEmpty(DisplayableProperties) ? null : new HashSet<string>(DisplayableProperties.Split(';').Select(n => n.Trim()));
+            var properties = ListBindingHelper.GetListItemProperties(dataSource).Cast<PropertyDescriptor>()
+                .Where(p => names == null || names.Contains(p.Name)).Select(p => (p, new RealTimePropertyDescriptor(p))).ToList();
+            foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
+                list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
+            return list;
+        }
+    }
+}
+
+namespace DevExpress.Data.ExpressionEditor { internal class NamespaceMarker { } }
+namespace DevExpress.Data.Linq { internal class NamespaceMarker { } }
+namespace DevExpress.Data.Linq.Helpers { internal class NamespaceMarker { } }

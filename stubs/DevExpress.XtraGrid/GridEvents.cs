@@ -1,0 +1,569 @@
+// Stand-in for DevExpress.XtraGrid (DevExpress's data grid): the view events the screens hook, raised
+// from the Windows Forms grid under them (focus, selection, clicks, keys, cell edits, row count), and
+// their event arguments; the remaining view options are kept for the screens to read.
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.Utils;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
+using DevExpress.XtraGrid.Views.Grid;
+
+namespace DevExpress.XtraGrid
+{
+    public enum FormatConditionEnum { None, Equal, NotEqual, Between, NotBetween, Less, Greater, GreaterOrEqual, LessOrEqual, Expression }
+    public enum ColumnSortMode { Default, Value, DisplayText, Custom }
+    public enum ColumnFilterMode { Value, DisplayText }
+
+    public partial class GridControl
+    {
+        bool hooked;
+        public List<BaseView> ViewCollection { get; } = new List<BaseView>();
+        public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
+        public BaseView FocusedView => MainView;
+        public bool UseEmbeddedNavigator { get; set; }
+        public string DataMember { get; set; } = "";
+        public object MenuManager { get; set; }
+        public LevelTree LevelTree { get; } = new LevelTree();
+        public void BeginUpdate() => SuspendLayout();
+        public void EndUpdate() { ResumeLayout(); Refresh(); }
+        public void BeginInit() { }
+        public void EndInit() => Refresh();
+        public void RefreshDataSource() => Refresh();
+        public event KeyEventHandler ProcessGridKey;
+
+        /// <summary>Passes the Windows Forms grid's events on to the main view as the view's own events.</summary>
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (hooked) return;
+            hooked = true;
+            Grid.CurrentCellChanged += (s, a) => (MainView as ColumnView)?.RaiseFocusedRowChanged();
+            Grid.SelectionChanged += (s, a) => (MainView as ColumnView)?.RaiseSelectionChanged();
+            Grid.CellDoubleClick += (s, a) => (MainView as ColumnView)?.RaiseDoubleClick();
+            Grid.CellClick += (s, a) => (MainView as ColumnView)?.RaiseClick();
+            Grid.KeyDown += (s, a) => { ProcessGridKey?.Invoke(this, a); OnKeyDown(a); (MainView as ColumnView)?.RaiseKeyDown(a); };
+            Grid.KeyUp += (s, a) => { OnKeyUp(a); (MainView as ColumnView)?.RaiseKeyUp(a); };
+            Grid.CellValueChanged += (s, a) => (MainView as ColumnView)?.RaiseCellValueChanged(a.RowIndex, a.ColumnIndex);
+            Grid.RowsAdded += (s, a) => (MainView as ColumnView)?.RaiseRowCountChanged();
+            Grid.RowsRemoved += (s, a) => (MainView as ColumnView)?.RaiseRowCountChanged();
+            Grid.DataBindingComplete += (s, a) => (MainView as ColumnView)?.RaiseDataSourceChanged();
+            Grid.MouseUp += (s, a) => { if (a.Button == MouseButtons.Right) (MainView as GridView)?.RaisePopupMenuShowing(a.Location); };
+            Grid.Scroll += (s, a) => (MainView as ColumnView)?.RaiseTopRowChanged();
+        }
+    }
+
+    public class LevelTree { public Dictionary<string, BaseView> Nodes { get; } = new Dictionary<string, BaseView>(); }
+
+    /// <summary>A summary of a column: count, sum … of the rows.</summary>
+    public class GridSummaryItem
+    {
+        public GridSummaryItem() { }
+        public GridSummaryItem(DevExpress.Data.SummaryItemType type, string fieldName, string format) { SummaryType = type; FieldName = fieldName; DisplayFormat = format; }
+        public DevExpress.Data.SummaryItemType SummaryType { get; set; }
+        public string FieldName { get; set; } = "";
+        public string DisplayFormat { get; set; } = "";
+        public object Tag { get; set; }
+    }
+
+    public class GridGroupSummaryItem : GridSummaryItem
+    {
+        public GridGroupSummaryItem() { }
+        public GridGroupSummaryItem(DevExpress.Data.SummaryItemType type, string fieldName, GridColumn showInColumn, string format) : base(type, fieldName, format) { ShowInGroupColumnFooter = showInColumn; }
+        public GridColumn ShowInGroupColumnFooter { get; set; }
+    }
+
+    /// <summary>An older-style format condition: an appearance for cells that meet the condition.</summary>
+    public class StyleFormatCondition
+    {
+        public StyleFormatCondition() { }
+        public StyleFormatCondition(FormatConditionEnum condition, GridColumn column, object tag, object value1) { Condition = condition; Column = column; Tag = tag; Value1 = value1; }
+        public FormatConditionEnum Condition { get; set; }
+        public GridColumn Column { get; set; }
+        public object Tag { get; set; }
+        public object Value1 { get; set; }
+        public object Value2 { get; set; }
+        public string Expression { get; set; } = "";
+        public bool ApplyToRow { get; set; }
+        public AppearanceObject Appearance { get; } = new AppearanceObject();
+    }
+}
+
+namespace DevExpress.XtraGrid.Columns
+{
+    public enum FilterPopupMode { Default, List, CheckedList, DateSmart, Excel }
+    public enum FixedStyle { None, Left, Right }
+
+    public partial class GridColumn
+    {
+        public object Tag { get; set; }
+        public DevExpress.XtraEditors.Repository.RepositoryItem ColumnEdit { get; set; }
+        public DevExpress.Data.UnboundColumnType UnboundType { get; set; }
+        public string UnboundExpression { get; set; } = "";
+        public DevExpress.Data.ColumnSortOrder SortOrder { get; set; }
+        public int SortIndex { get; set; } = -1;
+        public int GroupIndex { get; set; } = -1;
+        public FixedStyle Fixed { get; set; }
+        public ColumnSortMode SortMode { get; set; }
+        public ColumnFilterMode FilterMode { get; set; }
+        public FormatInfo DisplayFormat { get; } = new FormatInfo();
+        public AppearanceObject AppearanceCell { get; } = new AppearanceObject();
+        public AppearanceObject AppearanceHeader { get; } = new AppearanceObject();
+        public string CustomizationCaption { get; set; } = "";
+        public string ToolTip { get; set; }
+        public int MinWidth { get; set; }
+        public int MaxWidth { get; set; }
+        public int AbsoluteIndex { get; set; }
+        public GridColumnSummaryItemCollection Summary { get; } = new GridColumnSummaryItemCollection();
+        public DevExpress.XtraGrid.Views.Base.ColumnView View { get; internal set; }
+        public void BestFit() { }
+    }
+
+    public class GridColumnSummaryItemCollection : List<GridColumnSummaryItem>
+    {
+        public void AddRange(GridColumnSummaryItem[] items) => base.AddRange(items);
+    }
+
+    public class GridColumnSummaryItem : GridSummaryItem
+    {
+        public GridColumnSummaryItem() { }
+        public GridColumnSummaryItem(DevExpress.Data.SummaryItemType type, string fieldName, string format) : base(type, fieldName, format) { }
+    }
+
+    public partial class OptionsColumn
+    {
+        public bool ReadOnly { get; set; }
+        public bool AllowFocus { get; set; } = true;
+        public DefaultBoolean AllowSort { get; set; }
+        public DefaultBoolean AllowGroup { get; set; }
+        public bool AllowMove { get; set; } = true;
+        public bool AllowSize { get; set; } = true;
+        public bool FixedWidth { get; set; }
+        public bool ShowCaption { get; set; } = true;
+    }
+
+    /// <summary>A sort of the view by a column.</summary>
+    public class GridColumnSortInfo
+    {
+        public GridColumnSortInfo(GridColumn column, DevExpress.Data.ColumnSortOrder sortOrder) { Column = column; SortOrder = sortOrder; }
+        public GridColumn Column { get; }
+        public DevExpress.Data.ColumnSortOrder SortOrder { get; }
+    }
+
+    public class GridColumnSortInfoCollection : List<GridColumnSortInfo>
+    {
+        public void ClearAndAddRange(GridColumnSortInfo[] sortInfos) { Clear(); AddRange(sortInfos); }
+        public void ClearAndAddRange(GridColumnSortInfo[] sortInfos, int groupCount) => ClearAndAddRange(sortInfos);
+        public void AddRange(GridColumnSortInfo[] sortInfos) => base.AddRange(sortInfos);
+        public int GroupCount { get; set; }
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.Base
+{
+    public partial class ColumnView
+    {
+        public bool ActiveFilterEnabled { get; set; } = true;
+        public string FindFilterText { get; set; } = "";
+        public GridColumn FocusedColumn { get; set; }
+        public int DataRowCount => RowCount;
+        public object DataSource => GridControl?.DataSource;
+        public GridColumnSortInfoCollection SortInfo { get; } = new GridColumnSortInfoCollection();
+        public object Tag { get; set; }
+        public bool IsFocusedView => true;
+        public object GetFocusedRow() => GetRow(FocusedRowHandle);
+        public object GetFocusedRowCellValue(string fieldName) => GetRowCellValue(FocusedRowHandle, fieldName);
+        public object GetFocusedRowCellValue(GridColumn column) => GetRowCellValue(FocusedRowHandle, column);
+        public int GetDataSourceRowIndex(int rowHandle) => rowHandle;
+        public int GetFocusedDataSourceRowIndex() => FocusedRowHandle;
+        public int GetRowHandle(int dataSourceIndex) => dataSourceIndex;
+        public bool IsGroupRow(int rowHandle) => false;
+        public bool IsValidRowHandle(int rowHandle) => rowHandle >= 0 && rowHandle < RowCount;
+        public void SetRowCellValue(int rowHandle, string fieldName, object value)
+        {
+            var row = GetRow(rowHandle);
+            var p = row == null ? null : TypeDescriptor.GetProperties(row).Find(fieldName, true);
+            if (p == null) return;
+            p.SetValue(row, value);
+            CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(rowHandle, Columns.ColumnByFieldName(fieldName), value));
+        }
+        public void SetRowCellValue(int rowHandle, GridColumn column, object value) => SetRowCellValue(rowHandle, column.FieldName, value);
+        public void SetFocusedRowCellValue(string fieldName, object value) => SetRowCellValue(FocusedRowHandle, fieldName, value);
+        public void RefreshData() => GridControl?.Refresh();
+        public void RefreshRow(int rowHandle) => GridControl?.Refresh();
+        public void ClearColumnsFilter() { ActiveFilterString = ""; foreach (var c in Columns) c.FilterInfo = new ColumnFilterInfo(""); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); }
+        public void ClearSorting() { SortInfo.Clear(); foreach (var c in Columns) c.SortOrder = DevExpress.Data.ColumnSortOrder.None; EndSorting?.Invoke(this, EventArgs.Empty); }
+        public void ClearGrouping() { foreach (var c in Columns) c.GroupIndex = -1; }
+        public void ClearSelection() => GridControl?.Grid.ClearSelection();
+        public void SelectRow(int rowHandle) { if (GridControl != null && IsValidRowHandle(rowHandle)) GridControl.Grid.Rows[rowHandle].Selected = true; }
+        public void SelectAll() => GridControl?.Grid.SelectAll();
+        public void MoveFirst() => FocusedRowHandle = 0;
+        public void MoveLast() => FocusedRowHandle = RowCount - 1;
+        public void BeginUpdate() { }
+        public void EndUpdate() => GridControl?.Refresh();
+        public void BeginDataUpdate() { }
+        public void EndDataUpdate() => GridControl?.Refresh();
+        public void BeginSort() { }
+        public void EndSort() => EndSorting?.Invoke(this, EventArgs.Empty);
+        public void ShowEditor() => ShowingEditor?.Invoke(this, new CancelEventArgs());
+        public void HideEditor() { }
+        public void CloseEditor() { }
+        public bool PostEditor() => true;
+        public bool UpdateCurrentRow() => true;
+        public void AddNewRow() => InitNewRow?.Invoke(this, new DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(RowCount));
+        public void SaveLayoutToXml(string file) { using (var s = System.IO.File.Create(file)) SaveLayoutToStream(s); }
+        public void RestoreLayoutFromXml(string file) { if (System.IO.File.Exists(file)) using (var s = System.IO.File.OpenRead(file)) RestoreLayoutFromStream(s); }
+        public void SaveLayoutToRegistry(string path) { }
+        public void RestoreLayoutFromRegistry(string path) { }
+        public void ShowFilterEditor(GridColumn column) { }
+        public void ShowCustomization() => ShowCustomizationForm?.Invoke(this, EventArgs.Empty);
+        public void HideCustomization() { }
+
+        internal void RaiseFocusedRowChanged() { FocusedRowChanged?.Invoke(this, new FocusedRowChangedEventArgs(-1, FocusedRowHandle)); FocusedColumnChanged?.Invoke(this, new FocusedColumnChangedEventArgs(null, FocusedColumn)); }
+        internal void RaiseSelectionChanged() => SelectionChanged?.Invoke(this, new DevExpress.Data.SelectionChangedEventArgs());
+        internal void RaiseDoubleClick() => DoubleClick?.Invoke(this, EventArgs.Empty);
+        internal void RaiseClick() => Click?.Invoke(this, EventArgs.Empty);
+        internal void RaiseKeyDown(KeyEventArgs e) => KeyDown?.Invoke(this, e);
+        internal void RaiseKeyUp(KeyEventArgs e) => KeyUp?.Invoke(this, e);
+        internal void RaiseCellValueChanged(int row, int column) => CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(row, null, GetRowCellValue(row, GridControl.Grid.Columns[column].DataPropertyName)));
+        internal void RaiseRowCountChanged() => RowCountChanged?.Invoke(this, EventArgs.Empty);
+        internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
+        internal void RaiseTopRowChanged() => TopRowChanged?.Invoke(this, EventArgs.Empty);
+
+        public event FocusedRowChangedEventHandler FocusedRowChanged;
+        public event FocusedColumnChangedEventHandler FocusedColumnChanged;
+        public event DevExpress.Data.SelectionChangedEventHandler SelectionChanged;
+        public event EventHandler DoubleClick;
+        public event EventHandler Click;
+        public event KeyEventHandler KeyDown;
+        public event KeyEventHandler KeyUp;
+        public event KeyPressEventHandler KeyPress;
+        public event CellValueChangedEventHandler CellValueChanged;
+        public event CellValueChangedEventHandler CellValueChanging;
+        public event EventHandler RowCountChanged;
+        public event EventHandler DataSourceChanged;
+        public event EventHandler TopRowChanged;
+        public event EventHandler ColumnFilterChanged;
+        public event EventHandler EndSorting;
+        public event EventHandler StartSorting;
+        public event EventHandler ShowCustomizationForm;
+        public event EventHandler HideCustomizationForm;
+        public event CancelEventHandler ShowingEditor;
+        public event EventHandler ShownEditor;
+        public event EventHandler HiddenEditor;
+        public event ValidateRowEventHandler ValidateRow;
+        public event InvalidRowExceptionEventHandler InvalidRowException;
+        public event DevExpress.XtraGrid.Views.Grid.InitNewRowEventHandler InitNewRow;
+        public event CustomColumnDataEventHandler CustomUnboundColumnData;
+        public event RowCellCustomDrawEventHandler CustomDrawCell;
+        public event RowFilterEventHandler CustomRowFilter;
+        public event CustomColumnDisplayTextEventHandler CustomColumnDisplayText;
+    }
+
+    public class FocusedRowChangedEventArgs : EventArgs
+    {
+        public FocusedRowChangedEventArgs(int prevFocusedRowHandle, int focusedRowHandle) { PrevFocusedRowHandle = prevFocusedRowHandle; FocusedRowHandle = focusedRowHandle; }
+        public int PrevFocusedRowHandle { get; }
+        public int FocusedRowHandle { get; }
+    }
+    public delegate void FocusedRowChangedEventHandler(object sender, FocusedRowChangedEventArgs e);
+
+    public class FocusedColumnChangedEventArgs : EventArgs
+    {
+        public FocusedColumnChangedEventArgs(GridColumn prevFocusedColumn, GridColumn focusedColumn) { PrevFocusedColumn = prevFocusedColumn; FocusedColumn = focusedColumn; }
+        public GridColumn PrevFocusedColumn { get; }
+        public GridColumn FocusedColumn { get; }
+    }
+    public delegate void FocusedColumnChangedEventHandler(object sender, FocusedColumnChangedEventArgs e);
+
+    public class CellValueChangedEventArgs : EventArgs
+    {
+        public CellValueChangedEventArgs(int rowHandle, GridColumn column, object value) { RowHandle = rowHandle; Column = column; Value = value; }
+        public int RowHandle { get; }
+        public GridColumn Column { get; }
+        public object Value { get; }
+    }
+    public delegate void CellValueChangedEventHandler(object sender, CellValueChangedEventArgs e);
+
+    public class ValidateRowEventArgs : EventArgs
+    {
+        public ValidateRowEventArgs(int rowHandle, object row) { RowHandle = rowHandle; Row = row; }
+        public int RowHandle { get; }
+        public object Row { get; }
+        public bool Valid { get; set; } = true;
+        public string ErrorText { get; set; } = "";
+    }
+    public delegate void ValidateRowEventHandler(object sender, ValidateRowEventArgs e);
+
+    public class InvalidRowExceptionEventArgs : EventArgs
+    {
+        public InvalidRowExceptionEventArgs(int rowHandle, object row, string errorText) { RowHandle = rowHandle; Row = row; ErrorText = errorText; }
+        public int RowHandle { get; }
+        public object Row { get; }
+        public string ErrorText { get; set; }
+        public string WindowCaption { get; set; } = "";
+        public DevExpress.XtraEditors.Controls.ExceptionMode ExceptionMode { get; set; }
+    }
+    public delegate void InvalidRowExceptionEventHandler(object sender, InvalidRowExceptionEventArgs e);
+
+    public class CustomColumnDataEventArgs : EventArgs
+    {
+        public CustomColumnDataEventArgs(GridColumn column, int listSourceRowIndex, object row, bool isGetData) { Column = column; ListSourceRowIndex = listSourceRowIndex; Row = row; IsGetData = isGetData; }
+        public GridColumn Column { get; }
+        public int ListSourceRowIndex { get; }
+        public object Row { get; }
+        public bool IsGetData { get; }
+        public bool IsSetData => !IsGetData;
+        public object Value { get; set; }
+    }
+    public delegate void CustomColumnDataEventHandler(object sender, CustomColumnDataEventArgs e);
+
+    public class RowCellCustomDrawEventArgs : EventArgs
+    {
+        public RowCellCustomDrawEventArgs(int rowHandle, GridColumn column, object cellValue, string displayText) { RowHandle = rowHandle; Column = column; CellValue = cellValue; DisplayText = displayText; }
+        public int RowHandle { get; }
+        public GridColumn Column { get; }
+        public object CellValue { get; }
+        public string DisplayText { get; set; }
+        public AppearanceObject Appearance { get; } = new AppearanceObject();
+        public bool Handled { get; set; }
+        public Rectangle Bounds { get; set; }
+        public Graphics Graphics { get; set; }
+    }
+    public delegate void RowCellCustomDrawEventHandler(object sender, RowCellCustomDrawEventArgs e);
+
+    public class RowFilterEventArgs : EventArgs
+    {
+        public RowFilterEventArgs(int listSourceRow) { ListSourceRow = listSourceRow; }
+        public int ListSourceRow { get; }
+        public bool Visible { get; set; } = true;
+        public bool Handled { get; set; }
+    }
+    public delegate void RowFilterEventHandler(object sender, RowFilterEventArgs e);
+
+    public class CustomColumnDisplayTextEventArgs : EventArgs
+    {
+        public GridColumn Column { get; set; }
+        public object Value { get; set; }
+        public string DisplayText { get; set; }
+    }
+    public delegate void CustomColumnDisplayTextEventHandler(object sender, CustomColumnDisplayTextEventArgs e);
+}
+
+namespace DevExpress.XtraGrid.Views.Grid
+{
+    public enum DrawFocusRectStyle { None, CellFocus, RowFocus, RowFullFocus }
+    public enum GridEditingMode { Default, Inplace, EditForm, EditFormInplace, EditFormInplaceHideCurrentRow }
+    public enum GridMultiSelectMode { RowSelect, CellSelect, CheckBoxRowSelect }
+    public enum NewItemRowPosition { None, Top, Bottom }
+
+    public partial class GridView
+    {
+        public GridView() { }
+        public GridView(GridControl grid) { grid?.ViewCollection.Add(this); }
+        public DrawFocusRectStyle FocusRectStyle { get; set; }
+        public int GroupCount => 0;
+        public bool IsDetailView => false;
+        public int RowHeight { get; set; } = -1;
+        public int TopRowIndex { get; set; }
+        public Rectangle CustomizationFormBounds { get; set; }
+        public List<DevExpress.XtraGrid.StyleFormatCondition> FormatConditions { get; } = new List<DevExpress.XtraGrid.StyleFormatCondition>();
+        public List<DevExpress.XtraGrid.GridGroupSummaryItem> GroupSummary { get; } = new List<DevExpress.XtraGrid.GridGroupSummaryItem>();
+        public GridOptionsBehavior OptionsBehavior { get; } = new GridOptionsBehavior();
+        public GridOptionsCustomization OptionsCustomization { get; } = new GridOptionsCustomization();
+        public GridOptionsFind OptionsFind { get; } = new GridOptionsFind();
+        public GridOptionsFilter OptionsFilter { get; } = new GridOptionsFilter();
+        public GridOptionsMenu OptionsMenu { get; } = new GridOptionsMenu();
+        public GridOptionsDetail OptionsDetail { get; } = new GridOptionsDetail();
+        public GridOptionsPrint OptionsPrint { get; } = new GridOptionsPrint();
+        public GridOptionsEditForm OptionsEditForm { get; } = new GridOptionsEditForm();
+        public GridOptionsNavigation OptionsNavigation { get; } = new GridOptionsNavigation();
+        public GridOptionsHint OptionsHint { get; } = new GridOptionsHint();
+        public Form CustomizationForm { get; private set; }
+        public void ExpandAllGroups() { }
+        public void CollapseAllGroups() { }
+        public void ShowPrintPreview() { }
+        public void SetUseAdvancedCustomizationForm(bool value) { }
+
+        internal void RaisePopupMenuShowing(Point p)
+        {
+            var e = new PopupMenuShowingEventArgs(new DevExpress.XtraGrid.Menu.GridViewMenu(this), p);
+            PopupMenuShowing?.Invoke(this, e);
+            if (e.Allow && e.Menu != null && e.Menu.Items.Count > 0) e.Menu.ShowPopup(GridControl, p);
+        }
+
+        public event PopupMenuShowingEventHandler PopupMenuShowing;
+        public event RowHeightEventHandler CalcRowHeight;
+        public event RowClickEventHandler RowClick;
+        public event RowIndicatorCustomDrawEventHandler CustomDrawRowIndicator;
+        public event CustomMasterRowEventHandler MasterRowEmpty;
+        public event RowStyleEventHandler RowStyle;
+    }
+
+    public partial class GridOptionsView
+    {
+        public bool EnableAppearanceEvenRow { get; set; }
+        public bool EnableAppearanceOddRow { get; set; }
+        public bool ShowGroupedColumns { get; set; }
+        public bool ShowIndicator { get; set; } = true;
+        public bool ShowFooter { get; set; }
+        public bool RowAutoHeight { get; set; }
+        public bool ShowDetailButtons { get; set; } = true;
+        public DefaultBoolean ShowHorizontalLines { get; set; }
+        public DefaultBoolean ShowVerticalLines { get; set; }
+        public NewItemRowPosition NewItemRowPosition { get; set; }
+    }
+
+    public partial class GridOptionsSelection
+    {
+        public GridMultiSelectMode MultiSelectMode { get; set; }
+    }
+
+    public class GridOptionsBehavior
+    {
+        public bool Editable { get; set; } = true;
+        public bool ReadOnly { get; set; }
+        public bool KeepFocusedRowOnUpdate { get; set; } = true;
+        public bool AutoExpandAllGroups { get; set; }
+        public DefaultBoolean AllowAddRows { get; set; }
+        public DefaultBoolean AllowDeleteRows { get; set; }
+        public EditorShowMode EditorShowMode { get; set; }
+        public GridEditingMode EditingMode { get; set; }
+        public bool AutoPopulateColumns { get; set; } = true;
+        public bool AllowIncrementalSearch { get; set; }
+        public bool CopyToClipboardWithColumnHeaders { get; set; } = true;
+        public bool ImmediateUpdateRowPosition { get; set; } = true;
+    }
+
+    public class GridOptionsCustomization
+    {
+        public bool CustomizationFormSearchBoxVisible { get; set; }
+        public DevExpress.Utils.Controls.SnapMode CustomizationFormSnapMode { get; set; }
+        public bool AllowFilter { get; set; } = true;
+        public bool AllowGroup { get; set; } = true;
+        public bool AllowSort { get; set; } = true;
+        public bool AllowColumnMoving { get; set; } = true;
+        public bool AllowQuickHideColumns { get; set; } = true;
+        public bool AllowRowSizing { get; set; }
+    }
+
+    public class GridOptionsFind
+    {
+        public bool AlwaysVisible { get; set; }
+        public bool ShowFindButton { get; set; } = true;
+        public bool ShowClearButton { get; set; } = true;
+        public bool ShowCloseButton { get; set; } = true;
+        public int FindDelay { get; set; } = 1000;
+        public string FindNullPrompt { get; set; } = "";
+        public DevExpress.XtraEditors.FindMode FindMode { get; set; }
+        public bool HighlightFindResults { get; set; } = true;
+        public bool AllowFindPanel { get; set; } = true;
+    }
+
+    public class GridOptionsFilter
+    {
+        public bool UseNewCustomFilterDialog { get; set; }
+        public DevExpress.XtraEditors.FilterEditorViewMode DefaultFilterEditorView { get; set; }
+        public bool AllowFilterEditor { get; set; } = true;
+        public bool AllowMRUFilterList { get; set; } = true;
+        public bool ShowAllTableValuesInFilterPopup { get; set; }
+        public DevExpress.XtraEditors.FilterControlAllowAggregateEditing FilterEditorAggregateEditing { get; set; }
+    }
+
+    public class GridOptionsMenu { public bool ShowGroupSummaryEditorItem { get; set; } public bool EnableColumnMenu { get; set; } = true; public bool EnableFooterMenu { get; set; } = true; public bool ShowAutoFilterRowItem { get; set; } = true; }
+    public class GridOptionsDetail { public bool EnableMasterViewMode { get; set; } = true; public bool ShowDetailTabs { get; set; } = true; }
+    public class GridOptionsPrint { public bool AutoWidth { get; set; } = true; public bool PrintHeader { get; set; } = true; public bool UsePrintStyles { get; set; } = true; }
+    public class GridOptionsEditForm { public int ColumnCount { get; set; } = 3; public DefaultBoolean ShowOnDoubleClick { get; set; } }
+    public class GridOptionsNavigation { public bool AutoFocusNewRow { get; set; } public bool EnterMoveNextColumn { get; set; } }
+    public class GridOptionsHint { public bool ShowCellHints { get; set; } = true; public bool ShowColumnHeaderHints { get; set; } = true; }
+
+    public enum GridMenuType { Column, Group, Row, User, Summary }
+
+    public class PopupMenuShowingEventArgs : EventArgs
+    {
+        public PopupMenuShowingEventArgs(DevExpress.XtraGrid.Menu.GridViewMenu menu, Point point) { Menu = menu; Point = point; }
+        public DevExpress.XtraGrid.Menu.GridViewMenu Menu { get; set; }
+        public Point Point { get; }
+        public GridMenuType MenuType { get; set; } = GridMenuType.Row;
+        public bool Allow { get; set; } = true;
+        public GridColumn Column => null;
+        public ViewInfo.GridHitInfo HitInfo { get; set; } = new ViewInfo.GridHitInfo();
+    }
+    public delegate void PopupMenuShowingEventHandler(object sender, PopupMenuShowingEventArgs e);
+
+    public class InitNewRowEventArgs : EventArgs { public InitNewRowEventArgs(int rowHandle) { RowHandle = rowHandle; } public int RowHandle { get; } }
+    public delegate void InitNewRowEventHandler(object sender, InitNewRowEventArgs e);
+
+    public class RowHeightEventArgs : EventArgs { public RowHeightEventArgs(int rowHandle) { RowHandle = rowHandle; } public int RowHandle { get; } public int RowHeight { get; set; } }
+    public delegate void RowHeightEventHandler(object sender, RowHeightEventArgs e);
+
+    public class RowClickEventArgs : MouseEventArgs
+    {
+        public RowClickEventArgs(MouseEventArgs me, int rowHandle) : base(me.Button, me.Clicks, me.X, me.Y, me.Delta) { RowHandle = rowHandle; }
+        public int RowHandle { get; }
+        public bool Handled { get; set; }
+    }
+    public delegate void RowClickEventHandler(object sender, RowClickEventArgs e);
+
+    public class RowIndicatorCustomDrawEventArgs : EventArgs { public int RowHandle { get; set; } public bool Handled { get; set; } public Graphics Graphics { get; set; } public Rectangle Bounds { get; set; } }
+    public delegate void RowIndicatorCustomDrawEventHandler(object sender, RowIndicatorCustomDrawEventArgs e);
+
+    public class CustomMasterRowEventArgs : EventArgs
+    {
+        public CustomMasterRowEventArgs(int rowHandle, int relationIndex) { RowHandle = rowHandle; RelationIndex = relationIndex; }
+        public int RowHandle { get; }
+        public int RelationIndex { get; }
+        public bool IsEmpty { get; set; }
+    }
+    public delegate void CustomMasterRowEventHandler(object sender, CustomMasterRowEventArgs e);
+
+    public class RowStyleEventArgs : EventArgs { public int RowHandle { get; set; } public AppearanceObject Appearance { get; } = new AppearanceObject(); public bool HighPriority { get; set; } }
+    public delegate void RowStyleEventHandler(object sender, RowStyleEventArgs e);
+}
+
+namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
+{
+    /// <summary>Where a point lies in a grid view.</summary>
+    public class GridHitInfo
+    {
+        public int RowHandle { get; set; } = -1;
+        public GridColumn Column { get; set; }
+        public bool InRow => RowHandle >= 0;
+        public bool InRowCell => RowHandle >= 0 && Column != null;
+        public bool InColumn { get; set; }
+        public bool InColumnPanel { get; set; }
+        public bool InGroupPanel { get; set; }
+    }
+}
+
+namespace DevExpress.XtraGrid.Menu
+{
+    /// <summary>A grid's context menu.</summary>
+    public class GridViewMenu : DevExpress.Utils.Menu.DXPopupMenu
+    {
+        public GridViewMenu(GridView view) { View = view; }
+        public GridView View { get; }
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.BandedGrid
+{
+    public class BandedGridView : GridView { }
+}
+
+namespace DevExpress.XtraGrid.Views.Layout { public class LayoutView : DevExpress.XtraGrid.Views.Base.ColumnView { } }
+namespace DevExpress.XtraGrid.Views.Tile { public class TileView : DevExpress.XtraGrid.Views.Base.ColumnView { } }
+namespace DevExpress.XtraGrid.Views.Tile.Drawing { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Views.Grid.Drawing { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Views.Grid.Customization { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Repository { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Registrator { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Localization { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Filter { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Export { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Drawing { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Blending { internal class NamespaceMarker { } }
+namespace DevExpress.XtraSearchLookUpEdit.FilterEditor { internal class NamespaceMarker { } }
