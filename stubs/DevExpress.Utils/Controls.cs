@@ -46,8 +46,10 @@ namespace DevExpress.Utils
     }
 
     /// <summary>Images by index, as an image list holds them.</summary>
-    public class ImageCollection : Component
+    public class ImageCollection : Component, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         public ImageCollection() { }
         public ImageCollection(IContainer container) { container?.Add(this); }
         public ImageList.ImageCollection Images => list.Images;
@@ -69,8 +71,10 @@ namespace DevExpress.Utils
     }
 
     /// <summary>SVG images by index; each keeps its SVG text and a plain bitmap for display.</summary>
-    public class SvgImageCollection : Component, IEnumerable<Svg.SvgImage>
+    public class SvgImageCollection : Component, IEnumerable<Svg.SvgImage>, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         readonly List<Svg.SvgImage> images = new List<Svg.SvgImage>();
         readonly Dictionary<string, Svg.SvgImage> byName = new Dictionary<string, Svg.SvgImage>();
         public SvgImageCollection() { }

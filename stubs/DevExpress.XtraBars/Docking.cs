@@ -15,7 +15,7 @@ namespace DevExpress.XtraBars.Docking
     public enum DockVisibility { Visible, Hidden, AutoHide }
 
     /// <summary>Keeps the dock panels of a form; the root panels dock on the form.</summary>
-    public class DockManager : Component
+    public class DockManager : Component, ISupportInitialize
     {
         ContainerControl form;
         public DockManager() { RootPanels = new DockPanelCollection(this); }

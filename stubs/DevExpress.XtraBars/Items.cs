@@ -428,7 +428,7 @@ namespace DevExpress.XtraBars
     public delegate void ItemCancelEventHandler(object sender, ItemCancelEventArgs e);
 
     /// <summary>The shared items and bars of a form.</summary>
-    public class BarManager : Component
+    public class BarManager : Component, ISupportInitialize
     {
         Control form;
         public BarManager() { }
@@ -532,7 +532,7 @@ namespace DevExpress.XtraBars
     }
 
     /// <summary>A context menu of bar items: ShowPopup raises BeforePopup and shows the items' links.</summary>
-    public class PopupMenu : Component
+    public class PopupMenu : Component, ISupportInitialize
     {
         ContextMenuStrip menu;
         public PopupMenu() { }
@@ -586,8 +586,10 @@ namespace DevExpress.XtraBars
     }
 
     /// <summary>Colours and paint styles shared by bars and dock panels.</summary>
-    public class BarAndDockingController : Component
+    public class BarAndDockingController : Component, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         public BarAndDockingController() { }
         public BarAndDockingController(IContainer container) { container?.Add(this); }
         public static BarAndDockingController Default { get; } = new BarAndDockingController();

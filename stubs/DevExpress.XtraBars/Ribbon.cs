@@ -31,7 +31,7 @@ namespace DevExpress.XtraBars.Ribbon
     }
 
     /// <summary>The ribbon: pages as tabs, each showing its groups' items on a tool strip.</summary>
-    public class RibbonControl : Control
+    public class RibbonControl : Control, ISupportInitialize
     {
         readonly TabControl tabs = new TabControl { Dock = DockStyle.Fill };
         readonly ToolStrip quickAccess = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden };

@@ -15,7 +15,7 @@ using DevExpress.XtraEditors.Controls;
 namespace DevExpress.XtraEditors.Repository
 {
     /// <summary>An editor's settings and events.</summary>
-    public class RepositoryItem : Component
+    public class RepositoryItem : Component, ISupportInitialize
     {
         public BaseEdit OwnerEdit { get; internal set; }
         public string Name { get; set; } = "";

@@ -58,8 +58,10 @@ namespace DevExpress.XtraEditors.DXErrorProvider
     }
 
     /// <summary>Checks the rules set on controls; Validate marks the controls whose value breaks its rule.</summary>
-    public class DXValidationProvider : Component
+    public class DXValidationProvider : Component, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         readonly Dictionary<Control, ValidationRuleBase> rules = new Dictionary<Control, ValidationRuleBase>();
         readonly ErrorProvider errors = new ErrorProvider();
         readonly List<Control> invalid = new List<Control>();

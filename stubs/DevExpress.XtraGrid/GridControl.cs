@@ -35,8 +35,10 @@ namespace DevExpress.XtraGrid
         public bool ApplyToRow { get; set; }
     }
 
-    public partial class GridControl : UserControl
+    public partial class GridControl : UserControl, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         internal readonly DataGridView Grid = new DataGridView
         {
             Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
@@ -142,8 +144,10 @@ namespace DevExpress.XtraGrid.Views.Base
 {
     public enum ShowFilterPanelMode { Default, ShowAlways, Never }
 
-    public abstract partial class BaseView : Component
+    public abstract partial class BaseView : Component, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         public string Name { get; set; } = "";
         public GridControl GridControl { get; internal set; }
         public bool IsDisposing { get; private set; }

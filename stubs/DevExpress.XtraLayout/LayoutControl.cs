@@ -19,7 +19,7 @@ namespace DevExpress.XtraLayout
     public enum LayoutMode { Regular, Flow, Table }
 
     /// <summary>The control whose children its items place.</summary>
-    public class LayoutControl : Control
+    public class LayoutControl : Control, ISupportInitialize
     {
         LayoutControlGroup root;
         readonly Dictionary<BaseLayoutItem, Control> labels = new Dictionary<BaseLayoutItem, Control>();
@@ -197,8 +197,10 @@ namespace DevExpress.XtraLayout
     public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 
     /// <summary>An item of a layout: text, size and visibility.</summary>
-    public abstract class BaseLayoutItem : Component
+    public abstract class BaseLayoutItem : Component, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         string text = "";
         LayoutVisibility visibility;
         internal LayoutControl Owner;

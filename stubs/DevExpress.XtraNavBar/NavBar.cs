@@ -14,7 +14,7 @@ namespace DevExpress.XtraNavBar
     public enum NavBarGroupStyle { Default, LargeIconsText, SmallIconsText, LargeIconsList, SmallIconsList, ControlContainer }
     public enum NavBarViewKind { Default, ExplorerBar, NavigationPane, SideBar }
 
-    public class NavBarControl : FlowLayoutPanel
+    public class NavBarControl : FlowLayoutPanel, ISupportInitialize
     {
         bool built;
         public NavBarControl()

@@ -18,7 +18,7 @@ namespace DevExpress.XtraTreeList
     public enum DefaultNodeCheckBoxStyle { Default, Check, Radio }
     public enum DragNodesMode { None, Single, Multiple }
 
-    public class TreeList : Control
+    public class TreeList : Control, ISupportInitialize
     {
         readonly TreeView tree = new TreeView { Dock = DockStyle.Fill, HideSelection = false };
         object dataSource;

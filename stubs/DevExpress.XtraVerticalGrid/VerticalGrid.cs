@@ -12,7 +12,7 @@ namespace DevExpress.XtraVerticalGrid
 {
     public enum LayoutViewStyle { BandsView, SingleRecordView, MultiRecordView }
 
-    public class VGridControlBase : PropertyGrid
+    public class VGridControlBase : PropertyGrid, ISupportInitialize
     {
         public VGridControlBase() { ToolbarVisible = false; HelpVisible = false; }
         public VGridRows Rows { get; } = new VGridRows();
