@@ -47,3 +47,13 @@ namespace DevExpress.XtraRichEdit.Export { internal class NamespaceMarker { } }
 namespace DevExpress.RichEdit.Export { internal class NamespaceMarker { } }
 namespace DevExpress.Office.Printing { internal class NamespaceMarker { } }
 namespace DevExpress.Office.Services { internal class NamespaceMarker { } }
+
+namespace DevExpress.Office.Utils
+{
+    /// <summary>Unit conversions of documents: a document unit is 1/300 inch.</summary>
+    public static class Units
+    {
+        public static float InchesToDocumentsF(float value) => value * 300f;
+        public static float DocumentsToInchesF(float value) => value / 300f;
+    }
+}
