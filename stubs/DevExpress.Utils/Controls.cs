@@ -139,6 +139,15 @@ namespace DevExpress.Utils
 
     public delegate void LayoutAllowEventHandler(object sender, LayoutAllowEventArgs e);
 
+    /// <summary>A saved layout of an older version was loaded.</summary>
+    public class LayoutUpgradeEventArgs : EventArgs
+    {
+        public LayoutUpgradeEventArgs(string previousVersion) { PreviousVersion = previousVersion; }
+        public string PreviousVersion { get; }
+    }
+
+    public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
+
     /// <summary>The image options of an item or button: image, image index or SVG image.</summary>
     public class ImageOptions
     {

@@ -390,7 +390,9 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         internal void RaisePopupMenuShowing(Point p)
         {
-            var e = new PopupMenuShowingEventArgs(new DevExpress.XtraGrid.Menu.GridViewMenu(this), p);
+            var menu = new DevExpress.XtraGrid.Menu.GridViewMenu(this);
+            menu.Init(null);
+            var e = new PopupMenuShowingEventArgs(menu, p);
             PopupMenuShowing?.Invoke(this, e);
             if (e.Allow && e.Menu != null && e.Menu.Items.Count > 0) e.Menu.ShowPopup(GridControl, p);
         }
@@ -541,11 +543,40 @@ namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 namespace DevExpress.XtraGrid.Menu
 {
-    /// <summary>A grid's context menu.</summary>
+    /// <summary>A grid's context menu: CreateItems fills it; its items' clicks reach OnMenuItemClick and OnMenuItemCheckedChanged.</summary>
     public class GridViewMenu : DevExpress.Utils.Menu.DXPopupMenu
     {
         public GridViewMenu(GridView view) { View = view; }
         public GridView View { get; }
+        public void Init(object hitInfo) { Items.Clear(); CreateItems(); }
+        protected virtual void CreateItems() { }
+        protected virtual void OnMenuItemClick(object sender, EventArgs e) { }
+        protected virtual void OnMenuItemCheckedChanged(object sender, EventArgs e) { }
+
+        protected DevExpress.Utils.Menu.DXMenuCheckItem CreateMenuCheckItem(string caption, bool check, Image image, object tag, bool beginGroup)
+        {
+            var item = new DevExpress.Utils.Menu.DXMenuCheckItem(caption, check) { Image = image, Tag = tag, BeginGroup = beginGroup };
+            item.CheckedChanged += OnMenuItemCheckedChanged;
+            item.Click += OnMenuItemClick;
+            return item;
+        }
+
+        protected DevExpress.Utils.Menu.DXMenuItem CreateMenuItem(string caption, Image image, object tag, bool beginGroup)
+        {
+            var item = new DevExpress.Utils.Menu.DXMenuItem(caption) { Image = image, Tag = tag, BeginGroup = beginGroup };
+            item.Click += OnMenuItemClick;
+            return item;
+        }
+
+        /// <summary>Raises the menu's ItemClick for the item; true when a handler took it.</summary>
+        protected bool RaiseClickEvent(object sender, object tag)
+        {
+            var e = new HandledEventArgs();
+            ItemClick?.Invoke(sender, e);
+            return e.Handled;
+        }
+
+        public event HandledEventHandler ItemClick;
     }
 }
 

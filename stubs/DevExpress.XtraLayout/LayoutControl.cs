@@ -193,8 +193,6 @@ namespace DevExpress.XtraLayout
         public bool ShowSaveButton { get; set; } = true;
     }
 
-    public class LayoutUpgradeEventArgs : EventArgs { public LayoutUpgradeEventArgs(string previousVersion) { PreviousVersion = previousVersion; } public string PreviousVersion { get; } }
-    public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 
     /// <summary>An item of a layout: text, size and visibility.</summary>
     public abstract class BaseLayoutItem : Component, ISupportInitialize

@@ -17,7 +17,7 @@ namespace DevExpress.XtraRichEdit.API.Native
 
     public class DocumentRange
     {
-        internal DocumentRange(int start, int length) { Start = new DocumentPosition(start); End = new DocumentPosition(start + length); Length = length; }
+        protected internal DocumentRange(int start, int length) { Start = new DocumentPosition(start); End = new DocumentPosition(start + length); Length = length; }
         public DocumentPosition Start { get; }
         public DocumentPosition End { get; }
         public int Length { get; }
@@ -59,7 +59,7 @@ namespace DevExpress.XtraRichEdit.API.Native
     {
     }
 
-    public class Document
+    public partial class Document
     {
         internal readonly StringBuilder Content = new StringBuilder();
 

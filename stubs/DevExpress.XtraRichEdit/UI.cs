@@ -1,5 +1,8 @@
 // Stand-in for DevExpress.XtraRichEdit.UI (the rich edit control's ribbon pages, groups and items): ribbon
-// pages and groups of the ribbon stand-in; the items are bar buttons that do nothing of their own.
+// pages and groups of the ribbon stand-in; the items are bar buttons that do nothing of their own. Also the
+// Office parts the exporters use: unit conversion, the image URI provider, and HTML text of a document.
+using System;
+using System.Linq;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;
 
@@ -46,7 +49,6 @@ namespace DevExpress.XtraRichEdit.Model { internal class NamespaceMarker { } }
 namespace DevExpress.XtraRichEdit.Export { internal class NamespaceMarker { } }
 namespace DevExpress.RichEdit.Export { internal class NamespaceMarker { } }
 namespace DevExpress.Office.Printing { internal class NamespaceMarker { } }
-namespace DevExpress.Office.Services { internal class NamespaceMarker { } }
 
 namespace DevExpress.Office.Utils
 {
@@ -55,5 +57,40 @@ namespace DevExpress.Office.Utils
     {
         public static float InchesToDocumentsF(float value) => value * 300f;
         public static float DocumentsToInchesF(float value) => value / 300f;
+    }
+}
+
+namespace DevExpress.Office.Services
+{
+    /// <summary>Gives the URI under which an exported document refers to an image.</summary>
+    public interface IUriProvider
+    {
+        string CreateImageUri(string rootUri, DevExpress.Office.Utils.OfficeImage image, string relativeUri);
+        string CreateCssUri(string rootUri, string styleText, string relativeUri);
+    }
+}
+
+namespace DevExpress.Office.Utils
+{
+    /// <summary>An image of a document: the bitmap it holds.</summary>
+    public class OfficeImage
+    {
+        public OfficeImage(System.Drawing.Image image) { NativeImage = image; }
+        public System.Drawing.Image NativeImage { get; }
+    }
+}
+
+namespace DevExpress.XtraRichEdit.API.Native
+{
+    public partial class Document
+    {
+        /// <summary>Replaces the whole text (for documents built on this one).</summary>
+        protected void ReplaceText(string text) => SetText(text);
+        /// <summary>The range's text as HTML paragraphs (images go through the URI provider; this plain document has none).</summary>
+        public string GetHtmlText(DocumentRange range, DevExpress.Office.Services.IUriProvider provider)
+        {
+            var text = Content.ToString(range.Start.ToInt, Math.Min(range.Length, Content.Length - range.Start.ToInt));
+            return "<html><body>" + string.Concat(text.Replace("\r\n", "\n").Split('\n').Select(l => "<p>" + System.Net.WebUtility.HtmlEncode(l) + "</p>")) + "</body></html>";
+        }
     }
 }
