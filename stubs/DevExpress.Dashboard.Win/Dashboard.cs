@@ -46,7 +46,7 @@ namespace DevExpress.DashboardCommon
         public DashboardXpoDataSource(string name) { Name = ComponentName = name; }
         public DevExpress.Xpo.Metadata.XPClassInfo EntityType { get; private set; }
         public DataProcessingMode DataProcessingMode { get; set; }
-        public List<DevExpress.Xpo.ViewProperty> Properties { get; } = new List<DevExpress.Xpo.ViewProperty>();
+        public DevExpress.Xpo.XPObjectSourcePropertiesCollection Properties { get; } = new DevExpress.Xpo.XPObjectSourcePropertiesCollection();
         public void SetEntityType(Type type) => EntityType = DevExpress.Xpo.Metadata.XPClassInfo.Get(type);
     }
 
@@ -71,6 +71,7 @@ namespace DevExpress.DashboardCommon
         public List<Dimension> HiddenDimensions { get; } = new List<Dimension>();
         public IList<Dimension> GetDimensions() => Dimensions.Concat(HiddenDimensions).ToList();
         public IList<Measure> GetMeasures() => Measures.Concat(HiddenMeasures).ToList();
+        public IList<string> GetDataMembers() => GetDimensions().Select(d => d.DataMember).Concat(GetMeasures().Select(m => m.DataMember)).Distinct().ToList();
     }
 
     public class DashboardParameter

@@ -40,11 +40,11 @@ namespace DevExpress.Snap
         public object SpellChecker { get; set; }
         public object MenuManager { get; set; }
         public void LoadDocument(string fileName) { Document.LoadDocument(fileName); DocumentLoaded?.Invoke(this, EventArgs.Empty); }
-        public void CreateNewDocument() { Document.SetContent(""); EmptyDocumentCreated?.Invoke(this, EventArgs.Empty); }
+        public void CreateNewDocument() { Document.SetContent(""); EmptyDocumentCreated?.Invoke(this, new DocumentImportedEventArgs()); }
         public void SaveDocument(string fileName) => Document.SaveDocument(fileName);
         void Show() { showing = true; try { box.Text = Document.Text; } finally { showing = false; } }
         public event EventHandler DocumentLoaded;
-        public event EventHandler EmptyDocumentCreated;
+        public event EventHandler<DocumentImportedEventArgs> EmptyDocumentCreated;
         public event EventHandler<DocumentImportedEventArgs> DocumentImported;
     }
 
@@ -106,6 +106,7 @@ namespace DevExpress.Snap.Core.API
         public SnapFieldCollection Fields { get; }
         public ParameterCollection Parameters { get; } = new ParameterCollection();
         public DataSourceInfoCollection DataSources { get; } = new DataSourceInfoCollection();
+        public CharacterProperties DefaultCharacterProperties { get; } = new CharacterProperties();
         public SnapDocument() { Fields = new SnapFieldCollection(this); }
         public SnapDocumentPosition CaretPosition => new SnapDocumentPosition(Math.Min(CaretOffset, Text.Length));
         public SnapDocumentPosition CreatePosition(int offset) => new SnapDocumentPosition(Math.Max(0, Math.Min(offset, Text.Length)));
@@ -135,6 +136,8 @@ namespace DevExpress.Snap.Core.API
             return m.Value;
         });
     }
+
+    public class CharacterProperties { public string FontName { get; set; } = "Calibri"; public float? FontSize { get; set; } = 11; }
 
     public class SnapDocumentPosition : DocumentPosition { public SnapDocumentPosition(int offset) : base(offset) { } }
 

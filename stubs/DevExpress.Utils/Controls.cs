@@ -33,6 +33,20 @@ namespace DevExpress.Utils
         public WordWrap WordWrap { get; set; }
     }
 
+    public partial class AppearanceObject
+    {
+        public Color BackColor2 { get; set; }
+        public Color BorderColor { get; set; }
+        public System.Drawing.Drawing2D.LinearGradientMode GradientMode { get; set; }
+        public TextOptions TextOptions { get; } = new TextOptions();
+    }
+
+    public partial class AppearanceOptions
+    {
+        public bool UseBorderColor { get; set; }
+        public bool UseTextOptions { get; set; }
+    }
+
     /// <summary>An appearance that the designer keeps with a control.</summary>
     public class SerializableAppearanceObject : AppearanceObject { }
 
@@ -85,6 +99,8 @@ namespace DevExpress.Utils
         public Svg.SvgImage this[string name] => name != null && byName.TryGetValue(name, out var i) ? i : null;
         public void Add(string name, Svg.SvgImage image) { images.Add(image); if (name != null) byName[name] = image; }
         public void Add(Svg.SvgImage image) => images.Add(image);
+        /// <summary>Adds an image by its URI in the image gallery (none of the gallery is here: a plain image).</summary>
+        public void Add(string name, string imageUri) => Add(name, new Svg.SvgImage());
         public Image GetImage(int index) => this[index]?.Render(ImageSize);
         public IEnumerator<Svg.SvgImage> GetEnumerator() => images.GetEnumerator();
         System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => GetEnumerator();
@@ -93,7 +109,7 @@ namespace DevExpress.Utils
     /// <summary>A tooltip of a title and lines of text.</summary>
     public class SuperToolTip
     {
-        public List<BaseToolTipItem> Items { get; } = new List<BaseToolTipItem>();
+        public ToolTipItemCollection Items { get; } = new ToolTipItemCollection();
         public override string ToString() => string.Join(Environment.NewLine, Items.ConvertAll(i => i.Text));
         public void Setup(SuperToolTipSetupArgs args)
         {
@@ -103,7 +119,14 @@ namespace DevExpress.Utils
         }
     }
 
-    public class BaseToolTipItem { public string Text { get; set; } = ""; }
+    public class BaseToolTipItem { public string Text { get; set; } = ""; public int LeftIndent { get; set; } }
+
+    public class ToolTipItemCollection : List<BaseToolTipItem>
+    {
+        public ToolTipItem Add(string text) { var i = new ToolTipItem { Text = text }; Add(i); return i; }
+        public ToolTipTitleItem AddTitle(string text) { var i = new ToolTipTitleItem { Text = text }; Add(i); return i; }
+        public void AddSeparator() => Add(new ToolTipSeparatorItem());
+    }
     public class ToolTipItem : BaseToolTipItem { }
     public class ToolTipTitleItem : ToolTipItem { }
     public class ToolTipSeparatorItem : BaseToolTipItem { }
@@ -112,6 +135,8 @@ namespace DevExpress.Utils
     {
         public ToolTipTitleItem Title { get; } = new ToolTipTitleItem();
         public ToolTipItem Contents { get; } = new ToolTipItem();
+        public ToolTipTitleItem Footer { get; } = new ToolTipTitleItem();
+        public bool ShowFooterSeparator { get; set; }
     }
 
     /// <summary>Shows tooltips for controls: a Windows Forms tooltip.</summary>
@@ -158,7 +183,7 @@ namespace DevExpress.Utils
         public object Images { get; set; }
         public Svg.SvgImage SvgImage { get; set; }
         public Size SvgImageSize { get; set; }
-        public string ImageUri { get; set; }
+        public DxImageUri ImageUri { get; } = new DxImageUri();
         public ImageLocation Location { get; set; }
         public bool AllowGlyphSkinning { get; set; }
         /// <summary>The image to draw: the image, else the SVG image drawn at the given size.</summary>
@@ -166,6 +191,9 @@ namespace DevExpress.Utils
     }
 
     public enum ImageLocation { Default, TopCenter, MiddleLeft, MiddleCenter, MiddleRight }
+
+    /// <summary>The name of an image in DevExpress's image gallery (not here: no image is drawn for it).</summary>
+    public class DxImageUri { public string Uri { get; set; } = ""; public override string ToString() => Uri; }
 }
 
 namespace DevExpress.Utils.Svg
@@ -199,8 +227,9 @@ namespace DevExpress.Utils.Svg
 namespace DevExpress.Utils.Menu
 {
     /// <summary>A menu item: a Windows Forms menu item that raises Click.</summary>
-    public class DXMenuItem
+    public class DXMenuItem : IDisposable
     {
+        public void Dispose() { }
         public DXMenuItem() { }
         public DXMenuItem(string caption) { Caption = caption; }
         public DXMenuItem(string caption, EventHandler click) : this(caption) { if (click != null) Click += click; }

@@ -5,7 +5,7 @@ using System.Drawing;
 namespace DevExpress.Utils
 {
     /// <summary>Colours and font of a painted element.</summary>
-    public class AppearanceObject
+    public partial class AppearanceObject
     {
         public Color BackColor { get; set; }
         public Color ForeColor { get; set; }
@@ -13,7 +13,7 @@ namespace DevExpress.Utils
         public AppearanceOptions Options { get; } = new AppearanceOptions();
     }
 
-    public class AppearanceOptions
+    public partial class AppearanceOptions
     {
         public bool UseBackColor { get; set; }
         public bool UseForeColor { get; set; }

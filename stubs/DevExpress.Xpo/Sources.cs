@@ -46,8 +46,8 @@ namespace DevExpress.Xpo
             set => FixedFilterCriteria = CriteriaOperator.Parse(value);
         }
 
-        public event ResolveSessionEventHandler ResolveSession;
-        public event ResolveSessionEventHandler DismissSession;
+        public event EventHandler<ResolveSessionEventArgs> ResolveSession;
+        public event EventHandler<ResolveSessionEventArgs> DismissSession;
 
         public bool ContainsListCollection => false;
 

@@ -28,6 +28,7 @@ namespace DevExpress.XtraBars.Docking
         public BarAndDockingController Controller { get; set; }
         public BarManager MenuManager { get; set; }
         public DockManagerOptionsLayout OptionsLayout { get; } = new DockManagerOptionsLayout();
+        public string LayoutVersion { get; set; } = "";
         public DockingOptions DockingOptions { get; } = new DockingOptions();
         public int AutoHideSpeed { get; set; }
         public object Images { get; set; }
@@ -84,7 +85,7 @@ namespace DevExpress.XtraBars.Docking
             Width = 200;
             base.Dock = System.Windows.Forms.DockStyle.Left;
             base.Controls.Add(caption);
-            caption.DoubleClick += (s, e) => Expanded = !Expanded;
+            caption.DoubleClick += (s, e) => IsExpanded = !IsExpanded;
         }
 
         public DockManager Manager { get; internal set; }
@@ -105,7 +106,6 @@ namespace DevExpress.XtraBars.Docking
         public CustomHeaderButtonCollection CustomHeaderButtons { get; } = new CustomHeaderButtonCollection();
         public ControlContainer ControlContainer => Controls.OfType<ControlContainer>().FirstOrDefault();
         public bool Tabbed { get; set; }
-        public DefaultBoolean ShowSliding { get; set; }
 
         /// <summary>The side it docks at (the Windows Forms Dock follows).</summary>
         public new DockingStyle Dock
@@ -128,14 +128,14 @@ namespace DevExpress.XtraBars.Docking
             {
                 visibility = value;
                 Visible = value != DockVisibility.Hidden;
-                Expanded = value == DockVisibility.Visible;
+                IsExpanded = value == DockVisibility.Visible;
                 VisibilityChanged?.Invoke(this, new VisibilityChangedEventArgs(this, value));
             }
         }
 
         bool expanded = true;
         Size fullSize;
-        public bool Expanded
+        internal bool IsExpanded
         {
             get => expanded;
             set
@@ -148,7 +148,7 @@ namespace DevExpress.XtraBars.Docking
                     if (e.Cancel) return;
                 }
                 expanded = value;
-                if (value) { if (fullSize != Size.Empty) Size = fullSize; ExpandedPanel?.Invoke(this, new DockPanelEventArgs(this)); }
+                if (value) { if (fullSize != Size.Empty) Size = fullSize; Expanded?.Invoke(this, new DockPanelEventArgs(this)); }
                 else { fullSize = Size; if (dock == DockingStyle.Top || dock == DockingStyle.Bottom) Height = caption.Height; else Width = 24; Collapsed?.Invoke(this, new DockPanelEventArgs(this)); }
             }
         }
@@ -156,21 +156,21 @@ namespace DevExpress.XtraBars.Docking
         public void Show() { Visibility = DockVisibility.Visible; }
         public new void Hide() => Visibility = DockVisibility.Hidden;
         public void HideImmediately() => Hide();
-        public void ShowSlidingPanel() => Expanded = true;
-        public void HideSliding() => Expanded = false;
+        public void ShowSliding() => IsExpanded = true;
+        public void HideSliding() => IsExpanded = false;
         public void Restore() => Visibility = DockVisibility.Visible;
         public void Close() { var e = new DockPanelCancelEventArgs(this); ClosingPanel?.Invoke(this, e); if (!e.Cancel) { Visibility = DockVisibility.Hidden; ClosedPanel?.Invoke(this, new DockPanelEventArgs(this)); } }
         public DockPanel DockTo(DockingStyle style) { Dock = style; return this; }
         public DockPanel AddPanel() => new DockPanel();
 
         public event DockPanelCancelEventHandler Expanding;
-        public event DockPanelEventHandler ExpandedPanel;
+        public event DockPanelEventHandler Expanded;
         public event DockPanelEventHandler Collapsed;
         public event DockPanelCancelEventHandler ClosingPanel;
         public event DockPanelEventHandler ClosedPanel;
         public event VisibilityChangedEventHandler VisibilityChanged;
-        public event CustomButtonEventHandler CustomButtonClick;
-        internal void RaiseCustomButtonClick(CustomHeaderButton b) => CustomButtonClick?.Invoke(this, new ButtonEventArgs(b));
+        public event DevExpress.XtraBars.Docking2010.ButtonEventHandler CustomButtonClick;
+        internal void RaiseCustomButtonClick(CustomHeaderButton b) => CustomButtonClick?.Invoke(this, new DevExpress.XtraBars.Docking2010.ButtonEventArgs(b));
     }
 
     public class DockPanelOptions
@@ -219,8 +219,6 @@ namespace DevExpress.XtraBars.Docking
     public delegate void DockPanelCancelEventHandler(object sender, DockPanelCancelEventArgs e);
     public class VisibilityChangedEventArgs : DockPanelEventArgs { public VisibilityChangedEventArgs(DockPanel panel, DockVisibility v) : base(panel) { Visibility = v; } public DockVisibility Visibility { get; } }
     public delegate void VisibilityChangedEventHandler(object sender, VisibilityChangedEventArgs e);
-    public class ButtonEventArgs : EventArgs { public ButtonEventArgs(CustomHeaderButton button) { Button = button; } public CustomHeaderButton Button { get; } }
-    public delegate void CustomButtonEventHandler(object sender, ButtonEventArgs e);
 }
 
 namespace DevExpress.XtraBars.Docking2010

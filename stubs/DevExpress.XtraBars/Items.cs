@@ -52,7 +52,7 @@ namespace DevExpress.XtraBars
         public bool CausesValidation { get; set; }
         public int MergeOrder { get; set; }
         public bool IsLinkInMenu => false;
-        public IEnumerable<BarItemLink> Links => links;
+        public IList<BarItemLink> Links => links;
         internal readonly List<BarItemLink> links = new List<BarItemLink>();
 
         public virtual string Caption { get => caption; set { caption = value ?? ""; Update(); } }
@@ -289,6 +289,7 @@ namespace DevExpress.XtraBars
         public RepositoryItem Edit { get; set; }
         public int EditWidth { get; set; } = 100;
         public int EditHeight { get; set; }
+        public bool AutoSizeInLayoutControl { get; set; }
         public bool CanOpenEdit { get; set; } = true;
         public BarItemCaptionAlignment CaptionAlignment { get; set; }
         public object EditValue
@@ -372,6 +373,7 @@ namespace DevExpress.XtraBars
         public BarItemLink Add(BarItem item) { var l = new BarItemLink(item); links.Add(l); Change(); return l; }
         public BarItemLink Add(BarItem item, bool beginGroup) { var l = Add(item); l.BeginGroup = beginGroup; return l; }
         public BarItemLink Add(BarItem item, string keyTip) { var l = Add(item); l.KeyTip = keyTip; return l; }
+        public BarItemLink Add(BarItem item, bool beginGroup, string keyTip, string dropDownKeyTip, bool visible) { var l = Add(item, beginGroup); l.KeyTip = keyTip; l.Visible = visible; return l; }
         public void AddRange(BarItem[] items) { foreach (var i in items) links.Add(new BarItemLink(i)); Change(); }
         public BarItemLink Insert(int index, BarItem item) { var l = new BarItemLink(item); links.Insert(index, l); Change(); return l; }
         public void Remove(BarItemLink link) { links.Remove(link); link.Item.links.Remove(link); Change(); }
@@ -445,6 +447,10 @@ namespace DevExpress.XtraBars
         public bool AllowCustomization { get; set; } = true;
         public bool AllowQuickCustomization { get; set; } = true;
         public bool AllowShowToolbarsPopup { get; set; } = true;
+        public bool AllowMoveBarOnToolbar { get; set; } = true;
+        public Font DockWindowTabFont { get; set; }
+        public bool ShowCloseButton { get; set; }
+        public bool ShowShortcutInScreenTips { get; set; } = true;
         public DevExpress.XtraBars.Docking.DockManager DockManager { get; set; }
         public BarManagerOptionsLayout OptionsLayout { get; } = new BarManagerOptionsLayout();
         public List<BarDockControl> DockControls { get; } = new List<BarDockControl>();
@@ -599,5 +605,5 @@ namespace DevExpress.XtraBars
     }
 
     public class BarPaintStyleCollection : List<object> { public object this[string name] => null; }
-    public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; }
+    public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; public Size DefaultGlyphSize { get; set; } = new Size(16, 16); public Size DefaultLargeGlyphSize { get; set; } = new Size(32, 32); }
 }

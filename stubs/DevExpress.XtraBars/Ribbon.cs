@@ -39,6 +39,7 @@ namespace DevExpress.XtraBars.Ribbon
 
         public RibbonControl()
         {
+            Toolbar.Ribbon = this;
             Dock = DockStyle.Top;
             Height = 120;
             Controls.Add(tabs);
@@ -66,6 +67,7 @@ namespace DevExpress.XtraBars.Ribbon
         public RibbonStatusBar StatusBar { get; set; }
         public IComponent ApplicationButtonDropDownControl { get; set; }
         public string ApplicationButtonText { get; set; } = "";
+        public ImageOptions ApplicationButtonImageOptions { get; } = new ImageOptions();
         public DefaultBoolean ShowApplicationButton { get; set; }
         public RibbonControlStyle RibbonStyle { get; set; }
         public ShowPageHeadersMode ShowPageHeadersMode { get; set; }
@@ -234,6 +236,7 @@ namespace DevExpress.XtraBars.Ribbon
 
     public class RibbonQuickAccessToolbar
     {
+        public RibbonControl Ribbon { get; internal set; }
         public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
         public bool ShowCustomizeItem { get; set; } = true;
         public void SaveLayoutToXml(string file) { }
@@ -298,6 +301,7 @@ namespace DevExpress.XtraBars.Ribbon
         public bool Visible { get => visible; set { visible = value; Page?.Owner?.Rebuild(); } }
         public bool Enabled { get; set; } = true;
         public bool AllowTextClipping { get; set; } = true;
+        public SuperToolTip SuperTip { get; set; }
         public bool ShowCaptionButton { get; set; } = true;
         public DefaultBoolean CaptionButtonVisible { get; set; }
         public RibbonPageGroupItemsLayout ItemsLayout { get; set; }

@@ -82,6 +82,8 @@ namespace DevExpress.XtraEditors
         public ToolTipController ToolTipController { get; set; }
         public string ToolTip { get; set; }
         public bool EnterMoveNextControl { get; set; }
+        public object StyleController { get; set; }
+        public object MenuManager { get; set; }
         public SuperToolTip SuperTip { get; set; }
         public string ErrorText { get; set; }
         public bool IsEditorActive => ContainsFocus;
@@ -159,6 +161,7 @@ namespace DevExpress.XtraEditors
         protected override Control CreateInner() => new TextBox { Multiline = true, ScrollBars = ScrollBars.Vertical, AcceptsReturn = true };
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemMemoEdit();
         public new RepositoryItemMemoEdit Properties => (RepositoryItemMemoEdit)base.Properties;
+        public void ScrollToCaret() => ((TextBox)Inner).ScrollToCaret();
         public string[] Lines { get => ((TextBox)Inner).Lines; set => EditValue = string.Join(Environment.NewLine, value); }
     }
 
@@ -506,6 +509,8 @@ namespace DevExpress.XtraEditors
         protected override void ShowValue() => ((PictureBox)Inner).Image = EditValue as Image ?? (EditValue is byte[] b && b.Length > 0 ? Image.FromStream(new System.IO.MemoryStream(b)) : null);
         public event DevExpress.XtraEditors.Events.PopupMenuShowingEventHandler PopupMenuShowing;
         public event ImageEditor.ImageEditorDialogClosedEventHandler ImageEditorDialogClosed;
+        public System.Threading.Tasks.Task LoadAsync(string path) { Image = Image.FromFile(path); return System.Threading.Tasks.Task.CompletedTask; }
+        public void ShowImageEditorDialog() { ImageEditorDialogClosed?.Invoke(this, new ImageEditor.ImageEditorDialogClosedEventArgs(DialogResult.Cancel, Image)); }
         public void LoadImage() { using (var d = new OpenFileDialog()) if (d.ShowDialog() == DialogResult.OK) Image = Image.FromFile(d.FileName); }
     }
 
@@ -569,7 +574,8 @@ namespace DevExpress.XtraEditors
         public SuperToolTip SuperTip { get; set; }
         public new Image Image { get => ImageOptions.Image; set { ImageOptions.Image = value; base.Image = value; } }
         public PaintStyles PaintStyle { get; set; }
-        public DialogResult DialogResultValue => DialogResult;
+        public bool AutoWidthInLayoutControl { get; set; }
+        public string ToolTip { get; set; }
         protected override void OnCreateControl() { base.OnCreateControl(); if (base.Image == null) base.Image = ImageOptions.GetImage(); if (base.Image != null) TextImageRelation = TextImageRelation.ImageBeforeText; }
     }
 
@@ -655,6 +661,7 @@ namespace DevExpress.XtraEditors
         public int Count => items.Count;
         public object this[int index] { get => items[index]; set => items[index] = value; }
         public int Add(object item) => items.Add(item);
+        public int Add(object value, int imageIndex) => items.Add(new ImageListBoxItem(value, imageIndex));
         public void AddRange(object[] list) => items.AddRange(list);
         public void Clear() => items.Clear();
         public void Remove(object item) => items.Remove(item);
@@ -721,6 +728,6 @@ namespace DevExpress.XtraEditors
     }
     public class FormatConditionRuleExpression : FormatConditionRuleBase { public string Expression { get; set; } = ""; }
     public class FormatConditionRuleValue : FormatConditionRuleBase { public FormatCondition Condition { get; set; } public object Value1 { get; set; } public object Value2 { get; set; } public string Expression { get; set; } = ""; }
-    public class FormatConditionRuleDataBar : FormatConditionRuleBase { public FormatConditionValueType MinimumType { get; set; } public FormatConditionValueType MaximumType { get; set; } public decimal Minimum { get; set; } public decimal Maximum { get; set; } }
-    public class FormatConditionRule3ColorScale : FormatConditionRuleBase { public Color MinimumColor { get; set; } public Color MiddleColor { get; set; } public Color MaximumColor { get; set; } }
+    public class FormatConditionRuleDataBar : FormatConditionRuleBase { public FormatConditionValueType MinimumType { get; set; } public FormatConditionValueType MaximumType { get; set; } public decimal Minimum { get; set; } public decimal Maximum { get; set; } public DefaultBoolean AllowNegativeAxis { get; set; } public AppearanceObject AppearanceNegative { get; } = new AppearanceObject(); public bool DrawAxis { get; set; } public bool DrawAxisAtMiddle { get; set; } }
+    public class FormatConditionRule3ColorScale : FormatConditionRuleBase { public Color MinimumColor { get; set; } public Color MiddleColor { get; set; } public Color MaximumColor { get; set; } public decimal Minimum { get; set; } public decimal Middle { get; set; } public decimal Maximum { get; set; } public FormatConditionValueType MinimumType { get; set; } public FormatConditionValueType MiddleType { get; set; } public FormatConditionValueType MaximumType { get; set; } }
 }

@@ -76,7 +76,7 @@ namespace DevExpress.XtraEditors.Repository
         public bool UseSystemPasswordChar { get; set; }
         public CharacterCasing CharacterCasing { get; set; }
         public TextEditStyles TextEditStyle { get; set; }
-        public bool AllowNullInput { get; set; } = true;
+        public DefaultBoolean AllowNullInput { get; set; }
         public DefaultBoolean NullValuePromptShowForEmptyValue { get; set; }
         public string NullValuePrompt { get; set; } = "";
         public bool ShowNullValuePrompt { get; set; }
@@ -154,6 +154,7 @@ namespace DevExpress.XtraEditors.Repository
     {
         public int MaxItemCount { get; set; } = 7;
         public bool AllowRemoveMRUItems { get; set; } = true;
+        public ResizeMode PopupResizeMode { get; set; }
     }
 
     public class RepositoryItemImageComboBox : RepositoryItemComboBox
@@ -206,8 +207,10 @@ namespace DevExpress.XtraEditors.Repository
 
     public enum TimeEditStyle { SpinButtons, TouchUI }
 
-    public class RepositoryItemTimeSpanEdit : RepositoryItemTextEdit
+    public class RepositoryItemTimeSpanEdit : RepositoryItemButtonEdit
     {
+        public int MinMinutes { get; set; }
+        public TimeEditStyle TimeEditStyle { get; set; }
         public override object ParseEditValue(string text) => TimeSpan.TryParse(text, out var t) ? (object)t : null;
         public bool AllowEditDays { get; set; } = true;
     }
@@ -280,6 +283,9 @@ namespace DevExpress.XtraEditors.Repository
         public bool ShowMRUButton { get; set; }
         public FindMode FindDelay_Mode { get; set; }
         public int FindDelay { get; set; } = 1000;
+        public Control Client { get; set; }
+        public string SearchByCaptions { get; set; } = "";
+        public string SearchByMembers { get; set; } = "";
     }
 
     /// <summary>A lookup's list: DataSource with DisplayMember and ValueMember.</summary>
@@ -351,6 +357,7 @@ namespace DevExpress.XtraEditors.Repository
         public int Maximum { get; set; } = 10;
         public int SmallChange { get; set; } = 1;
         public int LargeChange { get; set; } = 5;
+        public TickStyle TickStyle { get; set; } = TickStyle.BottomRight;
     }
 
     public class RepositoryItemZoomTrackBar : RepositoryItemTrackBar

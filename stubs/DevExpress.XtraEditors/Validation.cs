@@ -148,3 +148,15 @@ namespace DevExpress.XtraTab
     }
     public delegate void TabPageChangedEventHandler(object sender, TabPageChangedEventArgs e);
 }
+
+namespace DevExpress.XtraSplashScreen
+{
+    using System;
+
+    public partial class SplashScreenManager
+    {
+        /// <summary>The type of the form shown now.</summary>
+        public Type ActiveSplashFormTypeInfo => form?.GetType();
+        public void CloseWaitForm() => CloseForm(false);
+    }
+}

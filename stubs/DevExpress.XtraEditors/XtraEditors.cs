@@ -42,7 +42,7 @@ namespace DevExpress.XtraSplashScreen
     using DevExpress.XtraWaitForm;
 
     /// <summary>Shows one wait or splash form at a time, owned by the parent form.</summary>
-    public class SplashScreenManager
+    public partial class SplashScreenManager
     {
         readonly Form form;
         SplashScreenManager(Form form) { this.form = form; }

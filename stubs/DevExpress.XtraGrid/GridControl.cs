@@ -27,7 +27,7 @@ namespace DevExpress.XtraGrid
         }
     }
 
-    public class GridFormatRule
+    public partial class GridFormatRule
     {
         public GridColumn Column { get; set; }
         public AppearanceDefault Appearance { get; set; }
@@ -106,12 +106,12 @@ namespace DevExpress.XtraGrid.Columns
         public bool AllowEdit { get; set; } = true;
     }
 
-    public class OptionsColumnFilter
+    public partial class OptionsColumnFilter
     {
         public AutoFilterCondition AutoFilterCondition { get; set; }
     }
 
-    public class ColumnFilterInfo
+    public partial class ColumnFilterInfo
     {
         public ColumnFilterInfo(string filterString) { FilterString = filterString ?? ""; }
         public string FilterString { get; }
@@ -149,7 +149,7 @@ namespace DevExpress.XtraGrid.Views.Base
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }
         public string Name { get; set; } = "";
-        public GridControl GridControl { get; internal set; }
+        public GridControl GridControl { get; set; }
         public bool IsDisposing { get; private set; }
         protected override void Dispose(bool disposing) { IsDisposing = true; base.Dispose(disposing); }
         public T CastTo<T>() where T : BaseView => (T)this;
@@ -260,7 +260,7 @@ namespace DevExpress.XtraGrid.Views.Base
         }
     }
 
-    public class OptionsLayoutGrid : OptionsLayoutBase
+    public partial class OptionsLayoutGrid : OptionsLayoutBase
     {
         public OptionsLayoutColumns Columns { get; } = new OptionsLayoutColumns();
     }
@@ -308,6 +308,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public AppearanceObject SelectedRow { get; } = new AppearanceObject();
         public AppearanceObject HideSelectionRow { get; } = new AppearanceObject();
         public AppearanceObject FocusedRow { get; } = new AppearanceObject();
+        public AppearanceObject Row { get; } = new AppearanceObject();
     }
 }
 

@@ -92,7 +92,7 @@ namespace DevExpress.XtraEditors.Repository
     {
         GridView view;
         public GridView View { get => view ?? (view = new GridView()); set => view = value; }
-        public GridView PopupView => View;
+        public GridView PopupView { get => View; set => View = value; }
         public GridLookUpSearchMode SearchMode { get; set; }
         public bool AutoComplete { get; set; }
         public bool ShowClearButton { get; set; } = true;

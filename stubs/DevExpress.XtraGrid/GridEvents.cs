@@ -46,7 +46,7 @@ namespace DevExpress.XtraGrid
             Grid.CellDoubleClick += (s, a) => (MainView as ColumnView)?.RaiseDoubleClick();
             Grid.CellClick += (s, a) => (MainView as ColumnView)?.RaiseClick();
             Grid.KeyDown += (s, a) => { ProcessGridKey?.Invoke(this, a); OnKeyDown(a); (MainView as ColumnView)?.RaiseKeyDown(a); };
-            Grid.KeyUp += (s, a) => { OnKeyUp(a); (MainView as ColumnView)?.RaiseKeyUp(a); };
+            Grid.KeyUp += (s, a) => { OnKeyUp(a); (MainView as ColumnView)?.RaiseKeyUp(a); MainView?.RaiseBaseKeyUp(a); };
             Grid.CellValueChanged += (s, a) => (MainView as ColumnView)?.RaiseCellValueChanged(a.RowIndex, a.ColumnIndex);
             Grid.RowsAdded += (s, a) => (MainView as ColumnView)?.RaiseRowCountChanged();
             Grid.RowsRemoved += (s, a) => (MainView as ColumnView)?.RaiseRowCountChanged();
@@ -156,9 +156,11 @@ namespace DevExpress.XtraGrid.Columns
     public class GridColumnSortInfoCollection : List<GridColumnSortInfo>
     {
         public void ClearAndAddRange(GridColumnSortInfo[] sortInfos) { Clear(); AddRange(sortInfos); }
+        public GridColumnSortInfo Add(GridColumn column, DevExpress.Data.ColumnSortOrder sortOrder) { var i = new GridColumnSortInfo(column, sortOrder); Add(i); return i; }
         public void ClearAndAddRange(GridColumnSortInfo[] sortInfos, int groupCount) => ClearAndAddRange(sortInfos);
         public void AddRange(GridColumnSortInfo[] sortInfos) => base.AddRange(sortInfos);
         public int GroupCount { get; set; }
+        public DevExpress.XtraGrid.Views.Base.ColumnView View { get; internal set; }
     }
 }
 
@@ -214,8 +216,8 @@ namespace DevExpress.XtraGrid.Views.Base
         public bool PostEditor() => true;
         public bool UpdateCurrentRow() => true;
         public void AddNewRow() => InitNewRow?.Invoke(this, new DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(RowCount));
-        public void SaveLayoutToXml(string file) { using (var s = System.IO.File.Create(file)) SaveLayoutToStream(s); }
-        public void RestoreLayoutFromXml(string file) { if (System.IO.File.Exists(file)) using (var s = System.IO.File.OpenRead(file)) RestoreLayoutFromStream(s); }
+        public void SaveLayoutToXml(string file, OptionsLayoutBase options = null) { using (var s = System.IO.File.Create(file)) SaveLayoutToStream(s, options); }
+        public void RestoreLayoutFromXml(string file, OptionsLayoutBase options = null) { if (System.IO.File.Exists(file)) using (var s = System.IO.File.OpenRead(file)) RestoreLayoutFromStream(s, options); }
         public void SaveLayoutToRegistry(string path) { }
         public void RestoreLayoutFromRegistry(string path) { }
         public void ShowFilterEditor(GridColumn column) { }
@@ -227,7 +229,7 @@ namespace DevExpress.XtraGrid.Views.Base
         internal void RaiseDoubleClick() => DoubleClick?.Invoke(this, EventArgs.Empty);
         internal void RaiseClick() => Click?.Invoke(this, EventArgs.Empty);
         internal void RaiseKeyDown(KeyEventArgs e) => KeyDown?.Invoke(this, e);
-        internal void RaiseKeyUp(KeyEventArgs e) => KeyUp?.Invoke(this, e);
+        internal void RaiseKeyUp(KeyEventArgs e) { }
         internal void RaiseCellValueChanged(int row, int column) => CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(row, null, GetRowCellValue(row, GridControl.Grid.Columns[column].DataPropertyName)));
         internal void RaiseRowCountChanged() => RowCountChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
@@ -239,7 +241,6 @@ namespace DevExpress.XtraGrid.Views.Base
         public event EventHandler DoubleClick;
         public event EventHandler Click;
         public event KeyEventHandler KeyDown;
-        public event KeyEventHandler KeyUp;
         public event KeyPressEventHandler KeyPress;
         public event CellValueChangedEventHandler CellValueChanged;
         public event CellValueChangedEventHandler CellValueChanging;
@@ -365,13 +366,13 @@ namespace DevExpress.XtraGrid.Views.Grid
         public GridView() { }
         public GridView(GridControl grid) { grid?.ViewCollection.Add(this); }
         public DrawFocusRectStyle FocusRectStyle { get; set; }
-        public int GroupCount => 0;
+        public int GroupCount { get; set; }
         public bool IsDetailView => false;
         public int RowHeight { get; set; } = -1;
         public int TopRowIndex { get; set; }
         public Rectangle CustomizationFormBounds { get; set; }
         public List<DevExpress.XtraGrid.StyleFormatCondition> FormatConditions { get; } = new List<DevExpress.XtraGrid.StyleFormatCondition>();
-        public List<DevExpress.XtraGrid.GridGroupSummaryItem> GroupSummary { get; } = new List<DevExpress.XtraGrid.GridGroupSummaryItem>();
+        public List<DevExpress.XtraGrid.GridSummaryItem> GroupSummary { get; } = new List<DevExpress.XtraGrid.GridSummaryItem>();
         public GridOptionsBehavior OptionsBehavior { get; } = new GridOptionsBehavior();
         public GridOptionsCustomization OptionsCustomization { get; } = new GridOptionsCustomization();
         public GridOptionsFind OptionsFind { get; } = new GridOptionsFind();
@@ -386,7 +387,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public void ExpandAllGroups() { }
         public void CollapseAllGroups() { }
         public void ShowPrintPreview() { }
-        public void SetUseAdvancedCustomizationForm(bool value) { }
+        public void SetUseAdvancedCustomizationForm(DefaultBoolean value = DefaultBoolean.Default) { }
 
         internal void RaisePopupMenuShowing(Point p)
         {
@@ -424,7 +425,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public GridMultiSelectMode MultiSelectMode { get; set; }
     }
 
-    public class GridOptionsBehavior
+    public partial class GridOptionsBehavior
     {
         public bool Editable { get; set; } = true;
         public bool ReadOnly { get; set; }
@@ -452,7 +453,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool AllowRowSizing { get; set; }
     }
 
-    public class GridOptionsFind
+    public partial class GridOptionsFind
     {
         public bool AlwaysVisible { get; set; }
         public bool ShowFindButton { get; set; } = true;
@@ -465,7 +466,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool AllowFindPanel { get; set; } = true;
     }
 
-    public class GridOptionsFilter
+    public partial class GridOptionsFilter
     {
         public bool UseNewCustomFilterDialog { get; set; }
         public DevExpress.XtraEditors.FilterEditorViewMode DefaultFilterEditorView { get; set; }
@@ -475,10 +476,10 @@ namespace DevExpress.XtraGrid.Views.Grid
         public DevExpress.XtraEditors.FilterControlAllowAggregateEditing FilterEditorAggregateEditing { get; set; }
     }
 
-    public class GridOptionsMenu { public bool ShowGroupSummaryEditorItem { get; set; } public bool EnableColumnMenu { get; set; } = true; public bool EnableFooterMenu { get; set; } = true; public bool ShowAutoFilterRowItem { get; set; } = true; }
-    public class GridOptionsDetail { public bool EnableMasterViewMode { get; set; } = true; public bool ShowDetailTabs { get; set; } = true; }
-    public class GridOptionsPrint { public bool AutoWidth { get; set; } = true; public bool PrintHeader { get; set; } = true; public bool UsePrintStyles { get; set; } = true; }
-    public class GridOptionsEditForm { public int ColumnCount { get; set; } = 3; public DefaultBoolean ShowOnDoubleClick { get; set; } }
+    public partial class GridOptionsMenu { public bool ShowGroupSummaryEditorItem { get; set; } public bool EnableColumnMenu { get; set; } = true; public bool EnableFooterMenu { get; set; } = true; public bool ShowAutoFilterRowItem { get; set; } = true; }
+    public partial class GridOptionsDetail { public bool EnableMasterViewMode { get; set; } = true; public bool ShowDetailTabs { get; set; } = true; }
+    public partial class GridOptionsPrint { public bool AutoWidth { get; set; } = true; public bool PrintHeader { get; set; } = true; public bool UsePrintStyles { get; set; } = true; }
+    public partial class GridOptionsEditForm { public int ColumnCount { get; set; } = 3; public DefaultBoolean ShowOnDoubleClick { get; set; } }
     public class GridOptionsNavigation { public bool AutoFocusNewRow { get; set; } public bool EnterMoveNextColumn { get; set; } }
     public class GridOptionsHint { public bool ShowCellHints { get; set; } = true; public bool ShowColumnHeaderHints { get; set; } = true; }
 

@@ -19,7 +19,7 @@ namespace DevExpress.XtraLayout
     public enum LayoutMode { Regular, Flow, Table }
 
     /// <summary>The control whose children its items place.</summary>
-    public class LayoutControl : Control, ISupportInitialize
+    public class LayoutControl : ContainerControl, ISupportInitialize
     {
         LayoutControlGroup root;
         readonly Dictionary<BaseLayoutItem, Control> labels = new Dictionary<BaseLayoutItem, Control>();
@@ -32,7 +32,6 @@ namespace DevExpress.XtraLayout
 
         public LayoutControlGroup Root { get => root; set { root = value; if (value != null) value.SetOwner(this); PerformLayout(); } }
         public bool AllowCustomization { get; set; } = true;
-        public bool AutoScroll { get; set; }
         public string LayoutVersion { get; set; } = "";
         public LayoutControlOptionsView OptionsView { get; } = new LayoutControlOptionsView();
         public LayoutControlOptionsFocus OptionsFocus { get; } = new LayoutControlOptionsFocus();
@@ -42,6 +41,7 @@ namespace DevExpress.XtraLayout
         public List<BaseLayoutItem> HiddenItems { get; } = new List<BaseLayoutItem>();
         public IEnumerable<BaseLayoutItem> Items => root == null ? Enumerable.Empty<BaseLayoutItem>() : root.AllItems();
         public object MenuManager { get; set; }
+        public AutoSizeMode AutoSizeMode { get; set; }
         public LayoutControlItem GetItemByControl(Control control) => Items.OfType<LayoutControlItem>().FirstOrDefault(i => i.Control == control);
         public BaseLayoutItem GetItemByName(string name) => Items.FirstOrDefault(i => i.Name == name);
         public LayoutControlGroup AddGroup(string text) => root.AddGroup(text);
@@ -256,6 +256,8 @@ namespace DevExpress.XtraLayout
         public TextAlignModeItem TextAlignMode { get; set; }
         public int TextToControlDistance { get; set; }
         public bool ShowInCustomizationForm { get; set; } = true;
+        public void Update() => Owner?.ItemChanged();
+        public event EventHandler DoubleClick;
         internal override void SetOwner(LayoutControl owner) { base.SetOwner(owner); if (control != null && owner != null && control.Parent == null) owner.Controls.Add(control); }
     }
 

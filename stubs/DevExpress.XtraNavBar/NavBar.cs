@@ -59,14 +59,14 @@ namespace DevExpress.XtraNavBar
                 foreach (var link in g.ItemLinks.Where(l => l.Item.Visible))
                 {
                     var label = new LinkLabel { Text = link.Item.Caption, AutoSize = true, Tag = link, Margin = new Padding(12, 2, 3, 2) };
-                    label.LinkClicked += (s, e) => Click(link);
+                    label.LinkClicked += (s, e) => ClickLink(link);
                     Controls.Add(label);
                 }
             }
             ResumeLayout();
         }
 
-        void Click(NavBarItemLink link)
+        internal void ClickLink(NavBarItemLink link)
         {
             if (LinkSelectionMode != LinkSelectionModeType.None) SelectedLink = link;
             var e = new NavBarLinkEventArgs(link);
@@ -100,8 +100,8 @@ namespace DevExpress.XtraNavBar
 
     public class NavBarGroup : Component
     {
-        public NavBarGroup() { }
-        public NavBarGroup(string caption) { Caption = caption; }
+        public NavBarGroup() { ItemLinks = new NavBarItemLinkCollection { Owner = this }; }
+        public NavBarGroup(string caption) : this() { Caption = caption; }
         internal NavBarControl Owner;
         public string Name { get; set; } = "";
         public string Caption { get; set; } = "";
@@ -110,9 +110,10 @@ namespace DevExpress.XtraNavBar
         public object Tag { get; set; }
         public NavBarGroupStyle GroupStyle { get; set; }
         public int GroupClientHeight { get; set; }
+        public SuperToolTip SuperTip { get; set; }
         public NavBarGroupControlContainer ControlContainer { get; set; }
         public ImageOptions ImageOptions { get; } = new ImageOptions();
-        public NavBarItemLinkCollection ItemLinks { get; } = new NavBarItemLinkCollection();
+        public NavBarItemLinkCollection ItemLinks { get; }
         public NavBarItemLink AddItem() { var i = new NavBarItem(); Owner?.Items.Add(i); return ItemLinks.Add(i); }
         public NavBarControl NavBar => Owner;
     }
@@ -148,11 +149,14 @@ namespace DevExpress.XtraNavBar
         public string Caption => Item.Caption;
         public string ItemName => Item.Name;
         public bool Visible => Item.Visible;
+        /// <summary>Clicks the link as the user would.</summary>
+        public void PerformClick() => (Group?.NavBar)?.ClickLink(this);
     }
 
     public class NavBarItemLinkCollection : List<NavBarItemLink>
     {
-        public NavBarItemLink Add(NavBarItem item) { var l = new NavBarItemLink(item); Add(l); return l; }
+        internal NavBarGroup Owner;
+        public NavBarItemLink Add(NavBarItem item) { var l = new NavBarItemLink(item) { Group = Owner }; Add(l); return l; }
         public void AddRange(NavBarItemLink[] links) => base.AddRange(links);
     }
 

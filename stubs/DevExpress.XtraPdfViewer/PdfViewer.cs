@@ -21,6 +21,8 @@ namespace DevExpress.XtraPdfViewer
         public float ZoomFactor { get; set; } = 100;
         public PdfNavigationPaneVisibility NavigationPaneVisibility { get; set; }
         public bool ReadOnly { get; set; }
+        public bool DetachStreamAfterLoadComplete { get; set; }
+        public int PasswordAttemptsLimit { get; set; } = 3;
         public object MenuManager { get; set; }
         public void LoadDocument(string path) { using (var s = File.OpenRead(path)) LoadDocument(s); DocumentFilePath = path; Show(Path.GetFileName(path)); }
         public void LoadDocument(Stream stream)

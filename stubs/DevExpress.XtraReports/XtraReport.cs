@@ -24,7 +24,7 @@ namespace DevExpress.XtraReports
 
 namespace DevExpress.XtraReports.UI
 {
-    public class XtraReport : Component
+    public partial class XtraReport : Component
     {
         List<string> document;
 

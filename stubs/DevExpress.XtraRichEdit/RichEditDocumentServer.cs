@@ -90,7 +90,7 @@ namespace DevExpress.XtraRichEdit
     }
 
     /// <summary>The rich-text editor: a Windows Forms text box over the same plain-text document.</summary>
-    public class RichEditControl : TextBox
+    public partial class RichEditControl : TextBox
     {
         readonly RichEditDocumentServer server = new RichEditDocumentServer();
 

@@ -94,3 +94,14 @@ namespace DevExpress.XtraRichEdit.API.Native
         }
     }
 }
+
+namespace DevExpress.XtraRichEdit
+{
+    public partial class RichEditControl
+    {
+        /// <summary>The view shown now (the simple view; the text box has no page layout).</summary>
+        public RichEditView ActiveView => Views.SimpleView;
+        public object SpellChecker { get; set; }
+        public void CreateNewDocument() => Text = "";
+    }
+}

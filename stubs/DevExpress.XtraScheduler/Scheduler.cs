@@ -156,6 +156,14 @@ namespace DevExpress.XtraScheduler
         public List<TimeRuler> TimeRulers { get; } = new List<TimeRuler>();
         public AppointmentDisplayOptions AppointmentDisplayOptions { get; } = new AppointmentDisplayOptions();
         public string DisplayName { get; set; } = "";
+        public TimeOfDayInterval WorkTime { get; set; } = new TimeOfDayInterval(TimeSpan.FromHours(8), TimeSpan.FromHours(17));
+    }
+
+    public class TimeOfDayInterval
+    {
+        public TimeOfDayInterval(TimeSpan start, TimeSpan end) { Start = start; End = end; }
+        public TimeSpan Start { get; set; }
+        public TimeSpan End { get; set; }
     }
 
     public class AppointmentDisplayOptions { public AppointmentSnapToCellsMode SnapToCellsMode { get; set; } }
@@ -165,7 +173,8 @@ namespace DevExpress.XtraScheduler
     public class FullWeekView : DayView { }
     public class WeekView : SchedulerViewBase { }
     public class MonthView : SchedulerViewBase { }
-    public class TimelineView : SchedulerViewBase { }
+    public class TimelineView : SchedulerViewBase { public List<TimeScale> Scales { get; } = new List<TimeScale> { new TimeScale(TimeSpan.FromDays(1)), new TimeScale(TimeSpan.FromHours(1)) }; }
+    public class TimeScale { public TimeScale(TimeSpan span) { TimeSpan = span; } public TimeSpan TimeSpan { get; } public bool Enabled { get; set; } = true; public bool Visible { get; set; } = true; }
     public class GanttView : TimelineView { }
     public class AgendaView : SchedulerViewBase { }
     public class YearView : SchedulerViewBase { }
@@ -226,7 +235,13 @@ namespace DevExpress.XtraScheduler
         }
         void Changed(object s, EventArgs e) => Fill();
         public DateTime Start { get => start; set { start = value; Fill(); } }
-        public SchedulerViewType ActiveViewType { get; set; }
+        SchedulerViewType viewType;
+        public SchedulerViewType ActiveViewType { get => viewType; set { viewType = value; ActiveViewChanged?.Invoke(this, EventArgs.Empty); } }
+        public DayView DayView => Views.DayView;
+        public WorkWeekView WorkWeekView => Views.WorkWeekView;
+        public FullWeekView FullWeekView => Views.FullWeekView;
+        public TimelineView TimelineView => Views.TimelineView;
+        public GanttView GanttView => Views.GanttView;
         public SchedulerViewBase ActiveView => Views.Of(ActiveViewType);
         public SchedulerViewRepository Views { get; } = new SchedulerViewRepository();
         public SchedulerGroupType GroupType { get; set; }
@@ -263,14 +278,16 @@ namespace DevExpress.XtraScheduler
         public event InplaceEditorEventHandler InplaceEditorShowing;
         public event PopupMenuShowingEventHandler PopupMenuShowing;
         public event EventHandler SelectionChanged;
+        public event EventHandler ActiveViewChanged;
     }
 
     public class AppointmentEventArgs : EventArgs { public AppointmentEventArgs(Appointment a) { Appointment = a; } public Appointment Appointment { get; } }
     public class AppointmentOperationEventArgs : AppointmentEventArgs { public AppointmentOperationEventArgs(Appointment a) : base(a) { } public bool Allow { get; set; } = true; }
     public delegate void AppointmentOperationEventHandler(object sender, AppointmentOperationEventArgs e);
-    public class AppointmentFormEventArgs : AppointmentEventArgs { public AppointmentFormEventArgs(Appointment a) : base(a) { } public bool Handled { get; set; } public DialogResult DialogResult { get; set; } }
+    public class AppointmentFormEventArgs : AppointmentEventArgs { public AppointmentFormEventArgs(Appointment a) : base(a) { } public bool Handled { get; set; } public DialogResult DialogResult { get; set; } public DevExpress.Utils.Commands.CommandSourceType CommandSourceType { get; set; } }
     public delegate void AppointmentFormEventHandler(object sender, AppointmentFormEventArgs e);
-    public class InplaceEditorEventArgs : AppointmentEventArgs { public InplaceEditorEventArgs(Appointment a) : base(a) { } public bool Handled { get; set; } public object InplaceEditor { get; set; } }
+    public class InplaceEditorEventArgs : AppointmentEventArgs { public InplaceEditorEventArgs(Appointment a) : base(a) { SchedulerInplaceEditorEventArgs = new SchedulerInplaceEditorEventArgs(); } public bool Handled { get; set; } public object InplaceEditor { get; set; } public SchedulerInplaceEditorEventArgs SchedulerInplaceEditorEventArgs { get; } }
+    public class SchedulerInplaceEditorEventArgs : EventArgs { public bool Handled { get; set; } }
     public delegate void InplaceEditorEventHandler(object sender, InplaceEditorEventArgs e);
     public class PersistentObjectsEventArgs : EventArgs { public PersistentObjectsEventArgs(IList objects) { Objects = objects; } public IList Objects { get; } }
     public delegate void PersistentObjectsEventHandler(object sender, PersistentObjectsEventArgs e);

@@ -29,6 +29,7 @@ namespace DevExpress.XtraScheduler.UI
     public class SchedulerCommandBarItem : BarButtonItem
     {
         public SchedulerControl Control { get; set; }
+        public LinkPersistInfoCollection LinksPersistInfo { get; } = new LinkPersistInfoCollection();
         public SchedulerCommandBarItem() { ItemClick += (s, e) => { if (Control != null) Execute(Control); }; }
         protected virtual void Execute(SchedulerControl scheduler) { }
     }
@@ -60,7 +61,7 @@ namespace DevExpress.XtraScheduler.UI
     public class GroupByNoneItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.None; }
     public class GroupByResourceItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.Resource; }
     public class SwitchTimeScalesItem : SchedulerCommandBarItem { }
-    public class ChangeScaleWidthItem : BarEditItem { }
+    public class ChangeScaleWidthItem : BarEditItem { public bool UseCommandCaption { get; set; } }
     public class SwitchTimeScalesCaptionItem : SchedulerCommandBarItem { }
     public class SwitchCompressWeekendItem : SchedulerCommandBarItem { }
     public class SwitchShowWorkTimeOnlyItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.ActiveView.ShowWorkTimeOnly = !s.ActiveView.ShowWorkTimeOnly; }
@@ -106,6 +107,8 @@ namespace DevExpress.XtraScheduler.UI
         public override object ParseEditValue(string text) => TimeSpan.TryParse(text, out var t) ? (object)t : null;
     }
 
+    public class RepositoryItemResourcesComboBox : RepositoryItemComboBox { public SchedulerControl SchedulerControl { get; set; } }
+
     public class RepositoryItemDayOfWeek : RepositoryItemImageComboBox
     {
         public RepositoryItemDayOfWeek() { Items.AddEnum(typeof(DayOfWeek)); }
@@ -114,7 +117,9 @@ namespace DevExpress.XtraScheduler.UI
     /// <summary>A combo box of the scheduler's resources.</summary>
     public class ResourcesComboBoxControl : ComboBoxEdit
     {
-        public SchedulerControl SchedulerControl { get; set; }
+        protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemResourcesComboBox();
+        public new RepositoryItemResourcesComboBox Properties => (RepositoryItemResourcesComboBox)base.Properties;
+        public SchedulerControl SchedulerControl { get => Properties.SchedulerControl; set => Properties.SchedulerControl = value; }
     }
 
     /// <summary>A checked list of the scheduler's resources.</summary>

@@ -24,6 +24,7 @@ namespace DevExpress.XtraTreeList
         object dataSource;
         public TreeList()
         {
+            Nodes = new TreeListNodes(this, null);
             Controls.Add(tree);
             tree.DoubleClick += (s, e) => OnDoubleClick(e);
             tree.AfterSelect += (s, e) => FocusedNodeChanged?.Invoke(this, EventArgs.Empty);
@@ -46,7 +47,15 @@ namespace DevExpress.XtraTreeList
         public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
         public IEnumerable<TreeListNode> Selection => tree.SelectedNode?.Tag is TreeListNode n ? new[] { n } : new TreeListNode[0];
         public TreeListNode FocusedNode { get => tree.SelectedNode?.Tag as TreeListNode; set => tree.SelectedNode = value?.View; }
-        public List<TreeListNode> Nodes { get; } = new List<TreeListNode>();
+        public TreeListNodes Nodes { get; }
+        public object MenuManager { get; set; }
+        public object SelectImageList { get; set; }
+        public object StateImageList { get; set; }
+        public TreeListOptionsMenu OptionsMenu { get; } = new TreeListOptionsMenu();
+        public void SelectNode(TreeListNode node) => FocusedNode = node;
+        public void BeginUnboundLoad() => tree.BeginUpdate();
+        /// <summary>Shows the nodes added without a data source.</summary>
+        public void EndUnboundLoad() { tree.Nodes.Clear(); foreach (var n in Nodes) tree.Nodes.Add(n.CreateView()); tree.EndUpdate(); }
         public object GetDataRecordByNode(TreeListNode node) => node?.Record;
         public List<TreeListNode> GetAllCheckedNodes() => AllNodes(Nodes).Where(n => n.Checked).ToList();
         public void ExpandAll() => tree.ExpandAll();
@@ -76,7 +85,7 @@ namespace DevExpress.XtraTreeList
             foreach (var n in nodes)
             {
                 var parentKey = Value(n.Record, ParentFieldName);
-                if (parentKey != null && byKey.TryGetValue(parentKey, out var parent) && parent != n) { parent.Nodes.Add(n); n.ParentNode = parent; }
+                if (parentKey != null && byKey.TryGetValue(parentKey, out var parent) && parent != n) parent.Nodes.Add(n);
                 else Nodes.Add(n);
             }
             foreach (var n in Nodes) tree.Nodes.Add(n.CreateView());
@@ -94,7 +103,8 @@ namespace DevExpress.XtraTreeList
         public event EventHandler AfterCheckNode;
     }
 
-    public class TreeListOptionsView { public bool ShowIndicator { get; set; } = true; public bool EnableAppearanceEvenRow { get; set; } public bool EnableAppearanceOddRow { get; set; } public DefaultNodeCheckBoxStyle CheckBoxStyle { get; set; } public bool ShowCheckBoxes { get; set; } public bool ShowColumns { get; set; } = true; public bool ShowHorzLines { get; set; } = true; public bool ShowVertLines { get; set; } = true; public bool ShowAutoFilterRow { get; set; } }
+    public class TreeListOptionsMenu { public bool EnableColumnMenu { get; set; } = true; public bool EnableFooterMenu { get; set; } = true; public bool EnableNodeMenu { get; set; } = true; }
+    public class TreeListOptionsView { public bool ShowFirstLines { get; set; } = true; public DefaultBoolean ShowIndentAsRowStyle { get; set; } public bool ShowIndicator { get; set; } = true; public bool EnableAppearanceEvenRow { get; set; } public bool EnableAppearanceOddRow { get; set; } public DefaultNodeCheckBoxStyle CheckBoxStyle { get; set; } public bool ShowCheckBoxes { get; set; } public bool ShowColumns { get; set; } = true; public bool ShowHorzLines { get; set; } = true; public bool ShowVertLines { get; set; } = true; public bool ShowAutoFilterRow { get; set; } }
     public class TreeListOptionsBehavior { public bool Editable { get; set; } = true; public bool ReadOnly { get; set; } public bool AutoChangeParent { get; set; } = true; public bool PopulateServiceColumns { get; set; } public bool EnableFiltering { get; set; } }
     public class TreeListOptionsFind { public bool AlwaysVisible { get; set; } public bool ShowFindButton { get; set; } = true; public bool ShowCloseButton { get; set; } = true; public FindMode FindMode { get; set; } public int FindDelay { get; set; } = 1000; public bool ExpandNodesOnIncrementalSearch { get; set; } public bool AllowIncrementalSearch { get; set; } public bool AllowFindPanel { get; set; } = true; }
     public class TreeListOptionsFilter { public FilterMode FilterMode { get; set; } }
@@ -110,24 +120,46 @@ namespace DevExpress.XtraTreeList.Nodes
     public class TreeListNode
     {
         internal TreeNode View;
-        internal TreeListNode(TreeList treeList, object record) { TreeList = treeList; Record = record; }
+        internal TreeListNode(TreeList treeList, object record) { TreeList = treeList; Record = record; Nodes = new TreeListNodes(treeList, this); }
         public TreeList TreeList { get; }
         internal object Record { get; }
         public TreeListNode ParentNode { get; internal set; }
-        public List<TreeListNode> Nodes { get; } = new List<TreeListNode>();
+        public TreeListNodes Nodes { get; }
+        public int ImageIndex { get; set; } = -1;
+        public int SelectImageIndex { get; set; } = -1;
+        TreeListNodes Siblings => ParentNode?.Nodes ?? TreeList.Nodes;
+        public TreeListNode PrevNode { get { var i = Siblings.IndexOf(this); return i > 0 ? Siblings[i - 1] : null; } }
+        public TreeListNode NextNode { get { var i = Siblings.IndexOf(this); return i >= 0 && i < Siblings.Count - 1 ? Siblings[i + 1] : null; } }
         public bool HasChildren => Nodes.Count > 0;
         public int Level => ParentNode == null ? 0 : ParentNode.Level + 1;
         public bool Checked { get => View?.Checked ?? false; set { if (View != null) View.Checked = value; } }
         public bool Expanded { get => View?.IsExpanded ?? false; set { if (value) View?.Expand(); else View?.Collapse(); } }
         public object Tag { get; set; }
-        public object GetValue(string fieldName) => TypeDescriptor.GetProperties(Record).Find(fieldName, true)?.GetValue(Record);
+        public object GetValue(string fieldName) => Record is object[] values ? (TreeList.Columns.FindIndex(c => c.FieldName == fieldName) is int i && i >= 0 && i < values.Length ? values[i] : null) : TypeDescriptor.GetProperties(Record).Find(fieldName, true)?.GetValue(Record);
         public string GetDisplayText(string fieldName) => Convert.ToString(GetValue(fieldName));
         internal TreeNode CreateView()
         {
-            View = new TreeNode(TreeList.TextOf(Record)) { Tag = this };
+            View = new TreeNode(Record is object[] values ? string.Join("  ", values) : TreeList.TextOf(Record)) { Tag = this, ImageIndex = ImageIndex, SelectedImageIndex = SelectImageIndex };
             foreach (var n in Nodes) View.Nodes.Add(n.CreateView());
             return View;
         }
+    }
+}
+
+namespace DevExpress.XtraTreeList.Nodes
+{
+    /// <summary>The child nodes of a node (or the root nodes); Add(values) adds an unbound node.</summary>
+    public class TreeListNodes : List<TreeListNode>
+    {
+        readonly TreeList treeList;
+        readonly TreeListNode parent;
+        internal TreeListNodes(TreeList treeList, TreeListNode parent) { this.treeList = treeList; this.parent = parent; }
+        public TreeListNode FirstNode => Count > 0 ? this[0] : null;
+        public TreeListNode LastNode => Count > 0 ? this[Count - 1] : null;
+        public TreeListNode ParentNode => parent;
+        public new void Add(TreeListNode node) { node.ParentNode = parent; base.Add(node); }
+        public TreeListNode Add(object[] values) { var n = new TreeListNode(treeList, values); Add(n); return n; }
+        public TreeListNode Add(object data) => Add(new[] { data });
     }
 }
 

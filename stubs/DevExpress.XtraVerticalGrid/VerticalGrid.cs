@@ -49,6 +49,7 @@ namespace DevExpress.XtraVerticalGrid
     /// <summary>Shows the description of the focused property of a property grid.</summary>
     public class PropertyDescriptionControl : Label
     {
+        public bool AutoHeight { get; set; }
         public PropertyGridControl PropertyGrid { get; set; }
     }
 
@@ -65,7 +66,10 @@ namespace DevExpress.XtraVerticalGrid.Rows
         public bool Visible { get; set; } = true;
         public RowProperties Properties { get; } = new RowProperties();
         public VGridRows ChildRows { get; } = new VGridRows();
+        public object Tag { get; set; }
+        public RowOptions OptionsRow { get; } = new RowOptions();
     }
+    public class RowOptions { public bool AllowFocus { get; set; } = true; public bool ShowInCustomizationForm { get; set; } = true; public bool DblClickExpanding { get; set; } = true; }
     public class EditorRow : BaseRow { }
     public class CategoryRow : BaseRow { }
     public class RowProperties
