@@ -156,11 +156,13 @@ namespace DevExpress.DashboardWin
         Dashboard dashboard;
         public DashboardViewer() { Controls.Add(items); }
         public Dashboard Dashboard { get => dashboard; set { dashboard = value; ReloadData(); } }
-        public string DashboardFileName { get; private set; }
+        string fileName;
+        /// <summary>The dashboard file; setting it loads the dashboard.</summary>
+        public string DashboardFileName { get => fileName; set { if (string.IsNullOrEmpty(value)) fileName = value; else LoadDashboard(value); } }
         public object DashboardSource { get; set; }
         public DashboardDataSourceOptions DataSourceOptions { get; } = new DashboardDataSourceOptions();
         public bool EnableWaitForm { get; set; }
-        public void LoadDashboard(string fileName) { DashboardFileName = fileName; var d = new Dashboard(); d.LoadFromXml(fileName); Dashboard = d; DashboardLoaded?.Invoke(this, EventArgs.Empty); }
+        public void LoadDashboard(string fileName) { this.fileName = fileName; var d = new Dashboard(); d.LoadFromXml(fileName); Dashboard = d; DashboardLoaded?.Invoke(this, EventArgs.Empty); }
         public void ReloadData()
         {
             items.Items.Clear();

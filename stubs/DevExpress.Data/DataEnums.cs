@@ -23,6 +23,9 @@ namespace DevExpress.Data
     }
     public delegate void SelectionChangedEventHandler(object sender, SelectionChangedEventArgs e);
 
+    /// <summary>Called with the result of an operation that may finish later.</summary>
+    public delegate void OperationCompleted(object arguments);
+
     /// <summary>A property of a real-time row.</summary>
     public class RealTimePropertyDescriptor : PropertyDescriptor
     {

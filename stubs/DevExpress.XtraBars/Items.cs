@@ -362,6 +362,8 @@ namespace DevExpress.XtraBars
         public BarItemLink Focus() => this;
     }
 
+    public class BarButtonItemLink : BarItemLink { public BarButtonItemLink(BarButtonItem item) : base(item) { } }
+
     /// <summary>The links of a bar, menu or ribbon group; the Windows Forms items are built from it.</summary>
     public class BarItemLinkCollection : IEnumerable<BarItemLink>
     {

@@ -186,6 +186,7 @@ namespace DevExpress.XtraEditors.Repository
         public DateTime MinValue { get; set; }
         public DateTime MaxValue { get; set; }
         public bool ShowToday { get; set; } = true;
+        public int RowCount { get; set; } = 1;
         public bool ShowClear { get; set; } = true;
         public DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit CalendarTimeProperties { get; } = new RepositoryItemTimeEdit();
         public DefaultBoolean CalendarTimeEditing { get; set; }
@@ -366,7 +367,7 @@ namespace DevExpress.XtraEditors.Repository
         public bool ScrollThumbStyle { get; set; }
     }
 
-    public enum GridLookUpSearchMode { AutoComplete, AutoFilter, AutoSearch, OnlyInPopup }
+    public enum GridLookUpSearchMode { AutoComplete, AutoFilter, AutoSearch, OnlyInPopup, AutoSuggest }
 
     /// <summary>Items added to a repository collection of a control.</summary>
     public class RepositoryItemCollection : List<RepositoryItem>

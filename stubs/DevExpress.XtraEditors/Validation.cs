@@ -158,5 +158,6 @@ namespace DevExpress.XtraSplashScreen
         /// <summary>The type of the form shown now.</summary>
         public Type ActiveSplashFormTypeInfo => form?.GetType();
         public void CloseWaitForm() => CloseForm(false);
+        public static void ShowForm(Type splashFormType, bool useFadeIn, bool useFadeOut) => ShowForm(null, splashFormType, useFadeIn, useFadeOut);
     }
 }

@@ -106,3 +106,12 @@ namespace DevExpress.XtraEditors.Repository
         public bool ShowAddNewButton { get; set; }
     }
 }
+
+namespace DevExpress.XtraEditors.Popup
+{
+    /// <summary>The drop-down form of a grid lookup: the form that holds the lookup's grid.</summary>
+    public class PopupGridLookUpEditForm : System.Windows.Forms.Form
+    {
+        public GridLookUpEdit OwnerEdit { get; set; }
+    }
+}

@@ -87,7 +87,7 @@ namespace DevExpress.XtraGrid.Columns
     {
         public bool AllowAutoFilter { get; set; } = true;
         public bool AllowFilter { get; set; } = true;
-        public DefaultBoolean AllowFind { get; set; }
+        public bool AllowFind { get; set; } = true;
         public FilterPopupMode FilterPopupMode { get; set; }
         public bool ImmediateUpdateAutoFilter { get; set; } = true;
     }
@@ -123,9 +123,14 @@ namespace DevExpress.XtraGrid.Views.Base
         internal BaseGridController(ColumnView view) { this.view = view; }
         public bool IsServerMode => false;
         public IList GetAllFilteredAndSortedRows() => Enumerable.Range(0, view.RowCount).Select(view.GetRow).ToList();
-        public object[] GetUniqueColumnValues(GridColumn column, int maxCount, bool includeFilteredOut, bool roundDataTime, object progress) =>
-            Enumerable.Range(0, view.RowCount).Select(i => view.GetRowCellValue(i, column)).Distinct().Take(maxCount < 0 ? int.MaxValue : maxCount).ToArray();
-        public object[] GetUniqueColumnValues(GridColumn column, int maxCount, bool includeFilteredOut, bool roundDataTime) => GetUniqueColumnValues(column, maxCount, includeFilteredOut, roundDataTime, null);
+        /// <summary>The column's distinct values (at most maxCount, all when it is negative); completed, when given, gets them too.</summary>
+        public object[] GetUniqueColumnValues(string fieldName, int maxCount, bool includeFilteredOut, bool roundDataTime, DevExpress.Data.OperationCompleted completed)
+        {
+            var values = Enumerable.Range(0, view.RowCount).Select(i => view.GetRowCellValue(i, fieldName)).Distinct().Take(maxCount < 0 ? int.MaxValue : maxCount).ToArray();
+            completed?.Invoke(values);
+            return values;
+        }
+        public object[] GetUniqueColumnValues(GridColumn column, int maxCount, bool includeFilteredOut, bool roundDataTime) => GetUniqueColumnValues(column.FieldName, maxCount, includeFilteredOut, roundDataTime, null);
     }
 
     public partial class ColumnView
@@ -189,7 +194,7 @@ namespace DevExpress.XtraGrid.Views.Grid
     public partial class GridOptionsBehavior { public DevExpress.XtraEditors.ExpressionEditorMode UnboundColumnExpressionEditorMode { get; set; } }
     public partial class GridOptionsDetail { public bool AllowExpandEmptyDetails { get; set; } }
     public partial class GridOptionsEditForm { public DefaultBoolean ShowOnEnterKey { get; set; } }
-    public partial class GridOptionsFilter { public DefaultBoolean AllowAutoFilterConditionChange { get; set; } public bool FilterEditorUseMenuForOperandsAndOperators { get; set; } public DefaultBoolean ShowAllTableValuesInCheckedFilterPopup { get; set; } }
+    public partial class GridOptionsFilter { public DefaultBoolean AllowAutoFilterConditionChange { get; set; } public bool FilterEditorUseMenuForOperandsAndOperators { get; set; } public bool ShowAllTableValuesInCheckedFilterPopup { get; set; } }
     public partial class GridOptionsFind { public string FindFilterColumns { get; set; } = "*"; }
     public partial class GridOptionsMenu { public DefaultBoolean ShowAddNewSummaryItem { get; set; } public bool ShowConditionalFormattingItem { get; set; } }
     public partial class GridOptionsPrint { public bool PrintSelectedRowsOnly { get; set; } }
