@@ -405,11 +405,11 @@ namespace DevExpress.XtraEditors
     }
 
     /// <summary>A time editor: EditValue is a DateTime whose time is typed.</summary>
-    public class TimeEdit : DateEdit
+    public class TimeEdit : ButtonEdit
     {
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemTimeEdit();
         public new RepositoryItemTimeEdit Properties => (RepositoryItemTimeEdit)base.Properties;
-        public DateTime Time { get => DateTime; set => DateTime = value; }
+        public DateTime Time { get => EditValue is DateTime d ? d : DateTime.MinValue; set => EditValue = value; }
     }
 
     /// <summary>A time span editor: EditValue is a TimeSpan.</summary>

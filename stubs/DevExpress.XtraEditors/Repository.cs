@@ -188,7 +188,8 @@ namespace DevExpress.XtraEditors.Repository
         public bool ShowToday { get; set; } = true;
         public int RowCount { get; set; } = 1;
         public bool ShowClear { get; set; } = true;
-        public DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit CalendarTimeProperties { get; } = new RepositoryItemTimeEdit();
+        RepositoryItemTimeEdit calendarTime;
+        public RepositoryItemTimeEdit CalendarTimeProperties => calendarTime ?? (calendarTime = new RepositoryItemTimeEdit());
         public DefaultBoolean CalendarTimeEditing { get; set; }
         public VistaCalendarViewStyle VistaCalendarViewStyle { get; set; }
         public DefaultBoolean ShowWeekNumbers { get; set; }
@@ -199,7 +200,7 @@ namespace DevExpress.XtraEditors.Repository
 
     [Flags] public enum VistaCalendarViewStyle { Default = 0, MonthView = 1, YearView = 2 }
 
-    public class RepositoryItemTimeEdit : RepositoryItemDateEdit
+    public class RepositoryItemTimeEdit : RepositoryItemButtonEdit
     {
         public TimeEditStyle TimeEditStyle { get; set; }
         public override string FormatEditValue(object value) => value is DateTime d ? d.ToShortTimeString() : base.FormatEditValue(value);
