@@ -20,7 +20,17 @@ namespace DevExpress.XtraBars.Docking
         ContainerControl form;
         public DockManager() { RootPanels = new DockPanelCollection(this); }
         public DockManager(IContainer container) : this() { container?.Add(this); }
-        public ContainerControl Form { get => form; set { form = value; foreach (var p in RootPanels) Place(p); } }
+        public ContainerControl Form
+        {
+            get => form;
+            set
+            {
+                if (form != null) form.ControlAdded -= Arrange;
+                form = value;
+                if (form != null) form.ControlAdded += Arrange;
+                foreach (var p in RootPanels) Place(p);
+            }
+        }
         public DockPanelCollection RootPanels { get; }
         public IEnumerable<DockPanel> Panels => RootPanels;
         public AutoHideContainerCollection AutoHideContainers { get; } = new AutoHideContainerCollection();
@@ -47,11 +57,15 @@ namespace DevExpress.XtraBars.Docking
         internal void Place(DockPanel panel)
         {
             panel.Manager = this;
-            if (form != null && panel.Parent == null && panel.Dock != DockingStyle.Float)
-            {
-                form.Controls.Add(panel);
-                panel.SendToBack();
-            }
+            if (form != null && panel.Parent == null && panel.Dock != DockingStyle.Float) form.Controls.Add(panel);
+        }
+
+        /// <summary>Docks the panels inside the ribbon, bars and status bar, and outside the form's other controls.</summary>
+        void Arrange(object sender, ControlEventArgs e)
+        {
+            if (e.Control is DockPanel && RootPanels.Contains((DockPanel)e.Control) == false) return;
+            foreach (var p in RootPanels.Where(p => p.Parent == form)) p.SendToBack();
+            foreach (var c in form.Controls.Cast<Control>().Where(c => c is DevExpress.XtraBars.Ribbon.RibbonControl || c is StatusStrip || c is BarDockControl).ToList()) c.SendToBack();
         }
 
         public event LayoutAllowEventHandler BeforeLoadLayout;

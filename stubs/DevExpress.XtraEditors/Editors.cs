@@ -192,7 +192,7 @@ namespace DevExpress.XtraEditors
         }
 
         static string ButtonText(ButtonPredefines kind) =>
-            kind == ButtonPredefines.Clear || kind == ButtonPredefines.Delete ? "×" : kind == ButtonPredefines.Glyph ? "…" : kind == ButtonPredefines.Ellipsis ? "…" : "▾";
+            kind == ButtonPredefines.Clear || kind == ButtonPredefines.Delete ? "x" : kind == ButtonPredefines.Combo || kind == ButtonPredefines.DropDown || kind == ButtonPredefines.Down ? "v" : "...";
 
         /// <summary>Presses a button: raises ButtonClick on the editor and its properties.</summary>
         public virtual void PerformClick(EditorButton button)
@@ -378,11 +378,6 @@ namespace DevExpress.XtraEditors
     /// <summary>A date editor: the text is read as a date; EditValue is a DateTime or null.</summary>
     public class DateEdit : PopupBaseEdit
     {
-        public DateEdit()
-        {
-            Properties.Buttons.Add(new EditorButton(ButtonPredefines.Combo));
-        }
-
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemDateEdit();
         public new RepositoryItemDateEdit Properties => (RepositoryItemDateEdit)base.Properties;
 

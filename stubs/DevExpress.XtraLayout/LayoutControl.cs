@@ -23,6 +23,7 @@ namespace DevExpress.XtraLayout
     {
         LayoutControlGroup root;
         readonly Dictionary<BaseLayoutItem, Control> labels = new Dictionary<BaseLayoutItem, Control>();
+        Control lastTall;
 
         public LayoutControl()
         {
@@ -74,7 +75,10 @@ namespace DevExpress.XtraLayout
             base.OnLayout(levent);
             if (root == null) return;
             var used = new HashSet<Control>();
+            lastTall = null;
             int bottom = Place(root, new Rectangle(Padding.Left + 4, Padding.Top + 4, Math.Max(50, ClientSize.Width - 8), 0), used);
+            // The last tall control (a grid, list or memo) takes the height that is left.
+            if (lastTall != null && bottom < ClientSize.Height && lastTall.Bottom >= bottom - 12) lastTall.Height += ClientSize.Height - bottom;
             foreach (var pair in labels.Where(p => !used.Contains(p.Value)).ToList()) { pair.Value.Visible = false; }
         }
 
@@ -130,6 +134,7 @@ namespace DevExpress.XtraLayout
                         used.Add(label);
                     }
                     control.SetBounds(area.Left + indent + labelWidth + (labelWidth > 0 ? 4 : 0), y, Math.Max(20, area.Width - indent - labelWidth - 4), h);
+                    if (h > 40) lastTall = control;
                     y += h + 4;
                 }
                 else if (item is SimpleLabelItem li && visible)

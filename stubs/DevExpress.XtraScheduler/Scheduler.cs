@@ -218,6 +218,7 @@ namespace DevExpress.XtraScheduler
 
         public SchedulerControl()
         {
+            Size = new Size(400, 300);
             list.Columns.Add("Beginn", 120);
             list.Columns.Add("Ende", 120);
             list.Columns.Add("Betreff", 250);

@@ -24,6 +24,7 @@ namespace DevExpress.XtraTreeList
         object dataSource;
         public TreeList()
         {
+            Size = new System.Drawing.Size(200, 200);
             Nodes = new TreeListNodes(this, null);
             Controls.Add(tree);
             tree.DoubleClick += (s, e) => OnDoubleClick(e);
