@@ -606,6 +606,32 @@ namespace DevExpress.XtraBars
         public string PaintStyleName { get; set; } = "Skin";
     }
 
-    public class BarPaintStyleCollection : List<object> { public object this[string name] => null; }
+    /// <summary>The paint styles by name; a style asked for by a new name is made then.</summary>
+    public class BarPaintStyleCollection : List<DevExpress.XtraBars.Styles.BarManagerPaintStyle>
+    {
+        public DevExpress.XtraBars.Styles.BarManagerPaintStyle this[string name]
+        {
+            get
+            {
+                var style = Find(s => s.Name == name);
+                if (style == null) Add(style = new DevExpress.XtraBars.Styles.BarManagerPaintStyle(name));
+                return style;
+            }
+        }
+    }
+
+    /// <summary>A kind of bar item a paint style can create: its name, item and link types.</summary>
+    public class BarItemInfo
+    {
+        public BarItemInfo(string name, string caption, int imageIndex, Type itemType, Type linkType, Type viewInfoType, DevExpress.XtraBars.Painters.BarLinkPainter painter, bool visible, bool hasDropDownButton)
+        { Name = name; Caption = caption; ItemType = itemType; LinkType = linkType; ViewInfoType = viewInfoType; Painter = painter; Visible = visible; }
+        public string Name { get; }
+        public string Caption { get; }
+        public Type ItemType { get; }
+        public Type LinkType { get; }
+        public Type ViewInfoType { get; }
+        public DevExpress.XtraBars.Painters.BarLinkPainter Painter { get; }
+        public bool Visible { get; }
+    }
     public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; public Size DefaultGlyphSize { get; set; } = new Size(16, 16); public Size DefaultLargeGlyphSize { get; set; } = new Size(32, 32); }
 }

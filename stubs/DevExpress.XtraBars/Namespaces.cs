@@ -3,7 +3,4 @@
 namespace DevExpress.XtraBars.Alerter { internal class NamespaceMarker { } }
 namespace DevExpress.XtraBars.Helpers { internal class NamespaceMarker { } }
 namespace DevExpress.XtraBars.Navigation { internal class NamespaceMarker { } }
-namespace DevExpress.XtraBars.Painters { internal class NamespaceMarker { } }
-namespace DevExpress.XtraBars.Styles { internal class NamespaceMarker { } }
 namespace DevExpress.XtraBars.ToastNotifications { internal class NamespaceMarker { } }
-namespace DevExpress.XtraBars.ViewInfo { internal class NamespaceMarker { } }
