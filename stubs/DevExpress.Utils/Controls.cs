@@ -297,7 +297,7 @@ namespace DevExpress.Utils.Menu
 
 namespace DevExpress.LookAndFeel
 {
-    public enum TouchUIMode { Default, True, False }
+    public enum TouchUIMode { Default, True, False, Enhanced }
 
     /// <summary>The look and feel of the controls: a skin name that is kept, and an event when it changes.</summary>
     public class UserLookAndFeel

@@ -84,6 +84,8 @@ namespace DevExpress.XtraEditors
         public bool EnterMoveNextControl { get; set; }
         public object StyleController { get; set; }
         public object MenuManager { get; set; }
+        public bool AutoSizeInLayoutControl { get; set; }
+        public bool EditorContainsFocus => ContainsFocus;
         public SuperToolTip SuperTip { get; set; }
         public string ErrorText { get; set; }
         public bool IsEditorActive => ContainsFocus;
@@ -548,6 +550,7 @@ namespace DevExpress.XtraEditors
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public AppearanceObject AppearanceHovered { get; } = new AppearanceObject();
         public LabelAutoSizeMode AutoSizeMode { get; set; }
+        public object StyleController { get; set; }
         public bool AllowHtmlString { get; set; }
         public ImageOptions ImageOptions { get; } = new ImageOptions();
         public LabelControlImageAlignToText ImageAlignToText { get; set; }

@@ -230,6 +230,8 @@ namespace DevExpress.XtraEditors.Repository
     {
         public PopupContainerControl PopupControl { get; set; }
         public bool ShowPopupCloseButton { get; set; } = true;
+        public bool CloseOnLostFocus { get; set; } = true;
+        public bool FocusPopupControl { get; set; } = true;
     }
 
     public class RepositoryItemCheckEdit : RepositoryItem
@@ -240,13 +242,15 @@ namespace DevExpress.XtraEditors.Repository
         public object ValueGrayed { get; set; }
         public bool AllowGrayed { get; set; }
         public CheckStyles CheckStyle { get; set; }
-        public CheckBoxStyle CheckBoxOptions_Style { get; set; }
+        public CheckBoxOptions CheckBoxOptions { get; } = new CheckBoxOptions();
         public StyleIndeterminate NullStyle { get; set; }
         public int RadioGroupIndex { get; set; } = -1;
         public HorzAlignment GlyphAlignment { get; set; }
         public event EventHandler CheckedChanged;
         internal override void RaiseCheckedChanged(object sender) => CheckedChanged?.Invoke(sender, EventArgs.Empty);
     }
+
+    public class CheckBoxOptions { public CheckBoxStyle Style { get; set; } }
 
     public class RepositoryItemPictureEdit : RepositoryItem
     {

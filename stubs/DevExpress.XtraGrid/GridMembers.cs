@@ -73,6 +73,7 @@ namespace DevExpress.XtraGrid.Columns
         public OptionsColumnEditForm OptionsEditForm { get; } = new OptionsColumnEditForm();
         public ColumnView ParentView => View;
         public void ClearFilter() => FilterInfo = new ColumnFilterInfo("");
+        public bool ShowUnboundExpressionMenu { get; set; }
         public void Group() => GroupIndex = 0;
         public void UnGroup() => GroupIndex = -1;
     }
@@ -90,6 +91,7 @@ namespace DevExpress.XtraGrid.Columns
         public bool AllowFind { get; set; } = true;
         public FilterPopupMode FilterPopupMode { get; set; }
         public bool ImmediateUpdateAutoFilter { get; set; } = true;
+        public DefaultBoolean AllowFilterModeChanging { get; set; }
     }
 
     public partial class GridColumnCollection
@@ -146,6 +148,9 @@ namespace DevExpress.XtraGrid.Views.Base
         public bool IsFirstRow => FocusedRowHandle == 0;
         public bool IsLastRow => FocusedRowHandle == RowCount - 1;
         public void MoveLastVisible() => MoveLast();
+        public void MoveNext() { if (FocusedRowHandle < RowCount - 1) FocusedRowHandle++; }
+        public void MovePrev() { if (FocusedRowHandle > 0) FocusedRowHandle--; }
+        public BaseView GetDetailView(int rowHandle, int relationIndex) => null;
         public void LayoutChanged() => GridControl?.Refresh();
         public bool ValidateEditor() => true;
         public bool Focus() => GridControl?.Focus() ?? false;

@@ -43,6 +43,8 @@ namespace DevExpress.XtraLayout
         public IEnumerable<BaseLayoutItem> Items => root == null ? Enumerable.Empty<BaseLayoutItem>() : root.AllItems();
         public object MenuManager { get; set; }
         public AutoSizeMode AutoSizeMode { get; set; }
+        public LayoutAppearanceCollection Appearance { get; } = new LayoutAppearanceCollection();
+        public void LayoutChanged() => PerformLayout();
         public LayoutControlItem GetItemByControl(Control control) => Items.OfType<LayoutControlItem>().FirstOrDefault(i => i.Control == control);
         public BaseLayoutItem GetItemByName(string name) => Items.FirstOrDefault(i => i.Name == name);
         public LayoutControlGroup AddGroup(string text) => root.AddGroup(text);
@@ -187,6 +189,7 @@ namespace DevExpress.XtraLayout
         public bool AllowItemSkinning { get; set; } = true;
     }
     public class LayoutControlOptionsFocus { public bool EnableAutoTabOrder { get; set; } = true; public MoveFocusDirection MoveFocusDirection { get; set; } public bool AllowFocusGroups { get; set; } = true; }
+    public class LayoutAppearanceCollection { public AppearanceObject Control { get; } = new AppearanceObject(); public AppearanceObject ControlFocused { get; } = new AppearanceObject(); public AppearanceObject DisabledLayoutItem { get; } = new AppearanceObject(); }
     public class LayoutControlOptionsItemText { public int TextToControlDistance { get; set; } = 5; }
     public class LayoutControlOptionsCustomizationForm
     {
@@ -282,6 +285,7 @@ namespace DevExpress.XtraLayout
         public LayoutMode LayoutMode { get; set; }
         public bool ExpandButtonVisible { get; set; }
         public OptionsTableLayoutGroup OptionsTableLayoutGroup { get; } = new OptionsTableLayoutGroup();
+        public LayoutControlOptionsItemText OptionsItemText { get; } = new LayoutControlOptionsItemText();
         public int Count => Items.Count;
         public BaseLayoutItem AddItem(BaseLayoutItem item) { Items.Add(item); return item; }
         public BaseLayoutItem AddItem(BaseLayoutItem item, BaseLayoutItem baseItem, InsertType type) { Items.Add(item); return item; }

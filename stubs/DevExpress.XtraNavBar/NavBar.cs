@@ -34,6 +34,7 @@ namespace DevExpress.XtraNavBar
         public object SmallImages { get; set; }
         public object LargeImages { get; set; }
         public bool AllowSelectedLink { get; set; } = true;
+        public string ContentButtonHint { get; set; }
         public void BeginUpdate() => SuspendLayout();
         public void EndUpdate() { ResumeLayout(); Rebuild(); }
         public void BeginInit() { }
@@ -79,7 +80,7 @@ namespace DevExpress.XtraNavBar
         public event EventHandler SelectedLinkChanged;
     }
 
-    public class NavBarOptionsNavPane { public bool ShowOverflowPanel { get; set; } = true; public bool ShowExpandButton { get; set; } = true; public int ExpandedWidth { get; set; } }
+    public class NavBarOptionsNavPane { public bool ShowOverflowButton { get; set; } = true; public bool ShowOverflowPanel { get; set; } = true; public bool ShowExpandButton { get; set; } = true; public int ExpandedWidth { get; set; } }
 
     public class NavBarGroupCollection : List<NavBarGroup>
     {
