@@ -620,18 +620,5 @@ namespace DevExpress.XtraBars
         }
     }
 
-    /// <summary>A kind of bar item a paint style can create: its name, item and link types.</summary>
-    public class BarItemInfo
-    {
-        public BarItemInfo(string name, string caption, int imageIndex, Type itemType, Type linkType, Type viewInfoType, DevExpress.XtraBars.Painters.BarLinkPainter painter, bool visible, bool hasDropDownButton)
-        { Name = name; Caption = caption; ItemType = itemType; LinkType = linkType; ViewInfoType = viewInfoType; Painter = painter; Visible = visible; }
-        public string Name { get; }
-        public string Caption { get; }
-        public Type ItemType { get; }
-        public Type LinkType { get; }
-        public Type ViewInfoType { get; }
-        public DevExpress.XtraBars.Painters.BarLinkPainter Painter { get; }
-        public bool Visible { get; }
-    }
     public class BarAndDockingControllerPropertiesBar { public bool AllowLinkLighting { get; set; } = true; public Size DefaultGlyphSize { get; set; } = new Size(16, 16); public Size DefaultLargeGlyphSize { get; set; } = new Size(32, 32); }
 }
