@@ -12,8 +12,10 @@ using DevExpress.Xpo.Metadata;
 
 namespace DevExpress.Xpo
 {
-    public abstract class XPBaseCollection : IList, IDisposable
+    public abstract class XPBaseCollection : IList, IDisposable, ISupportInitialize
     {
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         protected List<object> items;
         CriteriaOperator criteria;
 

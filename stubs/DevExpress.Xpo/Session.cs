@@ -31,8 +31,11 @@ namespace DevExpress.Xpo
         public SortingCollection(params SortProperty[] sortProperties) : base(sortProperties ?? new SortProperty[0]) { }
     }
 
-    public class Session : Component, ISessionProvider
+    public class Session : Component, ISessionProvider, ISupportInitialize
     {
+        // The designers bracket their set-up with BeginInit/EndInit; nothing waits for it here.
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
         [ThreadStatic] static int objectsLoading;
         readonly Dictionary<(Type, object), XPBaseObject> identityMap = new Dictionary<(Type, object), XPBaseObject>();
         protected readonly List<XPBaseObject> objectsToSave = new List<XPBaseObject>();

@@ -143,11 +143,13 @@ namespace DevExpress.XtraEditors
     {
         public TextEdit()
         {
-            Inner.TextChanged += (s, e) => { if (!Updating) TakeValue(Properties.ParseEditValue(Inner.Text)); OnTextChanged(e); };
+            Inner.TextChanged += (s, e) => { if (!Updating) OnInnerTextChanged(); OnTextChanged(e); };
         }
 
         protected override Control CreateInner() => new TextBox();
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemTextEdit();
+        /// <summary>Typed text becomes EditValue.</summary>
+        protected virtual void OnInnerTextChanged() => TakeValue(Properties.ParseEditValue(Inner.Text));
         public new RepositoryItemTextEdit Properties => (RepositoryItemTextEdit)base.Properties;
         public TextBox MaskBox => Inner as TextBox;
         public int SelectionStart { get => (Inner as TextBoxBase)?.SelectionStart ?? 0; set { if (Inner is TextBoxBase t) t.SelectionStart = value; } }
@@ -285,6 +287,15 @@ namespace DevExpress.XtraEditors
         public new RepositoryItemComboBox Properties => (RepositoryItemComboBox)base.Properties;
 
         protected virtual object ItemValue(object item) => item;
+
+        /// <summary>The text of an item stands for the item's value; other text is typed text.</summary>
+        protected override void OnInnerTextChanged()
+        {
+            var combo = (ComboBox)Inner;
+            for (int i = 0; i < Properties.Items.Count; i++)
+                if (combo.GetItemText(Properties.Items[i]) == combo.Text) { TakeValue(ItemValue(Properties.Items[i])); return; }
+            base.OnInnerTextChanged();
+        }
 
         void FillItems()
         {

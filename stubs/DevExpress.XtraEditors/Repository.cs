@@ -505,7 +505,6 @@ namespace DevExpress.XtraEditors.Controls
         public ImageComboBoxItem(object value) { Value = value; Description = Convert.ToString(value); }
         public ImageComboBoxItem(string description, object value) { Description = description; Value = value; }
         public ImageComboBoxItem(string description, object value, int imageIndex) : this(description, value) { ImageIndex = imageIndex; }
-        public ImageComboBoxItem(string description, int imageIndex) : this(description, (object)description, imageIndex) { }
         public string Description { get; set; } = "";
         public object Value { get; set; }
         public int ImageIndex { get; set; } = -1;

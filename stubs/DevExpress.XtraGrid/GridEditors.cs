@@ -22,12 +22,18 @@ namespace DevExpress.XtraEditors
             combo.DropDown += (s, e) => { Fill(); ShowPopup(); };
             combo.DropDownClosed += (s, e) => ClosePopup();
             combo.SelectionChangeCommitted += (s, e) => TakeValue(Properties.GetKeyValue(combo.SelectedIndex));
-            combo.TextChanged += (s, e) => OnTextChanged(e);
             Properties.Buttons.Clear();
         }
 
         protected override Control CreateInner() => new ComboBox { DropDownStyle = ComboBoxStyle.DropDown };
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemLookUpEditBase();
+
+        /// <summary>Typed text picks the row whose display text it is; other text leaves EditValue alone.</summary>
+        protected override void OnInnerTextChanged()
+        {
+            var row = Properties.GetRows().Cast<object>().FirstOrDefault(r => string.Equals(Convert.ToString(Properties.GetRowValue(r, Properties.DisplayMember)), Inner.Text, StringComparison.CurrentCultureIgnoreCase));
+            if (row != null) TakeValue(Properties.GetRowValue(row, Properties.ValueMember));
+        }
         public new RepositoryItemLookUpEditBase Properties => (RepositoryItemLookUpEditBase)base.Properties;
 
         /// <summary>Lists each row's display text; the row of EditValue is selected.</summary>
