@@ -333,7 +333,6 @@ namespace DevExpress.XtraBars.Docking2010.Views.Tabbed
         public DocumentGroupProperties DocumentGroupProperties { get; } = new DocumentGroupProperties();
         public DocumentProperties DocumentProperties { get; } = new DocumentProperties();
     }
-    public class TabbedViewOptions { }
     public class DocumentGroupProperties { public DevExpress.Utils.DefaultBoolean ShowTabHeader { get; set; } public bool ShowDocumentSelectorButton { get; set; } }
     public class DocumentProperties { public bool AllowClose { get; set; } = true; public bool AllowFloat { get; set; } = true; public bool AllowPin { get; set; } }
 }

@@ -191,7 +191,6 @@ namespace DevExpress.XtraBars
         public event EventHandler DoubleClick;
     }
 
-    public class BarLargeButtonItem : BarButtonItem { }
 
     /// <summary>A check button: a click flips Checked and raises CheckedChanged.</summary>
     public class BarCheckItem : BarItem
@@ -227,7 +226,6 @@ namespace DevExpress.XtraBars
 
     public enum BarCheckStyles { Standard, Radio }
 
-    public class BarToggleSwitchItem : BarCheckItem { }
 
     /// <summary>Text on a bar or status bar.</summary>
     public class BarStaticItem : BarItem
@@ -245,7 +243,6 @@ namespace DevExpress.XtraBars
 
     public enum BarStaticItemSize { None, Content, Spring }
 
-    public class BarHeaderItem : BarStaticItem { }
 
     /// <summary>A menu of items in a bar.</summary>
     public class BarSubItem : BarItem
@@ -339,13 +336,6 @@ namespace DevExpress.XtraBars
     public class ListItemClickEventArgs : EventArgs { public ListItemClickEventArgs(int index) { Index = index; } public int Index { get; } }
     public delegate void ListItemClickEventHandler(object sender, ListItemClickEventArgs e);
 
-    public class BarMdiChildrenListItem : BarListItem { }
-    public class BarDockingMenuItem : BarListItem { }
-    public class BarToolbarsListItem : BarListItem { }
-    public class SkinBarSubItem : BarSubItem { }
-    public class SkinDropDownButtonItem : BarButtonItem { }
-    public class SkinPaletteDropDownButtonItem : BarButtonItem { }
-    public class BarLinkContainerItem : BarSubItem { }
 
     /// <summary>An item placed in a bar, menu or ribbon group.</summary>
     public class BarItemLink

@@ -200,7 +200,6 @@ namespace DevExpress.XtraBars.Ribbon
 
     public class RibbonOptionsTouch { public bool ShowTouchUISelectorInQAT { get; set; } public bool ShowTouchUISelectorVisibilityItemInQATMenu { get; set; } public DefaultBoolean TouchUI { get; set; } }
     public class RibbonOptionsLayout : OptionsLayoutBase { }
-    public class RibbonOptionsMenuMinWidth { }
     public class RibbonOptionsExpandCollapseMenu { public DefaultBoolean EnableExpandCollapseMenu { get; set; } public DefaultBoolean ShowRibbonLayoutGroup { get; set; } }
 
     public class ShowCustomizationMenuEventArgs : EventArgs
@@ -392,9 +391,6 @@ namespace DevExpress.XtraBars.Ribbon
     }
 
     /// <summary>A drop-down gallery of items: a bar item with a menu.</summary>
-    public class RibbonGalleryBarItem : BarItem { public object Gallery { get; } = new object(); }
-    public class GalleryDropDown : PopupMenu { public GalleryDropDown() { } public GalleryDropDown(IContainer container) : base(container) { } }
-    public class BackstageViewControl : Control { }
 }
 
 namespace DevExpress.XtraBars.Ribbon.Gallery { internal class NamespaceMarker { } }

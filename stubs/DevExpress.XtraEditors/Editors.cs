@@ -540,13 +540,6 @@ namespace DevExpress.XtraEditors
         }
     }
 
-    public class MarqueeProgressBarControl : BaseEdit
-    {
-        protected override Control CreateInner() => new ProgressBar { Style = ProgressBarStyle.Marquee };
-        protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemMarqueeProgressBar();
-        public new RepositoryItemMarqueeProgressBar Properties => (RepositoryItemMarqueeProgressBar)base.Properties;
-    }
-
     /// <summary>A search box: the text typed is the search text.</summary>
     public class SearchControl : ButtonEdit
     {
@@ -635,17 +628,6 @@ namespace DevExpress.XtraEditors
 
     public class SplitterControl : Splitter { }
 
-    /// <summary>Two panels beside each other: a Windows Forms split container.</summary>
-    public class SplitContainerControl : SplitContainer
-    {
-        public SplitGroupPanel Panel1Ex => null;
-        public bool Horizontal { get => Orientation == Orientation.Vertical; set => Orientation = value ? Orientation.Vertical : Orientation.Horizontal; }
-        public int SplitterPosition { get => SplitterDistance; set { if (value > 0) SplitterDistance = value; } }
-        public SplitFixedPanel FixedPanel2 { get; set; }
-    }
-    public class SplitGroupPanel : Panel { }
-    public enum SplitFixedPanel { None, Panel1, Panel2 }
-
     /// <summary>A list box: a Windows Forms list box with DataSource.</summary>
     public class ListBoxControl : ListBox, ISupportInitialize
     {
@@ -692,8 +674,6 @@ namespace DevExpress.XtraEditors
     {
         public new CheckedListBoxItemCollection Items { get; } = new CheckedListBoxItemCollection();
     }
-
-    public class XtraScrollableControl : ScrollableControl { }
 
     /// <summary>XtraDialog: a dialog that shows a control with buttons.</summary>
     public static class XtraDialog

@@ -586,8 +586,8 @@ namespace DevExpress.XtraGrid.Views.BandedGrid
     public class BandedGridView : GridView { }
 }
 
-namespace DevExpress.XtraGrid.Views.Layout { public class LayoutView : DevExpress.XtraGrid.Views.Base.ColumnView { } }
-namespace DevExpress.XtraGrid.Views.Tile { public class TileView : DevExpress.XtraGrid.Views.Base.ColumnView { } }
+namespace DevExpress.XtraGrid.Views.Layout { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Views.Tile { internal class NamespaceMarker { } }
 namespace DevExpress.XtraGrid.Views.Tile.Drawing { internal class NamespaceMarker { } }
 namespace DevExpress.XtraGrid.Views.Grid.Drawing { internal class NamespaceMarker { } }
 namespace DevExpress.XtraGrid.Views.Grid.Customization { internal class NamespaceMarker { } }

@@ -70,7 +70,6 @@ namespace DevExpress.XtraVerticalGrid.Rows
         public RowOptions OptionsRow { get; } = new RowOptions();
     }
     public class RowOptions { public bool AllowFocus { get; set; } = true; public bool ShowInCustomizationForm { get; set; } = true; public bool DblClickExpanding { get; set; } = true; }
-    public class EditorRow : BaseRow { }
     public class CategoryRow : BaseRow { }
     public class RowProperties
     {
