@@ -120,11 +120,19 @@ namespace DevExpress.XtraBars.Ribbon
             if (!built) { built = true; Rebuild(); FillQuickAccess(); }
         }
 
+        Control host;
+
+        /// <summary>The ribbon docks first on its form: it stays the backmost control as others are added.</summary>
         protected override void OnParentChanged(EventArgs e)
         {
             base.OnParentChanged(e);
             if (FindForm() is RibbonForm f && f.Ribbon == null) f.Ribbon = this;
+            if (host != null) host.ControlAdded -= KeepBehind;
+            host = Parent;
+            if (host != null) { host.ControlAdded += KeepBehind; SendToBack(); }
         }
+
+        void KeepBehind(object sender, ControlEventArgs e) { if (e.Control != this) SendToBack(); }
 
         /// <summary>Builds one tab for each visible page, keeping the selected page.</summary>
         internal void Rebuild()
@@ -376,6 +384,19 @@ namespace DevExpress.XtraBars.Ribbon
         public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
         public bool ShowSizeGrip { get; set; } = true;
         protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); built = true; Fill(); }
+
+        Control host;
+
+        /// <summary>The status bar docks first at the bottom: it stays behind the controls added after it.</summary>
+        protected override void OnParentChanged(EventArgs e)
+        {
+            base.OnParentChanged(e);
+            if (host != null) host.ControlAdded -= KeepBehind;
+            host = Parent;
+            if (host != null) { host.ControlAdded += KeepBehind; SendToBack(); }
+        }
+
+        void KeepBehind(object sender, ControlEventArgs e) { if (e.Control != this) SendToBack(); }
         void Fill() { Items.Clear(); ItemLinks.Fill(Items, false); }
     }
 
