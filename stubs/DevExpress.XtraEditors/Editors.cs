@@ -55,6 +55,17 @@ namespace DevExpress.XtraEditors
             get { if (properties == null) { properties = CreateRepositoryItem(); properties.OwnerEdit = this; } return properties; }
         }
 
+        /// <summary>An in-place editor takes the repository item it stands for as its Properties.</summary>
+        internal void UseProperties(RepositoryItem item)
+        {
+            if (item == null || !CreateRepositoryItem().GetType().IsInstanceOfType(item)) return;
+            properties = item;
+            OnPropertiesChanged();
+            ShowValue();
+        }
+
+        protected virtual void OnPropertiesChanged() { }
+
         public virtual string EditorTypeName => GetType().Name;
 
         /// <summary>The value the editor holds; setting it shows it and raises EditValueChanging and EditValueChanged.</summary>
@@ -177,12 +188,18 @@ namespace DevExpress.XtraEditors
         public ButtonEdit()
         {
             Controls.Add(buttonPanel);
-            Properties.Buttons.Changed += (s, e) => ShowButtons();
-            ShowButtons();
+            OnPropertiesChanged();
         }
 
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemButtonEdit();
         public new RepositoryItemButtonEdit Properties => (RepositoryItemButtonEdit)base.Properties;
+
+        protected override void OnPropertiesChanged()
+        {
+            base.OnPropertiesChanged();
+            Properties.Buttons.Changed += (s, e) => ShowButtons();
+            ShowButtons();
+        }
 
         void ShowButtons()
         {
@@ -278,7 +295,6 @@ namespace DevExpress.XtraEditors
                 if (combo.SelectedIndex >= 0) TakeValue(ItemValue(combo.SelectedItem));
                 OnSelectedIndexChanged(EventArgs.Empty);
             };
-            Properties.Items.Changed += (s, e) => FillItems();
             Properties.Buttons.Clear();
         }
 
@@ -287,6 +303,12 @@ namespace DevExpress.XtraEditors
         public new RepositoryItemComboBox Properties => (RepositoryItemComboBox)base.Properties;
 
         protected virtual object ItemValue(object item) => item;
+
+        protected override void OnPropertiesChanged()
+        {
+            base.OnPropertiesChanged();
+            if (Inner != null) Properties.Items.Changed += (s, e) => FillItems();
+        }
 
         /// <summary>The text of an item stands for the item's value; other text is typed text.</summary>
         protected override void OnInnerTextChanged()

@@ -43,7 +43,20 @@ namespace DevExpress.XtraEditors.Repository
         /// <summary>The value that typed text stands for.</summary>
         public virtual object ParseEditValue(string text) => text;
 
-        public virtual BaseEdit CreateEditor() => (BaseEdit)Activator.CreateInstance(Type.GetType(GetType().FullName.Replace(".Repository.RepositoryItem", ".")) ?? typeof(TextEdit));
+        /// <summary>The editor this item is the settings of (TextEdit for RepositoryItemTextEdit …), sharing this item as its Properties.</summary>
+        public virtual BaseEdit CreateEditor()
+        {
+            var type = GetType();
+            Type editorType = null;
+            for (; editorType == null && type != typeof(RepositoryItem); type = type.BaseType)
+            {
+                var name = type.FullName.Replace(".Repository.RepositoryItem", ".");
+                editorType = type.Assembly.GetType(name) ?? type.Assembly.GetType(name + "Edit");
+            }
+            var editor = (BaseEdit)Activator.CreateInstance(editorType ?? typeof(TextEdit));
+            editor.UseProperties(this);
+            return editor;
+        }
         public void BeginUpdate() { }
         public void EndUpdate() { }
         public void BeginInit() { }
