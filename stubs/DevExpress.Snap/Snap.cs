@@ -32,7 +32,7 @@ namespace DevExpress.Snap
             box.AllowDrop = true;
             box.DragDrop += (s, e) => OnDragDrop(e);
             box.DragEnter += (s, e) => OnDragEnter(e);
-            box.SelectionChanged_(() => Document.CaretOffset = box.SelectionStart);
+            box.OnCaretMoved(() => Document.CaretOffset = box.SelectionStart);
         }
         public SnapDocument Document { get; } = new SnapDocument();
         public SnapControlOptions Options { get; } = new SnapControlOptions();
@@ -51,7 +51,7 @@ namespace DevExpress.Snap
     internal static class TextBoxCaret
     {
         /// <summary>Calls back when the caret may have moved (keys and clicks).</summary>
-        public static void SelectionChanged_(this TextBox box, Action changed) { box.KeyUp += (s, e) => changed(); box.MouseUp += (s, e) => changed(); }
+        public static void OnCaretMoved(this TextBox box, Action changed) { box.KeyUp += (s, e) => changed(); box.MouseUp += (s, e) => changed(); }
     }
 
     public class DocumentImportedEventArgs : EventArgs { }

@@ -119,6 +119,18 @@ namespace DevExpress.XtraBars.Docking
         public DockPanelOptions Options { get; } = new DockPanelOptions();
         public CustomHeaderButtonCollection CustomHeaderButtons { get; } = new CustomHeaderButtonCollection();
         public ControlContainer ControlContainer => Controls.OfType<ControlContainer>().FirstOrDefault();
+
+        /// <summary>The caption shows the custom header buttons; a click raises the button's Click and CustomButtonClick.</summary>
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            foreach (var b in CustomHeaderButtons.Where(b => b.Visible))
+            {
+                var button = new Button { Text = b.Caption, Image = b.Image ?? b.ImageOptions.GetImage(), Dock = System.Windows.Forms.DockStyle.Right, Width = 24, Enabled = b.Enabled, FlatStyle = FlatStyle.Flat };
+                button.Click += (s, a) => { b.PerformClick(); RaiseCustomButtonClick(b); };
+                caption.Controls.Add(button);
+            }
+        }
         public bool Tabbed { get; set; }
 
         /// <summary>The side it docks at (the Windows Forms Dock follows).</summary>
@@ -213,14 +225,7 @@ namespace DevExpress.XtraBars.Docking
     }
 
     /// <summary>A button in a dock panel's caption; a click raises Click.</summary>
-    public class CustomHeaderButton : DevExpress.XtraBars.Docking2010.ButtonBase_
-    {
-        public CustomHeaderButton() { }
-        public CustomHeaderButton(string caption, Image image, int imageIndex, DevExpress.XtraBars.Docking2010.ButtonStyle style, string toolTip, object tag) { Caption = caption; Image = image; ToolTip = toolTip; Tag = tag; }
-        public CustomHeaderButton(string caption, ButtonImageOptions_ imageOptions, int width, DevExpress.XtraBars.Docking2010.ButtonStyle style) { Caption = caption; }
-    }
-
-    public class ButtonImageOptions_ : ImageOptions { }
+    public class CustomHeaderButton : DevExpress.XtraBars.Docking2010.BaseButton { }
 
     public class CustomHeaderButtonCollection : List<CustomHeaderButton>
     {
@@ -240,7 +245,7 @@ namespace DevExpress.XtraBars.Docking2010
     public enum ButtonStyle { PushButton, CheckButton }
 
     /// <summary>A button of a panel or window caption: a click raises Click.</summary>
-    public class ButtonBase_
+    public class BaseButton
     {
         public string Caption { get; set; } = "";
         public Image Image { get; set; }

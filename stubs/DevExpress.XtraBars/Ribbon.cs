@@ -112,7 +112,7 @@ namespace DevExpress.XtraBars.Ribbon
         }
 
         /// <summary>All pages of the ribbon: its own and those of its categories.</summary>
-        public IEnumerable<RibbonPage> TotalPageCategory_Pages => Pages.Concat(PageCategories.SelectMany(c => c.Pages));
+        internal IEnumerable<RibbonPage> AllPages => Pages.Concat(PageCategories.SelectMany(c => c.Pages));
 
         protected override void OnHandleCreated(EventArgs e)
         {
@@ -143,7 +143,7 @@ namespace DevExpress.XtraBars.Ribbon
             try
             {
                 tabs.TabPages.Clear();
-                foreach (var page in TotalPageCategory_Pages.Where(p => p.Visible))
+                foreach (var page in AllPages.Where(p => p.Visible))
                 {
                     var tab = new TabPage(page.Text) { Tag = page };
                     var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, ImageScalingSize = new Size(24, 24), AutoSize = false };
@@ -191,8 +191,8 @@ namespace DevExpress.XtraBars.Ribbon
         }
         public void SaveLayoutToStream(System.IO.Stream stream) { }
         public void RestoreLayoutFromStream(System.IO.Stream stream) { var e = new LayoutAllowEventArgs(""); BeforeLoadLayout?.Invoke(this, e); }
-        public RibbonPage GetPageByName(string name) => TotalPageCategory_Pages.FirstOrDefault(p => p.Name == name);
-        public IEnumerable<RibbonPageGroup> GetGroups() => TotalPageCategory_Pages.SelectMany(p => p.Groups);
+        public RibbonPage GetPageByName(string name) => AllPages.FirstOrDefault(p => p.Name == name);
+        public IEnumerable<RibbonPageGroup> GetGroups() => AllPages.SelectMany(p => p.Groups);
         internal void OnCommandLayoutChanged(CommandLayoutChangedEventArgs e) => CommandLayoutChanged?.Invoke(this, e);
 
         public event RibbonPageChangingEventHandler SelectedPageChanging;
@@ -318,7 +318,6 @@ namespace DevExpress.XtraBars.Ribbon
         public ImageOptions ImageOptions { get; } = new ImageOptions();
         public Image Glyph { get => ImageOptions.Image; set => ImageOptions.Image = value; }
         public RibbonPageGroupItemLinkCollection ItemLinks { get; } = new RibbonPageGroupItemLinkCollection();
-        public RibbonPage Page_ => Page;
         public event RibbonPageGroupEventHandler CaptionButtonClick;
     }
 
