@@ -550,7 +550,7 @@ namespace DevExpress.XtraEditors
         protected override Control CreateInner() => new ProgressBar();
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemProgressBar();
         public new RepositoryItemProgressBar Properties => (RepositoryItemProgressBar)base.Properties;
-        public int Position { get => Convert.ToInt32(EditValue ?? 0); set => EditValue = value; }
+        public int Position { get => EditValue is int i ? i : int.TryParse(Convert.ToString(EditValue), out var v) ? v : 0; set => EditValue = value; }
         public void Increment(int value) => Position += value;
         public void PerformStep() => Position += Properties.Step;
         protected override void ShowValue()
