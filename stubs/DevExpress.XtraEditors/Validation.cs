@@ -1,6 +1,6 @@
 // Stand-in for DevExpress.XtraEditors (DevExpress's WinForms editors): the validation provider, which
 // checks the rules set on editors and shows the failing ones with a Windows Forms error provider, and
-// the tab control (DevExpress.XtraTab) as Windows Forms tabs.
+// the tab control (DevExpress.XtraTab) as Windows Forms tabs, and the splash manager's further calls.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -160,4 +160,10 @@ namespace DevExpress.XtraSplashScreen
         public void CloseWaitForm() => CloseForm(false);
         public static void ShowForm(Type splashFormType, bool useFadeIn, bool useFadeOut) => ShowForm(null, splashFormType, useFadeIn, useFadeOut);
     }
+}
+
+namespace DevExpress.XtraWaitForm
+{
+    /// <summary>Where a wait form stays on top: over its parent or over all windows.</summary>
+    public enum ShowFormOnTopMode { Default, AboveParent, AboveAll }
 }
