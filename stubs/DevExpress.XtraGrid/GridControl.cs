@@ -37,8 +37,6 @@ namespace DevExpress.XtraGrid
 
     public partial class GridControl : UserControl, ISupportInitialize
     {
-        void ISupportInitialize.BeginInit() { }
-        void ISupportInitialize.EndInit() { }
         internal readonly DataGridView Grid = new DataGridView
         {
             Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
@@ -146,8 +144,8 @@ namespace DevExpress.XtraGrid.Views.Base
 
     public abstract partial class BaseView : Component, ISupportInitialize
     {
-        void ISupportInitialize.BeginInit() { }
-        void ISupportInitialize.EndInit() { }
+        public void BeginInit() { }
+        public void EndInit() => GridControl?.Refresh();
         public string Name { get; set; } = "";
         public GridControl GridControl { get; set; }
         public bool IsDisposing { get; private set; }
