@@ -18,6 +18,8 @@ namespace DevExpress.DashboardCommon
         string ComponentName { get; set; }
         string Name { get; set; }
         CalculatedFieldCollection CalculatedFields { get; }
+        /// <summary>The objects the source hands the dashboard.</summary>
+        object Data { get; set; }
     }
 
     public class CalculatedField { public string Name { get; set; } = ""; public string Expression { get; set; } = ""; public string DataMember { get; set; } = ""; }
@@ -138,7 +140,8 @@ namespace DevExpress.DashboardCommon
         public void SaveToXml(string fileName) => SaveToXDocument().Save(fileName);
         public void BeginUpdate() { }
         public void EndUpdate() { }
-        public void Dispose() { foreach (var d in DataSources) d.Dispose(); }
+        public bool IsDisposed { get; private set; }
+        public void Dispose() { foreach (var d in DataSources) d.Dispose(); IsDisposed = true; }
     }
 }
 

@@ -47,6 +47,12 @@ namespace DevExpress.Utils
         public bool UseTextOptions { get; set; }
     }
 
+    public partial class OptionsLayoutBase
+    {
+        /// <summary>Back to what is saved by default: the layout version is cleared.</summary>
+        public virtual void Reset() => LayoutVersion = "";
+    }
+
     /// <summary>An appearance that the designer keeps with a control.</summary>
     public class SerializableAppearanceObject : AppearanceObject { }
 

@@ -38,7 +38,7 @@ namespace DevExpress.Utils
     }
 
     /// <summary>What a saved layout holds.</summary>
-    public class OptionsLayoutBase
+    public partial class OptionsLayoutBase
     {
         public static OptionsLayoutBase FullLayout { get; } = new OptionsLayoutBase();
         public string LayoutVersion { get; set; } = "";

@@ -159,6 +159,13 @@ namespace DevExpress.Xpo
             return table;
         }
 
+        /// <summary>Reads the view's rows, then calls back (011's dashboards hand the view on when it is loaded).</summary>
+        public void LoadAsync(Action callback)
+        {
+            GetTable();
+            callback?.Invoke();
+        }
+
         static object EvaluateOver(Session session, IList<object> group, ViewProperty p)
         {
             if (p.Property is AggregateOperand a && a.CollectionProperty == null)

@@ -456,6 +456,13 @@ namespace DevExpress.XtraBars
         public void EndUpdate() { }
         public void SaveLayoutToXml(string file) { }
         public void RestoreLayoutFromXml(string file) { }
+
+        /// <summary>A right click on the control shows the menu.</summary>
+        public void SetPopupContextMenu(Control control, PopupMenu menu)
+        {
+            if (control == null) return;
+            control.MouseUp += (s, e) => { if (e.Button == MouseButtons.Right && menu != null) { menu.Manager = this; menu.ShowPopup(control.PointToScreen(e.Location)); } };
+        }
     }
 
     public class BarManagerOptionsLayout : OptionsLayoutBase { public bool AllowAddNewItems { get; set; } = true; }

@@ -658,6 +658,7 @@ namespace DevExpress.XtraEditors
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public new BorderStyles BorderStyle { get; set; }
         public bool HotTrackItems { get; set; }
+        public bool ItemAutoHeight { get; set; }
         public new ListBoxItemCollection Items { get; }
         public ListBoxControl() { Items = new ListBoxItemCollection(base.Items); }
         public object GetItem(int index) => index >= 0 && index < base.Items.Count ? base.Items[index] : null;
@@ -675,6 +676,7 @@ namespace DevExpress.XtraEditors
         public object this[int index] { get => items[index]; set => items[index] = value; }
         public int Add(object item) => items.Add(item);
         public int Add(object value, int imageIndex) => items.Add(new ImageListBoxItem(value, imageIndex));
+        public void Insert(int index, object item) => items.Insert(index, item);
         public void AddRange(object[] list) => items.AddRange(list);
         public void Clear() => items.Clear();
         public void Remove(object item) => items.Remove(item);

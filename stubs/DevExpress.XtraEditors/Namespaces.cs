@@ -4,6 +4,5 @@ namespace DevExpress.XtraEditors.Container { internal class NamespaceMarker { } 
 namespace DevExpress.XtraEditors.Filtering { internal class NamespaceMarker { } }
 namespace DevExpress.XtraEditors.Popup { internal class NamespaceMarker { } }
 namespace DevExpress.XtraEditors.ViewInfo { internal class NamespaceMarker { } }
-namespace DevExpress.XtraEditors.Design { internal class NamespaceMarker { } }
 namespace DevExpress.XtraFilterEditor { internal class NamespaceMarker { } }
 namespace DevExpress.XtraExport { internal class NamespaceMarker { } }

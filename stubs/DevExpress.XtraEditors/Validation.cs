@@ -149,6 +149,33 @@ namespace DevExpress.XtraTab
     public delegate void TabPageChangedEventHandler(object sender, TabPageChangedEventArgs e);
 }
 
+namespace DevExpress.XtraEditors.Design
+{
+    using System.ComponentModel.Design;
+
+    /// <summary>The dialog that edits a condition's expression: the expression as text, OK or cancel.</summary>
+    public class ConditionExpressionEditorForm : XtraForm
+    {
+        readonly TextBox text = new TextBox { Dock = DockStyle.Fill, Multiline = true };
+        public ConditionExpressionEditorForm(object contextInstance, IDesignerHost designerHost)
+        {
+            Text = "Ausdruck";
+            Size = new System.Drawing.Size(420, 220);
+            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK, Dock = DockStyle.Right };
+            var cancel = new Button { Text = "Abbrechen", DialogResult = DialogResult.Cancel, Dock = DockStyle.Right };
+            var bar = new Panel { Dock = DockStyle.Bottom, Height = 28 };
+            bar.Controls.Add(ok);
+            bar.Controls.Add(cancel);
+            Controls.Add(text);
+            Controls.Add(bar);
+            AcceptButton = ok;
+            CancelButton = cancel;
+            text.Text = contextInstance == null ? "" : System.Convert.ToString(TypeDescriptor.GetProperties(contextInstance)["Expression"]?.GetValue(contextInstance)) ?? "";
+        }
+        public string Expression => text.Text;
+    }
+}
+
 namespace DevExpress.XtraSplashScreen
 {
     using System;

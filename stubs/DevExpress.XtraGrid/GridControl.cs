@@ -159,7 +159,7 @@ namespace DevExpress.XtraGrid.Views.Base
     public partial class ColumnView : BaseView
     {
         public GridColumnCollection Columns { get; } = new GridColumnCollection();
-        public OptionsLayoutBase OptionsLayout { get; } = new OptionsLayoutGrid();
+        public OptionsLayoutGrid OptionsLayout { get; } = new OptionsLayoutGrid();
         public string ActiveFilterString { get; set; } = "";
 
         /// <summary>The view's filter as a criteria object; it is kept as its text.</summary>
@@ -263,7 +263,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public OptionsLayoutColumns Columns { get; } = new OptionsLayoutColumns();
     }
 
-    public class OptionsLayoutColumns
+    public partial class OptionsLayoutColumns
     {
         public bool AddNewColumns { get; set; } = true;
         public bool RemoveOldColumns { get; set; } = true;
@@ -281,7 +281,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public GridFormatRuleCollection FormatRules { get; } = new GridFormatRuleCollection();
         public GridOptionsSelection OptionsSelection { get; } = new GridOptionsSelection();
         public GridViewAppearances Appearance { get; } = new GridViewAppearances();
-        public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
     }
 
     public partial class GridOptionsView

@@ -76,10 +76,18 @@ namespace DevExpress.XtraGrid
         public GridColumn ShowInGroupColumnFooter { get; set; }
     }
 
+    public class StyleFormatConditionCollection : List<StyleFormatCondition>
+    {
+        public void BeginUpdate() { }
+        public void EndUpdate() { }
+        public void AddRange(StyleFormatCondition[] conditions) => base.AddRange(conditions);
+    }
+
     /// <summary>An older-style format condition: an appearance for cells that meet the condition.</summary>
     public class StyleFormatCondition
     {
         public StyleFormatCondition() { }
+        public StyleFormatCondition(FormatConditionEnum condition) { Condition = condition; }
         public StyleFormatCondition(FormatConditionEnum condition, GridColumn column, object tag, object value1) { Condition = condition; Column = column; Tag = tag; Value1 = value1; }
         public FormatConditionEnum Condition { get; set; }
         public GridColumn Column { get; set; }
@@ -371,7 +379,6 @@ namespace DevExpress.XtraGrid.Views.Grid
         public int RowHeight { get; set; } = -1;
         public int TopRowIndex { get; set; }
         public Rectangle CustomizationFormBounds { get; set; }
-        public List<DevExpress.XtraGrid.StyleFormatCondition> FormatConditions { get; } = new List<DevExpress.XtraGrid.StyleFormatCondition>();
         public List<DevExpress.XtraGrid.GridSummaryItem> GroupSummary { get; } = new List<DevExpress.XtraGrid.GridSummaryItem>();
         public GridOptionsBehavior OptionsBehavior { get; } = new GridOptionsBehavior();
         public GridOptionsCustomization OptionsCustomization { get; } = new GridOptionsCustomization();
@@ -586,7 +593,7 @@ namespace DevExpress.XtraGrid.Views.BandedGrid
     public class BandedGridView : GridView { }
 }
 
-namespace DevExpress.XtraGrid.Views.Layout { internal class NamespaceMarker { } }
+namespace DevExpress.XtraGrid.Views.Layout { public class LayoutView : DevExpress.XtraGrid.Views.Base.ColumnView { } }
 namespace DevExpress.XtraGrid.Views.Tile { internal class NamespaceMarker { } }
 namespace DevExpress.XtraGrid.Views.Tile.Drawing { internal class NamespaceMarker { } }
 namespace DevExpress.XtraGrid.Views.Grid.Drawing { internal class NamespaceMarker { } }

@@ -74,6 +74,18 @@ namespace DevExpress.XtraGrid.Columns
         public ColumnView ParentView => View;
         public void ClearFilter() => FilterInfo = new ColumnFilterInfo("");
         public bool ShowUnboundExpressionMenu { get; set; }
+        public string GetTextCaption() => Caption;
+        /// <summary>The type of the column's values: the unbound type, else the data source's property type.</summary>
+        public Type ColumnType
+        {
+            get
+            {
+                if (UnboundDataType != null) return UnboundDataType;
+                var source = View?.GridControl?.DataSource;
+                var p = source == null ? null : ListBindingHelper.GetListItemProperties(source).Find(FieldName, true);
+                return p?.PropertyType ?? typeof(object);
+            }
+        }
         public void Group() => GroupIndex = 0;
         public void UnGroup() => GroupIndex = -1;
     }
@@ -138,6 +150,7 @@ namespace DevExpress.XtraGrid.Views.Base
     public partial class ColumnView
     {
         public BaseGridController DataController => new BaseGridController(this);
+        public DevExpress.XtraGrid.StyleFormatConditionCollection FormatConditions { get; } = new DevExpress.XtraGrid.StyleFormatConditionCollection();
         public List<GridColumn> VisibleColumns => Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList();
         public List<GridColumn> GroupedColumns => Columns.Where(c => c.GroupIndex >= 0).OrderBy(c => c.GroupIndex).ToList();
         public DevExpress.XtraEditors.BaseEdit ActiveEditor => null;
@@ -207,9 +220,19 @@ namespace DevExpress.XtraGrid.Views.Grid
 
 namespace DevExpress.XtraGrid.Views.Base
 {
+    public partial class OptionsLayoutColumns
+    {
+        public bool StoreAllOptions { get; set; }
+        public bool StoreAppearance { get; set; }
+        public bool StoreLayout { get; set; } = true;
+    }
+
     public partial class OptionsLayoutGrid
     {
         public bool StoreAllOptions { get; set; }
         public bool StoreFormatRules { get; set; }
+        public bool StoreAppearance { get; set; }
+        public bool StoreDataSettings { get; set; } = true;
+        public bool StoreVisualOptions { get; set; } = true;
     }
 }
