@@ -112,7 +112,7 @@ namespace DevExpress.XtraBars.Ribbon
         }
 
         /// <summary>All pages of the ribbon: its own and those of its categories.</summary>
-        internal IEnumerable<RibbonPage> AllPages => Pages.Concat(PageCategories.SelectMany(c => c.Pages));
+        internal IEnumerable<RibbonPage> AllPages => Pages.Concat(PageCategories.Where(c => c.Visible).SelectMany(c => c.Pages));
 
         protected override void OnHandleCreated(EventArgs e)
         {
@@ -142,7 +142,11 @@ namespace DevExpress.XtraBars.Ribbon
             selecting = true;
             try
             {
+                foreach (var c in PageCategories) c.Ribbon = this;
+                foreach (var p in Pages.Concat(PageCategories.SelectMany(c => c.Pages))) p.Owner = this;
+                var old = tabs.TabPages.Cast<TabPage>().ToList();
                 tabs.TabPages.Clear();
+                foreach (var t in old) t.Dispose();
                 foreach (var page in AllPages.Where(p => p.Visible))
                 {
                     var tab = new TabPage(page.Text) { Tag = page };
@@ -154,7 +158,6 @@ namespace DevExpress.XtraBars.Ribbon
                     }
                     tab.Controls.Add(strip);
                     tabs.TabPages.Add(tab);
-                    page.Owner = this;
                 }
                 if (selected != null) SelectedPage = selected;
             }
@@ -257,7 +260,7 @@ namespace DevExpress.XtraBars.Ribbon
     {
         string text = "";
         bool visible = true;
-        public RibbonPage() { Groups.Changed += (s, e) => Owner?.Rebuild(); }
+        public RibbonPage() { Groups = new RibbonPageGroupCollection(this); Groups.Changed += (s, e) => Owner?.Rebuild(); }
         public RibbonPage(string text) : this() { Text = text; }
         internal RibbonControl Owner { get; set; }
         public string Name { get; set; } = "";
@@ -265,7 +268,7 @@ namespace DevExpress.XtraBars.Ribbon
         public bool Visible { get => visible; set { visible = value; Owner?.Rebuild(); } }
         public object Tag { get; set; }
         public string KeyTip { get; set; }
-        public RibbonPageGroupCollection Groups { get; } = new RibbonPageGroupCollection();
+        public RibbonPageGroupCollection Groups { get; }
         public RibbonPageAppearance Appearance { get; } = new RibbonPageAppearance();
         public ImageOptions ImageOptions { get; } = new ImageOptions();
         public RibbonControl Ribbon => Owner;
@@ -335,8 +338,8 @@ namespace DevExpress.XtraBars.Ribbon
         void Change() => Changed?.Invoke(this, EventArgs.Empty);
         public int Count => groups.Count;
         public RibbonPageGroup this[int index] => groups[index];
-        public void Add(RibbonPageGroup group) { groups.Add(group); Change(); }
-        public void AddRange(RibbonPageGroup[] list) { groups.AddRange(list); Change(); }
+        public void Add(RibbonPageGroup group) { group.Page = owner; groups.Add(group); Change(); }
+        public void AddRange(RibbonPageGroup[] list) { foreach (var g in list) g.Page = owner; groups.AddRange(list); Change(); }
         public void Insert(int index, RibbonPageGroup group) { groups.Insert(index, group); Change(); }
         public void Remove(RibbonPageGroup group) { groups.Remove(group); Change(); }
         public void Clear() { groups.Clear(); Change(); }
@@ -355,7 +358,8 @@ namespace DevExpress.XtraBars.Ribbon
         public string Name { get; set; } = "";
         public string Text { get; set; } = "";
         public Color Color { get; set; }
-        public bool Visible { get; set; } = true;
+        bool visible = true;
+        public bool Visible { get => visible; set { visible = value; Ribbon?.Rebuild(); } }
         public bool AutoStretchPageHeaders { get; set; }
         public RibbonPageCollection Pages { get; } = new RibbonPageCollection();
         public RibbonPageCategoryAppearance Appearance { get; } = new RibbonPageCategoryAppearance();
