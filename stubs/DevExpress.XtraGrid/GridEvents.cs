@@ -53,6 +53,7 @@ namespace DevExpress.XtraGrid
             Grid.DataBindingComplete += (s, a) => (MainView as ColumnView)?.RaiseDataSourceChanged();
             Grid.MouseUp += (s, a) => { if (a.Button == MouseButtons.Right) (MainView as GridView)?.RaisePopupMenuShowing(a.Location); };
             Grid.Scroll += (s, a) => (MainView as ColumnView)?.RaiseTopRowChanged();
+            Grid.CellFormatting += (s, a) => (MainView as ColumnView)?.FormatCell(Grid.Columns[a.ColumnIndex], a);
         }
     }
 
@@ -242,6 +243,17 @@ namespace DevExpress.XtraGrid.Views.Base
         internal void RaiseRowCountChanged() => RowCountChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseTopRowChanged() => TopRowChanged?.Invoke(this, EventArgs.Empty);
+
+        /// <summary>An unbound column's cell gets its value from CustomUnboundColumnData.</summary>
+        internal void FormatCell(DataGridViewColumn gridColumn, DataGridViewCellFormattingEventArgs e)
+        {
+            if (e.RowIndex < 0) return;
+            var column = Columns.ColumnByName(gridColumn.Name) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
+            if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound || CustomUnboundColumnData == null) return;
+            var args = new CustomColumnDataEventArgs(column, e.RowIndex, GetRow(e.RowIndex), true);
+            CustomUnboundColumnData(this, args);
+            e.Value = args.Value;
+        }
 
         public event FocusedRowChangedEventHandler FocusedRowChanged;
         public event FocusedColumnChangedEventHandler FocusedColumnChanged;
