@@ -69,8 +69,8 @@ namespace DevExpress.XtraGrid
         public override void Refresh()
         {
             Grid.Columns.Clear();
-            Grid.DataSource = dataSource;
             var view = mainView as ColumnView;
+            Grid.DataSource = view?.FilterRows(dataSource) ?? dataSource;
             var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
             if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
@@ -78,7 +78,7 @@ namespace DevExpress.XtraGrid
             base.Refresh();
         }
 
-        internal IList Rows => dataSource == null ? new object[0] : ListBindingHelper.GetList(dataSource) as IList ?? new object[0];
+        internal IList Rows => Grid.DataSource == null ? new object[0] : ListBindingHelper.GetList(Grid.DataSource) as IList ?? new object[0];
     }
 }
 
@@ -160,7 +160,13 @@ namespace DevExpress.XtraGrid.Views.Base
     {
         public GridColumnCollection Columns { get; } = new GridColumnCollection();
         public OptionsLayoutGrid OptionsLayout { get; } = new OptionsLayoutGrid();
-        public string ActiveFilterString { get; set; } = "";
+        string activeFilter = "";
+        /// <summary>The view's filter (criteria text); the grid shows only the rows that fit it.</summary>
+        public string ActiveFilterString
+        {
+            get => activeFilter;
+            set { var v = value ?? ""; if (v == activeFilter) return; activeFilter = v; GridControl?.Refresh(); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); }
+        }
 
         /// <summary>The view's filter as a criteria object; it is kept as its text.</summary>
         public DevExpress.Data.Filtering.CriteriaOperator ActiveFilterCriteria

@@ -177,8 +177,11 @@ namespace DevExpress.XtraGrid.Views.Base
 {
     public partial class ColumnView
     {
-        public bool ActiveFilterEnabled { get; set; } = true;
-        public string FindFilterText { get; set; } = "";
+        bool filterEnabled = true;
+        public bool ActiveFilterEnabled { get => filterEnabled; set { if (filterEnabled == value) return; filterEnabled = value; GridControl?.Refresh(); } }
+        string findText = "";
+        /// <summary>The find panel's text: only rows holding it in a visible column are shown.</summary>
+        public string FindFilterText { get => findText; set { var v = value ?? ""; if (v == findText) return; findText = v; GridControl?.Refresh(); } }
         public GridColumn FocusedColumn { get; set; }
         public int DataRowCount => RowCount;
         public object DataSource => GridControl?.DataSource;
@@ -267,7 +270,6 @@ namespace DevExpress.XtraGrid.Views.Base
         public event EventHandler RowCountChanged;
         public event EventHandler DataSourceChanged;
         public event EventHandler TopRowChanged;
-        public event EventHandler ColumnFilterChanged;
         public event EventHandler EndSorting;
         public event EventHandler StartSorting;
         public event EventHandler ShowCustomizationForm;

@@ -157,7 +157,35 @@ namespace DevExpress.XtraGrid.Views.Base
         public ViewFilter ActiveFilter => new ViewFilter(this);
         public bool FocusedRowModified => false;
         public object Images { get; set; }
-        public void ApplyFindFilter(string text) { FindFilterText = text ?? ""; GridControl?.Refresh(); }
+        public void ApplyFindFilter(string text) => FindFilterText = text;
+
+        public event EventHandler ColumnFilterChanged;
+
+        /// <summary>The source's rows that fit the active filter and hold the find text in a visible column;
+        /// the source itself when neither is set.</summary>
+        internal object FilterRows(object source)
+        {
+            var criteria = ActiveFilterEnabled && !string.IsNullOrEmpty(ActiveFilterString) ? DevExpress.Data.Filtering.CriteriaOperator.Parse(ActiveFilterString) : null;
+            var find = FindFilterText ?? "";
+            if (source == null || (ReferenceEquals(criteria, null) && find == "")) return source;
+            var list = ListBindingHelper.GetList(source) as IEnumerable;
+            if (list == null) return source;
+            var evaluator = new DevExpress.Data.Filtering.CriteriaEvaluator();
+            var columns = VisibleColumns;
+            bool Fits(object row)
+            {
+                try { if (!evaluator.Fit(row, criteria)) return false; }
+                catch (DevExpress.Data.Filtering.Exceptions.InvalidPropertyPathException) { return false; }
+                return find == "" || columns.Any(c => (Convert.ToString(GetValueOf(row, c.FieldName)) ?? "").IndexOf(find, StringComparison.CurrentCultureIgnoreCase) >= 0);
+            }
+            return new FilteredRows(ListBindingHelper.GetListItemProperties(source), list.Cast<object>().Where(Fits));
+        }
+
+        static object GetValueOf(object row, string field)
+        {
+            try { return DevExpress.Data.Filtering.CriteriaEvaluator.GetValue(row, field); }
+            catch (DevExpress.Data.Filtering.Exceptions.InvalidPropertyPathException) { return null; }
+        }
         public bool IsFirstRow => FocusedRowHandle == 0;
         public bool IsLastRow => FocusedRowHandle == RowCount - 1;
         public void MoveLastVisible() => MoveLast();
@@ -171,6 +199,15 @@ namespace DevExpress.XtraGrid.Views.Base
         public DataRow GetDataRow(int rowHandle) => (GetRow(rowHandle) as DataRowView)?.Row;
         public void DeleteSelectedRows() { foreach (var r in GetSelectedRows().OrderByDescending(r => r)) DeleteRow(r); }
         public virtual void Assign(BaseView view, bool copyEvents) { }
+    }
+
+    /// <summary>The rows a filter lets through, with the source's properties for the grid's columns.</summary>
+    internal class FilteredRows : List<object>, ITypedList
+    {
+        readonly PropertyDescriptorCollection properties;
+        public FilteredRows(PropertyDescriptorCollection properties, IEnumerable<object> rows) : base(rows) { this.properties = properties; }
+        public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) => properties;
+        public string GetListName(PropertyDescriptor[] listAccessors) => "";
     }
 
     /// <summary>The view's active filter: its columns' filters.</summary>
