@@ -163,6 +163,8 @@ namespace DevExpress.XtraLayout
             {
                 label = new Label { AutoEllipsis = true, Font = bold ? new Font(Font, FontStyle.Bold) : Font };
                 labels[item] = label;
+                // A tab page's header selects the page when clicked.
+                if (item is LayoutControlGroup page && page.TabOwner != null) { label.Cursor = Cursors.Hand; label.Click += (s, e) => page.TabOwner.SelectedTabPage = page; }
                 Controls.Add(label);
             }
             label.Text = text;
@@ -278,6 +280,7 @@ namespace DevExpress.XtraLayout
     public class LayoutControlGroup : BaseLayoutItem
     {
         public LayoutControlGroup() { Items = new LayoutGroupItemCollection(this); }
+        internal TabbedControlGroup TabOwner;
         public LayoutGroupItemCollection Items { get; }
         public bool GroupBordersVisible { get; set; } = true;
         public DevExpress.Utils.DefaultBoolean EnableIndentsWithoutBorders { get; set; }
@@ -362,7 +365,7 @@ namespace DevExpress.XtraLayout
     {
         readonly TabbedControlGroup owner;
         internal TabbedGroupPages(TabbedControlGroup owner) { this.owner = owner; }
-        public new void Add(LayoutControlGroup page) { base.Add(page); if (owner.Owner != null) page.SetOwner(owner.Owner); owner.Owner?.ItemChanged(); }
+        public new void Add(LayoutControlGroup page) { page.TabOwner = owner; base.Add(page); if (owner.Owner != null) page.SetOwner(owner.Owner); owner.Owner?.ItemChanged(); }
         public void AddRange(LayoutControlGroup[] pages) { foreach (var p in pages) Add(p); }
     }
 
