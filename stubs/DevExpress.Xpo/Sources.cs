@@ -46,8 +46,8 @@ namespace DevExpress.Xpo
             set => FixedFilterCriteria = CriteriaOperator.Parse(value);
         }
 
-        public event ResolveSessionEventHandler ResolveSession;
-        public event ResolveSessionEventHandler DismissSession;
+        public event EventHandler<ResolveSessionEventArgs> ResolveSession;
+        public event EventHandler<ResolveSessionEventArgs> DismissSession;
 
         public bool ContainsListCollection => false;
 
@@ -157,6 +157,13 @@ namespace DevExpress.Xpo
             var sort = props.Where(p => p.Sorting != SortDirection.None).Select(p => "[" + p.Name + "]" + (p.Sorting == SortDirection.Descending ? " DESC" : "")).ToList();
             if (sort.Count > 0) { table.DefaultView.Sort = string.Join(", ", sort); table = table.DefaultView.ToTable(); }
             return table;
+        }
+
+        /// <summary>Reads the view's rows, then calls back (011's dashboards hand the view on when it is loaded).</summary>
+        public void LoadAsync(Action callback)
+        {
+            GetTable();
+            callback?.Invoke();
         }
 
         static object EvaluateOver(Session session, IList<object> group, ViewProperty p)

@@ -16,6 +16,8 @@ namespace DevExpress.XtraEditors
         public static TouchUIMode TouchUIMode { get; set; } = TouchUIMode.False;
     }
 
+    // DevExpress keeps this enum in DevExpress.LookAndFeel (where 011 and 008 name it; the stand-in has it there
+    // too); it stands here as long as 009's GridViewExtensions.6.cs reads it without importing that namespace.
     public enum TouchUIMode { Default, True, False }
 
     public static class XtraMessageBox
@@ -43,7 +45,7 @@ namespace DevExpress.XtraSplashScreen
     using DevExpress.XtraWaitForm;
 
     /// <summary>Shows one wait or splash form at a time, owned by the parent form.</summary>
-    public class SplashScreenManager
+    public partial class SplashScreenManager
     {
         readonly Form form;
         SplashScreenManager(Form form) { this.form = form; }

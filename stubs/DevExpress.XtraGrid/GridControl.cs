@@ -27,7 +27,7 @@ namespace DevExpress.XtraGrid
         }
     }
 
-    public class GridFormatRule
+    public partial class GridFormatRule
     {
         public GridColumn Column { get; set; }
         public AppearanceDefault Appearance { get; set; }
@@ -35,7 +35,7 @@ namespace DevExpress.XtraGrid
         public bool ApplyToRow { get; set; }
     }
 
-    public class GridControl : UserControl
+    public partial class GridControl : UserControl, ISupportInitialize
     {
         internal readonly DataGridView Grid = new DataGridView
         {
@@ -69,8 +69,8 @@ namespace DevExpress.XtraGrid
         public override void Refresh()
         {
             Grid.Columns.Clear();
-            Grid.DataSource = dataSource;
             var view = mainView as ColumnView;
+            Grid.DataSource = view?.FilterRows(dataSource) ?? dataSource;
             var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
             if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
@@ -78,13 +78,13 @@ namespace DevExpress.XtraGrid
             base.Refresh();
         }
 
-        internal IList Rows => dataSource == null ? new object[0] : ListBindingHelper.GetList(dataSource) as IList ?? new object[0];
+        internal IList Rows => Grid.DataSource == null ? new object[0] : ListBindingHelper.GetList(Grid.DataSource) as IList ?? new object[0];
     }
 }
 
 namespace DevExpress.XtraGrid.Columns
 {
-    public class GridColumn
+    public partial class GridColumn
     {
         public string Name { get; set; } = "";
         public string FieldName { get; set; } = "";
@@ -98,18 +98,18 @@ namespace DevExpress.XtraGrid.Columns
         public ColumnFilterInfo FilterInfo { get; set; } = new ColumnFilterInfo("");
     }
 
-    public class OptionsColumn
+    public partial class OptionsColumn
     {
         public bool ShowInCustomizationForm { get; set; } = true;
         public bool AllowEdit { get; set; } = true;
     }
 
-    public class OptionsColumnFilter
+    public partial class OptionsColumnFilter
     {
         public AutoFilterCondition AutoFilterCondition { get; set; }
     }
 
-    public class ColumnFilterInfo
+    public partial class ColumnFilterInfo
     {
         public ColumnFilterInfo(string filterString) { FilterString = filterString ?? ""; }
         public string FilterString { get; }
@@ -117,7 +117,7 @@ namespace DevExpress.XtraGrid.Columns
 
     public enum AutoFilterCondition { Default, Like, Equals, Contains, BeginsWith }
 
-    public class GridColumnCollection : IEnumerable<GridColumn>
+    public partial class GridColumnCollection : IEnumerable<GridColumn>
     {
         readonly List<GridColumn> list = new List<GridColumn>();
         public int Count => list.Count;
@@ -142,10 +142,12 @@ namespace DevExpress.XtraGrid.Views.Base
 {
     public enum ShowFilterPanelMode { Default, ShowAlways, Never }
 
-    public abstract class BaseView : Component
+    public abstract partial class BaseView : Component, ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() => GridControl?.Refresh();
         public string Name { get; set; } = "";
-        public GridControl GridControl { get; internal set; }
+        public GridControl GridControl { get; set; }
         public bool IsDisposing { get; private set; }
         protected override void Dispose(bool disposing) { IsDisposing = true; base.Dispose(disposing); }
         public T CastTo<T>() where T : BaseView => (T)this;
@@ -154,11 +156,17 @@ namespace DevExpress.XtraGrid.Views.Base
     }
 
     /// <summary>A view of columns over the grid's rows; row handles are row indexes.</summary>
-    public class ColumnView : BaseView
+    public partial class ColumnView : BaseView
     {
         public GridColumnCollection Columns { get; } = new GridColumnCollection();
-        public OptionsLayoutBase OptionsLayout { get; } = new OptionsLayoutGrid();
-        public string ActiveFilterString { get; set; } = "";
+        public OptionsLayoutGrid OptionsLayout { get; } = new OptionsLayoutGrid();
+        string activeFilter = "";
+        /// <summary>The view's filter (criteria text); the grid shows only the rows that fit it.</summary>
+        public string ActiveFilterString
+        {
+            get => activeFilter;
+            set { var v = value ?? ""; if (v == activeFilter) return; activeFilter = v; GridControl?.Refresh(); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); }
+        }
 
         /// <summary>The view's filter as a criteria object; it is kept as its text.</summary>
         public DevExpress.Data.Filtering.CriteriaOperator ActiveFilterCriteria
@@ -256,12 +264,12 @@ namespace DevExpress.XtraGrid.Views.Base
         }
     }
 
-    public class OptionsLayoutGrid : OptionsLayoutBase
+    public partial class OptionsLayoutGrid : OptionsLayoutBase
     {
         public OptionsLayoutColumns Columns { get; } = new OptionsLayoutColumns();
     }
 
-    public class OptionsLayoutColumns
+    public partial class OptionsLayoutColumns
     {
         public bool AddNewColumns { get; set; } = true;
         public bool RemoveOldColumns { get; set; } = true;
@@ -273,16 +281,15 @@ namespace DevExpress.XtraGrid.Views.Grid
     using DevExpress.XtraGrid.Views.Base;
 
     /// <summary>The grid's table view.</summary>
-    public class GridView : ColumnView
+    public partial class GridView : ColumnView
     {
         public GridOptionsView OptionsView { get; } = new GridOptionsView();
         public GridFormatRuleCollection FormatRules { get; } = new GridFormatRuleCollection();
         public GridOptionsSelection OptionsSelection { get; } = new GridOptionsSelection();
         public GridViewAppearances Appearance { get; } = new GridViewAppearances();
-        public new OptionsLayoutGrid OptionsLayout => (OptionsLayoutGrid)base.OptionsLayout;
     }
 
-    public class GridOptionsView
+    public partial class GridOptionsView
     {
         public bool ShowColumnHeaders { get; set; } = true;
         public bool ShowAutoFilterRow { get; set; }
@@ -292,18 +299,19 @@ namespace DevExpress.XtraGrid.Views.Grid
         public DefaultBoolean ShowErrorPanel { get; set; } = DefaultBoolean.Default;
     }
 
-    public class GridOptionsSelection
+    public partial class GridOptionsSelection
     {
         public bool EnableAppearanceFocusedRow { get; set; } = true;
         public bool EnableAppearanceFocusedCell { get; set; } = true;
         public bool MultiSelect { get; set; }
     }
 
-    public class GridViewAppearances
+    public partial class GridViewAppearances
     {
         public AppearanceObject SelectedRow { get; } = new AppearanceObject();
         public AppearanceObject HideSelectionRow { get; } = new AppearanceObject();
         public AppearanceObject FocusedRow { get; } = new AppearanceObject();
+        public AppearanceObject Row { get; } = new AppearanceObject();
     }
 }
 
