@@ -85,16 +85,3 @@ namespace DevExpress.XtraSplashScreen
         public void SendCommand(Enum cmd, object arg) => (form as WaitForm)?.ProcessCommand(cmd, arg);
     }
 }
-
-namespace DevExpress.XtraEditors
-{
-    /// <summary>A captioned group of controls: a Windows Forms GroupBox.</summary>
-    public class GroupControl : GroupBox, System.ComponentModel.ISupportInitialize
-    {
-        public void BeginInit() { }
-        public void EndInit() { }
-    }
-
-    /// <summary>A push button: a Windows Forms Button.</summary>
-    public class SimpleButton : Button { }
-}
