@@ -16,7 +16,6 @@ using DevExpress.XtraVerticalGrid;
 using DevExpress.XtraMap;
 using Elledex.PreviewHandler.PreviewHandlerHost;
 using DevExpress.Spreadsheet;
-using Microsoft.Web.WebView2.Core;
 using DevExpress.XtraRichEdit;
 using Microsoft.VisualBasic.CompilerServices;
 

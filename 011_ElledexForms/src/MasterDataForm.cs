@@ -476,6 +476,12 @@ public partial class MasterDataForm : RibbonForm
 
     private ButtonSender lastView;
 
+    /// <summary>The table that LoadLayout shows, by the ribbon button that asked for it.</summary>
+    internal enum ButtonSender
+    {
+        None, Subject, AdrField, Index1, Index2, Index3, Index4, Index5, Index6, States, TimerBtn, ActivityBtn, Users, Workings, Misc, Categories
+    }
+
     /// <summary>
     /// A FileInfo does not check that the file exists when it is created. Check Exists before
     /// opening the file.

@@ -6,7 +6,7 @@ using System.Linq;
 using System.Reactive.Disposables;
 using System.Reactive.Linq;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Transfer;
 using Elledex.Enums;
 using PGK.Extensions;

@@ -5,16 +5,12 @@ using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 using System.Linq.Expressions;
 using System.Diagnostics;
-using Microsoft.Web.WebView2.WinForms;
-using Microsoft.Web.WebView2.Core;
 using Application = System.Windows.Forms.Application;
 using DevExpress.Utils;
 using Microsoft.SqlServer.Server;
 using DevExpress.Compression;
 using DevExpress.XtraPrinting.Export.Pdf;
 using DevExpress.XtraPrinting;
-using PdfExportMode = Elledex.Contracts.Transfer.PdfExportMode;
-using BerichtsTypen = Elledex.Contracts.Transfer.EntityModel.BerichtsTypen;
 
 namespace Elledex.Forms;
 

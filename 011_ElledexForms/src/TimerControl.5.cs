@@ -12,7 +12,7 @@ using DevExpress.XtraEditors.Controls;
 using PostSharp.Patterns.Diagnostics;
 using Thinktecture;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Button = Elledex.Core.Items.MasterData.Button;

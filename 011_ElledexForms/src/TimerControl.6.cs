@@ -8,7 +8,7 @@ using DevExpress.Utils.Menu;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.Controls;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using SpellChecker = Elledex.Core.SpellChecker;
 
 namespace Elledex.Forms;

@@ -1,7 +1,7 @@
 using System;
 using DevExpress.XtraEditors;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Enums;
 namespace Elledex.Forms
 {
