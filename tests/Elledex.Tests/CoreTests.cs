@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using Elledex.Core;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
@@ -78,6 +79,39 @@ namespace Elledex.Tests
             var text = File.ReadAllText(doc);
             Assert.Contains("Sehr geehrte/r Erika Mustermann,", text);
             Assert.Contains("von Muster GmbH", text);
+        }
+
+        [Fact]
+        public void ChangedOutlookItemsReachTheIndex()
+        {
+            Core.Common.OIConfig.SQLConnectionString = "XpoProvider=SQLite;Data Source=" + Path.Combine(_dir, "index.db");
+            Indexer.InitDataLayer();
+            var session = RDOExtension.CreateRDOSession(true);
+            var contact = (RDOContactItem)session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            contact.FirstName = "Erika";
+            contact.LastName = "Mustermann";
+            contact.Save();
+            var task = (RDOTaskItem)session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks).Items.Add("IPM.Task");
+            task.Subject = "Angebot Muster GmbH";
+            task.Save();
+
+            // As the add-in reports changed items: the indexer takes them in batches.
+            Indexer.AddItemToRefresh(contact.EntryID, true);
+            Indexer.AddItemToRefresh(task.EntryID);
+
+            XPOContact indexedContact = null;
+            XPOActivity indexedActivity = null;
+            for (int i = 0; i < 40 && (indexedContact == null || indexedActivity == null); i++)
+            {
+                System.Threading.Thread.Sleep(500);
+                using (var uow = new DevExpress.Xpo.UnitOfWork())
+                {
+                    indexedContact = new DevExpress.Xpo.XPQuery<XPOContact>(uow).FirstOrDefault(c => c.EntryID == contact.EntryID);
+                    indexedActivity = new DevExpress.Xpo.XPQuery<XPOActivity>(uow).FirstOrDefault(a => a.EntryID == task.EntryID);
+                }
+            }
+            Assert.Equal("Mustermann", indexedContact?.LastName);
+            Assert.Equal("Angebot Muster GmbH", indexedActivity?.Subject);
         }
 
         [Fact]
