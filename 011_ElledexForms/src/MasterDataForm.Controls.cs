@@ -10,7 +10,7 @@ public partial class MasterDataForm
     internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemActivityBtnColor { get => _BarButtonItemActivityBtnColor; set => _BarButtonItemActivityBtnColor = value; }
     internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemDelete { get => _BarButtonItemDelete; set => _BarButtonItemDelete = value; }
     internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemNew { get => _BarButtonItemNew; set => _BarButtonItemNew = value; }
-    internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemSave { get => _BarButtonItemSave; set { if (_BarButtonItemSave != null) { _BarButtonItemSave.ItemClick1 -= BarButtonItemSave_ItemClick1; } _BarButtonItemSave = value; if (_BarButtonItemSave != null) { _BarButtonItemSave.ItemClick1 += BarButtonItemSave_ItemClick1; } } }
+    internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemSave { get => _BarButtonItemSave; set { if (_BarButtonItemSave != null) { _BarButtonItemSave.ItemClick -= BarButtonItemSave_ItemClick1; } _BarButtonItemSave = value; if (_BarButtonItemSave != null) { _BarButtonItemSave.ItemClick += BarButtonItemSave_ItemClick1; } } }
     internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemSaveAndClose { get => _BarButtonItemSaveAndClose; set => _BarButtonItemSaveAndClose = value; }
     internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemTimerBtns { get => _BarButtonItemTimerBtns; set => _BarButtonItemTimerBtns = value; }
     internal virtual Elledex.VisualStudioHelper.ContainerFixComponent ContainerFixComponent1 { get => _ContainerFixComponent1; set => _ContainerFixComponent1 = value; }

@@ -45,6 +45,9 @@ namespace Elledex.Forms
         public RessourcenPlanungForm()
         {
             InitializeComponent();
+            Load += RessourcenPlanungForm_Load;
+            FormClosing += RessourcenPlanungForm_FormClosing;
+            FormClosed += RessourcenPlanungForm_FormClosed;
             BarButtonItemCheckUpdate.ItemClick += BarButtonItemCheckUpdate_ItemClick;
             BarButtonItemCloseApp.ItemClick += BarButtonItemCloseAPP_ItemClick;
             BarButtonItemClose.ItemClick += BarButtonItemClose_ItemClick;

@@ -80,7 +80,7 @@ namespace DevExpress.XtraScheduler
         public void EndUpdate() => Owner?.Changed(new Appointment[0], false);
     }
 
-    public class Resource
+    public partial class Resource
     {
         public Resource(object id, string caption) { Id = id; Caption = caption; }
         public object Id { get; }

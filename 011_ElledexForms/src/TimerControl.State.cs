@@ -1,0 +1,21 @@
+using DevExpress.XtraLayout.Utils;
+using Elledex.Core;
+
+namespace Elledex.Forms;
+
+/// <summary>The timer's entry row, subject and time group as its hosts (TimerForm, PreviewControl) read and set them.</summary>
+public partial class TimerControl
+{
+    public dsTermin.TerminRow TimerInfos { get => _timerInfos; set => _timerInfos = value; }
+
+    public string AppointmentSubject { get => _AppointmentSubject; set => _AppointmentSubject = value; }
+
+    public LayoutVisibility GroupTimeVisibility { get => LayoutControlGroupTime.Visibility; set => LayoutControlGroupTime.Visibility = value; }
+
+    /// <summary>A control that no host gave an entry starts on a blank row.</summary>
+    private void TimerControl_Load(object sender, System.EventArgs e)
+    {
+        if (TimerInfos is null)
+            ResetTimerInfos();
+    }
+}
