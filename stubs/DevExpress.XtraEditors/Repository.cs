@@ -106,7 +106,7 @@ namespace DevExpress.XtraEditors.Repository
 
     public class MaskSettings { public string MaskExpression { get; set; } = ""; public void Set(string name, object value) { } }
 
-    public class RepositoryItemMemoEdit : RepositoryItemTextEdit
+    public partial class RepositoryItemMemoEdit : RepositoryItemTextEdit
     {
         public ScrollBars ScrollBars { get; set; }
         public bool WordWrap { get; set; } = true;

@@ -92,7 +92,7 @@ namespace DevExpress.XtraScheduler.UI
     public class TimeScaleRibbonPageGroup : RibbonPageGroup { }
 
     /// <summary>A duration editor: a combo box of durations; EditValue is a TimeSpan.</summary>
-    public class DurationEdit : ComboBoxEdit
+    public partial class DurationEdit : ComboBoxEdit
     {
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemDuration();
         public new RepositoryItemDuration Properties => (RepositoryItemDuration)base.Properties;

@@ -1,0 +1,9 @@
+namespace Elledex.Core
+{
+    public static partial class Common
+    {
+        /// <summary>The shared signatures and pictures that master data offers for a user's signature and picture.</summary>
+        public static string PublicSignaturePath => GetPublicPath("Signatures");
+        public static string PublicPicturesPath => GetPublicPath("Pictures");
+    }
+}
