@@ -13,12 +13,9 @@ namespace DevExpress.XtraEditors
     /// <summary>The application-wide editor settings: no touch screen here, so touch mode stays off.</summary>
     public static class WindowsFormsSettings
     {
-        public static TouchUIMode TouchUIMode { get; set; } = TouchUIMode.False;
+        public static DevExpress.LookAndFeel.TouchUIMode TouchUIMode { get; set; } = DevExpress.LookAndFeel.TouchUIMode.False;
     }
 
-    // DevExpress keeps this enum in DevExpress.LookAndFeel (where 011 and 008 name it; the stand-in has it there
-    // too); it stands here as long as 009's GridViewExtensions.6.cs reads it without importing that namespace.
-    public enum TouchUIMode { Default, True, False }
 
     public static class XtraMessageBox
     {
