@@ -69,12 +69,12 @@ namespace Elledex.Forms
 
         private void BarButtonItemTA_ItemClick(object sender, ItemClickEventArgs e)
         {
-            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.TA}'");
+            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.TerminAbrechnung}'");
         }
 
         private void BarButtonItemZN_ItemClick(object sender, ItemClickEventArgs e)
         {
-            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.ZN}'");
+            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.Zeitnachweis}'");
         }
     }
 }
