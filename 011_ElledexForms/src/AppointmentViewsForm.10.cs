@@ -109,7 +109,7 @@ namespace Elledex.Forms
             {
                 // Errors are only logged, so a failure here never keeps the customization form
                 // from opening.
-                Core.MiscellaneousExtension.Save(ex, "");
+                MiscellaneousExtension.Save(ex, "");
             }
         }
 

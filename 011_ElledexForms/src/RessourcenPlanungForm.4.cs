@@ -49,7 +49,7 @@ public partial class RessourcenPlanungForm : RibbonForm
         {
             // On a concurrent edit the scheduler is cleared and the loop stops, so nothing more is
             // written.
-            if (OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.GetIEntryID()))
+            if (Elledex.Core.OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.GetIEntryID()))
             {
                 ControlExtension.ShowMsgBox(this, "Termin vom Outlook und Avada aus gleichzeitig bearbeitet, bitte Termin neuladen!");
                 SchedulerDataStorage1.Appointments.Clear();
@@ -170,7 +170,7 @@ public partial class RessourcenPlanungForm : RibbonForm
                         {
                             try
                             {
-                                meetingMail = OutlookHelper.OutlookController.GetRDOItem(rdoMail.EntryID, true, 0, null);
+                                meetingMail = Elledex.Core.OutlookHelper.OutlookController.GetRDOItem(rdoMail.EntryID, true, 0, null);
                                 meetingMail.Display();
                             }
                             catch (Exception ex)

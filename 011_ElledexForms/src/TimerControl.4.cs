@@ -38,7 +38,7 @@ namespace Elledex.Forms
                 {
                     ProjectData.SetProjectError(ex);
                     var ex1 = ex;
-                    Elledex.Core.MiscellaneousExtension.Show(ex1, string.Format(
+                    PGK.Extensions.MiscellaneousExtension.Show(ex1, string.Format(
                         "Es gab ein Problem beim Setzen der \"Terminkostensätze\"{0}Bitte öffnen Sie den Termin und wechseln und speichern die \"Termintätigkeit\" erneut.", StringExtensions.Repeat("\r\n", 2)));
                     ProjectData.ClearProjectError();
                 }

@@ -18,4 +18,8 @@ public partial class TimerControl
         if (TimerInfos is null)
             ResetTimerInfos();
     }
+
+    /// <summary>A timer text chosen from the memo's menu goes into the memo, as its shortcut key does.</summary>
+    private void MenuItemClicked(object sender, System.EventArgs e) =>
+        MemoeditAdd((Elledex.Core.Items.MasterData.Button)((DevExpress.Utils.Menu.DXMenuItem)sender).Tag);
 }
