@@ -12,7 +12,7 @@ namespace Elledex.Core
 {
     public static partial class GridViewExtensions
     {
-        public static void SetColumnNamesToFieldNames(ColumnView view)
+        public static void SetColumnNamesToFieldNames(this ColumnView view)
         {
             foreach (GridColumn col in view.Columns)
                 col.Name = "col{0}".FormatWith(col.FieldName);
