@@ -5,7 +5,7 @@ Imports System.Data
 ''' name ("UP..."), caption, Outlook type and format, multiline flag, list values and value.
 ''' </summary>
 <Serializable>
-Public Class dsUserProperties
+Partial Public Class dsUserProperties
     Inherits DataSet
 
     Public Sub New()
@@ -54,7 +54,7 @@ Public Class dsUserProperties
         End Function
     End Class
 
-    Public Class UserPropertyRow
+    Partial Public Class UserPropertyRow
         Inherits DataRow
 
         Friend Sub New(builder As DataRowBuilder)

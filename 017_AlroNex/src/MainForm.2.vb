@@ -193,7 +193,7 @@ Partial Public Class MainForm
 
             ' RunAutomaticUser is a semicolon list; empty entries are dropped, so "A;;B" gives
             ' {"A", "B"}.
-            Dim arr = currentProfile.RunAutomaticUser.IfEmpty("").Split(";", StringSplitOptions.RemoveEmptyEntries)
+            Dim arr = currentProfile.RunAutomaticUser.IfEmpty("").Split(New String() {";"}, StringSplitOptions.RemoveEmptyEntries)
 
             ' Events stay locked while the items are rebuilt and pre-checked, so the rebuild
             ' raises no edit events.

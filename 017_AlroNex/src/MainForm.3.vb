@@ -7,6 +7,7 @@ Imports PGK.Extensions
 Imports Redemption
 Imports DevExpress.XtraEditors
 Imports Elledex.API.MSGraph
+Imports Common = Elledex.Core.Common
 
 Partial Public Class MainForm
     Inherits DevExpress.XtraEditors.XtraForm

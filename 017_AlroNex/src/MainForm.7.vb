@@ -286,7 +286,7 @@ Partial Public Class MainForm
                 tmp = ""
                 ' Example: "A;B" splits into A and B, the loop builds "A;B;", and the trim gives
                 ' "A;B".
-                Arr.ForEach(Sub(s As String) tmp &= $"{s};")
+                EnumerableExtensions.ForEach(Arr, Sub(s As String) tmp &= $"{s};")
                 If tmp.EndsWith(";") Then
                     tmp = tmp.Substring(0, tmp.Length - 1)
                 End If

@@ -14,7 +14,7 @@ Partial Public Class MainForm
                         Try
                             Process.Start("https://docs.example/manuals/Phone_Einrichtung_der_FRITZ!Box.pdf")
                         Catch ex As Exception
-                            Elledex.Core.MiscellaneousExtension.Show(ex, "")
+                            PGK.Extensions.MiscellaneousExtension.Show(ex, "")
                         End Try
                     End If
                 ElseIf StringExtensions.Contains(TKNameTextEdit.Text, "3cxIP", StringComparison.InvariantCultureIgnoreCase) Then
@@ -22,7 +22,7 @@ Partial Public Class MainForm
                         Try
                             Process.Start("https://docs.example/manuals/Phone_Einrichtung_der_3cxIP.pdf")
                         Catch ex As Exception
-                            Elledex.Core.MiscellaneousExtension.Show(ex, "")
+                            PGK.Extensions.MiscellaneousExtension.Show(ex, "")
                         End Try
                     End If
                 ElseIf StringExtensions.Contains(TKNameTextEdit.Text, "AGFEO", StringComparison.InvariantCultureIgnoreCase) Then
@@ -30,7 +30,7 @@ Partial Public Class MainForm
                         Try
                             Process.Start("https://docs.example/manuals/Phone_Einrichtung_der_AGFEO.pdf")
                         Catch ex As Exception
-                            Elledex.Core.MiscellaneousExtension.Show(ex, "")
+                            PGK.Extensions.MiscellaneousExtension.Show(ex, "")
                         End Try
                     End If
                 End If
@@ -56,7 +56,7 @@ Partial Public Class MainForm
             End If
             Process.Start(filePath)
         Catch ex As Exception
-            Elledex.Core.MiscellaneousExtension.Show(ex, "")
+            PGK.Extensions.MiscellaneousExtension.Show(ex, "")
         End Try
     End Sub
 

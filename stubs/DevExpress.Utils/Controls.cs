@@ -180,7 +180,7 @@ namespace DevExpress.Utils
     public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 
     /// <summary>The image options of an item or button: image, image index or SVG image.</summary>
-    public class ImageOptions
+    public partial class ImageOptions
     {
         public Image Image { get; set; }
         public Image LargeImage { get; set; }

@@ -130,6 +130,7 @@ namespace DevExpress.XtraEditors
 
         protected virtual void OnEditValueChanged()
         {
+            if (Properties.EventsLocked) return;
             EditValueChanged?.Invoke(this, EventArgs.Empty);
             Properties.RaiseEditValueChanged(this);
         }
@@ -545,7 +546,7 @@ namespace DevExpress.XtraEditors
     }
 
     /// <summary>A progress bar: Properties.Maximum and Position.</summary>
-    public class ProgressBarControl : BaseEdit
+    public partial class ProgressBarControl : BaseEdit
     {
         protected override Control CreateInner() => new ProgressBar();
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemProgressBar();
@@ -588,7 +589,7 @@ namespace DevExpress.XtraEditors
     public enum LabelAutoSizeMode { Default, None, Horizontal, Vertical }
     public enum LabelControlImageAlignToText { None, LeftCenter, TopCenter }
 
-    public class SimpleButton : Button
+    public partial class SimpleButton : Button
     {
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public ImageOptions ImageOptions { get; } = new ImageOptions();
@@ -696,7 +697,7 @@ namespace DevExpress.XtraEditors
         public string ImageIndexMember { get; set; }
     }
 
-    public class CheckedListBoxControl : CheckedListBox
+    public partial class CheckedListBoxControl : CheckedListBox
     {
         public new CheckedListBoxItemCollection Items { get; } = new CheckedListBoxItemCollection();
     }

@@ -15,7 +15,7 @@ using DevExpress.XtraEditors.Controls;
 namespace DevExpress.XtraEditors.Repository
 {
     /// <summary>An editor's settings and events.</summary>
-    public class RepositoryItem : Component, ISupportInitialize
+    public partial class RepositoryItem : Component, ISupportInitialize
     {
         public BaseEdit OwnerEdit { get; internal set; }
         public string Name { get; set; } = "";
@@ -538,7 +538,7 @@ namespace DevExpress.XtraEditors.Controls
         public override string ToString() => Description ?? Convert.ToString(Value);
     }
 
-    public class CheckedListBoxItemCollection : List<CheckedListBoxItem>
+    public partial class CheckedListBoxItemCollection : List<CheckedListBoxItem>
     {
         public void Add(object value) => Add(value as CheckedListBoxItem ?? new CheckedListBoxItem(value));
         public void Add(object value, bool isChecked) => Add(new CheckedListBoxItem(value, isChecked));

@@ -43,7 +43,7 @@ namespace Microsoft.Office.Interop.Outlook
         object GetItemFromID(string entryIDItem, object entryIDStore = null);
     }
 
-    public class NameSpace : _NameSpace
+    public partial class NameSpace : _NameSpace
     {
         public NameSpace(Application app) { Application = app; }
         public Application Application { get; }

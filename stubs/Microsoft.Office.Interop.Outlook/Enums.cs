@@ -10,7 +10,7 @@ namespace Microsoft.Office.Interop.Outlook
     public enum OlTaskStatus { olTaskNotStarted = 0, olTaskInProgress = 1, olTaskComplete = 2, olTaskWaiting = 3, olTaskDeferred = 4 }
     public enum OlMeetingStatus { olNonMeeting = 0, olMeeting = 1, olMeetingReceived = 3, olMeetingCanceled = 5 }
     public enum OlCategoryShortcutKey { olCategoryShortcutKeyNone = 0 }
-    public enum OlFormatDateTime { olFormatDateTimeShortDate = 4, olFormatDateTimeLongDate = 1, olFormatDateTimeShortDateTime = 2 }
+    public enum OlFormatDateTime { olFormatDateTimeShortDate = 4, olFormatDateTimeLongDate = 1, olFormatDateTimeShortDateTime = 2, olFormatDateTimeShortDateNumOnly = 9, olFormatDateTimeShortTime = 11 }
     public enum OlFolderDisplayMode { olFolderDisplayNormal = 0, olFolderDisplayFolderOnly = 1, olFolderDisplayNoNavigation = 2 }
     public enum OlViewType { olTableView = 0, olCardView = 1, olCalendarView = 2, olIconView = 3, olTimelineView = 4 }
     public enum OlViewSaveOption { olViewSaveOptionThisFolderEveryone = 0, olViewSaveOptionThisFolderOnlyMe = 1, olViewSaveOptionAllFoldersOfType = 2 }

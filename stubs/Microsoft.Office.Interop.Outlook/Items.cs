@@ -306,7 +306,7 @@ namespace Microsoft.Office.Interop.Outlook
         public IEnumerator GetEnumerator() => items.GetEnumerator();
     }
 
-    public class Explorers : IEnumerable
+    public partial class Explorers : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }

@@ -339,7 +339,7 @@ namespace Redemption
         public IEnumerator GetEnumerator() => List.GetEnumerator();
     }
 
-    public class RDORecipient
+    public partial class RDORecipient
     {
         internal RDORecipient(string address, int type) { Name = address; Address = address; Type = type; }
         public string Name { get; }

@@ -38,7 +38,7 @@ public partial class Config
         public SaveFormatDecryptedMessage SaveFormatDecryptedMSG { get; set; }
 
         /// <summary>One of the six activity index fields.</summary>
-        public class IndexConfig
+        public partial class IndexConfig
         {
             public int Index { get; set; }
             public string Name { get; set; } = "";

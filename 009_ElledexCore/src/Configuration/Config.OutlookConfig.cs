@@ -12,14 +12,14 @@ namespace Elledex.Core.Configuration
         /// (TerminZN), the archive and the root folder.
         /// </summary>
         [Serializable]
-        public class OutlookConfig
+        public partial class OutlookConfig
         {
             public OLFolderConfig Root { get; set; } = new OLFolderConfig();
             public OLFolderConfig Adresse { get; set; } = new OLFolderConfig();
             public List<OLFolderConfig> AdresseArray { get; set; } = new List<OLFolderConfig>();
             public OLFolderConfig Vorgang { get; set; } = new OLFolderConfig();
             public List<OLFolderConfig> VorgangArray { get; set; } = new List<OLFolderConfig>();
-            public OLFolderConfig VorgangArchiv { get; set; } = new OLFolderConfig();
+            public bool VorgangArchiv { get; set; }
             public OLFolderConfig Termin { get; set; } = new OLFolderConfig();
             public List<OLFolderConfig> TerminArray { get; set; } = new List<OLFolderConfig>();
             public OLFolderConfig TerminZN { get; set; } = new OLFolderConfig();
@@ -33,7 +33,7 @@ namespace Elledex.Core.Configuration
 
             public IEnumerable<OLFolderConfig> GetAllFolders() =>
                 GetContactFolders().Concat(GetTaskFolders()).Concat(GetAppointmentFolders())
-                    .Concat(new[] { VorgangArchiv, TerminZN }.Where(f => !string.IsNullOrEmpty(f?.FolderPath)));
+                    .Concat(new[] { TerminZN }.Where(f => !string.IsNullOrEmpty(f?.FolderPath)));
 
             /// <summary>
             /// The configured folder with this Outlook path (letter case aside); with
@@ -49,7 +49,7 @@ namespace Elledex.Core.Configuration
             [Serializable]
             // Its own XML type name: the phone's folder entry it builds on is named OLFolderConfig too.
             [System.Xml.Serialization.XmlType("OutlookFolderConfig")]
-            public class OLFolderConfig : ElledexPhone.OLFolderConfig
+            public partial class OLFolderConfig : ElledexPhone.OLFolderConfig
             {
                 public string DisplayName { get; set; }
                 public string FolderDisplayName => string.IsNullOrEmpty(DisplayName) ? (FolderPath ?? "").Split('\\').LastOrDefault() : DisplayName;

@@ -7,7 +7,7 @@ namespace Elledex.Core.Configuration
     /// address it stands for (007 reads both from Config/SharePointConfigs).
     /// </summary>
     [Serializable]
-    public class SharepointConfig
+    public partial class SharepointConfig
     {
         public string Root { get; set; }
         public string SharepointRoot { get; set; }
