@@ -1592,7 +1592,7 @@ Partial Public Class MainForm
         Me.IndexerAutoStartIntervalTrackBarControl.Properties.Items.AddRange(New Object() {0, 15, 30, 60, 120})
         Me.cboSeperator.Properties.Items.AddRange(New Object() {":", "=", ";"})
         Me.TKNameTextEdit.Properties.Items.AddRange(New Object() {"FRITZ!Box", "3cxIP", "AGFEO"})
-        Me.CheckEditIPContactIndexTyp.Properties.Items.AddRange(New Object() {"Outlook Elledex", "Outlook Elledex & Persönliche Kontakte Ordner", "Outlook Elledex & Alle Kontakte Ordner"})
+        Me.CheckEditIPContactIndexTyp.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Outlook Elledex"), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Outlook Elledex & Persönliche Kontakte Ordner"), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Outlook Elledex & Alle Kontakte Ordner")})
         ' Grids and lists
         Me.colProperty.FieldName = "ItemProperty"
         Me.colProperty.Caption = "Outlook-Feld"

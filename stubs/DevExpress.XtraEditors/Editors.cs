@@ -75,6 +75,7 @@ namespace DevExpress.XtraEditors
             get => editValue;
             set
             {
+                if (value is DBNull) value = null; // a bound null value arrives as DBNull: the editor holds null
                 if (Equals(editValue, value)) return;
                 var e = new ChangingEventArgs(editValue, value);
                 OnEditValueChanging(e);
