@@ -75,7 +75,7 @@ namespace DevExpress.XtraEditors.Controls
     public partial class CheckedListBoxItemCollection
     {
         public void Add(object value, string description, CheckState state, bool enabled) =>
-            Add(new CheckedListBoxItem(value, description, state) { Enabled = enabled });
+            base.Add(new CheckedListBoxItem(value, description, state) { Enabled = enabled });
     }
 }
 
