@@ -11,7 +11,6 @@ using DevExpress.XtraRichEdit.Model;
 using DevExpress.XtraScheduler;
 using DevExpress.XtraSpreadsheet.Utils;
 using PGK.Extensions;
-using Unit = Elledex.Transfer.Unit;
 
 namespace Elledex.Forms
 {

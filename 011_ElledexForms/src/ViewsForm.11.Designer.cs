@@ -26,13 +26,13 @@ using Elledex.Core;
 using static Elledex.Core.Common;
 using Elledex.Core.Configuration;
 using View = Elledex.Core.Configuration.Views.View;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Elledex.Forms.My;
-using PGK.Extensions.StringExtensions;
+using static PGK.Extensions.StringExtensions;
 using static Elledex.Forms.ViewsForm;
 
 namespace Elledex.Forms

@@ -5,7 +5,6 @@ using System.Windows.Forms;
 using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;
 using BandedGridView = DevExpress.XtraGrid.Views.BandedGrid.BandedGridView;
-using DataSource = Elledex.Core.Items.DataSource;
 
 namespace Elledex.Forms
 {

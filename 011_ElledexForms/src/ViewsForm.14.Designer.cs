@@ -5,7 +5,6 @@ using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
 using Microsoft.VisualBasic;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Model;
 
 namespace Elledex.Forms
 {

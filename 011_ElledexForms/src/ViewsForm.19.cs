@@ -14,8 +14,6 @@ using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Microsoft.Web.WebView2.WinForms;
-using Microsoft.Web.WebView2.Core;
 using PGK.Extensions;
 using System.Reactive.Linq;
 using PostSharp.Patterns.Diagnostics;

@@ -20,7 +20,7 @@ using DevExpress.XtraNavBar;
 using DevExpress.Xpo;
 using Elledex.Core;
 using Elledex.Core.Configuration;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Forms.FSXtraGrid;
 using Elledex.SearchEngine;
 using Elledex.VisualStudioHelper;
@@ -1068,7 +1068,7 @@ namespace Elledex.Forms
         /// <summary>
         /// Holds the zero value of TouchUIMode until it is first assigned.
         /// </summary>
-        private TouchUIMode lastTouchMode;
+        private DevExpress.LookAndFeel.TouchUIMode lastTouchMode;
 
         private bool _FilterVorgangIDIsNull;
 

@@ -5,7 +5,7 @@ using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 using DevExpress.XtraSplashScreen;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;

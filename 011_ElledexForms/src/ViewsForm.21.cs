@@ -19,7 +19,7 @@ using DevExpress.Utils.Extensions;
 using DevExpress.Xpo.DB;
 using Elledex.Core;
 using Elledex.Core.Configuration;
-using Elledex.Core.Configuration.Views;
+using static Elledex.Core.Configuration.Views;
 using Elledex.Core.Items;
 using Elledex.Forms;
 using Elledex.Enums;

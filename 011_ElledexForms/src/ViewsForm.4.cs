@@ -19,7 +19,7 @@ using DevExpress.XtraTab;
 using DevExpress.XtraTreeList;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
@@ -41,6 +41,7 @@ namespace Elledex.Forms
             try
             {
                 OnStyleChanged(EventArgs.Empty);
+                selection = new GridCheckMarksSelection(GridViewMain);
                 LadeRibbon();
                 LadeCbos();
                 Utils.LoadGridLookUpEditView(RibbonControl1.RepositoryItems);

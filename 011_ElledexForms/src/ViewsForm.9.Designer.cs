@@ -3,7 +3,7 @@ namespace Elledex.Forms
 	using System;
 	using System.Drawing;
 	using global::Elledex.Core;
-	using global::Elledex.Core.Common;
+	using static global::Elledex.Core.Common;
 	using global::Elledex.Core.Configuration;
 	using global::Elledex.Forms.My;
     using Microsoft.VisualBasic.CompilerServices;

@@ -2,11 +2,11 @@ using System;
 using System.Linq;
 using DevExpress.Xpo;
 using DevExpress.XtraSplashScreen;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
-using static Elledex.Core.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 
 namespace Elledex.Forms;
 

@@ -74,7 +74,7 @@ namespace Elledex.Forms
                 }
             }
         }
-        internal virtual Throttle<Action> throttlePreview { get => _throttlePreview; set => _throttlePreview = value; }
+        internal virtual Elledex.Core.Throttle<System.Action> throttlePreview { get => _throttlePreview; set => _throttlePreview = value; }
         internal virtual MailMergeForm frmMailMerge { get => _frmMailMerge; set => _frmMailMerge = value; }
         internal virtual bool AddressbookSelection { get => _AddressbookSelection; set => _AddressbookSelection = value; }
 

@@ -7,7 +7,16 @@ namespace Elledex.Forms
 {
     public partial class ViewsForm : RibbonForm
     {
-        private GridCheckMarksSelection selection { get; set; }
+        private GridCheckMarksSelection selection
+        {
+            get => _selection;
+            set
+            {
+                if (_selection != null) _selection.SelectionCountChanged -= selection_SelectionCountChanged;
+                _selection = value;
+                if (_selection != null) _selection.SelectionCountChanged += selection_SelectionCountChanged;
+            }
+        }
 
         private void BarButtonItemPrint_ItemClick(object sender, ItemClickEventArgs e)
         {

@@ -21,11 +21,9 @@ using Elledex.PreviewHandler.PreviewHandlerHost;
 using Elledex.SearchEngine;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
-using PostSharp.Patterns.Diagnostics.Backends.Configuration;
 using PostSharp.Patterns.Diagnostics;
 using System.IO.IsolatedStorage;
 using Elledex.Forms;
-using PostSharp.Aspects.Dependencies;
 
 namespace Elledex.Forms
 {
