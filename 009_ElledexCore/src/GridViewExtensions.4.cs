@@ -40,7 +40,7 @@ namespace Elledex.Core
 			}
 			return taskIDs;
 		}
-		public static IEnumerable<string> GetSelectedOrFilteredOIContactIDs<T>(GridView view, UnitOfWork uow, int minCount = 2) where T : XPOBaseItem
+		public static IEnumerable<string> GetSelectedOrFilteredOIContactIDs<T>(this GridView view, UnitOfWork uow, int minCount = 2) where T : XPOBaseItem
 		{
 			IEnumerable<string> ids;
 			if (view.SelectedRowsCount < minCount)
@@ -57,7 +57,7 @@ namespace Elledex.Core
 			}
 			return ids;
 		}				
-		public static string GetViewFilter(View obj)
+		public static string GetViewFilter(this View obj)
 		{
 			try
 			{

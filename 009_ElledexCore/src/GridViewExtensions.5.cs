@@ -23,7 +23,7 @@ namespace Elledex.Core
         /// [Cat] = 'B'" yields A and B. An empty quoted value is skipped, and a value holding a
         /// quote is cut at the quote.
         /// </summary>
-        public static IEnumerable<string> GetFilterValues(GridColumn column)
+        public static IEnumerable<string> GetFilterValues(this GridColumn column)
         {
             return column.FilterInfo.FilterString.IsEmpty()
                 ? Enumerable.Empty<string>()

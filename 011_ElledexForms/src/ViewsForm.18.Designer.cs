@@ -43,7 +43,7 @@ namespace Elledex.Forms
 					BarCheckItemActiveTasks.Enabled = false;
 					BarCheckItemActiveTasks.Checked = false;
 					BarCheckItemActiveTasks.Enabled = true;
-					this.RunInUIThread(delegate
+					this.RunInUIThread(() =>
 					{
 						GridViewMain.ActiveFilterString = colStatusOL.FilterInfo.FilterString;
 					});

@@ -213,7 +213,7 @@ namespace Elledex.Forms
                         }
                         else
                         {
-                            this.RunInUIThread(delegate { ((ColumnView)GridViewAPI.GridControl.MainView).AbortSearch(); });
+                            this.RunInUIThread(() => { ((ColumnView)GridViewAPI.GridControl.MainView).AbortSearch(); });
                         }
                     }
                     else if (Operators.CompareString(btnSearch.Text, txtbtnSearch1, false) == 0)
@@ -226,7 +226,7 @@ namespace Elledex.Forms
                     {
                         Elledex.SearchEngine.WindowsSearch.AbortCurrentSearch = true;
                         UpdateSearchStatus(false);
-                        this.RunInUIThread(delegate { GridControlSearch.DataSource = null; });
+                        this.RunInUIThread(() => { GridControlSearch.DataSource = null; });
                     }
                 }
                 catch (Exception ex)

@@ -60,7 +60,7 @@ public partial class ViewsForm : RibbonForm
             {
                 // The event can arrive off the UI thread, so the window is hidden through
                 // RunInUIThread.
-                frmProgressBar!.RunInUIThread(delegate
+                frmProgressBar!.RunInUIThread(() =>
                 {
                     frmProgressBar!.Hide();
                 });
@@ -79,7 +79,7 @@ public partial class ViewsForm : RibbonForm
         {
             Action action = delegate
             {
-                frmProgressBar!.RunInUIThread(delegate
+                frmProgressBar!.RunInUIThread(() =>
                 {
                     frmProgressBar!.SetMessage("Nachricht erfolgreich in Kontakt gespeichert", LogicalOperationCodes.SystemMessage);
                 });
