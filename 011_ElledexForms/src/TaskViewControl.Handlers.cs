@@ -57,7 +57,7 @@ namespace Elledex.Forms
         private void TaskViewControl_StyleChanged(object sender, EventArgs e)
         {
             // Touch mode gets taller rows, as the other lists do.
-            TaskGridView.RowHeight = WindowsFormsSettings.TouchUIMode == DevExpress.XtraEditors.TouchUIMode.True ? 40 : -1;
+            TaskGridView.RowHeight = WindowsFormsSettings.TouchUIMode == DevExpress.LookAndFeel.TouchUIMode.True ? 40 : -1;
         }
 
         private void gridView1_ShowCustomizationForm(object sender, EventArgs e)
