@@ -97,7 +97,7 @@ namespace Elledex.Forms
                 }
 
                 this.RibbonPageOutlookSync.Visible = FormViewType == ViewType.Contacts;
-                this.BarButtonItemShowOutlook.Glyph = Elledex.Core.MiscellaneousExtension.GetApplicationIconByRegAppPaths(this.BarButtonItemShowOutlook.Glyph, "outlook.exe");
+                this.BarButtonItemShowOutlook.Glyph = PGK.Extensions.MiscellaneousExtension.GetApplicationIconByRegAppPaths(this.BarButtonItemShowOutlook.Glyph, "outlook.exe");
                 this.BarButtonItemShowOutlook.LargeGlyph = this.BarButtonItemShowOutlook.Glyph;
                 switch (FormViewType)
                 {

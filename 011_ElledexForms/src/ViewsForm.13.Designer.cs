@@ -41,7 +41,7 @@ namespace Elledex.Forms
             }
             catch (System.Exception ex)
             {
-                Elledex.Core.MiscellaneousExtension.Show(ex, "");
+                PGK.Extensions.MiscellaneousExtension.Show(ex, "");
             }
         }
 

@@ -117,7 +117,7 @@ namespace Elledex.Forms
 				// Produces "<FieldName> <> 'systemic'".
 				string strFilter = "{0} <> '{1}'".FormatWith(new object[] {
 					colType.FieldName,
-					ActivityEntry.ActivityEntryType.systemic.ToString()
+					ActivityEntry.ActivityEntryType.History.ToString()
 				});
 				// Non-bitwise & on bools, so all three parts are always evaluated. Comparing with
 				// the current filter string means the filter is only reassigned when it differs.

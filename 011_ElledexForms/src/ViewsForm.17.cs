@@ -1,3 +1,4 @@
+using OutlookHelper = Elledex.Core.OutlookHelper;
 using Elledex.Core.Items;
 using System;
 using System.Collections.Generic;

@@ -1,3 +1,4 @@
+using OutlookHelper = Elledex.Core.OutlookHelper;
 using System;
 using System.Collections.Generic;
 using System.IO;

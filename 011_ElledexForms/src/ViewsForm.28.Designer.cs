@@ -73,7 +73,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Elledex.Core.MiscellaneousExtension.Save(ex);
+                PGK.Extensions.MiscellaneousExtension.Save(ex);
                 result = "";
             }
 

@@ -2,6 +2,7 @@ using System;
 using System.Linq;
 using DevExpress.Xpo;
 using DevExpress.XtraSplashScreen;
+using Elledex.Core;
 using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;

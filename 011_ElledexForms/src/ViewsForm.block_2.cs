@@ -170,8 +170,8 @@ namespace Elledex.Forms
 				// order; fewer items throws and skips the whole method.
 				RepositoryItemImageComboBoxDirection.Items[0].Value = ActivityEntry.ActivityEntryDirectionType.Incoming;
 				RepositoryItemImageComboBoxDirection.Items[1].Value = ActivityEntry.ActivityEntryDirectionType.Outgoing;
-				RepositoryItemImageComboBoxDirection.Items[2].Value = ActivityEntry.ActivityEntryDirectionType.Internal;
-				RepositoryItemImageComboBoxDirection.Items[3].Value = ActivityEntry.ActivityEntryDirectionType.System;
+				RepositoryItemImageComboBoxDirection.Items[2].Value = ActivityEntry.ActivityEntryDirectionType.Intern;
+				RepositoryItemImageComboBoxDirection.Items[3].Value = ActivityEntry.ActivityEntryDirectionType.None;
 				try
 				{
 					itemEnumerator = RepositoryItemImageComboBoxType.Items.GetEnumerator();
