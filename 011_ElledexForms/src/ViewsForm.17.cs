@@ -86,7 +86,7 @@ public partial class ViewsForm : RibbonForm
         try
         {
             var item = new MailItem();
-            var selectedRows = GridControlSearch.GetGridView().GetSelectedRows();
+            var selectedRows = ((DevExpress.XtraGrid.Views.Grid.GridView)GridControlSearch.MainView).GetSelectedRows();
             foreach (var selRow in selectedRows)
             {
                 // Each row has its own catch, so one failing path shows its error and the e-mail

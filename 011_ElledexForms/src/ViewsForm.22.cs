@@ -68,12 +68,12 @@ public partial class ViewsForm
                 // Selected rows win; with no selection, every row passing the current grid filter
                 // is used, in grid order.
                 tokens = selection.Selection.Cast<object>()
-                    .Select(r => (XPOContact)r).Select(x => x.Token);
+                    .Select(r => (XPOContact)r).Select(x => x.Oid);
             }
             else
             {
                 tokens = GridViewMain.DataController.GetAllFilteredAndSortedRows().Cast<object>()
-                    .Select(r => (XPOContact)r).Select(x => x.Token);
+                    .Select(r => (XPOContact)r).Select(x => x.Oid);
             }
 
             if (frmMailMerge.IsNull())
