@@ -66,7 +66,7 @@ namespace Elledex.Forms
                         // selected; Distinct by Oid drops the duplicate when it is also selected,
                         // rows without a primary address are skipped, and the rest are joined with
                         // ";".
-                        var emailAdresses = new[] { oCont }.Concat(selectedContactItems).Distinct(item => item.Oid).Select(item => item.PrimaryEmailAdress, true).IgnoreNulls().ConcatWith(";", "");
+                        var emailAdresses = new[] { oCont }.Concat(selectedContactItems).Distinct(item => item.Oid).Select(item => item.Email1Address, true).IgnoreNulls().ConcatWith(";", "");
                         if (sender == BarButtonItemNewMail)
                         {
                             ElledexViewEventArgs.EMailAddresses.To = emailAdresses;

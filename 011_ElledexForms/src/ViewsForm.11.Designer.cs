@@ -115,7 +115,7 @@ namespace Elledex.Forms
 					GridViewMain.OptionsFilter.FilterEditorUseMenuForOperandsAndOperators = false;
 					GridViewMain.Columns.ForEach(c =>
 					{
-						if (c.ColumnEdit is RepositoryItemMemoExEdit && c.FieldName!=nameof(ContactItem.BPNotes))
+						if (c.ColumnEdit is RepositoryItemMemoExEdit && c.FieldName!=nameof(ContactItem.Body))
 							c.ColumnEdit.Name = "ColumnEdit" + c.FieldName;
 					});
 					GridViewMain.LoadRowAppearance();

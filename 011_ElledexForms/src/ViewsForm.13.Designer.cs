@@ -34,7 +34,7 @@ namespace Elledex.Forms
 
                 using (var itemChangerForm = new ItemChangerForm())
                 {
-                    itemChangerForm.ContactIDs.AddRange(GridViewMain.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select((x) => (Elledex.Core.Items.XPOContact)x).Select((x) => x.ID));
+                    itemChangerForm.ContactIDs.AddRange(GridViewMain.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select((x) => (Elledex.Core.Items.XPOContact)x).Select((x) => x.Oid));
                     itemChangerForm.BarStaticItemFilter.Caption = string.Format("Filter: {0} | FindFilter: {1}", GridViewMain.ActiveFilterString, GridViewMain.FindFilterText);
                     itemChangerForm.ShowDialog();
                 }

@@ -12,32 +12,32 @@ public partial class ViewsForm : DevExpress.XtraBars.Ribbon.RibbonForm
 
     private void BarBtnContactsToMail_ItemClick(object sender, ItemClickEventArgs e)
     {
-        CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.ContactsToMail, barButtonSender: BarButtonItemNewMail);
+        CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.ContactsToMail, sender: BarButtonItemNewMail);
     }
 
     private void BarButtonItemNewMaiCC_ItemClick(object sender, ItemClickEventArgs e)
     {
         if (FormViewType == ViewType.ContactsAddressBook)
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.ContactsToMail, barButtonSender: BarButtonItemNewMaiCC);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.ContactsToMail, sender: BarButtonItemNewMaiCC);
         else
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.NewMail, barButtonSender: BarButtonItemNewMaiCC);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.NewMail, sender: BarButtonItemNewMaiCC);
     }
 
 
     private void BarBtnNewMail_ItemClick(object sender, ItemClickEventArgs e)
     {
         if (FormViewType == ViewType.ContactsAddressBook)
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.ContactsToMail, barButtonSender: BarButtonItemNewMail);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.ContactsToMail, sender: BarButtonItemNewMail);
         else
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.NewMail, barButtonSender: BarButtonItemNewMail);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.NewMail, sender: BarButtonItemNewMail);
     }
 
     private void BarButtonItemNewMailBCC_ItemClick(object sender, ItemClickEventArgs e)
     {
         if (FormViewType == ViewType.ContactsAddressBook)
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.ContactsToMail, barButtonSender: BarButtonItemNewMailBCC);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.ContactsToMail, sender: BarButtonItemNewMailBCC);
         else
-            CreateEmailAdress(recipientType: ElledexViewEventArgs.BarButtonSender.NewMail, barButtonSender: BarButtonItemNewMailBCC);
+            CreateEmailAdress(btnSender: ElledexViewEventArgs.BarButtonSender.NewMail, sender: BarButtonItemNewMailBCC);
     }
 
     #endregion

@@ -32,7 +32,7 @@ namespace Elledex.Forms
                     DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SetWaitFormDescription("Bei größeren Änderungen empfehlen wir die Nutzung der Auswahlspalte.");
                     try
                     {
-                        entryIDsToChange.AddRange(GridViewMain.GetSelectedOrFilteredEntryIDs<XPOActivity>(UnitOfWork1, true));
+                        entryIDsToChange.AddRange(GridViewMain.GetSelectedOrFilteredEntryIDs<XPOActivity>(UnitOfWork1, 1));
                     }
                     catch (Exception)
                     {
@@ -54,7 +54,7 @@ namespace Elledex.Forms
 
                     if (OIConfig.IsDateEditDueDateControllerActive)
                     {
-                        var listDueDate = GridViewMain.GetSelectedOrFilteredUser<XPOActivity>(UnitOfWork1, true);
+                        var listDueDate = GridViewMain.GetSelectedOrFilteredUser<XPOActivity>(UnitOfWork1, 1);
                         if (DueDateController.IsNull())
                         {
                             DueDateController = new DateEditDueDateController(Interaction.IIf(listDueDate.Count() == 1, listDueDate.ElementAtOrDefault(0), "").ToString());

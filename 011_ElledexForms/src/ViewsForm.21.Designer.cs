@@ -18,7 +18,7 @@ namespace Elledex.Forms
                 InitAPISearch();
             }
             // Arbeitet mit Windows Search
-            else if ((Elledex.Core.Common.OIConfig.SearchAutoIndexDocFolders | Elledex.Core.Common.OIConfig.SearchRemote) | Elledex.Core.Common.OIConfigUser.SearchSettingsIndex != Elledex.Core.Configuration.UserConfig.SearchSettings.OnlyPathOrFilename)
+            else if ((Elledex.Core.Common.OIConfig.SearchAutoIndexDocFolders | Elledex.Core.Common.OIConfig.SearchRemote) | Elledex.Core.Common.OIConfigUser.SearchSettingsIndex != Elledex.Core.Configuration.UserConfig.SearchSettings.GlobalSettings)
             {
                 try
                 {
@@ -55,7 +55,7 @@ namespace Elledex.Forms
                             if (regAPI != null)
                                 ((IDisposable)regAPI).Dispose();
                         }
-                        if (Elledex.Core.Common.OIConfig.SearchRemote == false && Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.OnlyPathOrFilename || Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.FulltextOrPathFilename)
+                        if (Elledex.Core.Common.OIConfig.SearchRemote == false && Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.GlobalSettings || Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.LocalIndex)
                         {
                             Elledex.SearchEngine.WindowsSearch.CheckIFilterMsg();
                             Elledex.Core.Common.MsgIFilterShown = true;
@@ -152,11 +152,11 @@ namespace Elledex.Forms
                     search.PathCommentKeywordsSearchExclude = !CheckEditSearchAdditionalProterties.Checked;
                     search.OnlyOIDocs = CheckEditSearchOnlyOIDocs.Checked;
                     search.LocalSearchOnly = Elledex.Core.Common.OIConfig.SearchRemote == false;
-                    if (Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.FulltextOrPathFilename)
+                    if (Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.LocalIndex)
                     {
                         search.LocalSearchOnly = true;
                     }
-                    else if (Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.FulltextRemote)
+                    else if (Elledex.Core.Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.RemoteIndex)
                     {
                         search.LocalSearchOnly = false;
                     }

@@ -93,7 +93,7 @@ namespace Elledex.Forms
                 // up only when the panel stays visible.
                 if (DockPanelSearch.IsNotNull())
                 {
-                    if (!Common.OIConfig.SearchAutoIndexDocFolders && !Common.OIConfig.SearchRemote && Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.KEINEINDEX && !APIOI.SearchIsActive)
+                    if (!Common.OIConfig.SearchAutoIndexDocFolders && !Common.OIConfig.SearchRemote && Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.GlobalSettings && !APIOI.SearchIsActive)
                     {
                         DockPanelSearch.Visibility = DockVisibility.Hidden;
                     }
@@ -174,7 +174,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 Exception ex1 = ex;
-                ex1.ShowError(showDetails: true);
+                ex1.ShowError(true);
             }
         }
 

@@ -16,7 +16,7 @@ using System.Collections.Generic;
 namespace Elledex.Core.Configuration
 {
     [Serializable]
-    public class Views
+    public partial class Views
     {
         public const String STR_KontakteSyncLokal = "Kontakte-Sync-Lokal";
         private const String STR_ContactViewsXml = "ContactViews.xml";
@@ -29,7 +29,7 @@ namespace Elledex.Core.Configuration
 
 
         [Serializable]
-        public class View
+        public partial class View
         {
             private string _Name;
             private string _XML;
