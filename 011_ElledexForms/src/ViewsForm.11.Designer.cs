@@ -254,11 +254,11 @@ namespace Elledex.Forms
 
 					group.ItemLinks.SortByCaption();
 					viewLst.Save();
-					if (viewLst.ViewPath.Contains(LocalWorkingPath) && APIOI.APITyp == APIOI.Typ.APICORE)
+					if (viewLst.ViewPath.Contains(LocalWorkingPath) && APIOI.APITyp == APIOI.ApiKind.API)
 					{
 						try
 						{
-							var result = APIOI.MoveToAPI(viewPath: viewLst.ViewPath, aPIFilePath: "{0}{1}{2}".FormatWith(OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("/") + 1), "Views", viewLst.ViewPath.Substring(viewLst.ViewPath.LastIndexOf("\\"))));
+							var result = APIOI.MoveToAPI(source: viewLst.ViewPath, destination: "{0}{1}{2}".FormatWith(OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("/") + 1), "Views", viewLst.ViewPath.Substring(viewLst.ViewPath.LastIndexOf("\\"))));
 							if (!result.Succsess)
 							{
 								Interaction.MsgBox(result.Errormsg);

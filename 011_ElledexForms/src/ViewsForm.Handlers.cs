@@ -20,6 +20,10 @@ namespace Elledex.Forms
     // held; each does the plain work its name and its callers give.
     public partial class ViewsForm
     {
+        private delegate void DelGenerateFormViewEvent(ElledexViewEventArgs.BarButtonSender btnSender);
+        private delegate void RowAction<T>(T rowHandle);
+        private delegate void ValueCallback<T>(T value);
+
         #region Start
 
         /// <summary>The index fields' captions on the ribbon's index filters and the grid.</summary>

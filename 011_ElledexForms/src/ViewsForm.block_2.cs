@@ -93,7 +93,7 @@ namespace Elledex.Forms
 						// including ones that are not export commands, so a locked export leaves
 						// the ribbon mostly inert. Items already disabled are skipped by the
 						// Enabled filter.
-						RibbonControl1.Items.Where<BarItem>(item => item.ItemLinks.OfType<BarButtonItemLink>().Any()).Select<BarItem, BarButtonItem>(item => (BarButtonItem)item, true).Where<BarButtonItem>(item => item.Enabled).ForEach(item => item.Enabled = false);
+						RibbonControl1.Items.Where<BarItem>(item => item.Links.OfType<BarButtonItemLink>().Any()).Select<BarItem, BarButtonItem>(item => (BarButtonItem)item, true).Where<BarButtonItem>(item => item.Enabled).ForEach(item => item.Enabled = false);
 						// Re-enables printing for one licence name after the blanket disable; this
 						// must come after the disable above or it would be switched off again.
 						if (Common.OIConfig.LizenzName.Contains("Elvotra"))

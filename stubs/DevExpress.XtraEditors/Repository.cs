@@ -295,7 +295,7 @@ namespace DevExpress.XtraEditors.Repository
         public bool Stopped { get; set; }
     }
 
-    public class RepositoryItemSearchControl : RepositoryItemButtonEdit
+    public partial class RepositoryItemSearchControl : RepositoryItemButtonEdit
     {
         public bool ShowSearchButton { get; set; } = true;
         public bool ShowClearButton { get; set; } = true;
