@@ -30,7 +30,7 @@ namespace Elledex.Forms
 
                 persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.DisplayName)).ForEach((x) => RepositoryItemSearchControl1.EditMask = RepositoryItemSearchControl1.EditMask.WithAppendedMask(x));
                 var members = persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.DisplayName));
-                RepositoryItemSearchControl1.SearchByCaptions = members.Select((x) => x.Caption, true).OrderBy((x) => x).ConcatWith(";", "");
+                RepositoryItemSearchControl1.SearchByCaptions = members.Select((x) => x.DisplayName, true).OrderBy((x) => x).ConcatWith(";", "");
                 RepositoryItemSearchControl1.SearchByMembers = members.OrderBy((x) => x.Name).ConcatWith(";", "");
                 GridViewMain.Columns.Where((x) => (byte)x.ParentView.VisibleColumns.IndexOf(x) < byte.MaxValue).ForEach((x) => Columns.Add(CreateColumn(x, UnitOfWork, GridViewCategories, FormViewType)));
                 colLastContactTime.OptionsColumn.ShowInCustomizationForm = false;

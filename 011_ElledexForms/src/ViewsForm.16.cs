@@ -34,7 +34,7 @@ namespace Elledex.Forms
         private void NewSearchStatus(string status)
         {
             // The caption may be set from a search thread, so it is marshalled to the UI thread.
-            this.RunInUIThread(() => { barManager1.BeginUpdate(); this.barStaticItem1.Caption = status; barManager1.EndUpdate(); });
+            this.RunInUIThread(() => { RibbonControl1.Manager.BeginUpdate(); this.BarEditItemMarqueeSearch.Caption = status; RibbonControl1.Manager.EndUpdate(); });
         }
 
         private void UpdateSearchStatus(bool isRunning)

@@ -69,7 +69,7 @@ namespace Elledex.Forms
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                var value2 = new System.EventHandler(GridViewSearch_DoubleClick);
+                var value2 = new System.EventHandler((s, e) => GridViewSearch_DoubleClick(s, AsMouseArgs(e, GridControlSearch)));
                 var value3 = new System.EventHandler(GridViewSearch_RowCountChanged);
                 var value4 = new DevExpress.Data.SelectionChangedEventHandler(GridViewSearch_SelectionChanged);
                 var value5 = new DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventHandler(GridViewSearch_FocusedRowChanged);

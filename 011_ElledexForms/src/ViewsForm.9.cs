@@ -35,7 +35,7 @@ public partial class ViewsForm : DevExpress.XtraBars.Ribbon.RibbonForm
             using var activities = new XPCollection<XPOActivity>(unitOfWork) { Filter = GridViewMain.ActiveFilterCriteria };
 
             var taskIds = activities.Select(activity => activity.OITaskID, true).ToList();
-            var taskGroundIds = activities.Select(activity => activity.OITaskGroundID, true).ToList();
+            var taskGroundIds = activities.Select(activity => activity.OITaskID, true).ToList();
 
             int AppointmentCount = 0;
             if (OIConfigUser.ValidateAppointmentFolders)

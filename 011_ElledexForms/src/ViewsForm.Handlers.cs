@@ -110,6 +110,15 @@ namespace Elledex.Forms
 
         #endregion
 
+        /// <summary>The columns the search control offers: one for each column the main grid can show.</summary>
+        private List<DevExpress.XtraGrid.Columns.GridColumn> Columns { get; } = new List<DevExpress.XtraGrid.Columns.GridColumn>();
+
+        /// <summary>The grid whose categories the search columns read: the main grid.</summary>
+        private GridView GridViewCategories => GridViewMain;
+
+        private static DevExpress.XtraGrid.Columns.GridColumn CreateColumn(DevExpress.XtraGrid.Columns.GridColumn source, DevExpress.Xpo.Session session, GridView categoriesView, ViewType viewType) =>
+            new DevExpress.XtraGrid.Columns.GridColumn { FieldName = source.FieldName, Name = source.Name, Caption = source.Caption };
+
         #region Ribbon
 
         private void BarButtonItemAddUnboundCollumn_ItemClick(object sender, ItemClickEventArgs e)
@@ -307,7 +316,15 @@ namespace Elledex.Forms
 
         #region Search and preview
 
-        private void GridViewAPI_DoubleClick(object sender, EventArgs e) => GridViewSearch_DoubleClick(sender, e as MouseEventArgs);
+        private void GridViewAPI_DoubleClick(object sender, EventArgs e) => GridViewSearch_DoubleClick(sender, AsMouseArgs(e, GridControlSearch));
+
+        /// <summary>A grid's double click as mouse arguments: those it came with, else the mouse where it is now.</summary>
+        private static MouseEventArgs AsMouseArgs(EventArgs e, Control grid)
+        {
+            if (e is MouseEventArgs mouse) return mouse;
+            var p = grid.PointToClient(Control.MousePosition);
+            return new MouseEventArgs(MouseButtons.Left, 2, p.X, p.Y, 0);
+        }
 
         private void GridViewAPI_RowCountChanged(object sender, EventArgs e) => GridViewSearchSetStatusText();
 
@@ -335,6 +352,20 @@ namespace Elledex.Forms
         }
 
         #endregion
+
+        /// <summary>Hands a row of the list to whoever listens: a task to open, or a contact to mail.</summary>
+        private void RaiseFormViewEvent(ElledexViewEventArgs.BarButtonSender btnSender, GridView gridView, int rowHandle)
+        {
+            var item = gridView.GetRow(rowHandle) as XPOBaseItem;
+            var args = new ElledexViewEventArgs { Sender = btnSender, ViewType = FormViewType, Oid = item?.Oid, EntryID = item?.EntryID };
+            if (btnSender == ElledexViewEventArgs.BarButtonSender.OpenTask)
+            {
+                ElledexOpenTaskEvent?.Invoke(this, args);
+                return;
+            }
+            args.EMailAddresses.To = item?.Email1Address;
+            ElledexNewMailEvent?.Invoke(this, args);
+        }
 
         #region Print, export and IDs
 
@@ -403,6 +434,26 @@ namespace Elledex.Forms
         #endregion
 
         #region Bulk actions on activities
+
+        internal static class Factory
+        {
+            /// <summary>The appointments filed in the activities (their appointment entries).</summary>
+            internal sealed class OIDBAppointment
+            {
+                static readonly OIDBAppointment instance = new OIDBAppointment();
+
+                public static OIDBAppointment GetInstance() => instance;
+
+                public int GetCount(string oiTaskID)
+                {
+                    if (string.IsNullOrEmpty(oiTaskID)) return 0;
+                    using var unitOfWork = UnitOfWorkExtensions.CreateUnitOfWork();
+                    var entryID = unitOfWork.Query<XPOActivity>().Where(a => a.OITaskID == oiTaskID).Select(a => a.EntryID).FirstOrDefault();
+                    var activity = string.IsNullOrEmpty(entryID) ? null : Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(entryID);
+                    return activity?.ActivityEntries?.Count(e => e.Type == ActivityEntry.ActivityEntryType.Appointment) ?? 0;
+                }
+            }
+        }
 
         /// <summary>Collects the Elledex task IDs of the marked activities.</summary>
         internal class ActivityIdCollector

@@ -128,6 +128,36 @@ namespace Elledex.Forms
             foreach (var panel in dockManager.Panels.Where(p => p.Visibility == DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
         }
 
+        static string BoundsPath(string name) => Path.Combine(Common.LocalWorkingPath, "Layouts", name + ".bounds");
+
+        /// <summary>The window comes back where the user left it: its bounds are kept when it closes and set when attached.</summary>
+        public static void AttachPersistentBehavior(this Form form, DevExpress.Utils.Behaviors.BehaviorManager behaviorManager, DevExpress.Utils.DefaultBoolean restoreMaximized = DevExpress.Utils.DefaultBoolean.Default)
+        {
+            var path = BoundsPath(form.Name);
+            if (File.Exists(path))
+            {
+                var parts = File.ReadAllText(path).Split(';').Select(p => int.TryParse(p, out var v) ? v : 0).ToArray();
+                if (parts.Length >= 5 && parts[2] > 0 && parts[3] > 0)
+                {
+                    form.StartPosition = FormStartPosition.Manual;
+                    form.Bounds = new Rectangle(parts[0], parts[1], parts[2], parts[3]);
+                    if (parts[4] == 1 && restoreMaximized != DevExpress.Utils.DefaultBoolean.False) form.WindowState = FormWindowState.Maximized;
+                }
+            }
+            form.FormClosing += (s, e) =>
+            {
+                var b = form.WindowState == FormWindowState.Normal ? form.Bounds : form.RestoreBounds;
+                Directory.CreateDirectory(Path.GetDirectoryName(path));
+                File.WriteAllText(path, string.Join(";", b.X, b.Y, b.Width, b.Height, form.WindowState == FormWindowState.Maximized ? 1 : 0));
+            };
+        }
+
+        /// <summary>The dock panels come back as the user left them: their layout is kept when the form closes.</summary>
+        public static void AttachPersistentBehavior(this DockManager dockManager, DevExpress.Utils.Behaviors.BehaviorManager behaviorManager)
+        {
+            if (dockManager.Form is Form form) form.FormClosing += (s, e) => dockManager.SaveLayoutToXml();
+        }
+
         static readonly Dictionary<ColumnView, System.Threading.CancellationTokenSource> searches = new Dictionary<ColumnView, System.Threading.CancellationTokenSource>();
 
         /// <summary>Finds the text in the API's document list: the grid shows the rows that hold it.</summary>
