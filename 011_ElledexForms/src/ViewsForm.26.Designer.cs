@@ -1,4 +1,5 @@
 using System;
+using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Forms;

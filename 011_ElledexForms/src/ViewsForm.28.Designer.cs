@@ -121,7 +121,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Core.MiscellaneousExtension.Show(ex);
+                PGK.Extensions.MiscellaneousExtension.Show(ex);
             }
             finally
             {
