@@ -28,5 +28,12 @@ namespace PGK.Extensions
             }
             return image;
         }
+
+        /// <summary>Shows the messages (one a line) over the window; nothing when there are none.</summary>
+        public static void ShowMsgBox(this System.Collections.Generic.IEnumerable<string> messages, System.Windows.Forms.IWin32Window owner)
+        {
+            var text = string.Join("\r\n", messages ?? new string[0]);
+            if (text.Length > 0) Elledex.Core.ControlExtension.ShowMsgBox(owner, text);
+        }
     }
 }

@@ -56,7 +56,7 @@ private void CheckContactIDsEmpty()
         // the background check does not reach it.
         try
         {
-            Observable.Start(() => ApiSchema.PrüfeWereDocULete(Core.APIOI.ActiveSchema)).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe((IEnumerable<string> output) => Core.MiscellaneousExtension.ShowMsgBox(output, this));
+            Observable.Start(() => ApiSchema.PrüfeWereDocULete(Core.APIOI.ActiveSchema)).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe((IEnumerable<string> output) => PGK.Extensions.MiscellaneousExtension.ShowMsgBox(output, this));
         }
         catch (Exception ex)
         {

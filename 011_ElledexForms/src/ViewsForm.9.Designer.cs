@@ -49,11 +49,12 @@ namespace Elledex.Forms
 							PredefinedName = "Gray, Fill",
 							Appearance =
 							{
-								BackColor = Color.FromArgb(button.BackColor.R, button.BackColor.G, button.BackColor.B),
-								ForeColor = Color.FromArgb(button.ForeColor.R, button.ForeColor.G, button.ForeColor.B),
+								BackColor = Color.FromArgb(button.Cheader, button.Centry, button.Cfooter),
+								ForeColor = Color.Black,
 								Options = { UseBackColor = true, UseForeColor = true },
 							},
-							Expression = $"[{DD.ActivityEntries[nameof(DD.ActivityEntries.ActivityTypeID)]}] = {button.ActivityTypeID} Or [{DD.ActivityEntries[nameof(DD.ActivityEntries.PCAID)]}] = {button.ID}",
+							// An entry made with a text button carries the button's name as its text (the reports colour it the same way).
+							Expression = $"[{nameof(Core.Items.ActivityEntry.SimpleText)}] = '{button.Name?.Replace("'", "''")}'",
 						},
 					};
 
@@ -73,10 +74,10 @@ namespace Elledex.Forms
 				{
 					RibbonControl1.Toolbar?.SaveLayoutToXml();
 
-					ActivityEntriesGridView.SaveLayoutToXml(saveColumnsOrder: true);
+					ActivityEntriesGridView.SaveLayoutToXml(fullSave: true);
 
 					if (Conversions.ToBoolean(restoreGridControlSearchDone) || !APIOI.SearchIsActive)
-						((DevExpress.XtraGrid.Views.Grid.GridView)GridControlSearch.MainView).SaveLayoutToXml(saveColumnsOrder: true, applyChanges: APIOI.SearchIsActive);
+						((DevExpress.XtraGrid.Views.Grid.GridView)GridControlSearch.MainView).SaveLayoutToXml(fullSave: true);
 
 					switch (FormViewType)
 					{

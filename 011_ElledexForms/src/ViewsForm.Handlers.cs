@@ -433,6 +433,19 @@ namespace Elledex.Forms
 
         #endregion
 
+        /// <summary>The checks run when a contact view loads.</summary>
+        internal static class ApiSchema
+        {
+            /// <summary>A message for each kind of indexed contact that lacks its Elledex contact ID (the schema names the data set checked).</summary>
+            public static IEnumerable<string> PrüfeWereDocULete(string schema)
+            {
+                using var unitOfWork = UnitOfWorkExtensions.CreateUnitOfWork();
+                var count = unitOfWork.Query<XPOContact>().Count(c => c.OIContactID == null || c.OIContactID == "");
+                if (count > 0)
+                    yield return "{0} Kontakt(e){1} ohne Kontakt-ID: bitte über \"Kontakt-IDs setzen\" ergänzen.".FormatWith(count, string.IsNullOrEmpty(schema) ? "" : " in " + schema);
+            }
+        }
+
         #region Bulk actions on activities
 
         internal static class Factory
