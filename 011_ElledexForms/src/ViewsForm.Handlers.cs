@@ -101,11 +101,11 @@ namespace Elledex.Forms
 
         private static string ArchiveFolderPath => Path.Combine(Common.LocalWorkingPath, "Archiv");
 
-        /// <summary>The "new" split buttons list the working folders; a pick creates the item there.</summary>
+        /// <summary>The "new" split buttons list the working folders; a pick creates the item there (as on the main window).</summary>
         private void LoadNewItemControllers()
         {
-            // The new-item menus are filled by the indexer connector's folders when it initializes.
-            IndexerConnector1.Initialize();
+            NewTaskItemController?.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
+            NewContactItemController?.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
         }
 
         #endregion
