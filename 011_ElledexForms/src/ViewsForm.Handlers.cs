@@ -104,8 +104,13 @@ namespace Elledex.Forms
         /// <summary>The "new" split buttons list the working folders; a pick creates the item there (as on the main window).</summary>
         private void LoadNewItemControllers()
         {
-            NewTaskItemController?.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
-            NewContactItemController?.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
+            if (NewTaskItemController == null || NewContactItemController == null) return;
+            NewTaskItemController.SplittButton ??= BarButtonItemNewTask;
+            NewTaskItemController.PopupMenu ??= PopupMenuOutlookFolderConfigTasks;
+            NewContactItemController.SplittButton ??= BarButtonItemNewContact;
+            NewContactItemController.PopupMenu ??= PopupMenuOutlookFolderConfigContacts;
+            NewTaskItemController.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
+            NewContactItemController.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
         }
 
         #endregion
