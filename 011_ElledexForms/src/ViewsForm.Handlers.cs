@@ -266,8 +266,8 @@ namespace Elledex.Forms
 
         private void GridView_ColumnFilterChanged(object sender, EventArgs e)
         {
-            // A new filter leaves no stale check marks on rows that are no longer shown.
-            if (!DoNotResetFilterNextViewSet) selection?.ClearSelection();
+            // Clearing the filter is offered while there is one (check marks stay: exports clear the filter to reach them).
+            BarButtonItemClearFilter.Enabled = !string.IsNullOrEmpty(GridViewMain.ActiveFilterString) || !string.IsNullOrEmpty(GridViewMain.FindFilterText);
         }
 
         private void GridViewMain_CustomDrawRowIndicator(object sender, RowIndicatorCustomDrawEventArgs e)
@@ -278,11 +278,11 @@ namespace Elledex.Forms
             e.Handled = true;
         }
 
-        /// <summary>In the WV views only tasks with a follow-up date are shown.</summary>
+        /// <summary>In the WV views only tasks with a follow-up date are shown (an unset date lies before 2000, as the WV filter's bound).</summary>
         private void GridViewMain_CustomRowFilter(object sender, RowFilterEventArgs e)
         {
             if (FormViewType != ViewType.TasksWV) return;
-            if ((sender as ColumnView)?.GetRow(e.ListSourceRow) is XPOActivity activity && activity.DueDate == null)
+            if ((sender as ColumnView)?.GetRow(e.ListSourceRow) is XPOActivity activity && activity.DueDate.Year < 2000)
             {
                 e.Visible = false;
                 e.Handled = true;
