@@ -27,7 +27,12 @@ namespace Elledex.Forms
                 form = new ViewsForm(viewType);
                 if (caption != null) form.Text = caption;
             }
-            if (filter.IsNotEmpty()) form.GridViewMain.ActiveFilterString = filter;
+            if (filter.IsNotEmpty())
+            {
+                form.GridViewMain.ActiveFilterString = filter;
+                // The view the form sets when it loads keeps this filter.
+                form.DoNotResetFilterNextViewSet = true;
+            }
             if (form.WindowState == FormWindowState.Minimized) form.WindowState = FormWindowState.Normal;
             form.Show();
             form.Activate();
