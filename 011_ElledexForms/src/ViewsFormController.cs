@@ -22,7 +22,8 @@ namespace Elledex.Forms
         public static ViewsForm ShowViewsForm(ViewType viewType, string filter = null, string caption = null)
         {
             ViewsForm form = Application.OpenForms.OfType<ViewsForm>().FirstOrDefault(f => f.FormViewType == viewType && !f.AddressbookSelection && caption == null);
-            if (form is null)
+            bool isNew = form is null;
+            if (isNew)
             {
                 form = new ViewsForm(viewType);
                 if (caption != null) form.Text = caption;
@@ -30,8 +31,8 @@ namespace Elledex.Forms
             if (filter.IsNotEmpty())
             {
                 form.GridViewMain.ActiveFilterString = filter;
-                // The view the form sets when it loads keeps this filter.
-                form.DoNotResetFilterNextViewSet = true;
+                // The view a new form sets when it loads keeps this filter.
+                form.DoNotResetFilterNextViewSet = isNew;
             }
             if (form.WindowState == FormWindowState.Minimized) form.WindowState = FormWindowState.Normal;
             form.Show();
