@@ -9,7 +9,7 @@ using Elledex.Core;
 using PGK.Extensions;
 using ContactExtensions = Elledex.Core.ContactExtensions;
 using ControlExtension = Elledex.Core.ControlExtension;
-using MiscellaneousExtension = Elledex.Core.MiscellaneousExtension;
+using MiscellaneousExtension = PGK.Extensions.MiscellaneousExtension;
 
 namespace Elledex.Forms
 {

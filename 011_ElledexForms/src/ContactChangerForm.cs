@@ -10,39 +10,36 @@ namespace Elledex.Forms
 	public partial class ContactChangerForm : XtraForm
 	{
 		private System.ComponentModel.IContainer components;
-		private LayoutControl _LayoutControl1;
-		private MemoEdit _MemoEdit1;
-		private ProgressBarControl _ProgressBarControl1;
-		private LayoutControlGroup _LayoutControlGroup1;
-		private LayoutControlItem _LayoutControlItemProgressBar;
-		private LayoutControlItem _LayoutControlItemStatus;
-		private SimpleButton _SimpleButtonOK;
-		private SimpleButton _SimpleButtonCancel;
-		private LayoutControlItem _LayoutControlItemOK;
-		private LayoutControlItem _LayoutControlItemCancel;
-		private EmptySpaceItem _EmptySpaceItem2;
-		private LayoutControlGroup _LayoutControlGroup2;
-		private VGridControl _VGridControl1;
-		private LayoutControlItem _LayoutControlItemContacts;
-		private RepositoryItemCheckEdit _RepositoryItemCheckEdit1;
-		private CheckEdit _CheckEditTasksAll;
-		private CheckEdit _CheckEditTasksNotRefresh;
-		private CheckEdit _CheckEditTasksActive;
-		private LayoutControlGroup _LayoutControlGroupTasks;
-		private LayoutControlItem _LayoutControlItemTasksActive;
-		private LayoutControlItem _LayoutControlItemTasksNotRefresh;
-		private LayoutControlItem _LayoutControlItemTaskAll;
-		private EmptySpaceItem _EmptySpaceItem1;
-		private LabelControl _LabelControl1;
-		private LayoutControlGroup _LayoutControlGroupContact;
-		private LayoutControlItem _LayoutControlItem1;
-		private SimpleButton _SimpleButtonSelectNothing;
-		private SimpleButton _SimpleButtonSelectAll;
-		private LayoutControlItem _LayoutControlItem2;
-		private LayoutControlItem _LayoutControlItem3;
-		private EmptySpaceItem _EmptySpaceItem3;
-		private Elledex.VisualStudioHelper.ContainerFixComponent _ContainerFixComponent1;
-		private SimpleLabelItem _SimpleLabelItem1;
+		private LayoutControl LayoutControl1;
+		private MemoEdit MemoEdit1;
+		private LayoutControlGroup LayoutControlGroup1;
+		private LayoutControlItem LayoutControlItemProgressBar;
+		private LayoutControlItem LayoutControlItemStatus;
+		private SimpleButton SimpleButtonOK;
+		private SimpleButton SimpleButtonCancel;
+		private LayoutControlItem LayoutControlItemOK;
+		private LayoutControlItem LayoutControlItemCancel;
+		private EmptySpaceItem EmptySpaceItem2;
+		private LayoutControlGroup LayoutControlGroup2;
+		private VGridControl VGridControl1;
+		private LayoutControlItem LayoutControlItemContacts;
+		private RepositoryItemCheckEdit RepositoryItemCheckEdit1;
+		private CheckEdit CheckEditTasksAll;
+		private LayoutControlGroup LayoutControlGroupTasks;
+		private LayoutControlItem LayoutControlItemTasksActive;
+		private LayoutControlItem LayoutControlItemTasksNotRefresh;
+		private LayoutControlItem LayoutControlItemTaskAll;
+		private EmptySpaceItem EmptySpaceItem1;
+		private LabelControl LabelControl1;
+		private LayoutControlGroup LayoutControlGroupContact;
+		private LayoutControlItem LayoutControlItem1;
+		private SimpleButton SimpleButtonSelectNothing;
+		private SimpleButton SimpleButtonSelectAll;
+		private LayoutControlItem LayoutControlItem2;
+		private LayoutControlItem LayoutControlItem3;
+		private EmptySpaceItem EmptySpaceItem3;
+		private Elledex.VisualStudioHelper.ContainerFixComponent ContainerFixComponent1;
+		private SimpleLabelItem SimpleLabelItem1;
 
 		private ContactChanger changer;
 		private Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions upRefreshOption;
@@ -57,6 +54,25 @@ namespace Elledex.Forms
 			
 			//This call is required by the designer.
 			InitializeComponent();
+			VGridControl1.Click += VGridControl1_Click;
+			SimpleButtonSelectAll.Click += SimpleButtonSelectAll_Click;
+			SimpleButtonSelectNothing.Click += SimpleButtonSelectNothing_Click;
+			SimpleButtonOK.Click += SimpleButtonOK_Click;
+		}
+
+		public ContactChangerForm(ContactChanger changer) : this()
+		{
+			this.changer = changer;
+		}
+
+		/// <summary>Takes the picked values over into the contacts, saves them and updates the tasks of the changed contact.</summary>
+		private void SimpleButtonOK_Click(object sender, System.EventArgs e)
+		{
+			SimpleButtonOK.Enabled = false;
+			ChangeContacts();
+			SaveChangedContacts();
+			ChangeTasks(changer.Contact);
+			SimpleButtonCancel.Text = "Schließen";
 		}
 		
 		//Form overrides dispose to clean up the component list.

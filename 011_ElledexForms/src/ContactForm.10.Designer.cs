@@ -1,7 +1,7 @@
 using System;
 using System.Windows.Forms;
 using Elledex.Forms.ValidationRules;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using DevExpress.XtraEditors.DXErrorProvider;

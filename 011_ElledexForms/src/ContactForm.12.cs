@@ -16,8 +16,7 @@ namespace Elledex.Forms
     using Elledex;
     using Elledex.Core;
     using Elledex.Core.Configuration;
-    using Elledex.Core.Configuration.Config;
-    using static Elledex.Core.Configuration.Config.ContactFormConfig;
+    using static Elledex.Core.Configuration.Config;
     using Elledex.Core.Items;
     using Elledex.Core.OutlookHelper;
     using Elledex.Enums;

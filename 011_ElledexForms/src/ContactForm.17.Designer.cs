@@ -1,6 +1,6 @@
 using System;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 
 namespace Elledex.Forms
 {

@@ -2,7 +2,7 @@ using DevExpress.Snap.API.Data;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
 using System;
@@ -16,7 +16,6 @@ using System.Threading;
 using System.Threading.Tasks;
 using DevExpress.XtraEditors;
 using DevExpress.Utils;
-using AxWMPLib;
 using Elledex.Transfer;
 using Outlook = Microsoft.Office.Interop.Outlook;
 

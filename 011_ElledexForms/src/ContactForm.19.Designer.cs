@@ -1,6 +1,6 @@
 namespace Elledex.Forms
 {
-    public partial class ContactForm : global::DevExpress.XtraBars.Ribbon.RibbonForm, global::Elledex.Forms.Utils.IValidateChildrenWorkaround
+    public partial class ContactForm : global::DevExpress.XtraBars.Ribbon.RibbonForm, global::Elledex.Forms.IValidateChildrenWorkaround
     {
         private void EmailAddressTextEdit_Enter(object sender, global::System.EventArgs e)
         {

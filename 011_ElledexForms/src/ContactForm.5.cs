@@ -18,15 +18,12 @@ using DevExpress.XtraLayout;
 using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Enums;
-using Microsoft.Web.WebView2.WinForms;
 using PGK.Extensions;
 using Thinktecture.DataObjectModel.Validation;
 using Elledex.SearchEngine;
 using DataObjectModel = Thinktecture.DataObjectModel;
-using TelefonInDto = Elledex.Contracts.Phones.TelefonInDto;
 using PostSharp;
 using PostSharp.Patterns.Diagnostics;
-using EntityNotValidException = Thinktecture.DataObjectModel.EntityNotValidException;
 
 namespace Elledex.Forms
 {

@@ -2,7 +2,6 @@ using DevExpress.XtraEditors;
 using Elledex.Core.Items;
 using Elledex.Core.Items.Properties;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Model;
 using System;
 
 namespace Elledex.Forms

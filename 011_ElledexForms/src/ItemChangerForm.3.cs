@@ -9,7 +9,7 @@ using DevExpress.XtraEditors;
 using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraLayout;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config;
+using static Elledex.Core.Configuration.Config;
 using PGK.Extensions;
 
 namespace Elledex.Forms

@@ -6,7 +6,7 @@ using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraGrid.Views.Grid.Drawing;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using static Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
 using Elledex.Core.Items;
 using PGK.Extensions;

@@ -3,7 +3,7 @@ using Thinktecture;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Elledex.Core.OutlookHelper;
 using Thinktecture.DataObjectModel;

@@ -16,7 +16,7 @@ using DevExpress.XtraLayout.Utils;
 using Elledex.Core;
 using static Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Transfer;
 using PostSharp.Patterns.Diagnostics;
 using PGK.Extensions;
