@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraVerticalGrid;
 using DevExpress.XtraVerticalGrid.Rows;
 namespace Elledex.Forms

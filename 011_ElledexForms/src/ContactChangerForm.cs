@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.Repository;
 using DevExpress.XtraLayout;

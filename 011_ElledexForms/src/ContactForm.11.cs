@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;

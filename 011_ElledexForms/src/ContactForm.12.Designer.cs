@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using System;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;

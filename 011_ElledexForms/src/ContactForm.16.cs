@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using DevExpress.Utils;

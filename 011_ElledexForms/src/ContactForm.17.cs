@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraBars.Docking;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraLayout.Utils;

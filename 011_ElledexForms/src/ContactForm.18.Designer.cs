@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraLayout;
 using System;
 using System.ComponentModel;

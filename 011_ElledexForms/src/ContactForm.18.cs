@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.Snap.API.Data;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;

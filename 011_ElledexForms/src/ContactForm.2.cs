@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraBars.Docking;

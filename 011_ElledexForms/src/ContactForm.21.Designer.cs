@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using Microsoft.VisualBasic.CompilerServices;
 namespace Elledex.Forms
 {

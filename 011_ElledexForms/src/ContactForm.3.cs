@@ -1,3 +1,4 @@
+using Elledex.Core;
 using System;
 using System.ComponentModel;
 using System.Runtime.CompilerServices;

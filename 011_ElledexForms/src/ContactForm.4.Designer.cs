@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 namespace Elledex.Forms
 {
     public partial class ContactForm : DevExpress.XtraBars.Ribbon.RibbonForm, global::Elledex.Forms.IValidateChildrenWorkaround

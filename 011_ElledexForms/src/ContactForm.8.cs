@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraEditors;
 using Elledex.Core.Items;
 using Elledex.Core.Items.Properties;

@@ -1,3 +1,4 @@
+using Elledex.Core;
 using DevExpress.XtraEditors;
 using Elledex.Core.Items;
 using Elledex.Enums;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Elledex.Core;
 using static Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;

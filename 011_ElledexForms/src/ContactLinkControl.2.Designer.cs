@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Reactive;
 using System.Reactive.Linq;

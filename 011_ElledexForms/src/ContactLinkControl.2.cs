@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;

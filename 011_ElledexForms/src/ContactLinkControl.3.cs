@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraGrid.Views.Base;
 using System;
 using System.Linq;

@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using System;
 using System.Diagnostics;
 using System.Runtime.CompilerServices;

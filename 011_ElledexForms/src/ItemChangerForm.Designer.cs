@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraBars;
 using Microsoft.VisualBasic.CompilerServices;
 

@@ -1,6 +1,8 @@
 // The designer layout this class had no copy of: every control it declares, created, placed in the
 // plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
 // their views) and hooked to the handlers the class holds.
+using Elledex.Core;
+using PGK.Extensions;
 namespace Elledex.Forms
 {
     public partial class ItemChangerForm

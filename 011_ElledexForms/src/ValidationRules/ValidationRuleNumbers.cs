@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using DevExpress.XtraEditors.DXErrorProvider;
 using Microsoft.VisualBasic.CompilerServices;
 using System.Runtime.CompilerServices;
