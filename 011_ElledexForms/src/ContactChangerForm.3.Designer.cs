@@ -30,7 +30,7 @@ namespace Elledex.Forms
                         if ((CheckEditTasksActive.Checked ? 1 : 0) != 0)
                             xpTasksEntryId = (from task in xpConats
                                         where task.Status !=
-                                            (int)Elledex.Core.Items.XPOActivity.cAktivitätStatus.Abgeschlossen
+                                            (int)Elledex.Core.Items.OutlookTaskStatus.Complete
                                             // Prüfen ContactId oder wir Namen
                                             where (Operators.CompareString(task.OIContactID, contact.OIContactID, false) == 0) || ((Operators.CompareString(task.CompanyName, "", false) != 0) && ((Operators.CompareString(task.CompanyName, contact.CompanyName, false) == 0) && ((Operators.CompareString(task.LastName, contact.LastName, false) == 0) && (Operators.CompareString(task.FirstName, contact.FirstName, false) == 0))))
                                         select task.EntryID);
@@ -51,7 +51,7 @@ namespace Elledex.Forms
                             {
                                 ola.BeginEdit();
                                 ola.ContactItem = contact;
-                                if ((upRefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Conacts_NLmbda_Properties_Update) && contact.UserProperties.IsNotNull())
+                                if ((upRefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Always) && contact.UserProperties.IsNotNull())
                                 {
                                     if (Operators.CompareString(Elledex.Core.Common.OIConfig.LizenzName, "Beispielhandel Nord GmbH", false) == 0)
                                     {

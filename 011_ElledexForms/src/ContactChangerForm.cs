@@ -52,7 +52,7 @@ namespace Elledex.Forms
 			// handler can rely on the controls existing.
 			this.Load += new System.EventHandler(this.ContactChangerForm_Load);
 			// Covering all tasks is the starting choice until the user picks otherwise.
-			this.upRefreshOption = Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.All;
+			this.upRefreshOption = Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Always;
 			
 			//This call is required by the designer.
 			InitializeComponent();

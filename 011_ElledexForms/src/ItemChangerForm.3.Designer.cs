@@ -170,7 +170,7 @@ namespace Elledex.Forms
 						{
 							updateUserVariables = true;
 						}
-						else if (Elledex.Core.Common.OIConfig.UserPage.RefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Auto)
+						else if (Elledex.Core.Common.OIConfig.UserPage.RefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Always)
 						{
 							updateUserVariables = true;
 						}

@@ -588,7 +588,7 @@ namespace DevExpress.XtraEditors
     public enum LabelAutoSizeMode { Default, None, Horizontal, Vertical }
     public enum LabelControlImageAlignToText { None, LeftCenter, TopCenter }
 
-    public class SimpleButton : Button
+    public partial class SimpleButton : Button
     {
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public ImageOptions ImageOptions { get; } = new ImageOptions();
