@@ -612,13 +612,20 @@ namespace Elledex.Forms
         }
 
         /// <summary>
-        /// A plain field wrapper. Setting it raises no event and does not change the grid or the
-        /// links list.
+        /// The links as XML (the contact's ContactLinksObject); setting it loads them into the grid.
         /// </summary>
         public string EditValue
         {
             get { return _EditValue; }
-            set { _EditValue = value; }
+            set
+            {
+                _EditValue = value;
+                var list = new BindingList<ContactLink>();
+                if (value.IsNotEmptyOrWhiteSpace())
+                    SerializationExtension.LoadFromString(ref list, value);
+                links = list;
+                ContactLinksGridControl.DataSource = links;
+            }
         }
         /// <summary>
         /// The grid is bound to this list in ContactLinkControl_Load, and this setter never touches
