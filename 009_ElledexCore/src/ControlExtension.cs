@@ -3,7 +3,7 @@ using System.Windows.Forms;
 namespace Elledex.Core
 {
     /// <summary>Message boxes with the program's title.</summary>
-    public static class ControlExtension
+    public static partial class ControlExtension
     {
         public const string MsgBoxCaption = "Outlook Elledex";
 
