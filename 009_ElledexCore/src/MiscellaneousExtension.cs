@@ -12,7 +12,7 @@ namespace PGK.Extensions
     /// 009's logging and small helpers, under the name its files use (012's MiscellaneousExtension.vb has the
     /// add-in's copy; it uses 009's Common, so 009 can't build on it).
     /// </summary>
-    public static class MiscellaneousExtension
+    public static partial class MiscellaneousExtension
     {
         public static void Show(this Exception obj, string txt = "") => Common.ShowError(obj, true, txt);
 

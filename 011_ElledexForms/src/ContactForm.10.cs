@@ -26,7 +26,7 @@ namespace Elledex.Forms {
                 // Resetting the flag means a later validation without a new focus skips the
                 // reparse.
                 flagBusinessAddressShown = false;
-                this.ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.BusinessAddress);
+                this.ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Business);
             }
             else if (StringExtensions.IsEmptyOrWhiteSpace(this.ButtonEditBusinessAdress.Text) && !StringExtensions.IsEmptyOrWhiteSpace(this.ButtonEditBusinessAdress.ToolTip)) {
                 this.ContactItem.BusinessAddress.Clear();
@@ -49,7 +49,7 @@ namespace Elledex.Forms {
                 }
                 this.ContactItem.HomeAddress.SetAddressFields(this.ButtonEditHomeAdress.Tag.ToString().Replace(",", "\r\n").Replace("(", "\r\n").Replace(")", "\r\n"));
                 flagHomeAddressShown = false;
-                this.ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.HomeAddress);
+                this.ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Home);
             }
             else if (StringExtensions.IsEmptyOrWhiteSpace(this.ButtonEditHomeAdress.Text) && !StringExtensions.IsEmptyOrWhiteSpace(this.ButtonEditHomeAdress.ToolTip)) {
                 this.ContactItem.HomeAddress.Clear();

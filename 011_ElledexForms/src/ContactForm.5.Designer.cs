@@ -29,7 +29,7 @@ namespace Elledex.Forms
                     // TitleComboBoxEdit.CloseUp
                     TitleComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.Title = TitleComboBoxEdit.EditValue.ToString();
+                            ContactItem.Title = TitleComboBoxEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -41,7 +41,7 @@ namespace Elledex.Forms
                     // JobTitleComboBoxEdit.CloseUp
                     JobTitleComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.JobTitle = JobTitleComboBoxEdit.EditValue.ToString();
+                            ContactItem.JobTitle = JobTitleComboBoxEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -53,7 +53,7 @@ namespace Elledex.Forms
                     // ProfessionComboBoxEdit.CloseUp
                     ProfessionComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.Profession = ProfessionComboBoxEdit.EditValue.ToString();
+                            ContactItem.Profession = ProfessionComboBoxEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -65,7 +65,7 @@ namespace Elledex.Forms
                     // TitlePredicateGridLookUpEdit.CloseUp
                     TitlePredicateGridLookUpEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.TitlePredicate = TitlePredicateGridLookUpEdit.EditValue.ToString();
+                            ContactItem.TitlePredicate = TitlePredicateGridLookUpEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -77,7 +77,7 @@ namespace Elledex.Forms
                     // TitleAcademicGridLookUpEdit.CloseUp
                     TitleAcademicGridLookUpEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.TitleAcademic = TitleAcademicGridLookUpEdit.EditValue.ToString();
+                            ContactItem.TitleAcademic = TitleAcademicGridLookUpEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -89,7 +89,7 @@ namespace Elledex.Forms
                     // SuffixComboBoxEdit.CloseUp
                     SuffixComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            this.Suffix = SuffixComboBoxEdit.EditValue.ToString();
+                            ContactItem.Suffix = SuffixComboBoxEdit.EditValue.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -148,7 +148,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                _ = ex.Save();
+                ex.Save();
             }
         }
 

@@ -18,17 +18,17 @@ namespace Elledex.Forms
             Func<ContactAddress, string> getAddres = x => x.GetFormattedAdress();
             switch (addressTyp)
             {
-                case ContactItem.MailingAddressSelection.HOME:
+                case ContactItem.MailingAddressSelection.Home:
                     ButtonEditHomeAdress.Text = getAddres(ContactItem.HomeAddress);
                     // The tooltip is set only for non-blank text, so clearing an address leaves
                     // the earlier tooltip in place.
                     if (ButtonEditHomeAdress.Text.IsNotEmptyOrWhiteSpace()) { ButtonEditHomeAdress.ToolTip = getAddres(ContactItem.HomeAddress); }
                     break;
-                case ContactItem.MailingAddressSelection.BUSINESS:
+                case ContactItem.MailingAddressSelection.Business:
                     ButtonEditBusinessAdress.Text = getAddres(ContactItem.BusinessAddress);
                     if (ButtonEditBusinessAdress.Text.IsNotEmptyOrWhiteSpace()) { ButtonEditBusinessAdress.ToolTip = getAddres(ContactItem.BusinessAddress); }
                     break;
-                case ContactItem.MailingAddressSelection.OTHER:
+                case ContactItem.MailingAddressSelection.Other:
                     ButtonEditOtherAdress.Text = getAddres(ContactItem.OtherAddress);
                     if (ButtonEditOtherAdress.Text.IsNotEmptyOrWhiteSpace()) { ButtonEditOtherAdress.ToolTip = getAddres(ContactItem.OtherAddress); };
                     break;
@@ -47,26 +47,26 @@ namespace Elledex.Forms
             // select proper address checkEdit
             switch (ContactItem.SelectedMailingAddress)
             {
-                case ContactItem.MailingAddressSelection.BUSINESS:
+                case ContactItem.MailingAddressSelection.Business:
                 // A contact with no mailing address selected is shown with the business box
                 // checked. Once this raises the checked-changed handler, the contact's selection
                 // can become BUSINESS.
-                case ContactItem.MailingAddressSelection.NONE:
+                case ContactItem.MailingAddressSelection.None:
                     CheckEditBusinessAdress.Checked = true;
                     break;
-                case ContactItem.MailingAddressSelection.HOME:
+                case ContactItem.MailingAddressSelection.Home:
                     CheckEditHomeAdresss.Checked = true;
                     break;
-                case ContactItem.MailingAddressSelection.OTHER:
+                case ContactItem.MailingAddressSelection.Other:
                     CheckEditOtherAdress.Checked = true;
                     break;
             }
 
             // All three boxes are refreshed because the load shows every address, not just the
             // mailing one.
-            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.BUSINESS);
-            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.HOME);
-            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.OTHER);
+            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.Business);
+            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.Home);
+            ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection.Other);
             CheckSelectedMailingAddress();
         }
 
@@ -82,10 +82,10 @@ namespace Elledex.Forms
         {
             // The checks run business, then home, then other, so if more than one box is checked
             // the first one in that order wins. NONE is stored only when no box is checked.
-            if (CheckEditBusinessAdress.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.BUSINESS; }
-            else if (CheckEditHomeAdresss.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.HOME; }
-            else if (CheckEditOtherAdress.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.OTHER; }
-            else { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.NONE; }
+            if (CheckEditBusinessAdress.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.Business; }
+            else if (CheckEditHomeAdresss.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.Home; }
+            else if (CheckEditOtherAdress.Checked) { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.Other; }
+            else { ContactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.None; }
         }
     }
 }

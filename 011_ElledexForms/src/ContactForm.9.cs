@@ -19,17 +19,17 @@ namespace Elledex.Forms
         /// </summary>
         private void ButtonEditOtherAdress_ButtonClick(object sender, DevExpress.XtraEditors.Controls.ButtonPressedEventArgs e)
         {
-            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.OtherAddress);
+            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Other);
         }
 
         private void ButtonEditPrivatAdresss_ButtonClick(object sender, DevExpress.XtraEditors.Controls.ButtonPressedEventArgs e)
         {
-            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.HomeAddress);
+            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Home);
         }
 
         private void ButtonEditBusinessAdress_ButtonClick(object sender, DevExpress.XtraEditors.Controls.ButtonPressedEventArgs e)
         {
-            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.BusinessAddress);
+            ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Business);
         }
 
         private void ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection adresstyp)
@@ -41,17 +41,17 @@ namespace Elledex.Forms
             {
                 switch (adresstyp)
                 {
-                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.HomeAddress:
+                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.Home:
                         {
                             activeItem = ContactItem.HomeAddress;
                             break;
                         }
-                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.BusinessAddress:
+                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.Business:
                         {
                             activeItem = ContactItem.BusinessAddress;
                             break;
                         }
-                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.OtherAddress:
+                    case Elledex.Core.Items.ContactItem.MailingAddressSelection.Other:
                         {
                             activeItem = ContactItem.OtherAddress;
                             break;

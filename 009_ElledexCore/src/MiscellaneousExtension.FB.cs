@@ -1,0 +1,17 @@
+using System;
+
+namespace PGK.Extensions
+{
+    public static partial class MiscellaneousExtension
+    {
+        /// <summary>Runs the action on obj where obj is there; gives obj back.</summary>
+        public static T IfNotNull<T>(this T obj, Action<T> action)
+        {
+            if (obj != null) action(obj);
+            return obj;
+        }
+
+        /// <summary>The function's value of obj where obj is there, else obj.</summary>
+        public static T IfNotNull<T>(this T obj, Func<T, T> action) => obj != null ? action(obj) : obj;
+    }
+}
