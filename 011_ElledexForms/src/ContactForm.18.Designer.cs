@@ -28,7 +28,7 @@ namespace Elledex.Forms
                 if (adrFieldRow.IsNull())
                     return;
 
-                foreach (AdrFeldConfig adrFeldBez in OIConfig.AdrFeld.AdrFeldBez.Where(a => a.Used))
+                foreach (AdrFeldConfig adrFeldBez in OIConfig.AdrFeld.AdrFeldBez.Where(a => a.Name.IsNotEmptyOrWhiteSpace()))
                 {
                     var adrFieldTemplate = adrFieldRow.GetAdrFieldTemplate(adrFeldBez.Index);
                     if (adrFieldTemplate.IsNull())

@@ -667,8 +667,8 @@ namespace Elledex.Forms
                 {
                     // AddRange appends rather than replaces. If this code runs more than once, any
                     // items added earlier are still there alongside the new ones.
-                    RepositoryItemMRUEdit1.Items.AddRange(Common.MDB.Profession.Select(p => p.ParentValue, true).ToArray());
-                    SearchLookUpEdit1View.LoadAdrFeldCaptions();
+                    RepositoryItemMRUEdit1.Items.AddRange(Common.MDB.Profession.Select(p => p.Name, true).ToArray());
+                    GridViewExtensions.LoadAdrFeldCaptions(SearchLookUpEdit1View);
                     
                 }
 

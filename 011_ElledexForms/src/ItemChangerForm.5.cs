@@ -28,7 +28,7 @@ namespace Elledex.Forms
             try
             {
                 if (adrFieldRow.IsNull()) { return; }
-                foreach (var item in OIConfig.AdrFeld.AdrFeldBez.Where(x => x.IsMasterdataItem))
+                foreach (var item in OIConfig.AdrFeld.AdrFeldBez.Where(x => x.Name.IsNotEmptyOrWhiteSpace()))
                 {
                     var adrFieldTemplate = adrFieldRow.GetAdrFieldTemplate(item.Index);
                     // A field without a template for this value is left untouched.
@@ -45,12 +45,12 @@ namespace Elledex.Forms
                         {
                             // Rows with an empty Bezeichnung are skipped, so they keep their
                             // previous IsSelected state.
-                            if (row.Bezeichnung == "") { continue; }
-                            bool isSelected = adrFieldTemplate.Items.Contains(row.Bezeichnung);
+                            if (row.Name == "") { continue; }
+                            bool isSelected = adrFieldTemplate.Items.Contains(row.Name);
                             row.IsSelected = isSelected;
                             if (isSelected)
                             {
-                                Console.Write(row.Bezeichnung, isSelected);
+                                Console.Write(row.Name, isSelected);
                             }
                         }
 

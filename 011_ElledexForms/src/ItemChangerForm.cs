@@ -17,6 +17,9 @@ namespace Elledex.Forms
     /// </summary>
     public partial class ItemChangerForm : DevExpress.XtraBars.Ribbon.RibbonForm
     {
+        /// <summary>The master data the lookups show (LoadAdrFields reads it first).</summary>
+        private Elledex.Core.Items.MasterData masterData;
+
         /// <summary>
         /// Event handlers are attached before InitializeComponent, so the load, shown and closing
         /// handlers are registered even if designer setup fails partway. The three lists start

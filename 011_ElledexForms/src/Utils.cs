@@ -131,3 +131,13 @@ namespace Elledex.Forms
         }
     }
 }
+
+namespace Elledex.Forms
+{
+    public static class LookUpUtilities
+    {
+        /// <summary>A lookup of a field that isn't checked against the master data also takes typed text as its value.</summary>
+        public static void PreprareLookupEdit(DevExpress.XtraEditors.GridLookUpEdit edit) =>
+            edit.Properties.AcceptEditorTextAsNewValue = DevExpress.Utils.DefaultBoolean.True;
+    }
+}
