@@ -13,5 +13,9 @@ namespace PGK.Extensions
 
         /// <summary>The function's value of obj where obj is there, else obj.</summary>
         public static T IfNotNull<T>(this T obj, Func<T, T> action) => obj != null ? action(obj) : obj;
+
+        /// <summary>Whether text holds value, in any letter case (no value is in no text).</summary>
+        public static bool ContainsOrdinalIgnoreCase(this string text, string value) =>
+            text != null && value != null && text.IndexOf(value, StringComparison.OrdinalIgnoreCase) >= 0;
     }
 }
