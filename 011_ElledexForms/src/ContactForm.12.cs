@@ -114,7 +114,7 @@ namespace Elledex.Forms
                             // The composed company name is rebuilt for every listed property
                             // except the mailing address, which only needs the index refresh
                             // below.
-                            ContactItem.SetCompanyNameTotal(CompanyNameMode.Individual);
+                            ContactItem.SetCompanyNameTotal(1);
                         }
                                 // The index is refreshed for every listed property, including the
                                 // mailing address, so search stays in step with the edited fields.

@@ -108,7 +108,7 @@ public partial class ContactForm
             // error here.
             _ = Task.Factory.StartNewDelayed(5000, () =>
             {
-                StartSpellcheckerDelayed();
+                RefreshSpellcheckerState();
             }, spellcheckerCTS.Token).IgnoreExceptions();
         }
     }

@@ -91,8 +91,8 @@ namespace Elledex.Forms
                 ElledexItemFormLayoutControl.Items
                     .Where(item => item is DevExpress.XtraLayout.LayoutControlGroup)
                     .Select(item => (DevExpress.XtraLayout.LayoutControlGroup)item, true)
-                    .Where(DelegateCache.Instance.HasBorderColorTooltip)
-                    .ForEach(DelegateCache.Instance.ApplyBorderColorTooltip);
+                    .Where(HasBorderColorTooltip)
+                    .ForEach(ApplyBorderColorTooltip);
             }
             catch (Exception ex)
             {

@@ -10,7 +10,7 @@ namespace Elledex.Forms
         {
             try
             {
-                NewTaskItemController.Initialize(Elledex.Core.Common.OIConfig.GetWorkingTaskFolders(), new Action<Elledex.Core.Configuration.Config.OutlookConfig.OLFolderConfig>(ShowNewActivity), "", "Vorgang zum Kontakt erstellen");
+                NewTaskItemController.Initialize(Elledex.Core.Common.OIConfig.GetWorkingTaskFolders(), new Action<Elledex.Core.Configuration.Config.OutlookConfig.OLFolderConfig>(CreateActivityFromFolder), "", "Vorgang zum Kontakt erstellen");
                 NewContactItemController.Initialize(Elledex.Core.Common.OIConfig.GetWorkingContactFolders(), new Action<Elledex.Core.Configuration.Config.OutlookConfig.OLFolderConfig>(CreateNewAP), ContactItem.FolderPath, "Neuen Ansprechpartner erstellen");
                 dispColl.Add(PopupMenuSaveAndNewActivity.GetEventAsObservable("CloseUp").Subscribe(new Action<System.Reactive.EventPattern<EventArgs>>(HandlePopupMenuClosed)));
                 dispColl.Add(PopupMenuSaveAndNewActivity.GetEventAsObservable("Popup").Subscribe(new Action<System.Reactive.EventPattern<EventArgs>>(HandlePopupMenuOpened)));
