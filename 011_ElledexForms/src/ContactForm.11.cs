@@ -29,7 +29,7 @@ namespace Elledex.Forms
                 // The flag is cleared before the details are shown, so a later Validated does not
                 // parse the same text again.
                 flagOtherAddressShown = false;
-                ShowAddressDetails(ContactItem.MailingAddressSelection.Other);
+                ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Other);
             }
             else if (ButtonEditOtherAdress.Text.IsEmptyOrWhiteSpace() && !ButtonEditOtherAdress.ToolTip.IsEmptyOrWhiteSpace())
                 ContactItem.OtherAddress.Clear();

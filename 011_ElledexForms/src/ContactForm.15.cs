@@ -91,7 +91,7 @@ namespace Elledex.Forms
                     var mdb = Common.MDB;
                     // Reload takes the instance by ref and may replace it, so the result is stored
                     // back into Common.MDB.
-                    MasterDataExtensions.Reload(ref mdb);
+                    Elledex.Core.MasterDataExtensions.Reload(ref mdb);
                     Common.MDB = mdb;
                     LadeCbos();
                     var @List = (BindingList<AdrField>)Common.MDB.GetPropertyValue($"AdrField{nr}");
@@ -118,7 +118,7 @@ namespace Elledex.Forms
                             }
                             var nfa = @List.AddNew();
                             nfa.Name = Form.IndexValue;
-                            MasterDataExtensions.SavePublic(Common.MDB);
+                            Elledex.Core.MasterDataExtensions.SavePublic(Common.MDB);
 
                             var grid = ((GridView)(adrFieldControl.Properties.View));
                             var sss = (BindingSource)(adrFieldControl.Properties.DataSource);

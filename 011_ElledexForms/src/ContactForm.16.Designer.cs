@@ -1,6 +1,7 @@
 using Elledex.Core;
 using PGK.Extensions;
 using System;
+using System.Linq;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using DevExpress.XtraLayout;

@@ -37,14 +37,13 @@ namespace Elledex.Forms
             ScheduleFormBoundsCheck();
         }
 
-        /// <summary>Once the form shows: the attachments, the creation date from the history and the templates.</summary>
+        /// <summary>Once the form shows: the attachments and the creation date from the history.</summary>
         private Task LoadAdditionalInformationAsync()
         {
             this.RunInUIThread(new Action(() =>
             {
                 LadeAttachments();
                 SetOICreationDateFromHistory();
-                LoadTemplates();
             }));
             return Task.CompletedTask;
         }

@@ -503,7 +503,7 @@ namespace DevExpress.Xpo
         public int ReferencedByNonDeletedObjects { get; }
     }
 
-    public class UnitOfWork : Session
+    public partial class UnitOfWork : Session
     {
         public UnitOfWork() { SetInTransaction(); }
         public UnitOfWork(IDataLayer layer, params IDisposable[] disposeOnDisconnect) : base(layer, disposeOnDisconnect) { SetInTransaction(); }

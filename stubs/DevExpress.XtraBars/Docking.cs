@@ -211,7 +211,7 @@ namespace DevExpress.XtraBars.Docking
     }
 
     /// <summary>The area of a dock panel that holds its controls.</summary>
-    public class ControlContainer : Panel
+    public partial class ControlContainer : Panel
     {
         public ControlContainer() { Dock = System.Windows.Forms.DockStyle.Fill; }
         protected override void OnParentChanged(EventArgs e) { base.OnParentChanged(e); if (Parent != null) BringToFront(); }

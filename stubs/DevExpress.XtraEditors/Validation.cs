@@ -22,7 +22,7 @@ namespace DevExpress.XtraEditors.DXErrorProvider
         public abstract bool Validate(Control control, object value);
     }
 
-    public class ValidationRule : ValidationRuleBase
+    public partial class ValidationRule : ValidationRuleBase
     {
         public override bool Validate(Control control, object value) => true;
     }

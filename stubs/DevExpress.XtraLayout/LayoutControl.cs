@@ -252,7 +252,7 @@ namespace DevExpress.XtraLayout
     public class BaseLayoutItemOptionsToolTip { public string ToolTip { get; set; } }
 
     /// <summary>An item that places one control under its caption's text.</summary>
-    public class LayoutControlItem : BaseLayoutItem
+    public partial class LayoutControlItem : BaseLayoutItem
     {
         Control control;
         public LayoutControlItem() { }
@@ -277,7 +277,7 @@ namespace DevExpress.XtraLayout
     public class SplitterItem : BaseLayoutItem { public bool IsVertical { get; set; } }
 
     /// <summary>A group of items, shown under its caption.</summary>
-    public class LayoutControlGroup : BaseLayoutItem
+    public partial class LayoutControlGroup : BaseLayoutItem
     {
         public LayoutControlGroup() { Items = new LayoutGroupItemCollection(this); }
         internal TabbedControlGroup TabOwner;
