@@ -293,7 +293,7 @@ public partial class ContactForm
             // Unsaved contacts have no EntryID, so their task lists get no filters.
             if (ContactItem.EntryID.IsNotEmpty())
             {
-                TaskViewCompany.SetFixedFilter(ContactItem.GetTaskFilterByCompanyName());
+                TaskViewCompany.SetFixedFilter(ContactExtensions.GetTaskFilterByCompanyName(ContactItem));
                 // The status filter on company tasks is added only when a company name exists.
                 // applyFilter: false leaves it set but not yet applied.
                 if (ContactItem.CompanyName.IsNotEmptyOrWhiteSpace())

@@ -10,6 +10,7 @@ using PostSharp;
 using PostSharp.Patterns.Diagnostics;
 using Elledex;
 using Elledex.Core;
+using Elledex.Core.Configuration;
 using static Elledex.Core.Configuration.Config;
 using OutlookData = Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
@@ -64,7 +65,7 @@ namespace Elledex.Forms
             {
                 if (ContactItem.CanDelete && !Common.IsDocFolderOffline)
                 {
-                    IEnumerable<OutlookData.OLFolderConfig> workingFolders = Common.OIConfig.GetWorkingContactFolders().Take(1).Concat(Common.OIConfig.GetWorkingContactFolders().Skip(1).OrderBy(x => x.Name));
+                    IEnumerable<OutlookData.OLFolderConfig> workingFolders = Common.OIConfig.GetWorkingContactFolders().Take(1).Concat(Common.OIConfig.GetWorkingContactFolders().Skip(1).OrderBy(x => x.FolderDisplayName));
                     if (workingFolders.Count() > 1)
                     {
                         RibbonPageGroupMoveActivity.Visible = true;

@@ -27,7 +27,7 @@ public partial class ContactForm : DevExpress.XtraBars.Ribbon.RibbonForm, IValid
             }
             if (!doNotSetTitle)
             {
-                ContactItem.SetTitleFromIndex();
+                ContactExtensions.SetTitleFromIndex(ContactItem);
             }
         }
     }

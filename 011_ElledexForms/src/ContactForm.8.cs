@@ -15,7 +15,7 @@ namespace Elledex.Forms
         /// </summary>
         private void ReloadAddressButtonEditTxt(ContactItem.MailingAddressSelection addressTyp)
         {
-            Func<ContactAddress, string> getAddres = x => x.GetFormattedAdress();
+            Func<ContactAddress, string> getAddres = x => x?.Address;
             switch (addressTyp)
             {
                 case ContactItem.MailingAddressSelection.Home:

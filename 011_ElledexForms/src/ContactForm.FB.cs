@@ -82,3 +82,24 @@ namespace Elledex.Forms
         }
     }
 }
+
+namespace Elledex.Forms
+{
+    public partial class ContactForm
+    {
+        /// <summary>Puts a layout item into a cell (column, row) of a table-laid group.</summary>
+        private delegate void ItemPlacer<TItem, TColumn, TRow>(TItem item, TColumn column, TRow row);
+
+        /// <summary>The address group that UpdateLayoutControlGroupAddress lays out as a table.</summary>
+        private sealed class AddressLayoutScope
+        {
+            public LayoutControlGroup Group;
+
+            public void PositionColumn(BaseLayoutItem item, int column, int row)
+            {
+                item.OptionsTableLayoutItem.ColumnIndex = column;
+                item.OptionsTableLayoutItem.RowIndex = row;
+            }
+        }
+    }
+}

@@ -30,6 +30,24 @@ namespace Elledex.Forms
         public static List<Control> ExtractAll(this Control.ControlCollection controls) =>
             controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(c.Controls.ExtractAll())).ToList();
 
+        /// <summary>The most windows the program keeps open at once.</summary>
+        public const int MaxOpenForms = 30;
+
+        /// <summary>Whether another window may open; past MaxOpenForms the user is asked to close some first.</summary>
+        public static bool CheckOpenForms(this FormCollection forms)
+        {
+            if (forms.Count < MaxOpenForms) return true;
+            Elledex.Core.ControlExtension.ShowMsgBox($"Es sind bereits {forms.Count} Fenster geöffnet. Bitte schließen Sie zuerst einige davon.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+            return false;
+        }
+
+        /// <summary>Gives every dock panel of the manager the visibility (e.g. auto-hide in touch mode).</summary>
+        public static void SetVisibilityToDockPanels(this DevExpress.XtraBars.Docking.DockManager dockManager, DevExpress.XtraBars.Docking.DockVisibility visibility)
+        {
+            foreach (var panel in dockManager.Panels.ToList())
+                panel.Visibility = visibility;
+        }
+
         /// <summary>The control as T; throws where it isn't one.</summary>
         public static T Cast<T>(this Control control) => (T)(object)control;
     }

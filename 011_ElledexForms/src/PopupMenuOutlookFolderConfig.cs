@@ -4,7 +4,7 @@ using DevExpress.XtraBars;
 namespace Elledex.Forms
 {
     /// <summary>The drop-down of Outlook folders behind a "new item" button; NewItemController fills it.</summary>
-    public class PopupMenuOutlookFolderConfig : PopupMenu
+    public partial class PopupMenuOutlookFolderConfig : PopupMenu
     {
         public PopupMenuOutlookFolderConfig()
         {

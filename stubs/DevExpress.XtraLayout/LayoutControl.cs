@@ -205,7 +205,7 @@ namespace DevExpress.XtraLayout
 
 
     /// <summary>An item of a layout: text, size and visibility.</summary>
-    public abstract class BaseLayoutItem : Component, ISupportInitialize
+    public abstract partial class BaseLayoutItem : Component, ISupportInitialize
     {
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }
