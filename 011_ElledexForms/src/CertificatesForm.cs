@@ -61,7 +61,7 @@ namespace Elledex.Forms
             {
                 // Disabled first so that the button stays off if reading the certificates throws.
                 BarButtonItemDelete.Enabled = false;
-                var certificates = OLContactItem.GetCertificatesFromOLContact();
+                var certificates = ContactExtensions.GetCertificatesFromOLContact(OLContactItem);
                 GridControl1.DataSource = certificates;
                 GridControl1.Refresh();
                 // Deleting is offered only while more than one certificate exists, matching the
@@ -87,7 +87,7 @@ namespace Elledex.Forms
                     for (int i = 0, loopTo = arFiles.Length - 1; i <= loopTo; i++)
                     {
                         string fileName = arFiles[i];
-                        OLContactItem.AddCertificateToContactItem(fileName);
+                        ContactExtensions.AddCertificateToContactItem(OLContactItem, fileName);
                     }
 
                     // Saved once after all files are added; if one file throws, Save is skipped.
@@ -150,7 +150,7 @@ namespace Elledex.Forms
                 {
                     int row = rows[i];
                     object certificate = GridView1.GetRow(row);
-                    OLContactItem.RemoveCertificateToContactItem((X509Certificate2)certificate);
+                    ContactExtensions.RemoveCertificateToContactItem(OLContactItem, (X509Certificate2)certificate);
                 }
 
                 // Saved once after all removals; an exception midway skips Save.

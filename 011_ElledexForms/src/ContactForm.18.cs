@@ -47,7 +47,7 @@ public partial class ContactForm
                     }
 
                     oitem = (Outlook.ContactItem)OutlookInstance.Session.GetItemFromID(EntryID, Type.Missing);
-                    oitem.AddCertificateToContactItem(dlg.FileName);
+                    ContactExtensions.AddCertificateToContactItem(oitem, dlg.FileName);
                     oitem.Save();
                 }
             }

@@ -108,8 +108,10 @@ namespace MailStore
         {
             var e = new XElement(tag, new XAttribute("name", name), more);
             if (value == null) return e;
-            e.Add(new XAttribute("type", value is byte[] ? "Bytes" : Type.GetTypeCode(value.GetType()).ToString()));
+            // A multi-valued binary property (e.g. a contact's certificates) is kept as "BytesList".
+            e.Add(new XAttribute("type", value is byte[] ? "Bytes" : value is object[] ? "BytesList" : Type.GetTypeCode(value.GetType()).ToString()));
             e.Value = value is byte[] b ? Convert.ToBase64String(b)
+                : value is object[] list ? string.Join(" ", list.OfType<byte[]>().Select(Convert.ToBase64String))
                 : value is DateTime d ? d.ToString("o", CultureInfo.InvariantCulture)
                 : Convert.ToString(value, CultureInfo.InvariantCulture);
             return e;
@@ -120,6 +122,7 @@ namespace MailStore
             var type = (string)e.Attribute("type");
             if (type == null) return null;
             if (type == "Bytes") return Convert.FromBase64String(e.Value);
+            if (type == "BytesList") return e.Value.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).Select(v => (object)Convert.FromBase64String(v)).ToArray();
             if (type == "DateTime") return DateTime.Parse(e.Value, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
             var code = (TypeCode)Enum.Parse(typeof(TypeCode), type);
             if (code == TypeCode.Object) return e.Value;
