@@ -34,7 +34,7 @@ namespace Elledex.Forms
         {
             try
             {
-                return (this.ContactItem.UserProperties?.Where((u) => u.properties.IsReportPathNull()).Any() ?? false) && File.Exists(Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt2APs.repx")) ? Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt2APs.repx") : Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt.repx");
+                return (this.ContactItem.UserProperties?.Where((u) => u.Value == null).Any() ?? false) && File.Exists(Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt2APs.repx")) ? Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt2APs.repx") : Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt.repx");
             }
             catch (Exception ex)
             {
@@ -57,8 +57,8 @@ namespace Elledex.Forms
 
                 if (userProperties is null) return xtraReport;
                 userProperties
-                    .Where((r) => !r.IsvaluesNull() && r.valuesRows.Any() && !String.IsNullOrEmpty(r.parameterkey))
-                    .ForEach((r) => ReportExtension.SetParameterValue(xtraReport, r.parameterkey, r.valuesRows, 0, 0));
+                    .Where((r) => r.Value != null && !String.IsNullOrEmpty(r.PropertyName))
+                    .ForEach((r) => ReportExtension.SetParameterValue(xtraReport, r.PropertyName, r.Value, 0, 0));
             }
             return xtraReport;
         }
