@@ -109,6 +109,31 @@ namespace Elledex.Forms
                 edit.Properties.ReadOnly = true;
         }
 
+        /// <summary>
+        /// The index lookup offers only the values of the selection ("A;B;C"); an empty selection offers all.
+        /// acceptOtherValues: typed text is taken as a value too; clearInvalidValue: a value outside the selection is cleared.
+        /// </summary>
+        public static void SetIndexGridLookUpEditFilter(GridLookUpEdit edit, string selectionString, bool acceptOtherValues, bool clearInvalidValue)
+        {
+            var values = (selectionString ?? "").Split(';').Select(v => v.Trim()).Where(v => v != "").ToList();
+            string member = edit.Properties.ValueMember.IsNotEmpty() ? edit.Properties.ValueMember : "Name";
+            edit.Properties.View.ActiveFilterString = values.Count == 0 ? ""
+                : $"[{member}] In ({string.Join(", ", values.Select(v => "'" + v.Replace("'", "''") + "'"))})";
+            edit.Properties.AcceptEditorTextAsNewValue = acceptOtherValues ? DevExpress.Utils.DefaultBoolean.True : DevExpress.Utils.DefaultBoolean.False;
+            if (clearInvalidValue && values.Count > 0 && edit.EditValue != null && !values.Contains(edit.EditValue.ToString()))
+                edit.EditValue = null;
+        }
+
+        /// <summary>Opens the file of the focused activity entry of the view (a document or a saved mail).</summary>
+        public static void OpenActivityEntry(DevExpress.XtraGrid.Views.Base.ColumnView view, ActivityItem activity)
+        {
+            var filePath = view.GetFocusedRowCellValue("FilePath")?.ToString();
+            if (filePath.IsNotEmpty() && File.Exists(filePath))
+                Process.Start(filePath);
+            else
+                "Zu diesem Eintrag gibt es keine Datei.".ShowMsgBox();
+        }
+
         /// <summary>The turnover file of a customer number: a file named after it in the public "Umsatz" folder.</summary>
         static string GetUmsatzFile(string customerNumber)
         {
