@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Linq;
 using System.Windows.Forms;
@@ -169,7 +170,7 @@ namespace Elledex.Forms
 						{
 							updateUserVariables = true;
 						}
-						else if (Elledex.Core.Common.OIConfig.UserPage.RefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Auto)
+						else if (Elledex.Core.Common.OIConfig.UserPage.RefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Always)
 						{
 							updateUserVariables = true;
 						}
