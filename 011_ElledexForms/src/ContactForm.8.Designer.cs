@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using Elledex.Core;
 namespace Elledex.Forms;
@@ -26,7 +27,7 @@ public partial class ContactForm : DevExpress.XtraBars.Ribbon.RibbonForm, IValid
             }
             if (!doNotSetTitle)
             {
-                ContactItem.SetTitleFromIndex();
+                ContactExtensions.SetTitleFromIndex(ContactItem);
             }
         }
     }
