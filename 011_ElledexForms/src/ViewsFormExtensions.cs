@@ -10,7 +10,6 @@ using DevExpress.XtraBars.Docking;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraGrid.Views.Grid;
-using DevExpress.XtraNavBar;
 using Elledex.Core;
 
 namespace Elledex.Forms
@@ -18,7 +17,7 @@ namespace Elledex.Forms
     /// <summary>
     /// The helpers the views call on their grids, ribbon, dock panels and view list: the grids' format rules
     /// (kept for all lists in Views\FormatRules.xml under the local working path, edited in a plain table),
-    /// sorted view links, the API grid's search, and the dock panels' start state.
+    /// the API grid's search, and the dock panels' start state.
     /// </summary>
     public static class ViewsFormExtensions
     {
@@ -101,10 +100,6 @@ namespace Elledex.Forms
         /// <summary>The search mask with the member's name added (members separated by ';').</summary>
         public static string WithAppendedMask(this string mask, DevExpress.Xpo.Metadata.XPMemberInfo member) =>
             string.IsNullOrEmpty(mask) ? member.Name : mask + ";" + member.Name;
-
-        /// <summary>Sorts the group's links by their captions.</summary>
-        public static void SortByCaption(this NavBarItemLinkCollection links) =>
-            links.Sort((a, b) => string.Compare(a.Item?.Caption, b.Item?.Caption, StringComparison.CurrentCultureIgnoreCase));
 
         public static bool ContainsCaption(this BarItem item, string text) =>
             item?.Caption != null && item.Caption.IndexOf(text ?? "", StringComparison.CurrentCultureIgnoreCase) >= 0;
