@@ -47,9 +47,10 @@ namespace Elledex.Forms
             if (contacts != null) return contacts;
             contacts = new List<ContactItem>();
             if (string.IsNullOrEmpty(companyName)) return contacts;
+            string company = companyName, contactID = Contact.OIContactID;
             using (var uw = Elledex.Core.Items.UnitOfWorkExtensions.CreateUnitOfWork())
             {
-                foreach (var xpo in new XPQuery<XPOContact>(uw).Where(c => c.CompanyName == companyName && c.OIContactID != Contact.OIContactID).ToList())
+                foreach (var xpo in new XPQuery<XPOContact>(uw).Where(c => c.CompanyName == company && c.OIContactID != contactID).ToList())
                 {
                     var item = xpo.TryGetContactItem();
                     if (item != null) contacts.Add(item);
@@ -62,8 +63,9 @@ namespace Elledex.Forms
         public void Start(IWin32Window owner)
         {
             bool hasTasks;
+            string contactID = Contact.OIContactID;
             using (var uw = Elledex.Core.Items.UnitOfWorkExtensions.CreateUnitOfWork())
-                hasTasks = new XPQuery<XPOActivity>(uw).Any(t => t.OIContactID == Contact.OIContactID);
+                hasTasks = new XPQuery<XPOActivity>(uw).Any(t => t.OIContactID == contactID);
             if (GetContacts().Count == 0 && !hasTasks) return;
             using (var form = new ContactChangerForm(this))
                 form.ShowDialog(owner);
