@@ -28,9 +28,9 @@ namespace Elledex.Forms
                         }
                 }
 
-                persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.Caption)).ForEach((x) => RepositoryItemSearchControl1.EditMask = RepositoryItemSearchControl1.EditMask.WithAppendedMask(x));
-                var members = persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.Caption));
-                RepositoryItemSearchControl1.SearchByCaptions = members.Select((x) => x.Caption, true).OrderBy((x) => x).ConcatWith(";", "");
+                persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.DisplayName)).ForEach((x) => RepositoryItemSearchControl1.EditMask = RepositoryItemSearchControl1.EditMask.WithAppendedMask(x));
+                var members = persistentClass.Members.Where((x) => x is not null && !string.IsNullOrWhiteSpace(x.DisplayName));
+                RepositoryItemSearchControl1.SearchByCaptions = members.Select((x) => x.DisplayName, true).OrderBy((x) => x).ConcatWith(";", "");
                 RepositoryItemSearchControl1.SearchByMembers = members.OrderBy((x) => x.Name).ConcatWith(";", "");
                 GridViewMain.Columns.Where((x) => (byte)x.ParentView.VisibleColumns.IndexOf(x) < byte.MaxValue).ForEach((x) => Columns.Add(CreateColumn(x, UnitOfWork, GridViewCategories, FormViewType)));
                 colLastContactTime.OptionsColumn.ShowInCustomizationForm = false;
@@ -97,7 +97,7 @@ namespace Elledex.Forms
                 }
 
                 this.RibbonPageOutlookSync.Visible = FormViewType == ViewType.Contacts;
-                this.BarButtonItemShowOutlook.Glyph = Elledex.Core.MiscellaneousExtension.GetApplicationIconByRegAppPaths(this.BarButtonItemShowOutlook.Glyph, "outlook.exe");
+                this.BarButtonItemShowOutlook.Glyph = PGK.Extensions.MiscellaneousExtension.GetApplicationIconByRegAppPaths(this.BarButtonItemShowOutlook.Glyph, "outlook.exe");
                 this.BarButtonItemShowOutlook.LargeGlyph = this.BarButtonItemShowOutlook.Glyph;
                 switch (FormViewType)
                 {

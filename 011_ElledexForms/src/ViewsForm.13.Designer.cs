@@ -34,14 +34,14 @@ namespace Elledex.Forms
 
                 using (var itemChangerForm = new ItemChangerForm())
                 {
-                    itemChangerForm.ContactIDs.AddRange(GridViewMain.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select((x) => (Elledex.Core.Items.XPOContact)x).Select((x) => x.ID));
+                    itemChangerForm.ContactIDs.AddRange(GridViewMain.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select((x) => (Elledex.Core.Items.XPOContact)x).Select((x) => x.Oid));
                     itemChangerForm.BarStaticItemFilter.Caption = string.Format("Filter: {0} | FindFilter: {1}", GridViewMain.ActiveFilterString, GridViewMain.FindFilterText);
                     itemChangerForm.ShowDialog();
                 }
             }
             catch (System.Exception ex)
             {
-                Elledex.Core.MiscellaneousExtension.Show(ex, "");
+                PGK.Extensions.MiscellaneousExtension.Show(ex, "");
             }
         }
 

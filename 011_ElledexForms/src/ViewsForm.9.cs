@@ -2,11 +2,12 @@ using System;
 using System.Linq;
 using DevExpress.Xpo;
 using DevExpress.XtraSplashScreen;
-using Elledex.Core.Common;
+using Elledex.Core;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
-using static Elledex.Core.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 
 namespace Elledex.Forms;
 
@@ -34,7 +35,7 @@ public partial class ViewsForm : DevExpress.XtraBars.Ribbon.RibbonForm
             using var activities = new XPCollection<XPOActivity>(unitOfWork) { Filter = GridViewMain.ActiveFilterCriteria };
 
             var taskIds = activities.Select(activity => activity.OITaskID, true).ToList();
-            var taskGroundIds = activities.Select(activity => activity.OITaskGroundID, true).ToList();
+            var taskGroundIds = activities.Select(activity => activity.OITaskID, true).ToList();
 
             int AppointmentCount = 0;
             if (OIConfigUser.ValidateAppointmentFolders)
