@@ -87,10 +87,10 @@ namespace Elledex.Forms
             }
         }
 
-        /// <summary>The seminars' event filter: the ribbon's seminar page shows only in the contact views.</summary>
+        /// <summary>The seminars' page (events and their participants) shows in the contact views where the seminar module is licensed.</summary>
         private void LoadEvents()
         {
-            RibbonPageSeminar.Visible = !FormViewType.ToString().Contains("Task") && FormViewType != ViewType.ShowOnlyMails;
+            RibbonPageSeminar.Visible = Common.ModulSeminar && !FormViewType.ToString().Contains("Task") && FormViewType != ViewType.ShowOnlyMails;
         }
 
         /// <summary>The archive button shows where an archive folder is configured.</summary>
