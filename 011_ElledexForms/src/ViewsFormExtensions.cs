@@ -111,16 +111,16 @@ namespace Elledex.Forms
                 if (item.EditWidth <= 0) item.EditWidth = 150;
         }
 
-        /// <summary>Every dock panel starts in the given state.</summary>
+        /// <summary>Every shown dock panel starts in the given state (a saved layout restored afterwards wins); hidden ones stay hidden.</summary>
         public static void SetDefaultValuesDockPanels(this DockManager dockManager, DockVisibility visibility)
         {
-            foreach (var panel in dockManager.Panels.ToList()) panel.Visibility = visibility;
+            foreach (var panel in dockManager.Panels.Where(p => p.Visibility != DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
         }
 
-        /// <summary>The hidden dock panels take the given state.</summary>
+        /// <summary>The shown dock panels take the given state (e.g. slide in at the edge); panels hidden on purpose stay hidden.</summary>
         public static void SetVisibilityToHiddenDockPanels(this DockManager dockManager, DockVisibility visibility)
         {
-            foreach (var panel in dockManager.Panels.Where(p => p.Visibility == DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
+            foreach (var panel in dockManager.Panels.Where(p => p.Visibility != DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
         }
 
         static string BoundsPath(string name) => Path.Combine(Common.LocalWorkingPath, "Layouts", name + ".bounds");
