@@ -1,3 +1,4 @@
+using PGK.Extensions;
 namespace Elledex.Forms
 {
     using System;
@@ -16,8 +17,7 @@ namespace Elledex.Forms
     using Elledex;
     using Elledex.Core;
     using Elledex.Core.Configuration;
-    using Elledex.Core.Configuration.Config;
-    using static Elledex.Core.Configuration.Config.ContactFormConfig;
+    using static Elledex.Core.Configuration.Config;
     using Elledex.Core.Items;
     using Elledex.Core.OutlookHelper;
     using Elledex.Enums;
@@ -114,7 +114,7 @@ namespace Elledex.Forms
                             // The composed company name is rebuilt for every listed property
                             // except the mailing address, which only needs the index refresh
                             // below.
-                            ContactItem.SetCompanyNameTotal(CompanyNameMode.Individual);
+                            ContactItem.SetCompanyNameTotal(1);
                         }
                                 // The index is refreshed for every listed property, including the
                                 // mailing address, so search stays in step with the edited fields.

@@ -1,3 +1,5 @@
+using Elledex.Core;
+using PGK.Extensions;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -610,13 +612,20 @@ namespace Elledex.Forms
         }
 
         /// <summary>
-        /// A plain field wrapper. Setting it raises no event and does not change the grid or the
-        /// links list.
+        /// The links as XML (the contact's ContactLinksObject); setting it loads them into the grid.
         /// </summary>
         public string EditValue
         {
             get { return _EditValue; }
-            set { _EditValue = value; }
+            set
+            {
+                _EditValue = value;
+                var list = new BindingList<ContactLink>();
+                if (value.IsNotEmptyOrWhiteSpace())
+                    SerializationExtension.LoadFromString(ref list, value);
+                links = list;
+                ContactLinksGridControl.DataSource = links;
+            }
         }
         /// <summary>
         /// The grid is bound to this list in ContactLinkControl_Load, and this setter never touches
@@ -658,8 +667,8 @@ namespace Elledex.Forms
                 {
                     // AddRange appends rather than replaces. If this code runs more than once, any
                     // items added earlier are still there alongside the new ones.
-                    RepositoryItemMRUEdit1.Items.AddRange(Common.MDB.Profession.Select(p => p.ParentValue, true).ToArray());
-                    SearchLookUpEdit1View.LoadAdrFeldCaptions();
+                    RepositoryItemMRUEdit1.Items.AddRange(Common.MDB.Profession.Select(p => p.Name, true).ToArray());
+                    GridViewExtensions.LoadAdrFeldCaptions(SearchLookUpEdit1View);
                     
                 }
 
