@@ -86,18 +86,8 @@ namespace DevExpress.XtraEditors
         public int ItemCount => Items.Count;
     }
 
-    public partial class SimpleButton
-    {
-        public object StyleController { get; set; }
-    }
-
     public partial class ProgressBarControl
     {
         public bool ShowProgressInTaskBar { get; set; }
-    }
-
-    public partial class XtraForm
-    {
-        public ImageOptions IconOptions { get; } = new ImageOptions();
     }
 }
