@@ -1,0 +1,78 @@
+' Draft of 017's tests for tests/Elledex.VbTests, once 017 is in Elledex.sln. They need a ProjectReference
+' to 017_AlroNex/src/AlroNex.vbproj and <InternalsVisibleTo Include="Elledex.VbTests" /> in AlroNex.vbproj
+' (StartWizardForm.CreateConfig and MainForm's controls are Friend).
+Imports System.IO
+Imports AlroNex
+Imports Elledex.Core
+Imports Elledex.Core.Configuration
+Imports Microsoft.Win32
+Imports Xunit
+
+Public Class AlroNexTests
+
+    Private Shared Function NewFolder() As String
+        Return Path.Combine(Path.GetTempPath(), "alronex-" & Guid.NewGuid().ToString("N"))
+    End Function
+
+    ' Job: the install wizard (-i) writes OIConfigPath and a fresh configuration with master data.
+    <Fact>
+    Public Sub Wizard_WritesConfigPathAndFreshConfig()
+        Dim folder = NewFolder()
+        Dim old As Object
+        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+            old = key.GetValue("OIConfigPath")
+        End Using
+        Try
+            Dim configPath = StartWizardForm.CreateConfig(folder)
+            Assert.Equal(configPath, Initializations.GetOIConfigPathFromRegisty())
+            Assert.True(File.Exists(Path.Combine(folder, StartWizardForm.C_MASTERDATA_FILE_NAME)))
+            Dim config = Config.Load(configPath)
+            Assert.Equal(6, config.Documents.Index.Count)
+            ' An existing configuration is kept: a second run does not overwrite it.
+            config.SupportMailAdresse = "support@example.org"
+            config.Save(configPath)
+            StartWizardForm.CreateConfig(folder)
+            Assert.Equal("support@example.org", Config.Load(configPath).SupportMailAdresse)
+        Finally
+            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
+            End Using
+        End Try
+    End Sub
+
+    ' Job: a setting changed in MainForm (a member of a part of the config, bound by BindConfigMembers)
+    ' is saved and read back by 009's Config.Load.
+    <Fact>
+    Public Sub MainForm_ChangedSettingIsSavedAndReadBack()
+        Dim folder = NewFolder()
+        Directory.CreateDirectory(folder)
+        Dim configPath = Path.Combine(folder, StartWizardForm.C_CONFIG_FILE_NAME)
+        Dim config As New Config() With {.ConfigPath = configPath}
+        Using frm As New MainForm()
+            frm.ConfigBindingSource.DataSource = config
+            frm.chkLinux.Checked = True
+            frm.txtEMailSupport.Text = "support@example.org"
+        End Using
+        config.Save()
+        Dim loaded = Config.Load(configPath)
+        Assert.True(loaded.Documents.Linux)
+        Assert.Equal("support@example.org", loaded.SupportMailAdresse)
+    End Sub
+
+    ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.
+    <Fact>
+    Public Sub ImportProfile_SavedAndLoaded()
+        Dim folder = NewFolder()
+        Directory.CreateDirectory(folder)
+        Dim file = Path.Combine(folder, "ElledexImport.xml")
+        Dim settings As New ElledexImportSettings()
+        Dim profile As New ElledexImportSettings.Profile() With {.ProfileName = "Web", .Seperator = ":"}
+        profile.ContactMappings.Add(New ElledexImportSettings.Profile.Mapping() With {.ItemProperty = "LastName", .FieldName = "Name"})
+        settings.Profiles.Add(profile)
+        settings.Save(file)
+        Dim loaded = ElledexImportSettings.Load(file)
+        Assert.Equal("Web", loaded.Profiles.Single().ProfileName)
+        Assert.Equal("Name", loaded.Profiles.Single().ContactMappings.Single().FieldName)
+    End Sub
+
+End Class
