@@ -1,6 +1,6 @@
-' Draft of 017's tests for tests/Elledex.VbTests, once 017 is in Elledex.sln. They need a ProjectReference
-' to 017_AlroNex/src/AlroNex.vbproj and <InternalsVisibleTo Include="Elledex.VbTests" /> in AlroNex.vbproj
-' (StartWizardForm.CreateConfig and MainForm's controls are Friend).
+' Draft of 017's tests for tests/Elledex.VbTests, once 017 is in Elledex.sln. They need ProjectReferences to
+' 017_AlroNex/src/AlroNex.vbproj and 009's two projects (017's AssemblyInfo.vb lets Elledex.VbTests reach
+' StartWizardForm.CreateConfig and MainForm's controls, which are Friend).
 Imports System.IO
 Imports AlroNex
 Imports Elledex.Core
@@ -26,11 +26,11 @@ Public Class AlroNexTests
             Dim configPath = StartWizardForm.CreateConfig(folder)
             Assert.Equal(configPath, Initializations.GetOIConfigPathFromRegisty())
             Assert.True(File.Exists(Path.Combine(folder, StartWizardForm.C_MASTERDATA_FILE_NAME)))
-            Dim config = Config.Load(configPath)
-            Assert.Equal(6, config.Documents.Index.Count)
+            Dim cfg = Config.Load(configPath)
+            Assert.Equal(6, cfg.Documents.Index.Count)
             ' An existing configuration is kept: a second run does not overwrite it.
-            config.SupportMailAdresse = "support@example.org"
-            config.Save(configPath)
+            cfg.SupportMailAdresse = "support@example.org"
+            cfg.Save(configPath)
             StartWizardForm.CreateConfig(folder)
             Assert.Equal("support@example.org", Config.Load(configPath).SupportMailAdresse)
         Finally
@@ -40,23 +40,34 @@ Public Class AlroNexTests
         End Try
     End Sub
 
-    ' Job: a setting changed in MainForm (a member of a part of the config, bound by BindConfigMembers)
-    ' is saved and read back by 009's Config.Load.
+    ' Job: MainForm loads the configuration the registry names (as the wizard left it); a setting changed
+    ' there (a member of a part of the config, bound by BindConfigMembers) is saved and read back by 009.
     <Fact>
     Public Sub MainForm_ChangedSettingIsSavedAndReadBack()
-        Dim folder = NewFolder()
-        Directory.CreateDirectory(folder)
-        Dim configPath = Path.Combine(folder, StartWizardForm.C_CONFIG_FILE_NAME)
-        Dim config As New Config() With {.ConfigPath = configPath}
-        Using frm As New MainForm()
-            frm.ConfigBindingSource.DataSource = config
-            frm.chkLinux.Checked = True
-            frm.txtEMailSupport.Text = "support@example.org"
+        Dim old As Object
+        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+            old = key.GetValue("OIConfigPath")
         End Using
-        config.Save()
-        Dim loaded = Config.Load(configPath)
-        Assert.True(loaded.Documents.Linux)
-        Assert.Equal("support@example.org", loaded.SupportMailAdresse)
+        Try
+            Dim configPath = StartWizardForm.CreateConfig(NewFolder())
+            Using frm As New MainForm()
+                frm.Show()
+                System.Windows.Forms.Application.DoEvents()
+                frm.TabCtrl.SelectedTab = frm.pVorgang ' the user opens the tab that holds the box
+                System.Windows.Forms.Application.DoEvents()
+                frm.chkLinux.Checked = True
+                frm.txtEMailSupport.Text = "support@example.org"
+                Assert.Equal(configPath, Elledex.Core.Common.OIConfig.ConfigPath)
+                Elledex.Core.Common.OIConfig.Save()
+            End Using
+            Dim loaded = Config.Load(configPath)
+            Assert.Equal("support@example.org", loaded.SupportMailAdresse)
+            Assert.True(loaded.Documents.Linux)
+        Finally
+            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
+            End Using
+        End Try
     End Sub
 
     ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.

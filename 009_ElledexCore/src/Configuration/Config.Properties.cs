@@ -6,8 +6,15 @@ namespace Elledex.Core.Configuration
     public partial class Config
     {
         /// <summary>Reads a configuration file (XML); a missing file gives a new configuration.</summary>
-        public static Config Load(string path) =>
-            File.Exists(path) ? SerializationExtension.LoadFromFile<Config>(path) : new Config { ConfigPath = path };
+        public static Config Load(string path)
+        {
+            if (!File.Exists(path)) return new Config { ConfigPath = path };
+            var config = SerializationExtension.LoadFromFile<Config>(path);
+            // The serializer adds the file's index fields to the six a new configuration starts with.
+            var index = config.Documents?.Index;
+            if (index != null && index.Count > 6) index.RemoveRange(0, 6);
+            return config;
+        }
 
         /// <summary>Writes the configuration to the file.</summary>
         public void Save(string path) => this.SaveToFile(path);
