@@ -84,6 +84,31 @@ namespace DevExpress.XtraEditors
     public partial class CheckedListBoxControl
     {
         public int ItemCount => Items.Count;
+
+        /// <summary>The list shows Items: filled from them when it is shown and when an index is set (after a move).</summary>
+        void ShowItems()
+        {
+            base.Items.Clear();
+            foreach (var item in Items) base.Items.Add(item, item.CheckState);
+        }
+
+        protected override void OnVisibleChanged(EventArgs e)
+        {
+            if (Visible) ShowItems();
+            base.OnVisibleChanged(e);
+        }
+
+        public new int SelectedIndex
+        {
+            get => base.SelectedIndex;
+            set { ShowItems(); base.SelectedIndex = value; }
+        }
+
+        protected override void OnItemCheck(ItemCheckEventArgs ice)
+        {
+            base.OnItemCheck(ice);
+            if (ice.Index < Items.Count) Items[ice.Index].CheckState = ice.NewValue;
+        }
     }
 
     public partial class ProgressBarControl
