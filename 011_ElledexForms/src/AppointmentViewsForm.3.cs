@@ -31,7 +31,7 @@ public partial class AppointmentViewsForm
                 Indexer.GetCurrentStep()
                     .ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(n =>
                     {
-                        bar.Value = n;
+                        BarEditItemProgressBar.EditValue = n;
                         // A step of 0 clears the caption so the bar shows no text; otherwise it
                         // reads as step over the current maximum, e.g. 3/12.
                         bar.DisplayFormat.FormatString = n == 0 ? "" : $"{n}/{bar.Maximum}";

@@ -104,7 +104,7 @@ namespace Elledex.Forms
         {
             // Subclasses of DataDashboardItem are included.
             return from x in obj.Items
-                   where ObjectExtensions.IsOfTypeOrInherits<DataDashboardItem>(x)
+                   where x.IsOfTypeOrInherits<DataDashboardItem>()
                    select ObjectExtensions.CastTo<DataDashboardItem>(x);
         }
 
@@ -151,7 +151,7 @@ namespace Elledex.Forms
         {
             return from x in obj.DataSources
                    where x.IsOfType<T>()
-                   select ObjectExtensions.Cast<T>(x);
+                   select x.CastTo<T>();
         }
         /// <summary>
         /// Disposes the previous dashboard and loads a new one into the ref argument. File lookup

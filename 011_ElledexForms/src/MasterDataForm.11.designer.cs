@@ -70,10 +70,10 @@ namespace Elledex.Forms
                     this.colID.ToolTip = "";
 				});
                 if (this.lastView != ButtonSender.None)
-                    this.MasterDataGridControl.MainView.Cast<DevExpress.XtraGrid.Views.Grid.GridView>().SaveLayoutToXml(true, "", false, false);
+                    this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().SaveLayoutToXml(true, "", false, false);
 
                 this.MasterDataGridControl.Visible = true;
-                this.MasterDataGridControl.MainView.Cast<DevExpress.XtraGrid.Views.Grid.GridView>().ClearGrouping();
+                this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().ClearGrouping();
                 this.MasterDataGridControl.MainView = this.GridViewMain;
                 if (p_sender != ButtonSender.AdrField)
                     loc_OnShowLayoutDataBtnsCols();
@@ -183,14 +183,14 @@ namespace Elledex.Forms
                 this.SetStatusText();
                 if (MasterDataGridControl.MainView.Name.IsNotEmpty() && MasterDataGridControl.MainView.Name.Contains("Index") == false)
                 {
-                    this.MasterDataGridControl.MainView.Cast<DevExpress.XtraGrid.Views.Grid.GridView>().RestoreLayoutFromXml(false, false, "");
+                    this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().RestoreLayoutFromXml(false, false, "");
                     if (p_sender == ButtonSender.Subject)
                     {
                         this.colOutlookFolderPathFilter.Visible = true;
                         this.colTotalWorkTarget.Visible = true;
                     }
                 }
-                this.MasterDataGridControl.MainView.Cast<DevExpress.XtraGrid.Views.Grid.GridView>().Columns.Where(p_x => p_x.Visible == false && p_x.GroupIndex < 0).ForEach(p_x => p_x.SortIndex = 99);
+                this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().Columns.Where(p_x => p_x.Visible == false && p_x.GroupIndex < 0).ForEach(p_x => p_x.SortIndex = 99);
                 this.GridViewMain.BestFitColumns();
                 this.GridViewMain.ExpandAllGroups();
 

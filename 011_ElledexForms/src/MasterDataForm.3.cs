@@ -258,7 +258,7 @@ namespace Elledex.Forms
                             btn.Glyph = Properties.Resources.filter_16x16;
                             this.RibbonControl.Items.AddRange(new BarItem[] { btn });
                             var bgiAdr = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
-                            bgiAdr.Caption = "XMLFilter";
+                            bgiAdr.Text = "XMLFilter";
                             bgiAdr.ItemLinks.Add(btn);
                             var pag = RibbonControl.Pages["pageSettings"];
                             pag.Groups.Add(bgiAdr);

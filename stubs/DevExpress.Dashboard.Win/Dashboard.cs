@@ -153,7 +153,7 @@ namespace DevExpress.DashboardWin
     public class DashboardDataSourceOptions { public ObjectDataSourceLoadingBehavior ObjectDataSourceLoadingBehavior { get; set; } }
 
     /// <summary>Shows a dashboard: its title and items, with the number of rows of each item's data.</summary>
-    public class DashboardViewer : Control
+    public partial class DashboardViewer : Control
     {
         readonly ListBox items = new ListBox { Dock = DockStyle.Fill };
         Dashboard dashboard;

@@ -167,7 +167,7 @@ namespace DevExpress.Xpo
         { Criteria = criteria; Sorting = new SortingCollection(sortProperties); }
     }
 
-    public class XPCollection<T> : XPBaseCollection, IList<T>
+    public partial class XPCollection<T> : XPBaseCollection, IList<T>
     {
         public XPCollection() : this((Session)null) { }
         public XPCollection(Session session) : base(session, XPClassInfo.Get(typeof(T))) { }

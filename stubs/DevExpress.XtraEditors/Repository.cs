@@ -349,7 +349,7 @@ namespace DevExpress.XtraEditors.Repository
         public event OpenLinkEventHandler OpenLink;
     }
 
-    public class RepositoryItemColorPickEdit : RepositoryItemPopupBase
+    public partial class RepositoryItemColorPickEdit : RepositoryItemPopupBase
     {
         public bool ShowSystemColors { get; set; } = true;
         public override string FormatEditValue(object value) => value is Color c ? c.Name : base.FormatEditValue(value);
@@ -557,7 +557,7 @@ namespace DevExpress.XtraEditors.Controls
 
     public class RadioGroupItemCollection : List<RadioGroupItem> { }
 
-    public class ImageListBoxItem
+    public partial class ImageListBoxItem
     {
         public ImageListBoxItem() { }
         public ImageListBoxItem(object value) { Value = value; }
@@ -574,7 +574,7 @@ namespace DevExpress.XtraEditors.Controls
     public class ImageListBoxItemImageOptions : ImageOptions { }
 
     /// <summary>A lookup column: the field shown in the list.</summary>
-    public class LookUpColumnInfo
+    public partial class LookUpColumnInfo
     {
         public LookUpColumnInfo() { }
         public LookUpColumnInfo(string fieldName) { FieldName = fieldName; }

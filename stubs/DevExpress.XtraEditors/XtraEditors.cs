@@ -6,7 +6,7 @@ using System.Windows.Forms;
 namespace DevExpress.XtraEditors
 {
     /// <summary>DevExpress's form: a Windows Forms form.</summary>
-    public class XtraForm : Form
+    public partial class XtraForm : Form
     {
     }
 

@@ -21,3 +21,26 @@ namespace DevExpress.XtraScheduler.UI
         }
     }
 }
+
+namespace DevExpress.XtraScheduler
+{
+    // Appointments, resources and labels are disposable objects (011's resource planning gathers them to dispose
+    // together); disposing one only marks it, the storage that holds it keeps its own list.
+    public partial class Appointment : System.IDisposable
+    {
+        public bool IsDisposed { get; private set; }
+        public void Dispose() => IsDisposed = true;
+    }
+
+    public partial class Resource : System.IDisposable
+    {
+        public bool IsDisposed { get; private set; }
+        public void Dispose() => IsDisposed = true;
+    }
+
+    public partial class AppointmentLabel : System.IDisposable
+    {
+        public bool IsDisposed { get; private set; }
+        public void Dispose() => IsDisposed = true;
+    }
+}

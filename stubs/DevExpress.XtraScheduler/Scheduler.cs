@@ -18,7 +18,7 @@ namespace DevExpress.XtraScheduler
     public enum AppointmentSnapToCellsMode { Auto, Always, Never, Disabled }
 
     /// <summary>An appointment: start, end, subject and the rest, and its custom fields by name.</summary>
-    public class Appointment
+    public partial class Appointment
     {
         public Appointment() { }
         public Appointment(AppointmentType type, DateTime start, DateTime end, string subject) { Type = type; Start = start; End = end; Subject = subject; }
@@ -101,7 +101,7 @@ namespace DevExpress.XtraScheduler
     }
 
     /// <summary>A label: colour and caption of appointments that carry its id.</summary>
-    public class AppointmentLabel
+    public partial class AppointmentLabel
     {
         public AppointmentLabel(object id, Color color, string displayName, string menuCaption) { Id = id; Color = color; DisplayName = displayName; MenuCaption = menuCaption; }
         public object Id { get; }
