@@ -5,7 +5,7 @@ using DevExpress.XtraBars;
 using DevExpress.XtraEditors;
 using DevExpress.XtraSplashScreen;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -32,7 +32,7 @@ namespace Elledex.Forms
                     DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SetWaitFormDescription("Bei größeren Änderungen empfehlen wir die Nutzung der Auswahlspalte.");
                     try
                     {
-                        entryIDsToChange.AddRange(GridViewMain.GetSelectedOrFilteredEntryIDs<XPOActivity>(UnitOfWork1, true));
+                        entryIDsToChange.AddRange(GridViewMain.GetSelectedOrFilteredEntryIDs<XPOActivity>(UnitOfWork1, 1));
                     }
                     catch (Exception)
                     {
@@ -54,7 +54,7 @@ namespace Elledex.Forms
 
                     if (OIConfig.IsDateEditDueDateControllerActive)
                     {
-                        var listDueDate = GridViewMain.GetSelectedOrFilteredUser<XPOActivity>(UnitOfWork1, true);
+                        var listDueDate = GridViewMain.GetSelectedOrFilteredUser<XPOActivity>(UnitOfWork1, 1);
                         if (DueDateController.IsNull())
                         {
                             DueDateController = new DateEditDueDateController(Interaction.IIf(listDueDate.Count() == 1, listDueDate.ElementAtOrDefault(0), "").ToString());
