@@ -95,6 +95,32 @@ namespace Elledex.Forms
 
 
 
+        private AxWindowsMediaPlayer _wmpInstanz;
+
+        /// <summary>The form's player; its state, position and key events reach this recorder.</summary>
+        public AxWindowsMediaPlayer WmpInstanz
+        {
+            get => _wmpInstanz;
+            set
+            {
+                if (_wmpInstanz != null)
+                {
+                    _wmpInstanz.PlayStateChange -= _wmpInstanz_PlayStateChange;
+                    _wmpInstanz.PositionChange -= AxWindowsMediaPlayer1_PositionChange;
+                    _wmpInstanz.StatusChange -= AxWindowsMediaPlayer1_StatusChange;
+                    _wmpInstanz.KeyDownEvent -= _wmpInstanz_KeyDownEvent;
+                }
+                _wmpInstanz = value;
+                if (_wmpInstanz != null)
+                {
+                    _wmpInstanz.PlayStateChange += _wmpInstanz_PlayStateChange;
+                    _wmpInstanz.PositionChange += AxWindowsMediaPlayer1_PositionChange;
+                    _wmpInstanz.StatusChange += AxWindowsMediaPlayer1_StatusChange;
+                    _wmpInstanz.KeyDownEvent += _wmpInstanz_KeyDownEvent;
+                }
+            }
+        }
+
         private void _wmpInstanz_PlayStateChange(object sender, _WMPOCXEvents_PlayStateChangeEvent e)
         {
             try

@@ -6,7 +6,7 @@ using System.Linq;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.Snap.Core.API;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 

@@ -4,7 +4,7 @@ using System.Drawing;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 
 namespace Elledex.Forms
 {

@@ -2,7 +2,7 @@ using System;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using Elledex.Core;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Core.Items;
 using Elledex.Core.OutlookHelper;
 using PostSharp.Patterns.Diagnostics;

@@ -3,7 +3,7 @@ using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.DXErrorProvider;
 using DevExpress.XtraSplashScreen;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Forms.ValidationRules;
 using Microsoft.VisualBasic.CompilerServices;
 

@@ -1,7 +1,7 @@
 using System;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Forms;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;

@@ -1,7 +1,6 @@
 using Elledex.Core;
 using PostSharp.Aspects;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Reflection;
 using System;
 using System.Windows.Forms;
 using System.IO;

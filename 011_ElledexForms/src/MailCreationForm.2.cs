@@ -3,7 +3,7 @@ using DevExpress.Utils.Helpers;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraSplashScreen;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Elledex.Core.Items;
 using PGK.Extensions;
 using System;

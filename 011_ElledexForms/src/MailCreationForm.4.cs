@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using PGK.Extensions;
 
 namespace Elledex.Forms

@@ -1,5 +1,5 @@
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Linq;

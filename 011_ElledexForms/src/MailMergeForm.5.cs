@@ -1,7 +1,7 @@
 using DevExpress.XtraBars;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 using System;
 using System.Collections.Generic;
 using System.IO;

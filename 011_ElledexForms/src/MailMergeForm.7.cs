@@ -32,7 +32,7 @@ using DevExpress.XtraGrid;
 
 using static Elledex.Core.FileExtensions;
 using static Elledex.Core.GridViewExtensions;
-using static Elledex.Core.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 using static System.Math;
 
 using Elledex.Core;

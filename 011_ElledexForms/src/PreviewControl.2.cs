@@ -344,7 +344,7 @@ public partial class PreviewControl : XtraUserControl
         try
         {
             webViewCore.Navigate(uri.ToString());
-            webViewCore2.Visible = true;
+            WebView21.Visible = true;
         }
         catch (Exception ex)
         {

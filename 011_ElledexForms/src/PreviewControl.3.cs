@@ -77,6 +77,7 @@ namespace Elledex.Forms
                 var userData = Path.Combine(Path.GetTempPath(), "Elledex-WV2");
                 var env = await CoreWebView2Environment.CreateAsync(null, userData);
                 await WebView21.EnsureCoreWebView2Async(env);
+                webViewCore = WebView21.CoreWebView2;
             }
 
           

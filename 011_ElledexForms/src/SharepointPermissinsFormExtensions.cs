@@ -3,7 +3,7 @@ using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using Elledex.Core;
-using Elledex.Core.APIOI;
+using static Elledex.Core.APIOI;
 using Microsoft.VisualBasic.CompilerServices;
 
 namespace Elledex.Forms

@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using Elledex.Core;
-using Elledex.Core.APIOI;
+using static Elledex.Core.APIOI;
 using PGK.Extensions;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;

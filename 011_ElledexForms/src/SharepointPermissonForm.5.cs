@@ -3,7 +3,7 @@ using System.Windows.Forms;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.Xpo;
 using Elledex.Core;
-using Elledex.Core.APIOI;
+using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 
 namespace Elledex.Forms;

@@ -11,7 +11,7 @@ using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
-using Elledex.Core.APIOI;
+using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;

@@ -5,7 +5,7 @@ using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraTreeList.Nodes;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using static Elledex.Core.Configuration.Config.OutlookConfig;
 using PostSharp.Patterns.Diagnostics;
 

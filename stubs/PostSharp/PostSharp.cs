@@ -14,7 +14,7 @@ namespace PostSharp.Extensibility
 
     /// <summary>An attribute that PostSharp would copy onto the members it targets.</summary>
     [AttributeUsage(AttributeTargets.All, AllowMultiple = true, Inherited = false)]
-    public abstract class MulticastAttribute : Attribute
+    public abstract partial class MulticastAttribute : Attribute
     {
         public MulticastAttributes AttributeTargetMemberAttributes { get; set; }
         public MulticastAttributes AttributeTargetTypeAttributes { get; set; }

@@ -160,7 +160,7 @@ namespace Redemption
             object recipLists = null, object toLabel = null, object ccLabel = null, object bccLabel = null, object parentWindow = null) => null;
     }
 
-    public class RDOAccounts : IEnumerable
+    public partial class RDOAccounts : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }
