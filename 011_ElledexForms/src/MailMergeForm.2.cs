@@ -15,6 +15,10 @@ namespace Elledex.Forms
 
     public partial class MailMergeForm
     {
+        private DevExpress.Xpo.UnitOfWork eventUnitOfWork;
+        private Event eventItem;
+        private bool isInvites;
+
         private void InitSaveSentMessageFolderOptionComboboxEdit()
         {
             // Bind Logical value/text pairs with data source
