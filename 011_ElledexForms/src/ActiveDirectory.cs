@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 namespace Elledex.Forms
 {
     public partial class ElledexRecorderForm : global::DevExpress.XtraBars.Ribbon.RibbonForm

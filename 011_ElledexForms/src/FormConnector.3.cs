@@ -1,3 +1,4 @@
+using PGK.Extensions;
 #pragma warning disable CS0108 // Das Element blendet den geerbten Member verborgen. Fehlendes Überschreibungsmodifizierer.
 #pragma warning disable CA1416
 #pragma warning disable CA1422

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Drawing.Drawing2D;
 using System.Drawing.Printing;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Elledex.Core;
 using PostSharp.Aspects;
 using PostSharp.Patterns.Diagnostics;

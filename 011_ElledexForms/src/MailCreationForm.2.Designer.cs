@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;

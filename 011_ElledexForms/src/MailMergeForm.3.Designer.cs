@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Elledex.Core;
 using static Elledex.Core.Common;
 using Microsoft.VisualBasic.CompilerServices;

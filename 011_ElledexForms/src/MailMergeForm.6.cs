@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using global::System;
 using global::System.IO;
 using global::System.Linq;

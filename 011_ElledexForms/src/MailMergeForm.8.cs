@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.Skins;
 using DevExpress.Snap.Core.API;
 using DevExpress.Snap.Core.Options;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 namespace Elledex.Forms
 {
     using Elledex.Forms.Properties;

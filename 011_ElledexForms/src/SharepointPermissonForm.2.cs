@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.Xpo;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Grid;

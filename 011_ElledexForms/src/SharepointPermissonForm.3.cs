@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraEditors;
 using PostSharp.Patterns.Diagnostics;
 using System;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.Data.Filtering;
 using DevExpress.Snap;
 using DevExpress.Snap.Core.API;
