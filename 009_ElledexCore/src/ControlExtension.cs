@@ -13,7 +13,7 @@ namespace Elledex.Core
         public static DialogResult ShowMsgBox(this string text, string caption, MessageBoxButtons buttons = MessageBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.Information) =>
             MessageBox.Show(text, caption, buttons, icon);
 
-        public static DialogResult ShowMsgBox(IWin32Window owner, string text, MessageBoxButtons buttons = MessageBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.Information) =>
+        public static DialogResult ShowMsgBox(this IWin32Window owner, string text, MessageBoxButtons buttons = MessageBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.Information) =>
             MessageBox.Show(owner, text, MsgBoxCaption, buttons, icon);
     }
 }

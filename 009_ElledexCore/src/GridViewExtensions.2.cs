@@ -83,7 +83,7 @@ public static partial class GridViewExtensions
     /// <summary>
     /// Offers a better way to save the layout of the specified view to an xml string.
     /// </summary>
-    public static string SaveLayoutToXmlString(BaseView view, bool fullSave = false)
+    public static string SaveLayoutToXmlString(this BaseView view, bool fullSave = false)
     {
         string       layout;
         MemoryStream mStream = new();
@@ -112,7 +112,7 @@ public static partial class GridViewExtensions
     /// <summary>
     /// Restores the layout's current view from an xml string.
     /// </summary>
-    public static void RestoreLayoutFromXmlString(BaseView view, string xml, bool fullRestore = false)
+    public static void RestoreLayoutFromXmlString(this BaseView view, string xml, bool fullRestore = false)
     {
         using var mStream = new MemoryStream();
 

@@ -37,7 +37,7 @@ namespace Elledex.Core
         /// If the user does not select enough rows, returns the entry IDs of all filtered records.
         /// Otherwise, returns the entry IDs of the selected rows.
         /// </summary>
-        public static IEnumerable<string> GetSelectedOrFilteredEntryIDs<T>(GridView view, DevExpress.Xpo.UnitOfWork uow, int minCount = 2) where T : Core.Items.XPOBaseItem
+        public static IEnumerable<string> GetSelectedOrFilteredEntryIDs<T>(this GridView view, DevExpress.Xpo.UnitOfWork uow, int minCount = 2) where T : Core.Items.XPOBaseItem
         {
             if (view.SelectedRowsCount < minCount)
             {

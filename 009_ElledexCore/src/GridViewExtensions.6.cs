@@ -18,7 +18,7 @@ namespace Elledex.Core;
 
 public static partial class GridViewExtensions
 {
-  public static void LoadAdrFeldCaptions(ColumnView view)
+  public static void LoadAdrFeldCaptions(this ColumnView view)
   {
     // Any configuration or column error is swallowed; the grid then keeps its existing captions.
     try
@@ -47,7 +47,7 @@ public static partial class GridViewExtensions
   ///     Setzt die Einstellungen des GridViews für Touch ggf. ab
   /// </summary>
   /// <param name="view">GridView der eingestellt werden soll</param>
-  public static void SetTouchUI(GridView view)
+  public static void SetTouchUI(this GridView view)
   {
     // The auto filter row is shown in both modes; only touch mode hides the group panel and filter
     // panel.

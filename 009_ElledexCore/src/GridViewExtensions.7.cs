@@ -25,7 +25,7 @@ namespace Elledex.Core
 			return gridColumn;
 		}
 
-		public static void LoadRowAppearance(GridView obj)
+		public static void LoadRowAppearance(this GridView obj)
 		{
 			// Low alpha values (30, 20 and 23 of 255) give a pale blue tint over the row's own
 			// colours.

@@ -71,7 +71,7 @@ public static partial class GridViewExtensions
     }
 
     // This Function returns the XPObject of the focused row, using the given UnitOfWork.
-    public static T GetXPObjectFromGridViewFocusedRow<T>(GridView view, UnitOfWork uow) where T : XPObject
+    public static T GetXPObjectFromGridViewFocusedRow<T>(this GridView view, UnitOfWork uow) where T : XPObject
     {
         // Only the focused row is read; no row focused passes an invalid handle through.
         return GetXPObjectFromGridViewRowHandle<T>(view, view.FocusedRowHandle, uow);

@@ -12,7 +12,7 @@ public static partial class RDOExtension
 {
 
     [Log]
-    public static void SetOutlookUserProperty<T>(T obj, string upName, object upValue, rdoUserPropertyType upType = rdoUserPropertyType.olText) where T : IRDOMail
+    public static void SetOutlookUserProperty<T>(this T obj, string upName, object upValue, rdoUserPropertyType upType = rdoUserPropertyType.olText) where T : IRDOMail
   {
     RDOUserProperties props = default;
     RDOUserProperty up = default;

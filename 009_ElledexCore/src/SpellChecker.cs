@@ -327,7 +327,7 @@ namespace Elledex.Core
         }
 
         /// <param name="ctrl">Das Control, dass dann mit der globale Instanz geprüft werden soll</param>
-        public static void InitCtrlWithSpellcheckerGlobal(DevExpress.XtraSpellChecker.SpellChecker obj, Control ctrl)
+        public static void InitCtrlWithSpellcheckerGlobal(this DevExpress.XtraSpellChecker.SpellChecker obj, Control ctrl)
         {
             // Captured in a local for the UI-thread lambda.
             Control localCtrl = ctrl;

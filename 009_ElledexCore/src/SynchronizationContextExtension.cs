@@ -40,7 +40,7 @@ namespace Elledex.Core
             /// <summary>
             /// Wrapper for <see cref="AsyncOperationManager.SynchronizationContext"/>.
             /// </summary>
-            public static SynchronizationContext GetCurrentSynchronizationContext(ISynchronizeInvoke obj)
+            public static SynchronizationContext GetCurrentSynchronizationContext(this ISynchronizeInvoke obj)
             {
                 // Returns the calling thread's current context, or a default
                 // SynchronizationContext when none is set, so callers never get null here.

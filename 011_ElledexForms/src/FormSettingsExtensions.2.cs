@@ -31,7 +31,7 @@ public static partial class FormSettingsExtensions
     /// Pulls a non-minimized, non-maximized form back near the working area of the screen at its
     /// location and sizes it to fit. Any failure is saved through ex.Save and never rethrown.
     /// </summary>
-    public static void CheckFormBounds(Form form)
+    public static void CheckFormBounds(this Form form)
     {
         try
         {
@@ -81,7 +81,7 @@ public static partial class FormSettingsExtensions
     /// The file name is "[FullRestore][Touch]" + form name + view name + ".xml". It returns "" when
     /// the grid has no form or when any exception occurs.
     /// </summary>
-    public static string GetLayoutPath(ColumnView view, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool globalPath)
+    public static string GetLayoutPath(this ColumnView view, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool globalPath)
     {
         string Result;
 
@@ -164,7 +164,7 @@ public static partial class FormSettingsExtensions
         }
     }
 
-    public static void DeleteLayoutFile(ColumnView view)
+    public static void DeleteLayoutFile(this ColumnView view)
     {
         var path = GetLayoutPath(view);
         var pathDefault = GetLayoutPath(view, "", false, true);

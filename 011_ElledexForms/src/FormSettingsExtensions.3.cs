@@ -103,7 +103,7 @@ public static partial class FormSettingsExtensions
         return text3;
     }
 
-    public static string? GetLayoutPath(DevExpress.XtraBars.Docking.DockManager? dockManager, bool globalPath = false)
+    public static string? GetLayoutPath(this DevExpress.XtraBars.Docking.DockManager? dockManager, bool globalPath = false)
     {
         string result;
         try

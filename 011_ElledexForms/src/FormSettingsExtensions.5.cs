@@ -39,7 +39,7 @@ namespace Elledex.Forms
             }
         }
 
-        public static void SaveItemsToXML(MRUEdit mru)
+        public static void SaveItemsToXML(this MRUEdit mru)
         {
             try
             {
@@ -60,7 +60,7 @@ namespace Elledex.Forms
             }
         }
 
-        public static void LoadItemsFromXml(MRUEdit mru)
+        public static void LoadItemsFromXml(this MRUEdit mru)
         {
             try
             {
@@ -80,7 +80,7 @@ namespace Elledex.Forms
             }
         }
 
-        public static string GetLayoutPath(RibbonQuickAccessToolbar toolbar, bool globalPath = false)
+        public static string GetLayoutPath(this RibbonQuickAccessToolbar toolbar, bool globalPath = false)
         {
             string path;
             try

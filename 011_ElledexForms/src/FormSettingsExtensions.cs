@@ -49,7 +49,7 @@ namespace Elledex.Forms
             return Path.Combine(GetFormSettingsFolderPath(globalPath), $"{touch}{form.Name}.xml");
         }
 
-        public static void LoadFormSettings(Form form)
+        public static void LoadFormSettings(this Form form)
         {
 			try
 			{
@@ -93,7 +93,7 @@ namespace Elledex.Forms
         }
 
 
-        public static void SaveFormSettings(Form form)
+        public static void SaveFormSettings(this Form form)
         {
 			try
 			{
@@ -123,7 +123,7 @@ namespace Elledex.Forms
 			}
         }
 
-		public static void DeleteFormSettingsFile(Form form)
+		public static void DeleteFormSettingsFile(this Form form)
 		{
 			DeleteFile(GetFormSettingsPath(form));
 		}

@@ -36,7 +36,7 @@ namespace Elledex.Forms
 
                 returnValue = false;
             }
-            else if (!CreateActivity())
+            else if (!CreateActivityFromEvent())
             {
                 this.ShowMsgBox("Es wurden nicht alle benötigten Vorgangsdaten eingegeben!");
 

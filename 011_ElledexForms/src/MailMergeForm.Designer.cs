@@ -38,6 +38,7 @@ namespace Elledex.Forms
             taskRunner = new SimpleSingleTaskRunner();
             dispColl = new System.Reactive.Disposables.CompositeDisposable();
             VisibleGridColumns = Enumerable.Empty<GridColumn>();
+            XpCollectionContacts = new DevExpress.Xpo.XPCollection(UnitOfWork1, typeof(XPOContact)) { LoadingEnabled = false };
             InitializeComponent();
         }
     }
