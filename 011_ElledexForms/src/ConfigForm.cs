@@ -395,7 +395,7 @@ namespace Elledex.Forms
                 var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                Elledex.Core.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
                 ProjectData.ClearProjectError();
             }
         }
@@ -418,7 +418,7 @@ namespace Elledex.Forms
                 var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                Elledex.Core.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
                 ProjectData.ClearProjectError();
             }
         }
