@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
@@ -94,5 +95,46 @@ public partial class FileCreationForm : XtraForm
         AddValidationRuleNotEmpty(Index4GridLookUpEdit);
         AddValidationRuleNotEmpty(Index5GridLookUpEdit);
         AddValidationRuleNotEmpty(Index6GridLookUpEdit);
+    }
+
+    /// <summary>Shows the master data's index values and the options' index values, subject and file name.</summary>
+    private void InitValues()
+    {
+        MasterDataBindingSource.DataSource = Elledex.Core.Common.MDB;
+        if (FileNameOptions == null)
+            FileNameOptions = new FileNameOptions();
+        for (int i = 1; i <= 6; i++)
+            IndexEdit(i).EditValue = Conversions.ToString(FileNameOptions.GetType().GetProperty("Index" + i).GetValue(FileNameOptions));
+        TextEditSubject.Text = FileNameOptions.DocumentSubject;
+        SetFileName();
+        SetValidationRules();
+    }
+
+    /// <summary>Writes the index values, subject and file name entered back into the options.</summary>
+    private void WriteValues()
+    {
+        if (FileNameOptions == null)
+            return;
+        for (int i = 1; i <= 6; i++)
+            FileNameOptions.GetType().GetProperty("Index" + i).SetValue(FileNameOptions, IndexEdit(i).Text ?? "");
+        FileNameOptions.DocumentSubject = TextEditSubject.Text;
+        if (TextEditFileName.Text.IsNotEmptyOrWhiteSpace())
+            FileNameOptions.FileName = TextEditFileName.Text + extension;
+    }
+
+    /// <summary>The editor of an index: the company picker for the company index, else its lookup.</summary>
+    private BaseEdit IndexEdit(int index) =>
+        index == Elledex.Core.Common.OIConfig.Documents.IndexIsFirma
+            ? IndexIsFirmaPopupContainerEdit
+            : (BaseEdit)ElledexItemFormLayoutControl.Controls.Find("Index" + index + "GridLookUpEdit", true)[0];
+
+    /// <summary>A shown index must be filled; a hidden one is not checked.</summary>
+    private void AddValidationRuleNotEmpty(GridLookUpEdit edit)
+    {
+        var index = Conversions.ToInteger(edit.Name.Substring(5, 1));
+        var item = ElledexItemFormLayoutControl.GetItemByControl(index == Elledex.Core.Common.OIConfig.Documents.IndexIsFirma ? IndexIsFirmaPopupContainerEdit : edit);
+        var shown = item != null && item.Visibility != DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
+        DxValidationProvider1.SetValidationRule(index == Elledex.Core.Common.OIConfig.Documents.IndexIsFirma ? IndexIsFirmaPopupContainerEdit : edit,
+            shown ? ValidationRulesController.GetValidationRuleNotEmpty() : ValidationRulesController.GetValidationRuleNone());
     }
 }

@@ -93,6 +93,19 @@ namespace Elledex.Forms
 
         private bool _IndexToActivity;
 
+        /// <summary>Shows the index, file name and subject rows whatever the document settings say.</summary>
+        public bool IgnoreConfig { get => _IgnoreConfig; set => _IgnoreConfig = value; }
+        public bool HideFileNameAndSubject { get => _HideFileNameAndSubject; set => _HideFileNameAndSubject = value; }
+        public bool AskUseforAllFiles { get => _AskUseforAllFiles; set => _AskUseforAllFiles = value; }
+        public bool AskIndexToActivity { get => _AskIndexToActivity; set => _AskIndexToActivity = value; }
+        public bool ShowDocSubjectOnly { get => _ShowDocSubjectOnly; set => _ShowDocSubjectOnly = value; }
+        /// <summary>The file name and index values the dialog shows and fills.</summary>
+        public Elledex.Core.Documents.FileNameOptions FileNameOptions { get => _FileNameOptions; set => _FileNameOptions = value; }
+        /// <summary>Set when the user chose to use these values for all files.</summary>
+        public bool UseForAllFiles { get => _UseForAllFiles; set => _UseForAllFiles = value; }
+        /// <summary>Set when the user chose to write the index to the activity too.</summary>
+        public bool IndexToActivity { get => _IndexToActivity; set => _IndexToActivity = value; }
+
         private int hight = 0;
 
         private bool flagCancelPopupClose;
