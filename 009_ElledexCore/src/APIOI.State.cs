@@ -13,7 +13,7 @@ namespace Elledex.Core
     public static partial class APIOI
     {
         /// <summary>The API programs and modes; callers also name them Typ and compare them with APITyp.</summary>
-        public enum ApiKind { API, MSGraph, eAkte, windream, Umfrage, CrmServerIntern, Sharepoint, WindreamProfessionel, DeviceCode, PKom, Elledex }
+        public enum ApiKind { API, MSGraph, eAkte, windream, Umfrage, CrmServerIntern, Sharepoint, WindreamProfessionel, DeviceCode, PKom, Elledex, FileSystem, Local }
 
         /// <inheritdoc cref="ApiKind"/>
         public static class Typ
@@ -23,6 +23,7 @@ namespace Elledex.Core
             public const ApiKind DeviceCode = ApiKind.DeviceCode;
             public const ApiKind PKom = ApiKind.PKom;
             public const ApiKind Elledex = ApiKind.Elledex;
+            public const ApiKind FileSystem = ApiKind.FileSystem;
         }
 
         public static ApiKind ApiType { get; set; } = ApiKind.API;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System.Windows.Forms;
 using DevExpress.XtraLayout;
 using DevExpress.XtraEditors;

@@ -1,3 +1,4 @@
+using Elledex.Core;
 using PGK.Extensions;
 using System;
 using System.Windows.Forms;

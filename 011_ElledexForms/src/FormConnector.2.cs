@@ -165,7 +165,7 @@ namespace Elledex.Forms
                 mdbForm.Dispose();
                 mdbForm = null;
                 // Master data is read again after the window closes.
-                Elledex.Core.Initializations.ReadMDB(0, cleanAppContainer: true);
+                Elledex.Core.Initializations.ReadMDB(0);
             }
             catch (Exception ex)
             {
