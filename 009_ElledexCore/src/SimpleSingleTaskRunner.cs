@@ -6,7 +6,7 @@ using System.Threading.Tasks;
 namespace Elledex.Core
 {
 
-    public class SimpleSingleTaskRunner
+    public partial class SimpleSingleTaskRunner
     {
         private bool _isRunning;
         private Task _Task;

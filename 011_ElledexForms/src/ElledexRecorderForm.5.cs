@@ -43,7 +43,7 @@ namespace Elledex.Forms
             }
             catch (Exception exc)
             {
-                Core.MiscellaneousExtension.Show(exc, "");
+                PGK.Extensions.MiscellaneousExtension.Show(exc, "");
             }
         }
 

@@ -77,5 +77,24 @@ namespace Elledex.Forms
             // Every filtered row must be an XPOContact, or the cast throws.
             mailMergeSendOptions.SetContactOids(GridView1.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select(p => (XPOContact)p).Select(p => p.Oid));
         }
-    }
+    
+        /// <summary>The send options from the editors: subject, category, account, sender, test address, where sent mails go.</summary>
+        private void SetEmailOption()
+        {
+            mailMergeSendOptions.Subject = SubjectMRUEdit.Text;
+            mailMergeSendOptions.ContactCategory = ContactCategoryMRUEdit.Text;
+            mailMergeSendOptions.AccountName = AccountComboBoxEdit.Text;
+            mailMergeSendOptions.SentOnBehalfOfName = SentOnBehalfOfNameMRUEdit.Text;
+            mailMergeSendOptions.TestEmailAddress = TestEmailAddressMRUEdit.Text;
+            if (SaveSentMessageFolderOptionImageComboBoxEdit.EditValue is SaveSentMessageFolderOption option)
+                mailMergeSendOptions.SaveSentMessageFolderOption = option;
+        }
+
+        /// <summary>Starts the mailing once the options are complete.</summary>
+        private async void StartMailMergeBarButtonItem_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            if (ValidateMailMergeSendOptions())
+                await SendMailAsync(e);
+        }
+}
 }

@@ -67,10 +67,10 @@ namespace Elledex.Forms
             var syncContext = SynchronizationContext.Current;
             try
             {
-                var mailMergeServer = new SnapEmailServer(Document);
+                var mailMergeServer = new SnapEmailServer();
                 this.Cursor = Cursors.WaitCursor;
                 SetEmailOption();
-                SetDialog();
+                InitMailMergeProcess();
                 // Any splash form still open is closed first so the progress form can be shown in
                 // its place.
                 SplashScreenManager.CloseForm(true);
@@ -152,10 +152,10 @@ namespace Elledex.Forms
             try
             {
                 SetEmailOption();
-                SetDialog();
+                InitMailMergeProcess();
                 SplashScreenManager.CloseForm(true);
                 SplashScreenManager.ShowForm(typeof(ProgressWaitForm), true, true);
-                var mailMergeService = new SnapEmailServer(Document);
+                var mailMergeService = new SnapEmailServer();
                 var syncContext = SynchronizationContext.Current;
                 await taskRunner.RunInTask(
                     action: ct =>

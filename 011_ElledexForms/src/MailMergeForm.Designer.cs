@@ -38,7 +38,7 @@ namespace Elledex.Forms
             taskRunner = new SimpleSingleTaskRunner();
             dispColl = new System.Reactive.Disposables.CompositeDisposable();
             VisibleGridColumns = Enumerable.Empty<GridColumn>();
-            XpCollectionContacts = new DevExpress.Xpo.XPCollection(UnitOfWork1, typeof(XPOContact)) { LoadingEnabled = false };
+            XpCollectionContacts = new DevExpress.Xpo.XPCollection(UnitOfWork1, typeof(Elledex.Core.Items.XPOContact)) { LoadingEnabled = false };
             InitializeComponent();
         }
     }

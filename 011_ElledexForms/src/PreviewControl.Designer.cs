@@ -29,7 +29,7 @@ public partial class PreviewControl : DevExpress.XtraEditors.XtraUserControl
             }
             catch (Exception ex)
             {
-                Core.MiscellaneousExtension.Save(ex, "");
+                PGK.Extensions.MiscellaneousExtension.Save(ex, "");
             }
         }
     }
@@ -76,7 +76,7 @@ public partial class PreviewControl : DevExpress.XtraEditors.XtraUserControl
         }
         catch (Exception ex)
         {
-            Core.MiscellaneousExtension.SaveIfDebugmodus(ex, "");
+            PGK.Extensions.MiscellaneousExtension.SaveIfDebugmodus(ex, "");
         }
     }
 

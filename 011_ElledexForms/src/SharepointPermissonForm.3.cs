@@ -49,7 +49,7 @@ namespace Elledex.Forms
                 {
                     Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e2);
                     Exception ex = e2;
-                    Core.MiscellaneousExtension.Save(ex, "");
+                    PGK.Extensions.MiscellaneousExtension.Save(ex, "");
                     Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
                 }
             }

@@ -688,7 +688,7 @@ namespace Elledex.Forms
                 }
                 catch (System.Exception ex)
                 {
-                    Core.MiscellaneousExtension.SaveIfDebugmodus(ex, "");
+                    PGK.Extensions.MiscellaneousExtension.SaveIfDebugmodus(ex, "");
                 }
             }
         }
