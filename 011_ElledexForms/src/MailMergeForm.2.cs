@@ -85,7 +85,7 @@ namespace Elledex.Forms
                     {
                         // Looks up each contact by its contact number, one at a time, and adds the
                         // result as returned.
-                        var xpoContact = oiContactId.GetContactAtContactId();
+                        var xpoContact = UnitOfWork1.GetContactByContactID(oiContactId);
 
                         XpCollectionContacts.Add(xpoContact);
                     });

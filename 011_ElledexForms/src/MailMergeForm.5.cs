@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraBars;
 using Elledex.Core;
 using Elledex.Core.Items;
@@ -35,7 +36,7 @@ namespace Elledex.Forms
 					// Uses the filtered and sorted rows, so the recorded contacts match what the
 					// export contains.
 					contactIds.AddRange(GridView1.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select(item => item.CastAs<XPOContact>()).Select(contact => contact.ContactID));
-					mailMergeSendOptions.MailMergeType = MailMergeType.Xlsx;
+					mailMergeSendOptions.MailMergeType = MailMergeType.List;
 					GridView1.ClearGrouping();
 					var gridOption = GridView1.OptionsPrint;
 					gridOption.AutoWidth = false;

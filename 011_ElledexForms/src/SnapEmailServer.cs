@@ -96,7 +96,7 @@ namespace Elledex.Forms
         /// <summary>
         /// Mailmerge a document.
         /// </summary>
-        public void MailMerge(MailMergeSendOptions options, CancellationToken ct)
+        public void MailMerge(MailMergeSendOptions options, CancellationToken ct = default)
         {
             mailMergeSendOptions = options;
             // Cleared at the start so a second run on the same options does not report contacts

@@ -491,7 +491,7 @@ namespace DevExpress.XtraEditors.Controls
     }
 
     /// <summary>An image combo box's items, kept in the combo box's own item list.</summary>
-    public class ImageComboBoxItemCollection : IEnumerable<ImageComboBoxItem>
+    public partial class ImageComboBoxItemCollection : IEnumerable<ImageComboBoxItem>
     {
         readonly ComboBoxItemCollection items;
         internal ImageComboBoxItemCollection(ComboBoxItemCollection items) { this.items = items; }
