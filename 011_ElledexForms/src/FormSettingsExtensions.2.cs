@@ -123,13 +123,13 @@ public static partial class FormSettingsExtensions
         return Result;
     }
 
-    public static void SaveLayoutToXml(ColumnView view, [Optional, DefaultParameterValue(true)] bool clearFilter, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool saveAlsoPublic)
+    public static void SaveLayoutToXml(this ColumnView view, [Optional, DefaultParameterValue(true)] bool clearFilter, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool saveAlsoPublic)
     {
         Action<string> notify = (Path) =>
         {
             try
             {
-                _ = view.GridControl.FindForm().LuzNotification("Layout grid byl uložen do: {0}".FormatWith(Path.ToAdvancedPath().MakeTitle()), GetNotificationImage(), "", 6000);
+                view.GridControl.FindForm().ShowMsgBox("Das Layout der Tabelle wurde gespeichert in: {0}".FormatWith(Path));
             }
             catch (System.Exception ex)
             {
@@ -161,6 +161,24 @@ public static partial class FormSettingsExtensions
                     notify(path);
                 }
             }
+        }
+    }
+
+    /// <summary>
+    /// Restores the grid's layout saved by SaveLayoutToXml; where the user has none, the public one
+    /// when useDefaultColumns is off (with it on, the designer's columns stay).
+    /// </summary>
+    public static void RestoreLayoutFromXml(this ColumnView view, bool useDefaultColumns = true, bool fullRestore = false, string formName = "")
+    {
+        var path = GetLayoutPath(view, formName, fullRestore);
+        if (!File.Exists(path) && !useDefaultColumns)
+            path = GetLayoutPath(view, formName, fullRestore, true);
+        if (path.IsNotEmpty() && File.Exists(path))
+        {
+            if (fullRestore)
+                view.RestoreLayoutFromXml(path, OptionsLayoutBase.FullLayout);
+            else
+                view.RestoreLayoutFromXml(path);
         }
     }
 

@@ -1,3 +1,5 @@
+using DevExpress.XtraEditors.Repository;
+using System.Linq;
 using PGK.Extensions;
 using System;
 using System.Windows.Forms;
@@ -78,6 +80,21 @@ namespace Elledex.Forms
             {
                 ex.Save();
             }
+        }
+
+        /// <summary>Writes the editor's recent entries to the file, one Item element each.</summary>
+        public static void SaveItemsToXml(this RepositoryItemMRUEdit properties, string path)
+        {
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            new System.Xml.Linq.XElement("Items", properties.Items.Cast<object>().Select(i => new System.Xml.Linq.XElement("Item", Convert.ToString(i)))).Save(path);
+        }
+
+        /// <summary>Reads the recent entries SaveItemsToXml wrote, in their order.</summary>
+        public static void LoadItemsFromXml(this RepositoryItemMRUEdit properties, string path)
+        {
+            properties.Items.Clear();
+            foreach (var item in System.Xml.Linq.XElement.Load(path).Elements("Item"))
+                properties.Items.Add(item.Value);
         }
 
         public static string GetLayoutPath(this RibbonQuickAccessToolbar toolbar, bool globalPath = false)

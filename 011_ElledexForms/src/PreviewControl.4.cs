@@ -103,6 +103,24 @@ public partial class PreviewControl
         PictureEdit1.BringToFront();
     }
 
+    /// <summary>The file the web view shows; cleared when the web view lets its page go.</summary>
+    private string _currentFilePath;
+
+    /// <summary>Lets the web view's page go (it shows a blank page) before it is hidden; errors are only logged.</summary>
+    private void TryDisposeWebView()
+    {
+        try
+        {
+            if (_currentFilePath != null)
+                WebView21?.CoreWebView2?.Navigate("about:blank");
+            _currentFilePath = null;
+        }
+        catch (Exception ex)
+        {
+            ex.SaveIfDebugmodus();
+        }
+    }
+
     private void ShowWebView()
     {
         try

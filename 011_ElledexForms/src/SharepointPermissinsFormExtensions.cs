@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System.Collections.Generic;
 using System;
 using System.Runtime.CompilerServices;
