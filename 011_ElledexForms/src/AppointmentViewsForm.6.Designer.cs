@@ -16,7 +16,6 @@ using DevExpress.XtraVerticalGrid;
 using DevExpress.XtraMap;
 using Elledex.PreviewHandler.PreviewHandlerHost;
 using DevExpress.Spreadsheet;
-using Microsoft.Web.WebView2.Core;
 using DevExpress.XtraRichEdit;
 using Microsoft.VisualBasic.CompilerServices;
 
@@ -70,12 +69,12 @@ namespace Elledex.Forms
 
         private void BarButtonItemTA_ItemClick(object sender, ItemClickEventArgs e)
         {
-            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.TA}'");
+            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.TerminAbrechnung}'");
         }
 
         private void BarButtonItemZN_ItemClick(object sender, ItemClickEventArgs e)
         {
-            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.ZN}'");
+            colTerminType.FilterInfo = new ColumnFilterInfo($"[{colTerminType.FieldName}] = '{TerminType.Zeitnachweis}'");
         }
     }
 }
