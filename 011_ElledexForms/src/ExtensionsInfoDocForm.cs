@@ -50,3 +50,8 @@ internal sealed class ExtensionsInfoDocForm
         }
     }
 }
+
+/// <summary>The file system helper the info documents list their folders with.</summary>
+internal class MyFileSystemHelper : FileSystemHelper
+{
+}

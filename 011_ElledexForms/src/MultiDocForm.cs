@@ -69,6 +69,23 @@ namespace Elledex.Forms
             InitializeComponent();
         }
 
+        /// <summary>The folder of the info documents: the public folder "InfoDocs".</summary>
+        public static string InfoDocsPath => Core.Common.GetPublicPath("InfoDocs");
+
+        /// <summary>Whether there are info documents to pick from (their folder is there).</summary>
+        public static bool IsInfoDocsActive() => System.IO.Directory.Exists(InfoDocsPath);
+
+        /// <summary>Lists the info documents, folders with their files below them, to pick from.</summary>
+        private void MultiDocForm_Shown(object sender, EventArgs e)
+        {
+            if (!IsInfoDocsActive())
+                return;
+            templateColl = MyFileSystemHelper.GetFileSystemEntries(InfoDocsPath, DevExpress.Utils.Helpers.IconSizeType.Medium, System.Drawing.Size.Empty);
+            ExtensionsInfoDocForm.CreateChildren(templateColl, InfoDocsPath);
+            TreeListInfoDocs.ParentFieldName = "Group";
+            TreeListInfoDocs.DataSource = templateColl;
+        }
+
         [System.Diagnostics.DebuggerNonUserCode()]
         protected override void Dispose(bool disposing)
         {
