@@ -129,7 +129,7 @@ namespace Elledex.Core
         public enum PermissonTyp { EMail, Bereits_freigegeben }
 
         /// <summary>A share of a SharePoint file.</summary>
-        public class PermissionSharepoint
+        public partial class PermissionSharepoint
         {
             public string EMail { get; set; }
             public bool CanRead { get; set; }

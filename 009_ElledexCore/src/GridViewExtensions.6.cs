@@ -82,7 +82,7 @@ public static partial class GridViewExtensions
   /// </summary>
   /// <param name="view">GridView</param>
   /// <param name="showAutoFilterRow">gibt an, ob die AutoFilterZeile sichtbar ist (Voreinstellungen sind True)</param>
-  public static void SetDefaultOptions(GridView view, bool showAutoFilterRow = true)
+  public static void SetDefaultOptions(this GridView view, bool showAutoFilterRow = true)
   {
     view.OptionsView.ShowAutoFilterRow = showAutoFilterRow;
     view.OptionsView.ShowColumnHeaders = true;

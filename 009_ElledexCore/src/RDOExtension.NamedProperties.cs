@@ -63,7 +63,7 @@ namespace Elledex.Core
         }
 
         /// <summary>A field of the item (by DASL name, tag or user property name); null when it is not set.</summary>
-        public static object GetFieldValue(this RDOMail mail, string name, TagTypes type) =>
+        public static object GetFieldValue(this RDOMail mail, string name, TagTypes type = TagTypes.TypeUnicode) =>
             mail[name.StartsWith("http://", StringComparison.OrdinalIgnoreCase) ? name : GetDASLProp(name, type)];
 
         /// <summary>Sets a field of the item (by DASL name, tag or user property name); null clears it.</summary>

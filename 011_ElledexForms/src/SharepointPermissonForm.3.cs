@@ -1,3 +1,4 @@
+using FluentDateTime;
 using PGK.Extensions;
 using DevExpress.XtraEditors;
 using PostSharp.Patterns.Diagnostics;

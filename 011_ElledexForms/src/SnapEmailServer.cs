@@ -294,6 +294,32 @@ namespace Elledex.Forms
                 throw;
             }
         }
+        /// <summary>
+        /// Sends the merged letter of one record as a mail to its contact, or in test mode to the
+        /// test address: subject and attachments from the options, the letter as body; the sent
+        /// mail stays in the folder the options name, or is deleted.
+        /// </summary>
+        private void CreateMail(DevExpress.XtraRichEdit.API.Native.Document recordDocument, int recordIndex)
+        {
+            var contact = dataSource[recordIndex];
+            var address = mailMergeSendOptions.TestModus ? mailMergeSendOptions.TestEmailAddress : contact.Email1Address;
+            RDOMail mail = session.GetDefaultFolder(rdoDefaultFolders.olFolderOutbox).Items.Add();
+            mail.Subject = mailMergeSendOptions.Subject;
+            mail.Body = recordDocument.Text;
+            mail.Recipients.Add(address);
+            foreach (var attachment in mailMergeSendOptions.Attachments)
+                mail.Attachments.Add(attachment.FullName);
+            mail.Send();
+            if (saveSentMessageFolder == null && mailMergeSendOptions.SaveSentMessageFolderOption == SaveSentMessageFolderOption.Delete)
+                mail.Delete();
+            else if (saveSentMessageFolder != null)
+                mail.Move(saveSentMessageFolder);
+            if (!mailMergeSendOptions.TestModus)
+                mailMergeSendOptions.SentContactIDs.Add(contact.ContactID);
+            _logger.OnNext($"{contact.FullName}: {address}\r\n");
+            _itemProcessed.OnNext(string.Format("{0} {1}", contact.CompanyName, contact.FullName).Trim());
+        }
+
         private void SetCategoryToContact(XPOContact itemXPO)
         {
             try

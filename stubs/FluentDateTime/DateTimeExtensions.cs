@@ -3,7 +3,7 @@ using System;
 
 namespace FluentDateTime
 {
-    public static class DateTimeExtensions
+    public static partial class DateTimeExtensions
     {
         public static DateTime SetTime(this DateTime current, int hour, int minute) => new DateTime(current.Year, current.Month, current.Day, hour, minute, 0, 0, current.Kind);
 

@@ -25,7 +25,7 @@ namespace Redemption
         RDOFolders Folders { get; }
     }
 
-    public class RDOFolder : _MAPIProp, IRDOFolder
+    public partial class RDOFolder : _MAPIProp, IRDOFolder
     {
         internal readonly RDOSession session;
         internal readonly StoreFolder folder;
