@@ -64,7 +64,7 @@ namespace Elledex.Core
             }
         }
 
-        public static IEnumerable<DirectoryInfo> EnumerateDirectoriesSave(DirectoryInfo rootFolder, params string[] filterFolders)
+        public static IEnumerable<DirectoryInfo> EnumerateDirectoriesSave(this DirectoryInfo rootFolder, params string[] filterFolders)
         {
             if (rootFolder.Exists.Equals(false))
                 return Enumerable.Empty<DirectoryInfo>();

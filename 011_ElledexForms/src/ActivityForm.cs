@@ -107,6 +107,9 @@ namespace Elledex.Forms
             BindItem();
         }
 
+        /// <summary>The preview's save button: saves the activity with its entries (the text names the save).</summary>
+        public void SaveFileTransaction(string comment) => SaveItem();
+
         public bool SaveItem()
         {
             Validate();

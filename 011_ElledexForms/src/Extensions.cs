@@ -101,6 +101,15 @@ namespace Elledex.Forms
             for (var i = 1; i <= 5; i++) add(i <= ev?.Speakers.Count ? ev.Speakers[i - 1] : null, string.Format("Speaker{0}", i));
         }
 
+        /// <summary>Whether the texts are equal, ignoring case.</summary>
+        public static bool EqualsIgnoreCase(this string obj, string value) => string.Equals(obj, value, StringComparison.OrdinalIgnoreCase);
+
+        /// <summary>Whether the file is there.</summary>
+        public static bool FileExist(this string path) => !string.IsNullOrEmpty(path) && File.Exists(path);
+
+        /// <summary>The file's extension in lower case with its dot, e.g. ".pdf"; "" where it has none.</summary>
+        public static string GetFileExt(this string path) => Path.GetExtension(path ?? "").ToLowerInvariant();
+
         public static void Add(this ParameterCollection obj, string name, object value)
         {
             obj.Add(new Parameter { Name = name, Value = value });

@@ -60,5 +60,6 @@ namespace Elledex.Forms
         internal virtual SplitterItem SplitterItem3 { get => _SplitterItem3; set => _SplitterItem3 = value; }
         internal virtual System.Windows.Forms.Button ButtonCancel { get => _ButtonCancel; set => _ButtonCancel = value; }
         internal virtual ContainerFixComponent ContainerFixComponent1 { get => _ContainerFixComponent1; set => _ContainerFixComponent1 = value; }
+        private Elledex.Core.Throttle<System.Action> _throttlePreview;
     }
 }
