@@ -1,3 +1,6 @@
+using DevExpress.XtraEditors.Repository;
+using System.Linq;
+using PGK.Extensions;
 using System;
 using System.Windows.Forms;
 using System.IO;
@@ -38,7 +41,7 @@ namespace Elledex.Forms
             }
         }
 
-        public static void SaveItemsToXML(MRUEdit mru)
+        public static void SaveItemsToXML(this MRUEdit mru)
         {
             try
             {
@@ -59,7 +62,7 @@ namespace Elledex.Forms
             }
         }
 
-        public static void LoadItemsFromXml(MRUEdit mru)
+        public static void LoadItemsFromXml(this MRUEdit mru)
         {
             try
             {
@@ -79,7 +82,22 @@ namespace Elledex.Forms
             }
         }
 
-        public static string GetLayoutPath(RibbonQuickAccessToolbar toolbar, bool globalPath = false)
+        /// <summary>Writes the editor's recent entries to the file, one Item element each.</summary>
+        public static void SaveItemsToXml(this RepositoryItemMRUEdit properties, string path)
+        {
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            new System.Xml.Linq.XElement("Items", properties.Items.Cast<object>().Select(i => new System.Xml.Linq.XElement("Item", Convert.ToString(i)))).Save(path);
+        }
+
+        /// <summary>Reads the recent entries SaveItemsToXml wrote, in their order.</summary>
+        public static void LoadItemsFromXml(this RepositoryItemMRUEdit properties, string path)
+        {
+            properties.Items.Clear();
+            foreach (var item in System.Xml.Linq.XElement.Load(path).Elements("Item"))
+                properties.Items.Add(item.Value);
+        }
+
+        public static string GetLayoutPath(this RibbonQuickAccessToolbar toolbar, bool globalPath = false)
         {
             string path;
             try

@@ -22,7 +22,7 @@ namespace Redemption
     }
 
     [ProgId("Redemption.RDOSession")]
-    public class RDOSession : IRDOSession
+    public partial class RDOSession : IRDOSession
     {
         public bool LoggedOn { get; private set; }
         public object MAPIOBJECT { get; set; }
@@ -160,7 +160,7 @@ namespace Redemption
             object recipLists = null, object toLabel = null, object ccLabel = null, object bccLabel = null, object parentWindow = null) => null;
     }
 
-    public class RDOAccounts : IEnumerable
+    public partial class RDOAccounts : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }
