@@ -5,5 +5,8 @@ namespace Elledex.Core
         /// <summary>The shared signatures and pictures that master data offers for a user's signature and picture.</summary>
         public static string PublicSignaturePath => GetPublicPath("Signatures");
         public static string PublicPicturesPath => GetPublicPath("Pictures");
+
+        /// <summary>Raised (on the filling thread) when a fill of the appointments table has ended; the appointment views refresh on it.</summary>
+        public static event System.EventHandler AppointmentsTableComplete;
     }
 }

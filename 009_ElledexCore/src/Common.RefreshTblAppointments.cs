@@ -78,6 +78,7 @@ namespace Elledex.Core
             {
                 OutlookExtension.ReleaseCom(ref session);
                 flagAppointmentsTableIsFilling = false;
+                AppointmentsTableComplete?.Invoke(null, EventArgs.Empty);
             }
         }
     }

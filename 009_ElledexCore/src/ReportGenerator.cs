@@ -55,7 +55,11 @@ namespace Elledex.Core
 
             Rechnung,
 
-            Stundennachweis
+            Stundennachweis,
+
+            EasyInvoice,
+
+            Log
         }
         #endregion
 

@@ -46,7 +46,7 @@ namespace Elledex.Forms
             }
             else
             {
-                Elledex.Core.ReportGenerator.ReportCreationTyp reportCreationTyp = Elledex.Core.ReportGenerator.ReportCreationTyp.Normal;
+                Elledex.Core.ReportGenerator.ReportCreationTyp reportCreationTyp = Elledex.Core.ReportGenerator.ReportCreationTyp.None;
                 bool rgInvoiceNow = false;
                 int rgInvoiceID = 0;
 
@@ -177,20 +177,20 @@ namespace Elledex.Forms
                                         // The invoice number alone is skipped when empty, so a
                                         // report can carry no number. All the other parameters are
                                         // added even when they are blank.
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_RENR.ToString(), Value = withBlock1.txtInvoiceNr.Text, AddIfNotInReport = true, DoNotAddIfValueIsEmpty = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_CONTACT_PERSON.ToString(), Value = withBlock1.txtContactPerson.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_HEADLINE.ToString(), Value = withBlock1.txtHeadline.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_HEADLINE2.ToString(), Value = withBlock1.txt2ndHeadline.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_PAYMENT_TERMS.ToString(), Value = withBlock1.cboPaymentTerms.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_SENDER.ToString(), Value = withBlock1.txtSender.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.InvoiceNr.ToString(), Value = withBlock1.txtInvoiceNr.Text, AddIfNotInReport = true, DoNotAddIfValueIsEmpty = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.ContactPerson.ToString(), Value = withBlock1.txtContactPerson.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline.ToString(), Value = withBlock1.txtHeadline.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline2nd.ToString(), Value = withBlock1.txt2ndHeadline.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PaymentTerms.ToString(), Value = withBlock1.cboPaymentTerms.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Sender.ToString(), Value = withBlock1.txtSender.Text, AddIfNotInReport = true });
 
-                                        // Customer address and contact ID are passed only for the
-                                        // Normal creation type, and only when a contact was
+                                        // Customer address and contact ID are passed only for the plain
+                                        // creation type (None, no grouping), and only when a contact was
                                         // picked.
-                                        if (withBlock1.Contact.IsNotNull() && withBlock1.ReportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.Normal)
+                                        if (withBlock1.Contact.IsNotNull() && withBlock1.ReportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.None)
                                         {
                                             string lCustomerInfo = $"{withBlock1.Contact.CompanyNameTotal}{"\r\n"}{withBlock1.Contact.MailingAddressStreet}{"\r\n"}{withBlock1.Contact.MailingAddressPostalCode} {withBlock1.Contact.MailingAddressCity}";
-                                            CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_CUSTOMER_INFO.ToString(), Value = lCustomerInfo, AddIfNotInReport = true });
+                                            CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Address.ToString(), Value = lCustomerInfo, AddIfNotInReport = true });
                                             CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = "OIContactID", Value = withBlock1.Contact.OIContactID, AddIfNotInReport = true });
                                         }
 
@@ -206,7 +206,7 @@ namespace Elledex.Forms
                             }
                             else
                             {
-                                CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PARAM_HEADLINE.ToString(), Value = lReportName, AddIfNotInReport = true });
+                                CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline.ToString(), Value = lReportName, AddIfNotInReport = true });
                             }
 
                             SplashScreenManager.Default?.SetWaitFormCaption("Report wird erstellt...");
@@ -243,7 +243,7 @@ namespace Elledex.Forms
                             }
 
                             // Reports ohne PageArray (Script in Report mit PrintListMergeHelper!!)
-                            if (printingDocument.Count() < 1 && reportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.Normal && currentChartView == Elledex.Core.ReportGenerator.SpecialAppointmentTyp.EasyInvoice)
+                            if (printingDocument.Count() < 1 && reportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.None && currentChartView == Elledex.Core.ReportGenerator.SpecialAppointmentTyp.EasyInvoice)
                             {
                                 using (var frm2 = new ReportDesignerForm(report, true, qqTaskNumbers.ConcatWith(";"), printingDocument))
                                 {
@@ -258,7 +258,7 @@ namespace Elledex.Forms
                                     }
                                 }
                             }
-                            else if (rgHasScript && reportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.Normal)
+                            else if (rgHasScript && reportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.None)
                             {
                                 using (var frm2 = new ReportDesignerForm(report, true, qqTaskNumbers.ConcatWith(";"), printingDocument))
                                 {

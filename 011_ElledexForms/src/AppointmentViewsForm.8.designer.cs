@@ -2,6 +2,7 @@ using System;
 using System.Data;
 using System.Linq;
 using System.Threading.Tasks;
+using System.Windows.Forms;
 using DevExpress.Data;
 using Microsoft.VisualBasic;
 using PGK.Extensions;
@@ -85,63 +86,32 @@ namespace Elledex.Forms
 
 			if (!force)
 				// Filtern bereits bearbeiteter Reisetermine
-				entryIds = Common.GetDb().GetFilteredEntryIds(entryIds, status);
-			var appointmentCollection = await Core.Outlook.GetAppointmentsByEntryIDAsync(entryIds);
-
-			var appointments = appointmentCollection.ToArray();
+				entryIds = GetFilteredEntryIds(entryIds, status);
 			try
 			{
 				int totalCount;
 				int done = 0;
-				string remaining;
 
 				totalCount = entryIds.Length;
 
-				if (totalCount == appointments.Length)
-					for (var i = 0; i <= totalCount - 1; i++)
-					{
-						var v = (Core.Outlook.AppointmentItem)appointments[i];
-						if (v != null)
-						{
-							done += 1;
-							Common.LoadClient((Core.dbContextDataContext)Common.GetDb());
-							var newStatus = status;
-							if (force)
-							{
-								if (Microsoft.VisualBasic.Strings.LCase(v.Subject).Contains("code grün"))
-									newStatus = Elledex.Enums.TerminAbrechnungsStatus.CODE_GRAU;
-
-							}
-
-							this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...".FormatWith(done, totalCount), true, true);
-
-							remaining = i < 50 ? " (ETA: ~%0Minuten)".Invoke(1) : " (ETA: ~%0 Minute)".Invoke(1);
-							await v.SetTerminAbrechnungsmethodeAsync(newStatus);
-							v.Save();
-							this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...{2}".FormatWith(done, totalCount, remaining), true, true);
-							if (v.InspectorState == Core.Outlook.OutlookInspectorState.Closed)
-								v.Close(Core.Outlook.OlInspectorClose.olDiscard);
-
-						}
-					}
+				foreach (var entryId in entryIds)
+				{
+					done += 1;
+					this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...".FormatWith(done, totalCount), true, true);
+					// Each appointment gets the status in the mail store and in its row of the appointments table.
+					await Task.Run(() => OutlookController.SetTerminAbrechnungsStatusAndUpdateIndex(new[] { entryId }, status.ToString(), null));
+				}
 			}
 			catch (Exception ex)
 			{
-				Elledex.Core.Tools.ControlExtension.ShowMsgBox(this, ex.Message, "Fehler bei der Auswertung | Sie können die Optimierung-App benutzen, um den Termin auszuwerten. Mehr Info unter der Handbuch.", Enums.DialogResult.OK, Enums.DialogIcon.Error);
+				this.ShowMsgBox(ex.Message + "\r\n\r\nFehler bei der Auswertung | Sie können die Optimierung-App benutzen, um den Termin auszuwerten. Mehr Info unter der Handbuch.", MessageBoxButtons.OK, MessageBoxIcon.Error);
 			}
 			finally
 			{
 				this.StatusBackgroundworker(0);
 
-				await clsTerminCounter.RemoveTerminCacheAsync();
-
-				await Task.Delay(1500);
-				await GridControlAppointment.RefreshDataSourceAsync();
-				await Common.CheckIfNewAppointmentsAsync();
-				if (Common.HasNewAppointmentsSummary)
-					RefreshDataSummaryNew();
-				else
-					RefreshDataSummaryOld();
+				GridControlAppointment.RefreshDataSource();
+				ShowRowCount();
 			}
 		}
 
@@ -155,7 +125,7 @@ namespace Elledex.Forms
 
 					var row = (Core.dsTermin.TerminRow)rowView;
 
-					var folderName = Core.Common.OIConfig.Outlook.GetAppointmentFolders().Where(n => n.FullStoreId == row.FolderEntryId).Select(n => n.FolderPath, true).FirstOrDefault();
+					var folderName = Core.Common.OIConfig.Outlook.GetAppointmentFolders().Where(n => n.EntryID == row.FolderEntryId).Select(n => n.FolderPath, true).FirstOrDefault();
 					Core.Common.OpenItem(row.EntryID, folderName);
 
 					Task.Factory.StartNewDelayed(100, () => RealTimeSource1.Reload());

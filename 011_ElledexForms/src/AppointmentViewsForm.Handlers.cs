@@ -1,5 +1,6 @@
 using System;
 using System.ComponentModel;
+using System.Linq;
 using System.Windows.Forms;
 using DevExpress.XtraBars;
 using DevExpress.XtraGrid.Columns;
@@ -17,8 +18,12 @@ public partial class AppointmentViewsForm
     /// <summary>The filter that SetActiveFilter last gave the grid.</summary>
     public string ActiveFilterString { get; set; } = "";
 
+    /// <summary>The list's layout as the designer made it, which "Fenster wiederherstellen" puts back.</summary>
+    private string designLayoutXml;
+
     private void AppointmentViewsForm_Load(object sender, EventArgs e)
     {
+        designLayoutXml = GridViewTermine.SaveLayoutToXmlString();
         throttlePreview.Result += action => this.RunInUIThread(action);
         throttleUserProperties.Result += action => this.RunInUIThread(action);
         LadeAnsichten();
@@ -28,7 +33,15 @@ public partial class AppointmentViewsForm
         if (Common.TblAppointments.Rows.Count == 0)
             Common.LoadTblAppointments();
         RealTimeSource1.DataSource = Common.TblAppointments;
+        Common.AppointmentsTableComplete += TblChanged;
     }
+
+    /// <summary>A fill of the appointments table has ended: the list shows the table again.</summary>
+    private void TblChanged(object sender, EventArgs e) => this.RunInUIThread(() =>
+    {
+        RealTimeSource1.DataSource = Common.TblAppointments;
+        ShowRowCount();
+    });
 
     private void AppointmentViewsForm_Shown(object sender, EventArgs e) => ShowRowCount();
 
@@ -116,4 +129,72 @@ public partial class AppointmentViewsForm
     private void GridViewTermine_Click(object sender, EventArgs e) => throttlePreview.Process(() => LoadPreviewFromTerminRow());
 
     private void GridViewTermine_TopRowChanged(object sender, EventArgs e) => throttleUserProperties.Process(() => LoadUserpropertiesFromTerminRow());
+
+    /// <summary>The row count changed (filter, reload): the status bar shows the new count.</summary>
+    private void dwn(object sender, EventArgs e) => ShowRowCount();
+
+    /// <summary>Reads all appointments from the mail store again, also those older than the indexed months.</summary>
+    private void BarButtonItemImportAppointments_ItemClick(object sender, ItemClickEventArgs e)
+    {
+        Common.LoadTblAppointmentsReloadAll();
+        RealTimeSource1.DataSource = Common.TblAppointments;
+        ShowRowCount();
+    }
+
+    /// <summary>Exports the list to a workbook in the temporary folder and opens it.</summary>
+    private void BarButtonItemProcessStartExport_ItemClick(object sender, ItemClickEventArgs e)
+    {
+        var path = System.IO.Path.Combine(System.IO.Path.GetTempPath(), $"Termine_{DateTime.Now:yyyyMMdd_HHmmss}.xlsx");
+        GridControlAppointment.ExportToXlsx(path);
+        System.Diagnostics.Process.Start(path);
+    }
+
+    /// <summary>Adds a column computed from an expression over the other columns, e.g. [Dauer] * 2.</summary>
+    private void BarButtonItemAddUnboundCollumn_ItemClick(object sender, ItemClickEventArgs e)
+    {
+        var caption = Microsoft.VisualBasic.Interaction.InputBox("Name der neuen Spalte:", "Spalte hinzufügen");
+        if (string.IsNullOrWhiteSpace(caption))
+            return;
+        var expression = Microsoft.VisualBasic.Interaction.InputBox("Ausdruck der Spalte, z.B. [Subject]:", "Spalte hinzufügen");
+        var column = GridViewTermine.Columns.AddField("colUnbound" + (GridViewTermine.Columns.Count + 1));
+        column.Caption = caption;
+        column.UnboundType = DevExpress.Data.UnboundColumnType.Object;
+        column.UnboundExpression = expression;
+        column.Visible = true;
+    }
+
+    /// <summary>Puts the list back to the layout it had as designed.</summary>
+    private void BarButtonItemResetDesign_ItemClick(object sender, ItemClickEventArgs e)
+    {
+        if (!string.IsNullOrEmpty(designLayoutXml))
+            GridViewTermine.RestoreLayoutFromXmlString(designLayoutXml);
+        WindowState = FormWindowState.Normal;
+    }
+
+    /// <summary>Reads the appointments' texts from the mail store into the table, so a report sees them as they are now.</summary>
+    private void ReloadCurrentTerminTxt() => Common.FillTerminTexteAndRecurrence();
+
+    /// <summary>Of the given appointments, those whose billing status is not yet the given one.</summary>
+    private static string[] GetFilteredEntryIds(string[] entryIds, TerminAbrechnungsStatus status)
+    {
+        var table = Common.TblAppointments;
+        lock (table)
+            return entryIds.Where(id => !table.Any(r => r.EntryID == id && r.TerminAbrechnungsStatus == status.ToString())).ToArray();
+    }
+
+    /// <summary>Shows the progress of a background step in the status bar; 0 with no text hides it.</summary>
+    private void StatusBackgroundworker(long percent, string caption = "", bool show = false, bool marquee = false) => this.RunInUIThread(() =>
+    {
+        BarEditItemProgressBar.EditValue = (int)percent;
+        BarEditItemMarquee.Caption = caption;
+        BarEditItemMarquee.SetVisibility(show && marquee);
+        BarEditItemProgressBar.SetVisibility(show);
+    });
+
+    /// <summary>Where the opening list counted the appointments of its activities, the count says how many of them show.</summary>
+    private void CheckIfCountOF()
+    {
+        if (CheckCount > 0)
+            BarStaticItemsCount.Caption += $" von {CheckCount}";
+    }
 }

@@ -87,7 +87,7 @@ public partial class RessourcenPlanungForm : RibbonForm
             {
                 // If reading the folder list fails, storeId stays null and the item is opened
                 // without a store ID.
-                storeId = Common.OIConfig.Outlook.GetAppointmentFolders().FirstOrDefault(x => x.IsMainCalendar)?.StoreID;
+                storeId = Common.OIConfig.Outlook.GetAppointmentFolders().FirstOrDefault(x => x == Common.OIConfig.Outlook.Termin)?.StoreID;
             }
             catch (Exception ex)
             {

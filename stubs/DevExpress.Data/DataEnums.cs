@@ -42,7 +42,7 @@ namespace DevExpress.Data
     }
 
     /// <summary>A row of a RealTimeSource: the values its object had when the snapshot was taken.</summary>
-    public class RealTimeProxyForObject : CustomTypeDescriptor
+    public partial class RealTimeProxyForObject : CustomTypeDescriptor
     {
         internal RealTimeProxyForObject(Dictionary<RealTimePropertyDescriptor, object> content) { Content = content; }
         public Dictionary<RealTimePropertyDescriptor, object> Content { get; }

@@ -131,14 +131,14 @@ namespace DevExpress.XtraGrid.Views.Base
     public class ViewOptionsBehavior { public bool Editable { get; set; } = true; public bool ReadOnly { get; set; } }
 
     /// <summary>The rows of a view as its data controller gives them.</summary>
-    public class BaseGridController
+    public class BaseGridController : DevExpress.Data.DataController
     {
         readonly ColumnView view;
         internal BaseGridController(ColumnView view) { this.view = view; }
         public bool IsServerMode => false;
         public IList GetAllFilteredAndSortedRows() => Enumerable.Range(0, view.RowCount).Select(view.GetRow).ToList();
         /// <summary>The column's distinct values (at most maxCount, all when it is negative); completed, when given, gets them too.</summary>
-        public object[] GetUniqueColumnValues(string fieldName, int maxCount, bool includeFilteredOut, bool roundDataTime, DevExpress.Data.OperationCompleted completed)
+        public override object[] GetUniqueColumnValues(string fieldName, int maxCount, bool includeFilteredOut, bool roundDataTime, DevExpress.Data.OperationCompleted completed)
         {
             var values = Enumerable.Range(0, view.RowCount).Select(i => view.GetRowCellValue(i, fieldName)).Distinct().Take(maxCount < 0 ? int.MaxValue : maxCount).ToArray();
             completed?.Invoke(values);
@@ -211,11 +211,12 @@ namespace DevExpress.XtraGrid.Views.Base
     }
 
     /// <summary>The view's active filter: its columns' filters.</summary>
-    public class ViewFilter
+    public partial class ViewFilter
     {
         readonly ColumnView view;
         internal ViewFilter(ColumnView view) { this.view = view; }
-        public int Count => view.Columns.Count(c => c.FilterInfo.FilterString != "") + (view.ActiveFilterString != "" ? 1 : 0);
+        /// <summary>The filtered columns (the filter that stands on no column is NonColumnFilter).</summary>
+        public int Count => view.Columns.Count(c => c.FilterInfo.FilterString != "");
         public void Clear() => view.ClearColumnsFilter();
         public string NonColumnFilter { get => view.ActiveFilterString; set => view.ActiveFilterString = value ?? ""; }
     }
