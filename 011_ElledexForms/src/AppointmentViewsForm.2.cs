@@ -112,7 +112,7 @@ namespace Elledex.Forms
                 x.SetVisibility(Common.BenutzerAbs.AdminModus || Common.MDB.GetAdminUserCount() < 1);
                 BarButtonItemShowMasterData.SetVisibility(Common.BenutzerAbs.MasterDataUser);
                 BarButtonItemCheckUpdate.SetVisibility(Common.OIConfig.DisableUpdateButtons == false);
-                var masterData = Common.GetCurrentMDB();
+                var masterData = Common.GetCurrentMDB(Common.OIConfig.Outlook.Termin.FolderPath);
                 // Each AddRange appends to the existing items, so calling this method again lists
                 // every entry twice.
                 RepositoryItemComboBoxIndex1.Items.AddRange(masterData.Index1.Select(p => p.Name).ToArray());

@@ -41,7 +41,7 @@ namespace Elledex.Forms {
             this.throttlePreview.Process(() => this.LoadPreviewFromTerminRow());
 
             this.throttleUserProperties.Cancel();
-            this.throttleUserProperties.Process(() => UserPropertiesControl.RefreshProperties(this.GridViewTermine.GetFocusedRowCellValue(colEntryID)?.ToString()));
+            this.throttleUserProperties.Process(() => this.LoadUserpropertiesFromTerminRow());
         }
     }
 }

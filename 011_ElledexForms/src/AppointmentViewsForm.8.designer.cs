@@ -99,7 +99,7 @@ namespace Elledex.Forms
 					done += 1;
 					this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...".FormatWith(done, totalCount), true, true);
 					// Each appointment gets the status in the mail store and in its row of the appointments table.
-					await Task.Run(() => OutlookController.SetTerminAbrechnungsStatusAndUpdateIndex(new[] { entryId }, status.ToString(), null));
+					await Task.Run(() => Elledex.Core.OutlookHelper.OutlookController.SetTerminAbrechnungsStatusAndUpdateIndex(new[] { entryId }, status.ToString(), null));
 				}
 			}
 			catch (Exception ex)

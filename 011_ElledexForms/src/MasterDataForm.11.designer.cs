@@ -196,7 +196,7 @@ namespace Elledex.Forms
 
                 if (p_sender == ButtonSender.Users)
                 {
-                    if (Elledex.Core.Common.LicInfo.IsContactModule == false || Elledex.Core.Common.LicInfo.ContactModulTaskUser == Elledex.Enums.Global.ElledexPlattform.None)
+                    if (Elledex.Core.Common.LicInfo.IsContactModule == false || Elledex.Core.Common.LicInfo.ContactModulTaskUser == 0)
                     {
                         this.colIsContactModulTaskUser.Visible = false;
                         this.colIsContactModulTaskUser.OptionsColumn.ShowInCustomizationForm = false;

@@ -242,7 +242,7 @@ namespace Elledex.Forms
                 filllCbo(PublicFormDesignTaskPath, this.RepositoryItemComboBoxTaskViewXMLFileNames, "*.xml", "Dashboard;Touch");
 
                 string fileExtensions = "";
-                Common.ExtensionsPictures.ForEach(f => fileExtensions += f + "*.png;*.jpg;*.emf;");
+                Common.ExtensionsPictures.ForEach(f => fileExtensions += f + ";");
                 filllCbo(PublicSignaturePath, this.RepositoryItemComboBoxSignature, fileExtensions, "");
                 filllCbo(PublicPicturesPath, this.RepositoryItemComboBoxPicture, fileExtensions, "");
 

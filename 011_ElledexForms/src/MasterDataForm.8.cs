@@ -80,7 +80,7 @@ namespace Elledex.Forms
                     this.ShowMsgBox("Ein \":\" am Ende ist nicht zulässig!");
                     // Writing the trimmed value back raises CellValueChanged again for the same
                     // cell, and the shortened text is checked once more until no colon remains.
-                    GridViewMain.SetRowCellValue(e.RowHandle, e.Column, str.RemoveRight(1));
+                    GridViewMain.SetRowCellValue(e.RowHandle, e.Column, str.Remove(str.Length - 1));
                 }
 
                 // The row is cast to MasterData.Status, so this check only runs while the States

@@ -44,7 +44,7 @@ namespace Elledex.Forms
         private void LoadPreSettings()
         {
             var users = new SortedList<string, User>();
-            Common.MDB.Users.Where(user => user.UserName.IsNotEmpty() && user.Email.IsNotEmpty()).ForEach(user => users.Add(user.UserName, user));
+            Common.MDB.Users.Where(user => user.Name.IsNotEmpty() && user.EMail.IsNotEmpty()).ForEach(user => users.Add(user.Name, user));
             users.ForEach(user => dispColl.Add(SchedulerDataStorage1.Resources.Add(user.Key, user.Key)));
             
             dispColl.Add(SchedulerDataStorage1.Resources.Add("_Unbekannt", "_Unbekannt"));
@@ -129,7 +129,7 @@ namespace Elledex.Forms
 
         private void LoadEvents()
         {
-            Indexer.GetCurrentFolderPath().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => Activity.Text = path).AddToCompositeDisposable(dispColl);
+            Indexer.GetCurrentFolderPath().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => BarEditItemMarquee.Caption = path).AddToCompositeDisposable(dispColl);
 
             BarEditItemProgressBar.EditValue = 0;
             var progressBarEdit = BarEditItemProgressBar.Edit as RepositoryItemProgressBar;
@@ -141,11 +141,11 @@ namespace Elledex.Forms
                 Indexer.GetCurrentStep().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(step => BarEditItemProgressBar.EditValue = step).AddToCompositeDisposable(dispColl);
             }
 
-            Indexer.GetCurrentFolderCompleted().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => Activity.Text = $"{path} ({Indexer.GetCurrentFolderItemsCount().Value})").AddToCompositeDisposable(dispColl);
+            Indexer.GetCurrentFolderCompleted().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => BarEditItemMarquee.Caption = $"{path} ({(BarEditItemProgressBar.Edit as RepositoryItemProgressBar)?.Maximum})").AddToCompositeDisposable(dispColl);
 
             Indexer.GetIndexerIsCompleted().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(isComplete => BarEditItemProgressBar.EditValue = 0).AddToCompositeDisposable(dispColl);
 
-            Indexer.GetCurrentAppointmentFolderCompleted().Where(Indexer.IsAppointment).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => Activity.Text = path).AddToCompositeDisposable(dispColl);
+            Indexer.GetCurrentAppointmentFolderCompleted().Where(Indexer.IsAppointment).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(path => BarEditItemMarquee.Caption = path).AddToCompositeDisposable(dispColl);
 
             Indexer.GetRefreshedActivityies().ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe(x => LoadSettings()).AddToCompositeDisposable(dispColl);
         }

@@ -49,7 +49,7 @@ public partial class RessourcenPlanungForm : RibbonForm
         {
             // On a concurrent edit the scheduler is cleared and the loop stops, so nothing more is
             // written.
-            if (Elledex.Core.OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.GetIEntryID()))
+            if (Elledex.Core.OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.CustomFields[STR_EntryID]?.ToString()))
             {
                 ControlExtension.ShowMsgBox(this, "Termin vom Outlook und Avada aus gleichzeitig bearbeitet, bitte Termin neuladen!");
                 SchedulerDataStorage1.Appointments.Clear();

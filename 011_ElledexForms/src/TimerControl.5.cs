@@ -92,11 +92,11 @@ namespace Elledex.Forms
             {
                 {
                     // Only Ctrl with a key code above 48 is handled, so Ctrl+0 and lower codes
-                    // never insert. The first configured button whose KeyCode matches wins, and a
+                    // never insert. The first configured button whose Ctrl shortcut (ShortCutSTRG) matches wins, and a
                     // key with no match does nothing.
                     if (e.Control && e.KeyValue > 48)
                     {
-                        Button btn = TimerButtonConfig.Where(z => z.KeyCode == e.KeyValue).FirstOrDefault();
+                        Button btn = TimerButtonConfig.Where(z => z.ShortCutSTRG == e.KeyValue).FirstOrDefault();
                         if (btn.IsNotNull())
                             this.MemoeditAdd(btn);
                     }

@@ -92,7 +92,7 @@ namespace DevExpress.XtraNavBar
         public new void Clear() { base.Clear(); Changed?.Invoke(this, EventArgs.Empty); }
     }
 
-    public class NavBarItemCollection : List<NavBarItem>
+    public partial class NavBarItemCollection : List<NavBarItem>
     {
         public new NavBarItem Add(NavBarItem item) { base.Add(item); return item; }
         public NavBarItem Add() => Add(new NavBarItem());
