@@ -25,3 +25,12 @@ namespace DevExpress.XtraGrid.Views.Base
         public ColumnFilterInfo Filter { get; }
     }
 }
+
+namespace DevExpress.XtraGrid.Views.Base
+{
+    public partial class ColumnView
+    {
+        /// <summary>Applies the columns' filters (they apply at once here, so the grid is only redrawn).</summary>
+        public void ApplyColumnsFilter() => GridControl?.Refresh();
+    }
+}
