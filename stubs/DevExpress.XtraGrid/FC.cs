@@ -34,3 +34,17 @@ namespace DevExpress.XtraGrid.Views.Base
         public void ApplyColumnsFilter() => GridControl?.Refresh();
     }
 }
+
+namespace DevExpress.XtraGrid
+{
+    public partial class StyleFormatConditionCollection
+    {
+        /// <summary>Adds the condition; it knows the collection it stands in (011's condition editor finds its position).</summary>
+        public new void Add(StyleFormatCondition condition) { condition.Collection = this; base.Add(condition); }
+    }
+
+    public partial class StyleFormatCondition
+    {
+        public StyleFormatConditionCollection Collection { get; internal set; }
+    }
+}

@@ -2,6 +2,7 @@
 // that shows its DataSource's rows and its main view's visible columns; the views read rows, cells and
 // the selection from it, and save their columns as layout XML.
 using System;
+using System.Drawing;
 using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -237,7 +238,11 @@ namespace DevExpress.XtraGrid.Views.Base
             new XElement("Layout", new XAttribute("Version", OptionsLayout.LayoutVersion ?? ""),
                 Columns.Select(c => new XElement("Column", new XAttribute("FieldName", c.FieldName), new XAttribute("Name", c.Name),
                     new XAttribute("Caption", c.Caption), new XAttribute("Visible", c.Visible), new XAttribute("VisibleIndex", c.VisibleIndex),
-                    new XAttribute("Width", c.Width)))).Save(stream);
+                    new XAttribute("Width", c.Width))),
+                FormatConditions.Select(f => new XElement("FormatCondition", new XAttribute("Column", f.Column?.FieldName ?? ""),
+                    new XAttribute("Condition", f.Condition), new XAttribute("Expression", f.Expression ?? ""), new XAttribute("ApplyToRow", f.ApplyToRow),
+                    new XAttribute("Value1", Convert.ToString(f.Value1) ?? ""), new XAttribute("BackColor", ColorTranslator.ToHtml(f.Appearance.BackColor)),
+                    new XAttribute("ForeColor", ColorTranslator.ToHtml(f.Appearance.ForeColor))))).Save(stream);
         }
 
         public override void RestoreLayoutFromStream(Stream stream, OptionsLayoutBase options = null)
@@ -259,6 +264,25 @@ namespace DevExpress.XtraGrid.Views.Base
                 c.Visible = (bool)e.Attribute("Visible");
                 c.VisibleIndex = (int)e.Attribute("VisibleIndex");
                 c.Width = (int)e.Attribute("Width");
+            }
+            // Format conditions are kept in the layout beside the columns; a layout that holds some replaces the view's.
+            var conditions = layout.Elements("FormatCondition").ToList();
+            if (conditions.Count > 0)
+            {
+                FormatConditions.Clear();
+                foreach (var e in conditions)
+                {
+                    var f = new StyleFormatCondition((FormatConditionEnum)Enum.Parse(typeof(FormatConditionEnum), (string)e.Attribute("Condition")))
+                    {
+                        Column = Columns.ColumnByFieldName((string)e.Attribute("Column")),
+                        Expression = (string)e.Attribute("Expression") ?? "",
+                        ApplyToRow = (bool?)e.Attribute("ApplyToRow") ?? false,
+                        Value1 = (string)e.Attribute("Value1"),
+                    };
+                    f.Appearance.BackColor = ColorTranslator.FromHtml((string)e.Attribute("BackColor") ?? "");
+                    f.Appearance.ForeColor = ColorTranslator.FromHtml((string)e.Attribute("ForeColor") ?? "");
+                    FormatConditions.Add(f);
+                }
             }
             GridControl?.Refresh();
         }

@@ -77,7 +77,7 @@ namespace DevExpress.XtraGrid
         public GridColumn ShowInGroupColumnFooter { get; set; }
     }
 
-    public class StyleFormatConditionCollection : List<StyleFormatCondition>
+    public partial class StyleFormatConditionCollection : List<StyleFormatCondition>
     {
         public void BeginUpdate() { }
         public void EndUpdate() { }
@@ -85,7 +85,7 @@ namespace DevExpress.XtraGrid
     }
 
     /// <summary>An older-style format condition: an appearance for cells that meet the condition.</summary>
-    public class StyleFormatCondition
+    public partial class StyleFormatCondition
     {
         public StyleFormatCondition() { }
         public StyleFormatCondition(FormatConditionEnum condition) { Condition = condition; }
