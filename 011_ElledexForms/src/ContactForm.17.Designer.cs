@@ -1,6 +1,7 @@
+using PGK.Extensions;
 using System;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 
 namespace Elledex.Forms
 {

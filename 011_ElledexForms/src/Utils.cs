@@ -1,12 +1,11 @@
 using System;
-using System.Collections;
+using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using DevExpress.XtraEditors.Repository;
-using DevExpress.XtraGrid.Views.Grid;
 using DevExpress.XtraLayout;
 using Elledex.Core;
 using Elledex.Core.Items;
@@ -15,132 +14,155 @@ using PGK.Extensions;
 namespace Elledex.Forms
 {
     /// <summary>
-    /// Helpers the item forms share: the contact and task form designs, the index lookups and the
-    /// notice for an item that is gone.
+    /// Helpers the item screens share: the form design (the contact's or task's layout, kept per user or
+    /// published for all), the drop-down views of grid lookups, the index field that holds the contact's
+    /// name, and the turnover (Umsatz) file of a customer number.
     /// </summary>
-    public static class Utils
+    public static partial class Utils
     {
-        /// <summary>The forms whose layout a user can design (the contact and the task form).</summary>
         public enum FormDesignType { Contact, Task }
 
-        /// <summary>Saves the layout as the user's design, or with publish as the design of the public folder.</summary>
-        public static void SaveFormDesign(LayoutControl layout, FormDesignType type, bool publish)
+        /// <summary>Saves the layout as the user's design, or (publish) as the design for everyone.</summary>
+        public static void SaveFormDesign(LayoutControl layoutControl, FormDesignType type, bool publish)
         {
             var path = FormSettingsExtensions.GetCurrentViewXMLPath(type == FormDesignType.Contact, publish);
             Directory.CreateDirectory(Path.GetDirectoryName(path));
-            layout.SaveLayoutToXml(path);
+            layoutControl.SaveLayoutToXml(path);
         }
 
-        /// <summary>Loads the user's (else the public) design where such a file is.</summary>
-        public static void LoadFormDesign(LayoutControl layout, FormDesignType type)
+        /// <summary>Gives the layout the user's design, else the published one; without either it stays as designed.</summary>
+        public static void LoadFormDesign(LayoutControl layoutControl, FormDesignType type)
         {
-            var path = FormSettingsExtensions.GetCurrentViewXMLPath(type == FormDesignType.Contact);
+            var path = FormSettingsExtensions.GetCurrentViewXMLPath(type == FormDesignType.Contact, false);
             if (!File.Exists(path))
                 path = FormSettingsExtensions.GetCurrentViewXMLPath(type == FormDesignType.Contact, true);
             if (File.Exists(path))
-                layout.RestoreLayoutFromXml(path);
+                layoutControl.RestoreLayoutFromXml(path);
         }
 
-        /// <summary>Asks whether the changed design is to be saved: Yes saves it; false only when the user cancels.</summary>
-        public static bool AskForSaveFormDesign(LayoutControl layout, FormDesignType type)
+        /// <summary>Asks whether the changed design is kept (saved for the user); false when the user cancels.</summary>
+        public static bool AskForSaveFormDesign(LayoutControl layoutControl, FormDesignType type)
         {
-            switch (MessageBox.Show("Möchten Sie das geänderte Formular-Design speichern?", "Formular-Design", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question))
+            var answer = layoutControl.FindForm().ShowMsgBox("Möchten Sie die Änderungen am Formular speichern?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question);
+            if (answer == DialogResult.Yes)
+                SaveFormDesign(layoutControl, type, false);
+            return answer != DialogResult.Cancel;
+        }
+
+        public static void ShowMsgItemIsDeleted() =>
+            "Das Element wurde gelöscht oder verschoben und kann nicht geöffnet werden.".ShowMsgBox(MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+
+        /// <summary>The grid lookups of a control (its controls, depth first), a control collection or a repository.</summary>
+        static IEnumerable<RepositoryItemGridLookUpEditBase> GridLookUps(object container)
+        {
+            switch (container)
             {
-                case DialogResult.Yes:
-                    SaveFormDesign(layout, type, false);
-                    return true;
-                case DialogResult.No:
-                    return true;
-                default:
-                    return false;
+                case RepositoryItemCollection items: return items.OfType<RepositoryItemGridLookUpEditBase>();
+                case Control control: return control.Controls.ExtractAll().OfType<GridLookUpEditBase>().Select(e => e.Properties);
+                case Control.ControlCollection controls: return controls.ExtractAll().OfType<GridLookUpEditBase>().Select(e => e.Properties);
+                default: return Enumerable.Empty<RepositoryItemGridLookUpEditBase>();
             }
         }
 
-        /// <summary>Writes the contact's name into the index field that holds the company (OIConfig.Documents.IndexIsFirma).</summary>
-        public static void SetContactNameToIndex(LayoutControl layout, ContactItem contact)
+        static string GetLookUpViewLayoutPath(RepositoryItemGridLookUpEditBase item) =>
+            Path.Combine(FormSettingsExtensions.GetFormSettingsFolderPath(false), $"LookUp{item.View.Name}.xml");
+
+        /// <summary>The drop-down views of the grid lookups get the layout the user left them in, and keep it when they close.</summary>
+        public static void LoadGridLookUpEditView(object container)
         {
-            var index = Common.OIConfig?.Documents?.IndexIsFirma ?? 0;
-            if (index <= 0 || contact == null)
-                return;
-            if (FindControl(layout, $"Index{index}GridLookUpEdit") is BaseEdit editor)
-                editor.EditValue = contact.FileAs;
+            foreach (var item in GridLookUps(container).Where(i => i.View.Name.IsNotEmpty()))
+            {
+                item.View.RestoreLayoutFromXml(GetLookUpViewLayoutPath(item));
+                item.Closed -= GridLookUpEditView_Closed;
+                item.Closed += GridLookUpEditView_Closed;
+            }
         }
 
-        /// <summary>The company index is filled from the contact: its field is not edited by hand.</summary>
+        public static void RemoveHandlerGridLookUpEditView(object container)
+        {
+            foreach (var item in GridLookUps(container))
+                item.Closed -= GridLookUpEditView_Closed;
+        }
+
+        static void GridLookUpEditView_Closed(object sender, DevExpress.XtraEditors.Controls.ClosedEventArgs e)
+        {
+            var item = (sender as GridLookUpEditBase)?.Properties ?? sender as RepositoryItemGridLookUpEditBase;
+            if (item == null) return;
+            Directory.CreateDirectory(FormSettingsExtensions.GetFormSettingsFolderPath(false));
+            item.View.SaveLayoutToXml(GetLookUpViewLayoutPath(item));
+        }
+
+        /// <summary>Writes the contact's name into the index field that the configuration names for it (Documents.IndexIsFirma).</summary>
+        public static void SetContactNameToIndex(LayoutControl layoutControl, ContactItem contact)
+        {
+            var documents = Common.OIConfig.Documents;
+            if (documents.IndexIsFirma <= 0 || contact?.Index == null) return;
+            contact.Index.GetType().GetProperty("Index" + documents.IndexIsFirma)?
+                .SetValue(contact.Index, contact.GetContactNameIndexValue(documents.IndexIsFirma, (int)documents.IndexIs));
+            layoutControl.Refresh();
+        }
+
+        /// <summary>The index field that takes the contact's name is filled from it and not typed in.</summary>
         public static void CheckIndexIsFirma(Elledex.Core.Configuration.Config.DocumentConfig.IndexConfig index, LayoutControlItem item)
         {
-            if (index.Index == Common.OIConfig.Documents.IndexIsFirma && item.Control is BaseEdit editor)
-                editor.Properties.ReadOnly = true;
+            if (index.Index == Common.OIConfig.Documents.IndexIsFirma && item.Control is BaseEdit edit)
+                edit.Properties.ReadOnly = true;
         }
 
         /// <summary>
-        /// Shows in an index lookup only the values that the selection (names separated by ';')
-        /// allows; an empty selection shows all of them, or none with hideWithoutSelection.
+        /// The index lookup offers only the values of the selection ("A;B;C"); an empty selection offers all.
+        /// acceptOtherValues: typed text is taken as a value too; clearInvalidValue: a value outside the selection is cleared.
         /// </summary>
-        public static void SetIndexGridLookUpEditFilter(GridLookUpEdit edit, string selection, bool hideWithoutSelection, bool clearOldFilter)
+        public static void SetIndexGridLookUpEditFilter(GridLookUpEdit edit, string selectionString, bool acceptOtherValues, bool clearInvalidValue)
         {
-            var view = edit.Properties.View;
-            if (clearOldFilter)
-                view.ClearColumnsFilter();
-            var names = (selection ?? "").Split(new[] { ';', ',' }, StringSplitOptions.RemoveEmptyEntries).Select(n => n.Trim()).Where(n => n.Length > 0).ToList();
-            if (names.Count == 0)
-                view.ActiveFilterString = hideWithoutSelection ? "1 = 0" : "";
+            var values = (selectionString ?? "").Split(';').Select(v => v.Trim()).Where(v => v != "").ToList();
+            string member = edit.Properties.ValueMember.IsNotEmpty() ? edit.Properties.ValueMember : "Name";
+            edit.Properties.View.ActiveFilterString = values.Count == 0 ? ""
+                : $"[{member}] In ({string.Join(", ", values.Select(v => "'" + v.Replace("'", "''") + "'"))})";
+            edit.Properties.AcceptEditorTextAsNewValue = acceptOtherValues ? DevExpress.Utils.DefaultBoolean.True : DevExpress.Utils.DefaultBoolean.False;
+            if (clearInvalidValue && values.Count > 0 && edit.EditValue != null && !values.Contains(edit.EditValue.ToString()))
+                edit.EditValue = null;
+        }
+
+        /// <summary>Opens the file of the focused activity entry of the view (a document or a saved mail).</summary>
+        public static void OpenActivityEntry(DevExpress.XtraGrid.Views.Base.ColumnView view, ActivityItem activity)
+        {
+            var filePath = view.GetFocusedRowCellValue("FilePath")?.ToString();
+            if (filePath.IsNotEmpty() && File.Exists(filePath))
+                Process.Start(filePath);
             else
-                view.ActiveFilterString = string.Join(" Or ", names.Select(n => $"[Name] = '{n.Replace("'", "''")}'"));
+                "Zu diesem Eintrag gibt es keine Datei.".ShowMsgBox();
         }
 
-        /// <summary>The grid lookups of a layout (or a form's controls, or a repository) show their saved column layout.</summary>
-        public static void LoadGridLookUpEditView(IEnumerable controls)
-        {
-            foreach (var view in GridLookUpViews(controls))
-                view.RestoreLayoutFromXml(FormSettingsExtensions.GetLayoutPath(view));
-        }
-
-        /// <summary>Saves the column layout of the grid lookups again, as the forms close.</summary>
-        public static void RemoveHandlerGridLookUpEditView(IEnumerable controls)
-        {
-            foreach (var view in GridLookUpViews(controls))
-                view.SaveLayoutToXml(FormSettingsExtensions.GetLayoutPath(view));
-        }
-
-        public static void LoadGridLookUpEditView(Control control) => LoadGridLookUpEditView(control.Controls);
-        public static void RemoveHandlerGridLookUpEditView(Control control) => RemoveHandlerGridLookUpEditView(control.Controls);
-
-        static System.Collections.Generic.IEnumerable<GridView> GridLookUpViews(IEnumerable controls)
-        {
-            foreach (var c in controls)
-            {
-                if (c is GridLookUpEdit edit && edit.Properties.View is GridView v1) yield return v1;
-                else if (c is RepositoryItemGridLookUpEdit item && item.View is GridView v2) yield return v2;
-                if (c is Control ctl)
-                    foreach (var v in GridLookUpViews(ctl.Controls)) yield return v;
-            }
-        }
-
-        static Control FindControl(Control parent, string name) => parent.Controls.Find(name, true).FirstOrDefault();
-
-        /// <summary>The notice that an item asked for no longer exists.</summary>
-        public static void ShowMsgItemIsDeleted() =>
-            MessageBox.Show("Das Element wurde gelöscht oder verschoben und kann nicht geöffnet werden.", "Elledex", MessageBoxButtons.OK, MessageBoxIcon.Information);
-
-        /// <summary>The turnover file of a customer number: "&lt;number&gt;.*" in the public folder "Umsatz".</summary>
-        static string UmsatzFile(string customerNumber)
+        /// <summary>The turnover file of a customer number: a file named after it in the public "Umsatz" folder.</summary>
+        static string GetUmsatzFile(string customerNumber)
         {
             var folder = Common.GetPublicPath("Umsatz");
-            if (customerNumber.IsEmptyOrWhiteSpace() || !Directory.Exists(folder))
-                return null;
-            return Directory.EnumerateFiles(folder, customerNumber.Trim() + ".*").FirstOrDefault();
+            if (customerNumber.IsEmptyOrWhiteSpace() || !Directory.Exists(folder)) return null;
+            return Directory.GetFiles(folder, customerNumber.Trim() + ".*").FirstOrDefault();
         }
 
-        /// <summary>Whether a turnover file is there for the customer number (or the second number).</summary>
-        public static bool CheckUmsatzButton(string customerNumber, string secondNumber) => UmsatzFile(customerNumber) != null || UmsatzFile(secondNumber) != null;
+        /// <summary>The turnover button shows where one of the contact's customer numbers has a turnover file.</summary>
+        public static bool CheckUmsatzButton(string customerNumber, string secondCustomerNumber) =>
+            GetUmsatzFile(customerNumber) != null || GetUmsatzFile(secondCustomerNumber) != null;
 
-        /// <summary>Opens the customer's turnover file.</summary>
         public static void OpenUmsatzFile(string customerNumber)
         {
-            var file = UmsatzFile(customerNumber);
-            if (file != null)
-                Process.Start(new ProcessStartInfo(file) { UseShellExecute = true });
+            var file = GetUmsatzFile(customerNumber);
+            if (file == null)
+                "Zu dieser Kundennummer gibt es keine Umsatzdatei.".ShowMsgBox();
+            else
+                Process.Start(file);
         }
+    }
+}
+
+namespace Elledex.Forms
+{
+    public static class LookUpUtilities
+    {
+        /// <summary>A lookup of a field that isn't checked against the master data also takes typed text as its value.</summary>
+        public static void PreprareLookupEdit(DevExpress.XtraEditors.GridLookUpEdit edit) =>
+            edit.Properties.AcceptEditorTextAsNewValue = DevExpress.Utils.DefaultBoolean.True;
     }
 }

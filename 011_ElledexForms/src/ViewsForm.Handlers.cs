@@ -101,11 +101,11 @@ namespace Elledex.Forms
 
         private static string ArchiveFolderPath => Path.Combine(Common.LocalWorkingPath, "Archiv");
 
-        /// <summary>The "new" split buttons list the working folders; a pick creates the item there.</summary>
+        /// <summary>The "new" split buttons list the working folders; a pick creates the item there (as on the main window).</summary>
         private void LoadNewItemControllers()
         {
-            // The new-item menus are filled by the indexer connector's folders when it initializes.
-            IndexerConnector1.Initialize();
+            NewTaskItemController?.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
+            NewContactItemController?.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
         }
 
         #endregion
@@ -432,6 +432,19 @@ namespace Elledex.Forms
         private void ViewsForm_StyleChanged(object sender, EventArgs e) => OnStyleChanged(EventArgs.Empty);
 
         #endregion
+
+        /// <summary>The checks run when a contact view loads.</summary>
+        internal static class ApiSchema
+        {
+            /// <summary>A message for each kind of indexed contact that lacks its Elledex contact ID (the schema names the data set checked).</summary>
+            public static IEnumerable<string> PrüfeWereDocULete(string schema)
+            {
+                using var unitOfWork = UnitOfWorkExtensions.CreateUnitOfWork();
+                var count = unitOfWork.Query<XPOContact>().Count(c => c.OIContactID == null || c.OIContactID == "");
+                if (count > 0)
+                    yield return "{0} Kontakt(e){1} ohne Kontakt-ID: bitte über \"Kontakt-IDs setzen\" ergänzen.".FormatWith(count, string.IsNullOrEmpty(schema) ? "" : " in " + schema);
+            }
+        }
 
         #region Bulk actions on activities
 
