@@ -8,15 +8,6 @@ namespace DevExpress.XtraEditors.Repository
     }
 }
 
-namespace DevExpress.XtraEditors
-{
-    /// <summary>The form's icon options (011's forms name their icon by its image URI).</summary>
-    public partial class XtraForm
-    {
-        public DevExpress.Utils.ImageOptions IconOptions { get; } = new DevExpress.Utils.ImageOptions();
-    }
-}
-
 namespace DevExpress.XtraEditors.Controls
 {
     /// <summary>An item with its text, and one with its image options and tag (011's resource planning legend).</summary>
