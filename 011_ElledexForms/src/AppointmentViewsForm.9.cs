@@ -130,16 +130,13 @@ namespace Elledex.Forms
                     Creator = Conversions.ToString(item?.Content.Where(m => m.Key.Name is "Notes").First().Value)
                 };
 
-                // Runs off the UI thread so the click returns at once, and failures there are
-                // ignored rather than shown.
-                Task.Run(async () =>
-                {
-                    WaitFormHelper.Show(false);
-                    // The creation stamp uses local time in the yyyyMMddHHmmss layout expected by
-                    // the task table.
-                    var s32 = System.DateTime.Now.ToString("yyyyMMddHHmmss");
-                    await OutlookExtension.UpdateOrAddTasktable(DateHelper.Converter.ConvertStringToDateTime("99991231235959"), s.Subject, s.Creator, "Prio-2-" + s.Subject, s32, "TERMIN", "Prio-2-" + s.Subject, DateHelper.Converter.ConvertStringToDateTime("00010101000000"));
-                }).IgnoreExceptions();
+                // The appointment becomes a new activity: its subject, with the creator read above as the one
+                // responsible; the activity window opens so the user completes and saves it.
+                var activity = Importer.CreateActivityItem("");
+                activity.Subject = s.Subject;
+                if (s.Creator.IsNotEmptyOrWhiteSpace())
+                    activity.VorgangZustaendig = s.Creator;
+                ActivityFormController.ShowForm(null, activity);
             }
             catch (Exception ex)
             {

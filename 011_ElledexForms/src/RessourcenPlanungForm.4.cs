@@ -58,7 +58,7 @@ public partial class RessourcenPlanungForm : RibbonForm
             // The result is not used. The table is saved after each appointment, even when this
             // returns false.
             var ret = ModifyAppointment(apt, null);
-            await Common.TblAppointments.DeleteAndInsertAsync();
+            Common.TblAppointments.AcceptChanges();
         }
     }
     #endregion
@@ -158,8 +158,6 @@ public partial class RessourcenPlanungForm : RibbonForm
                     Common.MainForm.RunInUIThread(() => 
                     {
                         SetAppointmentFromRow(Common.TblAppointments.Where(x => x.EntryID == entryID).FirstOrDefault());
-                        var fkVorgang = Common.TblAppointments.First(x => x.EntryID == entryID).FKVorgang;
-                        Common.TblCollaborationTasks.Where(x => x.FKVorgang == fkVorgang).ForEach(y => y.Subject = subject);
                     } );
                     // Terminanfrage senden
                     if (((dynamic)rdoMail).MeetingStatus > 0)
