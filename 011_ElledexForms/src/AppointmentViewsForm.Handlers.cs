@@ -161,6 +161,7 @@ public partial class AppointmentViewsForm
         column.UnboundType = DevExpress.Data.UnboundColumnType.Object;
         column.UnboundExpression = expression;
         column.Visible = true;
+        GridControlAppointment.RefreshDataSource();
     }
 
     /// <summary>Puts the list back to the layout it had as designed.</summary>

@@ -247,12 +247,19 @@ namespace DevExpress.XtraGrid.Views.Base
         internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseTopRowChanged() => TopRowChanged?.Invoke(this, EventArgs.Empty);
 
-        /// <summary>An unbound column's cell gets its value from CustomUnboundColumnData.</summary>
+        /// <summary>An unbound column's cell gets its value from its expression, else from CustomUnboundColumnData.</summary>
         internal void FormatCell(DataGridViewColumn gridColumn, DataGridViewCellFormattingEventArgs e)
         {
             if (e.RowIndex < 0) return;
             var column = Columns.ColumnByName(gridColumn.Name) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
-            if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound || CustomUnboundColumnData == null) return;
+            if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound) return;
+            // An unbound expression is computed from the row's other fields.
+            if (!string.IsNullOrEmpty(column.UnboundExpression))
+            {
+                e.Value = new DevExpress.Data.Filtering.CriteriaEvaluator().Evaluate(GetRow(e.RowIndex), DevExpress.Data.Filtering.CriteriaOperator.Parse(column.UnboundExpression));
+                return;
+            }
+            if (CustomUnboundColumnData == null) return;
             var args = new CustomColumnDataEventArgs(column, e.RowIndex, GetRow(e.RowIndex), true);
             CustomUnboundColumnData(this, args);
             e.Value = args.Value;
