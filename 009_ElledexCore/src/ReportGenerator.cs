@@ -37,7 +37,13 @@ namespace Elledex.Core
 
             Address,
 
-            Sender
+            Sender,
+
+            OurUserName,
+
+            NextInvoiceSheetID,
+
+            AttachmentFileNamePrefix
         }
 
         public enum ReportCreationTyp

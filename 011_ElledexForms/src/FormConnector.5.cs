@@ -111,7 +111,7 @@ namespace Elledex.Forms
                         else
                         {
                             report.AddParamter(Core.ReportGenerator.AppointmentParameter.OurUserName.ToString(), Core.Common.Benutzer);
-                            report.AddParamter(Core.ReportGenerator.AppointmentParameter.NextInvoiceSheetID.ToString(), Core.AppointmentController.GetNextInvoiceID(ReportGenerator.SpecialAppointmentTyp.Mitarbeiter));
+                            report.AddParamter(Core.ReportGenerator.AppointmentParameter.NextInvoiceSheetID.ToString(), Core.AppointmentController.GetNextInvoiceID(ReportGenerator.SpecialAppointmentTyp.Stundennachweis));
                             report.AddParamter(Core.ReportGenerator.AppointmentParameter.AttachmentFileNamePrefix.ToString(), "Stundennachweis");
 
                             var dt = new dsTermin.TerminDataTable();

@@ -20,7 +20,9 @@ namespace Elledex.Forms
 
         SaveToSentMail,
 
-        Delete
+        Delete,
+
+        SaveToEvent
 
     }
 

@@ -28,7 +28,7 @@ namespace Elledex.Forms
                 {
                     switch (saveSentMessageFolderOption)
                     {
-                        case SaveSentMessageFolderOption.SaveToSentItems:
+                        case SaveSentMessageFolderOption.SaveToSentMail:
                             return WelcomeItems.MailMergeAddToSentItems.GetTranslation();
 
                         case SaveSentMessageFolderOption.SaveToDeletetdItems:

@@ -107,7 +107,7 @@ namespace Elledex.Forms
                     Directory.CreateDirectory(Conversions.ToString(this.tmpDirPath));
                     // Colons are not allowed in Windows file names. A time of "14:05" gives
                     // "Stundennachweise14_05.pdf", so two exports in the same minute share a name.
-                    path = Path.Combine(Conversions.ToString(this.tmpDirPath), string.Format("{0}{1}.pdf", Elledex.Core.ReportGenerator.SpecialAppointmentTyp.Stundennachweise.ToString(), DateAndTime.Now.ToShortTimeString().Replace(":", "_")));
+                    path = Path.Combine(Conversions.ToString(this.tmpDirPath), string.Format("{0}{1}.pdf", Elledex.Core.ReportGenerator.SpecialAppointmentTyp.Stundennachweis.ToString(), DateAndTime.Now.ToShortTimeString().Replace(":", "_")));
                     if (this.OITaskID.IsNotEmptyOrWhiteSpace())
                     {
                         DevExpress.XtraReports.Design.ReportTabControl service = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
