@@ -104,6 +104,12 @@ namespace Elledex.Forms
         /// <summary>Whether the texts are equal, ignoring case.</summary>
         public static bool EqualsIgnoreCase(this string obj, string value) => string.Equals(obj, value, StringComparison.OrdinalIgnoreCase);
 
+        /// <summary>The text for comparing names: trimmed, in lower case, runs of blanks as one.</summary>
+        public static string TidyUp(this string obj) => System.Text.RegularExpressions.Regex.Replace((obj ?? "").Trim(), @"\s+", " ").ToLowerInvariant();
+
+        /// <summary>A property's value (by name) as text; "" where the object has no such property or it is empty.</summary>
+        public static string GetPropertyValueAsString(this object obj, string propertyName) => Convert.ToString(obj.GetPropertyValue(propertyName)) ?? "";
+
         /// <summary>Whether the file is there.</summary>
         public static bool FileExist(this string path) => !string.IsNullOrEmpty(path) && File.Exists(path);
 

@@ -312,7 +312,7 @@ namespace Elledex.Forms
             // Task folder of type 53 whose name matches the branch after TidyUp; with no branch
             // name the default folder is used.
             OLFolderConfig refTaskFolderConfig = StringExtensions.IsNotEmpty(contactType1)
-                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(contactType2 => contactType2.TypeV1 == 53 && contactType2.Name.TidyUp() == contactType1.TidyUp())
+                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(contactType2 => contactType2.FolderType == 53 && contactType2.FolderDisplayName.TidyUp() == contactType1.TidyUp())
                 : null;
             var actItem = ActivityFormController.CreateActivityItem(refTaskFolderConfig?.FolderPath);
             // False tells the caller no activity could be prepared.
@@ -383,7 +383,7 @@ namespace Elledex.Forms
             }
 
             // A status that counts as completed also marks the activity done at 100 percent.
-            if (actItem.Status?.OutlookStatus == (int)OlTaskStatus.olTaskComplete)
+            if (actItem.Status?.OutlookStatus == (int)Microsoft.Office.Interop.Outlook.OlTaskStatus.olTaskComplete)
             {
                 actItem.PercentComplete = 100;
                 actItem.DateCompleted = Microsoft.VisualBasic.DateAndTime.Now;

@@ -5,7 +5,7 @@ using System.Linq;
 
 namespace PGK.Extensions
 {
-    public static class ObjectExtensions
+    public static partial class ObjectExtensions
     {
         public static bool IsNull<T>(this T target) => target == null;
         public static bool IsNotNull<T>(this T target) => target != null;
