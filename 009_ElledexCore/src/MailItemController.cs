@@ -20,7 +20,7 @@ namespace Elledex.Core
     /// them), Outlook mails made from Elledex's MailItem, MailItems read from Outlook items, and the
     /// template properties of a mail ([Name] placeholders in its text, Elledex fields as user properties).
     /// </summary>
-    public static class MailItemController
+    public static partial class MailItemController
     {
         public enum MailSaveType
         {

@@ -22,7 +22,7 @@ namespace Elledex.Forms
             var form = new ElledexImportForm();
             form.Show();
             var importer = new Importer();
-            importer.NewStatus += status => form.RunInUIThread(() => form.MemoEditStatus.Text += status + System.Environment.NewLine);
+            importer.NewStatusEvent += status => form.RunInUIThread(() => form.MemoEditStatus.Text += status + System.Environment.NewLine);
             Task.Run(() => importer.StartImport(folderPath)).ContinueWith(t => { importer.Dispose(); form.RunInUIThread(() => form.MemoEditStatus.Text += (t.Exception?.InnerException?.Message ?? "Fertig") + System.Environment.NewLine); });
             return form;
         }
