@@ -12,7 +12,7 @@ namespace Elledex.Core
         /// <summary>
         /// Never returns an empty address while the recipient has a name.
         /// </summary>
-        public static string GetSMTPAddress(RDORecipient rec)
+        public static string GetSMTPAddress(this RDORecipient rec)
         {
             string address;
             try

@@ -119,7 +119,7 @@ namespace Elledex.Core
             mail.Body = mail.Body.IsEmpty() ? text : mail.Body + "\r\n\r\n" + text;
 
         /// <summary>The recipients of the collection; none when there is no collection (e.g. a cancelled address book).</summary>
-        public static IEnumerable<RDORecipient> GetRecipients(RDORecipients recipients) =>
+        public static IEnumerable<RDORecipient> GetRecipients(this RDORecipients recipients) =>
             recipients == null ? Enumerable.Empty<RDORecipient>() : recipients.Cast<RDORecipient>().ToList();
 
         /// <summary>Sets the appointment's billing status (user property TerminAbrechnungsStatus), saves it and

@@ -110,6 +110,9 @@ namespace Elledex.Forms
         /// <summary>A property's value (by name) as text; "" where the object has no such property or it is empty.</summary>
         public static string GetPropertyValueAsString(this object obj, string propertyName) => Convert.ToString(obj.GetPropertyValue(propertyName)) ?? "";
 
+        /// <summary>Writes the text to the file (UTF-8), replacing it.</summary>
+        public static void SaveAsFile(this string text, string path) => File.WriteAllText(path, text ?? "");
+
         /// <summary>Whether the file is there.</summary>
         public static bool FileExist(this string path) => !string.IsNullOrEmpty(path) && File.Exists(path);
 

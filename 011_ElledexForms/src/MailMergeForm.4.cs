@@ -90,6 +90,40 @@ namespace Elledex.Forms
                 mailMergeSendOptions.SaveSentMessageFolderOption = option;
         }
 
+        /// <summary>
+        /// Files the document the mailing made (the exported list) with its activity and saves the
+        /// activity: an incoming or outgoing entry; with fileMove the file moves into the activity's
+        /// document folder first.
+        /// </summary>
+        private void SaveActivity(bool incoming, string filePath, bool fileMove)
+        {
+            try
+            {
+                var activity = mailMergeSendOptions.Activity;
+                if (activity == null || filePath.IsEmpty() || !File.Exists(filePath))
+                    return;
+                if (fileMove)
+                {
+                    var target = Documents.CreateDocumentPath(activity, Documents.FileNameOptions.Create(activity, DateTime.Now, filePath));
+                    if (target.IsNotEmpty())
+                    {
+                        File.Copy(filePath, target, true);
+                        File.Delete(filePath);
+                        filePath = target;
+                    }
+                }
+                var entry = activity.ActivityEntries.AddNewDocument(incoming ? ActivityEntry.ActivityEntryDirectionType.Incoming : ActivityEntry.ActivityEntryDirectionType.Outgoing, filePath);
+                entry.CreationTime = DateTime.Now;
+                entry.User = Common.Benutzer;
+                entry.Subject = activity.Subject;
+                Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(activity);
+            }
+            finally
+            {
+                SplashScreenManager.CloseForm(false);
+            }
+        }
+
         /// <summary>Starts the mailing once the options are complete.</summary>
         private async void StartMailMergeBarButtonItem_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {

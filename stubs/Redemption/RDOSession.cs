@@ -152,7 +152,7 @@ namespace Redemption
         }
     }
 
-    public class RDOAddressBook
+    public partial class RDOAddressBook
     {
         public RDOAddressEntry ResolveName(string name, object showDialog = null, object parentWnd = null) => new RDOAddressEntry(name, name);
         /// <summary>The address book dialog: nobody picks anyone here, so it returns no recipients.</summary>
