@@ -106,7 +106,7 @@ public static partial class RDOExtension
     /// marked hidden (as RDOExtension.6 does for linked files). Nothing is attached until the
     /// sequence is read.
     /// </summary>
-    public static IEnumerable<RDOAttachment> AddAndGetAttachments(this RDOMail mail, IEnumerable<string> paths, bool hidden = false)
+    public static IEnumerable<RDOAttachment> AddAndGetAttachments(RDOMail mail, IEnumerable<string> paths, bool hidden = false)
     {
         foreach (string path in paths)
         {
