@@ -10,7 +10,7 @@ namespace Elledex.Core
         /// If the user does not select enough rows, returns all users.
         /// Otherwise, the user's selected data only returns once.
         /// </summary>
-        public static IEnumerable<string> GetSelectedOrFilteredUser<T>(GridView view, DevExpress.Xpo.UnitOfWork uow, int minCount = 2) where T : Core.Items.XPOBaseItem
+        public static IEnumerable<string> GetSelectedOrFilteredUser<T>(this GridView view, DevExpress.Xpo.UnitOfWork uow, int minCount = 2) where T : Core.Items.XPOBaseItem
         {
 
             // Below minCount selected rows the result covers every record matching the grid's

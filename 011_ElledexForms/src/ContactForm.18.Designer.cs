@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraLayout;
 using System;
 using System.ComponentModel;
@@ -8,10 +9,10 @@ using System.Windows.Forms;
 using DevExpress.Data.Filtering;
 using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using static Elledex.Core.Configuration.Config.AdrFeldBezAndUser;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -27,7 +28,7 @@ namespace Elledex.Forms
                 if (adrFieldRow.IsNull())
                     return;
 
-                foreach (AdrFeldConfig adrFeldBez in OIConfig.AdrFeld.AdrFeldBez.Where(a => a.Used))
+                foreach (AdrFeldConfig adrFeldBez in OIConfig.AdrFeld.AdrFeldBez.Where(a => a.Name.IsNotEmptyOrWhiteSpace()))
                 {
                     var adrFieldTemplate = adrFieldRow.GetAdrFieldTemplate(adrFeldBez.Index);
                     if (adrFieldTemplate.IsNull())

@@ -11,7 +11,7 @@ using DevExpress.XtraEditors.Controls;
 using DevExpress.XtraGrid.Views.Base;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 using Drawing = System.Drawing;
@@ -93,7 +93,7 @@ namespace Elledex.Forms
 						// including ones that are not export commands, so a locked export leaves
 						// the ribbon mostly inert. Items already disabled are skipped by the
 						// Enabled filter.
-						RibbonControl1.Items.Where<BarItem>(item => item.ItemLinks.OfType<BarButtonItemLink>().Any()).Select<BarItem, BarButtonItem>(item => (BarButtonItem)item, true).Where<BarButtonItem>(item => item.Enabled).ForEach(item => item.Enabled = false);
+						RibbonControl1.Items.Where<BarItem>(item => item.Links.OfType<BarButtonItemLink>().Any()).Select<BarItem, BarButtonItem>(item => (BarButtonItem)item, true).Where<BarButtonItem>(item => item.Enabled).ForEach(item => item.Enabled = false);
 						// Re-enables printing for one licence name after the blanket disable; this
 						// must come after the disable above or it would be switched off again.
 						if (Common.OIConfig.LizenzName.Contains("Elvotra"))
@@ -170,8 +170,8 @@ namespace Elledex.Forms
 				// order; fewer items throws and skips the whole method.
 				RepositoryItemImageComboBoxDirection.Items[0].Value = ActivityEntry.ActivityEntryDirectionType.Incoming;
 				RepositoryItemImageComboBoxDirection.Items[1].Value = ActivityEntry.ActivityEntryDirectionType.Outgoing;
-				RepositoryItemImageComboBoxDirection.Items[2].Value = ActivityEntry.ActivityEntryDirectionType.Internal;
-				RepositoryItemImageComboBoxDirection.Items[3].Value = ActivityEntry.ActivityEntryDirectionType.System;
+				RepositoryItemImageComboBoxDirection.Items[2].Value = ActivityEntry.ActivityEntryDirectionType.Intern;
+				RepositoryItemImageComboBoxDirection.Items[3].Value = ActivityEntry.ActivityEntryDirectionType.None;
 				try
 				{
 					itemEnumerator = RepositoryItemImageComboBoxType.Items.GetEnumerator();
