@@ -272,7 +272,7 @@ public partial class PreviewControl : XtraUserControl
 
             if (!form.IsNull() && 
                 !form.IsOfType(typeof(FloatForm)) &&
-                !form.IsOfType(typeof(FileImporterForm)) &&
+                !form.IsOfType(typeof(ElledexImportForm)) &&
                 form != Form.ActiveForm)
             {
                 Unload();
