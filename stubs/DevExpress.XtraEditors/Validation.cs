@@ -183,7 +183,7 @@ namespace DevExpress.XtraSplashScreen
     public partial class SplashScreenManager
     {
         /// <summary>The type of the form shown now.</summary>
-        public Type ActiveSplashFormTypeInfo => form?.GetType();
+        public TypeInfo ActiveSplashFormTypeInfo => form == null ? null : new TypeInfo(form);
         public void CloseWaitForm() => CloseForm(false);
         public static void ShowForm(Type splashFormType, bool useFadeIn, bool useFadeOut) => ShowForm(null, splashFormType, useFadeIn, useFadeOut);
     }
