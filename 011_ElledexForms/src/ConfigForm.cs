@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;
@@ -394,7 +395,7 @@ namespace Elledex.Forms
                 var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                Elledex.Core.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
                 ProjectData.ClearProjectError();
             }
         }
@@ -417,7 +418,7 @@ namespace Elledex.Forms
                 var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                Elledex.Core.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
                 ProjectData.ClearProjectError();
             }
         }

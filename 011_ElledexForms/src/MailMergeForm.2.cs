@@ -15,6 +15,10 @@ namespace Elledex.Forms
 
     public partial class MailMergeForm
     {
+        private DevExpress.Xpo.UnitOfWork eventUnitOfWork;
+        private Event eventItem;
+        private bool isInvites;
+
         private void InitSaveSentMessageFolderOptionComboboxEdit()
         {
             // Bind Logical value/text pairs with data source
@@ -24,7 +28,7 @@ namespace Elledex.Forms
                 {
                     switch (saveSentMessageFolderOption)
                     {
-                        case SaveSentMessageFolderOption.SaveToSentItems:
+                        case SaveSentMessageFolderOption.SaveToSentMail:
                             return WelcomeItems.MailMergeAddToSentItems.GetTranslation();
 
                         case SaveSentMessageFolderOption.SaveToDeletetdItems:
@@ -81,7 +85,7 @@ namespace Elledex.Forms
                     {
                         // Looks up each contact by its contact number, one at a time, and adds the
                         // result as returned.
-                        var xpoContact = oiContactId.GetContactAtContactId();
+                        var xpoContact = UnitOfWork1.GetContactByContactID(oiContactId);
 
                         XpCollectionContacts.Add(xpoContact);
                     });
