@@ -87,10 +87,10 @@ namespace Elledex.Forms
             }
         }
 
-        /// <summary>The seminars' event filter: the ribbon's seminar page shows only in the contact views.</summary>
+        /// <summary>The seminars' page (events and their participants) shows in the contact views where the seminar module is licensed.</summary>
         private void LoadEvents()
         {
-            RibbonPageSeminar.Visible = !FormViewType.ToString().Contains("Task") && FormViewType != ViewType.ShowOnlyMails;
+            RibbonPageSeminar.Visible = Common.ModulSeminar && !FormViewType.ToString().Contains("Task") && FormViewType != ViewType.ShowOnlyMails;
         }
 
         /// <summary>The archive button shows where an archive folder is configured.</summary>
@@ -104,8 +104,13 @@ namespace Elledex.Forms
         /// <summary>The "new" split buttons list the working folders; a pick creates the item there (as on the main window).</summary>
         private void LoadNewItemControllers()
         {
-            NewTaskItemController?.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
-            NewContactItemController?.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
+            if (NewTaskItemController == null || NewContactItemController == null) return;
+            NewTaskItemController.SplittButton ??= BarButtonItemNewTask;
+            NewTaskItemController.PopupMenu ??= PopupMenuOutlookFolderConfigTasks;
+            NewContactItemController.SplittButton ??= BarButtonItemNewContact;
+            NewContactItemController.PopupMenu ??= PopupMenuOutlookFolderConfigContacts;
+            NewTaskItemController.Initialize(Common.OIConfig.GetWorkingTaskFolders(), folder => FormConnector.GetInstance().ShowNewActivityForm(folder), "", "Vorgang erstellen");
+            NewContactItemController.Initialize(Common.OIConfig.GetWorkingContactFolders(), folder => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(folder)), "", "Kontakt erstellen");
         }
 
         #endregion
@@ -261,8 +266,8 @@ namespace Elledex.Forms
 
         private void GridView_ColumnFilterChanged(object sender, EventArgs e)
         {
-            // A new filter leaves no stale check marks on rows that are no longer shown.
-            if (!DoNotResetFilterNextViewSet) selection?.ClearSelection();
+            // Clearing the filter is offered while there is one (check marks stay: exports clear the filter to reach them).
+            BarButtonItemClearFilter.Enabled = !string.IsNullOrEmpty(GridViewMain.ActiveFilterString) || !string.IsNullOrEmpty(GridViewMain.FindFilterText);
         }
 
         private void GridViewMain_CustomDrawRowIndicator(object sender, RowIndicatorCustomDrawEventArgs e)
@@ -273,11 +278,11 @@ namespace Elledex.Forms
             e.Handled = true;
         }
 
-        /// <summary>In the WV views only tasks with a follow-up date are shown.</summary>
+        /// <summary>In the WV views only tasks with a follow-up date are shown (an unset date lies before 2000, as the WV filter's bound).</summary>
         private void GridViewMain_CustomRowFilter(object sender, RowFilterEventArgs e)
         {
             if (FormViewType != ViewType.TasksWV) return;
-            if ((sender as ColumnView)?.GetRow(e.ListSourceRow) is XPOActivity activity && activity.DueDate == null)
+            if ((sender as ColumnView)?.GetRow(e.ListSourceRow) is XPOActivity activity && activity.DueDate.Year < 2000)
             {
                 e.Visible = false;
                 e.Handled = true;

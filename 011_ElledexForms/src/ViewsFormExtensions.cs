@@ -10,7 +10,6 @@ using DevExpress.XtraBars.Docking;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraGrid.Views.Grid;
-using DevExpress.XtraNavBar;
 using Elledex.Core;
 
 namespace Elledex.Forms
@@ -18,7 +17,7 @@ namespace Elledex.Forms
     /// <summary>
     /// The helpers the views call on their grids, ribbon, dock panels and view list: the grids' format rules
     /// (kept for all lists in Views\FormatRules.xml under the local working path, edited in a plain table),
-    /// sorted view links, the API grid's search, and the dock panels' start state.
+    /// the API grid's search, and the dock panels' start state.
     /// </summary>
     public static class ViewsFormExtensions
     {
@@ -102,10 +101,6 @@ namespace Elledex.Forms
         public static string WithAppendedMask(this string mask, DevExpress.Xpo.Metadata.XPMemberInfo member) =>
             string.IsNullOrEmpty(mask) ? member.Name : mask + ";" + member.Name;
 
-        /// <summary>Sorts the group's links by their captions.</summary>
-        public static void SortByCaption(this NavBarItemLinkCollection links) =>
-            links.Sort((a, b) => string.Compare(a.Item?.Caption, b.Item?.Caption, StringComparison.CurrentCultureIgnoreCase));
-
         public static bool ContainsCaption(this BarItem item, string text) =>
             item?.Caption != null && item.Caption.IndexOf(text ?? "", StringComparison.CurrentCultureIgnoreCase) >= 0;
 
@@ -116,16 +111,16 @@ namespace Elledex.Forms
                 if (item.EditWidth <= 0) item.EditWidth = 150;
         }
 
-        /// <summary>Every dock panel starts in the given state.</summary>
+        /// <summary>Every shown dock panel starts in the given state (a saved layout restored afterwards wins); hidden ones stay hidden.</summary>
         public static void SetDefaultValuesDockPanels(this DockManager dockManager, DockVisibility visibility)
         {
-            foreach (var panel in dockManager.Panels.ToList()) panel.Visibility = visibility;
+            foreach (var panel in dockManager.Panels.Where(p => p.Visibility != DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
         }
 
-        /// <summary>The hidden dock panels take the given state.</summary>
+        /// <summary>The shown dock panels take the given state (e.g. slide in at the edge); panels hidden on purpose stay hidden.</summary>
         public static void SetVisibilityToHiddenDockPanels(this DockManager dockManager, DockVisibility visibility)
         {
-            foreach (var panel in dockManager.Panels.Where(p => p.Visibility == DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
+            foreach (var panel in dockManager.Panels.Where(p => p.Visibility != DockVisibility.Hidden).ToList()) panel.Visibility = visibility;
         }
 
         static string BoundsPath(string name) => Path.Combine(Common.LocalWorkingPath, "Layouts", name + ".bounds");
