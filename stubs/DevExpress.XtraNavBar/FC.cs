@@ -13,4 +13,9 @@ namespace DevExpress.XtraNavBar
         public void SortByCaption() => Sort((a, b) => string.Compare(a.Caption, b.Caption, System.StringComparison.CurrentCulture));
     }
 
+    public partial class NavBarItemCollection
+    {
+        /// <summary>The item of this name; null where there is none.</summary>
+        public NavBarItem this[string name] => Find(i => i.Name == name);
+    }
 }
