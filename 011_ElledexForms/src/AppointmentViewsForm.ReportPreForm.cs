@@ -32,7 +32,6 @@ namespace Elledex.Forms
             Text = typ.ToString();
             StartPosition = FormStartPosition.CenterParent;
             AutoSize = true;
-            cboPaymentTerms.Properties.Items.AddRange(new object[] { "Zahlbar sofort ohne Abzug", "Zahlbar innerhalb von 14 Tagen", "Zahlbar innerhalb von 30 Tagen" });
             cboCreationTyp.Items.AddRange(Enum.GetValues(typeof(ReportGenerator.ReportCreationTyp)).Cast<object>().ToArray());
             cboCreationTyp.SelectedItem = ReportGenerator.ReportCreationTyp.None;
             PopupGridViewContacts.Columns.AddField("CompanyNameTotal").Visible = true;
