@@ -361,7 +361,7 @@ namespace DevExpress.XtraEditors.Repository
         public int Columns { get; set; }
     }
 
-    public class RepositoryItemRichTextEdit : RepositoryItem
+    public partial class RepositoryItemRichTextEdit : RepositoryItem
     {
         public RichTextEditDocumentFormat DocumentFormat { get; set; }
         public object CustomHeight { get; set; }

@@ -21,7 +21,7 @@ namespace DevExpress.XtraGrid
 {
     public partial class GridControl
     {
-        public ControlNavigator EmbeddedNavigator { get; } = new ControlNavigator();
+        public DevExpress.XtraEditors.ControlNavigator EmbeddedNavigator { get; } = new DevExpress.XtraEditors.ControlNavigator();
 
         /// <summary>The main view's visible columns and rows, as text separated by tabs.</summary>
         public void ExportToXlsx(string path)
@@ -40,15 +40,19 @@ namespace DevExpress.XtraGrid
         public DevExpress.XtraEditors.FormatConditionRuleBase Rule { get; set; }
     }
 
-    public class ControlNavigator
+}
+
+namespace DevExpress.XtraEditors
+{
+    public partial class ControlNavigator
     {
         public NavigatorButtons Buttons { get; } = new NavigatorButtons();
         public Padding Margin { get; set; }
     }
 
-    public class NavigatorButton { public bool Visible { get; set; } = true; public bool Enabled { get; set; } = true; public string Hint { get; set; } = ""; public int ImageIndex { get; set; } = -1; }
+    public partial class NavigatorButton { public bool Visible { get; set; } = true; public bool Enabled { get; set; } = true; public string Hint { get; set; } = ""; public int ImageIndex { get; set; } = -1; }
 
-    public class NavigatorButtons
+    public partial class NavigatorButtons
     {
         public NavigatorButton Append { get; } = new NavigatorButton();
         public NavigatorButton Remove { get; } = new NavigatorButton();

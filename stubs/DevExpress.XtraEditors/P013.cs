@@ -1,0 +1,100 @@
+// Stand-in for DevExpress.XtraEditors, the members 013 (Postbuch) calls: the rich text editor (a read-only
+// Windows Forms rich text box showing RTF or plain text) with its settings, view info and painter, the
+// registration of a user-made editor, and the wait form's progress panel (caption over description).
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Windows.Forms;
+using DevExpress.XtraEditors.Repository;
+
+namespace DevExpress.XtraEditors
+{
+    /// <summary>Shows RTF (or plain text) read-only.</summary>
+    public class RichTextEdit : BaseEdit
+    {
+        protected override Control CreateInner() => new RichTextBox { ReadOnly = true, BorderStyle = System.Windows.Forms.BorderStyle.None };
+        protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemRichTextEdit();
+
+        protected override void ShowValue()
+        {
+            var box = (RichTextBox)Inner;
+            var text = EditValue as string ?? Convert.ToString(EditValue);
+            if (text.StartsWith(@"{\rtf")) box.Rtf = text; else box.Text = text;
+        }
+    }
+}
+
+namespace DevExpress.XtraEditors.Repository
+{
+    public partial class RepositoryItemRichTextEdit
+    {
+        public bool ShowCaretInReadOnly { get; set; } = true;
+        public RichTextEditScrollbarOptions OptionsHorizontalScrollbar { get; } = new RichTextEditScrollbarOptions();
+    }
+
+    /// <summary>Scroll bar settings; Visibility takes XtraRichEdit's RichEditScrollbarVisibility (an assembly above this one).</summary>
+    public class RichTextEditScrollbarOptions
+    {
+        public Enum Visibility { get; set; }
+    }
+}
+
+namespace DevExpress.XtraEditors.ViewInfo
+{
+    /// <summary>What a rich text cell shows: its editor's value as text.</summary>
+    public class RichTextEditViewInfo
+    {
+        public RichTextEditViewInfo(RepositoryItem item) { Item = item; Viewer = (BaseEdit)item.CreateEditor(); }
+        public RepositoryItem Item { get; }
+        public BaseEdit Viewer { get; }
+        public virtual string DisplayText => Item.GetDisplayText(Viewer.EditValue);
+    }
+}
+
+namespace DevExpress.XtraEditors.Drawing
+{
+    public class RichTextEditPainter { }
+}
+
+namespace DevExpress.XtraEditors.Registrator
+{
+    /// <summary>Names the shared method that registers a user-made repository item.</summary>
+    [AttributeUsage(AttributeTargets.Class)]
+    public class UserRepositoryItemAttribute : Attribute
+    {
+        public UserRepositoryItemAttribute(string registerMethodName) { RegisterMethodName = registerMethodName; }
+        public string RegisterMethodName { get; }
+    }
+
+    public class EditorClassInfo
+    {
+        public EditorClassInfo(string name, Type editorType, Type propertiesType, Type viewInfoType, object painter, bool designTimeVisible, Image image)
+        { Name = name; EditorType = editorType; PropertiesType = propertiesType; ViewInfoType = viewInfoType; Painter = painter; Image = image; }
+        public string Name { get; }
+        public Type EditorType { get; }
+        public Type PropertiesType { get; }
+        public Type ViewInfoType { get; }
+        public object Painter { get; }
+        public Image Image { get; }
+    }
+
+    /// <summary>The editors known by name.</summary>
+    public class EditorRegistrationInfo
+    {
+        public static EditorRegistrationInfo Default { get; } = new EditorRegistrationInfo();
+        public List<EditorClassInfo> Editors { get; } = new List<EditorClassInfo>();
+    }
+}
+
+namespace DevExpress.XtraWaitForm
+{
+    /// <summary>A caption over a description.</summary>
+    public class ProgressPanel : UserControl
+    {
+        readonly Label caption = new Label { Dock = DockStyle.Top, Font = new Font(SystemFonts.DefaultFont, FontStyle.Bold), Height = 24 };
+        readonly Label description = new Label { Dock = DockStyle.Fill };
+        public ProgressPanel() { Controls.Add(description); Controls.Add(caption); }
+        public string Caption { get => caption.Text; set => caption.Text = value; }
+        public string Description { get => description.Text; set => description.Text = value; }
+    }
+}

@@ -1,0 +1,51 @@
+// Stand-in for DevExpress's control navigator (the grid's embedded navigator), the members 013 (Postbuch)
+// calls: each button knows its kind, and a click on a button is raised as ButtonClick, which a handler may
+// mark handled so that the grid leaves out its own action.
+using System;
+
+namespace DevExpress.XtraEditors
+{
+    public enum NavigatorButtonType { Custom, First, PrevPage, Prev, Next, NextPage, Last, Append, Remove, Edit, EndEdit, CancelEdit }
+
+    public partial class ControlNavigator
+    {
+        public event NavigatorButtonClickEventHandler ButtonClick;
+
+        /// <summary>Raises ButtonClick for an enabled, visible button; true when a handler handled it.</summary>
+        public bool DoClick(NavigatorButton button)
+        {
+            if (!button.Enabled || !button.Visible) return true;
+            var e = new NavigatorButtonClickEventArgs(button);
+            ButtonClick?.Invoke(this, e);
+            return e.Handled;
+        }
+    }
+
+    public partial class NavigatorButton
+    {
+        public NavigatorButtonType ButtonType { get; internal set; }
+        public object Tag { get; set; }
+    }
+
+    public partial class NavigatorButtons
+    {
+        public NavigatorButtons()
+        {
+            Append.ButtonType = NavigatorButtonType.Append; Remove.ButtonType = NavigatorButtonType.Remove;
+            Edit.ButtonType = NavigatorButtonType.Edit; EndEdit.ButtonType = NavigatorButtonType.EndEdit;
+            CancelEdit.ButtonType = NavigatorButtonType.CancelEdit; First.ButtonType = NavigatorButtonType.First;
+            Last.ButtonType = NavigatorButtonType.Last; Next.ButtonType = NavigatorButtonType.Next;
+            Prev.ButtonType = NavigatorButtonType.Prev; NextPage.ButtonType = NavigatorButtonType.NextPage;
+            PrevPage.ButtonType = NavigatorButtonType.PrevPage;
+        }
+    }
+
+    public delegate void NavigatorButtonClickEventHandler(object sender, NavigatorButtonClickEventArgs e);
+
+    public class NavigatorButtonClickEventArgs : EventArgs
+    {
+        public NavigatorButtonClickEventArgs(NavigatorButton button) { Button = button; }
+        public NavigatorButton Button { get; }
+        public bool Handled { get; set; }
+    }
+}
