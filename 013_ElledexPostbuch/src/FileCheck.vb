@@ -156,9 +156,9 @@ Public Class FileCheck
     ''' missing in the activities). Only where the file exists at the new path.
     ''' </summary>
     Public Sub ChangeEntries(entries As IEnumerable)
-        Dim oldRoot = InputBox("Alter Stammpfad (wird ersetzt):", "Stammpfade ändern").TrimEnd("\"c)
+        Dim oldRoot = Interaction.InputBox("Alter Stammpfad (wird ersetzt):", "Stammpfade ändern").TrimEnd("\"c)
         If oldRoot.IsEmptyOrWhiteSpace Then Return
-        Dim newRoot = InputBox("Neuer Stammpfad:", "Stammpfade ändern").TrimEnd("\"c)
+        Dim newRoot = Interaction.InputBox("Neuer Stammpfad:", "Stammpfade ändern").TrimEnd("\"c)
         If newRoot.IsEmptyOrWhiteSpace Then Return
         Using uow As New UnitOfWork
             For Each item As Object In entries

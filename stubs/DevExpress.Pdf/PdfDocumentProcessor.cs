@@ -30,6 +30,7 @@ namespace DevExpress.Pdf
             Document = new PdfDocument
             {
                 Title = info.Title,
+                Creator = info.Creator,
                 Subject = info.Subject,
                 Author = info.Author,
                 Keywords = info.Keywords,
@@ -126,7 +127,7 @@ namespace DevExpress.Pdf
     }
 
     /// <summary>The document information of a loaded PDF.</summary>
-    public class PdfDocument
+    public partial class PdfDocument
     {
         public string Title { get; set; }
         public string Subject { get; set; }

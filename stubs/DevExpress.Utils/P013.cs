@@ -1,6 +1,7 @@
-// Stand-in for DevExpress.Utils' SharedImageCollection, as 013 (Postbuch) calls it: one image collection
-// that several forms of a program share.
+// Stand-in for DevExpress.Utils, the members 013 (Postbuch) calls: SharedImageCollection (one image
+// collection that several forms of a program share), an image's alignment in a column header, text trimming.
 using System.ComponentModel;
+using System.Drawing;
 using System.Windows.Forms;
 
 namespace DevExpress.Utils
@@ -13,5 +14,36 @@ namespace DevExpress.Utils
         public SharedImageCollection(IContainer container) { container?.Add(this); }
         public ImageCollection ImageSource { get; } = new ImageCollection();
         public Control ParentControl { get; set; }
+    }
+
+    public partial class ImageOptions
+    {
+        public StringAlignment Alignment { get; set; }
+    }
+
+    public enum Trimming { Default, None, Character, Word, EllipsisCharacter, EllipsisWord, EllipsisPath }
+
+    public partial class TextOptions
+    {
+        public Trimming Trimming { get; set; }
+    }
+}
+
+namespace DevExpress.LookAndFeel
+{
+    public partial class UserLookAndFeel
+    {
+        /// <summary>A skin and its colour palette; the palette is kept with the skin name.</summary>
+        public void SetSkinStyle(string skinName, string paletteName) { ActivePaletteName = paletteName; SetSkinStyle(skinName); }
+        public string ActivePaletteName { get; private set; }
+    }
+}
+
+namespace DevExpress.Skins
+{
+    /// <summary>Skins and the screen's DPI: Windows Forms scales by itself here.</summary>
+    public static class SkinManager
+    {
+        public static void SetDPIAware() { }
     }
 }

@@ -199,7 +199,7 @@ namespace DevExpress.XtraBars.Docking
         internal void RaiseCustomButtonClick(CustomHeaderButton b) => CustomButtonClick?.Invoke(this, new DevExpress.XtraBars.Docking2010.ButtonEventArgs(b));
     }
 
-    public class DockPanelOptions
+    public partial class DockPanelOptions
     {
         public bool ShowCloseButton { get; set; } = true;
         public bool ShowAutoHideButton { get; set; } = true;

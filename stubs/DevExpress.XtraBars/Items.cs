@@ -21,7 +21,7 @@ namespace DevExpress.XtraBars
     public enum BarItemBorderStyle { None, Single, Lowered, Raised }
 
     /// <summary>A command of a bar, ribbon or menu: caption, image, and the ItemClick event.</summary>
-    public class BarItem : Component
+    public partial class BarItem : Component
     {
         string caption = "";
         bool enabled = true;
@@ -591,7 +591,7 @@ namespace DevExpress.XtraBars
     }
 
     /// <summary>Colours and paint styles shared by bars and dock panels.</summary>
-    public class BarAndDockingController : Component, ISupportInitialize
+    public partial class BarAndDockingController : Component, ISupportInitialize
     {
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }

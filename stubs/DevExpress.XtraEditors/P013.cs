@@ -98,3 +98,67 @@ namespace DevExpress.XtraWaitForm
         public string Description { get => description.Text; set => description.Text = value; }
     }
 }
+
+namespace DevExpress.XtraEditors.Controls
+{
+    public enum PictureSizeMode { Clip, Stretch, Zoom, Squeeze, StretchHorizontal, StretchVertical }
+}
+
+namespace DevExpress.XtraEditors.Repository
+{
+    public partial class RepositoryItemPictureEdit
+    {
+        public DevExpress.Utils.DefaultBoolean ShowZoomSubMenu { get; set; }
+    }
+
+    public partial class RepositoryItemComboBox
+    {
+        public bool ImmediatePopup { get; set; }
+    }
+
+    public partial class RepositoryItemDateEdit
+    {
+        /// <summary>The mask of the typed date (Mask.EditMask).</summary>
+        public string EditMask { get => Mask.EditMask; set => Mask.EditMask = value; }
+    }
+}
+
+namespace DevExpress.XtraEditors
+{
+    public enum WindowsFormsFontBehavior { Default, UseTahoma, UseSegoeUI, UseWindowsFont, UseControlFont }
+
+    public static partial class WindowsFormsSettings
+    {
+        public static DevExpress.Utils.DefaultBoolean AllowPixelScrolling { get; set; }
+        public static WindowsFormsFontBehavior FontBehavior { get; set; }
+        public static DevExpress.Utils.DefaultBoolean AllowAutoFilterConditionChange { get; set; }
+    }
+
+    public static partial class XtraMessageBox
+    {
+        /// <summary>Whether the box takes the application's skin; a Windows Forms message box has none.</summary>
+        public static bool AllowCustomLookAndFeel { get; set; }
+        public static DialogResult Show(string text, string caption, MessageBoxButtons buttons) => MessageBox.Show(text, caption, buttons);
+    }
+
+    public partial class XtraForm
+    {
+        /// <summary>Whether the caption shows the form's icon.</summary>
+        public FormIconOptions IconOptions => iconOptions ?? (iconOptions = new FormIconOptions(this));
+        FormIconOptions iconOptions;
+    }
+
+    public class FormIconOptions
+    {
+        readonly Form form;
+        internal FormIconOptions(Form form) { this.form = form; }
+        public bool ShowIcon { get => form.ShowIcon; set => form.ShowIcon = value; }
+        /// <summary>The icon, given as an image.</summary>
+        public Image Image
+        {
+            get => image;
+            set { image = value; if (value is Bitmap b) form.Icon = Icon.FromHandle(b.GetHicon()); }
+        }
+        Image image;
+    }
+}

@@ -150,7 +150,7 @@ namespace DevExpress.XtraEditors.Repository
     public enum ShowDropDown { Never, SingleClick, DoubleClick }
 
     /// <summary>A combo box's settings: Items and the SelectedIndexChanged event.</summary>
-    public class RepositoryItemComboBox : RepositoryItemPopupBase
+    public partial class RepositoryItemComboBox : RepositoryItemPopupBase
     {
         public ComboBoxItemCollection Items { get; } = new ComboBoxItemCollection();
         public int DropDownRows { get; set; } = 7;
@@ -194,7 +194,7 @@ namespace DevExpress.XtraEditors.Repository
         public override string FormatEditValue(object value) => Convert.ToString(value);
     }
 
-    public class RepositoryItemDateEdit : RepositoryItemPopupBase
+    public partial class RepositoryItemDateEdit : RepositoryItemPopupBase
     {
         public DateTime MinValue { get; set; }
         public DateTime MaxValue { get; set; }
@@ -265,7 +265,7 @@ namespace DevExpress.XtraEditors.Repository
 
     public class CheckBoxOptions { public CheckBoxStyle Style { get; set; } }
 
-    public class RepositoryItemPictureEdit : RepositoryItem
+    public partial class RepositoryItemPictureEdit : RepositoryItem
     {
         public PictureSizeMode SizeMode { get; set; }
         public bool ShowMenu { get; set; } = true;
@@ -273,7 +273,6 @@ namespace DevExpress.XtraEditors.Repository
         public ImageEditor.PictureStoreMode PictureStoreMode { get; set; }
     }
 
-    public enum PictureSizeMode { Clip, Stretch, Zoom, Squeeze, StretchHorizontal, StretchVertical }
 
     public class RepositoryItemBaseProgressBar : RepositoryItem
     {

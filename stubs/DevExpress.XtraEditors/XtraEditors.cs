@@ -6,18 +6,18 @@ using System.Windows.Forms;
 namespace DevExpress.XtraEditors
 {
     /// <summary>DevExpress's form: a Windows Forms form.</summary>
-    public class XtraForm : Form
+    public partial class XtraForm : Form
     {
     }
 
     /// <summary>The application-wide editor settings: no touch screen here, so touch mode stays off.</summary>
-    public static class WindowsFormsSettings
+    public static partial class WindowsFormsSettings
     {
         public static DevExpress.LookAndFeel.TouchUIMode TouchUIMode { get; set; } = DevExpress.LookAndFeel.TouchUIMode.False;
     }
 
 
-    public static class XtraMessageBox
+    public static partial class XtraMessageBox
     {
         public static DialogResult Show(string text) => MessageBox.Show(text);
         public static DialogResult Show(string text, string caption) => MessageBox.Show(text, caption);

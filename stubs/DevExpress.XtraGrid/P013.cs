@@ -49,3 +49,45 @@ namespace DevExpress.XtraEditors
         public bool Handled { get; set; }
     }
 }
+
+namespace DevExpress.XtraGrid
+{
+    public partial class GridControl
+    {
+        public bool ShowOnlyPredefinedDetails { get; set; }
+    }
+}
+
+namespace DevExpress.XtraGrid.Columns
+{
+    using DevExpress.XtraEditors.Repository;
+
+    public partial class GridColumn
+    {
+        RepositoryItem defaultEdit;
+        /// <summary>The column's editor: ColumnEdit, else the default one for the column's type (kept, so its settings last).</summary>
+        public RepositoryItem RealColumnEdit => ColumnEdit ?? defaultEdit ?? (defaultEdit =
+            ColumnType == typeof(DateTime) || ColumnType == typeof(DateTime?) ? new RepositoryItemDateEdit()
+            : ColumnType == typeof(bool) ? new RepositoryItemCheckEdit() : (RepositoryItem)new RepositoryItemTextEdit());
+    }
+}
+
+namespace DevExpress.XtraGrid.Views.Grid
+{
+    public partial class GridView
+    {
+        /// <summary>The field shown in a preview line under each row.</summary>
+        public string PreviewFieldName { get; set; } = "";
+        /// <summary>A row of an instant feedback source is loaded once shown; here every row is there at once.</summary>
+        public bool IsRowLoaded(int rowHandle) => IsValidRowHandle(rowHandle);
+        public void LoadRow(int rowHandle) { }
+        public void BeginSelection() { }
+        public void EndSelection() { }
+        public void ExportToXlsx(string path) => GridControl.ExportToXlsx(path);
+    }
+
+    public partial class GridOptionsView
+    {
+        public bool AutoCalcPreviewLineCount { get; set; }
+    }
+}

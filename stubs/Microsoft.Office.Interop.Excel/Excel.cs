@@ -28,7 +28,7 @@ namespace Microsoft.Office.Interop.Excel
         public void Activate() { }
     }
 
-    public class Workbooks : IEnumerable
+    public partial class Workbooks : IEnumerable
     {
         readonly Application application;
         internal readonly List<Workbook> list = new List<Workbook>();
