@@ -74,7 +74,13 @@ namespace DevExpress.Utils
         public ImageCollection(IContainer container) { container?.Add(this); }
         public ImageList.ImageCollection Images => list.Images;
         public Size ImageSize { get => list.ImageSize; set => list.ImageSize = value; }
-        public ImageCollectionStreamer ImageStream { get; set; }
+        /// <summary>The designer's images; where the art is missing, as many blank images as it names.</summary>
+        public ImageCollectionStreamer ImageStream
+        {
+            get => imageStream;
+            set { imageStream = value; while (list.Images.Count < (value?.BlankImages ?? 0)) list.Images.Add(new Bitmap(ImageSize.Width, ImageSize.Height)); }
+        }
+        ImageCollectionStreamer imageStream;
         public ImageList ImageList => list;
         readonly ImageList list = new ImageList { ColorDepth = ColorDepth.Depth32Bit };
         public void AddImage(Image image) => list.Images.Add(image);
@@ -85,7 +91,7 @@ namespace DevExpress.Utils
     }
 
     /// <summary>The designer's stream of a collection's images (none survive here).</summary>
-    public class ImageCollectionStreamer
+    public partial class ImageCollectionStreamer
     {
         public ImageCollectionStreamer(IComponent owner) { }
     }

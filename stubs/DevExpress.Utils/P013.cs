@@ -1,5 +1,5 @@
 // Stand-in for DevExpress.Utils, the members 013 (Postbuch) calls: SharedImageCollection (one image
-// collection that several forms of a program share), an image's alignment in a column header, text trimming.
+// collection that several forms of a program share), blank images for a collection whose art is missing, an image's alignment in a column header, text trimming.
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
@@ -19,6 +19,20 @@ namespace DevExpress.Utils
     public partial class ImageOptions
     {
         public StringAlignment Alignment { get; set; }
+    }
+
+    /// <summary>A form's .resx names the images of a collection whose art is missing by their count.</summary>
+    [TypeConverter(typeof(ImageCollectionStreamerConverter))]
+    public partial class ImageCollectionStreamer
+    {
+        internal int BlankImages { get; set; }
+    }
+
+    public class ImageCollectionStreamerConverter : TypeConverter
+    {
+        public override bool CanConvertFrom(ITypeDescriptorContext context, System.Type sourceType) => sourceType == typeof(string) || base.CanConvertFrom(context, sourceType);
+        public override object ConvertFrom(ITypeDescriptorContext context, System.Globalization.CultureInfo culture, object value) =>
+            value is string s ? new ImageCollectionStreamer(null) { BlankImages = int.Parse(s, culture) } : base.ConvertFrom(context, culture, value);
     }
 
     public enum Trimming { Default, None, Character, Word, EllipsisCharacter, EllipsisWord, EllipsisPath }
