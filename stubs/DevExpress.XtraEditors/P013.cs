@@ -4,6 +4,7 @@
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using DevExpress.XtraEditors.Repository;
 
@@ -13,7 +14,13 @@ namespace DevExpress.XtraEditors
     public class RichTextEdit : BaseEdit
     {
         protected override Control CreateInner() => new RichTextBox { ReadOnly = true, BorderStyle = System.Windows.Forms.BorderStyle.None };
-        protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemRichTextEdit();
+        /// <summary>The settings of the editor registered under this editor's type name (a user-made one), else the plain ones.</summary>
+        protected override RepositoryItem CreateRepositoryItem()
+        {
+            var info = Registrator.EditorRegistrationInfo.Default.Editors.FirstOrDefault(x => x.Name == EditorTypeName);
+            return info != null && typeof(RepositoryItemRichTextEdit).IsAssignableFrom(info.PropertiesType)
+                ? (RepositoryItem)Activator.CreateInstance(info.PropertiesType) : new RepositoryItemRichTextEdit();
+        }
 
         protected override void ShowValue()
         {
