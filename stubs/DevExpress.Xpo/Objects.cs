@@ -31,7 +31,7 @@ namespace DevExpress.Xpo
     public delegate void ObjectChangeEventHandler(object sender, ObjectChangeEventArgs e);
 
     [NonPersistent]
-    public abstract class XPBaseObject : IXPObject, INotifyPropertyChanged
+    public abstract partial class XPBaseObject : IXPObject, INotifyPropertyChanged
     {
         readonly Dictionary<string, XPBaseCollection> collections = new Dictionary<string, XPBaseCollection>();
         static readonly Dictionary<string, CriteriaOperator> aliases = new Dictionary<string, CriteriaOperator>();

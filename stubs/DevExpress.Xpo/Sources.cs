@@ -29,7 +29,7 @@ namespace DevExpress.Xpo
 
     /// <summary>The objects of ObjectType that fit FixedFilterCriteria, read through the session that ResolveSession gives
     /// (XpoDefault.Session when nobody answers); DismissSession hands that session back.</summary>
-    public class XPInstantFeedbackSource : Component, IListSource
+    public partial class XPInstantFeedbackSource : Component, IListSource
     {
         IList list;
         public XPInstantFeedbackSource() { }
@@ -70,7 +70,7 @@ namespace DevExpress.Xpo
         }
 
         /// <summary>Reads the objects again on the next GetList.</summary>
-        public void Refresh() { list = null; }
+        public void Refresh() { list = null; Refreshed?.Invoke(this, EventArgs.Empty); }
     }
 
     public class XPServerCollectionSource : Component, IListSource

@@ -54,7 +54,7 @@ namespace DevExpress.XtraGrid
         public object DataSource
         {
             get => dataSource;
-            set { dataSource = value; Refresh(); }
+            set { dataSource = value; WatchSource(value); Refresh(); }
         }
 
         public BaseView MainView

@@ -91,3 +91,23 @@ namespace DevExpress.XtraGrid.Views.Grid
         public bool AutoCalcPreviewLineCount { get; set; }
     }
 }
+
+namespace DevExpress.XtraGrid
+{
+    using DevExpress.Xpo;
+
+    public partial class GridControl
+    {
+        XPInstantFeedbackSource watched;
+
+        /// <summary>An instant feedback source that is refreshed shows its rows anew.</summary>
+        void WatchSource(object source)
+        {
+            if (watched != null) watched.Refreshed -= OnSourceRefreshed;
+            watched = source as XPInstantFeedbackSource;
+            if (watched != null) watched.Refreshed += OnSourceRefreshed;
+        }
+
+        void OnSourceRefreshed(object sender, EventArgs e) => Refresh();
+    }
+}
