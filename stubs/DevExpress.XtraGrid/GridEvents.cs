@@ -24,7 +24,7 @@ namespace DevExpress.XtraGrid
         public List<BaseView> ViewCollection { get; } = new List<BaseView>();
         public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
         public BaseView FocusedView => MainView;
-        public bool UseEmbeddedNavigator { get; set; }
+        public bool UseEmbeddedNavigator { get => navigatorStrip != null; set => ShowNavigator(value); }
         public string DataMember { get; set; } = "";
         public object MenuManager { get; set; }
         public LevelTree LevelTree { get; } = new LevelTree();

@@ -11,8 +11,8 @@ namespace DevExpress.XtraEditors
     {
         public event NavigatorButtonClickEventHandler ButtonClick;
 
-        /// <summary>Raises ButtonClick for an enabled, visible button; true when a handler handled it.</summary>
-        public bool DoClick(NavigatorButton button)
+        /// <summary>Raises ButtonClick for an enabled, visible button; true when a handler handled it (or the button is off).</summary>
+        internal bool DoClick(NavigatorButton button)
         {
             if (!button.Enabled || !button.Visible) return true;
             var e = new NavigatorButtonClickEventArgs(button);
@@ -109,5 +109,45 @@ namespace DevExpress.XtraGrid
         }
 
         void OnSourceRefreshed(object sender, EventArgs e) => Refresh();
+
+        System.Windows.Forms.ToolStrip navigatorStrip;
+
+        /// <summary>The embedded navigator: a strip of its buttons under the rows; a click not handled by ButtonClick
+        /// does the button's own work (Remove deletes the selected rows, the others move the focus).</summary>
+        void ShowNavigator(bool show)
+        {
+            if (show == (navigatorStrip != null)) return;
+            if (!show) { Controls.Remove(navigatorStrip); navigatorStrip = null; return; }
+            var b = EmbeddedNavigator.Buttons;
+            navigatorStrip = new System.Windows.Forms.ToolStrip { Dock = System.Windows.Forms.DockStyle.Bottom, GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden };
+            foreach (var (button, text) in new[] { (b.First, "|<"), (b.Prev, "<"), (b.Next, ">"), (b.Last, ">|"), (b.Append, "+"), (b.Remove, "-"), (b.EndEdit, "OK"), (b.CancelEdit, "X") })
+            {
+                var item = new System.Windows.Forms.ToolStripButton(text) { ToolTipText = button.Hint };
+                item.Click += (s, e) => { if (!EmbeddedNavigator.DoClick(button)) NavigatorDefault(button.ButtonType); };
+                navigatorStrip.Items.Add(item);
+            }
+            // the buttons' Visible and Enabled may change at any time: they are shown as they stand now and when the mouse comes
+            void Sync()
+            {
+                var buttons = new[] { b.First, b.Prev, b.Next, b.Last, b.Append, b.Remove, b.EndEdit, b.CancelEdit };
+                for (int i = 0; i < buttons.Length; i++) { navigatorStrip.Items[i].Visible = buttons[i].Visible; navigatorStrip.Items[i].Enabled = buttons[i].Enabled; }
+            }
+            Sync();
+            navigatorStrip.MouseEnter += (s, e) => Sync();
+            Controls.Add(navigatorStrip);
+        }
+
+        void NavigatorDefault(DevExpress.XtraEditors.NavigatorButtonType type)
+        {
+            if (!(MainView is DevExpress.XtraGrid.Views.Base.ColumnView view)) return;
+            switch (type)
+            {
+                case DevExpress.XtraEditors.NavigatorButtonType.Remove: view.DeleteSelectedRows(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.First: view.FocusedRowHandle = 0; break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Prev: view.FocusedRowHandle = Math.Max(0, view.FocusedRowHandle - 1); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Next: view.FocusedRowHandle = view.FocusedRowHandle + 1; break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Last: view.FocusedRowHandle = view.RowCount - 1; break;
+            }
+        }
     }
 }
