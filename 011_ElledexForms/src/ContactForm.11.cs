@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
 using Microsoft.VisualBasic.CompilerServices;
@@ -28,7 +29,7 @@ namespace Elledex.Forms
                 // The flag is cleared before the details are shown, so a later Validated does not
                 // parse the same text again.
                 flagOtherAddressShown = false;
-                ShowAddressDetails(ContactItem.MailingAddressSelection.OtherAddress);
+                ShowAddressDetails(Elledex.Core.Items.ContactItem.MailingAddressSelection.Other);
             }
             else if (ButtonEditOtherAdress.Text.IsEmptyOrWhiteSpace() && !ButtonEditOtherAdress.ToolTip.IsEmptyOrWhiteSpace())
                 ContactItem.OtherAddress.Clear();

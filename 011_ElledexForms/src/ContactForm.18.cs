@@ -1,8 +1,9 @@
+using PGK.Extensions;
 using DevExpress.Snap.API.Data;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Ribbon;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Microsoft.VisualBasic.CompilerServices;
 using PostSharp.Patterns.Diagnostics;
 using System;
@@ -16,7 +17,6 @@ using System.Threading;
 using System.Threading.Tasks;
 using DevExpress.XtraEditors;
 using DevExpress.Utils;
-using AxWMPLib;
 using Elledex.Transfer;
 using Outlook = Microsoft.Office.Interop.Outlook;
 
@@ -47,7 +47,7 @@ public partial class ContactForm
                     }
 
                     oitem = (Outlook.ContactItem)OutlookInstance.Session.GetItemFromID(EntryID, Type.Missing);
-                    oitem.AddCertificateToContactItem(dlg.FileName);
+                    ContactExtensions.AddCertificateToContactItem(oitem, dlg.FileName);
                     oitem.Save();
                 }
             }
@@ -108,7 +108,7 @@ public partial class ContactForm
             // error here.
             _ = Task.Factory.StartNewDelayed(5000, () =>
             {
-                StartSpellcheckerDelayed();
+                RefreshSpellcheckerState();
             }, spellcheckerCTS.Token).IgnoreExceptions();
         }
     }

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Collections.Generic;
@@ -7,12 +8,10 @@ using System.Reactive.Disposables;
 using System.Reactive.Linq;
 using PostSharp;
 using PostSharp.Patterns.Diagnostics;
-using PostSharp.Patterns.Diagnostics.Contexts;
-using PostSharp.Patterns.Diagnostics.RecordBuilders;
-using PostSharp.Reflection;
 using Elledex;
 using Elledex.Core;
-using Elledex.Core.Configuration.Config;
+using Elledex.Core.Configuration;
+using static Elledex.Core.Configuration.Config;
 using OutlookData = Elledex.Core.Configuration.Config.OutlookConfig;
 using Elledex.Core.Items;
 using Elledex.SearchEngine;
@@ -66,7 +65,7 @@ namespace Elledex.Forms
             {
                 if (ContactItem.CanDelete && !Common.IsDocFolderOffline)
                 {
-                    IEnumerable<OutlookData.OLFolderConfig> workingFolders = Common.OIConfig.GetWorkingContactFolders().Take(1).Concat(Common.OIConfig.GetWorkingContactFolders().Skip(1).OrderBy(x => x.Name));
+                    IEnumerable<OutlookData.OLFolderConfig> workingFolders = Common.OIConfig.GetWorkingContactFolders().Take(1).Concat(Common.OIConfig.GetWorkingContactFolders().Skip(1).OrderBy(x => x.FolderDisplayName));
                     if (workingFolders.Count() > 1)
                     {
                         RibbonPageGroupMoveActivity.Visible = true;

@@ -26,13 +26,13 @@ using Elledex.Core;
 using static Elledex.Core.Common;
 using Elledex.Core.Configuration;
 using View = Elledex.Core.Configuration.Views.View;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Core.Items;
 using Elledex.Enums;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using Elledex.Forms.My;
-using PGK.Extensions.StringExtensions;
+using static PGK.Extensions.StringExtensions;
 using static Elledex.Forms.ViewsForm;
 
 namespace Elledex.Forms
@@ -115,7 +115,7 @@ namespace Elledex.Forms
 					GridViewMain.OptionsFilter.FilterEditorUseMenuForOperandsAndOperators = false;
 					GridViewMain.Columns.ForEach(c =>
 					{
-						if (c.ColumnEdit is RepositoryItemMemoExEdit && c.FieldName!=nameof(ContactItem.BPNotes))
+						if (c.ColumnEdit is RepositoryItemMemoExEdit && c.FieldName!=nameof(ContactItem.Body))
 							c.ColumnEdit.Name = "ColumnEdit" + c.FieldName;
 					});
 					GridViewMain.LoadRowAppearance();
@@ -254,11 +254,11 @@ namespace Elledex.Forms
 
 					group.ItemLinks.SortByCaption();
 					viewLst.Save();
-					if (viewLst.ViewPath.Contains(LocalWorkingPath) && APIOI.APITyp == APIOI.Typ.APICORE)
+					if (viewLst.ViewPath.Contains(LocalWorkingPath) && APIOI.APITyp == APIOI.ApiKind.API)
 					{
 						try
 						{
-							var result = APIOI.MoveToAPI(viewPath: viewLst.ViewPath, aPIFilePath: "{0}{1}{2}".FormatWith(OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("/") + 1), "Views", viewLst.ViewPath.Substring(viewLst.ViewPath.LastIndexOf("\\"))));
+							var result = APIOI.MoveToAPI(source: viewLst.ViewPath, destination: "{0}{1}{2}".FormatWith(OIConfig.ConfigPath.Substring(0, OIConfig.ConfigPath.LastIndexOf("/") + 1), "Views", viewLst.ViewPath.Substring(viewLst.ViewPath.LastIndexOf("\\"))));
 							if (!result.Succsess)
 							{
 								Interaction.MsgBox(result.Errormsg);

@@ -19,7 +19,7 @@ using DevExpress.Utils.Extensions;
 using DevExpress.Xpo.DB;
 using Elledex.Core;
 using Elledex.Core.Configuration;
-using Elledex.Core.Configuration.Views;
+using static Elledex.Core.Configuration.Views;
 using Elledex.Core.Items;
 using Elledex.Forms;
 using Elledex.Enums;
@@ -56,7 +56,7 @@ private void CheckContactIDsEmpty()
         // the background check does not reach it.
         try
         {
-            Observable.Start(() => ApiSchema.PrüfeWereDocULete(Core.APIOI.ActiveSchema)).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe((IEnumerable<string> output) => Core.MiscellaneousExtension.ShowMsgBox(output, this));
+            Observable.Start(() => ApiSchema.PrüfeWereDocULete(Core.APIOI.ActiveSchema)).ObserveOn(this.GetCurrentSynchronizationContext()).Subscribe((IEnumerable<string> output) => PGK.Extensions.MiscellaneousExtension.ShowMsgBox(output, this));
         }
         catch (Exception ex)
         {

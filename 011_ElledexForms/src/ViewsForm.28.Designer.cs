@@ -73,7 +73,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Elledex.Core.MiscellaneousExtension.Save(ex);
+                PGK.Extensions.MiscellaneousExtension.Save(ex);
                 result = "";
             }
 
@@ -121,7 +121,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Core.MiscellaneousExtension.Show(ex);
+                PGK.Extensions.MiscellaneousExtension.Show(ex);
             }
             finally
             {

@@ -19,7 +19,7 @@ using DevExpress.XtraTab;
 using DevExpress.XtraTreeList;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
@@ -41,6 +41,7 @@ namespace Elledex.Forms
             try
             {
                 OnStyleChanged(EventArgs.Empty);
+                selection = new GridCheckMarksSelection(GridViewMain);
                 LadeRibbon();
                 LadeCbos();
                 Utils.LoadGridLookUpEditView(RibbonControl1.RepositoryItems);
@@ -92,7 +93,7 @@ namespace Elledex.Forms
                 // up only when the panel stays visible.
                 if (DockPanelSearch.IsNotNull())
                 {
-                    if (!Common.OIConfig.SearchAutoIndexDocFolders && !Common.OIConfig.SearchRemote && Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.KEINEINDEX && !APIOI.SearchIsActive)
+                    if (!Common.OIConfig.SearchAutoIndexDocFolders && !Common.OIConfig.SearchRemote && Common.OIConfigUser.SearchSettingsIndex == Elledex.Core.Configuration.UserConfig.SearchSettings.GlobalSettings && !APIOI.SearchIsActive)
                     {
                         DockPanelSearch.Visibility = DockVisibility.Hidden;
                     }
@@ -173,7 +174,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 Exception ex1 = ex;
-                ex1.ShowError(showDetails: true);
+                ex1.ShowError(true);
             }
         }
 
