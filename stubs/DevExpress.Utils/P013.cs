@@ -19,6 +19,8 @@ namespace DevExpress.Utils
     public partial class ImageOptions
     {
         public StringAlignment Alignment { get; set; }
+        /// <summary>Whether a form's caption shows its icon (a form's IconOptions).</summary>
+        public bool ShowIcon { get; set; } = true;
     }
 
     /// <summary>A form's .resx names the images of a collection whose art is missing by their count.</summary>

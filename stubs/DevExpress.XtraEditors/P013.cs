@@ -148,24 +148,4 @@ namespace DevExpress.XtraEditors
         public static DialogResult Show(string text, string caption, MessageBoxButtons buttons) => MessageBox.Show(text, caption, buttons);
     }
 
-    public partial class XtraForm
-    {
-        /// <summary>Whether the caption shows the form's icon.</summary>
-        public FormIconOptions IconOptions => iconOptions ?? (iconOptions = new FormIconOptions(this));
-        FormIconOptions iconOptions;
-    }
-
-    public class FormIconOptions
-    {
-        readonly Form form;
-        internal FormIconOptions(Form form) { this.form = form; }
-        public bool ShowIcon { get => form.ShowIcon; set => form.ShowIcon = value; }
-        /// <summary>The icon, given as an image.</summary>
-        public Image Image
-        {
-            get => image;
-            set { image = value; if (value is Bitmap b) form.Icon = Icon.FromHandle(b.GetHicon()); }
-        }
-        Image image;
-    }
 }
