@@ -37,7 +37,13 @@ namespace Elledex.Core
 
             Address,
 
-            Sender
+            Sender,
+
+            OurUserName,
+
+            NextInvoiceSheetID,
+
+            AttachmentFileNamePrefix
         }
 
         public enum ReportCreationTyp
@@ -55,7 +61,11 @@ namespace Elledex.Core
 
             Rechnung,
 
-            Stundennachweis
+            Stundennachweis,
+
+            EasyInvoice,
+
+            Log
         }
         #endregion
 

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using DevExpress.XtraBars;
 
@@ -42,7 +43,7 @@ namespace Elledex.Forms
             }
             catch (Exception exc)
             {
-                Core.MiscellaneousExtension.Show(exc, "");
+                PGK.Extensions.MiscellaneousExtension.Show(exc, "");
             }
         }
 

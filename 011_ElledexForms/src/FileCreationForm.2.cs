@@ -1,10 +1,11 @@
+using PGK.Extensions;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 using DevExpress.XtraEditors;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 
 namespace Elledex.Forms
 {

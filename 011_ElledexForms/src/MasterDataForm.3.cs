@@ -242,7 +242,7 @@ namespace Elledex.Forms
                 filllCbo(PublicFormDesignTaskPath, this.RepositoryItemComboBoxTaskViewXMLFileNames, "*.xml", "Dashboard;Touch");
 
                 string fileExtensions = "";
-                Common.ExtensionsPictures.ForEach(f => fileExtensions += f + "*.png;*.jpg;*.emf;");
+                Common.ExtensionsPictures.ForEach(f => fileExtensions += f + ";");
                 filllCbo(PublicSignaturePath, this.RepositoryItemComboBoxSignature, fileExtensions, "");
                 filllCbo(PublicPicturesPath, this.RepositoryItemComboBoxPicture, fileExtensions, "");
 
@@ -258,7 +258,7 @@ namespace Elledex.Forms
                             btn.Glyph = Properties.Resources.filter_16x16;
                             this.RibbonControl.Items.AddRange(new BarItem[] { btn });
                             var bgiAdr = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
-                            bgiAdr.Caption = "XMLFilter";
+                            bgiAdr.Text = "XMLFilter";
                             bgiAdr.ItemLinks.Add(btn);
                             var pag = RibbonControl.Pages["pageSettings"];
                             pag.Groups.Add(bgiAdr);

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Diagnostics;
 using System.IO;
@@ -77,6 +78,7 @@ namespace Elledex.Forms
                 var userData = Path.Combine(Path.GetTempPath(), "Elledex-WV2");
                 var env = await CoreWebView2Environment.CreateAsync(null, userData);
                 await WebView21.EnsureCoreWebView2Async(env);
+                webViewCore = WebView21.CoreWebView2;
             }
 
           

@@ -150,7 +150,7 @@ namespace DevExpress.XtraEditors.Repository
     public enum ShowDropDown { Never, SingleClick, DoubleClick }
 
     /// <summary>A combo box's settings: Items and the SelectedIndexChanged event.</summary>
-    public class RepositoryItemComboBox : RepositoryItemPopupBase
+    public partial class RepositoryItemComboBox : RepositoryItemPopupBase
     {
         public ComboBoxItemCollection Items { get; } = new ComboBoxItemCollection();
         public int DropDownRows { get; set; } = 7;
@@ -194,7 +194,7 @@ namespace DevExpress.XtraEditors.Repository
         public override string FormatEditValue(object value) => Convert.ToString(value);
     }
 
-    public class RepositoryItemDateEdit : RepositoryItemPopupBase
+    public partial class RepositoryItemDateEdit : RepositoryItemPopupBase
     {
         public DateTime MinValue { get; set; }
         public DateTime MaxValue { get; set; }
@@ -265,7 +265,7 @@ namespace DevExpress.XtraEditors.Repository
 
     public class CheckBoxOptions { public CheckBoxStyle Style { get; set; } }
 
-    public class RepositoryItemPictureEdit : RepositoryItem
+    public partial class RepositoryItemPictureEdit : RepositoryItem
     {
         public PictureSizeMode SizeMode { get; set; }
         public bool ShowMenu { get; set; } = true;
@@ -273,7 +273,6 @@ namespace DevExpress.XtraEditors.Repository
         public ImageEditor.PictureStoreMode PictureStoreMode { get; set; }
     }
 
-    public enum PictureSizeMode { Clip, Stretch, Zoom, Squeeze, StretchHorizontal, StretchVertical }
 
     public class RepositoryItemBaseProgressBar : RepositoryItem
     {
@@ -349,7 +348,7 @@ namespace DevExpress.XtraEditors.Repository
         public event OpenLinkEventHandler OpenLink;
     }
 
-    public class RepositoryItemColorPickEdit : RepositoryItemPopupBase
+    public partial class RepositoryItemColorPickEdit : RepositoryItemPopupBase
     {
         public bool ShowSystemColors { get; set; } = true;
         public override string FormatEditValue(object value) => value is Color c ? c.Name : base.FormatEditValue(value);
@@ -361,7 +360,7 @@ namespace DevExpress.XtraEditors.Repository
         public int Columns { get; set; }
     }
 
-    public class RepositoryItemRichTextEdit : RepositoryItem
+    public partial class RepositoryItemRichTextEdit : RepositoryItem
     {
         public RichTextEditDocumentFormat DocumentFormat { get; set; }
         public object CustomHeight { get; set; }
@@ -491,7 +490,7 @@ namespace DevExpress.XtraEditors.Controls
     }
 
     /// <summary>An image combo box's items, kept in the combo box's own item list.</summary>
-    public class ImageComboBoxItemCollection : IEnumerable<ImageComboBoxItem>
+    public partial class ImageComboBoxItemCollection : IEnumerable<ImageComboBoxItem>
     {
         readonly ComboBoxItemCollection items;
         internal ImageComboBoxItemCollection(ComboBoxItemCollection items) { this.items = items; }
@@ -557,7 +556,7 @@ namespace DevExpress.XtraEditors.Controls
 
     public class RadioGroupItemCollection : List<RadioGroupItem> { }
 
-    public class ImageListBoxItem
+    public partial class ImageListBoxItem
     {
         public ImageListBoxItem() { }
         public ImageListBoxItem(object value) { Value = value; }
@@ -574,7 +573,7 @@ namespace DevExpress.XtraEditors.Controls
     public class ImageListBoxItemImageOptions : ImageOptions { }
 
     /// <summary>A lookup column: the field shown in the list.</summary>
-    public class LookUpColumnInfo
+    public partial class LookUpColumnInfo
     {
         public LookUpColumnInfo() { }
         public LookUpColumnInfo(string fieldName) { FieldName = fieldName; }
