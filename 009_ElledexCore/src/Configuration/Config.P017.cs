@@ -4,11 +4,6 @@ namespace Elledex.Core.Configuration
     {
         public partial class DocumentConfig
         {
-            /// <summary>Settings of the document options that 017's editor binds (Vorgang tab); only the editor reads them.</summary>
-            public bool RefreshIndex { get; set; }
-            public bool DocSubjectShowDialog { get; set; }
-            public bool DocNameShowDialog { get; set; }
-
             public partial class IndexConfig
             {
                 /// <summary>Above 0: the index goes into the subject of a filed mail (017's editor sets 1 or 0).</summary>
