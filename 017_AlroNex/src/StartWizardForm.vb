@@ -81,6 +81,13 @@ Public Class StartWizardForm
             Dim config As New Config()
             config.ConfigPath = configPath
             config.MasterDataPath = masterDataPath
+            ' The editor's address tab writes eight address fields and four user fields (Settings.Save).
+            For i As Integer = 1 To 8
+                config.AdrFeld.AdrFeldBez.Add(New Config.AdrFeldBezAndUser.AdrFeldConfig With {.Index = i, .Name = ""})
+            Next
+            For i As Integer = 1 To 4
+                config.AdrFeld.AdrUser.Add(New Config.AdrFeldBezAndUser.AdrFeldConfig With {.Index = i, .Name = ""})
+            Next
             config.Save(configPath)
         End If
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")

@@ -41,7 +41,8 @@ Public Class AlroNexTests
     End Sub
 
     ' Job: MainForm loads the configuration the registry names (as the wizard left it); a setting changed
-    ' there (a member of a part of the config, bound by BindConfigMembers) is saved and read back by 009.
+    ' there (a member of a part of the config, bound by BindConfigMembers) is saved by "Datei > Speichern"
+    ' and read back by 009. A save that finds a required field empty shows a message box (the run then waits).
     <Fact>
     Public Sub MainForm_ChangedSettingIsSavedAndReadBack()
         Dim old As Object
@@ -56,9 +57,10 @@ Public Class AlroNexTests
                 frm.TabCtrl.SelectedTab = frm.pVorgang ' the user opens the tab that holds the box
                 System.Windows.Forms.Application.DoEvents()
                 frm.chkLinux.Checked = True
+                frm.txtVorwahl.Text = "49"
                 frm.txtEMailSupport.Text = "support@example.org"
-                Assert.Equal(configPath, Elledex.Core.Common.OIConfig.ConfigPath)
-                Elledex.Core.Common.OIConfig.Save()
+                FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath)) ' the fields "Speichern" requires
+                frm.SpeichernToolStripMenuItem.PerformClick()
             End Using
             Dim loaded = Config.Load(configPath)
             Assert.Equal("support@example.org", loaded.SupportMailAdresse)
@@ -68,6 +70,13 @@ Public Class AlroNexTests
                 If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
             End Using
         End Try
+    End Sub
+
+    Private Shared Sub FillEmptyBoxes(controls As System.Windows.Forms.Control.ControlCollection, text As String)
+        For Each c As System.Windows.Forms.Control In controls
+            If TypeOf c Is System.Windows.Forms.TextBox AndAlso c.Name <> "" AndAlso c.Enabled AndAlso c.Text.Trim() = "" Then c.Text = text
+            FillEmptyBoxes(c.Controls, text)
+        Next
     End Sub
 
     ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.
