@@ -106,34 +106,45 @@ namespace Elledex.Forms
 
     }
 
-        private async void LoadTemplates() 
+        /// <summary>
+        /// Lists the mail-merge templates, the Snap documents (.snx) in the templates folder
+        /// "Serienmail" that the insert dialog opens, as buttons of MailMergeMenu; a click loads the
+        /// template into the editor.
+        /// </summary>
+        private void LoadTemplates() 
         {
 
-            List<Workdocument> docs = null;
+            List<string> docs = null;
             if (docs is null)
             {
-                docs = (await Root.Workdocuments.FindAllByCategoryAsync("Serienvorlage")).ToList();
+                var folder = Path.Combine(Core.Common.OIConfig.Documents.TemplatePath ?? "", "Serienmail");
+                docs = Directory.Exists(folder) ? Directory.GetFiles(folder, "*.snx").OrderBy(f => f).ToList() : new List<string>();
             }
 
             // Disposes earlier template buttons so that loading again does not show them twice.
-            foreach (PrototypeBarItem item in MailMergeMenu.Manager.Items)
+            foreach (BarItemLink link in MailMergeMenu.ItemLinks.ToList())
             {
-                item.Dispose();
+                link.Item.Dispose();
             }
+            MailMergeMenu.ItemLinks.Clear();
 
             foreach (var doc in docs)
             {
-                var item = CreateTemplateButton(this.DefaultBarManager1, doc, FileOpenItem1_ItemClick);
-                MailMergeMenu.Manager.Items.Add(item);
-                // Links the item into the menu; adding it to the manager alone does not place it
-                // there.
-                MailMergeMenu.LinksPersistInfo.AddRange(new LinkPersistInfo[] { new LinkPersistInfo(item) });
+                var item = CreateTemplateButton(doc, FileOpenItem1_ItemClick);
+                // Links the item into the menu; creating it alone does not place it there.
+                MailMergeMenu.AddItem(item);
 
             }
 
-            MailMergeMenu.Manager.FormatRibbon();
-
     }
+
+        /// <summary>A menu button for one template: its file name as caption, its path as Tag.</summary>
+        private static BarButtonItem CreateTemplateButton(string path, ItemClickEventHandler handler)
+        {
+            var item = new BarButtonItem { Caption = Path.GetFileNameWithoutExtension(path), Tag = path };
+            item.ItemClick += handler;
+            return item;
+        }
 
 
         private void FileOpenItem1_ItemClick(object sender, ItemClickEventArgs e)
@@ -142,7 +153,7 @@ namespace Elledex.Forms
             // SnapControl1_DocumentLoaded uses it as the merge filter, so the letter covers the
             // contacts shown in the grid.
             currFilter = GridView1.ActiveFilterString;
-         
+            LoadDocumentFromBar(e.Item);
         }
 
 

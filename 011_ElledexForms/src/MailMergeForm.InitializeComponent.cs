@@ -18,6 +18,8 @@ namespace Elledex.Forms
         internal virtual DevExpress.Snap.SnapControl SnapControl1 { get; set; }
         internal virtual DevExpress.XtraEditors.MRUEdit SubjectMRUEdit { get; set; }
         internal virtual DevExpress.XtraEditors.MRUEdit TestEmailAddressMRUEdit { get; set; }
+        /// <summary>The menu of mail-merge templates that LoadTemplates fills.</summary>
+        internal virtual DevExpress.XtraBars.BarSubItem MailMergeMenu { get; set; }
 
         private void InitializeComponent()
         {
@@ -100,6 +102,7 @@ namespace Elledex.Forms
             SnapControl1 = new DevExpress.Snap.SnapControl();
             SubjectMRUEdit = new DevExpress.XtraEditors.MRUEdit();
             TestEmailAddressMRUEdit = new DevExpress.XtraEditors.MRUEdit();
+            MailMergeMenu = new DevExpress.XtraBars.BarSubItem { Caption = "Serienvorlagen" };
 
             SnapDockManager1.Form = this;
             FieldListDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
@@ -143,7 +146,20 @@ namespace Elledex.Forms
             GridView1.Columns.Add(colIndex1);
             colIndex1.FieldName = "Index";
             colIndex1.Visible = true;
+            // The form's own buttons in one ribbon page above the editor.
+            BarButtonItemStartMailMerge.Caption = "Serienmail senden";
+            BarButtonItemStartMailMergeDocument.Caption = "Seriendokument erstellen";
+            BarButtonItemInsertDokument.Caption = "Dokument einfügen";
+            BarButtonItemAddStandardsignatur.Caption = "Standardsignatur";
+            BarButtonItemExportList.Caption = "Liste exportieren";
+            var mailMergeGroup = new DevExpress.XtraBars.Ribbon.RibbonPageGroup("Serienbrief");
+            mailMergeGroup.ItemLinks.AddRange(new DevExpress.XtraBars.BarItem[] { BarButtonItemStartMailMerge, BarButtonItemStartMailMergeDocument, MailMergeMenu, BarButtonItemInsertDokument, BarButtonItemAddStandardsignatur, BarButtonItemExportList, BarStaticItemCount });
+            var mailMergePage = new DevExpress.XtraBars.Ribbon.RibbonPage { Text = "Serienbrief" };
+            mailMergePage.Groups.Add(mailMergeGroup);
+            var mailMergeRibbon = new DevExpress.XtraBars.Ribbon.RibbonControl { Dock = System.Windows.Forms.DockStyle.Top };
+            mailMergeRibbon.Pages.Add(mailMergePage);
             Controls.Add(SnapControl1);
+            Controls.Add(mailMergeRibbon);
             SnapControl1.Dock = System.Windows.Forms.DockStyle.Fill;
             DockPanel1_Container.Controls.Add(GridControl1);
             GridControl1.Dock = System.Windows.Forms.DockStyle.Fill;

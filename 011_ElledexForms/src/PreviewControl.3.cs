@@ -112,7 +112,7 @@ namespace Elledex.Forms
             {
                 RichEditControl1.Text = txt ?? "";
                 RichEditControl1.ActiveViewType = RichEditViewType.Simple;
-                RichEditControl1.ActiveView.Cast<SimpleView>().WordWrap = true;
+                RichEditControl1.ActiveView.CastTo<SimpleView>().WordWrap = true;
               
                 ShowRichEdit();
             }
@@ -126,7 +126,7 @@ namespace Elledex.Forms
             try
             {
                 RichEditControl1.ActiveViewType = RichEditViewType.Simple;
-                RichEditControl1.ActiveView.Cast<SimpleView>().WordWrap = true;
+                RichEditControl1.ActiveView.CastTo<SimpleView>().WordWrap = true;
                 RichEditControl1.HtmlText = html;
                 ShowRichEdit();
             }

@@ -37,7 +37,7 @@ public partial class PreviewControl
 
             // The view type must be set to Simple first, because the active view is cast to
             // SimpleView here.
-            RichEditControl1.ActiveView.Cast<SimpleView>().WordWrap = true;
+            RichEditControl1.ActiveView.CastTo<SimpleView>().WordWrap = true;
 
             ShowRichEdit();
         }

@@ -48,9 +48,9 @@ public partial class PreviewControl : XtraUserControl
             if (!((DXSubMenuItem)e.PopupMenu).Items.Contains(btnPictureEdit))
             {
                 ((DXSubMenuItem)e.PopupMenu).Items.Add(btnPictureEdit);
-                ((ImageCollectionImageOptions)HeaderButton.ImageOptions).ImageUri = "Edit;Size16x16";
+                HeaderButton.ImageOptions.ImageUri.Uri = "Edit;Size16x16";
             }
-            ((BaseButton)HeaderButton).Visible = true;
+            HeaderButton.Visible = true;
         }
         catch (Exception projectError)
         {
@@ -70,9 +70,9 @@ public partial class PreviewControl : XtraUserControl
     {
         try
         {
-            if (((ImageEditorDialogClosedEventAgrs)e).IsImageModified)
+            if (e.IsImageModified)
             {
-                ((ImageEditorDialogClosedEventAgrs)e).Image.Save(FilePath);
+                e.Image.Save(FilePath);
             }
         }
         catch (Exception projectError)

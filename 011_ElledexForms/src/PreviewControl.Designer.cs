@@ -66,11 +66,11 @@ public partial class PreviewControl : DevExpress.XtraEditors.XtraUserControl
 
                     void OnDockPanelCustomButtonClick(object buttonSender, DevExpress.XtraBars.Docking2010.ButtonEventArgs buttonArgs)
                     {
-                        if (buttonArgs.Button.Properties.ToolTip.ToClassicalList().Exists(entry => entry == LocalizationStrings.Save))
+                        if (ReferenceEquals(buttonArgs.Button, btn))
                             parentForm.SaveFileTransaction("");
                     }
                 
-                    btn.ImageOptions.ImageUri = "Save;Size16x16";
+                    btn.ImageOptions.ImageUri.Uri = "Save;Size16x16";
                 }
             }
         }

@@ -250,7 +250,7 @@ namespace DevExpress.Snap.Core.Native.Data
 {
     /// <summary>A field dragged from the field list: its name and path.</summary>
     [Serializable]
-    public class SNDataInfo
+    public partial class SNDataInfo
     {
         public SNDataInfo() { }
         public SNDataInfo(string displayName) { DisplayName = displayName; }

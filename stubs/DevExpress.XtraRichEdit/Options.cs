@@ -66,7 +66,7 @@ namespace DevExpress.XtraRichEdit
         public bool AllowDisplayLineNumbers { get; set; }
     }
 
-    public class SimpleView : RichEditView
+    public partial class SimpleView : RichEditView
     {
     }
 
