@@ -14,6 +14,7 @@ using System.Data;
 using System.IO;
 using System.Linq;
 using Outlook = Microsoft.Office.Interop.Outlook;
+using OutlookHelper = Elledex.Core.OutlookHelper.OutlookController;
 
 namespace Elledex.Forms
 {
@@ -64,7 +65,7 @@ namespace Elledex.Forms
 						this.RunInUIThread(delegate()
 						{
 							IList<Outlook.AppointmentItem> list = null;
-							IList<Outlook.Appointment> list2 = null;
+							IList<Redemption.RDOAppointmentItem> list2 = null;
 							// The first call passes no appointment list and reads AppointmentItem
 							// objects only.
 							OutlookHelper.GetCalendarItems(ref list, ref list2, true);
@@ -104,12 +105,12 @@ namespace Elledex.Forms
 								// with list reset and an empty Appointment list, and that list is
 								// searched instead.
 								list = null;
-								list2 = new List<Outlook.Appointment>();
+								list2 = new List<Redemption.RDOAppointmentItem>();
 								OutlookHelper.GetCalendarItems(ref list, ref list2, true);
 								bool flag7 = list2 != null;
 								if (flag7)
 								{
-									foreach (Outlook.Appointment appointment2 in list2)
+									foreach (Redemption.RDOAppointmentItem appointment2 in list2)
 									{
 										bool flag8 = appointment2.EntryID != entryIDAppointment;
 										if (!flag8)
