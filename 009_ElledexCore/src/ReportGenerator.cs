@@ -61,7 +61,11 @@ namespace Elledex.Core
 
             Rechnung,
 
-            Stundennachweis
+            Stundennachweis,
+
+            EasyInvoice,
+
+            Log
         }
         #endregion
 
