@@ -8,7 +8,7 @@ using MailStore;
 namespace Microsoft.Office.Interop.Outlook
 {
     [ProgId("Outlook.Application")]
-    public class Application
+    public partial class Application
     {
         public NameSpace Session => session ?? (session = new NameSpace(this));
         NameSpace session;

@@ -162,7 +162,7 @@ namespace Microsoft.Office.Interop.Outlook
         public bool Complete { get => Get("Complete", false); set => Set("Complete", value); }
     }
 
-    public class AppointmentItem : OutlookItem
+    public partial class AppointmentItem : OutlookItem
     {
         internal AppointmentItem(StoreItem item) : base(item) { }
         public DateTime Start { get => Get("Start", DateTime.Now); set => Set("Start", value); }
@@ -193,31 +193,31 @@ namespace Microsoft.Office.Interop.Outlook
         public void DeleteProperty(string schemaName) => PropertyTags.Write(item, schemaName, null);
     }
 
-    public class UserProperties : IEnumerable
+    public partial class UserProperties : IEnumerable
     {
         readonly StoreItem item;
         internal UserProperties(StoreItem item) { this.item = item; }
         public int Count => item.UserProperties.Count;
         public UserProperty this[object index] =>
-            new UserProperty(index is string n ? item.FindUserProperty(n) : item.UserProperties[Convert.ToInt32(index) - 1]);
+            new UserProperty(index is string n ? item.FindUserProperty(n) : item.UserProperties[Convert.ToInt32(index) - 1]) { changed = changed };
         public UserProperty Find(string name, object custom = null)
         {
             var p = item.FindUserProperty(name);
-            return p == null ? null : new UserProperty(p);
+            return p == null ? null : new UserProperty(p) { changed = changed };
         }
         public UserProperty Add(string name, OlUserPropertyType type, object addToFolderFields = null, object displayFormat = null) =>
-            new UserProperty(item.AddUserProperty(name, (int)type));
+            new UserProperty(item.AddUserProperty(name, (int)type)) { changed = changed };
         public void Remove(int index) => item.UserProperties.RemoveAt(index - 1);
         public IEnumerator GetEnumerator() => item.UserProperties.Select(p => new UserProperty(p)).GetEnumerator();
     }
 
-    public class UserProperty
+    public partial class UserProperty
     {
         readonly StoreItem.UserProp prop;
         internal UserProperty(StoreItem.UserProp prop) { this.prop = prop; }
         public string Name => prop.Name;
         public OlUserPropertyType Type => (OlUserPropertyType)prop.Type;
-        public object Value { get => prop.Value; set => prop.Value = value; }
+        public object Value { get => prop.Value; set { prop.Value = value; changed?.Invoke(Name); } }
     }
 
     public class Recipients : IEnumerable
