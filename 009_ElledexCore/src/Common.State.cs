@@ -110,11 +110,12 @@ namespace Elledex.Core
         #region Local and public folders
 
         /// <summary>The user's own working folder: %LOCALAPPDATA%\Outlook Elledex.</summary>
-        public static string LocalWorkingPath => Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Outlook Elledex");
-        public static string LocalCachePath => GetLocalPath("Cache");
+        public static string LocalWorkingPath { get; set; } = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Outlook Elledex");
+        public static string LocalCachePath { get => localCachePath ?? GetLocalPath("Cache"); set => localCachePath = value; }
+        static string localCachePath, localUserConfigPath;
         /// <summary>The local copy of the global configuration.</summary>
         public static string LocalConfigPath => GetLocalPath("Outlook Elledex Config.xml");
-        public static string LocalUserConfigPath => GetLocalPath("UserConfig.xml");
+        public static string LocalUserConfigPath { get => localUserConfigPath ?? GetLocalPath("UserConfig.xml"); set => localUserConfigPath = value; }
         public static string LocalReportsPath => GetLocalPath("Reports");
         public static string LocalReportsPathAppointments => Path.Combine(LocalReportsPath, "Appointments");
         public static string LocalReportsPathContact => Path.Combine(LocalReportsPath, "Contact");

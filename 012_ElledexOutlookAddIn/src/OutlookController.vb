@@ -134,7 +134,7 @@ Friend NotInheritable Class OutlookController
 
 			' Newer versions read categories from Outlook itself. The older path goes through
 			' Redemption and sets no ColorID.
-			If OutlookVersion > Elledex.OutlookVersion.Office2003 Then
+			If OutlookVersion > OfficeVersion.Office2003 Then
 				Dim olCategories As Categories = OutlookInstance.Session.Categories
 
 				For Each olCategory As Category In olCategories

@@ -574,7 +574,7 @@ namespace DevExpress.XtraEditors.Controls
     public class ImageListBoxItemImageOptions : ImageOptions { }
 
     /// <summary>A lookup column: the field shown in the list.</summary>
-    public class LookUpColumnInfo
+    public partial class LookUpColumnInfo
     {
         public LookUpColumnInfo() { }
         public LookUpColumnInfo(string fieldName) { FieldName = fieldName; }

@@ -192,7 +192,7 @@ namespace DevExpress.XtraLayout
     }
     public class LayoutControlOptionsFocus { public bool EnableAutoTabOrder { get; set; } = true; public MoveFocusDirection MoveFocusDirection { get; set; } public bool AllowFocusGroups { get; set; } = true; }
     public class LayoutAppearanceCollection { public AppearanceObject Control { get; } = new AppearanceObject(); public AppearanceObject ControlFocused { get; } = new AppearanceObject(); public AppearanceObject DisabledLayoutItem { get; } = new AppearanceObject(); }
-    public class LayoutControlOptionsItemText { public int TextToControlDistance { get; set; } = 5; }
+    public partial class LayoutControlOptionsItemText { public int TextToControlDistance { get; set; } = 5; }
     public class LayoutControlOptionsCustomizationForm
     {
         public Rectangle DesignTimeCustomizationFormPositionAndSize { get; set; }

@@ -8,3 +8,14 @@ namespace DevExpress.XtraDataLayout
         public object DataSource { get; set; }
     }
 }
+
+namespace DevExpress.XtraLayout
+{
+    public enum TextAlignModeGroup { UseParentOptions, AlignLocal, AlignWithChildren, AutoSize, CustomSize }
+
+    public partial class LayoutControlOptionsItemText
+    {
+        /// <summary>How a group aligns its items' captions; kept only.</summary>
+        public TextAlignModeGroup TextAlignMode { get; set; }
+    }
+}

@@ -34,7 +34,7 @@ namespace Microsoft.Office.Interop.Outlook
         public void Quit() { }
     }
 
-    public interface _NameSpace
+    public partial interface _NameSpace
     {
         Accounts Accounts { get; }
         Categories Categories { get; }

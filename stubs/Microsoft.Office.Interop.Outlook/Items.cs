@@ -175,7 +175,7 @@ namespace Microsoft.Office.Interop.Outlook
         public Recipients Recipients => new Recipients(item);
     }
 
-    public class JournalItem : OutlookItem
+    public partial class JournalItem : OutlookItem
     {
         internal JournalItem(StoreItem item) : base(item) { }
         public string Type { get => Get("Type", ""); set => Set("Type", value); }
@@ -199,14 +199,14 @@ namespace Microsoft.Office.Interop.Outlook
         internal UserProperties(StoreItem item) { this.item = item; }
         public int Count => item.UserProperties.Count;
         public UserProperty this[object index] =>
-            new UserProperty(index is string n ? item.FindUserProperty(n) : item.UserProperties[Convert.ToInt32(index) - 1]) { changed = changed };
+            new UserProperty(index is string n ? item.FindUserProperty(n) : item.UserProperties[Convert.ToInt32(index) - 1]) { changed = changed, owner = item };
         public UserProperty Find(string name, object custom = null)
         {
             var p = item.FindUserProperty(name);
-            return p == null ? null : new UserProperty(p) { changed = changed };
+            return p == null ? null : new UserProperty(p) { changed = changed, owner = item };
         }
         public UserProperty Add(string name, OlUserPropertyType type, object addToFolderFields = null, object displayFormat = null) =>
-            new UserProperty(item.AddUserProperty(name, (int)type)) { changed = changed };
+            new UserProperty(item.AddUserProperty(name, (int)type)) { changed = changed, owner = item };
         public void Remove(int index) => item.UserProperties.RemoveAt(index - 1);
         public IEnumerator GetEnumerator() => item.UserProperties.Select(p => new UserProperty(p)).GetEnumerator();
     }
@@ -220,7 +220,7 @@ namespace Microsoft.Office.Interop.Outlook
         public object Value { get => prop.Value; set { prop.Value = value; changed?.Invoke(Name); } }
     }
 
-    public class Recipients : IEnumerable
+    public partial class Recipients : IEnumerable
     {
         readonly StoreItem item;
         internal Recipients(StoreItem item) { this.item = item; }
@@ -286,7 +286,7 @@ namespace Microsoft.Office.Interop.Outlook
         public void Close(OlInspectorClose saveMode) { }
     }
 
-    public class Explorer
+    public partial class Explorer
     {
         public Selection Selection { get; } = new Selection();
         public MAPIFolder CurrentFolder { get; set; }
@@ -306,7 +306,7 @@ namespace Microsoft.Office.Interop.Outlook
         public IEnumerator GetEnumerator() => items.GetEnumerator();
     }
 
-    public class Explorers : IEnumerable
+    public partial class Explorers : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }

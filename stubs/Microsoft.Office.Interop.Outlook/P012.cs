@@ -36,5 +36,45 @@ namespace Microsoft.Office.Interop.Outlook
     }
 
     public partial class UserProperties { internal System.Action<string> changed; }
-    public partial class UserProperty { internal System.Action<string> changed; }
+    public partial class UserProperty
+    {
+        internal System.Action<string> changed;
+        internal MailStore.StoreItem owner;
+        /// <summary>Removes the property from its item.</summary>
+        public void Delete() => owner?.UserProperties.Remove(prop);
+    }
+
+    public partial class Recipients
+    {
+        /// <summary>Removes the recipient at the 1-based index from the item's To line.</summary>
+        public void Remove(int index)
+        {
+            var addresses = Addresses;
+            addresses.RemoveAt(index - 1);
+            item["To"] = string.Join("; ", addresses);
+        }
+    }
+
+    public partial class JournalItem
+    {
+        public string Companies { get => Get("Companies", ""); set => Set("Companies", value); }
+    }
+
+    public partial class Explorer
+    {
+        /// <summary>The mail being answered in the reading pane; none here (answers open in their own window).</summary>
+        public object ActiveInlineResponse => null;
+    }
+
+    public interface _Explorers : System.Collections.IEnumerable
+    {
+        int Count { get; }
+    }
+
+    public partial class Explorers : _Explorers { }
+
+    public partial interface _NameSpace
+    {
+        MAPIFolder GetFolderFromID(string entryIDFolder, object entryIDStore = null);
+    }
 }

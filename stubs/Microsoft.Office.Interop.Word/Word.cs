@@ -20,7 +20,7 @@ namespace Microsoft.Office.Interop.Word
     }
 
     [ProgId("Word.Application")]
-    public class Application : _Application
+    public partial class Application : _Application
     {
         public Application() { Documents = new Documents(this); }
         public Documents Documents { get; }
@@ -230,7 +230,7 @@ namespace Microsoft.Office.Interop.Word
     public class Shading { public WdColorIndex BackgroundPatternColorIndex { get; set; } = WdColorIndex.wdAuto; }
     public class Font { public WdColorIndex ColorIndex { get; set; } public float Size { get; set; } = 11; }
     /// <summary>The shapes set in a document's text: only the horizontal lines added to it.</summary>
-    public class InlineShapes : IEnumerable
+    public partial class InlineShapes : IEnumerable
     {
         readonly List<InlineShape> shapes = new List<InlineShape>();
         public int Count => shapes.Count;
@@ -248,7 +248,7 @@ namespace Microsoft.Office.Interop.Word
         public void Delete() => owner.Remove(this);
     }
 
-    public class Selection
+    public partial class Selection
     {
         readonly Document document;
         internal Selection(Document document) { this.document = document; }

@@ -22,7 +22,7 @@ namespace Redemption
     }
 
     [ProgId("Redemption.RDOSession")]
-    public class RDOSession : IRDOSession
+    public partial class RDOSession : IRDOSession
     {
         public bool LoggedOn { get; private set; }
         public object MAPIOBJECT { get; set; }

@@ -12,7 +12,7 @@ namespace Elledex.Core.Configuration
         /// (TerminZN), the archive and the root folder.
         /// </summary>
         [Serializable]
-        public class OutlookConfig
+        public partial class OutlookConfig
         {
             public OLFolderConfig Root { get; set; } = new OLFolderConfig();
             public OLFolderConfig Adresse { get; set; } = new OLFolderConfig();
@@ -49,7 +49,7 @@ namespace Elledex.Core.Configuration
             [Serializable]
             // Its own XML type name: the phone's folder entry it builds on is named OLFolderConfig too.
             [System.Xml.Serialization.XmlType("OutlookFolderConfig")]
-            public class OLFolderConfig : ElledexPhone.OLFolderConfig
+            public partial class OLFolderConfig : ElledexPhone.OLFolderConfig
             {
                 public string DisplayName { get; set; }
                 public string FolderDisplayName => string.IsNullOrEmpty(DisplayName) ? (FolderPath ?? "").Split('\\').LastOrDefault() : DisplayName;
