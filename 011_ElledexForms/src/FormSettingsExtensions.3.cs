@@ -1,7 +1,7 @@
 using System;
 using Elledex.Core;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Forms;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
@@ -103,7 +103,7 @@ public static partial class FormSettingsExtensions
         return text3;
     }
 
-    public static string? GetLayoutPath(DevExpress.XtraBars.Docking.DockManager? dockManager, bool globalPath = false)
+    public static string? GetLayoutPath(this DevExpress.XtraBars.Docking.DockManager? dockManager, bool globalPath = false)
     {
         string result;
         try

@@ -1,5 +1,6 @@
+using PGK.Extensions;
 using Elledex.Core;
-using Elledex.Core.Common;
+using static Elledex.Core.Common;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Linq;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.IO;
 using System.Linq;
@@ -35,7 +36,7 @@ namespace Elledex.Forms
 
                 returnValue = false;
             }
-            else if (!CreateActivity())
+            else if (!CreateActivityFromEvent())
             {
                 this.ShowMsgBox("Es wurden nicht alle benötigten Vorgangsdaten eingegeben!");
 
@@ -76,5 +77,58 @@ namespace Elledex.Forms
             // Every filtered row must be an XPOContact, or the cast throws.
             mailMergeSendOptions.SetContactOids(GridView1.DataController.GetAllFilteredAndSortedRows().Cast<object>().Select(p => (XPOContact)p).Select(p => p.Oid));
         }
-    }
+    
+        /// <summary>The send options from the editors: subject, category, account, sender, test address, where sent mails go.</summary>
+        private void SetEmailOption()
+        {
+            mailMergeSendOptions.Subject = SubjectMRUEdit.Text;
+            mailMergeSendOptions.ContactCategory = ContactCategoryMRUEdit.Text;
+            mailMergeSendOptions.AccountName = AccountComboBoxEdit.Text;
+            mailMergeSendOptions.SentOnBehalfOfName = SentOnBehalfOfNameMRUEdit.Text;
+            mailMergeSendOptions.TestEmailAddress = TestEmailAddressMRUEdit.Text;
+            if (SaveSentMessageFolderOptionImageComboBoxEdit.EditValue is SaveSentMessageFolderOption option)
+                mailMergeSendOptions.SaveSentMessageFolderOption = option;
+        }
+
+        /// <summary>
+        /// Files the document the mailing made (the exported list) with its activity and saves the
+        /// activity: an incoming or outgoing entry; with fileMove the file moves into the activity's
+        /// document folder first.
+        /// </summary>
+        private void SaveActivity(bool incoming, string filePath, bool fileMove)
+        {
+            try
+            {
+                var activity = mailMergeSendOptions.Activity;
+                if (activity == null || filePath.IsEmpty() || !File.Exists(filePath))
+                    return;
+                if (fileMove)
+                {
+                    var target = Documents.CreateDocumentPath(activity, Documents.FileNameOptions.Create(activity, DateTime.Now, filePath));
+                    if (target.IsNotEmpty())
+                    {
+                        File.Copy(filePath, target, true);
+                        File.Delete(filePath);
+                        filePath = target;
+                    }
+                }
+                var entry = activity.ActivityEntries.AddNewDocument(incoming ? ActivityEntry.ActivityEntryDirectionType.Incoming : ActivityEntry.ActivityEntryDirectionType.Outgoing, filePath);
+                entry.CreationTime = DateTime.Now;
+                entry.User = Common.Benutzer;
+                entry.Subject = activity.Subject;
+                Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(activity);
+            }
+            finally
+            {
+                SplashScreenManager.CloseForm(false);
+            }
+        }
+
+        /// <summary>Starts the mailing once the options are complete.</summary>
+        private async void StartMailMergeBarButtonItem_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+        {
+            if (ValidateMailMergeSendOptions())
+                await SendMailAsync(e);
+        }
+}
 }

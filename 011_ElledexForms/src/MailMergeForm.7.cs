@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -32,7 +33,7 @@ using DevExpress.XtraGrid;
 
 using static Elledex.Core.FileExtensions;
 using static Elledex.Core.GridViewExtensions;
-using static Elledex.Core.MiscellaneousExtension;
+using static PGK.Extensions.MiscellaneousExtension;
 using static System.Math;
 
 using Elledex.Core;

@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using DevExpress.Skins;
 using DevExpress.Snap.Core.API;
 using DevExpress.Snap.Core.Options;
@@ -13,9 +14,9 @@ using DevExpress.XtraRichEdit.API.Native;
 using DevExpress.XtraSplashScreen;
 using Elledex.Core;
 using static Elledex.Core.Configuration.Config.OutlookConfig;
-using Elledex.Core.Documents;
+using static Elledex.Core.Documents;
 using Elledex.Core.Items;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Elledex.Core.Items.Properties;
 using System;
 using System.ComponentModel;
@@ -66,10 +67,10 @@ namespace Elledex.Forms
             var syncContext = SynchronizationContext.Current;
             try
             {
-                var mailMergeServer = new SnapEmailServer(Document);
+                var mailMergeServer = new SnapEmailServer();
                 this.Cursor = Cursors.WaitCursor;
                 SetEmailOption();
-                SetDialog();
+                InitMailMergeProcess();
                 // Any splash form still open is closed first so the progress form can be shown in
                 // its place.
                 SplashScreenManager.CloseForm(true);
@@ -151,10 +152,10 @@ namespace Elledex.Forms
             try
             {
                 SetEmailOption();
-                SetDialog();
+                InitMailMergeProcess();
                 SplashScreenManager.CloseForm(true);
                 SplashScreenManager.ShowForm(typeof(ProgressWaitForm), true, true);
-                var mailMergeService = new SnapEmailServer(Document);
+                var mailMergeService = new SnapEmailServer();
                 var syncContext = SynchronizationContext.Current;
                 await taskRunner.RunInTask(
                     action: ct =>
@@ -311,7 +312,7 @@ namespace Elledex.Forms
             // Task folder of type 53 whose name matches the branch after TidyUp; with no branch
             // name the default folder is used.
             OLFolderConfig refTaskFolderConfig = StringExtensions.IsNotEmpty(contactType1)
-                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(contactType2 => contactType2.TypeV1 == 53 && contactType2.Name.TidyUp() == contactType1.TidyUp())
+                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(contactType2 => contactType2.FolderType == 53 && contactType2.FolderDisplayName.TidyUp() == contactType1.TidyUp())
                 : null;
             var actItem = ActivityFormController.CreateActivityItem(refTaskFolderConfig?.FolderPath);
             // False tells the caller no activity could be prepared.
@@ -382,7 +383,7 @@ namespace Elledex.Forms
             }
 
             // A status that counts as completed also marks the activity done at 100 percent.
-            if (actItem.Status?.OutlookStatus == (int)OlTaskStatus.olTaskComplete)
+            if (actItem.Status?.OutlookStatus == (int)Microsoft.Office.Interop.Outlook.OlTaskStatus.olTaskComplete)
             {
                 actItem.PercentComplete = 100;
                 actItem.DateCompleted = Microsoft.VisualBasic.DateAndTime.Now;

@@ -1,3 +1,5 @@
+using FluentDateTime;
+using PGK.Extensions;
 using DevExpress.XtraEditors;
 using PostSharp.Patterns.Diagnostics;
 using System;
@@ -48,7 +50,7 @@ namespace Elledex.Forms
                 {
                     Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e2);
                     Exception ex = e2;
-                    Core.MiscellaneousExtension.Save(ex, "");
+                    PGK.Extensions.MiscellaneousExtension.Save(ex, "");
                     Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
                 }
             }

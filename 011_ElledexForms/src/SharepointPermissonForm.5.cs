@@ -1,9 +1,10 @@
+using PGK.Extensions;
 using System;
 using System.Windows.Forms;
 using DevExpress.XtraBars.Ribbon;
 using DevExpress.Xpo;
 using Elledex.Core;
-using Elledex.Core.APIOI;
+using static Elledex.Core.APIOI;
 using Elledex.Core.Items;
 
 namespace Elledex.Forms;
