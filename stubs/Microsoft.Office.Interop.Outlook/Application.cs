@@ -27,7 +27,7 @@ namespace Microsoft.Office.Interop.Outlook
         }
 
         public Microsoft.Office.Core.COMAddIns COMAddIns { get; } = new Microsoft.Office.Core.COMAddIns();
-        public Explorer ActiveExplorer() => null;
+        public Explorer ActiveExplorer() => Explorer.Active;
         public Inspector ActiveInspector() => null;
         public Explorers Explorers { get; } = new Explorers();
         public Inspectors Inspectors { get; } = new Inspectors();

@@ -62,6 +62,9 @@ namespace Microsoft.Office.Interop.Outlook
 
     public partial class Explorer
     {
+        /// <summary>The explorer opened last is the active one (Application.ActiveExplorer()).</summary>
+        public Explorer() { Active = this; }
+        internal static Explorer Active;
         /// <summary>The mail being answered in the reading pane; none here (answers open in their own window).</summary>
         public object ActiveInlineResponse => null;
     }

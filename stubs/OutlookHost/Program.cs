@@ -5,7 +5,7 @@
 //   click <caption or id>      the user clicks that ribbon control or command bar button (in the last inspector opened)
 //   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
 //   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions)
-//   send <entry id>            Outlook sends the mail (ItemSend)
+//   send <entry id>            Outlook sends the mail (ItemSend, then the mail goes to the sent items)
 //   newmail <entry ids>        new mail arrives (NewMailEx)
 //   wait <seconds>             Outlook runs on (windows stay responsive)
 //   quit                       Outlook quits (Quit, then the add-in is unloaded)
@@ -51,7 +51,11 @@ namespace OutlookHost
                         explorer.CurrentFolder = outlook.Session.GetFolderFromID(arg);
                         module.OutlookAppEvents.RaiseNewExplorer(explorer);
                         break;
-                    case "send": Console.WriteLine(module.OutlookAppEvents.RaiseItemSend(outlook.Session.GetItemFromID(arg)) ? "sent " + arg : "send cancelled"); break;
+                    case "send":
+                        dynamic mail = outlook.Session.GetItemFromID(arg);
+                        if (module.OutlookAppEvents.RaiseItemSend(mail)) { mail.Send(); Console.WriteLine("sent " + arg + ": " + mail.Subject); }
+                        else Console.WriteLine("send cancelled");
+                        break;
                     case "newmail": module.OutlookAppEvents.RaiseNewMailEx(arg); break;
                     case "wait": Wait(double.Parse(arg, System.Globalization.CultureInfo.InvariantCulture)); break;
                     case "quit": module.OutlookAppEvents?.RaiseQuit(); module.Disconnect(); return 0;
