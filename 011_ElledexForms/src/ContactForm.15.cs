@@ -36,6 +36,10 @@ namespace Elledex.Forms
             }
         }
 
+#if EMAIL_TEMPLATES
+        // Left out of the build: nothing calls LoadTemplates, and the e-mail template feature it reads
+        // (the Common.Show* switches, Common.TemplateFilterAsync, Common.ContactItem, the contact's
+        // related templates and doublets, a richEditControl) stands nowhere in the project.
         /// <summary>
         /// async void cannot report errors to its caller, so failures are caught and shown here.
         /// </summary>
@@ -77,6 +81,7 @@ namespace Elledex.Forms
                 ex.Show();
             }
         }
+#endif
 
         private void BarButtonItemNewAdrField_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {

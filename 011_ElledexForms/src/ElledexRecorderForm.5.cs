@@ -1,6 +1,7 @@
 using PGK.Extensions;
 using System;
 using DevExpress.XtraBars;
+using Elledex.Core;
 
 namespace Elledex.Forms
 {

@@ -114,7 +114,7 @@ namespace DevExpress.Snap.Core.API
         internal void SetContent(string text) { ReplaceText(text); Changed?.Invoke(this, EventArgs.Empty); }
         internal void Insert(int offset, string text) { ReplaceText(Text.Insert(Math.Min(offset, Text.Length), text)); Changed?.Invoke(this, EventArgs.Empty); }
         public void RemoveField(int index) => Fields.RemoveAt(index);
-        public void InsertDocumentContent(DocumentPosition position, string fileName, DocumentFormat format) => Insert(position.ToInt, File.Exists(fileName) ? File.ReadAllText(fileName) : "");
+        public void InsertDocumentContent(DocumentPosition position, string fileName, DocumentFormat format) => Insert(position.ToInt(), File.Exists(fileName) ? File.ReadAllText(fileName) : "");
         public void SaveDocument(string fileName) => File.WriteAllText(fileName, Text);
         public void SaveDocument(string fileName, DocumentFormat format) => SaveDocument(fileName);
         public void LoadDocument(string fileName) => SetContent(File.Exists(fileName) ? File.ReadAllText(fileName) : "");
@@ -167,10 +167,10 @@ namespace DevExpress.Snap.Core.API
         List<SnapField> All() => FieldPattern.Matches(document.Text).Cast<Match>().Select(m => new SnapField(m.Index, m.Length, m.Groups[1].Value)).ToList();
         public int Count => All().Count;
         public SnapField this[int index] => All()[index];
-        public SnapField Create(DocumentPosition position, string code) { document.Insert(position.ToInt, "{" + code + "}"); return All().First(f => f.Start == position.ToInt); }
+        public SnapField Create(DocumentPosition position, string code) { document.Insert(position.ToInt(), "{" + code + "}"); return All().First(f => f.Start == position.ToInt()); }
         public SnapField Create(DocumentRange range, string code) => Create(range.Start, code);
         /// <summary>The fields inside the range.</summary>
-        public IList<SnapField> Get(DocumentRange range) => All().Where(f => f.Start >= range.Start.ToInt && f.Start + f.Length <= range.Start.ToInt + range.Length).ToList();
+        public IList<SnapField> Get(DocumentRange range) => All().Where(f => f.Start >= range.Start.ToInt() && f.Start + f.Length <= range.Start.ToInt() + range.Length).ToList();
         internal void RemoveAt(int index) { var f = All()[index]; document.SetContent(document.Text.Remove(f.Start, f.Length)); }
         public void Update() { }
         public IEnumerator<SnapField> GetEnumerator() => All().GetEnumerator();
@@ -250,7 +250,7 @@ namespace DevExpress.Snap.Core.Native.Data
 {
     /// <summary>A field dragged from the field list: its name and path.</summary>
     [Serializable]
-    public class SNDataInfo
+    public partial class SNDataInfo
     {
         public SNDataInfo() { }
         public SNDataInfo(string displayName) { DisplayName = displayName; }

@@ -180,7 +180,7 @@ namespace DevExpress.Utils
     public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 
     /// <summary>The image options of an item or button: image, image index or SVG image.</summary>
-    public class ImageOptions
+    public partial class ImageOptions
     {
         public Image Image { get; set; }
         public Image LargeImage { get; set; }
@@ -189,7 +189,7 @@ namespace DevExpress.Utils
         public object Images { get; set; }
         public Svg.SvgImage SvgImage { get; set; }
         public Size SvgImageSize { get; set; }
-        public DxImageUri ImageUri { get; } = new DxImageUri();
+        public DxImageUri ImageUri { get; set; } = new DxImageUri();
         public ImageLocation Location { get; set; }
         public bool AllowGlyphSkinning { get; set; }
         /// <summary>The image to draw: the image, else the SVG image drawn at the given size.</summary>
@@ -199,13 +199,13 @@ namespace DevExpress.Utils
     public enum ImageLocation { Default, TopCenter, MiddleLeft, MiddleCenter, MiddleRight }
 
     /// <summary>The name of an image in DevExpress's image gallery (not here: no image is drawn for it).</summary>
-    public class DxImageUri { public string Uri { get; set; } = ""; public override string ToString() => Uri; }
+    public partial class DxImageUri { public string Uri { get; set; } = ""; public override string ToString() => Uri; }
 }
 
 namespace DevExpress.Utils.Svg
 {
     /// <summary>An SVG image: its text is kept; for display it is drawn as a plain tile.</summary>
-    public class SvgImage
+    public partial class SvgImage
     {
         public SvgImage() { }
         public SvgImage(Stream stream) { using (var r = new StreamReader(stream)) Source = r.ReadToEnd(); }
@@ -219,9 +219,10 @@ namespace DevExpress.Utils.Svg
             var s = assembly.GetManifestResourceStream(name);
             return s == null ? new SvgImage() : new SvgImage(s);
         }
-        /// <summary>No SVG renderer here: a grey tile of the size asked for.</summary>
+        /// <summary>No SVG renderer here: a grey tile of the size asked for (a picture given in its place is drawn scaled).</summary>
         public Image Render(Size size)
         {
+            if (picture != null) return new Bitmap(picture, Math.Max(1, size.Width), Math.Max(1, size.Height));
             var bmp = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height));
             using (var g = Graphics.FromImage(bmp)) g.FillRectangle(Brushes.LightSlateGray, 2, 2, bmp.Width - 4, bmp.Height - 4);
             return bmp;

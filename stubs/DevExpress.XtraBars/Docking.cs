@@ -225,7 +225,7 @@ namespace DevExpress.XtraBars.Docking
     }
 
     /// <summary>A button in a dock panel's caption; a click raises Click.</summary>
-    public class CustomHeaderButton : DevExpress.XtraBars.Docking2010.BaseButton { }
+    public class CustomHeaderButton : DevExpress.XtraEditors.ButtonPanel.BaseButton { }
 
     public class CustomHeaderButtonCollection : List<CustomHeaderButton>
     {
@@ -244,22 +244,7 @@ namespace DevExpress.XtraBars.Docking2010
 {
     public enum ButtonStyle { PushButton, CheckButton }
 
-    /// <summary>A button of a panel or window caption: a click raises Click.</summary>
-    public class BaseButton
-    {
-        public string Caption { get; set; } = "";
-        public Image Image { get; set; }
-        public string ToolTip { get; set; }
-        public object Tag { get; set; }
-        public bool Visible { get; set; } = true;
-        public bool Enabled { get; set; } = true;
-        public bool Checked { get; set; }
-        public ImageOptions ImageOptions { get; } = new ImageOptions();
-        public void PerformClick() => Click?.Invoke(this, new ButtonEventArgs(this));
-        public event ButtonEventHandler Click;
-    }
-
-    public class ButtonEventArgs : EventArgs { public ButtonEventArgs(object button) { Button = button; } public object Button { get; } }
+    public class ButtonEventArgs : EventArgs { public ButtonEventArgs(DevExpress.XtraEditors.ButtonPanel.BaseButton button) { Button = button; } public DevExpress.XtraEditors.ButtonPanel.BaseButton Button { get; } }
     public delegate void ButtonEventHandler(object sender, ButtonEventArgs e);
 
     /// <summary>Hosts a form's documents (its MDI children or added controls) in its view.</summary>
@@ -354,3 +339,21 @@ namespace DevExpress.XtraBars.Docking2010.Views.NoDocuments
 
 namespace DevExpress.XtraBars.Docking2010.ViewInfo { internal class NamespaceMarker { } }
 namespace DevExpress.XtraBars.Docking2010.Customization { internal class NamespaceMarker { } }
+
+namespace DevExpress.XtraEditors.ButtonPanel
+{
+    /// <summary>A button of a panel or window caption: a click raises Click.</summary>
+    public partial class BaseButton
+    {
+        public string Caption { get; set; } = "";
+        public Image Image { get; set; }
+        public string ToolTip { get; set; }
+        public object Tag { get; set; }
+        public bool Visible { get; set; } = true;
+        public bool Enabled { get; set; } = true;
+        public bool Checked { get; set; }
+        public ImageOptions ImageOptions { get; } = new ImageCollectionImageOptions();
+        public void PerformClick() => Click?.Invoke(this, new DevExpress.XtraBars.Docking2010.ButtonEventArgs(this));
+        public event DevExpress.XtraBars.Docking2010.ButtonEventHandler Click;
+    }
+}

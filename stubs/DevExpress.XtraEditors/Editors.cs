@@ -21,7 +21,7 @@ namespace DevExpress.XtraEditors
 
     /// <summary>The base of all editors: a control around one Windows Forms input control.</summary>
     [DefaultBindingProperty("EditValue")]
-    public class BaseEdit : Control
+    public partial class BaseEdit : Control
     {
         object editValue;
         protected internal bool Updating;
@@ -540,7 +540,7 @@ namespace DevExpress.XtraEditors
         public event DevExpress.XtraEditors.Events.PopupMenuShowingEventHandler PopupMenuShowing;
         public event ImageEditor.ImageEditorDialogClosedEventHandler ImageEditorDialogClosed;
         public System.Threading.Tasks.Task LoadAsync(string path) { Image = Image.FromFile(path); return System.Threading.Tasks.Task.CompletedTask; }
-        public void ShowImageEditorDialog() { ImageEditorDialogClosed?.Invoke(this, new ImageEditor.ImageEditorDialogClosedEventArgs(DialogResult.Cancel, Image)); }
+        public void ShowImageEditorDialog() { ImageEditorDialogClosed?.Invoke(this, new ImageEditor.ImageEditorDialogClosedEventAgrs(DialogResult.Cancel, Image, false)); }
         public void LoadImage() { using (var d = new OpenFileDialog()) if (d.ShowDialog() == DialogResult.OK) Image = Image.FromFile(d.FileName); }
     }
 

@@ -418,7 +418,6 @@ namespace DevExpress.XtraEditors.Controls
     public enum ExceptionMode { Default, DisplayError, Ignore, NoAction, ThrowException }
     public enum ProgressViewStyle { Broken, Solid }
     public enum ResizeMode { Default, FrameResize, LiveSize }
-    public enum PopupCloseMode { Normal, Cancel, Immediate, ButtonClick, CloseUpKey }
 
     /// <summary>A button of a ButtonEdit.</summary>
     public class EditorButton

@@ -99,7 +99,7 @@ namespace DevExpress.XtraNavBar
         public void AddRange(NavBarItem[] items) => base.AddRange(items);
     }
 
-    public class NavBarGroup : Component
+    public partial class NavBarGroup : Component
     {
         public NavBarGroup() { ItemLinks = new NavBarItemLinkCollection { Owner = this }; }
         public NavBarGroup(string caption) : this() { Caption = caption; }
@@ -154,7 +154,7 @@ namespace DevExpress.XtraNavBar
         public void PerformClick() => (Group?.NavBar)?.ClickLink(this);
     }
 
-    public class NavBarItemLinkCollection : List<NavBarItemLink>
+    public partial class NavBarItemLinkCollection : List<NavBarItemLink>
     {
         internal NavBarGroup Owner;
         public NavBarItemLink Add(NavBarItem item) { var l = new NavBarItemLink(item) { Group = Owner }; Add(l); return l; }

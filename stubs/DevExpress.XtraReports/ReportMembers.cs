@@ -19,7 +19,7 @@ namespace DevExpress.XtraReports.UI
     public class ReportPrintOptions { public int DetailCountAtDesignTime { get; set; } public int DetailCountOnEmptyDataSource { get; set; } = 1; }
 
     /// <summary>A control of a report: a name and a text.</summary>
-    public class XRControl
+    public partial class XRControl
     {
         public string Name { get; set; } = "";
         public string Text { get; set; } = "";

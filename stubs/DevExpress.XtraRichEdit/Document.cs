@@ -11,8 +11,9 @@ namespace DevExpress.XtraRichEdit.API.Native
 {
     public class DocumentPosition
     {
-        public DocumentPosition(int toInt) { ToInt = toInt; }
-        public int ToInt { get; }
+        readonly int position;
+        public DocumentPosition(int toInt) { position = toInt; }
+        public int ToInt() => position;
     }
 
     public class DocumentRange
@@ -72,8 +73,8 @@ namespace DevExpress.XtraRichEdit.API.Native
 
         public DocumentRange InsertText(DocumentPosition pos, string text)
         {
-            Content.Insert(pos.ToInt, text ?? "");
-            return new DocumentRange(pos.ToInt, (text ?? "").Length);
+            Content.Insert(pos.ToInt(), text ?? "");
+            return new DocumentRange(pos.ToInt(), (text ?? "").Length);
         }
 
         public DocumentRange AppendText(string text)

@@ -56,7 +56,7 @@ namespace DevExpress.XtraRichEdit
 
 namespace DevExpress.XtraRichEdit
 {
-    public class RichEditView
+    public partial class RichEditView
     {
         public float ZoomFactor { get; set; } = 1f;
     }
@@ -66,7 +66,7 @@ namespace DevExpress.XtraRichEdit
         public bool AllowDisplayLineNumbers { get; set; }
     }
 
-    public class SimpleView : RichEditView
+    public partial class SimpleView : RichEditView
     {
     }
 

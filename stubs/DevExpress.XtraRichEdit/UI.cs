@@ -89,7 +89,7 @@ namespace DevExpress.XtraRichEdit.API.Native
         /// <summary>The range's text as HTML paragraphs (images go through the URI provider; this plain document has none).</summary>
         public string GetHtmlText(DocumentRange range, DevExpress.Office.Services.IUriProvider provider)
         {
-            var text = Content.ToString(range.Start.ToInt, Math.Min(range.Length, Content.Length - range.Start.ToInt));
+            var text = Content.ToString(range.Start.ToInt(), Math.Min(range.Length, Content.Length - range.Start.ToInt()));
             return "<html><body>" + string.Concat(text.Replace("\r\n", "\n").Split('\n').Select(l => "<p>" + System.Net.WebUtility.HtmlEncode(l) + "</p>")) + "</body></html>";
         }
     }

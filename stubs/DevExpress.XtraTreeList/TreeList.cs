@@ -18,7 +18,7 @@ namespace DevExpress.XtraTreeList
     public enum DefaultNodeCheckBoxStyle { Default, Check, Radio }
     public enum DragNodesMode { None, Single, Multiple }
 
-    public class TreeList : Control, ISupportInitialize
+    public partial class TreeList : Control, ISupportInitialize
     {
         readonly TreeView tree = new TreeView { Dock = DockStyle.Fill, HideSelection = false };
         object dataSource;
@@ -168,7 +168,7 @@ namespace DevExpress.XtraTreeList.Columns
 {
     public enum AutoFilterCondition { Default, Like, Equals, Contains, BeginsWith }
 
-    public class TreeListColumn
+    public partial class TreeListColumn
     {
         public string Name { get; set; } = "";
         public string FieldName { get; set; } = "";
@@ -182,7 +182,7 @@ namespace DevExpress.XtraTreeList.Columns
         public FormatInfo Format { get; } = new FormatInfo();
     }
 
-    public class TreeListOptionsColumnFilter { public AutoFilterCondition AutoFilterCondition { get; set; } }
+    public partial class TreeListOptionsColumnFilter { public AutoFilterCondition AutoFilterCondition { get; set; } }
     public class TreeListOptionsColumn { public bool AllowEdit { get; set; } = true; public bool ReadOnly { get; set; } public bool AllowSort { get; set; } = true; }
 
     public class TreeListColumnCollection : List<TreeListColumn>
