@@ -49,7 +49,7 @@ public partial class RessourcenPlanungForm : RibbonForm
         {
             // On a concurrent edit the scheduler is cleared and the loop stops, so nothing more is
             // written.
-            if (Elledex.Core.OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.GetIEntryID()))
+            if (Elledex.Core.OutlookHelper.OutlookController.IsOtherSystemAppointment(apt.CustomFields[STR_EntryID]?.ToString()))
             {
                 ControlExtension.ShowMsgBox(this, "Termin vom Outlook und Avada aus gleichzeitig bearbeitet, bitte Termin neuladen!");
                 SchedulerDataStorage1.Appointments.Clear();
@@ -58,7 +58,7 @@ public partial class RessourcenPlanungForm : RibbonForm
             // The result is not used. The table is saved after each appointment, even when this
             // returns false.
             var ret = ModifyAppointment(apt, null);
-            await Common.TblAppointments.DeleteAndInsertAsync();
+            Common.TblAppointments.AcceptChanges();
         }
     }
     #endregion
@@ -87,7 +87,7 @@ public partial class RessourcenPlanungForm : RibbonForm
             {
                 // If reading the folder list fails, storeId stays null and the item is opened
                 // without a store ID.
-                storeId = Common.OIConfig.Outlook.GetAppointmentFolders().FirstOrDefault(x => x.IsMainCalendar)?.StoreID;
+                storeId = Common.OIConfig.Outlook.GetAppointmentFolders().FirstOrDefault(x => x == Common.OIConfig.Outlook.Termin)?.StoreID;
             }
             catch (Exception ex)
             {
@@ -158,8 +158,6 @@ public partial class RessourcenPlanungForm : RibbonForm
                     Common.MainForm.RunInUIThread(() => 
                     {
                         SetAppointmentFromRow(Common.TblAppointments.Where(x => x.EntryID == entryID).FirstOrDefault());
-                        var fkVorgang = Common.TblAppointments.First(x => x.EntryID == entryID).FKVorgang;
-                        Common.TblCollaborationTasks.Where(x => x.FKVorgang == fkVorgang).ForEach(y => y.Subject = subject);
                     } );
                     // Terminanfrage senden
                     if (((dynamic)rdoMail).MeetingStatus > 0)
