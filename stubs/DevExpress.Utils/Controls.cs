@@ -219,10 +219,9 @@ namespace DevExpress.Utils.Svg
             var s = assembly.GetManifestResourceStream(name);
             return s == null ? new SvgImage() : new SvgImage(s);
         }
-        /// <summary>No SVG renderer here: a grey tile of the size asked for (a picture given in its place is drawn scaled).</summary>
+        /// <summary>No SVG renderer here: a grey tile of the size asked for.</summary>
         public Image Render(Size size)
         {
-            if (picture != null) return new Bitmap(picture, Math.Max(1, size.Width), Math.Max(1, size.Height));
             var bmp = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height));
             using (var g = Graphics.FromImage(bmp)) g.FillRectangle(Brushes.LightSlateGray, 2, 2, bmp.Width - 4, bmp.Height - 4);
             return bmp;
