@@ -57,7 +57,7 @@ namespace DevExpress.XtraGrid
         }
     }
 
-    public class LevelTree { public Dictionary<string, BaseView> Nodes { get; } = new Dictionary<string, BaseView>(); }
+    public class LevelTree { public GridLevelNodeCollection Nodes { get; } = new GridLevelNodeCollection(); }
 
     /// <summary>A summary of a column: count, sum … of the rows.</summary>
     public class GridSummaryItem
