@@ -26,7 +26,7 @@ namespace DevExpress.Utils
             value == null ? "" : FormatType != FormatType.None && value is IFormattable f && FormatString != "" ? f.ToString(FormatString, null) : value.ToString();
     }
 
-    public class TextOptions
+    public partial class TextOptions
     {
         public HorzAlignment HAlignment { get; set; }
         public VertAlignment VAlignment { get; set; }
@@ -74,7 +74,13 @@ namespace DevExpress.Utils
         public ImageCollection(IContainer container) { container?.Add(this); }
         public ImageList.ImageCollection Images => list.Images;
         public Size ImageSize { get => list.ImageSize; set => list.ImageSize = value; }
-        public ImageCollectionStreamer ImageStream { get; set; }
+        /// <summary>The designer's images; where the art is missing, as many blank images as it names.</summary>
+        public ImageCollectionStreamer ImageStream
+        {
+            get => imageStream;
+            set { imageStream = value; while (list.Images.Count < (value?.BlankImages ?? 0)) list.Images.Add(new Bitmap(ImageSize.Width, ImageSize.Height)); }
+        }
+        ImageCollectionStreamer imageStream;
         public ImageList ImageList => list;
         readonly ImageList list = new ImageList { ColorDepth = ColorDepth.Depth32Bit };
         public void AddImage(Image image) => list.Images.Add(image);
@@ -85,7 +91,7 @@ namespace DevExpress.Utils
     }
 
     /// <summary>The designer's stream of a collection's images (none survive here).</summary>
-    public class ImageCollectionStreamer
+    public partial class ImageCollectionStreamer
     {
         public ImageCollectionStreamer(IComponent owner) { }
     }
@@ -306,10 +312,10 @@ namespace DevExpress.LookAndFeel
     public enum TouchUIMode { Default, True, False, Enhanced }
 
     /// <summary>The look and feel of the controls: a skin name that is kept, and an event when it changes.</summary>
-    public class UserLookAndFeel
+    public partial class UserLookAndFeel
     {
         public static UserLookAndFeel Default { get; } = new UserLookAndFeel();
-        public string SkinName { get; private set; } = "Office 2019 Colorful";
+        public string SkinName { get; set; } = "Office 2019 Colorful";
         public bool UseDefaultLookAndFeel { get; set; } = true;
         public string ActiveSkinName => SkinName;
         public event EventHandler StyleChanged;
