@@ -1,14 +1,8 @@
 // Stand-in for DevExpress.Utils (DevExpress's shared WinForms helpers), members the screens of 011 set
-// beside the others: an image name given as text, the image options of a button in a caption, and
-// whether a form shows its icon.
+// beside the others: an image name given as text, and the image options of a button in a caption.
 
 namespace DevExpress.Utils
 {
-    public partial class ImageOptions
-    {
-        public bool ShowIcon { get; set; } = true;
-    }
-
     /// <summary>The image options of a caption button (its image may come from an image collection).</summary>
     public class ImageCollectionImageOptions : ImageOptions { }
 
