@@ -195,7 +195,7 @@ namespace DevExpress.Utils
         public object Images { get; set; }
         public Svg.SvgImage SvgImage { get; set; }
         public Size SvgImageSize { get; set; }
-        public DxImageUri ImageUri { get; } = new DxImageUri();
+        public DxImageUri ImageUri { get; set; } = new DxImageUri();
         public ImageLocation Location { get; set; }
         public bool AllowGlyphSkinning { get; set; }
         /// <summary>The image to draw: the image, else the SVG image drawn at the given size.</summary>
@@ -205,7 +205,7 @@ namespace DevExpress.Utils
     public enum ImageLocation { Default, TopCenter, MiddleLeft, MiddleCenter, MiddleRight }
 
     /// <summary>The name of an image in DevExpress's image gallery (not here: no image is drawn for it).</summary>
-    public class DxImageUri { public string Uri { get; set; } = ""; public override string ToString() => Uri; }
+    public partial class DxImageUri { public string Uri { get; set; } = ""; public override string ToString() => Uri; }
 }
 
 namespace DevExpress.Utils.Svg
