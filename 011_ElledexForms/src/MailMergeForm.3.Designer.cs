@@ -22,10 +22,10 @@ namespace Elledex.Forms
                     {
                         if (!snDataInfo[0].IsEmpty)
                         {
-                            int nextField = SnapControl1.Document.Fields.Get(SnapControl1.Document.Range.CreateRange(SnapControl1.Document.CaretPosition.ToInt, SnapControl1.Document.Range.End.ToInt)).Count;
+                            int nextField = SnapControl1.Document.Fields.Get(SnapControl1.Document.Range.CreateRange(SnapControl1.Document.CaretPosition.ToInt(), SnapControl1.Document.Range.End.ToInt())).Count;
                             SnapControl1.Document.RemoveField(SnapControl1.Document.Fields.Count - 1 - nextField);
                             SnapControl1.Document.Fields.Create(SnapControl1.Document.CaretPosition, "INCLUDEPICTURE \"\"").ShowCodes = true;
-                            int f = SnapControl1.Document.CaretPosition.ToInt - 3;
+                            int f = SnapControl1.Document.CaretPosition.ToInt() - 3;
                             DevExpress.Snap.Core.API.SnapDocumentPosition position = SnapControl1.Document.CreatePosition(f);
                             SnapControl1.Document.Fields.Create(position, "SNTEXT \"{0}\" \\p".FormatWith(snDataInfo[0].DisplayName));
                             SnapControl1.Document.Fields.Update();
