@@ -148,9 +148,9 @@ Namespace Elledex.Forms
                     ' next load falls back to Dashboard.xml through IfEmptyOrWhiteSpace.
                     Me.DashboardFileName = String.Empty
                     If WindowsFormsSettings.TouchUIMode = CType(1, DevExpress.LookAndFeel.TouchUIMode) Then
-                        fileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "TouchDashboard.xml")
+                        fileName = IO.Path.Combine(Global.My.Application.Info.DirectoryPath, "TouchDashboard.xml")
                     Else
-                        fileName = IO.Path.Combine(My.Application.Info.DirectoryPath, STR_DashboardXMLFileName)
+                        fileName = IO.Path.Combine(Global.My.Application.Info.DirectoryPath, STR_DashboardXMLFileName)
                     End If
                 End If
             End If

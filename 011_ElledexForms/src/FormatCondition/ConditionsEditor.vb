@@ -88,7 +88,7 @@ Public Class ConditionsEditor
     Private Sub FormatItemList_DragDrop(sender As Object, e As DragEventArgs) Handles FormatItemList.DragDrop
         Try
             Dim listBox As ListBoxControl = TryCast(sender, ListBoxControl)
-            Dim point As Drawing.Point = New Drawing.Point(e.X, e.Y)
+            Dim point As System.Drawing.Point = New System.Drawing.Point(e.X, e.Y)
             point = listBox.PointToClient(point)
             ' The index is taken before the removal, so with A, B, C dragging A onto C gives B, C,
             ' A; dropping below the last item yields -1 and appends.
