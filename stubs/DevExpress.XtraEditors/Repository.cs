@@ -417,7 +417,6 @@ namespace DevExpress.XtraEditors.Controls
     public enum ExceptionMode { Default, DisplayError, Ignore, NoAction, ThrowException }
     public enum ProgressViewStyle { Broken, Solid }
     public enum ResizeMode { Default, FrameResize, LiveSize }
-    public enum PopupCloseMode { Normal, Cancel, Immediate, ButtonClick, CloseUpKey }
 
     /// <summary>A button of a ButtonEdit.</summary>
     public class EditorButton
@@ -699,7 +698,7 @@ namespace DevExpress.XtraEditors.ImageEditor
 {
     public enum PictureStoreMode { Default, Image, ByteArray }
 
-    public class ImageEditorDialogClosedEventArgs : EventArgs
+    public partial class ImageEditorDialogClosedEventArgs : EventArgs
     {
         public ImageEditorDialogClosedEventArgs(DialogResult result, Image image) { DialogResult = result; Image = image; }
         public DialogResult DialogResult { get; }
