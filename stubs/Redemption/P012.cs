@@ -3,8 +3,11 @@ namespace Redemption
 {
     public partial class RDOSession
     {
-        /// <summary>The RDO message of the Outlook item (found by its EntryID in the same store).</summary>
-        public object GetRDOObjectFromOutlookObject(object outlookObject) =>
-            GetMessageFromID((string)outlookObject.GetType().GetProperty("EntryID").GetValue(outlookObject));
+        /// <summary>The RDO folder or message of the Outlook folder or item (found by its EntryID in the same store; 017 passes folders).</summary>
+        public object GetRDOObjectFromOutlookObject(object outlookObject)
+        {
+            var entryID = (string)outlookObject.GetType().GetProperty("EntryID").GetValue(outlookObject);
+            return MailStore.Store.FindFolder(entryID) != null ? (object)GetFolderFromID(entryID) : GetMessageFromID(entryID);
+        }
     }
 }

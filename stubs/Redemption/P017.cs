@@ -1,5 +1,6 @@
-// Stand-in for Redemption's RDO library: the members 017 AlroNex calls. The file store has one user, so
-// another user's shared folder is the store's own default folder; the address book dialog takes names as text.
+// Stand-in for Redemption's RDO library: the members 017 AlroNex calls (GetRDOObjectFromOutlookObject: P012.cs).
+// The file store has one user, so another user's shared folder is the store's own default folder; the address
+// book dialog takes names as text.
 using System.Collections.Generic;
 using System.Windows.Forms;
 using MailStore;
@@ -8,15 +9,6 @@ namespace Redemption
 {
     public partial class RDOSession
     {
-        /// <summary>The RDO object of an Outlook folder or item, found by its EntryID in the same store.</summary>
-        public object GetRDOObjectFromOutlookObject(object outlookObject)
-        {
-            var entryID = outlookObject?.GetType().GetProperty("EntryID")?.GetValue(outlookObject) as string;
-            if (entryID == null) return null;
-            if (Store.FindFolder(entryID) != null) return GetFolderFromID(entryID);
-            return GetMessageFromID(entryID);
-        }
-
         public RDOFolder GetSharedDefaultFolder(object recipient, rdoDefaultFolders folderType) => GetDefaultFolder(folderType);
 
         public RDOSelectNamesDialog GetSelectNamesDialog() => new RDOSelectNamesDialog();

@@ -17,8 +17,6 @@ namespace Elledex.Core.Configuration
             {
                 /// <summary>The kind of the folder's store (Redemption's TxStoreKind), as 017 reads it from the picked folder.</summary>
                 public int StoreKind { get; set; }
-                /// <summary>The user whose shared mailbox holds the folder (017's frmOlFolderView: another user's calendar).</summary>
-                public string MailboxUserName { get; set; }
             }
         }
     }
