@@ -41,7 +41,7 @@ Partial Public Class MainForm
             ' Only reached if the settings steps above succeeded.
             LicenceInfoControl1.SetLicenceInfo(Elledex.Core.LicenceInfo.GetLicenceInfo)
 
-            FormatRulesController.UpdateFormatRules()
+            Global.Elledex.Forms.FormatConditionsController.RefreshLocalFile()
             Elledex.Core.Configuration.Views.UpdateTaskViewStandard()
 
         Catch ex As Exception
