@@ -5,6 +5,8 @@ Imports DevExpress.Xpo.DB
 Imports Elledex.Core.Items
 Imports Xunit
 
+' XPO's default data layer is shared: the tests that set it run one after another.
+<Collection("XpoDefault")>
 Public Class CoreItemsTests
     Private Shared Function NewFile() As String
         Return Path.Combine(Path.GetTempPath(), "elledex-index-" & Guid.NewGuid().ToString("N") & ".db")

@@ -7,14 +7,12 @@ Imports Elledex.Postbuch.Items
 Imports Microsoft.Win32
 Imports Xunit
 
-' 013's tests. They go into tests/Elledex.VbTests (with a ProjectReference to
-' 013_ElledexPostbuch/src/ElledexPostbuch.vbproj and a Reference to System.Windows.Forms) once 013 builds; until then
-' this folder is compiled by nothing.
+' 013's tests, through the program's own start, main window and file check.
 
 ''' <summary>
 ''' The register in an SQLite file named by the connection string in HKCU, as the program finds it.
 ''' </summary>
-<Collection("Postbuch")>
+<Collection("XpoDefault")>
 Public Class PostbuchTests
     Implements IDisposable
 
@@ -140,11 +138,14 @@ Public Class PostbuchTests
 
         Dim indexer = Elledex.Postbuch.Indexer.GetInstance()
         indexer.Start(True)
-        Dim until = Date.Now.AddSeconds(30)
-        Threading.Thread.Sleep(500)
-        While indexer.IsWorking AndAlso Date.Now < until
-            Threading.Thread.Sleep(200)
-        End While
+        ' The indexer works in the background: wait until it has run over the activity.
+        Dim until = Date.Now.AddSeconds(60)
+        Do
+            Threading.Thread.Sleep(500)
+            Using uow As New UnitOfWork
+                If uow.Query(Of Items.ActivityEntry).Any(Function(x) x.OITaskID = taskID) Then Exit Do
+            End Using
+        Loop While Date.Now < until
 
         Using uow As New UnitOfWork
             Dim entry = uow.Query(Of Items.ActivityEntry).Single(Function(x) x.OITaskID = taskID)
