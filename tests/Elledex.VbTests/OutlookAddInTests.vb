@@ -1,21 +1,22 @@
-' Draft for tests/Elledex.VbTests (012, the Outlook add-in), to move there once 012 is in Elledex.sln.
-' The add-in only starts inside a process named "outlook": each test runs it in the stand-in host
-' bin/outlook.exe (stubs/OutlookHost), copied with bin/'s assemblies into a folder of its own, so that a
-' stand-in Elledex.Application.exe (a recorder of its arguments, compiled by the test) sits beside the add-in.
+' 012, the Outlook add-in, run in the stand-in host bin/outlook.exe (stubs/OutlookHost). The add-in only starts inside a
+' process named "outlook": each test copies the build's bin/ (the repository's, not the test project's, whose older
+' System.Reflection.Metadata would stop System.Resources.Extensions from reading AddinModule.resx) into a folder of its
+' own, so that a stand-in Elledex.Application.exe (a recorder of its arguments, compiled by the test) sits beside it.
 ' HOME (Mono's HKCU and the local working folder) and MAILSTORE_PATH point into the same folder.
-' The VbTests project needs a ProjectReference to stubs/Microsoft.Office.Interop.Outlook to create the items.
-' Seen passing (3 of 3) from a scratch test project once bin/ held 012's System.Reflection.Metadata and
-' System.Collections.Immutable (11.0): Microsoft.NET.Test.Sdk copies older ones into the shared bin/, and then
-' System.Resources.Extensions 11 can't read AddinModule.resx (the add-in's constructor throws).
 Imports System.IO
 Imports Microsoft.Office.Interop.Outlook
 Imports Xunit
 
+<Collection("OutlookHost")>
 Public Class OutlookAddInTests
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "elledex-addin-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
-        Dim bin = Path.GetDirectoryName(GetType(Microsoft.Office.Interop.Outlook.Application).Assembly.Location)
+        Dim root = New DirectoryInfo(Path.GetDirectoryName(GetType(OutlookAddInTests).Assembly.Location))
+        While Not File.Exists(Path.Combine(root.FullName, "Elledex.sln"))
+            root = root.Parent
+        End While
+        Dim bin = Path.Combine(root.FullName, "bin")
         Directory.CreateDirectory(Path.Combine(dir, "bin"))
         For Each f In Directory.GetFiles(bin).Where(Function(x) x.EndsWith(".dll") OrElse x.EndsWith(".exe") OrElse x.EndsWith(".config"))
             File.Copy(f, Path.Combine(dir, "bin", Path.GetFileName(f)), True)
