@@ -5,7 +5,8 @@ Imports DevExpress.Xpo.DB
 Imports Elledex.Core.Items
 Imports Xunit
 
-' XPO's default data layer is shared: the tests that set it run one after another.
+' XPO's default data layer, the registry and the mail store's folder are shared by the process: the tests that set
+' them run one after another.
 <Collection("XpoDefault")>
 Public Class CoreItemsTests
     Private Shared Function NewFile() As String

@@ -7,7 +7,7 @@ Imports System.IO
 Imports Microsoft.Office.Interop.Outlook
 Imports Xunit
 
-<Collection("OutlookHost")>
+<Collection("XpoDefault")>
 Public Class OutlookAddInTests
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "elledex-addin-" & Guid.NewGuid().ToString("N"))
 

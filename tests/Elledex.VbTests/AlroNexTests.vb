@@ -1,6 +1,5 @@
-' Draft of 017's tests for tests/Elledex.VbTests, once 017 is in Elledex.sln. They need ProjectReferences to
-' 017_AlroNex/src/AlroNex.vbproj and 009's two projects (017's AssemblyInfo.vb lets Elledex.VbTests reach
-' StartWizardForm.CreateConfig and MainForm's controls, which are Friend).
+' 017's tests (017's AssemblyInfo.vb lets Elledex.VbTests reach StartWizardForm.CreateConfig and MainForm's
+' controls, which are Friend).
 Imports System.IO
 Imports AlroNex
 Imports Elledex.Core
@@ -8,6 +7,7 @@ Imports Elledex.Core.Configuration
 Imports Microsoft.Win32
 Imports Xunit
 
+<Collection("XpoDefault")>
 Public Class AlroNexTests
 
     Private Shared Function NewFolder() As String
