@@ -429,7 +429,7 @@ Public NotInheritable Class ElledexApp
             ' The copy direction is from the template folder "E-Mail-Vorlagen" into the user's
             ' AppData Signatures folder. This is the reverse of what the variable names
             ' suggest.
-            OutlookSignatureDestDir.CopyTo(OutlookSignatureSourcePath, FileExtensions.OverwriteOption.CheckAndOverwrite)
+            OutlookSignatureDestDir.CopyTo(OutlookSignatureSourcePath, OverwriteOption.IfDateOrSizeNotEqual)
             OutlookSignatureSourceDir.DeleteDiffFilesInSubDirectories(OutlookSignatureDestDir, New String() {"-Dateien", "images"})
             If Common.OIConfig.EnableMSRoamingSignatures Then
                 ' GetFiles reads only the top-level folder, so files in subfolders get no

@@ -270,7 +270,7 @@ Public Class MainForm
             End If
 
 
-            CheckOfflineModus(Me)
+            Me.CheckOfflineModus()
             flagShown = True
         Catch ex As Exception
             ex.Save("")

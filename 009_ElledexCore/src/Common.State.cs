@@ -78,7 +78,7 @@ namespace Elledex.Core
 
         #region Program state and module flags
 
-        public static string OIVersion => typeof(Common).Assembly.GetName().Version.ToString();
+        public static string OIVersion { get; set; } = typeof(Common).Assembly.GetName().Version.ToString();
         public static Form MainForm { get; set; }
         public static bool DebugModus { get; set; }
         public static bool IsOffline { get; set; }

@@ -58,7 +58,7 @@ namespace Elledex.Core
         }
 
 
-        public static void CopyTo(DirectoryInfo sourceDirectory, string targetDirectory, OverwriteOption overwriteOption)
+        public static void CopyTo(this DirectoryInfo sourceDirectory, string targetDirectory, OverwriteOption overwriteOption)
         {
             CopyTo(sourceDirectory, new DirectoryInfo(targetDirectory), overwriteOption);
         }

@@ -120,7 +120,7 @@ namespace Elledex.Core
             // If so, create them, otherwise not all files will be created
         }
 
-        public static void DeleteIgnoreException(FileInfo fi)
+        public static void DeleteIgnoreException(this FileInfo fi)
         {
             try
             {

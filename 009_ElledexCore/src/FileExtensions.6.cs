@@ -13,7 +13,7 @@ public static partial class FileExtensions
     /// Deletes each file under filesToDeleteDirectory whose "\folder\file" key (lower-cased, so
     /// case is ignored) has no match under source, then removes empty folders.
     /// </summary>
-    public static void DeleteDiffFilesInSubDirectories(DirectoryInfo filesToDeleteDirectory, DirectoryInfo source,
+    public static void DeleteDiffFilesInSubDirectories(this DirectoryInfo filesToDeleteDirectory, DirectoryInfo source,
         params string[] filterFolders)
     {
         try

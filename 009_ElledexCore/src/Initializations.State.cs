@@ -41,6 +41,6 @@ namespace Elledex.Core
         private void OnInitializiationComplete() => InitializiationCompleted?.Invoke(this, EventArgs.Empty);
 
         /// <summary>Loads the user's own settings from the local folder.</summary>
-        private static void LoadOIConfigUser() => Common.OIConfigUser = UserConfig.Load(Common.LocalUserConfigPath);
+        public static void LoadOIConfigUser() => Common.OIConfigUser = UserConfig.Load(Common.LocalUserConfigPath);
     }
 }

@@ -73,7 +73,7 @@ namespace Elledex.Core
         // via: http://www.devexpress.com/Support/Center/Example/Details/E4177
         // via: http://www.devexpress.com/Support/Center/Question/Details/A5256
         /// </remarks>
-        public static ContactItem TryGetContactItemByContactID(string contactID)
+        public static ContactItem TryGetContactItemByContactID(this string contactID)
         {
             // A separate unit of work is created and always disposed in the finally block, even
             // when the lookup throws or returns null.

@@ -180,7 +180,7 @@ namespace DevExpress.Utils
     public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 
     /// <summary>The image options of an item or button: image, image index or SVG image.</summary>
-    public class ImageOptions
+    public partial class ImageOptions
     {
         public Image Image { get; set; }
         public Image LargeImage { get; set; }
@@ -306,10 +306,10 @@ namespace DevExpress.LookAndFeel
     public enum TouchUIMode { Default, True, False, Enhanced }
 
     /// <summary>The look and feel of the controls: a skin name that is kept, and an event when it changes.</summary>
-    public class UserLookAndFeel
+    public partial class UserLookAndFeel
     {
         public static UserLookAndFeel Default { get; } = new UserLookAndFeel();
-        public string SkinName { get; private set; } = "Office 2019 Colorful";
+        public string SkinName { get; set; } = "Office 2019 Colorful";
         public bool UseDefaultLookAndFeel { get; set; } = true;
         public string ActiveSkinName => SkinName;
         public event EventHandler StyleChanged;

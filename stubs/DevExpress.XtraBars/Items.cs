@@ -21,7 +21,7 @@ namespace DevExpress.XtraBars
     public enum BarItemBorderStyle { None, Single, Lowered, Raised }
 
     /// <summary>A command of a bar, ribbon or menu: caption, image, and the ItemClick event.</summary>
-    public class BarItem : Component
+    public partial class BarItem : Component
     {
         string caption = "";
         bool enabled = true;
@@ -193,7 +193,7 @@ namespace DevExpress.XtraBars
 
 
     /// <summary>A check button: a click flips Checked and raises CheckedChanged.</summary>
-    public class BarCheckItem : BarItem
+    public partial class BarCheckItem : BarItem
     {
         bool isChecked;
         public BarCheckItem() { }

@@ -349,7 +349,7 @@ namespace DevExpress.XtraEditors.Repository
         public event OpenLinkEventHandler OpenLink;
     }
 
-    public class RepositoryItemColorPickEdit : RepositoryItemPopupBase
+    public partial class RepositoryItemColorPickEdit : RepositoryItemPopupBase
     {
         public bool ShowSystemColors { get; set; } = true;
         public override string FormatEditValue(object value) => value is Color c ? c.Name : base.FormatEditValue(value);

@@ -11,7 +11,7 @@ namespace DevExpress.XtraEditors
     }
 
     /// <summary>The application-wide editor settings: no touch screen here, so touch mode stays off.</summary>
-    public static class WindowsFormsSettings
+    public static partial class WindowsFormsSettings
     {
         public static DevExpress.LookAndFeel.TouchUIMode TouchUIMode { get; set; } = DevExpress.LookAndFeel.TouchUIMode.False;
     }
@@ -79,6 +79,6 @@ namespace DevExpress.XtraSplashScreen
 
         public void SetWaitFormCaption(string caption) => (form as WaitForm)?.SetCaption(caption);
         public void SetWaitFormDescription(string description) => (form as WaitForm)?.SetDescription(description);
-        public void SendCommand(Enum cmd, object arg) => (form as WaitForm)?.ProcessCommand(cmd, arg);
+        public void SendCommand(Enum cmd, object arg) => Send(cmd, arg);
     }
 }

@@ -28,7 +28,7 @@ namespace PGK.Extensions
         public static byte[] GetBytes(this string value, Encoding encoding) => encoding.GetBytes(value);
     }
 
-    public static class FileInfoExtensions
+    public static partial class FileInfoExtensions
     {
         /// <summary>Renames the file on disk to the new extension; the FileInfo then points at it.</summary>
         public static FileInfo ChangeExtension(this FileInfo file, string newExtension)

@@ -6,7 +6,7 @@ using System.Linq;
 
 namespace PGK.Extensions
 {
-    public static class StringExtensions
+    public static partial class StringExtensions
     {
         public static bool IsEmptyOrWhiteSpace(this string value) => string.IsNullOrWhiteSpace(value);
 
