@@ -14,7 +14,8 @@ Public Class IpcDataProvider(Of T)
             Dim wellKnownObjectName As String = GetType(T).Name
             _channel = New System.Runtime.Remoting.Channels.Ipc.IpcChannel(Me.Properties, ipcClientProvider, ipcServerProvider)
 
-            System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(_channel, True)
+            ' Mono's IpcChannel is not securable (RegisterChannel with True throws there); Windows keeps the secure channel.
+            System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(_channel, Type.GetType("Mono.Runtime") Is Nothing)
             System.Runtime.Remoting.RemotingConfiguration.RegisterWellKnownServiceType(GetType(T), _
                                                                                         wellKnownObjectName, System.Runtime.Remoting.WellKnownObjectMode.Singleton)
 

@@ -9,10 +9,17 @@ namespace Elledex.Core
     /// <summary>The start and end of the main program (008): Outlook, the MAPI session and the look.</summary>
     public static partial class Common
     {
-        /// <summary>Starts Outlook, or takes the running one, as the instance the program works with.</summary>
+        /// <summary>Starts Outlook, or takes the running one (Outlook runs once), as the instance the program works with.</summary>
         public static void StartOutlook()
         {
-            if (GetOrCreateOutlookInstance() is Microsoft.Office.Interop.Outlook.Application app) SetOutlookInstance(app);
+            try
+            {
+                SetOutlookInstance((Microsoft.Office.Interop.Outlook.Application)Microsoft.VisualBasic.Interaction.CreateObject("Outlook.Application"));
+            }
+            catch (System.Exception ex)
+            {
+                ex.Show("Outlook konnte nicht gestartet werden.");
+            }
         }
 
         /// <summary>Opens Outlook's MAPI namespace, so Outlook starts its own add-ins and events.</summary>

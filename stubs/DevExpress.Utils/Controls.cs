@@ -205,7 +205,7 @@ namespace DevExpress.Utils
 namespace DevExpress.Utils.Svg
 {
     /// <summary>An SVG image: its text is kept; for display it is drawn as a plain tile.</summary>
-    public class SvgImage
+    public partial class SvgImage
     {
         public SvgImage() { }
         public SvgImage(Stream stream) { using (var r = new StreamReader(stream)) Source = r.ReadToEnd(); }

@@ -75,3 +75,17 @@ namespace DevExpress.LookAndFeel
         public void SetSkinStyle(string skinName, string paletteName) { ActiveSvgPaletteName = paletteName ?? ""; SetSkinStyle(skinName); }
     }
 }
+
+namespace DevExpress.Utils.Svg
+{
+    /// <summary>Resources (008's MainForm.resx) keep an SVG image as the bytes of its text.</summary>
+    [TypeConverter(typeof(SvgImageTypeConverter))]
+    public partial class SvgImage { }
+
+    public class SvgImageTypeConverter : TypeConverter
+    {
+        public override bool CanConvertFrom(ITypeDescriptorContext context, Type sourceType) => sourceType == typeof(byte[]) || base.CanConvertFrom(context, sourceType);
+        public override object ConvertFrom(ITypeDescriptorContext context, System.Globalization.CultureInfo culture, object value) =>
+            value is byte[] data ? (SvgImage)data : base.ConvertFrom(context, culture, value);
+    }
+}
