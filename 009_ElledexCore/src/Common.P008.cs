@@ -72,6 +72,20 @@ namespace Elledex.Core
             foreach (Form form in System.Windows.Forms.Application.OpenForms) form.Invalidate(true);
         }
 
+        /// <summary>The name of the profile's user (the MAPI session's current user), as the master data is seeded with it.</summary>
+        private static string GetCurrentUserName()
+        {
+            try
+            {
+                return (RDOSession ?? (RDOSession = RDOExtension.CreateRDOSession(true))).CurrentUser.Name;
+            }
+            catch (System.Exception ex)
+            {
+                ex.SaveIfDebugmodus();
+                return "";
+            }
+        }
+
         /// <summary>The update check without force (the program's own start).</summary>
         public static void CheckForUpdates() => CheckForUpdates(false);
     }

@@ -22,9 +22,10 @@ namespace Elledex.Core
 
         private static string _Benutzer;
         /// <summary>The current user's name as the master data knows it.</summary>
-        public static string Benutzer { get => _Benutzer; set => _Benutzer = value; }
+        public static string Benutzer { get => string.IsNullOrEmpty(_Benutzer) ? (_Benutzer = GetCurrentUserName()) : _Benutzer; set => _Benutzer = value; }
+        private static MasterData.User _BenutzerAbs;
         /// <summary>The current user's master data entry (the sender of letters and mails).</summary>
-        public static MasterData.User BenutzerAbs { get; set; }
+        public static MasterData.User BenutzerAbs { get => _BenutzerAbs ?? MDB?.GetUserFromName(Benutzer); set => _BenutzerAbs = value; }
 
         private static LicenceInfo _licenceInfo;
         public static LicenceInfo LicInfo => _licenceInfo;
@@ -134,7 +135,7 @@ namespace Elledex.Core
 
         /// <summary>The shared folders sit beside the global configuration file.</summary>
         public static string GetPublicPath(string path) =>
-            Path.Combine(Path.GetDirectoryName(OIConfig?.ConfigPath ?? "") ?? "", path ?? "");
+            Path.Combine(string.IsNullOrEmpty(OIConfig?.ConfigPath) ? "" : Path.GetDirectoryName(OIConfig.ConfigPath), path ?? "");
 
         public static string PublicReportsPathAppointment { get; private set; } = "";
         public static string PublicReportsPathContact { get; private set; } = "";
