@@ -6,7 +6,7 @@ using System.Linq;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.Snap.Core.API;
 using Elledex.Core;
-using Elledex.Core.Items.MasterData;
+using static Elledex.Core.Items.MasterData;
 using Microsoft.VisualBasic.CompilerServices;
 using PGK.Extensions;
 
@@ -100,6 +100,24 @@ namespace Elledex.Forms
             // a missing event gives all nulls, and two speakers leave Speaker3 to Speaker5 null.
             for (var i = 1; i <= 5; i++) add(i <= ev?.Speakers.Count ? ev.Speakers[i - 1] : null, string.Format("Speaker{0}", i));
         }
+
+        /// <summary>Whether the texts are equal, ignoring case.</summary>
+        public static bool EqualsIgnoreCase(this string obj, string value) => string.Equals(obj, value, StringComparison.OrdinalIgnoreCase);
+
+        /// <summary>The text for comparing names: trimmed, in lower case, runs of blanks as one.</summary>
+        public static string TidyUp(this string obj) => System.Text.RegularExpressions.Regex.Replace((obj ?? "").Trim(), @"\s+", " ").ToLowerInvariant();
+
+        /// <summary>A property's value (by name) as text; "" where the object has no such property or it is empty.</summary>
+        public static string GetPropertyValueAsString(this object obj, string propertyName) => Convert.ToString(obj.GetPropertyValue(propertyName)) ?? "";
+
+        /// <summary>Writes the text to the file (UTF-8), replacing it.</summary>
+        public static void SaveAsFile(this string text, string path) => File.WriteAllText(path, text ?? "");
+
+        /// <summary>Whether the file is there.</summary>
+        public static bool FileExist(this string path) => !string.IsNullOrEmpty(path) && File.Exists(path);
+
+        /// <summary>The file's extension in lower case with its dot, e.g. ".pdf"; "" where it has none.</summary>
+        public static string GetFileExt(this string path) => Path.GetExtension(path ?? "").ToLowerInvariant();
 
         public static void Add(this ParameterCollection obj, string name, object value)
         {

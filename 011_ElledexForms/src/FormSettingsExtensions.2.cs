@@ -1,3 +1,4 @@
+using PGK.Extensions;
 using System;
 using System.IO;
 using System.Runtime.InteropServices;
@@ -30,7 +31,7 @@ public static partial class FormSettingsExtensions
     /// Pulls a non-minimized, non-maximized form back near the working area of the screen at its
     /// location and sizes it to fit. Any failure is saved through ex.Save and never rethrown.
     /// </summary>
-    public static void CheckFormBounds(Form form)
+    public static void CheckFormBounds(this Form form)
     {
         try
         {
@@ -80,7 +81,7 @@ public static partial class FormSettingsExtensions
     /// The file name is "[FullRestore][Touch]" + form name + view name + ".xml". It returns "" when
     /// the grid has no form or when any exception occurs.
     /// </summary>
-    public static string GetLayoutPath(ColumnView view, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool globalPath)
+    public static string GetLayoutPath(this ColumnView view, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool globalPath)
     {
         string Result;
 
@@ -122,13 +123,13 @@ public static partial class FormSettingsExtensions
         return Result;
     }
 
-    public static void SaveLayoutToXml(ColumnView view, [Optional, DefaultParameterValue(true)] bool clearFilter, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool saveAlsoPublic)
+    public static void SaveLayoutToXml(this ColumnView view, [Optional, DefaultParameterValue(true)] bool clearFilter, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool saveAlsoPublic)
     {
         Action<string> notify = (Path) =>
         {
             try
             {
-                _ = view.GridControl.FindForm().LuzNotification("Layout grid byl uložen do: {0}".FormatWith(Path.ToAdvancedPath().MakeTitle()), GetNotificationImage(), "", 6000);
+                view.GridControl.FindForm().ShowMsgBox("Das Layout der Tabelle wurde gespeichert in: {0}".FormatWith(Path));
             }
             catch (System.Exception ex)
             {
@@ -163,7 +164,25 @@ public static partial class FormSettingsExtensions
         }
     }
 
-    public static void DeleteLayoutFile(ColumnView view)
+    /// <summary>
+    /// Restores the grid's layout saved by SaveLayoutToXml; where the user has none, the public one
+    /// when useDefaultColumns is off (with it on, the designer's columns stay).
+    /// </summary>
+    public static void RestoreLayoutFromXml(this ColumnView view, bool useDefaultColumns = true, bool fullRestore = false, string formName = "")
+    {
+        var path = GetLayoutPath(view, formName, fullRestore);
+        if (!File.Exists(path) && !useDefaultColumns)
+            path = GetLayoutPath(view, formName, fullRestore, true);
+        if (path.IsNotEmpty() && File.Exists(path))
+        {
+            if (fullRestore)
+                view.RestoreLayoutFromXml(path, OptionsLayoutBase.FullLayout);
+            else
+                view.RestoreLayoutFromXml(path);
+        }
+    }
+
+    public static void DeleteLayoutFile(this ColumnView view)
     {
         var path = GetLayoutPath(view);
         var pathDefault = GetLayoutPath(view, "", false, true);

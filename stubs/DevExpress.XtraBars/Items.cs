@@ -591,7 +591,7 @@ namespace DevExpress.XtraBars
     }
 
     /// <summary>Colours and paint styles shared by bars and dock panels.</summary>
-    public class BarAndDockingController : Component, ISupportInitialize
+    public partial class BarAndDockingController : Component, ISupportInitialize
     {
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }

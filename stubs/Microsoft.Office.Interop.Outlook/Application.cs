@@ -8,7 +8,7 @@ using MailStore;
 namespace Microsoft.Office.Interop.Outlook
 {
     [ProgId("Outlook.Application")]
-    public class Application
+    public partial class Application
     {
         public NameSpace Session => session ?? (session = new NameSpace(this));
         NameSpace session;
@@ -27,14 +27,14 @@ namespace Microsoft.Office.Interop.Outlook
         }
 
         public Microsoft.Office.Core.COMAddIns COMAddIns { get; } = new Microsoft.Office.Core.COMAddIns();
-        public Explorer ActiveExplorer() => null;
+        public Explorer ActiveExplorer() => Explorer.Active;
         public Inspector ActiveInspector() => null;
         public Explorers Explorers { get; } = new Explorers();
         public Inspectors Inspectors { get; } = new Inspectors();
         public void Quit() { }
     }
 
-    public interface _NameSpace
+    public partial interface _NameSpace
     {
         Accounts Accounts { get; }
         Categories Categories { get; }

@@ -22,7 +22,7 @@ namespace Redemption
     }
 
     [ProgId("Redemption.RDOSession")]
-    public class RDOSession : IRDOSession
+    public partial class RDOSession : IRDOSession
     {
         public bool LoggedOn { get; private set; }
         public object MAPIOBJECT { get; set; }
@@ -152,7 +152,7 @@ namespace Redemption
         }
     }
 
-    public class RDOAddressBook
+    public partial class RDOAddressBook
     {
         public RDOAddressEntry ResolveName(string name, object showDialog = null, object parentWnd = null) => new RDOAddressEntry(name, name);
         /// <summary>The address book dialog: nobody picks anyone here, so it returns no recipients.</summary>
@@ -160,7 +160,7 @@ namespace Redemption
             object recipLists = null, object toLabel = null, object ccLabel = null, object bccLabel = null, object parentWindow = null) => null;
     }
 
-    public class RDOAccounts : IEnumerable
+    public partial class RDOAccounts : IEnumerable
     {
         public int Count => 0;
         public IEnumerator GetEnumerator() { yield break; }
