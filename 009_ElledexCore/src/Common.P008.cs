@@ -63,9 +63,6 @@ namespace Elledex.Core
             IsDocFolderOffline = !string.IsNullOrEmpty(root) && !Directory.Exists(root);
         }
 
-        /// <summary>The visual styles of the program's windows.</summary>
-        public static void InitVisualStyles() => System.Windows.Forms.Application.EnableVisualStyles();
-
         /// <summary>Repaints the open windows (their tab panes) after the skin changed.</summary>
         public static void SetSkinTabPane()
         {

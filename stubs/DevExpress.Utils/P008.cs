@@ -71,8 +71,8 @@ namespace DevExpress.LookAndFeel
 {
     public partial class UserLookAndFeel
     {
-        public string ActiveSvgPaletteName { get; private set; } = "";
-        public void SetSkinStyle(string skinName, string paletteName) { ActiveSvgPaletteName = paletteName ?? ""; SetSkinStyle(skinName); }
+        /// <summary>The palette that SetSkinStyle set (008's MainForm stores it in the user config).</summary>
+        public string ActiveSvgPaletteName => ActivePaletteName ?? "";
     }
 }
 

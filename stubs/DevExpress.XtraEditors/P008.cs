@@ -25,20 +25,9 @@ namespace DevExpress.XtraSplashScreen
 
 namespace DevExpress.XtraEditors
 {
-    public enum WindowsFormsFontBehavior { Default, UseTrueTypeFontMetrics }
-
     public static partial class WindowsFormsSettings
     {
+        /// <summary>The font the program's controls take (008 sets the user's font size).</summary>
         public static System.Drawing.Font DefaultFont { get; set; } = System.Windows.Forms.Control.DefaultFont;
-        public static WindowsFormsFontBehavior FontBehavior { get; set; }
-        public static DevExpress.Utils.DefaultBoolean AllowPixelScrolling { get; set; }
-    }
-}
-
-namespace DevExpress.XtraEditors.Repository
-{
-    public partial class RepositoryItemColorPickEdit
-    {
-        public System.Drawing.Color AutomaticColor { get; set; } = System.Drawing.Color.Black;
     }
 }

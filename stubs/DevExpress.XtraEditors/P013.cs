@@ -132,7 +132,7 @@ namespace DevExpress.XtraEditors.Repository
 
 namespace DevExpress.XtraEditors
 {
-    public enum WindowsFormsFontBehavior { Default, UseTahoma, UseSegoeUI, UseWindowsFont, UseControlFont }
+    public enum WindowsFormsFontBehavior { Default, UseTahoma, UseSegoeUI, UseWindowsFont, UseControlFont, UseTrueTypeFontMetrics }
 
     public static partial class WindowsFormsSettings
     {

@@ -699,7 +699,7 @@ namespace DevExpress.XtraEditors.ImageEditor
 {
     public enum PictureStoreMode { Default, Image, ByteArray }
 
-    public class ImageEditorDialogClosedEventArgs : EventArgs
+    public partial class ImageEditorDialogClosedEventArgs : EventArgs
     {
         public ImageEditorDialogClosedEventArgs(DialogResult result, Image image) { DialogResult = result; Image = image; }
         public DialogResult DialogResult { get; }

@@ -1,13 +1,4 @@
-// Stand-in for PGK.Extensions: the string and file extensions 008 calls (MainForm's font sizes, ElledexApp's signature folders).
-namespace PGK.Extensions
-{
-    public static partial class StringExtensions
-    {
-        /// <summary>The string without its last count characters.</summary>
-        public static string RemoveRight(this string value, int count) => value.Length <= count ? "" : value.Substring(0, value.Length - count);
-    }
-}
-
+// Stand-in for PGK.Extensions: the file extension 008 calls (ElledexApp's signature folders).
 namespace PGK.Extensions
 {
     using System;
