@@ -223,7 +223,7 @@ Public Class MainForm
             SplashScreenManager.CloseForm(False)
             DashboardViewer1.LoadDashboardEx(Common.OIConfigUser.DashBoardFileName)
 
-            ControlExtensions.SetVisibility(SkinPaletteRibbonGalleryBarItem1, UserLookAndFeel.Default.SkinName.ContainsAny("The Bezier",
+            ControlExtension.SetVisibility(SkinPaletteRibbonGalleryBarItem1, UserLookAndFeel.Default.SkinName.ContainsAny("The Bezier",
                                                                                                           "Office 2019"))
 
             AddHandler UserLookAndFeel.Default.StyleChanged,
@@ -241,14 +241,14 @@ Public Class MainForm
                     ' Palettes exist only for these skins, so the palette gallery is shown just
                     ' for them.
                     If UserLookAndFeel.Default.SkinName.ContainsAny("The Bezier", "Office 2019") Then
-                        ControlExtensions.SetVisibility(SkinPaletteRibbonGalleryBarItem1, True)
+                        ControlExtension.SetVisibility(SkinPaletteRibbonGalleryBarItem1, True)
                         If UserLookAndFeel.Default.ActiveSvgPaletteName = "Office Colorful" Then
                             Common.OIConfigUser.SkinSvgPaletteName = ""
                         Else
                             Common.OIConfigUser.SkinSvgPaletteName = UserLookAndFeel.Default.ActiveSvgPaletteName
                         End If
                     Else
-                        ControlExtensions.SetVisibility(SkinPaletteRibbonGalleryBarItem1, False)
+                        ControlExtension.SetVisibility(SkinPaletteRibbonGalleryBarItem1, False)
                     End If
 
                     Common.SetSkinTabPane
