@@ -12,3 +12,13 @@ namespace DevExpress.DashboardWin
         public bool IsDashboardModified { get; set; }
     }
 }
+
+namespace DevExpress.DashboardWin
+{
+    /// <summary>The designer's code brackets the viewer's settings with BeginInit/EndInit (008's MainForm).</summary>
+    public partial class DashboardViewer : System.ComponentModel.ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
