@@ -193,7 +193,7 @@ namespace DevExpress.XtraBars
 
 
     /// <summary>A check button: a click flips Checked and raises CheckedChanged.</summary>
-    public class BarCheckItem : BarItem
+    public partial class BarCheckItem : BarItem
     {
         bool isChecked;
         public BarCheckItem() { }

@@ -79,6 +79,6 @@ namespace DevExpress.XtraSplashScreen
 
         public void SetWaitFormCaption(string caption) => (form as WaitForm)?.SetCaption(caption);
         public void SetWaitFormDescription(string description) => (form as WaitForm)?.SetDescription(description);
-        public void SendCommand(Enum cmd, object arg) => (form as WaitForm)?.ProcessCommand(cmd, arg);
+        public void SendCommand(Enum cmd, object arg) => Send(cmd, arg);
     }
 }
