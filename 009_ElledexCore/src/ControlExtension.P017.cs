@@ -7,8 +7,5 @@ namespace Elledex.Core
         /// <summary>ShowMsgBox(Me, text, ...) written bare in a form: VB binds it to the form (Me), so the owner comes second.</summary>
         public static DialogResult ShowMsgBox(this IWin32Window form, IWin32Window owner, string text, MessageBoxButtons buttons = MessageBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.Information) =>
             owner.ShowMsgBox(text, buttons, icon);
-
-        public static DialogResult ShowMsgBox(this string text, MessageBoxButtons buttons, MessageBoxIcon icon, MessageBoxDefaultButton defaultButton) =>
-            MessageBox.Show(text, MsgBoxCaption, buttons, icon, defaultButton);
     }
 }
