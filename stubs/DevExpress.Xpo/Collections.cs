@@ -14,8 +14,11 @@ namespace DevExpress.Xpo
 {
     public abstract class XPBaseCollection : IList, IDisposable, ISupportInitialize
     {
-        void ISupportInitialize.BeginInit() { }
-        void ISupportInitialize.EndInit() { }
+        // A designer sets the collection up between BeginInit and EndInit (a grid may be bound to it before its
+        // ObjectType is set): until EndInit it loads nothing.
+        bool initializing;
+        void ISupportInitialize.BeginInit() => initializing = true;
+        void ISupportInitialize.EndInit() { initializing = false; items = null; }
         protected List<object> items;
         CriteriaOperator criteria;
 
@@ -59,6 +62,7 @@ namespace DevExpress.Xpo
         {
             get
             {
+                if (initializing) return new List<object>();
                 if (items == null) Load();
                 return ReferenceEquals(Filter, null) ? items : items.Where(o => Session.Evaluate(o, Filter) is bool b && b).ToList();
             }
