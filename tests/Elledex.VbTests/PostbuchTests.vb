@@ -62,7 +62,7 @@ Public Class PostbuchTests
     Private Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                   Dim form = System.Windows.Forms.Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
                                    If form Is Nothing Then Return
                                    timer.Stop()
                                    action(form)
@@ -103,7 +103,7 @@ Public Class PostbuchTests
             ' entry closed, and the whole batch is dropped.
             Dim answer As New Timer With {.Interval = 100}
             AddHandler answer.Tick, Sub()
-                                        For Each f In Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x IsNot form).ToList
+                                        For Each f In System.Windows.Forms.Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x IsNot form).ToList
                                             f.DialogResult = DialogResult.Yes
                                         Next
                                     End Sub
