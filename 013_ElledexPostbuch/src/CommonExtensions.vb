@@ -56,7 +56,10 @@ Module CommonExtensions
       Catch ex As Exception
       End Try
 
-      Return Path.Combine(My.Application.AppDataPath.Replace(".", " "), "ErrorLogFileElledexPostbuch.txt")
+      ' Dots in the company and product folders become spaces; the AppData folder itself keeps its own
+      ' (Mono's is ~/.config), so the log lands in the folder MainForm creates.
+      Dim appData = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+      Return Path.Combine(appData, My.Application.AppDataPath.Substring(appData.Length).TrimStart(Path.DirectorySeparatorChar).Replace(".", " "), "ErrorLogFileElledexPostbuch.txt")
     End Get
   End Property
 

@@ -27,14 +27,13 @@ Public Class OutlookController
 
     Public Shared Function GetOrCreateOutlookInstance() As Outlook.Application
 
-        Dim t As Type = Type.GetTypeFromProgID("Outlook.Application")
         Dim o As Object
         Try
             ' Attach to an Outlook that is already running, and start a new instance only if none
-            ' is found.
+            ' is found (by its ProgID, as CreateObject does; Mono has no Type.GetTypeFromProgID).
             o = Runtime.InteropServices.Marshal.GetActiveObject("Outlook.Application")
         Catch ex As Exception
-            o = Activator.CreateInstance(t)
+            o = Interaction.CreateObject("Outlook.Application")
         End Try
 
         Try

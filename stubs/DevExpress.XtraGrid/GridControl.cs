@@ -96,7 +96,9 @@ namespace DevExpress.XtraGrid.Columns
         public int Width { get; set; } = 75;
         public OptionsColumn OptionsColumn { get; } = new OptionsColumn();
         public OptionsColumnFilter OptionsFilter { get; } = new OptionsColumnFilter();
-        public ColumnFilterInfo FilterInfo { get; set; } = new ColumnFilterInfo("");
+        ColumnFilterInfo filterInfo = new ColumnFilterInfo("");
+        /// <summary>The column's filter, part of its view's active filter.</summary>
+        public ColumnFilterInfo FilterInfo { get => filterInfo; set { filterInfo = value ?? new ColumnFilterInfo(""); View?.GridControl?.Refresh(); } }
     }
 
     public partial class OptionsColumn
@@ -128,11 +130,11 @@ namespace DevExpress.XtraGrid.Columns
         public GridColumn ColumnByName(string name) => list.FirstOrDefault(c => c.Name == name);
         public GridColumn AddField(string fieldName)
         {
-            var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName, VisibleIndex = list.Count };
+            var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName, VisibleIndex = list.Count, View = Owner };
             list.Add(c);
             return c;
         }
-        public void Add(GridColumn column) { column.VisibleIndex = list.Count; list.Add(column); }
+        public void Add(GridColumn column) { column.VisibleIndex = list.Count; list.Add(column); column.View = Owner; }
         public void Clear() => list.Clear();
         public IEnumerator<GridColumn> GetEnumerator() => list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
@@ -146,7 +148,7 @@ namespace DevExpress.XtraGrid.Views.Base
     public abstract partial class BaseView : Component, ISupportInitialize
     {
         public void BeginInit() { }
-        public void EndInit() => GridControl?.Refresh();
+        public void EndInit() { (this as ColumnView)?.TakeColumnFilter(); GridControl?.Refresh(); }
         public string Name { get; set; } = "";
         public GridControl GridControl { get; set; }
         public bool IsDisposing { get; private set; }
@@ -159,14 +161,15 @@ namespace DevExpress.XtraGrid.Views.Base
     /// <summary>A view of columns over the grid's rows; row handles are row indexes.</summary>
     public partial class ColumnView : BaseView
     {
-        public GridColumnCollection Columns { get; } = new GridColumnCollection();
+        GridColumnCollection columns;
+        public GridColumnCollection Columns => columns ?? (columns = new GridColumnCollection { Owner = this });
         public OptionsLayoutGrid OptionsLayout { get; } = new OptionsLayoutGrid();
         string activeFilter = "";
         /// <summary>The view's filter (criteria text); the grid shows only the rows that fit it.</summary>
         public string ActiveFilterString
         {
-            get => activeFilter;
-            set { var v = value ?? ""; if (v == activeFilter) return; activeFilter = v; GridControl?.Refresh(); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); }
+            get => WithColumnFilters(activeFilter);
+            set { var v = value ?? ""; if (SetColumnFilter(v) || v == activeFilter) return; activeFilter = v; GridControl?.Refresh(); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); }
         }
 
         /// <summary>The view's filter as a criteria object; it is kept as its text.</summary>

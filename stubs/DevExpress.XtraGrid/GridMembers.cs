@@ -171,7 +171,8 @@ namespace DevExpress.XtraGrid.Views.Base
         {
             var criteria = ActiveFilterEnabled && !string.IsNullOrEmpty(ActiveFilterString) ? DevExpress.Data.Filtering.CriteriaOperator.Parse(ActiveFilterString) : null;
             var find = FindFilterText ?? "";
-            if (source == null || (ReferenceEquals(criteria, null) && find == "")) return source;
+            // An instant feedback source is read anew into a list of its own whenever it is refreshed.
+            if (source == null || (ReferenceEquals(criteria, null) && find == "" && !(source is DevExpress.Xpo.XPInstantFeedbackSource))) return source;
             var list = ListBindingHelper.GetList(source) as IEnumerable;
             if (list == null) return source;
             var evaluator = new DevExpress.Data.Filtering.CriteriaEvaluator();

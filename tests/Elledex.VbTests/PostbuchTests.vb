@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.IO.Compression
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports DevExpress.Xpo
@@ -18,6 +19,7 @@ Public Class PostbuchTests
 
     Private ReadOnly folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "elledex-postbuch-" & Path.GetRandomFileName())).FullName
     Private ReadOnly oldConnection As Object
+    Private ReadOnly answerers As New List(Of Timer)
 
     Public Sub New()
         Using key = Registry.CurrentUser.CreateSubKey("Software\Elledex Postbuch")
@@ -28,6 +30,7 @@ Public Class PostbuchTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        answerers.ForEach(Sub(t) t.Dispose())
         Using key = Registry.CurrentUser.CreateSubKey("Software\Elledex Postbuch")
             If oldConnection Is Nothing Then key.DeleteValue("ConnectionString", False) Else key.SetValue("ConnectionString", oldConnection)
         End Using
@@ -71,7 +74,8 @@ Public Class PostbuchTests
     End Sub
 
     Private Shared Sub Invoke(form As MainForm, method As String)
-        GetType(MainForm).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {Nothing, Nothing})
+        Dim handler = GetType(MainForm).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic)
+        handler.Invoke(form, If(handler.GetParameters.Length = 0, Nothing, {Nothing, Nothing}))
     End Sub
 
     <Fact>
@@ -113,6 +117,177 @@ Public Class PostbuchTests
             Using uow As New UnitOfWork
                 Assert.Equal(1, uow.Query(Of Items.ActivityEntry).Count())
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' MainForm as it stands behind the licence check, reading its configuration (reports beside MasterDataPath).
+    ''' </summary>
+    Private Function OpenMainForm() As MainForm
+        Directory.CreateDirectory(Path.Combine(folder, "Reports"))
+        OutlookController.OIConfig = New OI.Config With {.MasterDataPath = Path.Combine(folder, "MasterData.xml")}
+        Dim form As New MainForm
+        form.configOI = OutlookController.OIConfig
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Answers every dialog the jobs open with answer (message boxes, lists), after handle has seen it; wait forms stay.
+    ''' </summary>
+    Private Function AnswerDialogs(main As Form, answer As DialogResult, Optional handle As Action(Of Form) = Nothing) As Timer
+        Dim timer As New Timer With {.Interval = 100}
+        answerers.Add(timer)
+        AddHandler timer.Tick, Sub()
+                                   For Each f In System.Windows.Forms.Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x IsNot main AndAlso x.Tag Is Nothing AndAlso TypeOf x IsNot DevExpress.XtraWaitForm.WaitForm).ToList
+                                       f.Tag = "answered"
+                                       handle?.Invoke(f)
+                                       If f.Modal Then f.DialogResult = answer Else f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    Private Shared Function SelectEntry(form As MainForm, subject As String) As Integer
+        form.XpInstantFeedbackSourceEntry.Refresh()
+        form.GridView1.ClearSelection()
+        For i = 0 To form.GridView1.RowCount - 1
+            If DirectCast(form.GridView1.GetRow(i), Items.ActivityEntry).Subject = subject Then form.GridView1.SelectRow(i) : Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' An activity in the stand-in mail store holding the given entries in its user property "OIActivityEntries".
+    ''' </summary>
+    Private Shared Function AddActivity(ParamArray entries As OI.ActivityEntry()) As Redemption.RDOMail
+        Dim item = OutlookExtension.RDOSession.GetDefaultFolder(Redemption.rdoDefaultFolders.olFolderTasks).Items.Add()
+        item.Subject = "Vorgang " & Date.Now.Ticks
+        item.SetOIActivityEntries(entries.ToList)
+        item.Save()
+        Return item
+    End Function
+
+    <Fact>
+    Public Sub EditChangesTheEntryAndItsEntryInTheActivity()
+        Dim created = Date.Today.AddHours(9)
+        Dim activity = AddActivity(New OI.ActivityEntry With {.CreationTime = created, .Subject = "Alt", .Text = "Text", .Type = OI.ActivityEntry.ActivityEntryType.Post})
+        Using uow As New UnitOfWork
+            Dim entry As New Items.ActivityEntry(uow) With {.Subject = "Alt", .EntryID = activity.EntryID, .OITaskID = "T7", .EntryType = uow.GetActivityEntryTypePost, .CreateDate = created, .EntryDate = Date.Today}
+            uow.CommitChanges()
+        End Using
+        Using form = OpenMainForm()
+            Assert.True(SelectEntry(form, "Alt") >= 0)
+            Dim timer = AnswerDialogs(form, DialogResult.OK, Sub(f) If TypeOf f Is EntryForm Then DirectCast(f, EntryForm).cboSubject.Text = "Neu")
+            Invoke(form, "EditCurrentEntry")
+            timer.Stop()
+        End Using
+        Using uow As New UnitOfWork
+            Assert.Equal("Neu", uow.Query(Of Items.ActivityEntry).Single().Subject)
+        End Using
+        Assert.Equal("Neu", OutlookController.GetRDOItem(activity.EntryID).GetOIActivityEntries.Single().Subject)
+    End Sub
+
+    <Fact>
+    Public Sub RestoreWritesAnEntryBackIntoItsActivityOnce()
+        Dim activity = AddActivity()
+        Using uow As New UnitOfWork
+            Dim entry As New Items.ActivityEntry(uow) With {.Subject = "Verloren", .EntryText = "Antwort", .EntryID = activity.EntryID, .OITaskID = "T8",
+                .FilePath = Path.Combine(folder, "Antwort.pdf"), .EntryType = uow.GetActivityEntryType(OI.ActivityEntry.ActivityEntryType.Pdf), .CreateDate = Date.Today.AddHours(8), .EntryDate = Date.Today}
+            uow.CommitChanges()
+        End Using
+        Dim messages As New List(Of String)
+        Using form = OpenMainForm()
+            ' Mono's message box keeps its text in msgbox_text.
+            Dim timer = AnswerDialogs(form, DialogResult.OK, Sub(f) messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f))))
+            For run = 1 To 2
+                SelectEntry(form, "Verloren")
+                Invoke(form, "BarButtonItemRestore_ItemClick")
+                Dim until = Date.Now.AddSeconds(20)
+                While messages.Count < run AndAlso Date.Now < until
+                    System.Windows.Forms.Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+            Next
+            timer.Stop()
+        End Using
+        Dim restored = OutlookController.GetRDOItem(activity.EntryID).GetOIActivityEntries.Single()
+        Assert.Equal({"Verloren", "Antwort", "Pdf"}, {restored.Subject, restored.Text, restored.Type.ToString})
+        Assert.Equal({"1 Eintrag/Einträge in den Vorgängen wiederhergestellt.", "0 Eintrag/Einträge in den Vorgängen wiederhergestellt."}, messages)
+    End Sub
+
+    ''' <summary>
+    ''' The text of a PDF's pages (their content streams, deflated).
+    ''' </summary>
+    Private Shared Function PdfText(file As String) As String
+        Dim bytes = IO.File.ReadAllBytes(file)
+        Dim raw = Text.Encoding.GetEncoding(28591).GetString(bytes)
+        Dim result As New Text.StringBuilder
+        Dim at = raw.IndexOf("/FlateDecode>>")
+        While at >= 0
+            Dim start = raw.IndexOf(vbLf, raw.IndexOf("stream", at)) + 1
+            Using inflate As New DeflateStream(New MemoryStream(bytes, start + 2, raw.IndexOf("endstream", start) - start - 2), CompressionMode.Decompress), reader As New StreamReader(inflate, Text.Encoding.GetEncoding(28591))
+                result.Append(reader.ReadToEnd())
+            End Using
+            at = raw.IndexOf("/FlateDecode>>", start)
+        End While
+        Return result.ToString
+    End Function
+
+    <Fact>
+    Public Sub DateAndProtectionFiltersChooseTheRowsOfTheReportAndTheExport()
+        Dim lastMonth = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(-1)
+        Using uow As New UnitOfWork
+            For Each e In {New With {.Subject = "Vormonat", .EntryDate = lastMonth, .IsProtected = False},
+                           New With {.Subject = "Heute", .EntryDate = Date.Today, .IsProtected = False},
+                           New With {.Subject = "Geschuetzt", .EntryDate = lastMonth, .IsProtected = True}}
+                Dim entry As New Items.ActivityEntry(uow) With {.Subject = e.Subject, .EntryDate = e.EntryDate, .IsProtected = e.IsProtected, .EntryType = uow.GetActivityEntryTypePost, .CreateDate = Date.Now}
+            Next
+            uow.CommitChanges()
+        End Using
+        Dim desktop = Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)).FullName
+        Dim since = Date.Now.AddSeconds(-1)
+        Using form = OpenMainForm()
+            File.Copy(Path.Combine(Path.GetDirectoryName(GetType(MainForm).Assembly.Location), "Postbuch-Report-Full.repx"), Path.Combine(folder, "Reports", "Postbuch-Report.repx"))
+            Dim timer = AnswerDialogs(form, DialogResult.Yes)
+            form.XpInstantFeedbackSourceEntry.Refresh()
+            Assert.Equal(2, form.GridView1.RowCount)
+            Invoke(form, "BarButtonItemFilterDateLastMonth_ItemClick")
+            Assert.Equal(1, form.GridView1.RowCount)
+            ' Both jobs write their file, then hand it to the shell, which Mono can't reach (a message).
+            Invoke(form, "GenerateReport")
+            Invoke(form, "BarButtonItemExport_ItemClick")
+            Invoke(form, "ClearAllFilter")
+            Assert.Equal(2, form.GridView1.RowCount)
+            form.BarButtonItemIsNotProtected.Down = False
+            Invoke(form, "BarButtonItemIsNotProtected_ItemClick")
+            Assert.Equal(3, form.GridView1.RowCount)
+            timer.Stop()
+        End Using
+        Dim report = PdfText(Directory.GetFiles(Path.GetTempPath(), "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= since).Single())
+        Dim export = File.ReadAllText(Directory.GetFiles(desktop, "Export-*.xlsx").Where(Function(f) File.GetLastWriteTime(f) >= since).Single())
+        For Each written In {report, export}
+            Assert.Contains("Vormonat", written)
+            Assert.DoesNotContain("Heute", written)
+            Assert.DoesNotContain("Geschuetzt", written)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RefreshIntervalRepeatsTheImportInMinutesOrNotAtAll()
+        Using form = OpenMainForm()
+            Dim timer = AnswerDialogs(form, DialogResult.OK)
+            Invoke(form, "LoadDataFromDB")
+            timer.Stop()
+            Dim refresh = DirectCast(GetType(MainForm).GetField("_timerRefresh", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), Timer)
+            form.BarEditItemRefreshInterval.EditValue = 10
+            Assert.True(refresh.Enabled)
+            Assert.Equal(600000, refresh.Interval)
+            form.BarEditItemRefreshInterval.EditValue = "-Kein-"
+            Assert.False(refresh.Enabled)
+        End Using
+        Using uow As New UnitOfWork
+            Assert.Equal(1, uow.GetConfiguration.RefreshInterval)
         End Using
     End Sub
 
