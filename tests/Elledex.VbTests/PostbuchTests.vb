@@ -264,8 +264,10 @@ Public Class PostbuchTests
             Assert.Equal(3, form.GridView1.RowCount)
             timer.Stop()
         End Using
-        Dim report = PdfText(Directory.GetFiles(Path.GetTempPath(), "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= since).Single())
-        Dim export = File.ReadAllText(Directory.GetFiles(desktop, "Export-*.xlsx").Where(Function(f) File.GetLastWriteTime(f) >= since).Single())
+        ' The report's PDF in the temp folder, by its title (other tests write PDFs there too).
+        Dim report = PdfText(Directory.GetFiles(Path.GetTempPath(), "*.tmp.pdf").Single(Function(f) File.GetLastWriteTime(f) >= since AndAlso
+                                 File.ReadAllText(f, Text.Encoding.GetEncoding(28591)).Contains("/Title(Elledex Postbuch Auswertung)")))
+        Dim export = File.ReadAllText(Directory.GetFiles(desktop, "Export-Elledex Postbuch-*.xlsx").Single(Function(f) File.GetLastWriteTime(f) >= since))
         For Each written In {report, export}
             Assert.Contains("Vormonat", written)
             Assert.DoesNotContain("Heute", written)
