@@ -70,15 +70,16 @@ namespace Elledex.Core
 			try
 			{
 				var txtForTask = txt;
+				// The log file's folder holds one folder a day; the text is what is written.
+				string logFile = Path.Combine(GetLocalPath("log"), "Error.txt");
 				try
 				{
 					Task.Run(() => // fire-and-forget
 					{
 						try
 						{
-							// The day folder sits beside the directory part of the given text,
-							// e.g. "...\Error_20240131".
-							string path = Path.GetDirectoryName(txtForTask) + "\\" + "Error_" + DateTime.Now.ToString("yyyyMMdd");
+							// The day folder sits in the log folder, e.g. "...\log\Error_20240131".
+							string path = Path.GetDirectoryName(logFile) + "\\" + "Error_" + DateTime.Now.ToString("yyyyMMdd");
 							if (Directory.Exists(path) == false)
 							{
 								Directory.CreateDirectory(path);
@@ -89,7 +90,7 @@ namespace Elledex.Core
 								File.Create(path + "\\Log.txt").Dispose();
 							}
 
-							foreach (string dir in Directory.GetDirectories(Path.GetDirectoryName(txt)))
+							foreach (string dir in Directory.GetDirectories(Path.GetDirectoryName(logFile)))
 							{
 								// A folder is removed only if its Log.txt was created more than
 								// seven days ago. Folders without a Log.txt are kept.
@@ -148,7 +149,7 @@ namespace Elledex.Core
 									}
 									// A separate timestamped file per error, with millisecond
 									// precision so entries within a second stay distinct.
-									string str = Path.GetFileNameWithoutExtension(txtForTask) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
+									string str = Path.GetFileNameWithoutExtension(logFile) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
 
 									using (FileStream fileStream2 = File.Create(path + "\\" + str))
 									{

@@ -26,14 +26,21 @@ namespace Elledex.Core
         {
             try
             {
-                // A loop, not lambdas: their cached delegates would sit in Common's closure class and make the whole
-                // class need WPF's PresentationCore, which Mono lacks.
-                foreach (TabletDevice td in Tablet.TabletDevices)
-                    if (td.Type == TabletDeviceType.Touch)
-                        return true;
-                return false;
+                return HasTouchTablet();
             }
-            catch { throw; }
+            // Without WPF's PresentationCore (Mono lacks it) there is no tablet to ask: no touch device.
+            catch (FileNotFoundException) { return false; }
+        }
+
+        // A loop, not lambdas: their cached delegates would sit in Common's closure class and make the whole
+        // class need PresentationCore. A method of its own, so that only its call fails where that is missing.
+        [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)]
+        private static bool HasTouchTablet()
+        {
+            foreach (TabletDevice td in Tablet.TabletDevices)
+                if (td.Type == TabletDeviceType.Touch)
+                    return true;
+            return false;
         }
 
         public static void WriteCryptedFile(string content, string path)

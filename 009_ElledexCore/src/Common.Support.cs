@@ -7,7 +7,7 @@ namespace Elledex.Core
     public static partial class Common
     {
         /// <summary>
-        /// The local error log ("log") and debug log ("Logging") folders' files in one zip file in the
+        /// The local error log ("log") and debug log ("Logging") folders' files (with the error log's day folders) in one zip file in the
         /// temp folder, for the support mail; a file that can't be read is left out.
         /// </summary>
         public static string GetErrorLogFileZip()
@@ -19,12 +19,12 @@ namespace Elledex.Core
                 {
                     if (!Directory.Exists(folder))
                         continue;
-                    foreach (string file in Directory.GetFiles(folder))
+                    foreach (string file in Directory.GetFiles(folder, "*", SearchOption.AllDirectories))
                     {
                         try
                         {
                             using (var source = new FileStream(file, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                            using (var entry = zip.CreateEntry(Path.GetFileName(folder) + "/" + Path.GetFileName(file)).Open())
+                            using (var entry = zip.CreateEntry(Path.GetFileName(folder) + "/" + file.Substring(folder.Length + 1).Replace('\\', '/')).Open())
                                 source.CopyTo(entry);
                         }
                         catch (IOException ex)

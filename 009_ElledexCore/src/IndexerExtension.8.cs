@@ -30,9 +30,8 @@ namespace Elledex.Core
     {
       try
       {
-        // Only the first folder's type decides this. An empty list gives null here, and the
-        // exception goes to the catch below.
-        if (Enumerable.FirstOrDefault<Configuration.Config.OutlookConfig.OLFolderConfig>(folders).FolderType == 2)
+        // Only the first folder's type decides this; an empty list deletes nothing.
+        if (Enumerable.FirstOrDefault<Configuration.Config.OutlookConfig.OLFolderConfig>(folders)?.FolderType == 2)
         {
           checked
           {

@@ -54,8 +54,9 @@ namespace Elledex.Core
             protected TerminDataTable(string tableName)
             {
                 TableName = tableName;
+                // A new row's value columns start at their type's empty value (a blank timer row is bound as it is).
                 foreach (var (name, type) in TerminColumns)
-                    Columns.Add(name, type);
+                    Columns.Add(name, type).DefaultValue = type == typeof(string) ? DBNull.Value : Activator.CreateInstance(type);
             }
 
             public DataColumn EntryIDColumn => Columns["EntryID"];

@@ -1,9 +1,8 @@
 using System.ComponentModel;
-using System.IO;
 
 namespace Elledex.Forms
 {
-    /// <summary>The main window's dashboard viewer: LoadDashboardEx loads a dashboard file when there is one.</summary>
+    /// <summary>The main window's dashboard viewer (008's DashboardViewerExtensions.LoadDashboardEx loads its dashboard).</summary>
     public class DashboardViewerControl : DevExpress.DashboardWin.DashboardViewer
     {
         public DashboardViewerControl()
@@ -18,12 +17,5 @@ namespace Elledex.Forms
         public bool OptionClearDataSourcesOnDataLoadingError { get; set; }
 
         public bool OptionShowDesignerButton { get; set; }
-
-        public void LoadDashboardEx(string fileName)
-        {
-            if (string.IsNullOrEmpty(fileName) || !File.Exists(fileName)) return;
-            DashboardFileName = fileName;
-            LoadDashboard(fileName);
-        }
     }
 }
