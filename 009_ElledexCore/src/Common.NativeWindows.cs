@@ -4,23 +4,38 @@ using System.Runtime.InteropServices;
 
 namespace Elledex.Core
 {
-    /// <summary>The Windows (user32) calls that bring a program's window to the front.</summary>
+    /// <summary>
+    /// The Windows (user32) calls that bring a program's window to the front. Where user32 is missing (Mono off
+    /// Windows) the foreground window is this program's active form, and another program's window is left alone.
+    /// </summary>
     internal static class NativeWindowMethods
     {
-        [DllImport("user32.dll")]
-        internal static extern IntPtr GetForegroundWindow();
+        [DllImport("user32.dll", EntryPoint = "GetForegroundWindow")]
+        private static extern IntPtr NativeGetForegroundWindow();
 
-        [DllImport("user32.dll")]
+        [DllImport("user32.dll", EntryPoint = "SetForegroundWindow")]
         [return: MarshalAs(UnmanagedType.Bool)]
-        internal static extern bool SetForegroundWindow(IntPtr hWnd);
+        private static extern bool NativeSetForegroundWindow(IntPtr hWnd);
 
-        [DllImport("user32.dll")]
+        [DllImport("user32.dll", EntryPoint = "ShowWindow")]
         [return: MarshalAs(UnmanagedType.Bool)]
-        internal static extern bool ShowWindow(IntPtr hWnd, int nCmdShow);
+        private static extern bool NativeShowWindow(IntPtr hWnd, int nCmdShow);
 
-        [DllImport("user32.dll", SetLastError = true)]
+        [DllImport("user32.dll", EntryPoint = "GetWindowPlacement", SetLastError = true)]
         [return: MarshalAs(UnmanagedType.Bool)]
-        internal static extern bool GetWindowPlacement(IntPtr hWnd, ref Common.WINDOWPLACEMENT lpwndpl);
+        private static extern bool NativeGetWindowPlacement(IntPtr hWnd, ref Common.WINDOWPLACEMENT lpwndpl);
+
+        private static readonly bool hasUser32 = Environment.OSVersion.Platform == PlatformID.Win32NT;
+
+        internal static IntPtr GetForegroundWindow() =>
+            hasUser32 ? NativeGetForegroundWindow() : System.Windows.Forms.Form.ActiveForm?.Handle ?? IntPtr.Zero;
+
+        internal static bool SetForegroundWindow(IntPtr hWnd) => hasUser32 && NativeSetForegroundWindow(hWnd);
+
+        internal static bool ShowWindow(IntPtr hWnd, int nCmdShow) => hasUser32 && NativeShowWindow(hWnd, nCmdShow);
+
+        internal static bool GetWindowPlacement(IntPtr hWnd, ref Common.WINDOWPLACEMENT lpwndpl) =>
+            hasUser32 && NativeGetWindowPlacement(hWnd, ref lpwndpl);
     }
 
     public static partial class Common

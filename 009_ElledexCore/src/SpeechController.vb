@@ -124,7 +124,7 @@ Public Module SpeechController
                     Case "OI Globale Konfiguration öffnen"
                         ' The configuration executable is looked up in the same directory as
                         ' Elledex.Application.exe.
-                        Diagnostics.Process.Start(Path.Combine(New FileInfo(ElledexExeFilePath).Directory.FullName, "Outlook Elledex Konfiguration.exe"))
+                        Diagnostics.Process.Start(Path.Combine(New FileInfo(ElledexExeFilePath).Directory.FullName, "Outlook AlroNex.exe"))
                     Case "OI Fernwartung starten"
                         Diagnostics.Process.Start(ElledexExeFilePath, "/spcv")
                     Case "OI Neuer Kontakt"

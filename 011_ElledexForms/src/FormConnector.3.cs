@@ -46,7 +46,7 @@ namespace Elledex.Forms
                 }
 
                 // The tool is found next to this assembly, not in the working directory.
-                Process.Start(Path.Combine(Path.GetDirectoryName(typeof(FormConnector).Assembly.Location), "Outlook Elledex Konfiguration.exe"));
+                Process.Start(Path.Combine(Path.GetDirectoryName(typeof(FormConnector).Assembly.Location), "Outlook AlroNex.exe"));
             }
             catch (Exception ex)
             {
