@@ -26,8 +26,16 @@ namespace DevExpress.XtraBars
 
     public partial class BarCheckItem
     {
-        /// <summary>Raised with CheckedChanged, so a binding to BindableChecked writes back.</summary>
+        /// <summary>
+        /// Raised with CheckedChanged, so a binding to BindableChecked writes back; then the binding source tells
+        /// its listeners that the item changed, as DevExpress's items do (Mono's BindingSource doesn't by itself).
+        /// </summary>
         public event EventHandler BindableCheckedChanged;
-        internal override void OnDataBindingsCreated() => CheckedChanged += (s, e) => BindableCheckedChanged?.Invoke(this, EventArgs.Empty);
+        internal override void OnDataBindingsCreated() => CheckedChanged += (s, e) =>
+        {
+            BindableCheckedChanged?.Invoke(this, EventArgs.Empty);
+            foreach (Binding binding in DataBindings)
+                (binding.DataSource as BindingSource)?.ResetCurrentItem();
+        };
     }
 }
