@@ -134,9 +134,15 @@ namespace Elledex.Core
 
         public static string GetLocalPath(string path) => Path.Combine(LocalWorkingPath, path ?? "");
 
-        /// <summary>The shared folders sit beside the global configuration file.</summary>
-        public static string GetPublicPath(string path) =>
-            Path.Combine(string.IsNullOrEmpty(OIConfig?.ConfigPath) ? "" : Path.GetDirectoryName(OIConfig.ConfigPath), path ?? "");
+        /// <summary>
+        /// The shared folders sit beside the global configuration file (the one the registry names until the
+        /// configuration is loaded: the start sets the shared folders first).
+        /// </summary>
+        public static string GetPublicPath(string path)
+        {
+            string configPath = string.IsNullOrEmpty(OIConfig?.ConfigPath) ? GetOIConfigPathFromRegisty() : OIConfig.ConfigPath;
+            return Path.Combine(string.IsNullOrEmpty(configPath) ? "" : Path.GetDirectoryName(configPath), path ?? "");
+        }
 
         public static string PublicReportsPathAppointment { get; private set; } = "";
         public static string PublicReportsPathContact { get; private set; } = "";

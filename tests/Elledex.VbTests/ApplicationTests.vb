@@ -1,0 +1,128 @@
+' 008's tests: the start of Elledex.Application on a configuration made by 017's wizard, and the command-line
+' switches that a second instance hands on to the running one.
+Imports System.Collections.ObjectModel
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports AlroNex
+Imports Elledex.Core
+Imports Elledex.Core.Configuration
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports Microsoft.Win32
+Imports Xunit
+
+<Collection("XpoDefault")>
+Public Class ApplicationTests
+
+    ''' <summary>
+    ''' Runs action and closes each dialog (message box or modal screen) shown meanwhile; gives their form types
+    ''' and texts.
+    ''' </summary>
+    Private Shared Function DialogsShownDuring(action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each dialog In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).ToList()
+                                       ' Mono's message box keeps its text in a field of its own.
+                                       Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(dialog)
+                                       shown.Add(dialog.GetType().Name & ": " & CStr(text))
+                                       dialog.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return shown
+    End Function
+
+    ''' <summary>Runs action with OIConfigPath as it is set there, and puts the user's value back.</summary>
+    Private Shared Sub WithConfigPath(action As Action)
+        Dim old As Object
+        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+            old = key.GetValue("OIConfigPath")
+        End Using
+        Try
+            action()
+        Finally
+            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
+            End Using
+        End Try
+    End Sub
+
+    Private Shared Function NewWizardConfig() As String
+        Return StartWizardForm.CreateConfig(Path.Combine(Path.GetTempPath(), "elledexapp-" & Guid.NewGuid().ToString("N")))
+    End Function
+
+    ' Job: the start on a configuration whose licence code is made up stops with the licence message (after
+    ' its one retry on a fresh local copy) and never counts as initialised. The check stays in force.
+    <Fact>
+    Public Sub Start_StopsWithAMessage_WhenTheLicenceCodeIsWrong()
+        WithConfigPath(Sub()
+                           Dim configPath = NewWizardConfig()
+                           Dim cfg = Config.Load(configPath)
+                           cfg.LizenzName = "Muster GmbH"
+                           cfg.LizenzCodeV13 = "1-2-3"
+                           cfg.Save(configPath)
+                           Core.Common.IsAppInitialized = False
+
+                           Dim shown = DialogsShownDuring(Sub() Global.Elledex.Application.ElledexApp.GetInstance().InitializeConfig())
+                           Assert.Contains(shown, Function(s) s.EndsWith("Der Lizenzcode von Outlook Elledex ist nicht gültig! Outlook Elledex wird beendet."))
+                           Assert.False(Core.Common.IsAppInitialized)
+                       End Sub)
+    End Sub
+
+    ' Job: with no configuration path the start hands over to the install wizard and goes no further.
+    <Fact>
+    Public Sub Start_GoesToTheWizard_WhenTheConfigPathIsEmpty()
+        WithConfigPath(Sub()
+                           Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                               key.DeleteValue("OIConfigPath", False)
+                           End Using
+                           Dim init As New Initializations()
+                           Dim wizard = False, completed = False
+                           AddHandler init.ShowInstallWizard, Sub() wizard = True
+                           AddHandler init.InitializiationCompleted, Sub() completed = True
+
+                           init.Start()
+
+                           Assert.True(wizard)
+                           Assert.False(completed)
+                       End Sub)
+    End Sub
+
+    ' Job: switches that a second instance (or a jump-list task) passes reach the running program, which opens
+    ' their screens through the FormConnector; before the start is complete they are only kept.
+    <Fact>
+    Public Sub SecondInstanceSwitches_OpenTheirScreens()
+        WithConfigPath(Sub()
+                           Core.Common.OIConfig = Config.Load(NewWizardConfig())
+                           ' The program's own application class (Friend in 008) takes the second instance's switches.
+                           Dim appType = GetType(Global.Elledex.Application.ElledexApp).Assembly.GetType("Elledex.Application.My.MyApplication")
+                           Dim app = Activator.CreateInstance(appType)
+                           Dim nextInstance = appType.GetMethod("MyApplication_StartupNextInstance", BindingFlags.Instance Or BindingFlags.NonPublic)
+                           Dim pass = Function(switch As String) DialogsShownDuring(Sub() nextInstance.Invoke(app, {app, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({switch}), False)}))
+                           ' The switches are acted on once the main window is there.
+                           Dim mainWindow As New Form()
+                           Dim handle = mainWindow.Handle
+                           Core.Common.MainForm = mainWindow
+                           Try
+                               Core.Common.IsAppInitialized = False
+                               Assert.Empty(pass("/sinfo"))
+                               Assert.Equal({"/sinfo"}, Global.Elledex.Application.ElledexApp.GetInstance().CommandLineArgs)
+
+                               Core.Common.IsAppInitialized = True
+                               Assert.Equal({"InfoForm: "}, pass("/sinfo"))
+                               Assert.Equal({"UserConfigForm: "}, pass("/suconf"))
+                           Finally
+                               Core.Common.IsAppInitialized = False
+                               Core.Common.MainForm = Nothing
+                               mainWindow.Dispose()
+                           End Try
+                       End Sub)
+    End Sub
+
+End Class
