@@ -31,7 +31,7 @@ namespace DevExpress.Xpo
         public SortingCollection(params SortProperty[] sortProperties) : base(sortProperties ?? new SortProperty[0]) { }
     }
 
-    public class Session : Component, ISessionProvider, ISupportInitialize
+    public partial class Session : Component, ISessionProvider, ISupportInitialize
     {
         // The designers bracket their set-up with BeginInit/EndInit; nothing waits for it here.
         void ISupportInitialize.BeginInit() { }
