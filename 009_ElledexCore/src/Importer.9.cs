@@ -41,6 +41,7 @@ public partial class Importer : IDisposable
             olFolderPath = Common.OIConfig.Outlook.Vorgang.FolderPath;
         }
         activityItem2.FolderPath = olFolderPath;
+        activityItem2.Status = Common.MDB.GetOutlookTaskStatus(OutlookTaskStatus.NotStarted);
         activityItem2.EndEdit();
         return activityItem2;
     }

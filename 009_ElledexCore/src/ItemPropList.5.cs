@@ -230,13 +230,12 @@ public partial class ItemPropList : List<MappingItem>
 
     public ItemPropList SetPropsToOlItem(DataObject item, RDOMail olItem, bool writeAll = false)
     {
-        // Copies the current Outlook value of the matching mapping into that mapping, so the list
-        // holds what is stored on the item.
+        // Writes the item's value of the matching writable mapping to the Outlook item.
         var propertyAction = (Action<string>)(propertyName =>
         {
-            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName));
+            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName) && !p.OlPropertyIsReadOnly);
             if (mappingItem.IsNotNull())
-                mappingItem.Value = olItem.GetPropValue(mappingItem.OlPropertyName);
+                SetOLProperties(item, name => name == propertyName ? mappingItem : this.FirstOrDefault(p => p.OlPropertyName == name), olItem, new[] { propertyName });
         });
 
         // Store UserPorperties in CustomProperties because the User can changed them in Outlook (Edit Item) or changes according Sync-Helper

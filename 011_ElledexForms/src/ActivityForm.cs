@@ -113,8 +113,10 @@ namespace Elledex.Forms
         public bool SaveItem()
         {
             Validate();
-            OutlookController.SaveActivityItem(ActivityItem);
+            // A new activity writes all its fields; a stored one those edited since it was opened.
+            OutlookController.SaveActivityItem(ActivityItem, string.IsNullOrEmpty(ActivityItem.EntryID));
             EntryID = ActivityItem.EntryID;
+            ActivityItem.BeginEdit();
             return true;
         }
 
@@ -122,6 +124,8 @@ namespace Elledex.Forms
         {
             if (_ActivityItem is null || SubjectTextEdit is null) return;
             Text = _ActivityItem.Subject;
+            // Edits are recorded from here on, so that a save writes what changed.
+            _ActivityItem.BeginEdit();
             foreach (Control control in new Control[] { SubjectTextEdit, StartDateDateEdit, DueDateDateEdit, CompleteCheckEdit, CategoriesTextEdit })
             {
                 control.DataBindings.Clear();
@@ -131,7 +135,7 @@ namespace Elledex.Forms
             DueDateDateEdit.DataBindings.Add("EditValue", _ActivityItem, "DueDate", true, DataSourceUpdateMode.OnPropertyChanged);
             CompleteCheckEdit.DataBindings.Add("EditValue", _ActivityItem, "Complete", true, DataSourceUpdateMode.OnPropertyChanged);
             CategoriesTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Categories", true, DataSourceUpdateMode.OnPropertyChanged);
-            ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject).ToList();
+            ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? "").ToList();
         }
 
         private void BarButtonItemSave_ItemClick(object sender, ItemClickEventArgs e)

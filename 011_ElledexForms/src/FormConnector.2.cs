@@ -19,13 +19,17 @@ namespace Elledex.Forms
     {
         /// <summary>
         /// A call with only entryID and item binds to the synchronous overload, because C# prefers
-        /// the candidate that needs no default arguments. As async void, this returns before the
-        /// form is shown, and exceptions from Create cannot be awaited by the caller.
+        /// the candidate that needs no default arguments. This returns before the form is shown,
+        /// and exceptions from Create cannot be awaited by the caller.
         /// </summary>
-        public async void ShowActivityForm(string entryID, object? item = null, string storeID = null)
+        public void ShowActivityForm(string entryID, object? item = null, string storeID = null)
         {
-            var activityForm = await ActivityForm.Create(entryID, item, storeID);
-            activityForm.Show();
+            // The form opens on the interface thread, also for a call over IPC.
+            this.RunInUIThread(async () =>
+            {
+                var activityForm = await ActivityForm.Create(entryID, item, storeID);
+                activityForm.Show();
+            });
         }
 
         public void ShowAppointmentsForm()

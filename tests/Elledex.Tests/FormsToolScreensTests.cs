@@ -1,0 +1,143 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using DevExpress.Xpo;
+using Elledex.Core;
+using Elledex.Core.Configuration;
+using Elledex.Core.Items;
+using Elledex.Helpers;
+using Elledex.Forms;
+using Redemption;
+using Xunit;
+using static Elledex.Core.Configuration.Config.OutlookConfig;
+
+namespace Elledex.Tests
+{
+    /// <summary>
+    /// 011's tool screens, opened as the programs open them (FormConnector or the screen's caller), on a
+    /// mail store (MAILSTORE_PATH), a configuration and an in-memory index made here. The screens live on
+    /// one interface thread (UiThread), as in the program, where FormConnector's SynchronizationContext is.
+    /// </summary>
+    [Collection("XpoDefault")]
+    public class FormsToolScreensTests : IDisposable
+    {
+        private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-tools-" + Guid.NewGuid().ToString("N"));
+        private readonly RDOSession _session;
+
+        public FormsToolScreensTests()
+        {
+            UiThread.Run(() => { });
+            Directory.CreateDirectory(_dir);
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", Path.Combine(_dir, "store"));
+            XpoDefault.DataLayer = new SimpleDataLayer(new DevExpress.Xpo.DB.InMemoryDataStore());
+            XpoDefault.Session = null;
+            Core.Common.OIConfig = Config.Load(Path.Combine(_dir, "Outlook Elledex Config.xml"));
+            Core.Common.MDB = MasterData.LoadMasterData(Path.Combine(_dir, "MasterData.xml"));
+            Core.Common.OIConfigUser = UserConfig.Load(Path.Combine(_dir, "UserConfig.xml"));
+            _session = RDOExtension.CreateRDOSession(true);
+            var tasks = _session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks);
+            Core.Common.OIConfig.Outlook.Vorgang = new OLFolderConfig { FolderPath = tasks.FolderPath, EntryID = tasks.EntryID, StoreID = tasks.StoreID, FolderType = 3 };
+        }
+
+        public void Dispose()
+        {
+            UiThread.Run(() => { foreach (var form in Application.OpenForms.Cast<Form>().ToList()) form.Dispose(); });
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
+            XpoDefault.DataLayer = null;
+            Directory.Delete(_dir, true);
+        }
+
+        private static T Open<T>() where T : Form =>
+            UiThread.Until(() => Application.OpenForms.OfType<T>().FirstOrDefault());
+
+        [Fact]
+        public void NewActivityIsEditedAndSavedToTheMailStore()
+        {
+            FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
+            var form = Open<ActivityForm>();
+            UiThread.Run(() =>
+            {
+                form.SubjectTextEdit.EditValue = "Angebot Muster GmbH";
+                form.BarButtonItemSave.PerformClick();
+            });
+            UiThread.NoDialog();
+
+            var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
+            Assert.Equal("Angebot Muster GmbH", task.Subject);
+
+            // Opened again by its entry ID (as 008's command line and the add-in do), edited and saved.
+            UiThread.Run(() => form.Dispose());
+            FormConnector.GetInstance().ShowActivityForm(task.EntryID, null);
+            form = Open<ActivityForm>();
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Angebot Muster GmbH", form.SubjectTextEdit.Text);
+                form.CompleteCheckEdit.Checked = true;
+                form.BarButtonItemSaveAndClose.PerformClick();
+            });
+            UiThread.NoDialog();
+            Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
+        }
+    }
+
+    /// <summary>The interface thread of the screens under test: a message loop that tests hand work to.</summary>
+    internal static class UiThread
+    {
+        private static readonly Control marshal;
+
+        static UiThread()
+        {
+            Control control = null;
+            var ready = new ManualResetEventSlim();
+            var thread = new Thread(() =>
+            {
+                control = new Control();
+                control.CreateControl();
+                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                SynchronizationContextManager.Initialize();
+                ready.Set();
+                Application.Run();
+            }) { IsBackground = true };
+            thread.SetApartmentState(ApartmentState.STA);
+            thread.Start();
+            ready.Wait();
+            marshal = control;
+        }
+
+        /// <summary>Runs on the interface thread; a call still blocked after 30 s (a dialog waiting) fails with the dialogs' texts.</summary>
+        public static T Run<T>(Func<T> func)
+        {
+            var call = marshal.BeginInvoke(func);
+            if (!call.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30)))
+                throw new TimeoutException("blocked; dialogs: " + string.Join(" | ", CloseDialogs()));
+            return (T)marshal.EndInvoke(call);
+        }
+
+        public static void Run(Action action) => Run(() => { action(); return 0; });
+
+        /// <summary>Waits until the interface thread gives a value (a form opened, an item saved).</summary>
+        public static T Until<T>(Func<T> func, int seconds = 20) where T : class
+        {
+            for (var end = DateTime.Now.AddSeconds(seconds); DateTime.Now < end; Thread.Sleep(100))
+            {
+                var value = Run(func);
+                if (value != null) return value;
+            }
+            throw new TimeoutException(typeof(T).Name + " did not come; open: " + string.Join(", ", Run(() => Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + " '" + f.Text + "'").ToList())) + "; dialogs: " + string.Join(" | ", CloseDialogs()));
+        }
+
+        /// <summary>Fails when a message box (an error shown to the user) is open.</summary>
+        public static void NoDialog() => Assert.Empty(CloseDialogs());
+
+        /// <summary>Closes the open message boxes and gives their titles and texts.</summary>
+        public static System.Collections.Generic.List<string> CloseDialogs() => (System.Collections.Generic.List<string>)marshal.Invoke((Func<object>)(() =>
+        {
+            var boxes = Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList();
+            var texts = boxes.Select(f => f.Text + ": " + f.GetType().GetField("msgbox_text", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.GetValue(f)).ToList();
+            boxes.ForEach(f => f.Close());
+            return texts;
+        }));
+    }
+}
