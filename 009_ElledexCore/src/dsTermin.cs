@@ -88,15 +88,12 @@ namespace Elledex.Core
                 return row;
             }
 
-            /// <summary>A column's value; as in a typed data set, an empty value throws unless it is text (then "").</summary>
+            /// <summary>A column's value; an empty one reads as "" for text, else as the type's default (a blank row, such as
+            /// the timer's, is bound to editors before it is filled: Mono's bindings don't catch what a getter throws).</summary>
             protected T Get<T>(string column)
             {
                 object value = this[column];
-                if (value is DBNull)
-                {
-                    if (typeof(T) == typeof(string)) return (T)(object)"";
-                    throw new StrongTypingException($"The value for column '{column}' in table '{Table.TableName}' is DBNull.", null);
-                }
+                if (value is DBNull) return typeof(T) == typeof(string) ? (T)(object)"" : default;
                 return (T)value;
             }
 

@@ -23,7 +23,7 @@ namespace DevExpress.Utils
         public FormatType FormatType { get; set; }
         public string FormatString { get; set; } = "";
         public string GetDisplayText(object value) =>
-            value == null ? "" : FormatType != FormatType.None && value is IFormattable f && FormatString != "" ? f.ToString(FormatString, null) : value.ToString();
+            value == null ? "" : FormatType != FormatType.None && value is IFormattable f && FormatString != "" ? (FormatString.Contains("{0") ? string.Format(FormatString, value) : f.ToString(FormatString, null)) : value.ToString();
     }
 
     public partial class TextOptions

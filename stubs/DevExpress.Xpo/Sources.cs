@@ -115,7 +115,7 @@ namespace DevExpress.Xpo
 
     /// <summary>A table with one column per view property and one row per object (or per group, where
     /// properties group: the other properties are then aggregates such as Count() or [X].Sum()).</summary>
-    public class XPView : Component, IListSource
+    public partial class XPView : Component, IListSource
     {
         public XPView() { }
         public XPView(IContainer container) { container?.Add(this); }

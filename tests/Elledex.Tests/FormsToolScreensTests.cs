@@ -80,6 +80,46 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
         }
+
+        [Fact]
+        public void ToolScreensOpenFromTheirCallers()
+        {
+            // 008's ribbon: the resource planning and the multi-document screen.
+            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
+            Open<RessourcenPlanungForm>();
+            UiThread.Run(() => new MultiDocForm().Show());
+            Open<MultiDocForm>();
+            UiThread.NoDialog();
+            var failed = new System.Collections.Generic.List<string>();
+            foreach (var (name, create) in new (string, Func<Control>)[]
+            {
+                ("HistoryForm", () => new HistoryForm()),
+                ("UserPropertiesForm", () => new UserPropertiesForm(new dsUserProperties.UserPropertyDataTable())),
+                ("SharepointPermissonForm", () => new SharepointPermissonForm()),
+                ("ElledexRecorderForm", () => new ElledexRecorderForm()),
+                ("TimerForm", () => new TimerForm()),
+                ("ReportDesignerForm", () => new ReportDesignerForm()),
+                ("UserConfigForm", () => new UserConfigForm()),
+                ("ActivityLockedForm", () => new ActivityLockedForm()),
+                ("PreviewControl", () => new PreviewControl()),
+                ("ContactLinkControl", () => new ContactLinkControl()),
+                ("TaskViewControl", () => new TaskViewControl()),
+            })
+            {
+                try
+                {
+                    UiThread.Run(() =>
+                    {
+                        var control = create();
+                        var form = control as Form ?? new Form { Controls = { control } };
+                        form.Show();
+                    });
+                    UiThread.NoDialog();
+                }
+                catch (Exception ex) { failed.Add(name + ": " + ex); }
+            }
+            Assert.True(failed.Count == 0, string.Join("\n", failed));
+        }
     }
 
     /// <summary>The interface thread of the screens under test: a message loop that tests hand work to.</summary>
@@ -97,6 +137,7 @@ namespace Elledex.Tests
                 control.CreateControl();
                 SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
                 SynchronizationContextManager.Initialize();
+                Application.ThreadException += (s, e) => Errors.Add(e.Exception.ToString() + "\n" + e.Exception.StackTrace);
                 ready.Set();
                 Application.Run();
             }) { IsBackground = true };
@@ -129,7 +170,15 @@ namespace Elledex.Tests
         }
 
         /// <summary>Fails when a message box (an error shown to the user) is open.</summary>
-        public static void NoDialog() => Assert.Empty(CloseDialogs());
+        public static void NoDialog()
+        {
+            var errors = CloseDialogs().Concat(Errors).ToList();
+            Errors.Clear();
+            Assert.True(errors.Count == 0, string.Join("\n", errors));
+        }
+
+        /// <summary>Errors no handler caught on the interface thread (the program's would show them).</summary>
+        public static readonly System.Collections.Generic.List<string> Errors = new System.Collections.Generic.List<string>();
 
         /// <summary>Closes the open message boxes and gives their titles and texts.</summary>
         public static System.Collections.Generic.List<string> CloseDialogs() => (System.Collections.Generic.List<string>)marshal.Invoke((Func<object>)(() =>
