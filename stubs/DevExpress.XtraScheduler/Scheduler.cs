@@ -69,7 +69,7 @@ namespace DevExpress.XtraScheduler
         public bool AutoReload { get; set; } = true;
         public int Count => Items.Count;
         public Appointment this[int index] => Items[index];
-        public Appointment Add(Appointment a) { a.Storage = this; Items.Add(a); Owner?.Changed(new[] { a }, false); return a; }
+        public Appointment Add(Appointment a) { a.Storage = this; Items.Add(a); Owner?.Changed(new[] { a }, false, true); return a; }
         public Appointment Add(AppointmentType type, DateTime start, DateTime end, string subject) => Add(new Appointment(type, start, end, subject));
         public void AddRange(Appointment[] list) { foreach (var a in list) Add(a); }
         public void Remove(Appointment a) { Items.Remove(a); Owner?.Changed(new[] { a }, true); }
@@ -132,10 +132,10 @@ namespace DevExpress.XtraScheduler
         public AppointmentLabelCollection Labels { get; } = new AppointmentLabelCollection();
         public AppointmentDependencyStorage AppointmentDependencies { get; } = new AppointmentDependencyStorage();
         internal event EventHandler ContentChanged;
-        internal void Changed(Appointment[] items, bool deleted)
+        internal void Changed(Appointment[] items, bool deleted, bool inserted = false)
         {
             var e = new PersistentObjectsEventArgs(items);
-            if (deleted) AppointmentsDeleted?.Invoke(this, e); else AppointmentsChanged?.Invoke(this, e);
+            if (deleted) AppointmentsDeleted?.Invoke(this, e); else if (inserted) AppointmentsInserted?.Invoke(this, e); else AppointmentsChanged?.Invoke(this, e);
             ContentChanged?.Invoke(this, EventArgs.Empty);
         }
         public void BeginInit() { }

@@ -82,6 +82,27 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ResourcePlanningShowsTheCalendarsAppointments()
+        {
+            var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
+            Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = 1 };
+            var appointment = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
+            appointment.Subject = "Montage Muster GmbH";
+            appointment.Start = DateTime.Today.AddHours(9);
+            appointment.End = DateTime.Today.AddHours(11);
+            appointment.Save();
+            // As 008 loads them at its start.
+            Core.Common.LoadTblAppointments(false);
+            UiThread.Until(() => Core.Common.TblAppointments.FirstOrDefault(r => r.EntryID == appointment.EntryID));
+
+            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
+            var form = Open<RessourcenPlanungForm>();
+            var shown = UiThread.Until(() => form.SchedulerDataStorage1.Appointments.Items.FirstOrDefault(a => a.Subject == "Montage Muster GmbH"));
+            Assert.Equal(DateTime.Today.AddHours(9), shown.Start);
+            UiThread.NoDialog();
+        }
+
+        [Fact]
         public void ToolScreensOpenFromTheirCallers()
         {
             // 008's ribbon: the resource planning and the multi-document screen.
