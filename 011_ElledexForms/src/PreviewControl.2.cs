@@ -252,6 +252,12 @@ public partial class PreviewControl : XtraUserControl
             SpreadsheetControl1.Visible = false;
             PreviewHandlerHostControl1.Visible = false;
             PictureEdit1.Visible = false;
+
+            // The appointment's row of the loaded appointments goes to the timer, its subject to the subject box.
+            var row = System.Linq.Enumerable.FirstOrDefault(Common.TblAppointments, r => r.EntryID == eid);
+            if (row is null) return;
+            TimerControl1.TimerInfos = row;
+            TextEditAppointmentSubject.Text = row.Subject;
         }
         catch (Exception ex)
         {

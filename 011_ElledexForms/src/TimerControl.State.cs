@@ -6,7 +6,16 @@ namespace Elledex.Forms;
 /// <summary>The timer's entry row, subject and time group as its hosts (TimerForm, PreviewControl) read and set them.</summary>
 public partial class TimerControl
 {
-    public dsTermin.TerminRow TimerInfos { get => _timerInfos; set => _timerInfos = value; }
+    /// <summary>The entry the timer's editors show and edit (a host sets the appointment's row).</summary>
+    public dsTermin.TerminRow TimerInfos
+    {
+        get => _timerInfos;
+        set
+        {
+            _timerInfos = value;
+            if (value != null) TerminRowBindingSource.DataSource = value;
+        }
+    }
 
     public string AppointmentSubject { get => _AppointmentSubject; set => _AppointmentSubject = value; }
 

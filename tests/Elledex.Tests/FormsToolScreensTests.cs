@@ -81,8 +81,8 @@ namespace Elledex.Tests
             Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
         }
 
-        [Fact]
-        public void ResourcePlanningShowsTheCalendarsAppointments()
+        /// <summary>An appointment in the configured calendar, loaded as 008 loads them at its start.</summary>
+        private RDOAppointmentItem LoadedAppointment()
         {
             var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
             Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = 1 };
@@ -91,10 +91,38 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(9);
             appointment.End = DateTime.Today.AddHours(11);
             appointment.Save();
-            // As 008 loads them at its start.
             Core.Common.LoadTblAppointments(false);
             UiThread.Until(() => Core.Common.TblAppointments.FirstOrDefault(r => r.EntryID == appointment.EntryID));
+            return appointment;
+        }
 
+        [Fact]
+        public void TimeRecordedInThePreviewIsSavedToTheAppointment()
+        {
+            var appointment = LoadedAppointment();
+            var preview = UiThread.Run(() =>
+            {
+                var control = new PreviewControl();
+                new Form { Controls = { control } }.Show();
+                control.LoadFromAppointment(appointment.EntryID);
+                return control;
+            });
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Montage Muster GmbH", preview.TextEditAppointmentSubject.Text);
+                preview.TimerControl1.TerminTextMemoEdit.EditValue = "Gerüst aufgebaut";
+                preview.TimerControl1.TerminTextMemoEdit.DataBindings[0].WriteValue();
+                ((DevExpress.XtraEditors.SimpleButton)typeof(PreviewControl).GetField("_SimpleButtonSaveAppointment", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(preview)).PerformClick();
+            });
+            UiThread.NoDialog();
+            var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
+            Assert.Equal("Gerüst aufgebaut", ((IRDOUserProperties)saved.UserProperties).Find("TerminText")?.Value);
+        }
+
+        [Fact]
+        public void ResourcePlanningShowsTheCalendarsAppointments()
+        {
+            LoadedAppointment();
             UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
             var form = Open<RessourcenPlanungForm>();
             var shown = UiThread.Until(() => form.SchedulerDataStorage1.Appointments.Items.FirstOrDefault(a => a.Subject == "Montage Muster GmbH"));
