@@ -10,6 +10,7 @@ using Elledex.Core.Items;
 using Elledex.Helpers;
 using Elledex.Forms;
 using Redemption;
+using NAudio.Wave;
 using Xunit;
 using static Elledex.Core.Configuration.Config.OutlookConfig;
 
@@ -120,6 +121,32 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void DictationIsRecordedToAWaveFile()
+        {
+            // The stand-in microphone (stubs/NAudio) plays a tone from a WAV file.
+            var tone = Path.Combine(_dir, "tone.wav");
+            NAudio.Wave.WaveFileWriter.CreateWaveFile16(tone, new NAudio.Wave.SampleProviders.SignalGenerator(44100, 1) { Frequency = 440, Gain = 0.5 }.Take(TimeSpan.FromSeconds(3)));
+            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", "Mikrofon=" + tone);
+            string recorded = null;
+            var form = UiThread.Run(() =>
+            {
+                var recorder = new ElledexRecorderForm();
+                recorder.RecordFinished += (s, e) => recorded = e.FilePath;
+                recorder.Show();
+                return recorder;
+            });
+            UiThread.Run(() => form.BarButtonItemChangeRecStatus.PerformClick());
+            Thread.Sleep(1500);
+            UiThread.Post(() => form.BarButtonItemSaveAndClose.PerformClick());
+            UiThread.Answer(DialogResult.Yes);
+
+            UiThread.Until(() => recorded);
+            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", null);
+            using (var wav = new NAudio.Wave.WaveFileReader(recorded))
+                Assert.True(wav.TotalTime > TimeSpan.FromSeconds(0.5), wav.TotalTime.ToString());
+        }
+
+        [Fact]
         public void ResourcePlanningShowsTheCalendarsAppointments()
         {
             LoadedAppointment();
@@ -206,6 +233,14 @@ namespace Elledex.Tests
         }
 
         public static void Run(Action action) => Run(() => { action(); return 0; });
+
+        /// <summary>Hands work to the interface thread without waiting (it may open a dialog).</summary>
+        public static void Post(Action action) => marshal.BeginInvoke(action);
+
+        /// <summary>Waits for a message box (a question to the user) and answers it.</summary>
+        public static void Answer(DialogResult answer) =>
+            Until(() => (Form)Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "MessageBoxForm")).Invoke((Action)(() =>
+                Application.OpenForms.Cast<Form>().First(f => f.GetType().Name == "MessageBoxForm").DialogResult = answer));
 
         /// <summary>Waits until the interface thread gives a value (a form opened, an item saved).</summary>
         public static T Until<T>(Func<T> func, int seconds = 20) where T : class
