@@ -230,13 +230,11 @@ public partial class ItemPropList : List<MappingItem>
 
     public ItemPropList SetPropsToOlItem(DataObject item, RDOMail olItem, bool writeAll = false)
     {
-        // Copies the current Outlook value of the matching mapping into that mapping, so the list
-        // holds what is stored on the item.
+        // Writes the item's value of this property to the Outlook item through its mapping.
         var propertyAction = (Action<string>)(propertyName =>
         {
-            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName));
-            if (mappingItem.IsNotNull())
-                mappingItem.Value = olItem.GetPropValue(mappingItem.OlPropertyName);
+            if (getItem(item, propertyName).IsNotNull())
+                SetOLProperties(item, name => getItem(item, name), olItem, propertyName);
         });
 
         // Store UserPorperties in CustomProperties because the User can changed them in Outlook (Edit Item) or changes according Sync-Helper

@@ -79,7 +79,8 @@ namespace Elledex.Core
         /// </summary>
         /// <param name="obj">The dataobject to read the values from.</param>
         /// <param name="resolveProperty">A map that maps propertys of the dataobject to Outlook properties.</param>
-        public void SetOLProperties(DataObject obj, PropertyLookupFunc<string, MappingItem> resolveProperty, RDOMail item)
+        /// <param name="onlyProperty">When given, only this property of the dataobject is written.</param>
+        public void SetOLProperties(DataObject obj, PropertyLookupFunc<string, MappingItem> resolveProperty, RDOMail item, string onlyProperty = null)
         {
             var setProp = new Action<string>(propName =>
             {
@@ -301,7 +302,7 @@ namespace Elledex.Core
             // Only ComparerException is handled here. It can come from resolveProperty, which runs
             // outside setProp's own try. It is only printed to the debug output, and the loop goes
             // on. Other exceptions from resolveProperty end the whole update.
-            foreach (string propName in proplist.Select(x => x.Name))
+            foreach (string propName in onlyProperty != null ? new[] { onlyProperty } : proplist.Select(x => x.Name))
             {
                 try
                 {

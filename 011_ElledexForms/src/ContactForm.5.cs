@@ -58,6 +58,10 @@ namespace Elledex.Forms
 
         private async void ElledexItemForm_Shown(object sender, System.EventArgs e)
         {
+            // Shown: the contact is edited from now on, its changes recorded until it is saved (SaveItem
+            // ends in edit again, and CheckIfLetterPropertiesOverwrite waits for the form to show).
+            flagShown = true;
+            ContactItem.BeginEdit();
             // Task.Run starts the load on a thread-pool thread, not the UI thread.
             await Task.Run(LoadAdditionalInformationAsync);
         }

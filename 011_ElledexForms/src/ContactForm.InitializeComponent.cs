@@ -140,6 +140,10 @@ namespace Elledex.Forms
             _gpBriefStandard = new DevExpress.XtraEditors.GroupControl();
             btnRefreshCompanyNameTotal = new DevExpress.XtraEditors.SimpleButton();
             CompanyNameTotalMemoEdit = new DevExpress.XtraEditors.MemoEdit();
+            LetterTitleComboBoxEdit = new ComboBoxEditMultiLine();
+            LetterTitle2ComboBoxEdit = new ComboBoxEditMultiLine();
+            LetterTitle3ComboBoxEdit = new ComboBoxEditMultiLine();
+            LetterCloseComboBoxEdit = new ComboBoxEditMultiLine();
             _gpBriefWeitere2 = new DevExpress.XtraEditors.GroupControl();
             btnRefreshCompanyNameTotal2 = new DevExpress.XtraEditors.SimpleButton();
             _CompanyNameTotal2MemoEdit = new DevExpress.XtraEditors.MemoEdit();
@@ -588,6 +592,11 @@ namespace Elledex.Forms
             DockPanelTasksCompany.Controls.Add(ControlContainer1);
             DockPanelUserProperties.Controls.Add(ControlContainer2);
             _DockPanelLetterTitle.Controls.Add(_DockPanel1_Container);
+            foreach (var letterEdit in new[] { LetterCloseComboBoxEdit, LetterTitle3ComboBoxEdit, LetterTitle2ComboBoxEdit, LetterTitleComboBoxEdit })
+            {
+                letterEdit.Dock = System.Windows.Forms.DockStyle.Top;
+                _DockPanel1_Container.Controls.Add(letterEdit);
+            }
             DockPanelCategories.Controls.Add(ControlContainer3);
             DockPanelContactLinks.Controls.Add(ControlContainer5);
             DockPanelTasksAp.Controls.Add(_ControlContainer4);
@@ -904,6 +913,53 @@ namespace Elledex.Forms
             RichEditControlBody.Enter += RichEditControlBody_Enter;
             RichEditControlBody.KeyDown += RichEditControlBody_KeyDown;
             btnRefreshCompanyNameTotal.Click += btnRefreshCompanyNameTotal_Click;
+
+            // The editors show and edit the contact's field their name gives (its phone numbers, index and address fields by path).
+            foreach (var (edit, member) in new (DevExpress.XtraEditors.BaseEdit, string)[] {
+                (FirstNameTextEdit, "FirstName"), (_MiddleNameTextEdit, "MiddleName"), (_LastNameTextEdit, "LastName"),
+                (CompanyNameTextEdit, "CompanyName"), (CompanyNameTotalMemoEdit, "CompanyNameTotal"),
+                (_CompanyNameTotal2MemoEdit, "CompanyNameTotal2"), (_CompanyNameTotal3MemoEdit, "CompanyNameTotal3"),
+                (_DepartmentTextEdit, "Department"), (JobTitleComboBoxEdit, "JobTitle"),
+                (ProfessionComboBoxEdit, "Profession"), (TitleComboBoxEdit, "Title"),
+                (TitleAcademicGridLookUpEdit, "TitleAcademic"), (TitlePredicateGridLookUpEdit, "TitlePredicate"),
+                (SuffixComboBoxEdit, "Suffix"), (FileAsComboxEdit, "FileAs"), (_NickNameTextEdit, "NickName"),
+                (_SpouseTextEdit, "Spouse"), (HobbyTextEdit, "Hobby"), (ReferredByTextEdit, "ReferredBy"),
+                (_AssistantNameTextEdit, "AssistantName"), (ManagerNameTextEdit, "ManagerName"),
+                (_CustomerIDTextEdit, "CustomerID"), (WebPageTextEdit, "WebPage"), (BirthdayDateEdit, "Birthday"),
+                (AdrZustaendigGridLookUpEdit, "AdrZustaendig"), (User1TextEdit, "User1"), (User2TextEdit, "User2"),
+                (User3TextEdit, "User3"), (User4TextEdit, "User4"), (_CopyBodyCheckEdit, "CopyBody"),
+                (LetterTitleComboBoxEdit, "LetterTitle"), (LetterTitle2ComboBoxEdit, "LetterTitle2"),
+                (LetterTitle3ComboBoxEdit, "LetterTitle3"), (LetterCloseComboBoxEdit, "LetterClose"),
+                (EmailAddressTextEdit, "Email1Address"), (EmailAddressTextEdit1, "Email2Address"),
+                (EmailAddressTextEdit2, "Email3Address"), (_OfficeTextEdit, "OfficeLocation"),
+                (_AssistantTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.AssistantTelephoneNumber"),
+                (_BusinessTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.BusinessTelephoneNumber"),
+                (Business2TelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.Business2TelephoneNumber"),
+                (_BusinessFaxNumberTextEdit, "ContactTelephonePhoneNumbers.BusinessFaxNumber"),
+                (_CallbackTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.CallbackTelephoneNumber"),
+                (_CarTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.CarTelephoneNumber"),
+                (_CompanyMainTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.CompanyMainTelephoneNumber"),
+                (Home2TelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.Home2TelephoneNumber"),
+                (_HomeFaxNumberTextEdit, "ContactTelephonePhoneNumbers.HomeFaxNumber"),
+                (_HomeTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.HomeTelephoneNumber"),
+                (_ISDNNumberTextEdit, "ContactTelephonePhoneNumbers.ISDNNumber"),
+                (_MobileTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.MobileTelephoneNumber"),
+                (_OtherFaxNumberTextEdit, "ContactTelephonePhoneNumbers.OtherFaxNumber"),
+                (_OtherTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.OtherTelephoneNumber"),
+                (_PagerNumberTextEdit, "ContactTelephonePhoneNumbers.PagerNumber"),
+                (PrimaryTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.PrimaryTelephoneNumber"),
+                (RadioTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.RadioTelephoneNumber"),
+                (TelexNumberTextEdit, "ContactTelephonePhoneNumbers.TelexNumber"),
+                (TTYTDDTelephoneNumberTextEdit, "ContactTelephonePhoneNumbers.TTYTDDTelephoneNumber"),
+                (Index1GridLookUpEdit, "Index.Index1"), (Index2GridLookUpEdit, "Index.Index2"),
+                (Index3GridLookUpEdit, "Index.Index3"), (Index4GridLookUpEdit, "Index.Index4"),
+                (Index5GridLookUpEdit, "Index.Index5"), (Index6GridLookUpEdit, "Index.Index6"),
+                (AdrField1GridLookUpEdit, "AdrFields.AdrField1"), (AdrField2GridLookUpEdit, "AdrFields.AdrField2"),
+                (AdrField3GridLookUpEdit, "AdrFields.AdrField3"), (AdrField4GridLookUpEdit, "AdrFields.AdrField4"),
+                (AdrField5GridLookUpEdit, "AdrFields.AdrField5"), (AdrField6GridLookUpEdit, "AdrFields.AdrField6"),
+                (AdrField7GridLookUpEdit, "AdrFields.AdrField7"), (AdrField8GridLookUpEdit, "AdrFields.AdrField8")
+            })
+                edit.DataBindings.Add("EditValue", ContactItemBindingSource, member, true, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged);
 
             Name = "ContactForm";
             ClientSize = new System.Drawing.Size(1000, 700);
