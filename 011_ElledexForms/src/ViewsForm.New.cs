@@ -26,7 +26,18 @@ namespace Elledex.Forms
             entryIDsToChange = new List<string>();
             FormViewType = viewType;
             flagDialog = dialog;
+            // The previews load once the focus rests: the throttle's last action, on the form's thread.
+            throttlePreview = new Elledex.Core.Throttle<System.Action>(600);
+            throttlePreview.Result += action => { if (!IsDisposed) Elledex.Core.SynchronizationContextExtension.RunInUIThread(this, action); };
+            dispColl.Add(throttlePreview);
             InitializeComponent();
+            // The main grid lists the index's items of the view's kind: the contacts for a contact view,
+            // else the activities (the instant source; the server source takes the advanced search).
+            XpCollectionContacts.Session = UnitOfWork1;
+            XpCollectionContacts.ObjectType = typeof(Elledex.Core.Items.XPOContact);
+            XpServerCollectionSourceTasks.Session = UnitOfWork1;
+            XpInstantFeedbackSourceTask.ObjectType = XpServerCollectionSourceTasks.ObjectType = typeof(Elledex.Core.Items.XPOActivity);
+            GridControlMain.DataSource = viewType.ToString().Contains("Contact") ? XpCollectionContacts : XpInstantFeedbackSourceTask;
         }
 
         protected override void Dispose(bool disposing)

@@ -28,6 +28,11 @@ namespace Elledex.Tests
             // As 017's install wizard writes a configuration: eight address fields, four user fields.
             for (int i = 1; i <= 8; i++) Core.Common.OIConfig.AdrFeld.AdrFeldBez.Add(new Config.AdrFeldBezAndUser.AdrFeldConfig { Index = i, Name = "" });
             for (int i = 1; i <= 4; i++) Core.Common.OIConfig.AdrFeld.AdrUser.Add(new Config.AdrFeldBezAndUser.AdrFeldConfig { Index = i, Name = "" });
+            // The working folders, as the configuration editor sets them: the profile's contacts, tasks and calendar.
+            _session = RDOExtension.CreateRDOSession(true);
+            Core.Common.OIConfig.Outlook.Adresse = Folder(rdoDefaultFolders.olFolderContacts, OlFolderSelectionForm.OlFolderType.Contact);
+            Core.Common.OIConfig.Outlook.Vorgang = Folder(rdoDefaultFolders.olFolderTasks, OlFolderSelectionForm.OlFolderType.Task);
+            Core.Common.OIConfig.Outlook.Termin = Folder(rdoDefaultFolders.olFolderCalendar, OlFolderSelectionForm.OlFolderType.Appointment);
             // As the program starts: master data with the user, the trial's licence, the index.
             var masterData = new MasterData();
             masterData.Users.Add(new MasterData.User { Name = Core.Common.Benutzer });
@@ -37,7 +42,6 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
-            _session = RDOExtension.CreateRDOSession(true);
             DismissDialogs();
         }
 
@@ -60,6 +64,12 @@ namespace Elledex.Tests
             _dismisser.Start();
         }
 
+        private Config.OutlookConfig.OLFolderConfig Folder(rdoDefaultFolders kind, OlFolderSelectionForm.OlFolderType type)
+        {
+            var folder = _session.GetDefaultFolder(kind);
+            return new Config.OutlookConfig.OLFolderConfig { EntryID = folder.EntryID, FolderPath = folder.FolderPath, StoreID = folder.StoreID, FolderType = (int)type };
+        }
+
         public void Dispose()
         {
             _dismisser?.Dispose();
@@ -69,13 +79,15 @@ namespace Elledex.Tests
             try { Directory.Delete(_dir, true); } catch (IOException) { }
         }
 
-        private RDOContactItem AddContact(string first, string last, string company)
+        // A contact saved as the program saves one: into the mail store's contacts folder and the index.
+        private ContactItem AddContact(string first, string last, string company)
         {
-            var contact = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            var contact = new ContactItem { FolderPath = Core.Common.OIConfig.Outlook.Adresse.FolderPath };
+            contact.BeginEdit();
             contact.FirstName = first;
             contact.LastName = last;
             contact.CompanyName = company;
-            contact.Save();
+            Elledex.Core.OutlookHelper.OutlookController.SaveContactItem(contact);
             return contact;
         }
 
@@ -97,6 +109,25 @@ namespace Elledex.Tests
 
             var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
             Assert.Equal("Beispiel AG", read.CompanyName);
+        }
+    
+
+        [Fact]
+        public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            FormConnector.GetInstance().ShowContactsForm();
+            Application.DoEvents();
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            var form = Application.OpenForms.OfType<ViewsForm>().Single();
+            Assert.Equal(ViewsForm.ViewType.Contacts, form.FormViewType);
+            Assert.Equal(2, form.GridViewMain.DataRowCount);
+
+            // The search box filters the list as the user types (its client is the main grid).
+            form.GridViewMain.ApplyFindFilter("Muster");
+            Assert.Equal(1, form.GridViewMain.DataRowCount);
+            Assert.Equal("Mustermann", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
         }
     }
 }
