@@ -73,6 +73,7 @@ namespace Elledex.Forms
                 {
                     var ids = GridViewMain.GetSelectedOrFilteredOIContactIDs<XPOContact>(UnitOfWork1, 1).ToList();
                     frmMailMerge = new MailMergeForm();
+                    frmMailMerge.LoadContacts(ids);
                     frmMailMerge.Show();
                     frmMailMerge.Text = "{0} ({1} Kontakte)".FormatWith(Path.GetFileNameWithoutExtension(templatePath), ids.Count);
                     return;

@@ -427,6 +427,8 @@ namespace Elledex.Forms
             PopupMenuOutlookFolderConfigTasks = new PopupMenuOutlookFolderConfig();
             NewContactItemController = new NewItemController();
             PopupMenuOutlookFolderConfigContacts = new PopupMenuOutlookFolderConfig();
+            PopupMenuTemplatesDocs = new PopupMenuTemplates();
+            PopupMenuTemplatesMailMerge = new PopupMenuTemplates();
             colVerteilerIntern = new DevExpress.XtraGrid.Columns.GridColumn();
             colIsUnderage = new DevExpress.XtraGrid.Columns.GridColumn();
             colNickname = new DevExpress.XtraGrid.Columns.GridColumn();
@@ -741,6 +743,13 @@ namespace Elledex.Forms
             PopupMenuOutlookFolderConfigTasks.Ribbon = RibbonControl1;
             PopupMenuOutlookFolderConfigContacts.Ribbon = RibbonControl1;
             PopupMenuAppointments.Ribbon = RibbonControl1;
+            PopupMenuTemplatesDocs.Ribbon = RibbonControl1;
+            PopupMenuTemplatesMailMerge.Ribbon = RibbonControl1;
+            // The document and serial-letter buttons drop down their templates.
+            BarButtonItemNewDocument.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown;
+            BarButtonItemNewDocument.DropDownControl = PopupMenuTemplatesDocs;
+            BarButtonItemMailMerge.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown;
+            BarButtonItemMailMerge.DropDownControl = PopupMenuTemplatesMailMerge;
             RibbonStatusBar1.Ribbon = RibbonControl1;
             Controls.Add(RibbonStatusBar1);
             StatusBar = RibbonStatusBar1;

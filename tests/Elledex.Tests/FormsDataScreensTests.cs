@@ -129,5 +129,24 @@ namespace Elledex.Tests
             Assert.Equal(1, form.GridViewMain.DataRowCount);
             Assert.Equal("Mustermann", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
         }
+
+        [Fact]
+        public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            Directory.CreateDirectory(Core.Common.LocalTemplatesPath);
+            File.WriteAllText(Path.Combine(Core.Common.LocalTemplatesPath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
+            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
+            Application.DoEvents();
+
+            // The serial-letter menu offers the template; a click opens the mail merge for the selected contacts.
+            views.GridViewMain.SelectAll();
+            views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
+            Application.DoEvents();
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
+            Assert.Equal(new[] { "Beispiel", "Mustermann" }, mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n));
+        }
     }
 }
