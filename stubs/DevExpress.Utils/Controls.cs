@@ -17,13 +17,14 @@ namespace DevExpress.Utils
     public enum ToolTipAnchor { Default, Object, Cursor }
     public enum EditorShowMode { Default, MouseDown, MouseUp, Click, MouseDownFocused }
 
-    /// <summary>How a value is shown: a format string of the given kind.</summary>
+    /// <summary>How a value is shown: a format string of the given kind, plain ("C2") or composite ("{0:hh\:mm}").</summary>
     public class FormatInfo
     {
         public FormatType FormatType { get; set; }
         public string FormatString { get; set; } = "";
         public string GetDisplayText(object value) =>
-            value == null ? "" : FormatType != FormatType.None && value is IFormattable f && FormatString != "" ? f.ToString(FormatString, null) : value.ToString();
+            value == null ? "" : FormatType == FormatType.None || !(value is IFormattable f) || FormatString == "" ? value.ToString()
+            : FormatString.Contains("{0") ? string.Format(FormatString, value) : f.ToString(FormatString, null);
     }
 
     public partial class TextOptions

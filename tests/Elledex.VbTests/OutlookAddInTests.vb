@@ -88,4 +88,39 @@ Public Class OutlookAddInTests
         Assert.True(File.Exists(Path.Combine(dir, "args.txt")))
         Assert.Equal("", Recorded().Trim())
     End Sub
+
+    ' Job: the form region "Terminabrechnung" writes what is entered into it to the appointment's user properties.
+    ' Its module gate (info.dat's time flag, which 008 writes from a licence with the time module) can't be passed
+    ' here: the test starts behind it, with the forms manager set up as InitializeModules sets it when the flag is on
+    ' (the region for the appointment folders), in this process.
+    <Fact>
+    Public Sub FormRegion_WritesItsUserPropertiesToTheAppointment()
+        Dim app As New Microsoft.Office.Interop.Outlook.Application()
+        Dim calendar = app.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar)
+        Dim appt = CType(calendar.Items.Add(OlItemType.olAppointmentItem), AppointmentItem)
+        appt.Subject = "Wartung" : appt.Save()
+        Dim md As New Elledex.Core.Items.MasterData()
+        md.Workings.Add(New Elledex.Core.Items.MasterData.Work With {.Name = "Beratung", .Cost = 90D})
+        Elledex.Core.Common.MDB = md
+        Dim manager As New AddinExpress.OL.ADXOlFormsManager()
+        manager.SetOwner(New Elledex.OutlookAddIn.AddinModule())
+        Dim region As New AddinExpress.OL.ADXOlFormsCollectionItem With {.FormClassName = "Elledex.OutlookAddIn.ADXOlFormModuleTime", .InspectorMessageClass = "IPM.Appointment"}
+        region.FolderNames.Add(calendar.FolderPath)
+        manager.Items.Add(region)
+        Dim form = manager.ShowForms(appt.GetInspector, calendar.FolderPath).Single()
+        Try
+            CType(form.Controls.Find("SpesenTextKurzMemoEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "Parkhaus"
+            CType(form.Controls.Find("TerminKmTextEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "42"
+            ' Choosing the activity copies its rate from the master data.
+            CType(form.Controls.Find("TerminTaetigkeitLookUpEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "Beratung"
+            appt.Save()
+        Finally
+            form.Close()
+        End Try
+        Dim stored = CType(New Microsoft.Office.Interop.Outlook.Application().Session.GetItemFromID(appt.EntryID), AppointmentItem)
+        Assert.Equal("Parkhaus", stored.UserProperties.Find("SpesenTextKurz").Value)
+        Assert.Equal(42.0, CDbl(stored.UserProperties.Find("TerminKm").Value))
+        Assert.Equal("Beratung", stored.UserProperties.Find("TerminTaetigkeit").Value)
+        Assert.Equal(90.0, CDbl(stored.UserProperties.Find("TerminKostensatz").Value))
+    End Sub
 End Class

@@ -1,0 +1,18 @@
+// Stand-in for DevExpress XtraEditors (BaseEdit): validating an editor (Form.ValidateChildren, DoValidate) writes
+// its bound value to the data source, as Windows Forms' Binding does on Validating; Mono's Binding does that only
+// for DataSourceUpdateMode.OnValidation.
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace DevExpress.XtraEditors
+{
+    public partial class BaseEdit
+    {
+        protected override void OnValidating(CancelEventArgs e)
+        {
+            foreach (Binding binding in DataBindings)
+                if (binding.DataSourceUpdateMode != DataSourceUpdateMode.Never) binding.WriteValue();
+            base.OnValidating(e);
+        }
+    }
+}
