@@ -190,6 +190,8 @@ Partial Public Class MainForm
                     CheckedListBoxControlMailSubjectIndex.Items.Add(idxTXT, "Index" & idxTXT.Index.ToString, CheckState.Unchecked, True)
                 End If
             Next
+            ' The folder pickers and the form mail reader work on the running Outlook (started if none runs).
+            Elledex.Core.Common.StartOutlook()
             APIOI.InitAPI(True)
             ' The Sharepoint tab is kept only for the DeviceCode API type. Other types get a menu
             ' entry instead, when a function mode key is set.

@@ -70,7 +70,7 @@ namespace Microsoft.Office.Interop.Outlook
             if (folder == null) throw new COMException("Folder not found: " + entryIDFolder);
             return new Folder(folder);
         }
-        public MAPIFolder PickFolder() => null;
+        public MAPIFolder PickFolder() { var f = Store.PickFolder(); return f == null ? null : new Folder(f); }
 
         /// <summary>Opens a saved item file (.msg): here a store item file kept outside the store.</summary>
         public object OpenSharedItem(string path) => OutlookItem.Wrap(StoreItem.Load(path));

@@ -293,7 +293,6 @@ namespace Microsoft.Office.Interop.Outlook
         public View CurrentView { get; set; }
         public OlWindowState WindowState { get; set; }
         public object ActiveInlineResponseWordEditor => null;
-        public void Activate() { }
         public void ClearSelection() => Selection.items.Clear();
         public void AddToSelection(object item) => Selection.items.Add(item);
     }

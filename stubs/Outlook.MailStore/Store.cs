@@ -9,7 +9,7 @@ using System.Linq;
 
 namespace MailStore
 {
-    public static class Store
+    public static partial class Store
     {
         public const string StoreID = "0000000038A1BB1005E5101AA1BB08002B2A56C20000456C6C65646578";
         public const string StoreName = "Elledex";

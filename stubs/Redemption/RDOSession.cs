@@ -73,7 +73,7 @@ namespace Redemption
         }
 
         public RDOAddressEntry GetAddressEntryFromID(string entryID, object flags = null) => new RDOAddressEntry(entryID, entryID);
-        public RDOFolder PickFolder() => null;
+        public RDOFolder PickFolder() { var f = Store.PickFolder(); return f == null ? null : new RDOFolder2(this, f); }
     }
 
     public class RDOStore
