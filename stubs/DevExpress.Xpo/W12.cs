@@ -1,9 +1,8 @@
 // Stand-in for DevExpress XPO: deleting a collection of objects at once (009's indexer deletes the empty
-// contacts it finds after indexing); a view takes the designer's BeginInit/EndInit (011's resource planning).
+// contacts it finds after indexing).
 namespace DevExpress.Xpo
 {
     using System.Collections;
-    using System.ComponentModel;
 
     public partial class Session
     {
@@ -11,11 +10,5 @@ namespace DevExpress.Xpo
         {
             foreach (object theObject in objects) Delete(theObject);
         }
-    }
-
-    public partial class XPView : ISupportInitialize
-    {
-        public void BeginInit() { }
-        public void EndInit() { }
     }
 }
