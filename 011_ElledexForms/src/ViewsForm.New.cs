@@ -27,6 +27,9 @@ namespace Elledex.Forms
             FormViewType = viewType;
             flagDialog = dialog;
             InitializeComponent();
+            // The preview follows the selection after a pause, on the form's thread (as in the appointment views form).
+            throttlePreview = new Elledex.Core.Throttle<System.Action>(600);
+            throttlePreview.Result += action => Elledex.Core.SynchronizationContextExtension.RunInUIThread(this, action);
         }
 
         protected override void Dispose(bool disposing)
