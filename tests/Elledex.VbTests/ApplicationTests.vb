@@ -125,4 +125,23 @@ Public Class ApplicationTests
                        End Sub)
     End Sub
 
+    ' The error log that the start and every job write to: a day folder in the local "log" folder (not a folder
+    ' named after the error text), which the support mail's zip takes along.
+    <Fact>
+    Public Sub ErrorLog_IsWrittenToTheLogFolder_AndZippedForTheSupportMail()
+        Dim text = "Fehler " & Guid.NewGuid().ToString("N")
+        Core.Common.ShowError(text, show:=False)
+        Dim dayFolder = Path.Combine(Core.Common.GetLocalPath("log"), "Error_" & Date.Now.ToString("yyyyMMdd"))
+        Dim logFile = Path.Combine(dayFolder, "Log.txt")
+        For i = 1 To 50
+            If File.Exists(logFile) AndAlso File.ReadAllText(logFile).Contains(text) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains(text, File.ReadAllText(logFile))
+
+        Using zip = IO.Compression.ZipFile.OpenRead(Core.Common.GetErrorLogFileZip())
+            Assert.Contains(zip.Entries, Function(entry) entry.FullName = "log/" & Path.GetFileName(dayFolder) & "/Log.txt")
+        End Using
+    End Sub
+
 End Class
