@@ -77,7 +77,7 @@ namespace Microsoft.Office.Interop.Outlook
         public IEnumerator GetEnumerator() => List.Select(f => (MAPIFolder)new Folder(f)).GetEnumerator();
     }
 
-    public class Items : IEnumerable
+    public partial class Items : IEnumerable
     {
         readonly StoreFolder folder;
         List<object> list;

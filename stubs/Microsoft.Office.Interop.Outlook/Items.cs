@@ -10,7 +10,7 @@ using MailStore;
 
 namespace Microsoft.Office.Interop.Outlook
 {
-    public abstract class OutlookItem
+    public abstract partial class OutlookItem
     {
         internal StoreItem item;
         internal OutlookItem(StoreItem item) { this.item = item; }
@@ -53,8 +53,8 @@ namespace Microsoft.Office.Interop.Outlook
         public PropertyAccessor PropertyAccessor => new PropertyAccessor(item);
         public string Mileage { get => Get<string>("Mileage"); set => Set("Mileage", value); }
         public object MAPIOBJECT => this;
-        public void Save() => item.Save();
-        public void Delete() => item.Delete();
+        public void Save() { var added = item.EntryID == null; item.Save(); Items.RaiseSaved(item, added); }
+        public void Delete() { item.Delete(); Items.RaiseRemoved(item); }
         public object Move(MAPIFolder destFldr) => Wrap(item.MoveTo(destFldr.folder));
         public object Copy() => Wrap(item.CopyTo(item.Folder));
         public void Display(object modal = null) { }

@@ -4,8 +4,9 @@
 // and then does what the user and Outlook would, one command a line (arguments first, then standard input):
 //   click <caption or id>      the user clicks that ribbon control or command bar button (in the last inspector opened)
 //   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
-//   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions)
+//   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions, the item's Open)
 //   send <entry id>            Outlook sends the mail (ItemSend, then the mail goes to the sent items)
+//   save <entry id>            the user saves the item again (ItemChange on its folder's Items)
 //   newmail <entry ids>        new mail arrives (NewMailEx)
 //   wait <seconds>             Outlook runs on (windows stay responsive)
 //   quit                       Outlook quits (Quit, then the add-in is unloaded)
@@ -44,7 +45,8 @@ namespace OutlookHost
                         dynamic inspector = item.GetInspector;
                         lastInspector = inspector;
                         var forms = module.OpenInspector(inspector, (string)item.Parent.FolderPath);
-                        Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)");
+                        if (item.RaiseOpen()) Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)");
+                        else Console.WriteLine("open of " + arg + " cancelled");
                         break;
                     case "explorer":
                         dynamic explorer = Activator.CreateInstance(((object)outlook).GetType().Assembly.GetType("Microsoft.Office.Interop.Outlook.Explorer", true));
@@ -56,6 +58,7 @@ namespace OutlookHost
                         if (module.OutlookAppEvents.RaiseItemSend(mail)) { mail.Send(); Console.WriteLine("sent " + arg + ": " + mail.Subject); }
                         else Console.WriteLine("send cancelled");
                         break;
+                    case "save": outlook.Session.GetItemFromID(arg).Save(); Console.WriteLine("saved " + arg); break;
                     case "newmail": module.OutlookAppEvents.RaiseNewMailEx(arg); break;
                     case "wait": Wait(double.Parse(arg, System.Globalization.CultureInfo.InvariantCulture)); break;
                     case "quit": module.OutlookAppEvents?.RaiseQuit(); module.Disconnect(); return 0;
