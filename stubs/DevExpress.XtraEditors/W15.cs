@@ -1,6 +1,6 @@
 // Stand-in for DevExpress XtraEditors (BaseEdit): validating an editor (Form.ValidateChildren, DoValidate) writes
 // its bound value to the data source, as Windows Forms' Binding does on Validating; Mono's Binding does that only
-// for DataSourceUpdateMode.OnValidation.
+// for DataSourceUpdateMode.OnValidation, so the editors bound OnPropertyChanged that hold a value are written here.
 using System.ComponentModel;
 using System.Windows.Forms;
 
@@ -11,7 +11,7 @@ namespace DevExpress.XtraEditors
         protected override void OnValidating(CancelEventArgs e)
         {
             foreach (Binding binding in DataBindings)
-                if (binding.DataSourceUpdateMode != DataSourceUpdateMode.Never) binding.WriteValue();
+                if (binding.DataSourceUpdateMode == DataSourceUpdateMode.OnPropertyChanged && EditValue != null) binding.WriteValue();
             base.OnValidating(e);
         }
     }

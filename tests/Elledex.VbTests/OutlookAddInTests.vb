@@ -43,6 +43,8 @@ Public Class OutlookAddInTests
         psi.EnvironmentVariables("HOME") = Path.Combine(dir, "home")
         psi.EnvironmentVariables("MAILSTORE_PATH") = Path.Combine(dir, "store")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        ' Mono's IPC sockets live in the temp folder: a 008 of another run on this machine stays out of reach.
+        psi.EnvironmentVariables("TMPDIR") = dir
         Using p = Process.Start(psi)
             For Each c In commands.Concat({"quit"})
                 p.StandardInput.WriteLine(c)
