@@ -227,7 +227,13 @@ namespace DevExpress.XtraGrid.Views.Base
         public void CloseEditor() { }
         public bool PostEditor() => true;
         public bool UpdateCurrentRow() => true;
-        public void AddNewRow() => InitNewRow?.Invoke(this, new DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(RowCount));
+        /// <summary>A new row from the bound list (IBindingList.AddNew), focused, then InitNewRow for it.</summary>
+        public void AddNewRow()
+        {
+            if (GridControl?.Grid.DataSource is IBindingList list && list.AllowNew) list.AddNew();
+            FocusedRowHandle = RowCount - 1;
+            InitNewRow?.Invoke(this, new DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(FocusedRowHandle));
+        }
         public void SaveLayoutToXml(string file, OptionsLayoutBase options = null) { using (var s = System.IO.File.Create(file)) SaveLayoutToStream(s, options); }
         public void RestoreLayoutFromXml(string file, OptionsLayoutBase options = null) { if (System.IO.File.Exists(file)) using (var s = System.IO.File.OpenRead(file)) RestoreLayoutFromStream(s, options); }
         public void SaveLayoutToRegistry(string path) { }

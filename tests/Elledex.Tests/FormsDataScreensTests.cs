@@ -38,6 +38,7 @@ namespace Elledex.Tests
             masterData.Users.Add(new MasterData.User { Name = Core.Common.Benutzer });
             Core.Common.OIConfig.MasterDataPath = Path.Combine(_dir, "MasterData.xml");
             masterData.Save(Core.Common.OIConfig.MasterDataPath);
+            Core.Common.SetPublicPathMembers();
             Initializations.ReadMDB();
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
@@ -147,6 +148,25 @@ namespace Elledex.Tests
             Assert.True(_messages.Count == 0, string.Join("\n", _messages));
             var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
             Assert.Equal(new[] { "Beispiel", "Mustermann" }, mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n));
+        }
+
+        [Fact]
+        public void MasterDataRowAddedAndSavedToTheMasterDataFile()
+        {
+            FormConnector.GetInstance().ShowMDB();
+            Application.DoEvents();
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            var form = Application.OpenForms.OfType<MasterDataForm>().Single();
+
+            // Tätigkeiten: a new row, its name entered, saved.
+            form.btnWorkings.PerformClick();
+            form.BarButtonItemNew.PerformClick();
+            var view = (DevExpress.XtraGrid.Views.Grid.GridView)form.MasterDataGridControl.MainView;
+            view.SetRowCellValue(view.FocusedRowHandle, "Name", "Beratung");
+            form.BarButtonItemSave.PerformClick();
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+
+            Assert.Contains("Beratung", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
         }
     }
 }
