@@ -50,6 +50,8 @@ namespace Elledex.Tests
         // modal dialog blocks the test.
         private readonly System.Collections.Generic.List<string> _messages = new System.Collections.Generic.List<string>();
         private Timer _dismisser;
+        // What the user does in a dialog of this type once it shows (run once, after the tick).
+        private readonly System.Collections.Generic.Dictionary<Type, Action<Form>> _inDialog = new System.Collections.Generic.Dictionary<Type, Action<Form>>();
 
         private void DismissDialogs()
         {
@@ -60,6 +62,12 @@ namespace Elledex.Tests
                 {
                     _messages.Add(box.GetType().GetField("msgbox_text", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.GetValue(box) as string ?? box.Text);
                     box.Close();
+                }
+                foreach (var dialog in Application.OpenForms.Cast<Form>().Where(f => f.Visible && _inDialog.ContainsKey(f.GetType())).ToList())
+                {
+                    var action = _inDialog[dialog.GetType()];
+                    _inDialog.Remove(dialog.GetType());
+                    dialog.BeginInvoke(action, dialog);
                 }
             };
             _dismisser.Start();
@@ -167,6 +175,32 @@ namespace Elledex.Tests
             Assert.True(_messages.Count == 0, string.Join("\n", _messages));
 
             Assert.Contains("Beratung", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+        }
+
+        [Fact]
+        public void BulkChangeOfTheFilteredContactsSetsTheirIndex()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
+            Application.DoEvents();
+            views.GridViewMain.ApplyFindFilter("Muster");
+
+            // In the change dialog: index 1 "Projekt A", start (its question is answered).
+            _inDialog[typeof(ItemChangerForm)] = dialog =>
+            {
+                var changer = (ItemChangerForm)dialog;
+                changer.GridLookUpEditIndex1VorbContact.EditValue = "Projekt A";
+                changer.BarButtonItemStart.PerformClick();
+            };
+            views.BarButtonItemChangeFilteredContacts.PerformClick();
+
+            var indexed = Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(
+                ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null);
+            Assert.Equal("Projekt A", indexed.Index.Index1);
+            views.GridViewMain.ApplyFindFilter("Beispiel");
+            Assert.Null(Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(
+                ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1);
         }
     }
 }
