@@ -72,8 +72,8 @@ namespace Elledex.Forms
                 SetEmailOption();
                 InitMailMergeProcess();
                 // Any splash form still open is closed first so the progress form can be shown in
-                // its place.
-                SplashScreenManager.CloseForm(true);
+                // its place (none open is no error).
+                SplashScreenManager.CloseForm(false);
                 SplashScreenManager.ShowForm(typeof(ProgressWaitForm), true, true);
 
                 await taskRunner.RunInTask(

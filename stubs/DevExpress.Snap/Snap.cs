@@ -115,10 +115,18 @@ namespace DevExpress.Snap.Core.API
         internal void Insert(int offset, string text) { ReplaceText(Text.Insert(Math.Min(offset, Text.Length), text)); Changed?.Invoke(this, EventArgs.Empty); }
         public void RemoveField(int index) => Fields.RemoveAt(index);
         public void InsertDocumentContent(DocumentPosition position, string fileName, DocumentFormat format) => Insert(position.ToInt(), File.Exists(fileName) ? File.ReadAllText(fileName) : "");
-        public void SaveDocument(string fileName) => File.WriteAllText(fileName, Text);
+        // The file keeps the data sources' names (a line {SNDATASOURCE "name"} each, before the text), not their data.
+        static readonly Regex DataSourceLine = new Regex("^\\{SNDATASOURCE \"([^\"]*)\"\\}\r?\n", RegexOptions.Multiline);
+        public void SaveDocument(string fileName) => File.WriteAllText(fileName, string.Concat(DataSources.Select(d => "{SNDATASOURCE \"" + d.DataSourceName + "\"}\n")) + Text);
         public void SaveDocument(string fileName, DocumentFormat format) => SaveDocument(fileName);
-        public void LoadDocument(string fileName) => SetContent(File.Exists(fileName) ? File.ReadAllText(fileName) : "");
-        public void LoadDocument(Stream stream) => SetContent(new StreamReader(stream).ReadToEnd());
+        public void LoadDocument(string fileName) => LoadContent(File.Exists(fileName) ? File.ReadAllText(fileName) : "");
+        public void LoadDocument(Stream stream) => LoadContent(new StreamReader(stream).ReadToEnd());
+        void LoadContent(string text)
+        {
+            foreach (Match m in DataSourceLine.Matches(text))
+                if (DataSources[m.Groups[1].Value] == null) DataSources.Add(m.Groups[1].Value, null);
+            SetContent(DataSourceLine.Replace(text, ""));
+        }
         public void BeginUpdate() { }
         public void EndUpdate() { }
 

@@ -89,13 +89,14 @@ namespace Elledex.Tests
         }
 
         // A contact saved as the program saves one: into the mail store's contacts folder and the index.
-        private ContactItem AddContact(string first, string last, string company)
+        private ContactItem AddContact(string first, string last, string company, string email = null)
         {
             var contact = new ContactItem { FolderPath = Core.Common.OIConfig.Outlook.Adresse.FolderPath };
             contact.BeginEdit();
             contact.FirstName = first;
             contact.LastName = last;
             contact.CompanyName = company;
+            contact.Email1Address = email;
             Elledex.Core.OutlookHelper.OutlookController.SaveContactItem(contact);
             return contact;
         }
@@ -201,6 +202,28 @@ namespace Elledex.Tests
             views.GridViewMain.ApplyFindFilter("Beispiel");
             Assert.Null(Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(
                 ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1);
+        }
+
+        [Fact]
+        public void MailMergeRunSendsTheLetterToEachContact()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH", "erika@example.org");
+            AddContact("Hans", "Beispiel", "Beispiel AG", "hans@example.org");
+            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
+            Application.DoEvents();
+            views.GridViewMain.SelectAll();
+            views.BarButtonItemStartMailMerge.PerformClick();
+            Application.DoEvents();
+            var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
+
+            mailMerge.SubjectMRUEdit.Text = "Einladung";
+            mailMerge.BarButtonItemStartMailMerge.PerformClick();
+            var sent = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems);
+            for (int i = 0; i < 100 && sent.Items.Count < 2; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            var mails = sent.Items.Cast<RDOMail>().ToList();
+            Assert.Equal(new[] { "erika@example.org", "hans@example.org" }, mails.Select(m => m.Recipients[1].Address).OrderBy(a => a));
+            Assert.All(mails, m => Assert.Equal("Einladung", m.Subject));
         }
     }
 }
