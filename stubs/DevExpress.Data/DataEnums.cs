@@ -57,7 +57,7 @@ namespace DevExpress.Data
         IList rows;
         public RealTimeSource() { }
         public RealTimeSource(IContainer container) { container?.Add(this); }
-        public object DataSource { get => dataSource; set { dataSource = value; rows = null; } }
+        public object DataSource { get => dataSource; set { dataSource = value; Reload(); } }
         public string DisplayableProperties { get; set; }
         public bool UseWeakEventHandler { get; set; }
         public bool IgnoreItemEvents { get; set; }

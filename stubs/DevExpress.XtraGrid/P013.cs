@@ -106,6 +106,7 @@ namespace DevExpress.XtraGrid
             if (watched != null) watched.Refreshed -= OnSourceRefreshed;
             watched = source as XPInstantFeedbackSource;
             if (watched != null) watched.Refreshed += OnSourceRefreshed;
+            WatchRealTimeSource(source as DevExpress.Data.RealTimeSource);
         }
 
         void OnSourceRefreshed(object sender, EventArgs e) => Refresh();

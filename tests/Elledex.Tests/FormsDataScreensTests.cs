@@ -43,6 +43,7 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
+            SynchronizationContextManager.Initialize();
             DismissDialogs();
         }
 
@@ -224,6 +225,23 @@ namespace Elledex.Tests
             var mails = sent.Items.Cast<RDOMail>().ToList();
             Assert.Equal(new[] { "erika@example.org", "hans@example.org" }, mails.Select(m => m.Recipients[1].Address).OrderBy(a => a));
             Assert.All(mails, m => Assert.Equal("Einladung", m.Subject));
+        }
+
+        [Fact]
+        public void AppointmentsViewListsTheCalendarsAppointments()
+        {
+            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
+            appointment.Subject = "Beratung Muster GmbH";
+            appointment.Start = DateTime.Today.AddHours(10);
+            appointment.End = DateTime.Today.AddHours(11);
+            appointment.Save();
+
+            FormConnector.GetInstance().ShowAppointmentsForm();
+            var form = Application.OpenForms.OfType<AppointmentViewsForm>().Single();
+            for (int i = 0; i < 100 && form.GridViewTermine.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            Assert.Equal(1, form.GridViewTermine.RowCount);
+            Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
         }
     }
 }
