@@ -19,6 +19,7 @@ namespace Elledex.Forms
             IndexIsFirmaPopupContainerEdit.QueryPopUp += IndexIsFirmaPopupContainerEdit_QueryPopUp;
             PopupGridViewContacts.DoubleClick += PopupGridViewContacts_DoubleClick;
             SimpleButtonCancel.Click += SimpleButtonCancel_Click;
+            SimpleButtonOK.Click += OnOkButtonClicked;
             SimpleButtonOKAndIndexToActivity.Click += SimpleButtonOKAndIndexToActivity_Click;
             SimpleButtonUseForAll.Click += SimpleButtonUseForAll_Click;
             TextEditFileName.EditValueChanged += TextEditFileName_Subject_EditValueChanged;

@@ -43,6 +43,10 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
+            // The test's thread holds the windows, as 008's main window's thread does: the context manager
+            // (set up once, when the main window's handle is made) takes this thread's context.
+            typeof(SynchronizationContextManager).GetField("manager", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).SetValue(null, null);
+            System.Threading.SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
             SynchronizationContextManager.Initialize();
             DismissDialogs();
         }
@@ -83,6 +87,9 @@ namespace Elledex.Tests
         public void Dispose()
         {
             _dismisser?.Dispose();
+            // A bulk change ends in an index run (and the appointments' refresh after it): let it end
+            // before the next test's store takes over.
+            for (int i = 0; i < 300 && Indexer.IsRunning; i++) System.Threading.Thread.Sleep(100);
             foreach (var form in Application.OpenForms.Cast<Form>().ToList()) form.Dispose();
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             Core.Common.MDB = null;
@@ -205,8 +212,8 @@ namespace Elledex.Tests
                 ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1);
         }
 
-        [Fact]
-        public void MailMergeRunSendsTheLetterToEachContact()
+        // The mail merge of two contacts with e-mail addresses, opened from the contacts view and started.
+        private MailMergeForm RunMailMerge()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH", "erika@example.org");
             AddContact("Hans", "Beispiel", "Beispiel AG", "hans@example.org");
@@ -216,15 +223,37 @@ namespace Elledex.Tests
             views.BarButtonItemStartMailMerge.PerformClick();
             Application.DoEvents();
             var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
-
             mailMerge.SubjectMRUEdit.Text = "Einladung";
             mailMerge.BarButtonItemStartMailMerge.PerformClick();
             var sent = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems);
             for (int i = 0; i < 100 && sent.Items.Count < 2; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
             Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            var mails = sent.Items.Cast<RDOMail>().ToList();
+            return mailMerge;
+        }
+
+        [Fact]
+        public void MailMergeRunSendsTheLetterToEachContact()
+        {
+            RunMailMerge();
+            var mails = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems).Items.Cast<RDOMail>().ToList();
             Assert.Equal(new[] { "erika@example.org", "hans@example.org" }, mails.Select(m => m.Recipients[1].Address).OrderBy(a => a));
             Assert.All(mails, m => Assert.Equal("Einladung", m.Subject));
+        }
+
+        [Fact]
+        public void MailMergeAsksTheActivitysDocumentIndexInTheFileCreationDialog()
+        {
+            // An index that makes the document path must be given: the dialog asks it before the run.
+            Core.Common.OIConfig.Documents.Index[0].Name = "Projekt";
+            Core.Common.OIConfig.Documents.Index[0].IsDocPath = true;
+            _inDialog[typeof(FileCreationForm)] = dialog =>
+            {
+                var fileCreation = (FileCreationForm)dialog;
+                fileCreation.Index1GridLookUpEdit.EditValue = "Herbst";
+                fileCreation.SimpleButtonOK.PerformClick();
+            };
+            var mailMerge = RunMailMerge();
+            Assert.Equal("Herbst", mailMerge.mailMergeSendOptions.Activity.Index.Index1);
         }
 
         [Fact]
