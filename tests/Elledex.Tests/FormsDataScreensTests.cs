@@ -272,5 +272,24 @@ namespace Elledex.Tests
             Assert.Equal(1, form.GridViewTermine.RowCount);
             Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
         }
+
+        [Fact]
+        public void TasksViewListsTheIndexedActivities()
+        {
+            // A task in the tasks folder, taken into the index as the add-in reports a changed item.
+            var task = (RDOTaskItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks).Items.Add("IPM.Task");
+            task.Subject = "Angebot Muster GmbH";
+            task.Save();
+            Indexer.AddItemToRefresh(task.EntryID);
+            for (int i = 0; i < 40 && new DevExpress.Xpo.XPQuery<XPOActivity>(new DevExpress.Xpo.UnitOfWork()).All(a => a.EntryID != task.EntryID); i++)
+                System.Threading.Thread.Sleep(500);
+
+            FormConnector.GetInstance().ShowActivitiesForm();
+            var form = Application.OpenForms.OfType<ViewsForm>().Single();
+            for (int i = 0; i < 50 && form.GridViewMain.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
+            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            Assert.Equal(ViewsForm.ViewType.Tasks, form.FormViewType);
+            Assert.Equal("Angebot Muster GmbH", ((XPOActivity)form.GridViewMain.GetRow(0)).Subject);
+        }
     }
 }
