@@ -30,7 +30,17 @@ namespace Elledex.Forms
         internal virtual DevExpress.XtraEditors.SimpleButton SimpleButtonSearchResetFilter { get => _SimpleButtonSearchResetFilter; set => _SimpleButtonSearchResetFilter = value; }
         internal virtual string ElledexOIContactIDs { get => _ElledexOIContactIDs; set => _ElledexOIContactIDs = value; }
         internal virtual string[] TaskSelectionEntryIDs { get => _TaskSelectionEntryIDs; set => _TaskSelectionEntryIDs = value; }
-        internal virtual ProgressForm frmProgressBar { get => _frmProgressBar; set => _frmProgressBar = value; }
+        // The progress and mail merge windows' own events reach their handlers (as WithEvents fields do).
+        internal virtual ProgressForm frmProgressBar
+        {
+            get => _frmProgressBar;
+            set
+            {
+                if (_frmProgressBar != null) { _frmProgressBar.FormClosing -= frmProgressBar_FormClosing; _frmProgressBar.FormClosed -= frmProgressBar_FormClosed; }
+                _frmProgressBar = value;
+                if (value != null) { value.FormClosing += frmProgressBar_FormClosing; value.FormClosed += frmProgressBar_FormClosed; }
+            }
+        }
         internal virtual string LastCurrentViewName { get => _LastCurrentViewName; set => _LastCurrentViewName = value; }
         internal virtual bool DoNotResetFilterNextViewSet { get => _DoNotResetFilterNextViewSet; set => _DoNotResetFilterNextViewSet = value; }
         internal virtual ViewType FormViewType { get => _FormViewType; set => _FormViewType = value; }
@@ -75,7 +85,16 @@ namespace Elledex.Forms
             }
         }
         internal virtual Elledex.Core.Throttle<System.Action> throttlePreview { get => _throttlePreview; set => _throttlePreview = value; }
-        internal virtual MailMergeForm frmMailMerge { get => _frmMailMerge; set => _frmMailMerge = value; }
+        internal virtual MailMergeForm frmMailMerge
+        {
+            get => _frmMailMerge;
+            set
+            {
+                if (_frmMailMerge != null) _frmMailMerge.Closed -= frmMailMerge_Closed;
+                _frmMailMerge = value;
+                if (value != null) value.Closed += frmMailMerge_Closed;
+            }
+        }
         internal virtual bool AddressbookSelection { get => _AddressbookSelection; set => _AddressbookSelection = value; }
 
         private void InitializeComponent()
@@ -1231,9 +1250,6 @@ namespace Elledex.Forms
             BarCheckItemGridBandedRows.CheckedChanged += BarCheckItemGridBandedRows_CheckedChanged;
             RepositoryItemSearchControl1.ButtonClick += RepositoryItemSearchControl1_ButtonClick;
             RepositoryItemSearchControl1.EditValueChanged += RepositoryItemSearchControl1_EditValueChanged;
-            Closed += frmMailMerge_Closed;
-            FormClosed += frmProgressBar_FormClosed;
-            FormClosing += frmProgressBar_FormClosing;
             Activated += frmViews_Activated;
             FormClosing += frmViews_FormClosing;
             Load += frmViews_Load;

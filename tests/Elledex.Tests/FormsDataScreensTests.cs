@@ -13,6 +13,11 @@ namespace Elledex.Tests
 {
     // 011's data screens as the programs open them (FormConnector or the screen's controller), on a mail
     // store (MAILSTORE_PATH), a configuration, master data and an SQLite index in a temp folder, under Xvfb.
+    // With 009's tests, which share the process state (configuration, mail store, index); the windows run
+    // while no other test class runs.
+    [CollectionDefinition("Core", DisableParallelization = true)]
+    public class CoreCollection { }
+
     [Collection("Core")]
     public class FormsDataScreensTests : IDisposable
     {
@@ -43,10 +48,11 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
-            // The test's thread holds the windows, as 008's main window's thread does: the context manager
-            // (set up once, when the main window's handle is made) takes this thread's context.
+            // The context manager is set up once, when 008's main window's handle is made. The tests' windows
+            // live on changing threads (and Mono's window contexts all post to the first one), so it gets a
+            // context that runs its work at once on a worker; the screens' controls pass it to their thread.
             typeof(SynchronizationContextManager).GetField("manager", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).SetValue(null, null);
-            System.Threading.SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+            System.Threading.SynchronizationContext.SetSynchronizationContext(new System.Threading.SynchronizationContext());
             SynchronizationContextManager.Initialize();
             DismissDialogs();
         }
@@ -86,11 +92,13 @@ namespace Elledex.Tests
 
         public void Dispose()
         {
+            // The master data window closes as the user closes it, so FormConnector opens a new one next time.
+            foreach (var form in Application.OpenForms.OfType<MasterDataForm>().ToList()) form.Close();
             _dismisser?.Dispose();
-            // A bulk change ends in an index run (and the appointments' refresh after it): let it end
-            // before the next test's store takes over.
-            for (int i = 0; i < 300 && Indexer.IsRunning; i++) System.Threading.Thread.Sleep(100);
-            foreach (var form in Application.OpenForms.Cast<Form>().ToList()) form.Dispose();
+            foreach (var form in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Namespace == "Elledex.Forms").ToList()) form.Dispose();
+            // A bulk change ends in an index run and the appointments' refresh after it: both end before the
+            // next test's store takes over.
+            for (int i = 0; i < 300 && (Indexer.IsRunning || Core.Common.flagAppointmentsTableIsFilling); i++) System.Threading.Thread.Sleep(100);
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             Core.Common.MDB = null;
             try { Directory.Delete(_dir, true); } catch (IOException) { }
