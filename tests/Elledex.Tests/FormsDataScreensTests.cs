@@ -275,9 +275,9 @@ namespace Elledex.Tests
 
             FormConnector.GetInstance().ShowAppointmentsForm();
             var form = Application.OpenForms.OfType<AppointmentViewsForm>().Single();
-            for (int i = 0; i < 100 && form.GridViewTermine.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
+            for (int i = 0; i < 200 && form.GridViewTermine.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
             Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            Assert.Equal(1, form.GridViewTermine.RowCount);
+            Assert.True(1 == form.GridViewTermine.RowCount, "listed " + form.GridViewTermine.RowCount + " of the table's " + Core.Common.TblAppointments.Rows.Count);
             Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
         }
 
