@@ -135,6 +135,10 @@ namespace Elledex.Tests
 
             var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
             Assert.Equal("Beispiel AG", read.CompanyName);
+
+            // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
+            Assert.Null(ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
+            Assert.Contains(_messages, m => m.Contains("gelöscht oder verschoben"));
         }
     
 
