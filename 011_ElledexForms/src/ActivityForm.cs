@@ -124,6 +124,8 @@ namespace Elledex.Forms
         {
             if (_ActivityItem is null || SubjectTextEdit is null) return;
             Text = _ActivityItem.Subject;
+            // The open activity forms are found by the item in their Tag (ActivityExtension.FindActivityForm).
+            Tag = _ActivityItem;
             // Edits are recorded from here on, so that a save writes what changed.
             _ActivityItem.BeginEdit();
             foreach (Control control in new Control[] { SubjectTextEdit, StartDateDateEdit, DueDateDateEdit, CompleteCheckEdit, CategoriesTextEdit })

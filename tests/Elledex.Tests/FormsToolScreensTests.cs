@@ -147,6 +147,36 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
+        {
+            FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
+            var activity = Open<ActivityForm>();
+            UiThread.Run(() =>
+            {
+                activity.SubjectTextEdit.EditValue = "Wartung";
+                activity.BarButtonItemSave.PerformClick();
+            });
+            // As FormConnector.CreateHourReport opens it: the time sheet of one appointment, for the appointment's activity.
+            var table = new Core.dsTermin.TerminDataTable();
+            var row = table.NewTerminRow();
+            row.Subject = "Wartung Heizung";
+            table.AddTerminRow(row);
+            var report = new DevExpress.XtraReports.UI.XtraReport { DataSource = table };
+            var designer = UiThread.Run(() =>
+            {
+                var form = new ReportDesignerForm(report, true, activity.ActivityItem.OITaskID);
+                form.Show();
+                return form;
+            });
+            UiThread.Run(() => designer.BarButtonItemSaveToTask.PerformClick());
+            UiThread.NoDialog();
+
+            var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
+            var page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0];
+            Assert.Contains("Wartung Heizung", System.Text.Encoding.ASCII.GetString(page.Contents.CreateSingleContent().Stream.UnfilteredValue));
+        }
+
+        [Fact]
         public void ResourcePlanningShowsTheCalendarsAppointments()
         {
             LoadedAppointment();
