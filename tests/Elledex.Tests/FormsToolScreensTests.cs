@@ -53,17 +53,24 @@ namespace Elledex.Tests
         private static T Open<T>() where T : Form =>
             UiThread.Until(() => Application.OpenForms.OfType<T>().FirstOrDefault());
 
-        [Fact]
-        public void NewActivityIsEditedAndSavedToTheMailStore()
+        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject typed and saved.</summary>
+        private static ActivityForm NewSavedActivity(string subject)
         {
             FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
             var form = Open<ActivityForm>();
             UiThread.Run(() =>
             {
-                form.SubjectTextEdit.EditValue = "Angebot Muster GmbH";
+                form.SubjectTextEdit.EditValue = subject;
                 form.BarButtonItemSave.PerformClick();
             });
             UiThread.NoDialog();
+            return form;
+        }
+
+        [Fact]
+        public void NewActivityIsEditedAndSavedToTheMailStore()
+        {
+            var form = NewSavedActivity("Angebot Muster GmbH");
 
             var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
             Assert.Equal("Angebot Muster GmbH", task.Subject);
@@ -149,13 +156,7 @@ namespace Elledex.Tests
         [Fact]
         public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
         {
-            FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
-            var activity = Open<ActivityForm>();
-            UiThread.Run(() =>
-            {
-                activity.SubjectTextEdit.EditValue = "Wartung";
-                activity.BarButtonItemSave.PerformClick();
-            });
+            var activity = NewSavedActivity("Wartung");
             // As FormConnector.CreateHourReport opens it: the time sheet of one appointment, for the appointment's activity.
             var table = new Core.dsTermin.TerminDataTable();
             var row = table.NewTerminRow();
