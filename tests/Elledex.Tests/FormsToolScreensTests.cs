@@ -178,6 +178,45 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void SharepointPermissionGrantedForWritingReadsAndEndsAtTheDeadline()
+        {
+            var deadline = DateTime.Today.AddDays(10);
+            var permissions = new System.Collections.Generic.List<APIOI.PermissionSharepoint>
+            {
+                new APIOI.PermissionSharepoint { EMail = "erika@example.org" },
+                new APIOI.PermissionSharepoint { EMail = "max@example.org" },
+            };
+            System.Collections.Generic.List<APIOI.PermissionSharepoint> granted = null;
+            UiThread.Post(() => granted = SharepointPermissinsFormExtensions.GetSharepointPermissionsViaDialog(permissions, "Angebot.docx", deadline));
+            var form = Open<SharepointPermissonForm>();
+            UiThread.Run(() =>
+            {
+                form.GridViewMain.SetRowCellValue(1, "CanWrite", true);
+                form.BarButtonItemOK.PerformClick();
+            });
+
+            var permission = Assert.Single(UiThread.Until(() => granted));
+            Assert.Equal("max@example.org", permission.EMail);
+            Assert.True(permission.CanRead);
+            Assert.Equal(deadline, permission.ExperiationDate);
+        }
+
+        [Fact]
+        public void UserConfigIsSavedWhenItsFormCloses()
+        {
+            Core.Common.LocalUserConfigPath = Path.Combine(_dir, "UserConfig.xml");
+            UiThread.Post(() => FormConnector.GetInstance().ShowUserConfig());
+            var form = Open<UserConfigForm>();
+            UiThread.Run(() =>
+            {
+                ((UserConfig)form.PropertyGridControl1.SelectedObject).IsAutoTouchDisabled = true;
+                form.Close();
+            });
+            Core.Common.LocalUserConfigPath = null;
+            Assert.True(UserConfig.Load(Path.Combine(_dir, "UserConfig.xml")).IsAutoTouchDisabled);
+        }
+
+        [Fact]
         public void ResourcePlanningShowsTheCalendarsAppointments()
         {
             LoadedAppointment();
