@@ -47,6 +47,7 @@ namespace Elledex.Tests
             UiThread.Run(() => { foreach (var form in Application.OpenForms.Cast<Form>().ToList()) form.Dispose(); });
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             XpoDefault.DataLayer = null;
+            Core.Common.TblAppointments.Clear();
             Directory.Delete(_dir, true);
         }
 
@@ -99,8 +100,13 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(9);
             appointment.End = DateTime.Today.AddHours(11);
             appointment.Save();
+            var filled = new ManualResetEventSlim();
+            EventHandler onFilled = (s, e) => filled.Set();
+            Core.Common.AppointmentsTableComplete += onFilled;
             Core.Common.LoadTblAppointments(false);
-            UiThread.Until(() => Core.Common.TblAppointments.FirstOrDefault(r => r.EntryID == appointment.EntryID));
+            filled.Wait(TimeSpan.FromSeconds(20));
+            Core.Common.AppointmentsTableComplete -= onFilled;
+            Assert.Contains(Core.Common.TblAppointments, r => r.EntryID == appointment.EntryID);
             return appointment;
         }
 
@@ -189,6 +195,8 @@ namespace Elledex.Tests
             System.Collections.Generic.List<APIOI.PermissionSharepoint> granted = null;
             UiThread.Post(() => granted = SharepointPermissinsFormExtensions.GetSharepointPermissionsViaDialog(permissions, "Angebot.docx", deadline));
             var form = Open<SharepointPermissonForm>();
+            // Mono's DataGridView fails to place its current cell when this grid's window is made (README, 011).
+            UiThread.Run(() => UiThread.Errors.RemoveAll(e => e.Contains("DataGridView.MoveCurrentCell")));
             UiThread.Run(() =>
             {
                 form.GridViewMain.SetRowCellValue(1, "CanWrite", true);
@@ -199,6 +207,7 @@ namespace Elledex.Tests
             Assert.Equal("max@example.org", permission.EMail);
             Assert.True(permission.CanRead);
             Assert.Equal(deadline, permission.ExperiationDate);
+            UiThread.NoDialog();
         }
 
         [Fact]
