@@ -255,6 +255,32 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void TaskListShowsTheContactsActivities()
+        {
+            using (var uow = new UnitOfWork())
+            {
+                new XPOActivity(uow) { Subject = "Angebot", OIContactID = "K1" };
+                new XPOActivity(uow) { Subject = "Reklamation", OIContactID = "K2" };
+                uow.CommitChanges();
+            }
+            // As ContactForm shows a contact's activities.
+            var tasks = UiThread.Run(() =>
+            {
+                var control = new TaskViewControl();
+                new Form { Controls = { control } }.Show();
+                control.SetFixedFilter("[OIContactID] = 'K1'");
+                return control;
+            });
+            UiThread.Until(() => tasks.GridView.RowCount > 0 ? "" : null);
+            UiThread.Run(() =>
+            {
+                Assert.Equal(1, tasks.GridView.RowCount);
+                Assert.Equal("Angebot", tasks.GridView.GetRowCellValue(0, "Subject"));
+            });
+            UiThread.NoDialog();
+        }
+
+        [Fact]
         public void ResourcePlanningShowsTheCalendarsAppointments()
         {
             LoadedAppointment();
