@@ -192,18 +192,29 @@ namespace Elledex.Tests
                 new APIOI.PermissionSharepoint { EMail = "erika@example.org" },
                 new APIOI.PermissionSharepoint { EMail = "max@example.org" },
             };
-            System.Collections.Generic.List<APIOI.PermissionSharepoint> granted = null;
-            UiThread.Post(() => granted = SharepointPermissinsFormExtensions.GetSharepointPermissionsViaDialog(permissions, "Angebot.docx", deadline));
-            var form = Open<SharepointPermissonForm>();
+            // Set up as GetSharepointPermissionsViaDialog sets it up (shown here without its modal loop).
+            var form = UiThread.Run(() =>
+            {
+                var dialog = new SharepointPermissonForm();
+                dialog.BindingSourcePerMissonsSharepoint.DataSource = permissions;
+                dialog.Path = "Angebot.docx";
+                dialog.Deadline = deadline;
+                dialog.Show();
+                return dialog;
+            });
+            // Edits count once the dialog is shown (its isShown).
+            UiThread.Until(() => (bool)typeof(SharepointPermissonForm).GetField("isShown", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(form) ? "" : null);
             // Mono's DataGridView fails to place its current cell when this grid's window is made (README, 011).
             UiThread.Run(() => UiThread.Errors.RemoveAll(e => e.Contains("DataGridView.MoveCurrentCell")));
-            UiThread.Run(() =>
+            var granted = UiThread.Run(() =>
             {
                 form.GridViewMain.SetRowCellValue(1, "CanWrite", true);
                 form.BarButtonItemOK.PerformClick();
+                Assert.Equal(DialogResult.OK, form.DialogResult);
+                return form.GetChangesPermissions();
             });
 
-            var permission = Assert.Single(UiThread.Until(() => granted));
+            var permission = Assert.Single(granted);
             Assert.Equal("max@example.org", permission.EMail);
             Assert.True(permission.CanRead);
             Assert.Equal(deadline, permission.ExperiationDate);
@@ -332,6 +343,13 @@ namespace Elledex.Tests
         }
     }
 
+    /// <summary>
+    /// Tests of process-wide state (XPO's data layer, the mail store folder, Common's configuration) and of
+    /// screens: they run alone, after the others, as Mono's Windows Forms take one interface thread at a time.
+    /// </summary>
+    [CollectionDefinition("XpoDefault", DisableParallelization = true)]
+    public class XpoDefaultCollection { }
+
     /// <summary>The interface thread of the screens under test: a message loop that tests hand work to.</summary>
     internal static class UiThread
     {
@@ -345,7 +363,9 @@ namespace Elledex.Tests
             {
                 control = new Control();
                 control.CreateControl();
-                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                // Posts go to this thread's loop (Mono's WindowsFormsSynchronizationContext posts to the first
+                // thread that made a control, which may be another test's).
+                SynchronizationContext.SetSynchronizationContext(new Context(control));
                 SynchronizationContextManager.Initialize();
                 Application.ThreadException += (s, e) => Errors.Add(e.Exception.ToString() + "\n" + e.Exception.StackTrace);
                 ready.Set();
@@ -360,7 +380,7 @@ namespace Elledex.Tests
         /// <summary>Runs on the interface thread; a call still blocked after 30 s (a dialog waiting) fails with the dialogs' texts.</summary>
         public static T Run<T>(Func<T> func)
         {
-            var call = marshal.BeginInvoke(func);
+            var call = marshal.BeginInvoke((Func<T>)(() => { OwnContext(); return func(); }));
             if (!call.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30)))
                 throw new TimeoutException("blocked; dialogs: " + string.Join(" | ", CloseDialogs()));
             return (T)marshal.EndInvoke(call);
@@ -369,7 +389,22 @@ namespace Elledex.Tests
         public static void Run(Action action) => Run(() => { action(); return 0; });
 
         /// <summary>Hands work to the interface thread without waiting (it may open a dialog).</summary>
-        public static void Post(Action action) => marshal.BeginInvoke(action);
+        public static void Post(Action action) => marshal.BeginInvoke((Action)(() => { OwnContext(); action(); }));
+
+        /// <summary>Keeps this thread's context for the awaits of the screens' code (a control made here may install Mono's own).</summary>
+        private static void OwnContext()
+        {
+            if (!(SynchronizationContext.Current is Context)) SynchronizationContext.SetSynchronizationContext(new Context(marshal));
+        }
+
+        private class Context : SynchronizationContext
+        {
+            private readonly Control control;
+            public Context(Control control) { this.control = control; }
+            public override void Post(SendOrPostCallback d, object state) => control.BeginInvoke(d, state);
+            public override void Send(SendOrPostCallback d, object state) => control.Invoke(d, state);
+            public override SynchronizationContext CreateCopy() => this;
+        }
 
         /// <summary>Waits for a message box (a question to the user) and answers it.</summary>
         public static void Answer(DialogResult answer) =>
