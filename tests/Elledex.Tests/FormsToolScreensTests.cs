@@ -311,11 +311,24 @@ namespace Elledex.Tests
             UiThread.Run(() => new MultiDocForm().Show());
             Open<MultiDocForm>();
             UiThread.NoDialog();
+            var contact = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            contact.LastName = "Mustermann";
+            contact.Save();
+            var userProperties = new dsUserProperties.UserPropertyDataTable();
+            var userProperty = (dsUserProperties.UserPropertyRow)userProperties.NewRow();
+            userProperty.Name = "UPKundennummer";
+            userProperty.Caption = "Kundennummer";
+            userProperty.Type = (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText;
+            userProperties.Rows.Add(userProperty);
             var failed = new System.Collections.Generic.List<string>();
             foreach (var (name, create) in new (string, Func<Control>)[]
             {
-                ("HistoryForm", () => new HistoryForm()),
-                ("UserPropertiesForm", () => new UserPropertiesForm(new dsUserProperties.UserPropertyDataTable())),
+                // ContactForm's history button: the contact's history text.
+                ("HistoryForm", () => { var form = new HistoryForm(); form.MemoEditHistory.Text = "Angebot geschickt"; return form; }),
+                // 017's preview of the user properties: a field for each.
+                ("UserPropertiesForm", () => new UserPropertiesForm(userProperties)),
+                // ContactForm's certificates button, on the contact in Outlook.
+                ("CertificatesForm", () => new CertificatesForm((Microsoft.Office.Interop.Outlook.ContactItem)new Microsoft.Office.Interop.Outlook.Application().Session.GetItemFromID(contact.EntryID))),
                 ("SharepointPermissonForm", () => new SharepointPermissonForm()),
                 ("ElledexRecorderForm", () => new ElledexRecorderForm()),
                 ("TimerForm", () => new TimerForm()),
@@ -340,6 +353,11 @@ namespace Elledex.Tests
                 catch (Exception ex) { failed.Add(name + ": " + ex); }
             }
             Assert.True(failed.Count == 0, string.Join("\n", failed));
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Angebot geschickt", Application.OpenForms.OfType<HistoryForm>().Single().MemoEditHistory.Text);
+                Assert.Contains(Application.OpenForms.OfType<UserPropertiesForm>().Single().Controls.Find("UserPropertyUPKundennummer", true), c => c.Visible);
+            });
         }
     }
 
