@@ -54,6 +54,10 @@ namespace Elledex.Tests
         private static T Open<T>() where T : Form =>
             UiThread.Until(() => Application.OpenForms.OfType<T>().FirstOrDefault());
 
+        /// <summary>A field the screen keeps private (a designer field without a property).</summary>
+        private static T Private<T>(object screen, string name) =>
+            (T)screen.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(screen);
+
         /// <summary>A new activity, opened as 008's "new activity" opens it, its subject typed and saved.</summary>
         private static ActivityForm NewSavedActivity(string subject)
         {
@@ -126,7 +130,7 @@ namespace Elledex.Tests
                 Assert.Equal("Montage Muster GmbH", preview.TextEditAppointmentSubject.Text);
                 preview.TimerControl1.TerminTextMemoEdit.EditValue = "Gerüst aufgebaut";
                 preview.TimerControl1.TerminTextMemoEdit.DataBindings[0].WriteValue();
-                ((DevExpress.XtraEditors.SimpleButton)typeof(PreviewControl).GetField("_SimpleButtonSaveAppointment", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(preview)).PerformClick();
+                Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment").PerformClick();
             });
             UiThread.NoDialog();
             var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
@@ -203,7 +207,7 @@ namespace Elledex.Tests
                 return dialog;
             });
             // Edits count once the dialog is shown (its isShown).
-            UiThread.Until(() => (bool)typeof(SharepointPermissonForm).GetField("isShown", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(form) ? "" : null);
+            UiThread.Until(() => Private<bool>(form, "isShown") ? "" : null);
             // Mono's DataGridView fails to place its current cell when this grid's window is made (README, 011).
             UiThread.Run(() => UiThread.Errors.RemoveAll(e => e.Contains("DataGridView.MoveCurrentCell")));
             var granted = UiThread.Run(() =>
@@ -289,6 +293,45 @@ namespace Elledex.Tests
                 Assert.Equal("Angebot", tasks.GridView.GetRowCellValue(0, "Subject"));
             });
             UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void ContactChangeIsCarriedOverToTheCompanysOtherContacts()
+        {
+            var folder = _session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts);
+            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = 2 };
+            ContactItem Indexed(string id, string first)
+            {
+                var olContact = (RDOContactItem)folder.Items.Add("IPM.Contact");
+                olContact.FirstName = first;
+                olContact.CompanyName = "Muster GmbH";
+                olContact.Save();
+                using (var uow = new UnitOfWork())
+                {
+                    var xpo = new XPOContact(uow) { EntryID = olContact.EntryID, OIContactID = id, FirstName = first, CompanyName = "Muster GmbH" };
+                    uow.CommitChanges();
+                    var contact = ContactExtensions.AsContactItem(xpo);
+                    contact.AcceptChanges();
+                    return contact;
+                }
+            }
+            var erika = Indexed("K1", "Erika");
+            var max = Indexed("K2", "Max");
+            // As ContactForm does before its save: the changes known, then the changer started.
+            erika.BeginEdit();
+            erika.Department = "Vertrieb";
+            var changer = ContactChanger.Create(erika);
+            UiThread.Post(() => changer.Start(null));
+            var form = Open<ContactChangerForm>();
+            UiThread.Run(() =>
+            {
+                var row = Private<DevExpress.XtraVerticalGrid.VGridControl>(form, "VGridControl1").Rows[0];
+                ((DevExpress.XtraVerticalGrid.Rows.MultiEditorRow)row.ChildRows[0]).PropertiesCollection[1].Value = true;
+                Private<DevExpress.XtraEditors.SimpleButton>(form, "SimpleButtonOK").PerformClick();
+            });
+            UiThread.NoDialog();
+
+            Assert.Equal("Vertrieb", ((RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(max.EntryID)).Department);
         }
 
         [Fact]
