@@ -47,23 +47,35 @@ namespace Elledex.Tests
             UiThread.Run(() => { foreach (var form in Application.OpenForms.Cast<Form>().ToList()) form.Dispose(); });
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             XpoDefault.DataLayer = null;
+            Core.Common.TblAppointments.Clear();
             Directory.Delete(_dir, true);
         }
 
         private static T Open<T>() where T : Form =>
             UiThread.Until(() => Application.OpenForms.OfType<T>().FirstOrDefault());
 
-        [Fact]
-        public void NewActivityIsEditedAndSavedToTheMailStore()
+        /// <summary>A field the screen keeps private (a designer field without a property).</summary>
+        private static T Private<T>(object screen, string name) =>
+            (T)screen.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(screen);
+
+        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject typed and saved.</summary>
+        private static ActivityForm NewSavedActivity(string subject)
         {
             FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
             var form = Open<ActivityForm>();
             UiThread.Run(() =>
             {
-                form.SubjectTextEdit.EditValue = "Angebot Muster GmbH";
+                form.SubjectTextEdit.EditValue = subject;
                 form.BarButtonItemSave.PerformClick();
             });
             UiThread.NoDialog();
+            return form;
+        }
+
+        [Fact]
+        public void NewActivityIsEditedAndSavedToTheMailStore()
+        {
+            var form = NewSavedActivity("Angebot Muster GmbH");
 
             var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
             Assert.Equal("Angebot Muster GmbH", task.Subject);
@@ -92,8 +104,13 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(9);
             appointment.End = DateTime.Today.AddHours(11);
             appointment.Save();
+            var filled = new ManualResetEventSlim();
+            EventHandler onFilled = (s, e) => filled.Set();
+            Core.Common.AppointmentsTableComplete += onFilled;
             Core.Common.LoadTblAppointments(false);
-            UiThread.Until(() => Core.Common.TblAppointments.FirstOrDefault(r => r.EntryID == appointment.EntryID));
+            filled.Wait(TimeSpan.FromSeconds(20));
+            Core.Common.AppointmentsTableComplete -= onFilled;
+            Assert.Contains(Core.Common.TblAppointments, r => r.EntryID == appointment.EntryID);
             return appointment;
         }
 
@@ -113,7 +130,7 @@ namespace Elledex.Tests
                 Assert.Equal("Montage Muster GmbH", preview.TextEditAppointmentSubject.Text);
                 preview.TimerControl1.TerminTextMemoEdit.EditValue = "Gerüst aufgebaut";
                 preview.TimerControl1.TerminTextMemoEdit.DataBindings[0].WriteValue();
-                ((DevExpress.XtraEditors.SimpleButton)typeof(PreviewControl).GetField("_SimpleButtonSaveAppointment", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(preview)).PerformClick();
+                Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment").PerformClick();
             });
             UiThread.NoDialog();
             var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
@@ -147,6 +164,177 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
+        {
+            var activity = NewSavedActivity("Wartung");
+            // As FormConnector.CreateHourReport opens it: the time sheet of one appointment, for the appointment's activity.
+            var table = new Core.dsTermin.TerminDataTable();
+            var row = table.NewTerminRow();
+            row.Subject = "Wartung Heizung";
+            table.AddTerminRow(row);
+            var report = new DevExpress.XtraReports.UI.XtraReport { DataSource = table };
+            var designer = UiThread.Run(() =>
+            {
+                var form = new ReportDesignerForm(report, true, activity.ActivityItem.OITaskID);
+                form.Show();
+                return form;
+            });
+            UiThread.Run(() => designer.BarButtonItemSaveToTask.PerformClick());
+            UiThread.NoDialog();
+
+            var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
+            var page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0];
+            Assert.Contains("Wartung Heizung", System.Text.Encoding.ASCII.GetString(page.Contents.CreateSingleContent().Stream.UnfilteredValue));
+        }
+
+        [Fact]
+        public void SharepointPermissionGrantedForWritingReadsAndEndsAtTheDeadline()
+        {
+            var deadline = DateTime.Today.AddDays(10);
+            var permissions = new System.Collections.Generic.List<APIOI.PermissionSharepoint>
+            {
+                new APIOI.PermissionSharepoint { EMail = "erika@example.org" },
+                new APIOI.PermissionSharepoint { EMail = "max@example.org" },
+            };
+            // Set up as GetSharepointPermissionsViaDialog sets it up (shown here without its modal loop).
+            var form = UiThread.Run(() =>
+            {
+                var dialog = new SharepointPermissonForm();
+                dialog.BindingSourcePerMissonsSharepoint.DataSource = permissions;
+                dialog.Path = "Angebot.docx";
+                dialog.Deadline = deadline;
+                dialog.Show();
+                return dialog;
+            });
+            // Edits count once the dialog is shown (its isShown).
+            UiThread.Until(() => Private<bool>(form, "isShown") ? "" : null);
+            // Mono's DataGridView fails to place its current cell when this grid's window is made (README, 011).
+            UiThread.Run(() => UiThread.Errors.RemoveAll(e => e.Contains("DataGridView.MoveCurrentCell")));
+            var granted = UiThread.Run(() =>
+            {
+                form.GridViewMain.SetRowCellValue(1, "CanWrite", true);
+                form.BarButtonItemOK.PerformClick();
+                Assert.Equal(DialogResult.OK, form.DialogResult);
+                return form.GetChangesPermissions();
+            });
+
+            var permission = Assert.Single(granted);
+            Assert.Equal("max@example.org", permission.EMail);
+            Assert.True(permission.CanRead);
+            Assert.Equal(deadline, permission.ExperiationDate);
+            UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void UserConfigIsSavedWhenItsFormCloses()
+        {
+            Core.Common.LocalUserConfigPath = Path.Combine(_dir, "UserConfig.xml");
+            UiThread.Post(() => FormConnector.GetInstance().ShowUserConfig());
+            var form = Open<UserConfigForm>();
+            UiThread.Run(() =>
+            {
+                ((UserConfig)form.PropertyGridControl1.SelectedObject).IsAutoTouchDisabled = true;
+                form.Close();
+            });
+            Core.Common.LocalUserConfigPath = null;
+            Assert.True(UserConfig.Load(Path.Combine(_dir, "UserConfig.xml")).IsAutoTouchDisabled);
+        }
+
+        [Fact]
+        public void FormatConditionAddedInTheEditorIsSavedForAllViews()
+        {
+            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
+            Core.Common.SetPublicPathMembers();
+            Directory.CreateDirectory(Core.Common.PublicViewsPath);
+            var view = UiThread.Run(() =>
+            {
+                var grid = new DevExpress.XtraGrid.GridControl();
+                var gridView = new DevExpress.XtraGrid.Views.Grid.GridView(grid);
+                grid.MainView = gridView;
+                gridView.Columns.AddField("Subject").Caption = "Betreff";
+                new Form { Controls = { grid } }.Show();
+                return gridView;
+            });
+            bool saved = false;
+            UiThread.Post(() => saved = view.ShowFormatConditionsEditor(view.GridControl.FindForm()));
+            var editor = Open<Elledex.Forms.FormatCondition.ConditionsEditor>();
+            UiThread.Post(() =>
+            {
+                editor.BarSubItemAllgemein.ItemLinks[0].Item.PerformClick();
+                editor.Close();
+            });
+            UiThread.Answer(DialogResult.Yes);
+
+            UiThread.Until(() => saved ? "" : null);
+            Assert.Contains("Subject", File.ReadAllText(Elledex.Forms.FormatConditionsController.GetFormatConditionPath()));
+        }
+
+        [Fact]
+        public void TaskListShowsTheContactsActivities()
+        {
+            using (var uow = new UnitOfWork())
+            {
+                new XPOActivity(uow) { Subject = "Angebot", OIContactID = "K1" };
+                new XPOActivity(uow) { Subject = "Reklamation", OIContactID = "K2" };
+                uow.CommitChanges();
+            }
+            // As ContactForm shows a contact's activities.
+            var tasks = UiThread.Run(() =>
+            {
+                var control = new TaskViewControl();
+                new Form { Controls = { control } }.Show();
+                control.SetFixedFilter("[OIContactID] = 'K1'");
+                return control;
+            });
+            UiThread.Until(() => tasks.GridView.RowCount > 0 ? "" : null);
+            UiThread.Run(() =>
+            {
+                Assert.Equal(1, tasks.GridView.RowCount);
+                Assert.Equal("Angebot", tasks.GridView.GetRowCellValue(0, "Subject"));
+            });
+            UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void ContactChangeIsCarriedOverToTheCompanysOtherContacts()
+        {
+            var folder = _session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts);
+            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = 2 };
+            ContactItem Indexed(string id, string first)
+            {
+                var olContact = (RDOContactItem)folder.Items.Add("IPM.Contact");
+                olContact.FirstName = first;
+                olContact.CompanyName = "Muster GmbH";
+                olContact.Save();
+                using (var uow = new UnitOfWork())
+                {
+                    var xpo = new XPOContact(uow) { EntryID = olContact.EntryID, OIContactID = id, FirstName = first, CompanyName = "Muster GmbH" };
+                    uow.CommitChanges();
+                    var contact = ContactExtensions.AsContactItem(xpo);
+                    contact.AcceptChanges();
+                    return contact;
+                }
+            }
+            var erika = Indexed("K1", "Erika");
+            var max = Indexed("K2", "Max");
+            // As ContactForm does before its save: the changes known, then the changer started.
+            erika.BeginEdit();
+            erika.Department = "Vertrieb";
+            var changer = ContactChanger.Create(erika);
+            UiThread.Post(() => changer.Start(null));
+            var form = Open<ContactChangerForm>();
+            UiThread.Run(() =>
+            {
+                var row = Private<DevExpress.XtraVerticalGrid.VGridControl>(form, "VGridControl1").Rows[0];
+                ((DevExpress.XtraVerticalGrid.Rows.MultiEditorRow)row.ChildRows[0]).PropertiesCollection[1].Value = true;
+                Private<DevExpress.XtraEditors.SimpleButton>(form, "SimpleButtonOK").PerformClick();
+            });
+            UiThread.NoDialog();
+
+            Assert.Equal("Vertrieb", ((RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(max.EntryID)).Department);
+        }
+
+        [Fact]
         public void ResourcePlanningShowsTheCalendarsAppointments()
         {
             LoadedAppointment();
@@ -166,11 +354,24 @@ namespace Elledex.Tests
             UiThread.Run(() => new MultiDocForm().Show());
             Open<MultiDocForm>();
             UiThread.NoDialog();
+            var contact = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            contact.LastName = "Mustermann";
+            contact.Save();
+            var userProperties = new dsUserProperties.UserPropertyDataTable();
+            var userProperty = (dsUserProperties.UserPropertyRow)userProperties.NewRow();
+            userProperty.Name = "UPKundennummer";
+            userProperty.Caption = "Kundennummer";
+            userProperty.Type = (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText;
+            userProperties.Rows.Add(userProperty);
             var failed = new System.Collections.Generic.List<string>();
             foreach (var (name, create) in new (string, Func<Control>)[]
             {
-                ("HistoryForm", () => new HistoryForm()),
-                ("UserPropertiesForm", () => new UserPropertiesForm(new dsUserProperties.UserPropertyDataTable())),
+                // ContactForm's history button: the contact's history text.
+                ("HistoryForm", () => { var form = new HistoryForm(); form.MemoEditHistory.Text = "Angebot geschickt"; return form; }),
+                // 017's preview of the user properties: a field for each.
+                ("UserPropertiesForm", () => new UserPropertiesForm(userProperties)),
+                // ContactForm's certificates button, on the contact in Outlook.
+                ("CertificatesForm", () => new CertificatesForm((Microsoft.Office.Interop.Outlook.ContactItem)new Microsoft.Office.Interop.Outlook.Application().Session.GetItemFromID(contact.EntryID))),
                 ("SharepointPermissonForm", () => new SharepointPermissonForm()),
                 ("ElledexRecorderForm", () => new ElledexRecorderForm()),
                 ("TimerForm", () => new TimerForm()),
@@ -195,8 +396,20 @@ namespace Elledex.Tests
                 catch (Exception ex) { failed.Add(name + ": " + ex); }
             }
             Assert.True(failed.Count == 0, string.Join("\n", failed));
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Angebot geschickt", Application.OpenForms.OfType<HistoryForm>().Single().MemoEditHistory.Text);
+                Assert.Contains(Application.OpenForms.OfType<UserPropertiesForm>().Single().Controls.Find("UserPropertyUPKundennummer", true), c => c.Visible);
+            });
         }
     }
+
+    /// <summary>
+    /// Tests of process-wide state (XPO's data layer, the mail store folder, Common's configuration) and of
+    /// screens: they run alone, after the others, as Mono's Windows Forms take one interface thread at a time.
+    /// </summary>
+    [CollectionDefinition("XpoDefault", DisableParallelization = true)]
+    public class XpoDefaultCollection { }
 
     /// <summary>The interface thread of the screens under test: a message loop that tests hand work to.</summary>
     internal static class UiThread
@@ -211,7 +424,9 @@ namespace Elledex.Tests
             {
                 control = new Control();
                 control.CreateControl();
-                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                // Posts go to this thread's loop (Mono's WindowsFormsSynchronizationContext posts to the first
+                // thread that made a control, which may be another test's).
+                SynchronizationContext.SetSynchronizationContext(new Context(control));
                 SynchronizationContextManager.Initialize();
                 Application.ThreadException += (s, e) => Errors.Add(e.Exception.ToString() + "\n" + e.Exception.StackTrace);
                 ready.Set();
@@ -226,7 +441,7 @@ namespace Elledex.Tests
         /// <summary>Runs on the interface thread; a call still blocked after 30 s (a dialog waiting) fails with the dialogs' texts.</summary>
         public static T Run<T>(Func<T> func)
         {
-            var call = marshal.BeginInvoke(func);
+            var call = marshal.BeginInvoke((Func<T>)(() => { OwnContext(); return func(); }));
             if (!call.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(30)))
                 throw new TimeoutException("blocked; dialogs: " + string.Join(" | ", CloseDialogs()));
             return (T)marshal.EndInvoke(call);
@@ -235,7 +450,22 @@ namespace Elledex.Tests
         public static void Run(Action action) => Run(() => { action(); return 0; });
 
         /// <summary>Hands work to the interface thread without waiting (it may open a dialog).</summary>
-        public static void Post(Action action) => marshal.BeginInvoke(action);
+        public static void Post(Action action) => marshal.BeginInvoke((Action)(() => { OwnContext(); action(); }));
+
+        /// <summary>Keeps this thread's context for the awaits of the screens' code (a control made here may install Mono's own).</summary>
+        private static void OwnContext()
+        {
+            if (!(SynchronizationContext.Current is Context)) SynchronizationContext.SetSynchronizationContext(new Context(marshal));
+        }
+
+        private class Context : SynchronizationContext
+        {
+            private readonly Control control;
+            public Context(Control control) { this.control = control; }
+            public override void Post(SendOrPostCallback d, object state) => control.BeginInvoke(d, state);
+            public override void Send(SendOrPostCallback d, object state) => control.Invoke(d, state);
+            public override SynchronizationContext CreateCopy() => this;
+        }
 
         /// <summary>Waits for a message box (a question to the user) and answers it.</summary>
         public static void Answer(DialogResult answer) =>
