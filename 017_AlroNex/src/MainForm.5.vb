@@ -48,6 +48,8 @@ Partial Public Class MainForm
 
             If IO.File.Exists(configPath) Then
                 OIConfig = Config.Load(configPath)
+                ' The shared folders (form designs, reports, views) beside it, as the master data form lists them.
+                Elledex.Core.Common.SetPublicPathMembers()
             Else
                 ShowMsgBox($"Die Konfiguration konnte nicht gefunden werden. Bitte überprüfen Sie den Pfad: {vbNewLine + vbNewLine + configPath}")
                 Application.Exit()
@@ -416,7 +418,7 @@ Partial Public Class MainForm
 
             If folder.IsNull Then
                 Return Nothing
-            ElseIf folderConfig.IsNull AndAlso OIConfig.Outlook.GetAllFolders.Any(Function(fc) fc.FolderPath = folder.FolderPath) Then
+            ElseIf folderConfig.IsNull AndAlso OIConfig.Outlook.GetAllFolders.Any(Function(fc) fc.FolderPath = folder.FolderPath.Replace("\\", "")) Then
                 Return Nothing
             Else
                 If folderConfig.IsNull Then folderConfig = New Config.OutlookConfig.OLFolderConfig

@@ -1627,6 +1627,7 @@ Partial Public Class MainForm
         Me.ColumnHeaderCaption.Width = 200
         Me.lstUP.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderName, Me.ColumnHeaderType, Me.ColumnHeaderMultiline, Me.ColumnHeaderCaption})
         Me.VorgangArrayDataGridView.AutoGenerateColumns = False
+        Me.VorgangArrayDataGridView.AllowUserToAddRows = False
         Me.VorgangArrayDataGridView.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.FolderPathDataGridViewTextBoxColumn1.DataPropertyName = "FolderPath"
         Me.FolderPathDataGridViewTextBoxColumn1.HeaderText = "Vorgangsordner"

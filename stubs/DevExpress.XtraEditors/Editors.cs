@@ -329,7 +329,7 @@ namespace DevExpress.XtraEditors
             {
                 combo.DropDownStyle = Properties.TextEditStyle == TextEditStyles.Standard ? ComboBoxStyle.DropDown : ComboBoxStyle.DropDownList;
                 combo.Items.Clear();
-                foreach (var i in Properties.Items) combo.Items.Add(i);
+                foreach (var i in Properties.Items) combo.Items.Add(i ?? ""); // an item may be null (an empty folder path); the list box takes no null
                 combo.SelectedIndex = IndexOfValue(EditValue);
                 if (combo.SelectedIndex < 0 && combo.DropDownStyle == ComboBoxStyle.DropDown) combo.Text = Properties.FormatEditValue(EditValue);
             }
