@@ -50,6 +50,8 @@ Partial Public Class MainForm
                 OIConfig = Config.Load(configPath)
                 ' The shared folders (form designs, reports, views) beside it, as the master data form lists them.
                 Elledex.Core.Common.SetPublicPathMembers()
+                ' The user (the profile's), the folder pickers and the form mail reader work on the running Outlook (started if none runs).
+                Elledex.Core.Common.StartOutlook()
             Else
                 ShowMsgBox($"Die Konfiguration konnte nicht gefunden werden. Bitte überprüfen Sie den Pfad: {vbNewLine + vbNewLine + configPath}")
                 Application.Exit()
@@ -192,8 +194,6 @@ Partial Public Class MainForm
                     CheckedListBoxControlMailSubjectIndex.Items.Add(idxTXT, "Index" & idxTXT.Index.ToString, CheckState.Unchecked, True)
                 End If
             Next
-            ' The folder pickers and the form mail reader work on the running Outlook (started if none runs).
-            Elledex.Core.Common.StartOutlook()
             APIOI.InitAPI(True)
             ' The Sharepoint tab is kept only for the DeviceCode API type. Other types get a menu
             ' entry instead, when a function mode key is set.
