@@ -5,6 +5,7 @@ Imports AlroNex
 Imports Elledex.Core
 Imports Elledex.Core.Configuration
 Imports Microsoft.Win32
+Imports Outlook = Microsoft.Office.Interop.Outlook
 Imports Xunit
 
 <Collection("XpoDefault")>
@@ -77,6 +78,66 @@ Public Class AlroNexTests
             If TypeOf c Is System.Windows.Forms.TextBox AndAlso c.Name <> "" AndAlso c.Enabled AndAlso c.Text.Trim() = "" Then c.Text = text
             FillEmptyBoxes(c.Controls, text)
         Next
+    End Sub
+
+    ' Job: "Adresse" (cmdAdresse) picks the address folder in Outlook's folder picker (the stand-in answers with
+    ' the folder MAILSTORE_PICKFOLDER names); the configuration and the box then name that folder of the store.
+    <Fact>
+    Public Sub AddressFolderButton_SetsPickedFolder()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", "\\Elledex\Kontakte")
+                Using frm As New MainForm()
+                    frm.Show()
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.TabCtrl.SelectedTab = frm.pPath ' the user opens the tab that holds the button
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.cmdAdresse.PerformClick()
+                    Assert.Equal("Elledex\Kontakte", Elledex.Core.Common.OIConfig.Outlook.Adresse.FolderPath)
+                    Assert.Equal("Elledex\Kontakte", frm.txtAdresse.Text)
+                    Assert.Equal(MailStore.Store.FindFolderByPath("Kontakte").EntryID, Elledex.Core.Common.OIConfig.Outlook.Adresse.EntryID)
+                End Using
+            End Sub)
+    End Sub
+
+    ' Job: "Vorgangszuständigkeit eines Users ändern" moves the activities of the configured task folder from
+    ' one user to another; another user's activity stays.
+    <Fact>
+    Public Sub ChangeActivityOwner_MovesOnlyThatUsersActivities()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Elledex.Core.Common.StartOutlook()
+                Dim folder = Elledex.Core.Common.OutlookInstance.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderTasks)
+                Elledex.Core.Common.OIConfig = Config.Load(configPath)
+                Elledex.Core.Common.OIConfig.Outlook.Vorgang.EntryID = folder.EntryID
+                For Each owner In {"Anna", "Bernd"}
+                    Dim task As Outlook.TaskItem = folder.Items.Add()
+                    task.UserProperties.Add("VorgangZustaendig", Outlook.OlUserPropertyType.olText).Value = owner
+                    task.Save()
+                Next
+                Assert.Equal(1, frmChangeOIUser.ChangeUser("Anna", "Carla"))
+                Dim owners = folder.Items.Cast(Of Outlook.TaskItem)().Select(Function(t) CStr(t.UserProperties.Find("VorgangZustaendig").Value)).OrderBy(Function(o) o)
+                Assert.Equal({"Bernd", "Carla"}, owners)
+            End Sub)
+    End Sub
+
+    ' A fresh configuration (named in the registry) and a mail store of the test's own; both put back after.
+    Private Shared Sub WithOwnConfigAndStore(body As Action(Of String))
+        Dim old As Object
+        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+            old = key.GetValue("OIConfigPath")
+        End Using
+        Dim oldStore = Environment.GetEnvironmentVariable("MAILSTORE_PATH")
+        Try
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", NewFolder())
+            body(StartWizardForm.CreateConfig(NewFolder()))
+        Finally
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", oldStore)
+            Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", Nothing)
+            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
+            End Using
+        End Try
     End Sub
 
     ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.
