@@ -217,10 +217,11 @@ namespace DevExpress.XtraEditors
         static string ButtonText(ButtonPredefines kind) =>
             kind == ButtonPredefines.Clear || kind == ButtonPredefines.Delete ? "x" : kind == ButtonPredefines.Combo || kind == ButtonPredefines.DropDown || kind == ButtonPredefines.Down ? "v" : "...";
 
-        /// <summary>Presses a button: raises ButtonClick on the editor and its properties.</summary>
+        /// <summary>Presses a button: raises ButtonPressed, then ButtonClick on the editor and its properties.</summary>
         public virtual void PerformClick(EditorButton button)
         {
             var e = new ButtonPressedEventArgs(button);
+            ButtonPressed?.Invoke(this, e);
             OnButtonClick(e);
         }
 
