@@ -121,6 +121,36 @@ Public Class AlroNexTests
             End Sub)
     End Sub
 
+    ' Job: the Sharepoint tab saves the Microsoft Graph settings to API\DeviceCodeConfig.xml beside the
+    ' configuration, where 007 reads them. The tab is there with the licence's API module only: the test starts
+    ' behind that check, with the API type it would set.
+    <Fact>
+    Public Sub SharepointSettings_SavedForMSGraph()
+        Dim oldApi = APIOI.APITyp
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Try
+                    APIOI.APITyp = APIOI.Typ.DeviceCode
+                    Using frm As New MainForm()
+                        frm.Show()
+                        System.Windows.Forms.Application.DoEvents()
+                        frm.TabCtrl.SelectedTab = frm.pSharepoint
+                        System.Windows.Forms.Application.DoEvents()
+                        frm.TextBoxSharepointClientID.Text = "client-1"
+                        frm.txtVorwahl.Text = "49"
+                        frm.txtEMailSupport.Text = "support@example.org"
+                        FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath))
+                        frm.SpeichernToolStripMenuItem.PerformClick()
+                    End Using
+                    Dim saved As New Elledex.API.MSGraph.ConfigMSGraph()
+                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(saved, Path.Combine(Path.GetDirectoryName(configPath), "API", "DeviceCodeConfig.xml"))
+                    Assert.Equal("client-1", saved.ClientId)
+                Finally
+                    APIOI.APITyp = oldApi
+                End Try
+            End Sub)
+    End Sub
+
     ' A fresh configuration (named in the registry) and a mail store of the test's own; both put back after.
     Private Shared Sub WithOwnConfigAndStore(body As Action(Of String))
         Dim old As Object
