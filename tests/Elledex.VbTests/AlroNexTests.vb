@@ -73,6 +73,37 @@ Public Class AlroNexTests
         End Try
     End Sub
 
+    ' Job: exit (frmMain_FormClosing, joined to FormClosing) asks whether to save; "Yes" writes the change.
+    <Fact>
+    Public Sub Closing_AsksAndSavesOnYes()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Using frm As New MainForm()
+                    frm.Show()
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.TabCtrl.SelectedTab = frm.pVorgang
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.chkLinux.Checked = True
+                    frm.txtVorwahl.Text = "49"
+                    frm.txtEMailSupport.Text = "support@example.org"
+                    FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath))
+                    Dim asked As String = Nothing
+                    Using answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                        AddHandler answer.Tick, Sub()
+                                                    For Each box In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(f) f IsNot frm).ToList()
+                                                        asked = box.Text
+                                                        box.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                    Next
+                                                End Sub
+                        answer.Start()
+                        frm.Close()
+                    End Using
+                    Assert.NotNull(asked)
+                End Using
+                Assert.True(Config.Load(configPath).Documents.Linux)
+            End Sub)
+    End Sub
+
     Private Shared Sub FillEmptyBoxes(controls As System.Windows.Forms.Control.ControlCollection, text As String)
         For Each c As System.Windows.Forms.Control In controls
             If TypeOf c Is System.Windows.Forms.TextBox AndAlso c.Name <> "" AndAlso c.Enabled AndAlso c.Text.Trim() = "" Then c.Text = text
