@@ -11,7 +11,11 @@ namespace DevExpress.XtraEditors
         protected override void OnValidating(CancelEventArgs e)
         {
             foreach (Binding binding in DataBindings)
-                if (binding.DataSourceUpdateMode != DataSourceUpdateMode.Never) binding.WriteValue();
+                if (binding.DataSourceUpdateMode != DataSourceUpdateMode.Never)
+                    try { binding.WriteValue(); }
+                    // A value the source can't take (an empty editor's DBNull for a string) stays out of the source,
+                    // as Windows Forms' validating goes on past it; Mono's Binding throws it.
+                    catch (System.ArgumentException) { }
             base.OnValidating(e);
         }
     }
