@@ -48,6 +48,10 @@ Partial Public Class MainForm
 
             If IO.File.Exists(configPath) Then
                 OIConfig = Config.Load(configPath)
+                ' The shared folders (form designs, reports, views) beside it, as the master data form lists them.
+                Elledex.Core.Common.SetPublicPathMembers()
+                ' The user (the profile's), the folder pickers and the form mail reader work on the running Outlook (started if none runs).
+                Elledex.Core.Common.StartOutlook()
             Else
                 ShowMsgBox($"Die Konfiguration konnte nicht gefunden werden. Bitte überprüfen Sie den Pfad: {vbNewLine + vbNewLine + configPath}")
                 Application.Exit()
@@ -190,8 +194,6 @@ Partial Public Class MainForm
                     CheckedListBoxControlMailSubjectIndex.Items.Add(idxTXT, "Index" & idxTXT.Index.ToString, CheckState.Unchecked, True)
                 End If
             Next
-            ' The folder pickers and the form mail reader work on the running Outlook (started if none runs).
-            Elledex.Core.Common.StartOutlook()
             APIOI.InitAPI(True)
             ' The Sharepoint tab is kept only for the DeviceCode API type. Other types get a menu
             ' entry instead, when a function mode key is set.
@@ -416,7 +418,7 @@ Partial Public Class MainForm
 
             If folder.IsNull Then
                 Return Nothing
-            ElseIf folderConfig.IsNull AndAlso OIConfig.Outlook.GetAllFolders.Any(Function(fc) fc.FolderPath = folder.FolderPath) Then
+            ElseIf folderConfig.IsNull AndAlso OIConfig.Outlook.GetAllFolders.Any(Function(fc) fc.FolderPath = folder.FolderPath.Replace("\\", "")) Then
                 Return Nothing
             Else
                 If folderConfig.IsNull Then folderConfig = New Config.OutlookConfig.OLFolderConfig

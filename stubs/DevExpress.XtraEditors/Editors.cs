@@ -217,10 +217,11 @@ namespace DevExpress.XtraEditors
         static string ButtonText(ButtonPredefines kind) =>
             kind == ButtonPredefines.Clear || kind == ButtonPredefines.Delete ? "x" : kind == ButtonPredefines.Combo || kind == ButtonPredefines.DropDown || kind == ButtonPredefines.Down ? "v" : "...";
 
-        /// <summary>Presses a button: raises ButtonClick on the editor and its properties.</summary>
+        /// <summary>Presses a button: raises ButtonPressed, then ButtonClick on the editor and its properties.</summary>
         public virtual void PerformClick(EditorButton button)
         {
             var e = new ButtonPressedEventArgs(button);
+            ButtonPressed?.Invoke(this, e);
             OnButtonClick(e);
         }
 
@@ -329,7 +330,7 @@ namespace DevExpress.XtraEditors
             {
                 combo.DropDownStyle = Properties.TextEditStyle == TextEditStyles.Standard ? ComboBoxStyle.DropDown : ComboBoxStyle.DropDownList;
                 combo.Items.Clear();
-                foreach (var i in Properties.Items) combo.Items.Add(i);
+                foreach (var i in Properties.Items) combo.Items.Add(i ?? ""); // an item may be null (an empty folder path); the list box takes no null
                 combo.SelectedIndex = IndexOfValue(EditValue);
                 if (combo.SelectedIndex < 0 && combo.DropDownStyle == ComboBoxStyle.DropDown) combo.Text = Properties.FormatEditValue(EditValue);
             }

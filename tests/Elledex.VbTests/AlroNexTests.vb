@@ -5,6 +5,7 @@ Imports AlroNex
 Imports Elledex.Core
 Imports Elledex.Core.Configuration
 Imports Microsoft.Win32
+Imports Outlook = Microsoft.Office.Interop.Outlook
 Imports Xunit
 
 <Collection("XpoDefault")>
@@ -72,11 +73,132 @@ Public Class AlroNexTests
         End Try
     End Sub
 
+    ' Job: exit (frmMain_FormClosing, joined to FormClosing) asks whether to save; "Yes" writes the change.
+    <Fact>
+    Public Sub Closing_AsksAndSavesOnYes()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Using frm As New MainForm()
+                    frm.Show()
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.TabCtrl.SelectedTab = frm.pVorgang
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.chkLinux.Checked = True
+                    frm.txtVorwahl.Text = "49"
+                    frm.txtEMailSupport.Text = "support@example.org"
+                    FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath))
+                    Dim asked As String = Nothing
+                    Using answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                        AddHandler answer.Tick, Sub()
+                                                    For Each box In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(f) f IsNot frm).ToList()
+                                                        asked = box.Text
+                                                        box.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                    Next
+                                                End Sub
+                        answer.Start()
+                        frm.Close()
+                    End Using
+                    Assert.NotNull(asked)
+                End Using
+                Assert.True(Config.Load(configPath).Documents.Linux)
+            End Sub)
+    End Sub
+
     Private Shared Sub FillEmptyBoxes(controls As System.Windows.Forms.Control.ControlCollection, text As String)
         For Each c As System.Windows.Forms.Control In controls
             If TypeOf c Is System.Windows.Forms.TextBox AndAlso c.Name <> "" AndAlso c.Enabled AndAlso c.Text.Trim() = "" Then c.Text = text
             FillEmptyBoxes(c.Controls, text)
         Next
+    End Sub
+
+    ' Job: "Adresse" (cmdAdresse) picks the address folder in Outlook's folder picker (the stand-in answers with
+    ' the folder MAILSTORE_PICKFOLDER names); the configuration and the box then name that folder of the store.
+    <Fact>
+    Public Sub AddressFolderButton_SetsPickedFolder()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", "\\Elledex\Kontakte")
+                Using frm As New MainForm()
+                    frm.Show()
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.TabCtrl.SelectedTab = frm.pPath ' the user opens the tab that holds the button
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.cmdAdresse.PerformClick()
+                    Assert.Equal("Elledex\Kontakte", Elledex.Core.Common.OIConfig.Outlook.Adresse.FolderPath)
+                    Assert.Equal("Elledex\Kontakte", frm.txtAdresse.Text)
+                    Assert.Equal(MailStore.Store.FindFolderByPath("Kontakte").EntryID, Elledex.Core.Common.OIConfig.Outlook.Adresse.EntryID)
+                End Using
+            End Sub)
+    End Sub
+
+    ' Job: "Vorgangszuständigkeit eines Users ändern" moves the activities of the configured task folder from
+    ' one user to another; another user's activity stays.
+    <Fact>
+    Public Sub ChangeActivityOwner_MovesOnlyThatUsersActivities()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Elledex.Core.Common.StartOutlook()
+                Dim folder = Elledex.Core.Common.OutlookInstance.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderTasks)
+                Elledex.Core.Common.OIConfig = Config.Load(configPath)
+                Elledex.Core.Common.OIConfig.Outlook.Vorgang.EntryID = folder.EntryID
+                For Each owner In {"Anna", "Bernd"}
+                    Dim task As Outlook.TaskItem = folder.Items.Add()
+                    task.UserProperties.Add("VorgangZustaendig", Outlook.OlUserPropertyType.olText).Value = owner
+                    task.Save()
+                Next
+                Assert.Equal(1, frmChangeOIUser.ChangeUser("Anna", "Carla"))
+                Dim owners = folder.Items.Cast(Of Outlook.TaskItem)().Select(Function(t) CStr(t.UserProperties.Find("VorgangZustaendig").Value)).OrderBy(Function(o) o)
+                Assert.Equal({"Bernd", "Carla"}, owners)
+            End Sub)
+    End Sub
+
+    ' Job: the Sharepoint tab saves the Microsoft Graph settings to API\DeviceCodeConfig.xml beside the
+    ' configuration, where 007 reads them. The tab is there with the licence's API module only: the test starts
+    ' behind that check, with the API type it would set.
+    <Fact>
+    Public Sub SharepointSettings_SavedForMSGraph()
+        Dim oldApi = APIOI.APITyp
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Try
+                    APIOI.APITyp = APIOI.Typ.DeviceCode
+                    Using frm As New MainForm()
+                        frm.Show()
+                        System.Windows.Forms.Application.DoEvents()
+                        frm.TabCtrl.SelectedTab = frm.pSharepoint
+                        System.Windows.Forms.Application.DoEvents()
+                        frm.TextBoxSharepointClientID.Text = "client-1"
+                        frm.txtVorwahl.Text = "49"
+                        frm.txtEMailSupport.Text = "support@example.org"
+                        FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath))
+                        frm.SpeichernToolStripMenuItem.PerformClick()
+                    End Using
+                    Dim saved As New Elledex.API.MSGraph.ConfigMSGraph()
+                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(saved, Path.Combine(Path.GetDirectoryName(configPath), "API", "DeviceCodeConfig.xml"))
+                    Assert.Equal("client-1", saved.ClientId)
+                Finally
+                    APIOI.APITyp = oldApi
+                End Try
+            End Sub)
+    End Sub
+
+    ' A fresh configuration (named in the registry) and a mail store of the test's own; both put back after.
+    Private Shared Sub WithOwnConfigAndStore(body As Action(Of String))
+        Dim old As Object
+        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+            old = key.GetValue("OIConfigPath")
+        End Using
+        Dim oldStore = Environment.GetEnvironmentVariable("MAILSTORE_PATH")
+        Try
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", NewFolder())
+            body(StartWizardForm.CreateConfig(NewFolder()))
+        Finally
+            Environment.SetEnvironmentVariable("MAILSTORE_PATH", oldStore)
+            Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", Nothing)
+            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
+                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
+            End Using
+        End Try
     End Sub
 
     ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.
