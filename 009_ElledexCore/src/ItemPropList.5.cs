@@ -230,10 +230,11 @@ public partial class ItemPropList : List<MappingItem>
 
     public ItemPropList SetPropsToOlItem(DataObject item, RDOMail olItem, bool writeAll = false)
     {
-        // Writes the item's value of the matching writable mapping to the Outlook item.
+        // Writes the item's value of the matching writable mapping (of that name, else as getItem finds it, e.g. a
+        // contact's Index.Index1) to the Outlook item.
         var propertyAction = (Action<string>)(propertyName =>
         {
-            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName) && !p.OlPropertyIsReadOnly);
+            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName) && !p.OlPropertyIsReadOnly) ?? getItem(item, propertyName);
             if (mappingItem.IsNotNull())
                 SetOLProperties(item, name => name == propertyName ? mappingItem : this.FirstOrDefault(p => p.OlPropertyName == name), olItem, new[] { propertyName });
         });
