@@ -133,7 +133,8 @@ Public Class ApplicationTests
         Core.Common.ShowError(text, show:=False)
         Dim dayFolder = Path.Combine(Core.Common.GetLocalPath("log"), "Error_" & Date.Now.ToString("yyyyMMdd"))
         Dim logFile = Path.Combine(dayFolder, "Log.txt")
-        For i = 1 To 50
+        ' The log is written by a task on the thread pool, which other tests may keep busy for a while.
+        For i = 1 To 300
             If File.Exists(logFile) AndAlso File.ReadAllText(logFile).Contains(text) Then Exit For
             Threading.Thread.Sleep(100)
         Next
