@@ -276,6 +276,9 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(10);
             appointment.End = DateTime.Today.AddHours(11);
             appointment.Save();
+            // As after the program's start, the appointments table is filled (on a task) before the view opens.
+            Core.Common.LoadTblAppointments();
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count == 0); i++) System.Threading.Thread.Sleep(100);
 
             FormConnector.GetInstance().ShowAppointmentsForm();
             var form = Application.OpenForms.OfType<AppointmentViewsForm>().Single();
