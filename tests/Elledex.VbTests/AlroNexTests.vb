@@ -19,26 +19,19 @@ Public Class AlroNexTests
     <Fact>
     Public Sub Wizard_WritesConfigPathAndFreshConfig()
         Dim folder = NewFolder()
-        Dim old As Object
-        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-            old = key.GetValue("OIConfigPath")
-        End Using
-        Try
-            Dim configPath = StartWizardForm.CreateConfig(folder)
-            Assert.Equal(configPath, Initializations.GetOIConfigPathFromRegisty())
-            Assert.True(File.Exists(Path.Combine(folder, StartWizardForm.C_MASTERDATA_FILE_NAME)))
-            Dim cfg = Config.Load(configPath)
-            Assert.Equal(6, cfg.Documents.Index.Count)
-            ' An existing configuration is kept: a second run does not overwrite it.
-            cfg.SupportMailAdresse = "support@example.org"
-            cfg.Save(configPath)
-            StartWizardForm.CreateConfig(folder)
-            Assert.Equal("support@example.org", Config.Load(configPath).SupportMailAdresse)
-        Finally
-            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
-            End Using
-        End Try
+        WithConfigPath(
+            Sub()
+                Dim configPath = StartWizardForm.CreateConfig(folder)
+                Assert.Equal(configPath, Initializations.GetOIConfigPathFromRegisty())
+                Assert.True(File.Exists(Path.Combine(folder, StartWizardForm.C_MASTERDATA_FILE_NAME)))
+                Dim cfg = Config.Load(configPath)
+                Assert.Equal(6, cfg.Documents.Index.Count)
+                ' An existing configuration is kept: a second run does not overwrite it.
+                cfg.SupportMailAdresse = "support@example.org"
+                cfg.Save(configPath)
+                StartWizardForm.CreateConfig(folder)
+                Assert.Equal("support@example.org", Config.Load(configPath).SupportMailAdresse)
+            End Sub)
     End Sub
 
     ' Job: MainForm loads the configuration the registry names (as the wizard left it); a setting changed
@@ -46,31 +39,24 @@ Public Class AlroNexTests
     ' and read back by 009. A save that finds a required field empty shows a message box (the run then waits).
     <Fact>
     Public Sub MainForm_ChangedSettingIsSavedAndReadBack()
-        Dim old As Object
-        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-            old = key.GetValue("OIConfigPath")
-        End Using
-        Try
-            Dim configPath = StartWizardForm.CreateConfig(NewFolder())
-            Using frm As New MainForm()
-                frm.Show()
-                System.Windows.Forms.Application.DoEvents()
-                frm.TabCtrl.SelectedTab = frm.pVorgang ' the user opens the tab that holds the box
-                System.Windows.Forms.Application.DoEvents()
-                frm.chkLinux.Checked = True
-                frm.txtVorwahl.Text = "49"
-                frm.txtEMailSupport.Text = "support@example.org"
-                FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath)) ' the fields "Speichern" requires
-                frm.SpeichernToolStripMenuItem.PerformClick()
-            End Using
-            Dim loaded = Config.Load(configPath)
-            Assert.Equal("support@example.org", loaded.SupportMailAdresse)
-            Assert.True(loaded.Documents.Linux)
-        Finally
-            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
-            End Using
-        End Try
+        WithConfigPath(
+            Sub()
+                Dim configPath = StartWizardForm.CreateConfig(NewFolder())
+                Using frm As New MainForm()
+                    frm.Show()
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.TabCtrl.SelectedTab = frm.pVorgang ' the user opens the tab that holds the box
+                    System.Windows.Forms.Application.DoEvents()
+                    frm.chkLinux.Checked = True
+                    frm.txtVorwahl.Text = "49"
+                    frm.txtEMailSupport.Text = "support@example.org"
+                    FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath)) ' the fields "Speichern" requires
+                    frm.SpeichernToolStripMenuItem.PerformClick()
+                End Using
+                Dim loaded = Config.Load(configPath)
+                Assert.Equal("support@example.org", loaded.SupportMailAdresse)
+                Assert.True(loaded.Documents.Linux)
+            End Sub)
     End Sub
 
     ' Job: exit (frmMain_FormClosing, joined to FormClosing) asks whether to save; "Yes" writes the change.
@@ -184,21 +170,17 @@ Public Class AlroNexTests
 
     ' A fresh configuration (named in the registry) and a mail store of the test's own; both put back after.
     Private Shared Sub WithOwnConfigAndStore(body As Action(Of String))
-        Dim old As Object
-        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-            old = key.GetValue("OIConfigPath")
-        End Using
-        Dim oldStore = Environment.GetEnvironmentVariable("MAILSTORE_PATH")
-        Try
-            Environment.SetEnvironmentVariable("MAILSTORE_PATH", NewFolder())
-            body(StartWizardForm.CreateConfig(NewFolder()))
-        Finally
-            Environment.SetEnvironmentVariable("MAILSTORE_PATH", oldStore)
-            Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", Nothing)
-            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
-            End Using
-        End Try
+        WithConfigPath(
+            Sub()
+                Dim oldStore = Environment.GetEnvironmentVariable("MAILSTORE_PATH")
+                Try
+                    Environment.SetEnvironmentVariable("MAILSTORE_PATH", NewFolder())
+                    body(StartWizardForm.CreateConfig(NewFolder()))
+                Finally
+                    Environment.SetEnvironmentVariable("MAILSTORE_PATH", oldStore)
+                    Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", Nothing)
+                End Try
+            End Sub)
     End Sub
 
     ' Job: an import profile is saved to ElledexImport.xml and loaded again with its mappings.

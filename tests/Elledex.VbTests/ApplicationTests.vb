@@ -38,21 +38,6 @@ Public Class ApplicationTests
         Return shown
     End Function
 
-    ''' <summary>Runs action with OIConfigPath as it is set there, and puts the user's value back.</summary>
-    Private Shared Sub WithConfigPath(action As Action)
-        Dim old As Object
-        Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-            old = key.GetValue("OIConfigPath")
-        End Using
-        Try
-            action()
-        Finally
-            Using key = Registry.CurrentUser.CreateSubKey("Software\Outlook Elledex")
-                If old Is Nothing Then key.DeleteValue("OIConfigPath", False) Else key.SetValue("OIConfigPath", old)
-            End Using
-        End Try
-    End Sub
-
     Private Shared Function NewWizardConfig() As String
         Return StartWizardForm.CreateConfig(Path.Combine(Path.GetTempPath(), "elledexapp-" & Guid.NewGuid().ToString("N")))
     End Function
