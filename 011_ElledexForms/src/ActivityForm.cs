@@ -16,7 +16,7 @@ namespace Elledex.Forms
     /// The activity editor that FormConnector, ActivityFormController and the views open: subject, dates,
     /// state, categories and entries of one ActivityItem, saved back to its Outlook task.
     /// </summary>
-    public class ActivityForm : DevExpress.XtraBars.Ribbon.RibbonForm
+    public partial class ActivityForm : DevExpress.XtraBars.Ribbon.RibbonForm
     {
         private System.ComponentModel.IContainer components;
         private ActivityItem _ActivityItem;

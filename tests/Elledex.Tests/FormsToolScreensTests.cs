@@ -22,7 +22,7 @@ namespace Elledex.Tests
     /// one interface thread (UiThread), as in the program, where FormConnector's SynchronizationContext is.
     /// </summary>
     [Collection("XpoDefault")]
-    public class FormsToolScreensTests : IDisposable
+    public partial class FormsToolScreensTests : IDisposable
     {
         private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-tools-" + Guid.NewGuid().ToString("N"));
         private readonly RDOSession _session;
