@@ -21,7 +21,7 @@ public static partial class ContactExtensions
     /// Builds a ContactItem from a stored contact by matching each persistent property name to a
     /// section of the item. It never throws, and it always returns a new instance.
     /// </summary>
-    public static ContactItem AsContactItem(XPOContact xpo)
+    public static ContactItem AsContactItem(this XPOContact xpo)
     {
         IEnumerator mailEnumerator = null;
         object objectValue2;

@@ -138,6 +138,7 @@ namespace Elledex.Forms
             CompleteCheckEdit.DataBindings.Add("EditValue", _ActivityItem, "Complete", true, DataSourceUpdateMode.OnPropertyChanged);
             CategoriesTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Categories", true, DataSourceUpdateMode.OnPropertyChanged);
             ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? "").ToList();
+            VerteilerControl1.Activity = _ActivityItem;
         }
 
         private void BarButtonItemSave_ItemClick(object sender, ItemClickEventArgs e)
@@ -194,6 +195,7 @@ namespace Elledex.Forms
 
             Controls.Add(LayoutControl1);
             Controls.Add(RibbonControl1);
+            InitializeVerteiler();
             Ribbon = RibbonControl1;
             Name = "ActivityForm";
             ClientSize = new System.Drawing.Size(800, 600);

@@ -30,11 +30,11 @@ namespace Elledex.Forms
         private void VerteilerControl_HandleCreated(object sender, System.EventArgs e)
         {
             this.VerteilerGridView.LoadFormatRules();
-            // Binds the first three image combo items to the address types by position; the items
-            // must already exist in this order (office, home, mobile).
-            RepositoryItemImageComboBox1.Items[0].Value = VerteilerType.Office;
-            RepositoryItemImageComboBox1.Items[1].Value = VerteilerType.Home;
-            RepositoryItemImageComboBox1.Items[2].Value = VerteilerType.Mobile;
+            // Binds the first three image combo items to the recipient types by position; the items
+            // must already exist in this order (contact, address book, category).
+            RepositoryItemImageComboBox1.Items[0].Value = VerteilerType.Contact;
+            RepositoryItemImageComboBox1.Items[1].Value = VerteilerType.OAB;
+            RepositoryItemImageComboBox1.Items[2].Value = VerteilerType.Category;
 
             LoadCaptions();
 

@@ -45,7 +45,7 @@ namespace DevExpress.Data
     public partial class RealTimeProxyForObject : CustomTypeDescriptor
     {
         internal RealTimeProxyForObject(Dictionary<RealTimePropertyDescriptor, object> content) { Content = content; }
-        public Dictionary<RealTimePropertyDescriptor, object> Content { get; }
+        [Browsable(false)] public Dictionary<RealTimePropertyDescriptor, object> Content { get; }
         public override PropertyDescriptorCollection GetProperties() => new PropertyDescriptorCollection(Content.Keys.Cast<PropertyDescriptor>().ToArray());
         public override PropertyDescriptorCollection GetProperties(Attribute[] attributes) => GetProperties();
     }

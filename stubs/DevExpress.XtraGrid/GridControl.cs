@@ -71,7 +71,9 @@ namespace DevExpress.XtraGrid
         {
             Grid.Columns.Clear();
             var view = mainView as ColumnView;
-            Grid.DataSource = view?.FilterRows(dataSource) ?? dataSource;
+            // A RealTimeSource's rows are bound as its list of the moment (the form's binding context would keep its first list).
+            var source = dataSource is DevExpress.Data.RealTimeSource realTime ? realTime.GetList() : dataSource;
+            Grid.DataSource = view?.FilterRows(source) ?? source;
             var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
             if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
