@@ -32,6 +32,8 @@ namespace Elledex.Tests
             var form = NewSavedActivity("Rundschreiben");
             UiThread.Run(() =>
             {
+                // No recipients yet: the panel's plain title, without a count.
+                Assert.Equal("Verteiler Extern", form.DockPanelVerteiler.Text);
                 form.ActivityItem.VerteilerContactIDs = "K1";
                 form.ActivityItem.VerteilerExternObject = new List<XPOContact> { new XPOContact { LastName = "Beispiel", Email1Address = "info@beispiel.de" } }.SaveToString();
                 form.BarButtonItemSave.PerformClick();
