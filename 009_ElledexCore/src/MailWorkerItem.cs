@@ -18,7 +18,7 @@ namespace Elledex.Core
     /// activity, the recipients and attachments, the draft or mail it starts from, and how the sent
     /// mail is filed.
     /// </summary>
-    public class MailWorkerItem
+    public partial class MailWorkerItem
     {
         public MailItem.MailType MailType { get; set; }
         public ActivityItem Activity { get; set; }

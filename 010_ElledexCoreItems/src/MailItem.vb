@@ -142,6 +142,8 @@ Public Class MailItem
         CONTACT_NO_ZUSTAENDIG = 52
         CONTACT_INFO_CREATOR = 53
         CONTACT_INFO_ZUSTAENDIG = 54
+        ' The name 011's mail dialog (MailCreationForm) uses: a reply that tells what was sent.
+        Response_SentInfo = 55
     End Enum
 
 End Class

@@ -183,6 +183,7 @@ namespace Elledex.Forms
             RibbonControl1.Pages.Add(RibbonPageActivity);
             BarButtonItemSave.ItemClick += BarButtonItemSave_ItemClick;
             BarButtonItemSaveAndClose.ItemClick += BarButtonItemSaveAndClose_ItemClick;
+            InitializeMailButton();
 
             var root = new LayoutControlGroup();
             LayoutControl1.Root = root;

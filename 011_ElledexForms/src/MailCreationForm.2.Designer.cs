@@ -80,7 +80,7 @@ namespace Elledex.Forms
                     }
                 }
 
-                GridViewAttachments.SaveLayoutToXml(defaultColumns: true);
+                GridViewAttachments.SaveLayoutToXml();
 
                 LayoutControl1.SaveLayoutControlSettings();
             }

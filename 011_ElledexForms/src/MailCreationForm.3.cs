@@ -27,11 +27,9 @@ namespace Elledex.Forms
             GridViewAttachments.SelectAll();
             GridViewAttachments.GetSelectedRows().ForEach(i =>
             {
-                var row = (MailAttachmentEntry)GridViewAttachments.GetRow(i);
+                var row = (ActivityEntry)GridViewAttachments.GetRow(i);
                 {
-                    // Paths are stored with a leading "@", so the duplicate check must compare
-                    // against the prefixed form.
-                    var val = $"@{row.Path}";
+                    var val = row.FilePath;
                     if (mailWorkerItem.Attachments.Any(va => va.Value == typ && va.Path == val))
                         return;
 

@@ -19,8 +19,8 @@ namespace Elledex.Forms
         {
             GridViewAttachments.CloseEditor();
             ValidateChildren();
-            var x = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).Where(o => o.GetType().In(typeof(Elledex.Core.Items.Attachment), typeof(Elledex.Core.Items.Email))).Select(o => (o.FullPath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
-            var y = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).SelectMany(o => o.Versions).Where(o => o.ContainsDataInTempFile).Select(o => (o.TempFile, o.AttachmentType), true).ToList();
+            var x = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).Where(o => o.SendAsAttachment).Select(o => (o.FilePath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
+            var y = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).SelectMany(o => o.Versions).OfType<Elledex.Core.Items.ActivityEntry>().Where(o => o.SendAsAttachment).Select(o => (o.FilePath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
             List<(string filename, Elledex.Core.Items.ActivityEntry.AttachmentType type)> list = x.Merge(y);
             if ((list).Any(o => o.type == Elledex.Core.Items.ActivityEntry.AttachmentType.Folder))
             {

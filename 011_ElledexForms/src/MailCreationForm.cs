@@ -148,6 +148,16 @@ namespace Elledex.Forms
             // designer code runs and raises events.
             throttlePreview = new Throttle<Action>(600);
             InitializeComponent();
+            // The handlers the designer's controls raise (the VB form wired them with Handles).
+            BarButtonItemCreateNewMail.ItemClick += BarButtonItemCreateNewMail_ItemClick;
+            BarButtonItemMailSendCancel.ItemClick += BarButtonItemMailSendCancel_ItemClick;
+            BarButtonItemMoveUp.ItemClick += BarButtonItemMoveUp_ItemClick;
+            BarButtonItemMoveDown.ItemClick += BarButtonItemMoveDown_ItemClick;
+            BarButtonItemRemove.ItemClick += BarButtonItemRemove_ItemClick;
+            BarButtonItemRestoreWindow.ItemClick += BarButtonItemRestoreWindow_ItemClick;
+            TreeListSelection.KeyDown += TreeListSelection_KeyDown;
+            TreeListSignatures.AfterCheckNode += TreeListSignatures_AfterCheckNode;
+            GridViewAttachments.FocusedRowChanged += GridView_FocusedRowChanged;
         }
 
         // Das Formular überschreibt Dispose, um die Komponentenliste zu bereinigen.

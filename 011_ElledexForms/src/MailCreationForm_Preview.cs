@@ -33,9 +33,9 @@ namespace Elledex.Forms
                             this.RunInUIThread(() =>
                             {
                                 // Skips the reload when the requested path, trimmed and compared
-                                // case-insensitively, is the one already stored in the web view's
+                                // case-insensitively, is the one already stored in the preview's
                                 // Tag. An empty or blank path never counts as a match.
-                                if (this.LayoutControlWebView.Tag is string && Strings.Trim(filePath).Length > 0 && Strings.UCase((string)this.LayoutControlWebView.Tag) == Strings.UCase(Strings.Trim(filePath)))
+                                if (this.PreviewControl1.Tag is string && Strings.Trim(filePath).Length > 0 && Strings.UCase((string)this.PreviewControl1.Tag) == Strings.UCase(Strings.Trim(filePath)))
                                 {
                                     return;
                                 }
@@ -45,42 +45,38 @@ namespace Elledex.Forms
                                     // The Tag still holds the previous path at this point, so it
                                     // is stored against the focused attachment's data-source row
                                     // before being overwritten below.
-                                    if (this.LayoutControlWebView.Tag is string)
+                                    if (this.PreviewControl1.Tag is string)
                                     {
                                         // Remember the last active preview path
-                                        PreviewStore.AddOrUpdate((long)this.GridViewAttachments.GetDataSourceRowIndex(this.GridViewAttachments.FocusedRowHandle), (string)this.LayoutControlWebView.Tag);
+                                        PreviewStore.AddOrUpdate((long)this.GridViewAttachments.GetDataSourceRowIndex(this.GridViewAttachments.FocusedRowHandle), (string)this.PreviewControl1.Tag);
                                     }
 
-                                    // Just text preview. No HTML support. That's by design.
-                                    TxtPreview.Visible = false;
                                     // A path that does not exist loads nothing, but the Tag is
                                     // still set to it further down.
                                     if (File.Exists(filePath))
                                     {
                                         // Only the last four characters are compared, lower-cased,
-                                        // so "x.TXT" goes to the text box and every other
-                                        // extension goes to the generic preview.
+                                        // so "x.TXT" is shown as plain text (no HTML support, by
+                                        // design) and every other extension goes to the generic preview.
                                         if (Strings.LCase(Strings.Right(filePath, 4)) == ".txt")
                                         {
-                                            TxtPreview.Visible = true;
-                                            TxtPreview.LoadFile(filePath);
+                                            PreviewControl1.LoadFromPlainText(File.ReadAllText(filePath));
                                         }
                                         else
                                         {
-                                            Preview.SetFilePath(filePath);
+                                            PreviewControl1.LoadFromFile(filePath);
                                         }
                                     }
 
                                     // The trimmed path is stored so the next call can recognise a
                                     // repeat request.
-                                    this.LayoutControlWebView.Tag = Strings.Trim(filePath);
-                                    FileBooster.Preload(filePath, preloadFirstVersion: false);
+                                    this.PreviewControl1.Tag = Strings.Trim(filePath);
                                 }
                                 catch (Exception ex)
                                 {
                                     // Exceptions are logged and swallowed because this runs inside
                                     // a UI-thread callback where nothing else would catch them.
-                                    this.Log().Error(ex, ex.Message);
+                                    ex.Save();
                                 }
                             });
                         }
@@ -101,82 +97,9 @@ namespace Elledex.Forms
                     return;
                 }
 
-                this.RunInUIThread(() =>
-                {
-
-                    // Layout is suspended while several previews toggle visibility, and it is
-                    // resumed at the end of the delegate.
-                    this.SuspendLayout();
-                    var XtraGridSelectionString2 = Strings.Trim(StringsHelper.NotNull(this.XtraGridSelection.Tag, this.XtraGridSelection.Text));
-                    var txtPreviewText2 = Strings.Trim(StringsHelper.NotNull(this.TxtPreview.Tag, this.TxtPreview.Text));
-
-                    // Preview
-                    if (this.LayoutControlWebView.IsNotNull() && !this.LayoutControlWebView.IsDisposed)
-                    {
-                        this.LayoutControlWebView.Visible = true;
-                        // The non-short-circuit & evaluates GetPreviewSupported even when the Tag
-                        // or the selection is empty.
-                        if (FileBooster.GetPreviewSupported(DevExpress.EasyPrinting.Languages.FormLanguages.LANG_DEU) & this.LayoutControlWebView.Tag is string & Strings.Trim(XtraGridSelectionString2).Length > 0)
-                        {
-                            /// Attachment
-                            if (this.GridViewAttachments.GetRow(this.GridViewAttachments.FocusedRowHandle) is AttachmentRow attachmentRow)
-                            {
-                                PreviewMail(NotNull(this.LayoutControlWebView.Tag.ToString(), ""), attachmentRow);
-                            }
-                        }
-                        else
-                        {
-                            try
-                            {
-                                // An empty document is assigned once so the web view has something
-                                // loaded; any failure here is ignored on purpose.
-                                if (this.LayoutControlWebView.Html.Length == 0)
-                                {
-                                    // Initialize preview
-                                    this.LayoutControlWebView.DocumentText = "";
-                                }
-                            }
-                            catch
-                            {
-                            }
-
-                            // The selection is upper-cased before the ".EML" test, so this check
-                            // does not depend on case.
-                            if (Strings.UCase(Strings.Trim(XtraGridSelectionString2)).EndsWith(".EML"))
-                            {
-                                MailPreview();
-                            }
-                        }
-                    }
-
-                    // Preview images
-                    if (this.XtraGridSelection.Tag is string & XtraGridSelectionString2.Length > 0)
-                    {
-                        // Runs for any non-empty selection, independent of the web-view branch
-                        // above.
-                        PreviewImages(XtraGridSelectionString2);
-                    }
-
-                    // Preview industry standard XML
-                    if (this.XtraGridSelection.Tag is string && XtraGridSelectionString2.Length > 0 && (XtraGridSelectionString2.EndsWith(".XRE") || XtraGridSelectionString2.EndsWith(".PRX") || XtraGridSelectionString2.EndsWith(".XR7") || XtraGridSelectionString2.EndsWith(".XP2")))
-                    {
-                        // Text and XML previews hide the web view. They run after it, so they
-                        // decide which control ends up visible.
-                        this.TxtPreview.Visible = true;
-                        this.LayoutControlWebView.Visible = false;
-                        PreviewIndustryStandardXML(XtraGridSelectionString2);
-                    }
-
-                    // Preview text
-                    if (this.TxtPreview.Tag is string && txtPreviewText2.Length > 0)
-                    {
-                        this.TxtPreview.Visible = true;
-                        this.LayoutControlWebView.Visible = false;
-                        PreviewText((string)this.TxtPreview.Tag, txtPreviewText2);
-                    }
-
-                    this.ResumeLayout();
-                });
+                // The throttle hands on the last preview asked for (LoadPreview); the form's
+                // PreviewControl shows it.
+                obj?.Invoke();
             }
             catch (Exception)
             {

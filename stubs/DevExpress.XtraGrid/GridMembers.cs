@@ -203,7 +203,13 @@ namespace DevExpress.XtraGrid.Views.Base
         public string GetFocusedDisplayText() => Convert.ToString(FocusedColumn == null ? GetFocusedRow() : GetFocusedRowCellValue(FocusedColumn));
         public DataRow GetDataRow(int rowHandle) => (GetRow(rowHandle) as DataRowView)?.Row;
         public void DeleteSelectedRows() { foreach (var r in GetSelectedRows().OrderByDescending(r => r)) DeleteRow(r); }
-        public virtual void Assign(BaseView view, bool copyEvents) { }
+        /// <summary>Takes over the other view's columns (their fields and captions).</summary>
+        public virtual void Assign(BaseView view, bool copyEvents)
+        {
+            if (!(view is ColumnView source) || source == this) return;
+            Columns.Clear();
+            foreach (var c in source.Columns) Columns.AddField(c.FieldName).Caption = c.Caption;
+        }
     }
 
     /// <summary>The rows a filter lets through, with the source's properties for the grid's columns.</summary>

@@ -77,7 +77,7 @@ namespace DevExpress.XtraTreeList
             tree.BeginUpdate();
             tree.Nodes.Clear();
             Nodes.Clear();
-            tree.CheckBoxes = OptionsView.ShowCheckBoxes;
+            tree.CheckBoxes = OptionsView.ShowCheckBoxes || OptionsView.CheckBoxStyle == DefaultNodeCheckBoxStyle.Check;
             var rows = (dataSource == null ? null : ListBindingHelper.GetList(dataSource) as IEnumerable)?.Cast<object>().ToList() ?? new List<object>();
             object Value(object row, string field) => string.IsNullOrEmpty(field) ? null : TypeDescriptor.GetProperties(row).Find(field, true)?.GetValue(row);
             var nodes = rows.Select(r => new TreeListNode(this, r)).ToList();
