@@ -112,11 +112,11 @@ namespace Elledex.Core
 						continue;
 					}
 					olMail.Attachments.Add(current2.Item1, Missing.Value, Missing.Value, Path.GetFileName(current2.Item1).Replace("_", " "));
-					// The temporary PDF is deleted right after Add, and a failed delete is
-					// ignored.
+					// The temporary PDF is deleted right after Add (a file that already was a PDF
+					// is attached itself and stays), and a failed delete is ignored.
 					try
 					{
-						if (text2.IsNotEmpty())
+						if (text2.IsNotEmpty() && !string.Equals(text2, attachment.Item1, StringComparison.OrdinalIgnoreCase))
 						{
 							File.Delete(text2);
 						}

@@ -1,0 +1,127 @@
+using System;
+using System.IO;
+using System.Linq;
+using DevExpress.XtraTreeList.Nodes;
+using Elledex.Core;
+using Elledex.Core.Items;
+using Elledex.Forms;
+using Xunit;
+
+namespace Elledex.Tests
+{
+    // The mail dialog (MailCreationForm), opened from the activity editor's "E-Mail" button.
+    public partial class FormsToolScreensTests
+    {
+        /// <summary>
+        /// Mail templates in the user's Outlook signatures folder, where the dialog reads them once a
+        /// process (both tests use the same three).
+        /// </summary>
+        private static string[] SignatureFiles()
+        {
+            var names = new[] { "Erste.htm", "Zweite.htm", "Dritte.htm" };
+            var folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Microsoft", "Signatures");
+            Directory.CreateDirectory(folder);
+            return names.Select(n => { var path = Path.Combine(folder, n); File.WriteAllText(path, "<p>" + n + "</p>"); return path; }).ToArray();
+        }
+
+        private static TreeListNode SignatureNode(MailCreationForm dialog, string path) =>
+            dialog.TreeListSignatures.Nodes.First(n => (string)n.GetValue("Path") == path);
+
+        /// <summary>The activity's mail dialog, shown: its attachments listed, its events wired (Outlook started, as 008 starts it).</summary>
+        private MailCreationForm OpenMailDialog(ActivityForm activity)
+        {
+            Core.Common.StartOutlook();
+            UiThread.Post(() => activity.BarButtonItemMail.PerformClick());
+            var dialog = Open<MailCreationForm>();
+            UiThread.Until(() => Private<bool>(dialog, "flagShown") ? "" : null);
+            return dialog;
+        }
+
+        [Fact]
+        public void MailFromTheActivityTakesTheListedAttachmentsTemplatesAndOptions()
+        {
+            var templates = SignatureFiles();
+            var offer = Path.Combine(_dir, "Angebot.pdf");
+            File.WriteAllText(offer, "%PDF-1.4 Angebot");
+            try
+            {
+                var activity = NewSavedActivity("Angebot Muster GmbH");
+                UiThread.Run(() =>
+                {
+                    activity.AddDocumentToActivities(offer, false, "Angebot");
+                    activity.AddDocumentToActivities(Path.Combine(_dir, "fehlt.docx"), false, "Entwurf");
+                });
+                var dialog = OpenMailDialog(activity);
+                var item = UiThread.Run(() =>
+                {
+                    // Only the entries whose file is there are listed.
+                    Assert.Equal(new[] { offer }, Enumerable.Range(0, dialog.GridViewAttachments.RowCount).Select(i => ((ActivityEntry)dialog.GridViewAttachments.GetRow(i)).FilePath));
+                    SignatureNode(dialog, templates[0]).Checked = true;
+                    SignatureNode(dialog, templates[1]).Checked = true;
+                    dialog.BarCheckItemMailSendOptionsReadReceiptRequested.Checked = true;
+                    dialog.BarButtonItemAddAttachmentSelectionNormal.PerformClick();
+                    var worker = dialog.GetMailWorkerItem();
+                    dialog.BarButtonItemCreateNewMail.PerformClick();
+                    return worker;
+                });
+                UiThread.NoDialog();
+                Assert.True(UiThread.Run(() => dialog.IsDisposed));
+                Assert.Equal(new[] { (offer, ActivityEntry.AttachmentType.Original) }, item.Attachments);
+                Assert.Equal(templates.Take(2), item.Signatures);
+                Assert.True(item.ReadReceiptRequested);
+                Assert.Same(activity.ActivityItem, item.Activity);
+            }
+            finally
+            {
+                templates.ToList().ForEach(File.Delete);
+            }
+        }
+
+        [Fact]
+        public void TemplatesAreReorderedAndAnAttachmentIsAddedOnce()
+        {
+            var templates = SignatureFiles();
+            var offer = Path.Combine(_dir, "Angebot.pdf");
+            File.WriteAllText(offer, "%PDF-1.4 Angebot");
+            try
+            {
+                var activity = NewSavedActivity("Angebot Muster GmbH");
+                UiThread.Run(() => activity.AddDocumentToActivities(offer, false));
+                var dialog = OpenMailDialog(activity);
+                var item = UiThread.Run(() =>
+                {
+                    templates.ToList().ForEach(t => SignatureNode(dialog, t).Checked = true);
+                    var order = dialog.TreeListSelection;
+                    // Dritte goes up, then Erste down: Dritte, Erste, Zweite; the first can't go up, the last can't go down.
+                    order.FocusedNode = order.Nodes[2];
+                    dialog.BarButtonItemMoveUp.PerformClick();
+                    order.FocusedNode = order.Nodes[0];
+                    dialog.BarButtonItemMoveDown.PerformClick();
+                    order.FocusedNode = order.Nodes[0];
+                    dialog.BarButtonItemMoveUp.PerformClick();
+                    order.FocusedNode = order.Nodes[2];
+                    dialog.BarButtonItemMoveDown.PerformClick();
+                    // Removed from the order, it is unticked in the templates as well.
+                    order.FocusedNode = order.Nodes[1];
+                    dialog.BarButtonItemRemove.PerformClick();
+                    Assert.False(SignatureNode(dialog, templates[0]).Checked);
+                    dialog.BarButtonItemAddAttachmentSelectionPDF.PerformClick();
+                    dialog.BarButtonItemAddAttachmentSelectionPDF.PerformClick();
+                    dialog.BarButtonItemAddAttachmentSelectionNormal.PerformClick();
+                    var worker = dialog.GetMailWorkerItem();
+                    dialog.BarButtonItemCreateNewMail.PerformClick();
+                    return worker;
+                });
+                UiThread.NoDialog();
+                Assert.Equal(new[] { templates[2], templates[1] }, item.Signatures);
+                Assert.Equal(new[] { (offer, ActivityEntry.AttachmentType.PDF), (offer, ActivityEntry.AttachmentType.Original) }, item.Attachments);
+                // A file that already is a PDF goes as it is, and stays where it is.
+                Assert.True(File.Exists(offer));
+            }
+            finally
+            {
+                templates.ToList().ForEach(File.Delete);
+            }
+        }
+    }
+}
