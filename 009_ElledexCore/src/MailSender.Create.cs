@@ -48,6 +48,16 @@ namespace Elledex.Core
                     else
                         olMail.Body = text + "\r\n" + olMail.Body;
                 }
+                // The templates picked in the mail dialog (MailCreationForm), in their order: an HTML one joins the
+                // mail's HTML text, a text one its plain text.
+                foreach (var template in item.Signatures.Where(File.Exists))
+                {
+                    var extension = Path.GetExtension(template).ToLowerInvariant();
+                    if (extension.StartsWith(".htm"))
+                        olMail.HTMLBody += File.ReadAllText(template);
+                    else if (extension == ".txt")
+                        olMail.Body += File.ReadAllText(template);
+                }
                 if (activity != null)
                     SetLetterTitle();
                 ((ItemEvents_10_Event)olMail).Send += mail_Send;

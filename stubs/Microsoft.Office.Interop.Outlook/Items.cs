@@ -57,8 +57,9 @@ namespace Microsoft.Office.Interop.Outlook
         public void Delete() { item.Delete(); Items.RaiseRemoved(item); }
         public object Move(MAPIFolder destFldr) => Wrap(item.MoveTo(destFldr.folder));
         public object Copy() => Wrap(item.CopyTo(item.Folder));
-        public void Display(object modal = null) { }
-        public void Close(OlInspectorClose saveMode) { if (saveMode == OlInspectorClose.olSave) Save(); }
+        /// <summary>Shows the item in its window: it stands in the application's Inspectors until the window closes.</summary>
+        public void Display(object modal = null) { if (!Inspectors.Open.Any(i => i.CurrentItem == this)) Inspectors.Open.Add(new Inspector(this)); }
+        public void Close(OlInspectorClose saveMode) { if (saveMode == OlInspectorClose.olSave) Save(); Inspectors.Open.RemoveAll(i => i.CurrentItem == this); }
         public Inspector GetInspector => new Inspector(this);
 
         public void SaveAs(string path, object type = null) =>
@@ -311,10 +312,12 @@ namespace Microsoft.Office.Interop.Outlook
         public IEnumerator GetEnumerator() { yield break; }
     }
 
+    /// <summary>The items' open windows (Display opens one, Close closes it).</summary>
     public class Inspectors : IEnumerable
     {
-        public int Count => 0;
-        public IEnumerator GetEnumerator() { yield break; }
+        internal static readonly List<Inspector> Open = new List<Inspector>();
+        public int Count => Open.Count;
+        public IEnumerator GetEnumerator() => Open.ToList().GetEnumerator();
     }
 
     public class Categories : IEnumerable

@@ -6,6 +6,7 @@ using Elledex.Core;
 using Elledex.Core.Items;
 using Elledex.Forms;
 using Xunit;
+using Outlook = Microsoft.Office.Interop.Outlook;
 
 namespace Elledex.Tests
 {
@@ -64,11 +65,16 @@ namespace Elledex.Tests
                     dialog.BarButtonItemCreateNewMail.PerformClick();
                     return worker;
                 });
+                // The mail, shown for the user to write (the window the Outlook stand-in lists): the attachment,
+                // both templates in their order, the read receipt.
+                var mail = UiThread.Until(() => new Outlook.Application().Inspectors.Cast<Outlook.Inspector>().Select(i => i.CurrentItem as Outlook.MailItem)
+                    .LastOrDefault(m => m != null && m.HTMLBody.Contains("Erste.htm")));
                 UiThread.NoDialog();
                 Assert.True(UiThread.Run(() => dialog.IsDisposed));
-                Assert.Equal(new[] { (offer, ActivityEntry.AttachmentType.Original) }, item.Attachments);
-                Assert.Equal(templates.Take(2), item.Signatures);
-                Assert.True(item.ReadReceiptRequested);
+                Assert.Equal(new[] { "Angebot.pdf" }, mail.Attachments.Cast<Outlook.Attachment>().Select(a => a.FileName));
+                Assert.True(mail.HTMLBody.IndexOf("Erste.htm") < mail.HTMLBody.IndexOf("Zweite.htm"), mail.HTMLBody);
+                Assert.DoesNotContain("Dritte.htm", mail.HTMLBody);
+                Assert.True(mail.ReadReceiptRequested);
                 Assert.Same(activity.ActivityItem, item.Activity);
             }
             finally
