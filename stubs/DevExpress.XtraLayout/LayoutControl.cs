@@ -28,6 +28,8 @@ namespace DevExpress.XtraLayout
         public LayoutControl()
         {
             Size = new Size(400, 300);
+            // Items that don't fit are reached by scrolling.
+            AutoScroll = true;
             Root = new LayoutControlGroup { Name = "Root", TextVisible = false, GroupBordersVisible = false };
         }
 
@@ -78,9 +80,11 @@ namespace DevExpress.XtraLayout
             if (root == null) return;
             var used = new HashSet<Control>();
             lastTall = null;
-            int bottom = Place(root, new Rectangle(Padding.Left + 4, Padding.Top + 4, Math.Max(50, ClientSize.Width - 8), 0), used);
+            // Mono counts the scroll bar in the client area: the items keep beside it.
+            int width = ClientSize.Width - 8 - (VerticalScroll.Visible ? SystemInformation.VerticalScrollBarWidth : 0);
+            int bottom = Place(root, new Rectangle(Padding.Left + 4, Padding.Top + 4 + AutoScrollPosition.Y, Math.Max(50, width), 0), used);
             // The last tall control (a grid, list or memo) takes the height that is left.
-            if (lastTall != null && bottom < ClientSize.Height && lastTall.Bottom >= bottom - 12) lastTall.Height += ClientSize.Height - bottom;
+            if (lastTall != null && AutoScrollPosition.Y == 0 && bottom < ClientSize.Height && lastTall.Bottom >= bottom - 12) lastTall.Height += ClientSize.Height - bottom;
             foreach (var pair in labels.Where(p => !used.Contains(p.Value)).ToList()) { pair.Value.Visible = false; }
         }
 
