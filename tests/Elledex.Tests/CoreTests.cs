@@ -11,7 +11,7 @@ using Xunit;
 namespace Elledex.Tests
 {
     // 009's jobs as the programs run them, on a mail store (MAILSTORE_PATH) and files in a temp folder.
-    [Collection("Core")]
+    [Collection("XpoDefault")]
     public class CoreTests : IDisposable
     {
         private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-core-" + Guid.NewGuid().ToString("N"));

@@ -13,12 +13,8 @@ namespace Elledex.Tests
 {
     // 011's data screens as the programs open them (FormConnector or the screen's controller), on a mail
     // store (MAILSTORE_PATH), a configuration, master data and an SQLite index in a temp folder, under Xvfb.
-    // With 009's tests, which share the process state (configuration, mail store, index); the windows run
-    // while no other test class runs.
-    [CollectionDefinition("Core", DisableParallelization = true)]
-    public class CoreCollection { }
-
-    [Collection("Core")]
+    // The screens live on one interface thread (UiThread), as in the program.
+    [Collection("XpoDefault")]
     public class FormsDataScreensTests : IDisposable
     {
         private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-forms-" + Guid.NewGuid().ToString("N"));
@@ -26,6 +22,7 @@ namespace Elledex.Tests
 
         public FormsDataScreensTests()
         {
+            UiThread.Run(() => { });
             Directory.CreateDirectory(_dir);
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", Path.Combine(_dir, "store"));
             Core.Common.OIConfig = Config.Load(Path.Combine(_dir, "Outlook Elledex Config.xml"));
@@ -48,40 +45,6 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
-            // The context manager is set up once, when 008's main window's handle is made. The tests' windows
-            // live on changing threads (and Mono's window contexts all post to the first one), so it gets a
-            // context that runs its work at once on a worker; the screens' controls pass it to their thread.
-            typeof(SynchronizationContextManager).GetField("manager", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).SetValue(null, null);
-            System.Threading.SynchronizationContext.SetSynchronizationContext(new System.Threading.SynchronizationContext());
-            SynchronizationContextManager.Initialize();
-            DismissDialogs();
-        }
-
-        // Message boxes the screens raise while a test runs: their text is kept and the box closed, so no
-        // modal dialog blocks the test.
-        private readonly System.Collections.Generic.List<string> _messages = new System.Collections.Generic.List<string>();
-        private Timer _dismisser;
-        // What the user does in a dialog of this type once it shows (run once, after the tick).
-        private readonly System.Collections.Generic.Dictionary<Type, Action<Form>> _inDialog = new System.Collections.Generic.Dictionary<Type, Action<Form>>();
-
-        private void DismissDialogs()
-        {
-            _dismisser = new Timer { Interval = 200 };
-            _dismisser.Tick += (s, e) =>
-            {
-                foreach (var box in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.GetType().Name == "MessageBoxForm").ToList())
-                {
-                    _messages.Add(box.GetType().GetField("msgbox_text", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.GetValue(box) as string ?? box.Text);
-                    box.Close();
-                }
-                foreach (var dialog in Application.OpenForms.Cast<Form>().Where(f => f.Visible && _inDialog.ContainsKey(f.GetType())).ToList())
-                {
-                    var action = _inDialog[dialog.GetType()];
-                    _inDialog.Remove(dialog.GetType());
-                    dialog.BeginInvoke(action, dialog);
-                }
-            };
-            _dismisser.Start();
         }
 
         private Config.OutlookConfig.OLFolderConfig Folder(rdoDefaultFolders kind, OlFolderSelectionForm.OlFolderType type)
@@ -92,10 +55,7 @@ namespace Elledex.Tests
 
         public void Dispose()
         {
-            // The master data window closes as the user closes it, so FormConnector opens a new one next time.
-            foreach (var form in Application.OpenForms.OfType<MasterDataForm>().ToList()) form.Close();
-            _dismisser?.Dispose();
-            foreach (var form in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Namespace == "Elledex.Forms").ToList()) form.Dispose();
+            UiThread.Run(() => { foreach (var form in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Namespace == "Elledex.Forms").ToList()) form.Dispose(); });
             // A bulk change ends in an index run and the appointments' refresh after it: both end before the
             // next test's store takes over.
             for (int i = 0; i < 300 && (Indexer.IsRunning || Core.Common.flagAppointmentsTableIsFilling); i++) System.Threading.Thread.Sleep(100);
@@ -117,47 +77,57 @@ namespace Elledex.Tests
             return contact;
         }
 
+        // The one window of the type that a call of the program opens (without a message box).
+        private static T Shown<T>(Action show) where T : Form
+        {
+            UiThread.Run(show);
+            UiThread.NoDialog();
+            return UiThread.Run(() => Application.OpenForms.OfType<T>().Single());
+        }
+
         [Fact]
         public void ContactOpenedEditedAndSavedBackToTheMailStore()
         {
             var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
-            var form = ContactFormController.ShowForm(stored.EntryID, (string)null);
-            Application.DoEvents();
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.NoDialog();
             Assert.NotNull(form);
-            Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
-
-            form.CompanyNameTextEdit.EditValue = "Beispiel AG";
-            Assert.Equal("Beispiel AG", form.ContactItem.CompanyName);
-            Assert.Equal(Thinktecture.DataObjectModel.DataObjectStateType.Modified, form.ContactItem.State);
-            Assert.True(form.SaveItem());
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
+                form.CompanyNameTextEdit.EditValue = "Beispiel AG";
+                Assert.Equal("Beispiel AG", form.ContactItem.CompanyName);
+                Assert.Equal(Thinktecture.DataObjectModel.DataObjectStateType.Modified, form.ContactItem.State);
+                Assert.True(form.SaveItem());
+            });
+            UiThread.NoDialog();
 
             var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
             Assert.Equal("Beispiel AG", read.CompanyName);
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
-            Assert.Null(ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
-            Assert.Contains(_messages, m => m.Contains("gelöscht oder verschoben"));
+            ContactForm missing = form;
+            UiThread.Post(() => missing = ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
+            Assert.Contains("gelöscht oder verschoben", UiThread.Until(() => UiThread.CloseDialogs().FirstOrDefault()));
+            Assert.Null(UiThread.Run(() => missing));
         }
-    
 
         [Fact]
         public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
-            FormConnector.GetInstance().ShowContactsForm();
-            Application.DoEvents();
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            var form = Application.OpenForms.OfType<ViewsForm>().Single();
-            Assert.Equal(ViewsForm.ViewType.Contacts, form.FormViewType);
-            Assert.Equal(2, form.GridViewMain.DataRowCount);
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Run(() =>
+            {
+                Assert.Equal(ViewsForm.ViewType.Contacts, form.FormViewType);
+                Assert.Equal(2, form.GridViewMain.DataRowCount);
 
-            // The search box filters the list as the user types (its client is the main grid).
-            form.GridViewMain.ApplyFindFilter("Muster");
-            Assert.Equal(1, form.GridViewMain.DataRowCount);
-            Assert.Equal("Mustermann", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
+                // The search box filters the list as the user types (its client is the main grid).
+                form.GridViewMain.ApplyFindFilter("Muster");
+                Assert.Equal(1, form.GridViewMain.DataRowCount);
+                Assert.Equal("Mustermann", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
+            });
         }
 
         [Fact]
@@ -167,35 +137,37 @@ namespace Elledex.Tests
             AddContact("Hans", "Beispiel", "Beispiel AG");
             Directory.CreateDirectory(Core.Common.LocalTemplatesPath);
             File.WriteAllText(Path.Combine(Core.Common.LocalTemplatesPath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
-            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
-            Application.DoEvents();
+            var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
 
             // The serial-letter menu offers the template; a click opens the mail merge for the selected contacts.
-            views.GridViewMain.SelectAll();
-            views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
-            Application.DoEvents();
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
-            Assert.Equal(new[] { "Beispiel", "Mustermann" }, mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n));
+            var mailMerge = Shown<MailMergeForm>(() =>
+            {
+                views.GridViewMain.SelectAll();
+                views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
+            });
+            Assert.Equal(new[] { "Beispiel", "Mustermann" }, UiThread.Run(() => mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n).ToList()));
         }
 
         [Fact]
         public void MasterDataRowAddedAndSavedToTheMasterDataFile()
         {
-            FormConnector.GetInstance().ShowMDB();
-            Application.DoEvents();
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            var form = Application.OpenForms.OfType<MasterDataForm>().Single();
+            var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
 
             // Tätigkeiten: a new row, its name entered, saved.
-            form.btnWorkings.PerformClick();
-            form.BarButtonItemNew.PerformClick();
-            var view = (DevExpress.XtraGrid.Views.Grid.GridView)form.MasterDataGridControl.MainView;
-            view.SetRowCellValue(view.FocusedRowHandle, "Name", "Beratung");
-            form.BarButtonItemSave.PerformClick();
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            UiThread.Run(() =>
+            {
+                form.btnWorkings.PerformClick();
+                form.BarButtonItemNew.PerformClick();
+                var view = (DevExpress.XtraGrid.Views.Grid.GridView)form.MasterDataGridControl.MainView;
+                view.SetRowCellValue(view.FocusedRowHandle, "Name", "Beratung");
+                form.BarButtonItemSave.PerformClick();
+            });
+            UiThread.NoDialog();
 
             Assert.Contains("Beratung", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
+            UiThread.Post(() => form.Close());
+            UiThread.Answer(DialogResult.No);
         }
 
         [Fact]
@@ -203,43 +175,59 @@ namespace Elledex.Tests
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
-            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
-            Application.DoEvents();
-            views.GridViewMain.ApplyFindFilter("Muster");
+            var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            var closed = false;
+            UiThread.Post(() =>
+            {
+                views.GridViewMain.ApplyFindFilter("Muster");
+                views.BarButtonItemChangeFilteredContacts.PerformClick();
+                closed = true;
+            });
 
             // In the change dialog: index 1 "Projekt A", start (its question is answered).
-            _inDialog[typeof(ItemChangerForm)] = dialog =>
+            var changer = UiThread.Open<ItemChangerForm>();
+            UiThread.Post(() =>
             {
-                var changer = (ItemChangerForm)dialog;
                 changer.GridLookUpEditIndex1VorbContact.EditValue = "Projekt A";
                 changer.BarButtonItemStart.PerformClick();
-            };
-            views.BarButtonItemChangeFilteredContacts.PerformClick();
+            });
+            UiThread.Answer(DialogResult.Yes);
+            UiThread.Until(() => closed ? "" : null);
 
-            var indexed = Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(
-                ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null);
-            Assert.Equal("Projekt A", indexed.Index.Index1);
-            views.GridViewMain.ApplyFindFilter("Beispiel");
-            Assert.Null(Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(
-                ((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1);
+            string Index1(string filter) => UiThread.Run(() =>
+            {
+                views.GridViewMain.ApplyFindFilter(filter);
+                return Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1;
+            });
+            Assert.Equal("Projekt A", Index1("Muster"));
+            Assert.Null(Index1("Beispiel"));
         }
 
         // The mail merge of two contacts with e-mail addresses, opened from the contacts view and started.
-        private MailMergeForm RunMailMerge()
+        // With inDialog, what the user does in the file creation dialog ("Vorgangsdaten") that the run opens.
+        private MailMergeForm RunMailMerge(Action<FileCreationForm> inDialog = null)
         {
             AddContact("Erika", "Mustermann", "Muster GmbH", "erika@example.org");
             AddContact("Hans", "Beispiel", "Beispiel AG", "hans@example.org");
-            var views = ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts);
-            Application.DoEvents();
-            views.GridViewMain.SelectAll();
-            views.BarButtonItemStartMailMerge.PerformClick();
-            Application.DoEvents();
-            var mailMerge = Application.OpenForms.OfType<MailMergeForm>().Single();
-            mailMerge.SubjectMRUEdit.Text = "Einladung";
-            mailMerge.BarButtonItemStartMailMerge.PerformClick();
+            var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            var mailMerge = Shown<MailMergeForm>(() =>
+            {
+                views.GridViewMain.SelectAll();
+                views.BarButtonItemStartMailMerge.PerformClick();
+            });
+            UiThread.Post(() =>
+            {
+                mailMerge.SubjectMRUEdit.Text = "Einladung";
+                mailMerge.BarButtonItemStartMailMerge.PerformClick();
+            });
+            if (inDialog != null)
+            {
+                var dialog = UiThread.Open<FileCreationForm>();
+                UiThread.Run(() => inDialog(dialog));
+            }
             var sent = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems);
-            for (int i = 0; i < 100 && sent.Items.Count < 2; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
+            UiThread.Until(() => sent.Items.Count < 2 ? null : "");
+            UiThread.NoDialog();
             return mailMerge;
         }
 
@@ -258,13 +246,11 @@ namespace Elledex.Tests
             // An index that makes the document path must be given: the dialog asks it before the run.
             Core.Common.OIConfig.Documents.Index[0].Name = "Projekt";
             Core.Common.OIConfig.Documents.Index[0].IsDocPath = true;
-            _inDialog[typeof(FileCreationForm)] = dialog =>
+            var mailMerge = RunMailMerge(fileCreation =>
             {
-                var fileCreation = (FileCreationForm)dialog;
                 fileCreation.Index1GridLookUpEdit.EditValue = "Herbst";
                 fileCreation.SimpleButtonOK.PerformClick();
-            };
-            var mailMerge = RunMailMerge();
+            });
             Assert.Equal("Herbst", mailMerge.mailMergeSendOptions.Activity.Index.Index1);
         }
 
@@ -280,12 +266,14 @@ namespace Elledex.Tests
             Core.Common.LoadTblAppointments();
             for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count == 0); i++) System.Threading.Thread.Sleep(100);
 
-            FormConnector.GetInstance().ShowAppointmentsForm();
-            var form = Application.OpenForms.OfType<AppointmentViewsForm>().Single();
-            for (int i = 0; i < 200 && form.GridViewTermine.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            Assert.True(1 == form.GridViewTermine.RowCount, "listed " + form.GridViewTermine.RowCount + " of the table's " + Core.Common.TblAppointments.Rows.Count);
-            Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
+            var form = Shown<AppointmentViewsForm>(() => FormConnector.GetInstance().ShowAppointmentsForm());
+            UiThread.Until(() => form.GridViewTermine.RowCount == 0 ? null : "");
+            UiThread.Run(() =>
+            {
+                Assert.True(1 == form.GridViewTermine.RowCount, "listed " + form.GridViewTermine.RowCount + " of the table's " + Core.Common.TblAppointments.Rows.Count);
+                Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
+            });
+            UiThread.NoDialog();
         }
 
         [Fact]
@@ -299,12 +287,14 @@ namespace Elledex.Tests
             for (int i = 0; i < 40 && new DevExpress.Xpo.XPQuery<XPOActivity>(new DevExpress.Xpo.UnitOfWork()).All(a => a.EntryID != task.EntryID); i++)
                 System.Threading.Thread.Sleep(500);
 
-            FormConnector.GetInstance().ShowActivitiesForm();
-            var form = Application.OpenForms.OfType<ViewsForm>().Single();
-            for (int i = 0; i < 50 && form.GridViewMain.RowCount == 0; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(100); }
-            Assert.True(_messages.Count == 0, string.Join("\n", _messages));
-            Assert.Equal(ViewsForm.ViewType.Tasks, form.FormViewType);
-            Assert.Equal("Angebot Muster GmbH", ((XPOActivity)form.GridViewMain.GetRow(0)).Subject);
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowActivitiesForm());
+            UiThread.Until(() => form.GridViewMain.RowCount == 0 ? null : "");
+            UiThread.Run(() =>
+            {
+                Assert.Equal(ViewsForm.ViewType.Tasks, form.FormViewType);
+                Assert.Equal("Angebot Muster GmbH", ((XPOActivity)form.GridViewMain.GetRow(0)).Subject);
+            });
+            UiThread.NoDialog();
         }
     }
 }

@@ -33,7 +33,7 @@ namespace Elledex.Tests
         {
             Core.Common.StartOutlook();
             UiThread.Post(() => activity.BarButtonItemMail.PerformClick());
-            var dialog = Open<MailCreationForm>();
+            var dialog = UiThread.Open<MailCreationForm>();
             UiThread.Until(() => Private<bool>(dialog, "flagShown") ? "" : null);
             return dialog;
         }

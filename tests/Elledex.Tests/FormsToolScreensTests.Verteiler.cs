@@ -44,7 +44,7 @@ namespace Elledex.Tests
 
             // Opened again from the mail store, the activity shows both in its "Verteiler Extern" panel.
             FormConnector.GetInstance().ShowActivityForm(entryID, null);
-            form = Open<ActivityForm>();
+            form = UiThread.Open<ActivityForm>();
             var verteiler = UiThread.Run(() =>
             {
                 var control = form.VerteilerControl1;
@@ -62,7 +62,7 @@ namespace Elledex.Tests
                 var grid = verteiler.VerteilerGridControl.Controls.OfType<DataGridView>().Single();
                 typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 0) });
             });
-            var contactForm = Open<ContactForm>();
+            var contactForm = UiThread.Open<ContactForm>();
             UiThread.Run(() => Assert.Equal("Mustermann", contactForm.ContactItem.LastName));
             UiThread.NoDialog();
         }
