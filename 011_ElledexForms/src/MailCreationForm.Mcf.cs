@@ -11,7 +11,8 @@ using Elledex.Core.Items;
 namespace Elledex.Forms
 {
     // What MailCreationForm calls and no piece of it holds: the ribbon's attachment buttons (LoadEvents),
-    // the templates picked by ticking them, the signatures' expanded folders and the last preview paths.
+    // the templates picked by ticking them (or by a double click, as its caption says), the signatures'
+    // expanded folders and the last preview paths.
     public partial class MailCreationForm
     {
         /// <summary>The path last previewed for each attachment row (by its data-source index).</summary>
@@ -34,6 +35,16 @@ namespace Elledex.Forms
             templates.RemoveAll(t => !ticked.Contains(t));
             templates.AddRange(ticked.Where(t => !templates.Contains(t)));
             TreeListSelection.RefreshDataSource();
+        }
+
+        /// <summary>"Doppelklick erstellt die Mail direkt": a template double-clicked is ticked and the mail made.</summary>
+        private void TreeListSignatures_DoubleClick(object sender, EventArgs e)
+        {
+            var node = TreeListSignatures.FocusedNode;
+            if (node == null || !File.Exists(Convert.ToString(node.GetValue("Path"))))
+                return;
+            node.Checked = true;
+            BarButtonItemCreateNewMail.PerformClick();
         }
 
         private static IEnumerable<TreeListNode> AllNodes(IEnumerable<TreeListNode> nodes) => nodes.SelectMany(n => new[] { n }.Concat(AllNodes(n.Nodes)));

@@ -157,6 +157,7 @@ namespace Elledex.Forms
             BarButtonItemRestoreWindow.ItemClick += BarButtonItemRestoreWindow_ItemClick;
             TreeListSelection.KeyDown += TreeListSelection_KeyDown;
             TreeListSignatures.AfterCheckNode += TreeListSignatures_AfterCheckNode;
+            TreeListSignatures.DoubleClick += TreeListSignatures_DoubleClick;
             GridViewAttachments.FocusedRowChanged += GridView_FocusedRowChanged;
         }
 

@@ -1,6 +1,8 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
 using DevExpress.XtraTreeList.Nodes;
 using Elledex.Core;
 using Elledex.Core.Items;
@@ -58,11 +60,12 @@ namespace Elledex.Tests
                     // Only the entries whose file is there are listed.
                     Assert.Equal(new[] { offer }, Enumerable.Range(0, dialog.GridViewAttachments.RowCount).Select(i => ((ActivityEntry)dialog.GridViewAttachments.GetRow(i)).FilePath));
                     SignatureNode(dialog, templates[0]).Checked = true;
-                    SignatureNode(dialog, templates[1]).Checked = true;
                     dialog.BarCheckItemMailSendOptionsReadReceiptRequested.Checked = true;
                     dialog.BarButtonItemAddAttachmentSelectionNormal.PerformClick();
                     var worker = dialog.GetMailWorkerItem();
-                    dialog.BarButtonItemCreateNewMail.PerformClick();
+                    // A double click on a template (the list's caption: it makes the mail at once) adds it last.
+                    dialog.TreeListSignatures.FocusedNode = SignatureNode(dialog, templates[1]);
+                    typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(dialog.TreeListSignatures, new object[] { EventArgs.Empty });
                     return worker;
                 });
                 // The mail, shown for the user to write (the window the Outlook stand-in lists): the attachment,
