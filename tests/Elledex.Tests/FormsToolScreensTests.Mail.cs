@@ -46,19 +46,28 @@ namespace Elledex.Tests
             var templates = SignatureFiles();
             var offer = Path.Combine(_dir, "Angebot.pdf");
             File.WriteAllText(offer, "%PDF-1.4 Angebot");
+            var note = Path.Combine(_dir, "Notiz.txt");
+            File.WriteAllText(note, "Rückruf am Montag");
             try
             {
                 var activity = NewSavedActivity("Angebot Muster GmbH");
                 UiThread.Run(() =>
                 {
                     activity.AddDocumentToActivities(offer, false, "Angebot");
+                    activity.AddDocumentToActivities(note, false, "Notiz");
                     activity.AddDocumentToActivities(Path.Combine(_dir, "fehlt.docx"), false, "Entwurf");
                 });
                 var dialog = OpenMailDialog(activity);
+                // Only the entries whose file is there are listed; the one the user moves to shows in the preview.
+                var previewed = UiThread.Run(() =>
+                {
+                    Assert.Equal(new[] { offer, note }, Enumerable.Range(0, dialog.GridViewAttachments.RowCount).Select(i => ((ActivityEntry)dialog.GridViewAttachments.GetRow(i)).FilePath).OrderBy(p => p));
+                    dialog.GridViewAttachments.FocusedRowHandle = 1;
+                    return ((ActivityEntry)dialog.GridViewAttachments.GetRow(1)).FilePath;
+                });
+                UiThread.Until(() => dialog.PreviewControl1.Tag as string == previewed ? "" : null);
                 var item = UiThread.Run(() =>
                 {
-                    // Only the entries whose file is there are listed.
-                    Assert.Equal(new[] { offer }, Enumerable.Range(0, dialog.GridViewAttachments.RowCount).Select(i => ((ActivityEntry)dialog.GridViewAttachments.GetRow(i)).FilePath));
                     SignatureNode(dialog, templates[0]).Checked = true;
                     dialog.BarCheckItemMailSendOptionsReadReceiptRequested.Checked = true;
                     dialog.BarButtonItemAddAttachmentSelectionNormal.PerformClick();
@@ -68,13 +77,13 @@ namespace Elledex.Tests
                     typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(dialog.TreeListSignatures, new object[] { EventArgs.Empty });
                     return worker;
                 });
-                // The mail, shown for the user to write (the window the Outlook stand-in lists): the attachment,
+                // The mail, shown for the user to write (the window the Outlook stand-in lists): the attachments,
                 // both templates in their order, the read receipt.
                 var mail = UiThread.Until(() => new Outlook.Application().Inspectors.Cast<Outlook.Inspector>().Select(i => i.CurrentItem as Outlook.MailItem)
                     .LastOrDefault(m => m != null && m.HTMLBody.Contains("Erste.htm")));
                 UiThread.NoDialog();
                 Assert.True(UiThread.Run(() => dialog.IsDisposed));
-                Assert.Equal(new[] { "Angebot.pdf" }, mail.Attachments.Cast<Outlook.Attachment>().Select(a => a.FileName));
+                Assert.Equal(new[] { "Angebot.pdf", "Notiz.txt" }, mail.Attachments.Cast<Outlook.Attachment>().Select(a => a.FileName).OrderBy(n => n));
                 Assert.True(mail.HTMLBody.IndexOf("Erste.htm") < mail.HTMLBody.IndexOf("Zweite.htm"), mail.HTMLBody);
                 Assert.DoesNotContain("Dritte.htm", mail.HTMLBody);
                 Assert.True(mail.ReadReceiptRequested);
