@@ -109,7 +109,9 @@ namespace Elledex.Tests
             ContactForm missing = form;
             UiThread.Post(() => missing = ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
             Assert.Contains("gelöscht oder verschoben", UiThread.Until(() => UiThread.CloseDialogs().FirstOrDefault()));
-            Assert.Null(UiThread.Run(() => missing));
+            // ShowForm returns once the box is closed (a call handed to the interface thread may run while the box is open).
+            UiThread.Until(() => missing != form ? "returned" : null);
+            Assert.Null(missing);
         }
 
         [Fact]
