@@ -4,7 +4,6 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using DevExpress.Utils.Helpers;
-using DevExpress.XtraTreeList.Nodes;
 using Elledex.Core;
 using Elledex.Core.Items;
 
@@ -47,8 +46,6 @@ namespace Elledex.Forms
             BarButtonItemCreateNewMail.PerformClick();
         }
 
-        private static IEnumerable<TreeListNode> AllNodes(IEnumerable<TreeListNode> nodes) => nodes.SelectMany(n => new[] { n }.Concat(AllNodes(n.Nodes)));
-
         private string ExpandStatusPath => Path.Combine(FormSettingsExtensions.GetFormSettingsFolderPath(false), MailCreationFormSignaturesExpandStatus);
 
         /// <summary>Expands the signature folders that were expanded when the dialog last closed.</summary>
@@ -60,7 +57,7 @@ namespace Elledex.Forms
                     return;
                 var expanded = new List<string>();
                 SerializationExtension.LoadFromFile(ref expanded, ExpandStatusPath);
-                foreach (var node in AllNodes(TreeListSignatures.Nodes))
+                foreach (var node in TreeListSignatures.GetNodeList())
                     node.Expanded = expanded.Contains(Convert.ToString(node.GetValue("Path")));
             }
             catch (Exception ex)
@@ -73,7 +70,7 @@ namespace Elledex.Forms
         {
             try
             {
-                AllNodes(TreeListSignatures.Nodes).Where(n => n.Expanded).Select(n => Convert.ToString(n.GetValue("Path"))).ToList().SaveToFile(ExpandStatusPath);
+                TreeListSignatures.GetNodeList().Where(n => n.Expanded).Select(n => Convert.ToString(n.GetValue("Path"))).ToList().SaveToFile(ExpandStatusPath);
             }
             catch (Exception ex)
             {

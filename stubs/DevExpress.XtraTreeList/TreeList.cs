@@ -59,6 +59,8 @@ namespace DevExpress.XtraTreeList
         public void EndUnboundLoad() { tree.Nodes.Clear(); foreach (var n in Nodes) tree.Nodes.Add(n.CreateView()); tree.EndUpdate(); }
         public object GetDataRecordByNode(TreeListNode node) => node?.Record;
         public List<TreeListNode> GetAllCheckedNodes() => AllNodes(Nodes).Where(n => n.Checked).ToList();
+        /// <summary>Every node of the tree, children after their parent.</summary>
+        public List<TreeListNode> GetNodeList() => AllNodes(Nodes).ToList();
         public void ExpandAll() => tree.ExpandAll();
         public void CollapseAll() => tree.CollapseAll();
         public void BeginUpdate() => tree.BeginUpdate();
