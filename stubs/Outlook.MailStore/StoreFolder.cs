@@ -3,6 +3,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Text.RegularExpressions;
 
 namespace MailStore
 {
@@ -46,6 +47,26 @@ namespace MailStore
             File.WriteAllLines(Path.Combine(DirectoryPath, MetaFile), Meta.Select(kv => kv.Key + "=" + kv.Value));
 
         string Get(string key) => Meta.TryGetValue(key, out var v) ? v : null;
+
+        /// <summary>A property of the folder itself, by the key PropertyTags.KeyOf gives; kept in the ".folder" file
+        /// as "prop:Key=Type:Value" (Outlook and Redemption read the same file).</summary>
+        public object GetProperty(string key)
+        {
+            var line = Get("prop:" + key);
+            if (line == null) return null;
+            var i = line.IndexOf(':');
+            return StoreItem.Parse(line.Substring(0, i), Regex.Unescape(line.Substring(i + 1)));
+        }
+
+        /// <summary>Writes the folder's properties (null removes one) over the file as it is now (another session may have written it).</summary>
+        public void SetProperties(IDictionary<string, object> values)
+        {
+            meta = null;
+            foreach (var p in values)
+                if (p.Value == null) Meta.Remove("prop:" + p.Key);
+                else Meta["prop:" + p.Key] = StoreItem.TypeName(p.Value) + ":" + StoreItem.Text(p.Value).Replace("\\", "\\\\").Replace("\r", "\\r").Replace("\n", "\\n");
+            SaveMeta();
+        }
 
         public string EntryID => Get("EntryID");
         public string Name { get => Get("Name"); set { Meta["Name"] = value; SaveMeta(); } }

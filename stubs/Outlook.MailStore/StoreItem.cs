@@ -108,25 +108,36 @@ namespace MailStore
         {
             var e = new XElement(tag, new XAttribute("name", name), more);
             if (value == null) return e;
-            // A multi-valued binary property (e.g. a contact's certificates) is kept as "BytesList".
-            e.Add(new XAttribute("type", value is byte[] ? "Bytes" : value is object[] ? "BytesList" : Type.GetTypeCode(value.GetType()).ToString()));
-            e.Value = value is byte[] b ? Convert.ToBase64String(b)
-                : value is object[] list ? string.Join(" ", list.OfType<byte[]>().Select(Convert.ToBase64String))
-                : value is DateTime d ? d.ToString("o", CultureInfo.InvariantCulture)
-                : Convert.ToString(value, CultureInfo.InvariantCulture);
+            e.Add(new XAttribute("type", TypeName(value)));
+            e.Value = Text(value);
             return e;
         }
 
         static object ReadValue(XElement e)
         {
             var type = (string)e.Attribute("type");
-            if (type == null) return null;
-            if (type == "Bytes") return Convert.FromBase64String(e.Value);
-            if (type == "BytesList") return e.Value.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).Select(v => (object)Convert.FromBase64String(v)).ToArray();
-            if (type == "DateTime") return DateTime.Parse(e.Value, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
+            return type == null ? null : Parse(type, e.Value);
+        }
+
+        /// <summary>The type under which a value is kept (an item's file, a folder's file).
+        /// A multi-valued binary property (e.g. a contact's certificates) is kept as "BytesList".</summary>
+        internal static string TypeName(object value) =>
+            value is byte[] ? "Bytes" : value is object[] ? "BytesList" : Type.GetTypeCode(value.GetType()).ToString();
+
+        internal static string Text(object value) =>
+            value is byte[] b ? Convert.ToBase64String(b)
+                : value is object[] list ? string.Join(" ", list.OfType<byte[]>().Select(Convert.ToBase64String))
+                : value is DateTime d ? d.ToString("o", CultureInfo.InvariantCulture)
+                : Convert.ToString(value, CultureInfo.InvariantCulture);
+
+        internal static object Parse(string type, string text)
+        {
+            if (type == "Bytes") return Convert.FromBase64String(text);
+            if (type == "BytesList") return text.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).Select(v => (object)Convert.FromBase64String(v)).ToArray();
+            if (type == "DateTime") return DateTime.Parse(text, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
             var code = (TypeCode)Enum.Parse(typeof(TypeCode), type);
-            if (code == TypeCode.Object) return e.Value;
-            return Convert.ChangeType(e.Value, code, CultureInfo.InvariantCulture);
+            if (code == TypeCode.Object) return text;
+            return Convert.ChangeType(text, code, CultureInfo.InvariantCulture);
         }
 
         public static StoreItem Load(string file)

@@ -29,12 +29,13 @@ namespace Redemption
     {
         internal readonly RDOSession session;
         internal readonly StoreFolder folder;
+        /// <summary>Properties set since the last Save; Save writes them to the folder in the mail store.</summary>
         readonly Dictionary<string, object> props = new Dictionary<string, object>();
         internal RDOFolder(RDOSession session, StoreFolder folder) { this.session = session; this.folder = folder; }
 
         public object this[object propTag]
         {
-            get => props.TryGetValue(PropertyTags.KeyOf(propTag), out var v) ? v : null;
+            get => props.TryGetValue(PropertyTags.KeyOf(propTag), out var v) ? v : folder.GetProperty(PropertyTags.KeyOf(propTag));
             set => props[PropertyTags.KeyOf(propTag)] = value;
         }
         public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
@@ -55,7 +56,7 @@ namespace Redemption
         public RDOFolders Folders => new RDOFolders(session, folder);
         public RDOItems Items => new RDOItems(session, folder);
         public void Delete() => folder.Delete();
-        public void Save() { }
+        public void Save() { folder.SetProperties(props); props.Clear(); }
         public void MoveTo(RDOFolder destination) => folder.MoveTo(destination.folder);
         public override bool Equals(object obj) => obj is RDOFolder f && f.folder.Equals(folder);
         public override int GetHashCode() => folder.GetHashCode();

@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Windows.Forms;
 using Elledex.Core;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
@@ -26,6 +27,7 @@ namespace Elledex.Tests
         public void Dispose()
         {
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
+            Core.Common.MDB = null;
             Directory.Delete(_dir, true);
         }
 
@@ -39,16 +41,41 @@ namespace Elledex.Tests
             Assert.False(licence.Check(false));
         }
 
+        // The trial as 008 starts it: no licence name, master data with the user loaded.
+        private static LicenceInfo Trial()
+        {
+            Core.Common.OIConfig.LizenzName = "";
+            Core.Common.MDB = new MasterData();
+            Core.Common.MDB.Users.Add(new MasterData.User { Name = Core.Common.Benutzer });
+            return LicenceInfo.GetLicenceInfo();
+        }
+
+        [Fact]
+        public void TrialKeepsTheEndDateOfItsFirstStart()
+        {
+            // The first check stores now + 30 days on the inbox; a later check (a new session) reads that date back.
+            var first = Trial();
+            Assert.True(first.Check(false));
+            Assert.Equal(DateTime.Today.AddDays(30), first.LicenceDate.Value.Date);
+            var second = Trial();
+            Assert.True(second.Check(false));
+            Assert.Equal(first.LicenceDate, second.LicenceDate);
+        }
+
         [Fact]
         public void LicenceCheckRefusesAnExpiredTrial()
         {
-            // The trial's end date is kept on the inbox; one that has passed ends the trial.
-            var session = RDOExtension.CreateRDOSession(true);
-            var inbox = session.GetDefaultFolder(rdoDefaultFolders.olFolderInbox);
+            // An ended trial leaves its end date, now passed, on the inbox in the mail store.
+            var inbox = RDOExtension.CreateRDOSession(true).GetDefaultFolder(rdoDefaultFolders.olFolderInbox);
             inbox[RDOExtension.GetDASLProp("DS240678", TagTypes.TypeSysTime)] = DateTime.Today.AddDays(-1);
             inbox.Save();
-            Core.Common.OIConfig.LizenzName = "";
-            Assert.False(LicenceInfo.GetLicenceInfo().Check(false));
+            var licence = Trial();
+            bool? result = null;
+            UiThread.Post(() => result = licence.Check());
+            UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "MessageBoxForm"));
+            Assert.Equal(new[] { "Outlook Elledex: Der Lizenzcode von Outlook Elledex ist abgelaufen! Outlook Elledex wird beendet." }, UiThread.CloseDialogs());
+            Assert.False(UiThread.Run(() => result.Value));
+            Assert.Equal(DateTime.Today.AddDays(-1), licence.LicenceDate);
         }
 
         [Fact]
