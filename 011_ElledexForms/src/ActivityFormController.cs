@@ -79,11 +79,13 @@ namespace Elledex.Forms
             }
         }
 
-        /// <summary>Opens the activity and adds an empty info document to it.</summary>
+        /// <summary>Opens the activity and the info document dialog for it: the document made there joins the activity.</summary>
         public static ActivityForm ShowFormAndCreateInfoDokument(string entryID, string storeID)
         {
             ActivityForm form = ShowForm(entryID, storeID);
-            form?.ActivityItem.ActivityEntries.AddNewHistory(Common.Benutzer, "Info");
+            if (form != null)
+                using (var multiDoc = new MultiDocForm { ActivityForm = form })
+                    multiDoc.ShowDialog(form);
             return form;
         }
 

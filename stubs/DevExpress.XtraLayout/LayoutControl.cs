@@ -100,6 +100,11 @@ namespace DevExpress.XtraLayout
                 y += 22;
             }
             int indent = group != root && group.GroupBordersVisible ? 8 : 0;
+            // Controls that all stand in one row of the designer (the same top) stand side by side, each as wide as
+            // its designed share of the row, its caption above it.
+            var shown = group.Items.Where(i => i.Visibility != LayoutVisibility.Never && i.Visibility != LayoutVisibility.OnlyInCustomization).ToList();
+            if (shown.OfType<LayoutControlItem>().Count(i => i.Control != null) > 1 && shown.All(i => i.Location.Y == shown[0].Location.Y))
+                return PlaceRow(shown, new Rectangle(area.Left + indent, y, area.Width - indent, 0), used);
             foreach (var item in group.Items)
             {
                 bool visible = item.Visibility != LayoutVisibility.Never && item.Visibility != LayoutVisibility.OnlyInCustomization;
@@ -154,6 +159,33 @@ namespace DevExpress.XtraLayout
                 else if (item is EmptySpaceItem && visible) y += 4;
             }
             return y + 4;
+        }
+
+        int PlaceRow(List<BaseLayoutItem> items, Rectangle area, HashSet<Control> used)
+        {
+            double scale = (double)area.Width / Math.Max(1, items.Sum(i => i.Size.Width));
+            int x = area.Left, bottom = area.Top;
+            foreach (var item in items.OrderBy(i => i.Location.X))
+            {
+                int width = (int)(item.Size.Width * scale), top = area.Top;
+                if (item is LayoutControlItem ci && ci.Control != null)
+                {
+                    var control = ci.Control;
+                    control.Visible = true;
+                    if (control.Parent != this) Controls.Add(control);
+                    if (ci.TextVisible && ci.Text != "")
+                    {
+                        var label = Label(ci, ci.Text, false);
+                        label.SetBounds(x, top, width, 17);
+                        used.Add(label);
+                        top += 20;
+                    }
+                    control.SetBounds(x, top, Math.Max(20, width - 4), Math.Max(20, control.Height));
+                    bottom = Math.Max(bottom, control.Bottom);
+                }
+                x += width;
+            }
+            return bottom + 4;
         }
 
         static void Hide(LayoutControlGroup group)
