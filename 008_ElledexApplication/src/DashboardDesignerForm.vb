@@ -25,8 +25,9 @@ Public Class DashboardDesignerForm
         Try
             Me.Text = "Dashboard Designer - " & Path.GetFileName(DashboardFileName)
             Dim dashboard As New Dashboard
-            ' A missing or empty file opens an empty dashboard.
-            Dim xml = Common.ReadCryptedFile(DashboardFileName)
+            ' A file that isn't there (no public Views folder to copy the template into) opens the template
+            ' beside the program; an empty file opens an empty dashboard.
+            Dim xml = Common.ReadCryptedFile(If(File.Exists(DashboardFileName), DashboardFileName, Path.Combine(System.Windows.Forms.Application.StartupPath, "Dashboard.xml")))
             If xml.IsNotEmpty Then
                 dashboard.LoadFromXDocument(XDocument.Parse(Elledex.DashboardDataSources.DataSources.ReplaceDashboardDataSourcesDll(xml)))
             End If
@@ -41,7 +42,10 @@ Public Class DashboardDesignerForm
             If DashboardDesigner1.IsDashboardModified Then
                 Select Case ControlExtension.ShowMsgBox("Sollen die Änderungen am Dashboard gespeichert werden?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case DialogResult.Yes
+                        Directory.CreateDirectory(Path.GetDirectoryName(DashboardFileName))
                         Common.WriteCryptedFile(DashboardDesigner1.Dashboard.SaveToXDocument().ToString(), DashboardFileName)
+                        ' The user's local copy, which the main window reloads when the designer closes.
+                        File.Copy(DashboardFileName, Path.Combine(Common.LocalWorkingPath, "Views", Path.GetFileName(DashboardFileName)), True)
                     Case DialogResult.Cancel
                         e.Cancel = True
                 End Select

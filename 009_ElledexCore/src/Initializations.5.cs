@@ -203,6 +203,12 @@ namespace Elledex.Core
                             // name.
                             if (isNew && fi.Name.ToLower().Contains("userproperties.xml")) isNew = false;
                         }
+                        // The public views (the dashboards the administrator designs) come along
+                        // into the local Views folder, from which the dashboards are loaded.
+                        var publicViews = new DirectoryInfo(Common.PublicViewsPath);
+                        if (publicViews.Exists)
+                            foreach (var fi in publicViews.GetFiles("*.xml"))
+                                CopyFile(fi.FullName, Path.Combine(Common.LocalWorkingPath, "Views", fi.Name));
                         //Rename to local config
                         var localConfigFileName = Path.GetFileName(Common.LocalConfigPath);
                         var oiConfFileName = Path.GetFileName(OIConfigPath);

@@ -1,7 +1,8 @@
 // Stand-in for DevExpress Dashboard (a business-intelligence engine and its WinForms viewer): a plain
 // stand-in. A dashboard keeps its data sources, items (each with its dimensions and measures) and
 // parameters as read from the dashboard XML (elements DataSources/*, Items/*, Parameters/Parameter); the
-// viewer shows the items' names and the rows each item's data source holds; nothing is charted.
+// viewer shows the items' names and the rows each item's data source holds (an XPO source reads its entity's
+// objects from the XPO store on each load); nothing is charted.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -50,6 +51,12 @@ namespace DevExpress.DashboardCommon
         public DataProcessingMode DataProcessingMode { get; set; }
         public DevExpress.Xpo.XPObjectSourcePropertiesCollection Properties { get; } = new DevExpress.Xpo.XPObjectSourcePropertiesCollection();
         public void SetEntityType(Type type) => EntityType = DevExpress.Xpo.Metadata.XPClassInfo.Get(type);
+
+        /// <summary>Reads the entity's objects anew, through a session on XPO's default data layer.</summary>
+        public void Fill()
+        {
+            if (EntityType != null) Data = new DevExpress.Xpo.XPCollection(new DevExpress.Xpo.Session(), EntityType.ClassType);
+        }
     }
 
     public class DashboardSqlDataSource : DashboardDataSourceBase { }
@@ -171,6 +178,7 @@ namespace DevExpress.DashboardWin
             items.Items.Clear();
             if (dashboard == null) return;
             if (dashboard.Title != "") items.Items.Add(dashboard.Title);
+            foreach (var source in dashboard.DataSources.OfType<DashboardXpoDataSource>()) source.Fill();
             foreach (var i in dashboard.Items)
             {
                 var rows = (i as DataDashboardItem)?.DataSource is DashboardDataSourceBase b && b.Data != null ? ListBindingHelper.GetList(b.Data) as System.Collections.ICollection : null;
