@@ -296,7 +296,7 @@ namespace DevExpress.XtraBars
             {
                 if (Equals(editValue, value)) return;
                 editValue = value;
-                foreach (var v in Views.OfType<ToolStripControlHost>()) if (v.Control is DevExpress.XtraEditors.BaseEdit e && !Equals(e.EditValue, value)) e.EditValue = value;
+                foreach (var v in Views.OfType<ToolStripControlHost>()) if (v.Control is DevExpress.XtraEditors.BaseEdit e) Show(e);
                 EditValueChanged?.Invoke(this, EventArgs.Empty);
             }
         }
@@ -306,12 +306,31 @@ namespace DevExpress.XtraBars
             DevExpress.XtraEditors.BaseEdit editor;
             try { editor = Edit?.CreateEditor() ?? new DevExpress.XtraEditors.TextEdit(); } catch { editor = new DevExpress.XtraEditors.TextEdit(); }
             editor.Width = EditWidth;
-            editor.EditValue = editValue;
+            Show(editor);
             editor.EditValueChanged += (s, e) => EditValue = editor.EditValue;
             editor.Enter += (s, e) => ShowingEditor?.Invoke(this, new ItemCancelEventArgs(this, link));
             var host = new ToolStripControlHost(editor) { Tag = this, AutoSize = false, Width = EditWidth + 4, Height = 24 };
             Attach(host);
             return host;
+        }
+
+        /// <summary>
+        /// The item's value shown in its editor: the editor raises no EditValueChanged for it (its repository item's
+        /// handlers hear only the user's edits, as an in-place editor's do).
+        /// </summary>
+        void Show(DevExpress.XtraEditors.BaseEdit editor)
+        {
+            if (Equals(editor.EditValue, editValue)) return;
+            editor.Properties.LockEvents();
+            try { editor.EditValue = editValue; } finally { editor.Properties.UnLockEvents(); }
+        }
+
+        /// <summary>The caption, which stands left of the editor in a bar or ribbon group.</summary>
+        internal ToolStripItem CreateCaptionView()
+        {
+            var label = new ToolStripLabel(Caption) { Tag = this };
+            Attach(label);
+            return label;
         }
 
         protected internal override void UpdateView(ToolStripItem view) { view.Enabled = Enabled; view.Available = Visibility != BarItemVisibility.Never; }
@@ -381,6 +400,7 @@ namespace DevExpress.XtraBars
             foreach (var l in links.Where(l => l.Visible))
             {
                 if (l.BeginGroup && target.Count > 0) target.Add(new ToolStripSeparator());
+                if (!inMenu && l.Item is BarEditItem edit && edit.Caption != "") target.Add(edit.CreateCaptionView());
                 var view = l.Item.CreateView(l, inMenu);
                 if (!inMenu && l.Item.Alignment == BarItemLinkAlignment.Right) view.Alignment = ToolStripItemAlignment.Right;
                 target.Add(view);

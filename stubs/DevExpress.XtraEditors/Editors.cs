@@ -458,6 +458,19 @@ namespace DevExpress.XtraEditors
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemSpinEdit();
         public new RepositoryItemSpinEdit Properties => (RepositoryItemSpinEdit)base.Properties;
         public decimal Value { get => Convert.ToDecimal(EditValue ?? 0m); set => EditValue = value; }
+
+        /// <summary>Leaving the editor, or Enter, puts the number within the limits and shows it as kept.</summary>
+        public SpinEdit()
+        {
+            Inner.LostFocus += (s, e) => Validate();
+            Inner.KeyDown += (s, e) => { if (e.KeyCode == Keys.Enter) Validate(); };
+        }
+
+        void Validate()
+        {
+            EditValue = Properties.Validate(EditValue);
+            ShowValue();
+        }
     }
 
     /// <summary>An editor whose drop-down shows a PopupContainerControl.</summary>

@@ -236,7 +236,21 @@ namespace DevExpress.XtraEditors.Repository
         public decimal MaxValue { get; set; }
         public decimal Increment { get; set; } = 1;
         public bool IsFloatValue { get; set; } = true;
-        public override object ParseEditValue(string text) => decimal.TryParse(text, out var d) ? (object)d : null;
+
+        bool HasLimits => MinValue != 0 || MaxValue != 0;
+
+        /// <summary>
+        /// The typed number, whole unless IsFloatValue, at most MaxValue (both limits 0: none); one below MinValue may
+        /// still grow by the next digit: the editor raises it when left (Validate).
+        /// </summary>
+        public override object ParseEditValue(string text)
+        {
+            if (!decimal.TryParse(text, out var d)) return null;
+            if (!IsFloatValue) d = decimal.Round(d);
+            return HasLimits ? Math.Min(d, MaxValue) : d;
+        }
+
+        internal object Validate(object value) => HasLimits && value != null && Convert.ToDecimal(value) < MinValue ? MinValue : value;
     }
 
     public class RepositoryItemPopupContainerEdit : RepositoryItemPopupBase
