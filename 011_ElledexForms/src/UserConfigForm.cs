@@ -3,7 +3,10 @@ using Elledex.Core.Configuration;
 
 namespace Elledex.Forms
 {
-    /// <summary>The user's own settings (UserConfig) in PropertyGridForm's property grid, saved when the form closes.</summary>
+    /// <summary>
+    /// The user's own settings in PropertyGridForm's property grid: the program's user configuration
+    /// (Common.OIConfigUser, which the main window saves too), saved when the form closes.
+    /// </summary>
     public class UserConfigForm : PropertyGridForm
     {
         private readonly UserConfig userConfig;
@@ -11,7 +14,7 @@ namespace Elledex.Forms
         public UserConfigForm()
         {
             Text = "Benutzer Konfiguration";
-            userConfig = UserConfig.Load(Common.LocalUserConfigPath);
+            userConfig = Common.OIConfigUser ?? UserConfig.Load(Common.LocalUserConfigPath);
             PropertyGridControl1.SelectedObject = userConfig;
             FormClosed += (sender, e) => userConfig.Save();
         }
