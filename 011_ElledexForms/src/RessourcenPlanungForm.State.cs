@@ -45,8 +45,15 @@ public partial class RessourcenPlanungForm
         throttlePreview.Result += throttlePreview_Result;
         LoadPreSettings();
         LoadEvents();
+        // The calendars' appointments: the table is filled now unless the start (time module) or the
+        // appointments view did so; each fill that ends is shown.
+        if (Common.TblAppointments.Rows.Count == 0)
+            Common.LoadTblAppointments();
+        Common.AppointmentsTableComplete += TblChanged;
         LoadAppointments();
     }
+
+    private void TblChanged(object sender, EventArgs e) => this.RunInUIThread(() => LoadAppointments());
 
     private void RessourcenPlanungForm_FormClosing(object sender, FormClosingEventArgs e)
     {
@@ -56,6 +63,7 @@ public partial class RessourcenPlanungForm
 
     private void RessourcenPlanungForm_FormClosed(object sender, FormClosedEventArgs e)
     {
+        Common.AppointmentsTableComplete -= TblChanged;
         throttlePreview.Dispose();
         dispColl.Dispose();
         if (ReferenceEquals(instance, this))

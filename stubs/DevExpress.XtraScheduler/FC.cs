@@ -3,7 +3,9 @@ namespace DevExpress.XtraScheduler
 {
     public partial class Resource
     {
-        public bool Visible { get; set; } = true;
+        bool visible = true;
+        internal ResourceStorage Owner { get; set; }
+        public bool Visible { get => visible; set { if (visible == value) return; visible = value; Owner?.OnChanged(); } }
     }
 }
 

@@ -96,8 +96,11 @@ namespace DevExpress.XtraScheduler
         public ResourceMappingInfo Mappings { get; } = new ResourceMappingInfo();
         public List<Resource> Items { get; } = new List<Resource>();
         public object DataSource { get; set; }
-        public Resource Add(object id, string caption) { var r = new Resource(id, caption); Items.Add(r); return r; }
-        public void Clear() => Items.Clear();
+        public Resource Add(object id, string caption) { var r = new Resource(id, caption) { Owner = this }; Items.Add(r); Changed?.Invoke(this, EventArgs.Empty); return r; }
+        public void Clear() { Items.Clear(); Changed?.Invoke(this, EventArgs.Empty); }
+        /// <summary>A resource was added or removed or shown or hidden (the resource lists follow).</summary>
+        internal event EventHandler Changed;
+        internal void OnChanged() => Changed?.Invoke(this, EventArgs.Empty);
     }
 
     /// <summary>A label: colour and caption of appointments that carry its id.</summary>

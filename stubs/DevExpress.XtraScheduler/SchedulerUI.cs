@@ -114,19 +114,75 @@ namespace DevExpress.XtraScheduler.UI
         public RepositoryItemDayOfWeek() { Items.AddEnum(typeof(DayOfWeek)); }
     }
 
-    /// <summary>A combo box of the scheduler's resources.</summary>
+    /// <summary>A combo box of the scheduler's resources (as they are added): picking one shows only it, "(Alle)" all.</summary>
     public class ResourcesComboBoxControl : ComboBoxEdit
     {
+        const string All = "(Alle)";
+        ResourceStorage resources;
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemResourcesComboBox();
         public new RepositoryItemResourcesComboBox Properties => (RepositoryItemResourcesComboBox)base.Properties;
         public SchedulerControl SchedulerControl { get => Properties.SchedulerControl; set => Properties.SchedulerControl = value; }
+
+        public ResourcesComboBoxControl()
+        {
+            EditValueChanged += (s, e) =>
+            {
+                var picked = Convert.ToString(EditValue);
+                if (resources != null && Properties.Items.Contains(picked))
+                    foreach (var r in resources.Items) r.Visible = picked == All || r.Caption == picked;
+            };
+        }
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (resources != null || (resources = SchedulerControl?.DataStorage?.Resources) == null) return;
+            resources.Changed += Fill;
+            Fill(this, e);
+        }
+
+        void Fill(object sender, EventArgs e)
+        {
+            var items = new[] { All }.Concat(resources.Items.Select(r => r.Caption)).ToList();
+            if (!items.SequenceEqual(Properties.Items.Cast<object>().Select(Convert.ToString))) { Properties.Items.Clear(); Properties.Items.AddRange(items.ToArray()); }
+        }
     }
 
-    /// <summary>A checked list of the scheduler's resources.</summary>
+    /// <summary>A checked list of the scheduler's resources, as they are added; a tick shows a resource, no tick hides it.</summary>
     public class ResourcesCheckedListBoxControl : CheckedListBox, ISupportInitialize
     {
+        ResourceStorage resources;
+        bool filling;
+        public ResourcesCheckedListBoxControl()
+        {
+            ItemCheck += (s, e) =>
+            {
+                if (filling || resources == null) return;
+                filling = true;
+                try { resources.Items[e.Index].Visible = e.NewValue == CheckState.Checked; }
+                finally { filling = false; }
+            };
+        }
         public SchedulerControl SchedulerControl { get; set; }
         public void BeginInit() { }
-        public void EndInit() { Items.Clear(); foreach (var r in SchedulerControl?.DataStorage?.Resources.Items ?? new List<Resource>()) Items.Add(r.Caption, true); }
+        public void EndInit()
+        {
+            if (resources != null) resources.Changed -= Fill;
+            resources = SchedulerControl?.DataStorage?.Resources;
+            if (resources != null) resources.Changed += Fill;
+            Fill(this, EventArgs.Empty);
+        }
+
+        void Fill(object sender, EventArgs e)
+        {
+            if (filling) return;
+            filling = true;
+            try
+            {
+                Items.Clear();
+                foreach (var r in resources?.Items ?? new List<Resource>()) Items.Add(r.Caption, r.Visible);
+            }
+            finally { filling = false; }
+        }
     }
 }
