@@ -91,8 +91,8 @@ namespace Elledex.Tests
             Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
         }
 
-        /// <summary>An appointment in the configured calendar, loaded as 008 loads them at its start.</summary>
-        private RDOAppointmentItem LoadedAppointment()
+        /// <summary>An appointment in the configured calendar.</summary>
+        private RDOAppointmentItem CalendarAppointment()
         {
             var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
             Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = 1 };
@@ -101,6 +101,13 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(9);
             appointment.End = DateTime.Today.AddHours(11);
             appointment.Save();
+            return appointment;
+        }
+
+        /// <summary>An appointment in the configured calendar, loaded as 008 loads them at its start (with the time module).</summary>
+        private RDOAppointmentItem LoadedAppointment()
+        {
+            var appointment = CalendarAppointment();
             var filled = new ManualResetEventSlim();
             EventHandler onFilled = (s, e) => filled.Set();
             Core.Common.AppointmentsTableComplete += onFilled;
@@ -332,14 +339,37 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void ResourcePlanningShowsTheCalendarsAppointments()
+        public void ResourcePlanningShowsTheCalendarsAppointmentsAndItsResources()
         {
-            LoadedAppointment();
+            // Opened before anything filled the appointments table (a start without the time module).
+            CalendarAppointment();
+            Core.Common.MDB.Users.Add(new MasterData.User { Name = Core.Common.Benutzer, EMail = "planer@example.invalid" });
             UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
             var form = UiThread.Open<RessourcenPlanungForm>();
             var shown = UiThread.Until(() => form.SchedulerDataStorage1.Appointments.Items.FirstOrDefault(a => a.Subject == "Montage Muster GmbH"));
             Assert.Equal(DateTime.Today.AddHours(9), shown.Start);
+            // The resources the planning adds: the user's shown, the unknown one's hidden.
+            var list = Private<DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl>(form, "_ResourcesCheckedListBoxControl1");
+            UiThread.Run(() => Assert.Equal(new[] { Core.Common.Benutzer + ":True", "_Unbekannt:False" },
+                Enumerable.Range(0, list.Items.Count).Select(i => list.Items[i] + ":" + list.GetItemChecked(i))));
             UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void UserConfigurationEditsTheProgramsUserConfiguration()
+        {
+            Core.Common.OIConfigUser.ContactSyncTimeIntervalMin = 60;
+            UiThread.Post(() => FormConnector.GetInstance().ShowUserConfig());
+            var form = UiThread.Open<UserConfigForm>();
+            UiThread.Run(() =>
+            {
+                ((UserConfig)form.PropertyGridControl1.SelectedObject).ContactSyncTimeIntervalMin = 45;
+                form.Close();
+            });
+            UiThread.NoDialog();
+            // The main window saves the program's configuration later: it holds the edit.
+            Assert.Equal(45, Core.Common.OIConfigUser.ContactSyncTimeIntervalMin);
+            Assert.Equal(45, UserConfig.Load(Core.Common.LocalUserConfigPath).ContactSyncTimeIntervalMin);
         }
 
         [Fact]

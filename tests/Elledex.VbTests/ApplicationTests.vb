@@ -110,6 +110,65 @@ Public Class ApplicationTests
                        End Sub)
     End Sub
 
+    ' Job: a dashboard the administrator puts into the public Views folder (beside the configuration) reaches the
+    ' user's local Views at the start, and the main window's viewer shows it with the number of contacts its data
+    ' source reads from the index.
+    <Fact>
+    Public Sub PublicDashboard_ReachesTheUser_AndShowsTheIndexedContacts()
+        WithConfigPath(Sub()
+                           Dim configPath = NewWizardConfig()
+                           Dim views = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(configPath), "Views")).FullName
+                           File.WriteAllText(Path.Combine(views, "Dashboard - Vertrieb.xml"),
+                                             "<Dashboard><Title Text=""Vertrieb"" /><DataSources><ObjectDataSource ComponentName=""dsContacts"" />" &
+                                             "</DataSources><Items><Grid ComponentName=""gridKunden"" Name=""Kunden"" DataSource=""dsContacts"" /></Items></Dashboard>")
+                           File.Delete(Path.Combine(Core.Common.GetLocalPath("Views"), "Dashboard - Vertrieb.xml"))
+                           Call New Initializations().Start()
+                           DevExpress.Xpo.XpoDefault.DataLayer = New DevExpress.Xpo.SimpleDataLayer(New DevExpress.Xpo.DB.InMemoryDataStore())
+                           Try
+                               Using unitOfWork As New DevExpress.Xpo.UnitOfWork()
+                                   For Each name In {"Berg GmbH", "Dorn AG"}
+                                       Dim contact As New Core.Items.XPOContact(unitOfWork) With {.CompanyName = name}
+                                   Next
+                                   unitOfWork.CommitChanges()
+                               End Using
+                               Using viewer As New Global.Elledex.Forms.DashboardViewerControl()
+                                   Global.Elledex.Application.DashboardViewerExtensions.LoadDashboardEx(viewer, "Dashboard - Vertrieb.xml")
+                                   Assert.Equal({"Vertrieb", "Kunden (2)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                               End Using
+                           Finally
+                               DevExpress.Xpo.XpoDefault.DataLayer = Nothing
+                           End Try
+                       End Sub)
+    End Sub
+
+    ' Job: the options the user chose (start options, logo, font size) stay as they are when the main window binds
+    ' its option items to them at its load; an option the user then ticks is saved with the others.
+    <Fact>
+    Public Sub MainWindowLoad_KeepsTheUsersOptions_AndSavesTheOneTicked()
+        WithConfigPath(Sub()
+                           NewWizardConfig()
+                           Call New Initializations().Start()
+                           Dim options As New UserConfig With {.NoLogo = True, .ShowContactsAtStart = True, .FontSize = 12}
+                           Core.Common.OIConfigUser = options
+                           Core.Common.IsAppInitialized = True
+                           Try
+                               Using form As New Global.Elledex.Application.MainForm()
+                                   Dim item = Function(name As String) form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+                                   DialogsShownDuring(Sub() form.GetType().GetMethod("RibbonForm1_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {form, EventArgs.Empty}))
+                                   Assert.True(CType(item("BarCheckItemOptionsShowContacts"), DevExpress.XtraBars.BarCheckItem).Checked)
+                                   Assert.True(options.NoLogo AndAlso options.ShowContactsAtStart)
+                                   Assert.Equal(12.0F, options.FontSize)
+                                   CType(item("BarCheckItemOptionsShowWV"), DevExpress.XtraBars.BarCheckItem).PerformClick()
+                               End Using
+                           Finally
+                               Core.Common.IsAppInitialized = False
+                           End Try
+                           Dim saved = UserConfig.Load(Core.Common.LocalUserConfigPath)
+                           Assert.True(saved.WVShowStart AndAlso saved.NoLogo AndAlso saved.ShowContactsAtStart)
+                           Assert.Equal(12.0F, saved.FontSize)
+                       End Sub)
+    End Sub
+
     ' The error log that the start and every job write to: a day folder in the local "log" folder (not a folder
     ' named after the error text), which the support mail's zip takes along.
     <Fact>
