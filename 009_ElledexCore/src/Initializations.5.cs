@@ -205,7 +205,7 @@ namespace Elledex.Core
                         }
                         // The public views (the dashboards the administrator designs) come along
                         // into the local Views folder, from which the dashboards are loaded.
-                        var publicViews = new DirectoryInfo(Common.PublicViewsPath);
+                        var publicViews = new DirectoryInfo(Path.Combine(configDir.FullName, "Views"));
                         if (publicViews.Exists)
                             foreach (var fi in publicViews.GetFiles("*.xml"))
                                 CopyFile(fi.FullName, Path.Combine(Common.LocalWorkingPath, "Views", fi.Name));
