@@ -258,6 +258,7 @@ public partial class PreviewControl : XtraUserControl
             if (row is null) return;
             TimerControl1.TimerInfos = row;
             TextEditAppointmentSubject.Text = row.Subject;
+            TimerControl1.Activate();
         }
         catch (Exception ex)
         {

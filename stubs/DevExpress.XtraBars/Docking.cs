@@ -222,6 +222,15 @@ namespace DevExpress.XtraBars.Docking
     {
         public AutoHideContainer() { Size = Size.Empty; }
         public new System.Windows.Forms.DockStyle Dock { get => base.Dock; set => base.Dock = value; }
+
+        /// <summary>As wide (at a side) or as high (at the top or bottom) as its panels, so each shows its caption or, expanded, its contents.</summary>
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            var panels = Controls.Cast<Control>().Where(c => c.Visible).ToList();
+            if (Dock == System.Windows.Forms.DockStyle.Left || Dock == System.Windows.Forms.DockStyle.Right) Width = panels.Sum(c => c.Width);
+            else if (Dock == System.Windows.Forms.DockStyle.Top || Dock == System.Windows.Forms.DockStyle.Bottom) Height = panels.Sum(c => c.Height);
+            base.OnLayout(e);
+        }
     }
 
     /// <summary>A button in a dock panel's caption; a click raises Click.</summary>

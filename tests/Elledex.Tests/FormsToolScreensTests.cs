@@ -115,19 +115,25 @@ namespace Elledex.Tests
         public void TimeRecordedInThePreviewIsSavedToTheAppointment()
         {
             var appointment = LoadedAppointment();
+            // As the appointments view and the resource planning show the chosen appointment in their preview.
             var preview = UiThread.Run(() =>
             {
-                var control = new PreviewControl();
-                new Form { Controls = { control } }.Show();
+                var control = new PreviewControl { Dock = DockStyle.Fill };
+                new Form { Controls = { control }, Height = 900 }.Show();
                 control.LoadFromAppointment(appointment.EntryID);
                 return control;
             });
+            var save = Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment");
             UiThread.Run(() =>
             {
+                // The time pane is ready for input, its "Speichern" in view; showing the appointment changed nothing.
                 Assert.Equal("Montage Muster GmbH", preview.TextEditAppointmentSubject.Text);
-                preview.TimerControl1.TerminTextMemoEdit.EditValue = "Gerüst aufgebaut";
-                preview.TimerControl1.TerminTextMemoEdit.DataBindings[0].WriteValue();
-                Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment").PerformClick();
+                Assert.True(preview.TimerControl1.Enabled);
+                Assert.True(save.Visible && save.Text == "Speichern" && preview.LayoutControlAppointment.ClientRectangle.Contains(save.Bounds));
+                Assert.Null(((IRDOUserProperties)((RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID)).UserProperties).Find("TerminText"));
+                // The user types into the description and presses "Speichern".
+                preview.TimerControl1.TerminTextMemoEdit.MaskBox.Text = "Gerüst aufgebaut";
+                save.PerformClick();
             });
             UiThread.NoDialog();
             var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
