@@ -114,7 +114,7 @@ namespace Elledex.Forms
             GridFormatRule1.Name = "Format0";
             FormatConditionRuleValue1.Appearance.BackColor = System.Drawing.Color.Silver;
             FormatConditionRuleValue1.Appearance.Options.UseBackColor = true;
-            FormatConditionRuleValue1.Condition = FormatCondition.Expression;
+            FormatConditionRuleValue1.Condition = DevExpress.XtraEditors.FormatCondition.Expression;
             FormatConditionRuleValue1.Expression = "[ReadOnlyInt]";
             GridFormatRule1.Rule = FormatConditionRuleValue1;
             GridViewMain.FormatRules.Add(GridFormatRule1);

@@ -38,11 +38,11 @@ namespace Elledex.Forms
             {
                 // Rules are edited on the main grid only; the three task grids reload them only
                 // when the editor returns true.
-                if (GridViewMain.ShowFormatRulesEditor(this))
+                if (GridViewMain.ShowFormatConditionsEditor(this))
                 {
-                    TaskViewAp.GridView.LoadFormatRules();
-                    TaskViewCompany.GridView.LoadFormatRules();
-                    TaskViewFolge.GridView.LoadFormatRules();
+                    TaskViewAp.GridView.LoadFormatConditions();
+                    TaskViewCompany.GridView.LoadFormatConditions();
+                    TaskViewFolge.GridView.LoadFormatConditions();
                 }
             }
             catch (Exception ex)

@@ -4,7 +4,6 @@ using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
-using System.Xml.Linq;
 using DevExpress.XtraBars;
 using DevExpress.XtraBars.Docking;
 using DevExpress.XtraBars.Ribbon;
@@ -15,87 +14,13 @@ using Elledex.Core;
 namespace Elledex.Forms
 {
     /// <summary>
-    /// The helpers the views call on their grids, ribbon, dock panels and view list: the grids' format rules
-    /// (kept for all lists in Views\FormatRules.xml under the local working path, edited in a plain table),
-    /// the API grid's search, and the dock panels' start state.
+    /// The helpers the views call on their grids, ribbon, dock panels and view list: the grids' shared format
+    /// conditions, the API grid's search, and the dock panels' start state.
     /// </summary>
     public static class ViewsFormExtensions
     {
-        static string FormatRulesPath => Path.Combine(Common.LocalWorkingPath, "Views", "FormatRules.xml");
-
-        /// <summary>One kept rule: rows (or the column's cells) where the expression holds get the colours.</summary>
-        public class FormatRuleRow
-        {
-            public string Name { get; set; } = "";
-            public string Column { get; set; } = "";
-            public string Expression { get; set; } = "";
-            public bool ApplyToRow { get; set; } = true;
-            public Color BackColor { get; set; } = Color.Empty;
-            public Color ForeColor { get; set; } = Color.Empty;
-        }
-
-        public static List<FormatRuleRow> ReadFormatRules()
-        {
-            if (!File.Exists(FormatRulesPath)) return new List<FormatRuleRow>();
-            return XDocument.Load(FormatRulesPath).Root.Elements("Rule").Select(e => new FormatRuleRow
-            {
-                Name = (string)e.Attribute("Name") ?? "",
-                Column = (string)e.Attribute("Column") ?? "",
-                Expression = (string)e.Attribute("Expression") ?? "",
-                ApplyToRow = (bool?)e.Attribute("ApplyToRow") ?? true,
-                BackColor = ColorFromText((string)e.Attribute("BackColor")),
-                ForeColor = ColorFromText((string)e.Attribute("ForeColor")),
-            }).ToList();
-        }
-
-        public static void WriteFormatRules(IEnumerable<FormatRuleRow> rules)
-        {
-            Directory.CreateDirectory(Path.GetDirectoryName(FormatRulesPath));
-            new XDocument(new XElement("FormatRules", rules.Where(r => !string.IsNullOrWhiteSpace(r.Expression)).Select(r => new XElement("Rule",
-                new XAttribute("Name", r.Name ?? ""), new XAttribute("Column", r.Column ?? ""), new XAttribute("Expression", r.Expression),
-                new XAttribute("ApplyToRow", r.ApplyToRow), new XAttribute("BackColor", ColorTranslator.ToHtml(r.BackColor)),
-                new XAttribute("ForeColor", ColorTranslator.ToHtml(r.ForeColor)))))).Save(FormatRulesPath);
-        }
-
-        static Color ColorFromText(string text) => string.IsNullOrEmpty(text) ? Color.Empty : ColorTranslator.FromHtml(text);
-
-        /// <summary>Puts the kept format rules on the grid (those of its columns, and the row rules).</summary>
-        public static void LoadFormatRules(this GridView view)
-        {
-            if (view == null) return;
-            view.FormatRules.RemoveAll(r => r.Name.StartsWith("Elledex:"));
-            foreach (var rule in ReadFormatRules())
-            {
-                var column = view.Columns.ColumnByFieldName(rule.Column);
-                if (!rule.ApplyToRow && column == null) continue;
-                var expression = new DevExpress.XtraEditors.FormatConditionRuleExpression { Expression = rule.Expression };
-                if (!rule.BackColor.IsEmpty) { expression.Appearance.BackColor = rule.BackColor; expression.Appearance.Options.UseBackColor = true; }
-                if (!rule.ForeColor.IsEmpty) { expression.Appearance.ForeColor = rule.ForeColor; expression.Appearance.Options.UseForeColor = true; }
-                view.FormatRules.Add(new DevExpress.XtraGrid.GridFormatRule { Name = "Elledex:" + rule.Name, Column = column, ApplyToRow = rule.ApplyToRow, Expression = rule.Expression, Rule = expression });
-            }
-            view.GridControl?.Refresh();
-        }
-
-        /// <summary>Edits the kept format rules in a table; true when they were saved (and loaded on this grid).</summary>
-        public static bool ShowFormatRulesEditor(this GridView view, IWin32Window owner)
-        {
-            var rules = new System.ComponentModel.BindingList<FormatRuleRow>(ReadFormatRules());
-            using var form = new Form { Text = "Formatierungsregeln", Width = 800, Height = 400, StartPosition = FormStartPosition.CenterParent };
-            var grid = new DataGridView { Dock = DockStyle.Fill, DataSource = rules, AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill };
-            var buttons = new FlowLayoutPanel { Dock = DockStyle.Bottom, FlowDirection = FlowDirection.RightToLeft, Height = 36 };
-            var cancel = new Button { Text = "Abbrechen", DialogResult = DialogResult.Cancel };
-            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK };
-            buttons.Controls.AddRange(new Control[] { cancel, ok });
-            form.Controls.Add(grid);
-            form.Controls.Add(buttons);
-            form.AcceptButton = ok;
-            form.CancelButton = cancel;
-            if (form.ShowDialog(owner) != DialogResult.OK) return false;
-            grid.EndEdit();
-            WriteFormatRules(rules);
-            view.LoadFormatRules();
-            return true;
-        }
+        /// <summary>The name the lists use for loading the shared format conditions (FormatConditionExtensions).</summary>
+        public static void LoadFormatRules(this GridView view) => view?.LoadFormatConditions();
 
         /// <summary>The search mask with the member's name added (members separated by ';').</summary>
         public static string WithAppendedMask(this string mask, DevExpress.Xpo.Metadata.XPMemberInfo member) =>

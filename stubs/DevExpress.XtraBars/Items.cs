@@ -560,11 +560,19 @@ namespace DevExpress.XtraBars
         public void BeginInit() { }
         public void EndInit() { }
 
+        /// <summary>The links the designer keeps in LinksPersistInfo join the menu's links.</summary>
+        void TakePersistedLinks()
+        {
+            foreach (var info in LinksPersistInfo) ItemLinks.Add(info.Item, info.BeginGroup);
+            LinksPersistInfo.Clear();
+        }
+
         /// <summary>Fills Windows Forms menu items with this menu's links, after BeforePopup.</summary>
         internal void Fill(ToolStripItemCollection target)
         {
             var e = new CancelEventArgs();
             BeforePopup?.Invoke(this, e);
+            TakePersistedLinks();
             target.Clear();
             ItemLinks.Fill(target, true);
             Popup?.Invoke(this, EventArgs.Empty);
@@ -575,6 +583,7 @@ namespace DevExpress.XtraBars
             var e = new CancelEventArgs();
             BeforePopup?.Invoke(this, e);
             if (e.Cancel) return;
+            TakePersistedLinks();
             menu = new ContextMenuStrip();
             ItemLinks.Fill(menu.Items, true);
             menu.Closed += (s, a) => CloseUp?.Invoke(this, EventArgs.Empty);

@@ -618,7 +618,8 @@ namespace DevExpress.XtraEditors
         protected override void OnClick(EventArgs e)
         {
             base.OnClick(e);
-            if (ActAsDropDown && DropDownControl != null) ShowDropDown();
+            // With its arrow hidden the whole button opens the drop-down.
+            if ((ActAsDropDown || DropDownArrowStyle == DropDownArrowStyle.Hide) && DropDownControl != null) ShowDropDown();
         }
         public void ShowDropDown()
         {

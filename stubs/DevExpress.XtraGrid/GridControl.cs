@@ -240,11 +240,13 @@ namespace DevExpress.XtraGrid.Views.Base
         /// <summary>The layout: each column's field name, caption, visibility, position and width, as XML.</summary>
         public override void SaveLayoutToStream(Stream stream, OptionsLayoutBase options = null)
         {
+            // The columns are kept with StoreLayout of the columns, the format conditions with StoreAppearance (a file of
+            // format conditions holds only these).
             new XElement("Layout", new XAttribute("Version", OptionsLayout.LayoutVersion ?? ""),
-                Columns.Select(c => new XElement("Column", new XAttribute("FieldName", c.FieldName), new XAttribute("Name", c.Name),
+                Columns.Where(c => OptionsLayout.Columns.StoreLayout).Select(c => new XElement("Column", new XAttribute("FieldName", c.FieldName), new XAttribute("Name", c.Name),
                     new XAttribute("Caption", c.Caption), new XAttribute("Visible", c.Visible), new XAttribute("VisibleIndex", c.VisibleIndex),
                     new XAttribute("Width", c.Width))),
-                FormatConditions.Select(f => new XElement("FormatCondition", new XAttribute("Column", f.Column?.FieldName ?? ""),
+                FormatConditions.Where(f => OptionsLayout.StoreAppearance).Select(f => new XElement("FormatCondition", new XAttribute("Column", f.Column?.FieldName ?? ""),
                     new XAttribute("Condition", f.Condition), new XAttribute("Expression", f.Expression ?? ""), new XAttribute("ApplyToRow", f.ApplyToRow),
                     new XAttribute("Value1", Convert.ToString(f.Value1) ?? ""), new XAttribute("BackColor", ColorTranslator.ToHtml(f.Appearance.BackColor)),
                     new XAttribute("ForeColor", ColorTranslator.ToHtml(f.Appearance.ForeColor))))).Save(stream);
@@ -255,7 +257,7 @@ namespace DevExpress.XtraGrid.Views.Base
             var layout = XElement.Load(stream);
             OptionsLayout.LayoutVersion = (string)layout.Attribute("Version") ?? "";
             var addNew = (OptionsLayout as OptionsLayoutGrid)?.Columns.AddNewColumns ?? true;
-            var saved = layout.Elements("Column").ToList();
+            var saved = OptionsLayout.Columns.StoreLayout ? layout.Elements("Column").ToList() : new List<XElement>();
             foreach (var e in saved)
             {
                 var c = Columns.ColumnByFieldName((string)e.Attribute("FieldName"));
@@ -270,8 +272,9 @@ namespace DevExpress.XtraGrid.Views.Base
                 c.VisibleIndex = (int)e.Attribute("VisibleIndex");
                 c.Width = (int)e.Attribute("Width");
             }
-            // Format conditions are kept in the layout beside the columns; a layout that holds some replaces the view's.
-            var conditions = layout.Elements("FormatCondition").ToList();
+            // Format conditions are kept in the layout beside the columns; restored with StoreAppearance, a layout that
+            // holds some replaces the view's.
+            var conditions = OptionsLayout.StoreAppearance ? layout.Elements("FormatCondition").ToList() : new List<XElement>();
             if (conditions.Count > 0)
             {
                 FormatConditions.Clear();

@@ -98,6 +98,31 @@ namespace DevExpress.XtraGrid
         public string Expression { get; set; } = "";
         public bool ApplyToRow { get; set; }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
+
+        /// <summary>Whether the view's row meets the condition: its expression, or its column's value against Value1 (and Value2).</summary>
+        internal bool Fits(ColumnView view, int rowHandle)
+        {
+            try
+            {
+                if (Condition == FormatConditionEnum.Expression)
+                    return !string.IsNullOrEmpty(Expression) && DevExpress.Data.Filtering.CriteriaOperator.Parse(Expression).Fit(view.GetRow(rowHandle));
+                var value = Column == null ? null : view.GetRowCellValue(rowHandle, Column.FieldName);
+                if (value == null || Condition == FormatConditionEnum.None) return false;
+                int Compare(object other) => System.Collections.Comparer.Default.Compare(value, Convert.ChangeType(other, value.GetType()));
+                switch (Condition)
+                {
+                    case FormatConditionEnum.Equal: return Compare(Value1) == 0;
+                    case FormatConditionEnum.NotEqual: return Compare(Value1) != 0;
+                    case FormatConditionEnum.Less: return Compare(Value1) < 0;
+                    case FormatConditionEnum.Greater: return Compare(Value1) > 0;
+                    case FormatConditionEnum.LessOrEqual: return Compare(Value1) <= 0;
+                    case FormatConditionEnum.GreaterOrEqual: return Compare(Value1) >= 0;
+                    case FormatConditionEnum.Between: return Compare(Value1) >= 0 && Compare(Value2) <= 0;
+                    default: return Compare(Value1) < 0 || Compare(Value2) > 0;
+                }
+            }
+            catch (Exception) { return false; }
+        }
     }
 }
 
@@ -253,11 +278,17 @@ namespace DevExpress.XtraGrid.Views.Base
         internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseTopRowChanged() => TopRowChanged?.Invoke(this, EventArgs.Empty);
 
-        /// <summary>An unbound column's cell gets its value from its expression, else from CustomUnboundColumnData.</summary>
+        /// <summary>A cell takes the colours of the format conditions it meets; an unbound column's cell gets its value from its expression, else from CustomUnboundColumnData.</summary>
         internal void FormatCell(DataGridViewColumn gridColumn, DataGridViewCellFormattingEventArgs e)
         {
             if (e.RowIndex < 0) return;
             var column = Columns.ColumnByName(gridColumn.Name) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
+            // The format conditions colour the rows they fit, or only their column's cells.
+            foreach (var f in FormatConditions.Where(f => (f.ApplyToRow || (f.Column != null && f.Column == column)) && f.Fits(this, e.RowIndex)))
+            {
+                if (!f.Appearance.BackColor.IsEmpty) e.CellStyle.BackColor = f.Appearance.BackColor;
+                if (!f.Appearance.ForeColor.IsEmpty) e.CellStyle.ForeColor = f.Appearance.ForeColor;
+            }
             if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound) return;
             // An unbound expression is computed from the row's other fields.
             if (!string.IsNullOrEmpty(column.UnboundExpression))

@@ -283,5 +283,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public bool StoreAppearance { get; set; }
         public bool StoreDataSettings { get; set; } = true;
         public bool StoreVisualOptions { get; set; } = true;
+        /// <summary>Back to the default: the columns' layout is kept, the appearance (format conditions) not.</summary>
+        public override void Reset() { base.Reset(); Columns.StoreLayout = true; StoreAppearance = false; }
     }
 }

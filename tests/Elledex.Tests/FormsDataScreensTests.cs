@@ -115,6 +115,29 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void FormatConditionFromTheViewsItemIsSavedForAllLists()
+        {
+            Directory.CreateDirectory(Core.Common.PublicViewsPath);
+            // The item is an administrator's (as the first user of a fresh configuration is).
+            Core.Common.MDB.GetUserFromName(Core.Common.Benutzer).AdminModus = true;
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            // "Bedingte Formatierung": the condition editor on the list; a condition added on a column and kept.
+            UiThread.Post(() => form.BarButtonItemFormatCondition.PerformClick());
+            var editor = UiThread.Open<Elledex.Forms.FormatCondition.ConditionsEditor>();
+            UiThread.Post(() =>
+            {
+                editor.BarSubItemAllgemein.ItemLinks[0].Item.PerformClick();
+                editor.Close();
+            });
+            UiThread.Answer(DialogResult.Yes);
+            UiThread.Until(() => editor.IsDisposed ? "" : null);
+            UiThread.NoDialog();
+            Assert.Contains("<FormatCondition ", File.ReadAllText(FormatConditionsController.GetFormatConditionPath()));
+            // The view's other lists took the condition from the shared file.
+            Assert.Single(UiThread.Run(() => form.TaskViewAp.GridView.FormatConditions.ToList()));
+        }
+
+        [Fact]
         public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");

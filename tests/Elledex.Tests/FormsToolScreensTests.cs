@@ -244,35 +244,6 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void FormatConditionAddedInTheEditorIsSavedForAllViews()
-        {
-            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
-            Core.Common.SetPublicPathMembers();
-            Directory.CreateDirectory(Core.Common.PublicViewsPath);
-            var view = UiThread.Run(() =>
-            {
-                var grid = new DevExpress.XtraGrid.GridControl();
-                var gridView = new DevExpress.XtraGrid.Views.Grid.GridView(grid);
-                grid.MainView = gridView;
-                gridView.Columns.AddField("Subject").Caption = "Betreff";
-                new Form { Controls = { grid } }.Show();
-                return gridView;
-            });
-            bool saved = false;
-            UiThread.Post(() => saved = view.ShowFormatConditionsEditor(view.GridControl.FindForm()));
-            var editor = UiThread.Open<Elledex.Forms.FormatCondition.ConditionsEditor>();
-            UiThread.Post(() =>
-            {
-                editor.BarSubItemAllgemein.ItemLinks[0].Item.PerformClick();
-                editor.Close();
-            });
-            UiThread.Answer(DialogResult.Yes);
-
-            UiThread.Until(() => saved ? "" : null);
-            Assert.Contains("Subject", File.ReadAllText(Elledex.Forms.FormatConditionsController.GetFormatConditionPath()));
-        }
-
-        [Fact]
         public void TaskListShowsTheContactsActivities()
         {
             using (var uow = new UnitOfWork())

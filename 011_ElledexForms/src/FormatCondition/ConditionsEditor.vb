@@ -19,17 +19,6 @@ Public Class ConditionsEditor
         Top = parent.Top + (parent.Height - Height) \ 2
 
         FillData()
-        FillColumns()
-    End Sub
-
-    ''' <summary>The view's columns in the "new condition" menu: a click adds a condition on the column (AddCondition).</summary>
-    Private Sub FillColumns()
-        If gridView Is Nothing Then Return
-        For Each column As DevExpress.XtraGrid.Columns.GridColumn In gridView.Columns
-            Dim item As New DevExpress.XtraBars.BarButtonItem With {.Caption = If(String.IsNullOrEmpty(column.Caption), column.FieldName, column.Caption), .Tag = column}
-            AddHandler item.ItemClick, AddressOf AddCondition
-            BarSubItemAllgemein.AddItem(item)
-        Next
     End Sub
 
     Private Sub FillData()

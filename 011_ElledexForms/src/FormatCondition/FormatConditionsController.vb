@@ -45,6 +45,7 @@ Namespace Elledex.Forms
         ''' </summary>
         Public Sub SetFormatConditions(Of T As XPObject)(eid As String, layoutControl As LayoutControl, Optional layoutView As LayoutView = Nothing)
             Dim conditionsView As New GridView()
+            SetLayoutOptionsFormatCondition(conditionsView)
             conditionsView.RestoreLayoutFromXml(GetWorkingPath())
             session = New Session(XpoDefault.DataLayer)
             Dim item = session.FindObject(Of T)(CriteriaOperator.Parse("EntryID = ?", eid))
