@@ -68,14 +68,23 @@ namespace DevExpress.Data
 
         IList Snapshot()
         {
-            var list = new BindingList<RealTimeProxyForObject>();
-            if (dataSource == null) return list;
+            if (dataSource == null) return new RealTimeRows(new PropertyDescriptorCollection(new PropertyDescriptor[0]));
             var names = string.IsNullOrEmpty(DisplayableProperties) ? null : new HashSet<string>(DisplayableProperties.Split(';').Select(n => n.Trim()));
             var properties = ListBindingHelper.GetListItemProperties(dataSource).Cast<PropertyDescriptor>()
                 .Where(p => names == null || names.Contains(p.Name)).Select(p => (p, new RealTimePropertyDescriptor(p))).ToList();
+            var list = new RealTimeRows(new PropertyDescriptorCollection(properties.Select(x => (PropertyDescriptor)x.Item2).ToArray()));
             foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
                 list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
             return list;
+        }
+
+        /// <summary>The snapshot's rows; a binding (a grid's columns) reads the source's properties from them.</summary>
+        class RealTimeRows : BindingList<RealTimeProxyForObject>, ITypedList
+        {
+            readonly PropertyDescriptorCollection properties;
+            public RealTimeRows(PropertyDescriptorCollection properties) { this.properties = properties; }
+            public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) => properties;
+            public string GetListName(PropertyDescriptor[] listAccessors) => "";
         }
     }
 }

@@ -52,6 +52,9 @@ namespace Elledex.Tests
                 Assert.Equal(new[] { "erika@muster.de", "info@beispiel.de" },
                     Enumerable.Range(0, control.VerteilerGridView.DataRowCount).Select(i => control.VerteilerGridView.GetRowCellValue(i, "Email1Address")));
                 Assert.Equal(VerteilerType.Contact, control.VerteilerGridView.GetRowCellValue(0, "VerteilerType"));
+                // The row shows its recipient.
+                var shown = control.VerteilerGridControl.Controls.OfType<DataGridView>().Single();
+                Assert.Equal("Mustermann", shown.Rows[0].Cells.Cast<DataGridViewCell>().Single(c => c.OwningColumn.DataPropertyName == "LastName").FormattedValue);
                 return control;
             });
 
