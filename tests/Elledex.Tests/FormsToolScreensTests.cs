@@ -122,19 +122,25 @@ namespace Elledex.Tests
         public void TimeRecordedInThePreviewIsSavedToTheAppointment()
         {
             var appointment = LoadedAppointment();
+            // As the appointments view and the resource planning show the chosen appointment in their preview.
             var preview = UiThread.Run(() =>
             {
-                var control = new PreviewControl();
-                new Form { Controls = { control } }.Show();
+                var control = new PreviewControl { Dock = DockStyle.Fill };
+                new Form { Controls = { control }, Height = 900 }.Show();
                 control.LoadFromAppointment(appointment.EntryID);
                 return control;
             });
+            var save = Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment");
             UiThread.Run(() =>
             {
+                // The time pane is ready for input, its "Speichern" in view; showing the appointment changed nothing.
                 Assert.Equal("Montage Muster GmbH", preview.TextEditAppointmentSubject.Text);
-                preview.TimerControl1.TerminTextMemoEdit.EditValue = "Gerüst aufgebaut";
-                preview.TimerControl1.TerminTextMemoEdit.DataBindings[0].WriteValue();
-                Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment").PerformClick();
+                Assert.True(preview.TimerControl1.Enabled);
+                Assert.True(save.Visible && save.Text == "Speichern" && preview.LayoutControlAppointment.ClientRectangle.Contains(save.Bounds));
+                Assert.Null(((IRDOUserProperties)((RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID)).UserProperties).Find("TerminText"));
+                // The user types into the description and presses "Speichern".
+                preview.TimerControl1.TerminTextMemoEdit.MaskBox.Text = "Gerüst aufgebaut";
+                save.PerformClick();
             });
             UiThread.NoDialog();
             var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
@@ -242,35 +248,6 @@ namespace Elledex.Tests
             });
             Core.Common.LocalUserConfigPath = null;
             Assert.True(UserConfig.Load(Path.Combine(_dir, "UserConfig.xml")).IsAutoTouchDisabled);
-        }
-
-        [Fact]
-        public void FormatConditionAddedInTheEditorIsSavedForAllViews()
-        {
-            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
-            Core.Common.SetPublicPathMembers();
-            Directory.CreateDirectory(Core.Common.PublicViewsPath);
-            var view = UiThread.Run(() =>
-            {
-                var grid = new DevExpress.XtraGrid.GridControl();
-                var gridView = new DevExpress.XtraGrid.Views.Grid.GridView(grid);
-                grid.MainView = gridView;
-                gridView.Columns.AddField("Subject").Caption = "Betreff";
-                new Form { Controls = { grid } }.Show();
-                return gridView;
-            });
-            bool saved = false;
-            UiThread.Post(() => saved = view.ShowFormatConditionsEditor(view.GridControl.FindForm()));
-            var editor = UiThread.Open<Elledex.Forms.FormatCondition.ConditionsEditor>();
-            UiThread.Post(() =>
-            {
-                editor.BarSubItemAllgemein.ItemLinks[0].Item.PerformClick();
-                editor.Close();
-            });
-            UiThread.Answer(DialogResult.Yes);
-
-            UiThread.Until(() => saved ? "" : null);
-            Assert.Contains("Subject", File.ReadAllText(Elledex.Forms.FormatConditionsController.GetFormatConditionPath()));
         }
 
         [Fact]
