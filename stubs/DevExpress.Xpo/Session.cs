@@ -1,7 +1,8 @@
 // Stand-in for DevExpress XPO sessions: Session writes at once (or at CommitTransaction),
 // UnitOfWork collects new, changed and deleted objects until CommitChanges. Objects are loaded
-// from the store by class (with all persistent subclasses), kept in an identity map per session,
-// and filtered and sorted in memory by the criteria evaluator.
+// from the store by class (with all persistent subclasses), kept in an identity map per session
+// (read again when another session saved them since: their optimistic-lock field tells), and
+// filtered and sorted in memory by the criteria evaluator.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -176,9 +177,22 @@ namespace DevExpress.Xpo
                     lock (identityMap) identityMap[(root.ClassType, key)] = obj;
                     Fill(obj, key, row, columns, first, root.HasObjectType ? row[2] : null);
                 }
+                else if (root.HasObjectType && obj.lockValue != (row[2] == null ? (int?)null : Convert.ToInt32(row[2])) && !IsPending(obj))
+                {
+                    // Another session saved the object since it was read here (its lock field moved on):
+                    // its stored values replace the held ones, unless this session has changes of its own.
+                    obj.BeginLoading();
+                    Fill(obj, key, row, columns, first, row[2]);
+                    obj.ForgetCollections();
+                }
                 if (!obj.isDeleted) result.Add(obj);
             }
             return result;
+        }
+
+        bool IsPending(XPBaseObject obj)
+        {
+            lock (objectsToSave) return objectsToSave.Contains(obj) || objectsToDelete.Contains(obj);
         }
 
         void Fill(XPBaseObject obj, object key, object[] row, List<(int table, XPMemberInfo member)> columns, int first, object lockField)

@@ -181,6 +181,8 @@ Public Class PostbuchTests
             Dim timer = AnswerDialogs(form, DialogResult.OK, Sub(f) If TypeOf f Is EntryForm Then DirectCast(f, EntryForm).cboSubject.Text = "Neu")
             Invoke(form, "EditCurrentEntry")
             timer.Stop()
+            ' The list reads the entry again from the grid's own session, which held it before the edit.
+            Assert.True(SelectEntry(form, "Neu") >= 0)
         End Using
         Using uow As New UnitOfWork
             Assert.Equal("Neu", uow.Query(Of Items.ActivityEntry).Single().Subject)
@@ -273,6 +275,9 @@ Public Class PostbuchTests
             Assert.DoesNotContain("Heute", written)
             Assert.DoesNotContain("Geschuetzt", written)
         Next
+        ' The report prints the fields its layout binds, not the entries' other properties.
+        Assert.Contains("Subject: Vormonat", report)
+        Assert.DoesNotContain("IsNewObject", report)
     End Sub
 
     <Fact>
