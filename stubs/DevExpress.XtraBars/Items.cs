@@ -69,8 +69,17 @@ namespace DevExpress.XtraBars
         {
             view.Text = Caption;
             view.Enabled = Enabled;
-            view.Available = Visibility != BarItemVisibility.Never;
+            SetAvailable(view, Visibility != BarItemVisibility.Never);
             view.ToolTipText = SuperTip?.ToString() ?? Hint;
+        }
+
+        /// <summary>Shows or hides the tool strip item; its strip is laid out again, so a shown item takes its place.</summary>
+        protected static void SetAvailable(ToolStripItem view, bool available)
+        {
+            if (view.Available == available) return;
+            view.Available = available;
+            view.Owner?.PerformLayout();
+            view.Owner?.Invalidate();
         }
 
         /// <summary>The tool strip item that shows this item; its click raises ItemClick.</summary>
@@ -314,7 +323,7 @@ namespace DevExpress.XtraBars
             return host;
         }
 
-        protected internal override void UpdateView(ToolStripItem view) { view.Enabled = Enabled; view.Available = Visibility != BarItemVisibility.Never; }
+        protected internal override void UpdateView(ToolStripItem view) { view.Enabled = Enabled; SetAvailable(view, Visibility != BarItemVisibility.Never); }
 
         public event EventHandler EditValueChanged;
         public event ItemCancelEventHandler ShowingEditor;

@@ -50,7 +50,16 @@ namespace DevExpress.XtraEditors
         public Padding Margin { get; set; }
     }
 
-    public partial class NavigatorButton { public bool Visible { get; set; } = true; public bool Enabled { get; set; } = true; public string Hint { get; set; } = ""; public int ImageIndex { get; set; } = -1; }
+    public partial class NavigatorButton
+    {
+        bool visible = true, enabled = true;
+        /// <summary>The navigator shows a button as its Visible and Enabled stand, whenever they change.</summary>
+        internal event EventHandler Changed;
+        public bool Visible { get => visible; set { visible = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public bool Enabled { get => enabled; set { enabled = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public string Hint { get; set; } = "";
+        public int ImageIndex { get; set; } = -1;
+    }
 
     public partial class NavigatorButtons
     {

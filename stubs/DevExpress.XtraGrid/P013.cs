@@ -127,14 +127,18 @@ namespace DevExpress.XtraGrid
                 item.Click += (s, e) => { if (!EmbeddedNavigator.DoClick(button)) NavigatorDefault(button.ButtonType); };
                 navigatorStrip.Items.Add(item);
             }
-            // the buttons' Visible and Enabled may change at any time: they are shown as they stand now and when the mouse comes
-            void Sync()
+            // the buttons' Visible and Enabled may change at any time: the strip follows them
+            var strip = navigatorStrip;
+            var buttons = new[] { b.First, b.Prev, b.Next, b.Last, b.Append, b.Remove, b.EndEdit, b.CancelEdit };
+            void Sync(object s, EventArgs e)
             {
-                var buttons = new[] { b.First, b.Prev, b.Next, b.Last, b.Append, b.Remove, b.EndEdit, b.CancelEdit };
-                for (int i = 0; i < buttons.Length; i++) { navigatorStrip.Items[i].Visible = buttons[i].Visible; navigatorStrip.Items[i].Enabled = buttons[i].Enabled; }
+                for (int i = 0; i < buttons.Length; i++) { strip.Items[i].Available = buttons[i].Visible; strip.Items[i].Enabled = buttons[i].Enabled; }
+                strip.PerformLayout();
+                strip.Invalidate();
             }
-            Sync();
-            navigatorStrip.MouseEnter += (s, e) => Sync();
+            Sync(null, null);
+            foreach (var button in buttons) button.Changed += Sync;
+            strip.Disposed += (s, e) => { foreach (var button in buttons) button.Changed -= Sync; };
             Controls.Add(navigatorStrip);
         }
 
