@@ -1,8 +1,8 @@
 // Stand-in for DevExpress.XtraReports.UI.XtraReport (a report engine, not rebuilt). The layout
-// (.repx) keeps the report's name, data member, filter, parameters and script as plain XML. The
-// document made by CreateDocument lists the parameters, then one line per bound row (the data
-// source, or its DataMember list, filtered by FilterString) with that row's fields; the exports
-// and the preview write that document.
+// (.repx) keeps the report's name, data member, filter, parameters, the fields its controls bind
+// and script as plain XML. The document made by CreateDocument lists the parameters, then one line
+// per bound row (the data source, or its DataMember list, filtered by FilterString) with the fields
+// the layout binds (else the row's persistent fields); the exports and the preview write that document.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -38,6 +38,8 @@ namespace DevExpress.XtraReports.UI
         public ExportOptions ExportOptions { get; } = new ExportOptions();
         public ScriptLanguage ScriptLanguage { get; set; }
         public string ScriptsSource { get; set; } = "";
+        /// <summary>The fields of a row the layout's controls bind (paths such as "EntryType.Name").</summary>
+        public List<string> BoundFields { get; } = new List<string>();
 
         public static XtraReport FromFile(string path, bool loadState)
         {
@@ -58,6 +60,7 @@ namespace DevExpress.XtraReports.UI
             ScriptsSource = (string)root.Element("ScriptsSource") ?? ScriptsSource;
             foreach (var p in root.Elements("Parameter"))
                 Parameters.Add(new Parameter { Name = (string)p.Attribute("Name"), Value = (string)p.Attribute("Value"), Visible = (bool?)p.Attribute("Visible") ?? true });
+            BoundFields.AddRange(root.Elements("Field").Select(f => (string)f.Attribute("Name")).Where(f => !string.IsNullOrEmpty(f)));
         }
 
         public void SaveLayoutToXml(string path)
@@ -68,7 +71,8 @@ namespace DevExpress.XtraReports.UI
                 new XAttribute("ScriptLanguage", ScriptLanguage),
                 new XElement("ScriptsSource", ScriptsSource ?? ""),
                 Parameters.Select(p => new XElement("Parameter", new XAttribute("Name", p.Name ?? ""),
-                    new XAttribute("Value", Format(p.Value)), new XAttribute("Visible", p.Visible)))).Save(path);
+                    new XAttribute("Value", Format(p.Value)), new XAttribute("Visible", p.Visible))),
+                BoundFields.Select(f => new XElement("Field", new XAttribute("Name", f)))).Save(path);
         }
 
         /// <summary>Builds the document from the bound rows; the exports build it when it is not there yet.</summary>
@@ -81,9 +85,25 @@ namespace DevExpress.XtraReports.UI
             var criteria = string.IsNullOrWhiteSpace(FilterString) ? null : CriteriaOperator.Parse(FilterString);
             var evaluator = new CriteriaEvaluator();
             foreach (var row in Rows().Where(r => evaluator.Fit(r, criteria)))
-                lines.Add(string.Join("; ", TypeDescriptor.GetProperties(row).Cast<PropertyDescriptor>()
-                    .Where(f => IsField(f.PropertyType)).Select(f => f.Name + ": " + Format(f.GetValue(row)))));
+                lines.Add(string.Join("; ", Fields(row).Select(f => f + ": " + Format(Value(row, f)))));
             document = lines;
+        }
+
+        /// <summary>A bound field the row lacks prints empty.</summary>
+        static object Value(object row, string field)
+        {
+            try { return CriteriaEvaluator.GetValue(row, field); }
+            catch (DevExpress.Data.Filtering.Exceptions.InvalidPropertyPathException) { return null; }
+        }
+
+        /// <summary>The fields printed of a row: those the layout binds, else the row's persistent fields (an XPO
+        /// object's stored members, a data row's columns, an object's visible properties) of a plain type.</summary>
+        IEnumerable<string> Fields(object row)
+        {
+            if (BoundFields.Count > 0) return BoundFields;
+            if (row is DevExpress.Xpo.XPBaseObject xpo)
+                return xpo.ClassInfo.PersistentProperties.Where(m => IsField(m.MemberType)).Select(m => m.Name);
+            return TypeDescriptor.GetProperties(row).Cast<PropertyDescriptor>().Where(f => f.IsBrowsable && IsField(f.PropertyType)).Select(f => f.Name);
         }
 
         public void StopPageBuilding() { }
