@@ -164,24 +164,32 @@ namespace Elledex.Tests
         public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
         {
             var activity = NewSavedActivity("Wartung");
-            // As FormConnector.CreateHourReport opens it: the time sheet of one appointment, for the appointment's activity.
-            var table = new Core.dsTermin.TerminDataTable();
-            var row = table.NewTerminRow();
-            row.Subject = "Wartung Heizung";
-            table.AddTerminRow(row);
-            var report = new DevExpress.XtraReports.UI.XtraReport { DataSource = table };
-            var designer = UiThread.Run(() =>
-            {
-                var form = new ReportDesignerForm(report, true, activity.ActivityItem.OITaskID);
-                form.Show();
-                return form;
-            });
+            // An appointment of the activity, and the time sheet's layout beside the configuration, where 017 copies
+            // the program's Reports folder.
+            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
+            appointment.Subject = "Wartung Heizung";
+            appointment.Start = DateTime.Today.AddHours(9);
+            appointment.End = DateTime.Today.AddHours(10);
+            appointment.UserProperties.Add("OITaskID", rdoUserPropertyType.olText).Value = activity.ActivityItem.OITaskID;
+            appointment.Save();
+            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
+            Core.Common.SetPublicPathMembers();
+            Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx"));
+            // Behind the licence: its time module, which the time sheet needs; the sheet's number is kept in the documents' root.
+            Core.Common.OIConfig.Documents.RootPath = _dir;
+            Core.Common.ModulElledexTime = true;
+            try { UiThread.Post(() => FormConnector.GetInstance().CreateHourReport(appointment.EntryID)); }
+            finally { UiThread.Run(() => Core.Common.ModulElledexTime = false); }
+            var designer = UiThread.Open<ReportDesignerForm>();
             UiThread.Run(() => designer.BarButtonItemSaveToTask.PerformClick());
             UiThread.NoDialog();
 
             var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
-            var page = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0];
-            Assert.Contains("Wartung Heizung", System.Text.Encoding.ASCII.GetString(page.Contents.CreateSingleContent().Stream.UnfilteredValue));
+            var page = System.Text.Encoding.ASCII.GetString(PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0].Contents.CreateSingleContent().Stream.UnfilteredValue);
+            // The fields the layout binds, not every column of the appointment's row.
+            Assert.Contains("Subject: Wartung Heizung", page);
+            Assert.DoesNotContain("EntryID:", page);
         }
 
         [Fact]
