@@ -107,7 +107,8 @@ namespace DevExpress.XtraEditors
         protected override void OnItemCheck(ItemCheckEventArgs ice)
         {
             base.OnItemCheck(ice);
-            if (ice.Index < Items.Count) Items[ice.Index].CheckState = ice.NewValue;
+            // by position: the collection's own indexer finds an item by its value
+            if (ice.Index < Items.Count) ((System.Collections.Generic.List<CheckedListBoxItem>)Items)[ice.Index].CheckState = ice.NewValue;
         }
     }
 
