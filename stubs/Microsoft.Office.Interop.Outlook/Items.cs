@@ -306,11 +306,7 @@ namespace Microsoft.Office.Interop.Outlook
         public IEnumerator GetEnumerator() => items.GetEnumerator();
     }
 
-    public partial class Explorers : IEnumerable
-    {
-        public int Count => 0;
-        public IEnumerator GetEnumerator() { yield break; }
-    }
+    public partial class Explorers : IEnumerable { }
 
     /// <summary>The items' open windows (Display opens one, Close closes it).</summary>
     public class Inspectors : IEnumerable

@@ -48,6 +48,8 @@ Public Class AlroNexTests
                     frm.TabCtrl.SelectedTab = frm.pVorgang ' the user opens the tab that holds the box
                     System.Windows.Forms.Application.DoEvents()
                     frm.chkLinux.Checked = True
+                    ' the user ticks the file-name part "Datum" in its list
+                    frm.CheckedListBoxControlFileParts.SetItemChecked(frm.CheckedListBoxControlFileParts.Items.FindIndex(Function(i) i.Description = "Datum"), True)
                     frm.txtVorwahl.Text = "49"
                     frm.txtEMailSupport.Text = "support@example.org"
                     FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath)) ' the fields "Speichern" requires
@@ -56,6 +58,7 @@ Public Class AlroNexTests
                 Dim loaded = Config.Load(configPath)
                 Assert.Equal("support@example.org", loaded.SupportMailAdresse)
                 Assert.True(loaded.Documents.Linux)
+                Assert.True(loaded.Documents.DocNameConfigValues.Datum > 0)
             End Sub)
     End Sub
 
@@ -180,6 +183,56 @@ Public Class AlroNexTests
                     Environment.SetEnvironmentVariable("MAILSTORE_PATH", oldStore)
                     Environment.SetEnvironmentVariable("MAILSTORE_PICKFOLDER", Nothing)
                 End Try
+            End Sub)
+    End Sub
+
+    ' Job: "Formular-E-Mail einlesen" reads the subject of the mail the user selects in Outlook's explorer, which stays
+    ' usable while 017's message box waits; a second try brings the same explorer forward.
+    <Fact>
+    Public Sub FormMail_ReadFromTheMailSelectedInOutlook()
+        WithOwnConfigAndStore(
+            Sub(configPath)
+                Dim inbox = New Outlook.Application().Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
+                Dim mail = DirectCast(inbox.Items.Add(Outlook.OlItemType.olMailItem), Outlook.MailItem)
+                mail.Subject = "Kontaktformular"
+                mail.Body = "Name: Erika Muster"
+                mail.Save()
+                Using frm As New MainForm()
+                    frm.Show()
+                    Dim explorers As New List(Of System.Windows.Forms.Form)
+                    Dim ticks = 0
+                    Using answer As New System.Windows.Forms.Timer With {.Interval = 200}
+                        AddHandler answer.Tick,
+                            Sub()
+                                Dim open = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                                Dim explorer = open.LastOrDefault(Function(f) f.Text.StartsWith("Outlook - "))
+                                Dim box = open.FirstOrDefault(Function(f) f IsNot frm AndAlso Not f.Text.StartsWith("Outlook - ") AndAlso f.Visible)
+                                If box Is Nothing Then Return
+                                Dim input = box.Controls.OfType(Of System.Windows.Forms.TextBox)().FirstOrDefault()
+                                If input IsNot Nothing Then
+                                    input.Text = "Web" ' the new profile's name
+                                ElseIf explorer IsNot Nothing Then
+                                    ticks += 1
+                                    ' a window the box disabled, or one on a thread the box's loop doesn't pump, takes no clicks
+                                    Dim usable = explorer.Enabled AndAlso Not explorer.InvokeRequired
+                                    If Not usable AndAlso ticks < 25 Then Return
+                                    If usable Then
+                                        explorer.Controls.OfType(Of System.Windows.Forms.ListBox)().Single().SetSelected(0, True)
+                                        explorers.Add(explorer)
+                                    End If
+                                End If
+                                box.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                            End Sub
+                        answer.Start()
+                        frm.NewProfile(False)
+                        frm.ReadFormMail()
+                        frm.ReadFormMail()
+                    End Using
+                    Assert.Equal("Kontaktformular", frm.txtSubjectFormMail.Text)
+                    Assert.Equal(2, explorers.Count)
+                    Assert.Same(explorers(0), explorers(1))
+                    Assert.True(ticks < 25)
+                End Using
             End Sub)
     End Sub
 
