@@ -1,6 +1,7 @@
 // Stand-in for PDFCreator's COM class "PDFCreator.JobQueue" (outside program PDFCreator): the queue of
 // print jobs in the spool folder. Called members only.
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Runtime.InteropServices;
@@ -25,9 +26,32 @@ namespace PDFCreator
             }
         }
 
-        public void Initialize() => Directory.CreateDirectory(Spool.Folder);
+        /// <summary>The jobs this queue has seen arrive (at Initialize or a WaitForJob).</summary>
+        private readonly HashSet<string> _seen = new HashSet<string>();
 
-        public bool WaitForJob(int timeOut) => WaitForJobs(1, timeOut);
+        public void Initialize()
+        {
+            Directory.CreateDirectory(Spool.Folder);
+            _seen.UnionWith(Spool.Jobs());
+        }
+
+        /// <summary>Waits up to timeOut seconds until a job arrives that the queue has not seen yet: a caller that
+        /// prints file by file and waits after each gets each file's job before it prints the next.</summary>
+        public bool WaitForJob(int timeOut)
+        {
+            DateTime end = DateTime.UtcNow.AddSeconds(timeOut);
+            while (true)
+            {
+                string[] jobs = Spool.Jobs();
+                if (jobs.Any(j => !_seen.Contains(j)))
+                {
+                    _seen.UnionWith(jobs);
+                    return true;
+                }
+                if (DateTime.UtcNow >= end) return false;
+                Thread.Sleep(100);
+            }
+        }
 
         /// <summary>Waits up to timeOut seconds until at least jobCount jobs are queued.</summary>
         public bool WaitForJobs(int jobCount, int timeOut)
