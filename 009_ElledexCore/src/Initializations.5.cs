@@ -209,6 +209,13 @@ namespace Elledex.Core
                         if (publicViews.Exists)
                             foreach (var fi in publicViews.GetFiles("*.xml"))
                                 CopyFile(fi.FullName, Path.Combine(Common.LocalWorkingPath, "Views", fi.Name));
+                        // The status mail layouts are read from the local Reports folder: one that the user
+                        // has not got yet comes from the public Reports (a layout the user designed stays).
+                        var publicReports = new DirectoryInfo(Path.Combine(configDir.FullName, "Reports"));
+                        if (publicReports.Exists)
+                            foreach (var fi in publicReports.GetFiles("*.repx"))
+                                if (!File.Exists(Path.Combine(Common.LocalReportsPath, fi.Name)))
+                                    fi.CopyTo(Path.Combine(Common.LocalReportsPath, fi.Name));
                         //Rename to local config
                         var localConfigFileName = Path.GetFileName(Common.LocalConfigPath);
                         var oiConfFileName = Path.GetFileName(OIConfigPath);

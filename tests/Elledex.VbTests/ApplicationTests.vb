@@ -141,6 +141,20 @@ Public Class ApplicationTests
                        End Sub)
     End Sub
 
+    ' Job: the status mail's layout, which 017's wizard puts into the public Reports folder, reaches the user's local
+    ' Reports at the start, where the activity's status mail reads it.
+    <Fact>
+    Public Sub StatusMailLayout_ReachesTheUser()
+        WithConfigPath(Sub()
+                           Dim configPath = NewWizardConfig()
+                           Dim reports = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(configPath), "Reports")).FullName
+                           File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Statusmail.repx"), Path.Combine(reports, "Statusmail.repx"))
+                           File.Delete(Path.Combine(Core.Common.LocalReportsPath, "Statusmail.repx"))
+                           Call New Initializations().Start()
+                           Assert.Equal("Statusmail", New Core.Items.ActivityItem().GetReport().Name)
+                       End Sub)
+    End Sub
+
     ' Job: the options the user chose (start options, logo, font size) stay as they are when the main window binds
     ' its option items to them at its load; an option the user then ticks is saved with the others.
     <Fact>
