@@ -99,12 +99,37 @@ namespace DevExpress.XtraBars.Docking
             Width = 200;
             base.Dock = System.Windows.Forms.DockStyle.Left;
             base.Controls.Add(caption);
-            caption.DoubleClick += (s, e) => IsExpanded = !IsExpanded;
+            // A click on the caption slides the panel in or out.
+            caption.Click += (s, e) => IsExpanded = !IsExpanded;
+            // Collapsed at the left or right, the caption runs down the panel's edge, as an auto-hide tab.
+            caption.Paint += (s, e) =>
+            {
+                if (!CollapsedAtSide) return;
+                using (var brush = new SolidBrush(caption.ForeColor))
+                {
+                    e.Graphics.TranslateTransform(caption.Width - 4, 4);
+                    e.Graphics.RotateTransform(90);
+                    e.Graphics.DrawString(Text, caption.Font, brush, 0, 0);
+                    e.Graphics.ResetTransform();
+                }
+            };
+        }
+
+        bool CollapsedAtSide => !expanded && dock != DockingStyle.Top && dock != DockingStyle.Bottom;
+
+        /// <summary>A collapsed panel shows its caption only (down its edge at a side); expanded, its controls under the caption.</summary>
+        void ShowCollapsed()
+        {
+            foreach (Control c in Controls) if (c != caption) c.Visible = expanded;
+            caption.Dock = CollapsedAtSide ? System.Windows.Forms.DockStyle.Fill : System.Windows.Forms.DockStyle.Top;
+            if (!CollapsedAtSide) caption.Height = 20;
+            caption.Text = CollapsedAtSide ? "" : Text;
+            caption.Invalidate();
         }
 
         public DockManager Manager { get; internal set; }
         public Guid ID { get; set; }
-        public override string Text { get => base.Text; set { base.Text = value; caption.Text = value; } }
+        public override string Text { get => base.Text; set { base.Text = value; caption.Text = CollapsedAtSide ? "" : value; caption.Invalidate(); } }
         public string TabText { get; set; }
         public string Hint { get; set; }
         public Size OriginalSize { get; set; }
@@ -176,6 +201,7 @@ namespace DevExpress.XtraBars.Docking
                 expanded = value;
                 if (value) { if (fullSize != Size.Empty) Size = fullSize; Expanded?.Invoke(this, new DockPanelEventArgs(this)); }
                 else { fullSize = Size; if (dock == DockingStyle.Top || dock == DockingStyle.Bottom) Height = caption.Height; else Width = 24; Collapsed?.Invoke(this, new DockPanelEventArgs(this)); }
+                ShowCollapsed();
             }
         }
 

@@ -296,7 +296,7 @@ namespace DevExpress.XtraBars
             {
                 if (Equals(editValue, value)) return;
                 editValue = value;
-                foreach (var v in Views.OfType<ToolStripControlHost>()) if (v.Control is DevExpress.XtraEditors.BaseEdit e && !Equals(e.EditValue, value)) e.EditValue = value;
+                foreach (var v in Views.OfType<ToolStripControlHost>()) if (EditorOf(v) is DevExpress.XtraEditors.BaseEdit e && !Equals(e.EditValue, value)) e.EditValue = value;
                 EditValueChanged?.Invoke(this, EventArgs.Empty);
             }
         }
@@ -309,12 +309,28 @@ namespace DevExpress.XtraBars
             editor.EditValue = editValue;
             editor.EditValueChanged += (s, e) => EditValue = editor.EditValue;
             editor.Enter += (s, e) => ShowingEditor?.Invoke(this, new ItemCancelEventArgs(this, link));
-            var host = new ToolStripControlHost(editor) { Tag = this, AutoSize = false, Width = EditWidth + 4, Height = 24 };
+            // The caption stands left of the editor, as a ribbon shows it.
+            Control shown = editor;
+            if (Caption.Length > 0)
+            {
+                shown = new FlowLayoutPanel { AutoSize = true, WrapContents = false, Margin = Padding.Empty, Padding = Padding.Empty };
+                shown.Controls.Add(new Label { Text = Caption, AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(0, 0, 3, 0) });
+                editor.Margin = Padding.Empty;
+                shown.Controls.Add(editor);
+            }
+            var host = new ToolStripControlHost(shown) { Tag = this, AutoSize = shown != editor, Width = EditWidth + 4, Height = 24 };
             Attach(host);
             return host;
         }
 
-        protected internal override void UpdateView(ToolStripItem view) { view.Enabled = Enabled; view.Available = Visibility != BarItemVisibility.Never; }
+        static Control EditorOf(ToolStripControlHost view) => view.Control as DevExpress.XtraEditors.BaseEdit ?? view.Control.Controls.OfType<DevExpress.XtraEditors.BaseEdit>().FirstOrDefault();
+
+        protected internal override void UpdateView(ToolStripItem view)
+        {
+            view.Enabled = Enabled;
+            view.Available = Visibility != BarItemVisibility.Never;
+            if (view is ToolStripControlHost host && host.Control.Controls.OfType<Label>().FirstOrDefault() is Label label) label.Text = Caption;
+        }
 
         public event EventHandler EditValueChanged;
         public event ItemCancelEventHandler ShowingEditor;

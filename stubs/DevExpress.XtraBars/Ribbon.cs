@@ -144,6 +144,7 @@ namespace DevExpress.XtraBars.Ribbon
             {
                 foreach (var c in PageCategories) c.Ribbon = this;
                 foreach (var p in Pages.Concat(PageCategories.SelectMany(c => c.Pages))) p.Owner = this;
+                var flowHeight = 0;
                 var old = tabs.TabPages.Cast<TabPage>().ToList();
                 tabs.TabPages.Clear();
                 foreach (var t in old) t.Dispose();
@@ -156,12 +157,34 @@ namespace DevExpress.XtraBars.Ribbon
                         if (strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());
                         group.ItemLinks.Fill(strip.Items, false);
                     }
+                    // Items that do not fit in one row wrap into the rows below, as a ribbon's groups stack their small items.
+                    if (strip.Items.Cast<ToolStripItem>().Sum(i => i.GetPreferredSize(Size.Empty).Width + i.Margin.Horizontal) > Width)
+                    {
+                        strip.LayoutStyle = ToolStripLayoutStyle.Flow;
+                        flowHeight = Math.Max(flowHeight, FlowHeight(strip));
+                    }
                     tab.Controls.Add(strip);
                     tabs.TabPages.Add(tab);
                 }
                 if (selected != null) SelectedPage = selected;
+                // The ribbon grows to show every row of its fullest page.
+                if (flowHeight > 0) Height = Math.Max(Height, flowHeight + tabs.ItemSize.Height + 10 + (quickAccess.Visible ? quickAccess.Height : 0));
             }
             finally { selecting = false; }
+        }
+
+        /// <summary>The height of a wrapped strip's rows at the ribbon's width.</summary>
+        int FlowHeight(ToolStrip strip)
+        {
+            int x = 0, rows = 1, row = 0, height = 0;
+            foreach (ToolStripItem item in strip.Items)
+            {
+                var size = item.GetPreferredSize(Size.Empty) + new Size(item.Margin.Horizontal, item.Margin.Vertical);
+                if (x + size.Width > Width - 8 && x > 0) { rows++; height += row; x = 0; row = 0; }
+                x += size.Width;
+                row = Math.Max(row, size.Height);
+            }
+            return height + row + rows;
         }
 
         void FillQuickAccess()
@@ -181,7 +204,7 @@ namespace DevExpress.XtraBars.Ribbon
 
         public void ForceInitialize() { if (!built) { built = true; Rebuild(); FillQuickAccess(); } }
         public void BeginInit() { }
-        public void EndInit() { }
+        public void EndInit() => Rebuild();
         public void BeginUpdate() { }
         public void EndUpdate() => Rebuild();
         public void MergeRibbon(RibbonControl other) { }

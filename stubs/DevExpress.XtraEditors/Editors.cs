@@ -571,6 +571,19 @@ namespace DevExpress.XtraEditors
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemSearchControl();
         public new RepositoryItemSearchControl Properties => (RepositoryItemSearchControl)base.Properties;
         public Control Client { get; set; }
+
+        /// <summary>The typed text filters the client (a grid shows the rows that hold it).</summary>
+        protected override void OnInnerTextChanged()
+        {
+            base.OnInnerTextChanged();
+            ((Client ?? Properties.Client) as ISearchControlClient)?.ApplyFindFilter(Text);
+        }
+    }
+
+    /// <summary>A control a search control filters by the typed text.</summary>
+    public interface ISearchControlClient
+    {
+        void ApplyFindFilter(string text);
     }
 
     public class LabelControl : Label

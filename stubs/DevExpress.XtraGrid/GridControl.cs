@@ -36,7 +36,7 @@ namespace DevExpress.XtraGrid
         public bool ApplyToRow { get; set; }
     }
 
-    public partial class GridControl : UserControl, ISupportInitialize
+    public partial class GridControl : UserControl, ISupportInitialize, DevExpress.XtraEditors.ISearchControlClient
     {
         internal readonly DataGridView Grid = new DataGridView
         {
@@ -74,12 +74,18 @@ namespace DevExpress.XtraGrid
             // A RealTimeSource's rows are bound as its list of the moment (the form's binding context would keep its first list).
             var source = dataSource is DevExpress.Data.RealTimeSource realTime ? realTime.GetList() : dataSource;
             Grid.DataSource = view?.FilterRows(source) ?? source;
-            var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
-            if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
+            if (view != null && view.Columns.Count == 0 && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
-                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption });
+                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption != "" ? c.Caption : DisplayName(c.FieldName) });
             base.Refresh();
         }
+
+        /// <summary>A column without a caption shows its field's display name (or the field's name).</summary>
+        string DisplayName(string fieldName) =>
+            dataSource == null || dataSource is DevExpress.Data.RealTimeSource ? fieldName : ListBindingHelper.GetListItemProperties(dataSource).Find(fieldName, false)?.DisplayName ?? fieldName;
+
+        /// <summary>A search control's text filters the main view's rows (its find filter).</summary>
+        public void ApplyFindFilter(string text) => (mainView as ColumnView)?.ApplyFindFilter(text);
 
         internal IList Rows => Grid.DataSource == null ? new object[0] : ListBindingHelper.GetList(Grid.DataSource) as IList ?? new object[0];
     }

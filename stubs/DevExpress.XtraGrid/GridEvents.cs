@@ -181,7 +181,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public bool ActiveFilterEnabled { get => filterEnabled; set { if (filterEnabled == value) return; filterEnabled = value; GridControl?.Refresh(); } }
         string findText = "";
         /// <summary>The find panel's text: only rows holding it in a visible column are shown.</summary>
-        public string FindFilterText { get => findText; set { var v = value ?? ""; if (v == findText) return; findText = v; GridControl?.Refresh(); } }
+        public string FindFilterText { get => findText; set { var v = value ?? ""; if (v == findText) return; findText = v; GridControl?.Refresh(); ColumnFilterChanged?.Invoke(this, EventArgs.Empty); } }
         public GridColumn FocusedColumn { get; set; }
         public int DataRowCount => RowCount;
         public object DataSource => GridControl?.DataSource;

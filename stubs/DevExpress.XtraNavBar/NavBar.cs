@@ -22,7 +22,8 @@ namespace DevExpress.XtraNavBar
             FlowDirection = FlowDirection.TopDown;
             WrapContents = false;
             AutoScroll = true;
-            Groups.Changed += (s, e) => Rebuild();
+            // A group added belongs to the bar at once: its new items are the bar's items (found by name).
+            Groups.Changed += (s, e) => { foreach (var g in Groups) g.Owner = this; Rebuild(); };
         }
         public NavBarGroupCollection Groups { get; } = new NavBarGroupCollection();
         public NavBarItemCollection Items { get; } = new NavBarItemCollection();
