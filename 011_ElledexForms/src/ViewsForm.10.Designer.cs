@@ -66,6 +66,8 @@ namespace Elledex.Forms
                             this.RibbonPageGroupFilterTask.Visible = false;
                             this.RibbonPageGroupWV.Visible = false;
                             this.RibbonPageGroupDataWV.Visible = false;
+                            // The activities' commands are not offered on contacts.
+                            new[] { this.BarButtonItemChangeActivities, this.BarButtonItemAddEnriesToSelectedActivities, this.BarButtonItemSendStatusMails }.ForEach((item) => item.SetVisibility(false));
                             if (FormViewType == ViewType.ContactsFindContact)
                             {
                                 this.BarButtonItemNewContact.SetVisibility(false);
@@ -90,6 +92,7 @@ namespace Elledex.Forms
                             this.Ribbon.Toolbar.ItemLinks.Remove(this.BarEditItemKategorien);
                             this.RibbonPageSeminar.Visible = Elledex.Core.Common.ModulSeminar;
                             this.BarButtonItemMailMerge.Links.ForEach((link) => link.Visible = false);
+                            this.BarButtonItemChangeFilteredContacts.SetVisibility(false);
                             this.BarButtonItemShowActivities.SetVisibility(!(FormViewType == ViewType.Tasks));
                             this.BarButtonItemShowWV.SetVisibility(!(FormViewType == ViewType.TasksWV));
                             break;

@@ -373,6 +373,100 @@ namespace Elledex.Forms
             ElledexNewMailEvent?.Invoke(this, args);
         }
 
+        #region Shown, opening an item and the focused item's panels
+
+        /// <summary>
+        /// Once the window shows, the view the user had last in this list (else "Standard") is set, which
+        /// brings its columns and filter; a selection dialog offers "Übernehmen".
+        /// </summary>
+        private void frmViews_Shown(object sender, EventArgs e)
+        {
+            var settings = My.MySettingsProperty.Settings;
+            var saved = FormViewType == ViewType.Contacts ? settings.Views_CurrentViewNameContacts
+                : FormViewType == ViewType.Tasks ? settings.Views_CurrentViewNameTasks
+                : FormViewType == ViewType.TasksWV ? settings.Views_CurrentViewNameWVTasks : null;
+            SetView(saved.IsEmpty() ? "Standard" : saved);
+            if (flagDialog) BarButtonItemAddressbookSelectionApply.SetVisibility(true);
+            IsShown = true;
+            ShowRowCount();
+        }
+
+        /// <summary>
+        /// A double click on a row opens its item as the lists' handlers do: an activity's form in the
+        /// activity lists (TaskViewControl), else the contact's form (BarButtonItemOpenContact); in a
+        /// selection dialog it takes the row.
+        /// </summary>
+        private void GridViewMain_DoubleClick(object sender, EventArgs e)
+        {
+            if (GridViewMain.FocusedRowHandle < 0) return;
+            if (flagDialog)
+            {
+                BarButtonItemAddressbookSelectionApply.PerformClick();
+                return;
+            }
+            try
+            {
+                if (FormViewType.ToString().Contains("Task"))
+                {
+                    var entryID = Convert.ToString(GridViewMain.GetFocusedRowCellValue("EntryID"));
+                    if (entryID.IsNotEmpty()) ActivityFormController.ShowForm(entryID);
+                }
+                else
+                {
+                    BarButtonItemOpenContact_ItemClick(sender, null);
+                }
+            }
+            catch (Exception ex)
+            {
+                ex.Show();
+            }
+        }
+
+        private void GridViewMain_FocusedRowChanged(object sender, FocusedRowChangedEventArgs e) => throttlePreview.Process(LoadFocusedItemPanels);
+
+        /// <summary>
+        /// The focused row's item in the panels: an activity's entries in the reading pane (the newest in
+        /// the preview) and its follow-up activities; a contact's text in the reading pane and the preview;
+        /// the activities of the item's company and of its contact.
+        /// </summary>
+        private void LoadFocusedItemPanels()
+        {
+            if (IsDisposed) return;
+            try
+            {
+                var item = GridViewMain.GetXPObjectFromGridViewFocusedRow<XPOBaseItem>(UnitOfWork1);
+                if (item == null || item.EntryID.IsEmpty()) return;
+                if (item is XPOActivity activity)
+                {
+                    var activityItem = Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(activity.EntryID, null, false);
+                    ActivityEntriesBindingSource.DataSource = activityItem?.ActivityEntries?.OrderByDescending(entry => entry.EntryDate).ToList() ?? new List<ActivityEntry>();
+                    ActivityEntriesGridControl.RefreshDataSource();
+                    RichTextBoxLesebereich.Text = activityItem?.Subject ?? "";
+                    LoadPreviewFromActivityEntries(true);
+                    TaskViewFolge.SetFixedFilter(TaskFilter("VorgangID", activity.VorgangID));
+                }
+                else
+                {
+                    var contact = item.TryGetContactItem();
+                    var text = contact == null ? "" : string.Join(Environment.NewLine, new[] { contact.FullName, contact.CompanyName, contact.Email1Address, "", contact.Body }.Where(line => line != null));
+                    RichTextBoxLesebereich.Text = text;
+                    PreviewControl1.LoadFromPlainText(text);
+                }
+                TaskViewCompany.SetFixedFilter(TaskFilter("CompanyName", item.CompanyName));
+                TaskViewAp.SetFixedFilter(TaskFilter("OIContactID", item.OIContactID));
+            }
+            catch (Exception ex)
+            {
+                ex.Save();
+            }
+        }
+
+        /// <summary>The activities whose field holds the value; none for an empty value.</summary>
+        private static string TaskFilter(string field, string value) =>
+            value.IsEmpty() ? "1 = 0" : DevExpress.Data.Filtering.CriteriaOperator.Parse($"[{field}] = ?", value).ToString();
+
+        #endregion
+
         #region Print, export and IDs
 
         /// <summary>Prints the grid's rows as they are shown.</summary>

@@ -31,6 +31,10 @@ namespace Elledex.Forms
             throttlePreview.Result += action => { if (!IsDisposed) Elledex.Core.SynchronizationContextExtension.RunInUIThread(this, action); };
             dispColl.Add(throttlePreview);
             InitializeComponent();
+            Text = viewType == ViewType.Contacts ? "Kontakte" : viewType == ViewType.ContactsAddressBook ? "Adressbuch"
+                : viewType == ViewType.ContactsFindContact ? "Kontakt suchen" : viewType == ViewType.ContactsMailMerge ? "Serienbrief-Kontakte"
+                : viewType == ViewType.DeletedContacts ? "Gelöschte Kontakte" : viewType == ViewType.TasksWV ? "Wiedervorlage"
+                : viewType == ViewType.ShowOnlyMails ? "E-Mails" : viewType == ViewType.Appointments ? "Termine" : "Vorgänge";
             // The main grid lists the index's items of the view's kind: the contacts for a contact view,
             // else the activities (the instant source; the server source takes the advanced search).
             XpCollectionContacts.Session = UnitOfWork1;
@@ -38,6 +42,10 @@ namespace Elledex.Forms
             XpServerCollectionSourceTasks.Session = UnitOfWork1;
             XpInstantFeedbackSourceTask.ObjectType = XpServerCollectionSourceTasks.ObjectType = typeof(Elledex.Core.Items.XPOActivity);
             GridControlMain.DataSource = viewType.ToString().Contains("Contact") ? XpCollectionContacts : XpInstantFeedbackSourceTask;
+            // The saved window, panels and grids, then the views of the nav bar (the last one is set when shown).
+            LoadSettings();
+            LadeAnsichten();
+            LadeNavBar();
         }
 
         protected override void Dispose(bool disposing)

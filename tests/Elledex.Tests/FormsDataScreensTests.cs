@@ -132,6 +132,38 @@ namespace Elledex.Tests
             });
         }
 
+        // The view's own controls as the user reaches them: the search box of its quick-access toolbar and
+        // the grid under the main view.
+        private static T ControlOf<T>(Control parent) where T : Control =>
+            parent.Controls.Cast<Control>().Select(c => c as T ?? ControlOf<T>(c)).FirstOrDefault(c => c != null);
+
+        private static void DoubleClickFirstRow(DevExpress.XtraGrid.GridControl grid) =>
+            typeof(DataGridView).GetMethod("OnCellDoubleClick", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(ControlOf<DataGridView>(grid), new object[] { new DataGridViewCellEventArgs(1, 0) });
+
+        [Fact]
+        public void ContactsViewSearchBoxFiltersAndADoubleClickOpensTheContact()
+        {
+            AddContact("Erika", "Dorn", "Dorn GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.IsShown ? "" : null);
+            UiThread.Run(() =>
+            {
+                // The saved (here: the standard) view gives the columns their captions.
+                Assert.Equal("Firma", form.GridViewMain.Columns.ColumnByFieldName("CompanyName").Caption);
+                var search = ControlOf<DevExpress.XtraEditors.SearchControl>(form.RibbonControl1);
+                search.MaskBox.Text = "Dorn";
+                Assert.Equal(1, form.GridViewMain.DataRowCount);
+                Assert.Equal("Dorn", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
+                DoubleClickFirstRow(form.GridControlMain);
+            });
+            var contactForm = UiThread.Until(() => Application.OpenForms.OfType<ContactForm>().FirstOrDefault());
+            Assert.Equal("Dorn GmbH", UiThread.Run(() => contactForm.ContactItem.CompanyName));
+            // The preview shows the focused contact.
+            UiThread.Until(() => form.PreviewControl1.RichEditControl1.Text.Contains("Dorn GmbH") ? "" : null);
+        }
+
         [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
