@@ -129,7 +129,7 @@ public static partial class FormSettingsExtensions
         {
             try
             {
-                view.GridControl.FindForm().ShowMsgBox("Das Layout der Tabelle wurde gespeichert in: {0}".FormatWith(Path));
+                _ = view.GridControl.FindForm().LuzNotification("Das Layout der Tabelle wurde gespeichert in: {0}".FormatWith(Path), GetNotificationImage(), "", 6000);
             }
             catch (System.Exception ex)
             {

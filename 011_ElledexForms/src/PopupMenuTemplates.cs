@@ -7,7 +7,7 @@ using Elledex.Core;
 
 namespace Elledex.Forms
 {
-    /// <summary>The drop-down of document templates; GetTemplateFiles lists the local template files of a kind.</summary>
+    /// <summary>The drop-down of document templates; GetTemplateFiles lists the template files of a kind.</summary>
     public class PopupMenuTemplates : PopupMenu
     {
         public enum TemplateTypes
@@ -26,8 +26,10 @@ namespace Elledex.Forms
         public static IEnumerable<string> GetTemplateFiles(TemplateTypes templateType)
         {
             string[] extensions = { ".doc", ".docx", ".dot", ".dotx", ".rtf" };
-            if (!Directory.Exists(Common.LocalTemplatesPath)) return Enumerable.Empty<string>();
-            return Directory.GetFiles(Common.LocalTemplatesPath, "*", SearchOption.AllDirectories)
+            // The configured template folder; its local copy where the start mirrors it (CopyTemplatesLocal).
+            var folder = APIOI.FileModeBackupIsActive ? Common.LocalTemplatesPath : Common.OIConfig?.Documents?.TemplatePath;
+            if (string.IsNullOrEmpty(folder) || !Directory.Exists(folder)) return Enumerable.Empty<string>();
+            return Directory.GetFiles(folder, "*", SearchOption.AllDirectories)
                 .Where(f => extensions.Contains(Path.GetExtension(f).ToLowerInvariant()))
                 .OrderBy(f => f);
         }

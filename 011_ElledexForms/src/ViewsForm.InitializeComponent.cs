@@ -815,6 +815,11 @@ namespace Elledex.Forms
             DocumentManager1.View = NoDocumentsView1;
             DocumentManager1.ViewCollection.Add(NoDocumentsView1);
             DocumentManager1.ViewCollection.Add(TabbedView1);
+            // The views are named: each keeps its layout in a file of its own name.
+            GridViewMain.Name = "GridViewMain";
+            GridViewSearch.Name = "GridViewSearch";
+            GridViewAPI.Name = "GridViewAPI";
+            ActivityEntriesGridView.Name = "ActivityEntriesGridView";
             GridControlMain.MainView = GridViewMain;
             GridControlMain.ViewCollection.Add(GridViewMain);
             GridControlSearch.MainView = GridViewSearch;
@@ -972,6 +977,7 @@ namespace Elledex.Forms
             NavBarGroupActions.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer;
             NavBarGroupActions.ControlContainer = NavBarGroupControlContainer1;
             NavBarGroupControlContainer1.Height = 4 * 28;
+            NavBarGroupControlContainer1.MinimumSize = new System.Drawing.Size(170, 0);
             cmdNeueAnsicht.Text = "Neue Ansicht";
             cmdAktuelleAnsichSpeichern.Text = "Ansicht speichern";
             cmdAnsichtUmbennen.Text = "Ansicht umbenennen";

@@ -169,11 +169,16 @@ namespace Elledex.Tests
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
-            Directory.CreateDirectory(Core.Common.LocalTemplatesPath);
-            File.WriteAllText(Path.Combine(Core.Common.LocalTemplatesPath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
+            // A template in the configured template folder.
+            Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen")).FullName;
+            File.WriteAllText(Path.Combine(Core.Common.OIConfig.Documents.TemplatePath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            UiThread.Until(() => views.IsShown ? "" : null);
 
-            // The serial-letter menu offers the template; a click opens the mail merge for the selected contacts.
+            // In the serial-letter view the serial-letter menu offers the template; a click opens the mail
+            // merge for the selected contacts.
+            UiThread.Run(() => views.SetView("Seriendruck"));
+            Assert.True(UiThread.Run(() => views.BarButtonItemMailMerge.Enabled));
             var mailMerge = Shown<MailMergeForm>(() =>
             {
                 views.GridViewMain.SelectAll();
