@@ -9,6 +9,7 @@ Public Enum TerminAbrechnungsStatus
     Storno
     Abgerechnet
     Bezahlt
+    CODE_GRAU
 End Enum
 ''' <summary>
 ''' Zeitnachweis is 0 and is the value of any unassigned TerminType.

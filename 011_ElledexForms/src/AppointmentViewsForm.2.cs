@@ -33,6 +33,8 @@ namespace Elledex.Forms
             // up only when the time module is enabled.
             if (Common.ModulElledexTime)
             {
+                // The time module's group: reports, appointment kinds, marking, import.
+                RibbonPageGroupAuswertung.Visible = true;
                 BarButtonItemImportAppointments.SetVisibility(true);
                 // The export button appears if either a program path or an export folder is
                 // configured.

@@ -81,7 +81,8 @@ namespace Elledex.Forms
 				entryIds = GetEntryIDsFromGridView();
 			else
 			{
-				entryIds = GridViewTermine.GetSelectedRows().Select(index => (Core.dsTermin.TerminRow)GridViewTermine.GetDataRow(index)).Select(row => row.EntryID).ToArray();
+				// The rows are the real-time source's (no data rows): their EntryID by name.
+				entryIds = GridViewTermine.GetSelectedRows().Select(index => Convert.ToString(GridViewTermine.GetRowCellValue(index, "EntryID"))).ToArray();
 			}
 
 			if (!force)
@@ -97,9 +98,17 @@ namespace Elledex.Forms
 				foreach (var entryId in entryIds)
 				{
 					done += 1;
+					var newStatus = status;
+					if (force)
+					{
+						var row = Core.Common.TblAppointments.Rows.Cast<Core.dsTermin.TerminRow>().FirstOrDefault(r => r.EntryID == entryId);
+						if (Microsoft.VisualBasic.Strings.LCase(row?.Subject ?? "").Contains("code grün"))
+							newStatus = Elledex.Enums.TerminAbrechnungsStatus.CODE_GRAU;
+					}
+
 					this.StatusBackgroundworker((long)(((double)done / totalCount) * 100), "{0} von {1} bearbeiten...".FormatWith(done, totalCount), true, true);
 					// Each appointment gets the status in the mail store and in its row of the appointments table.
-					await Task.Run(() => Elledex.Core.OutlookHelper.OutlookController.SetTerminAbrechnungsStatusAndUpdateIndex(new[] { entryId }, status.ToString(), null));
+					await Task.Run(() => Elledex.Core.OutlookHelper.OutlookController.SetTerminAbrechnungsStatusAndUpdateIndex(new[] { entryId }, newStatus.ToString(), null));
 				}
 			}
 			catch (Exception ex)

@@ -50,6 +50,15 @@ namespace DevExpress.Data
         public override PropertyDescriptorCollection GetProperties(Attribute[] attributes) => GetProperties();
     }
 
+    /// <summary>A snapshot's rows; a grid bound to them reads the source's fields from each row.</summary>
+    internal class RealTimeRows : BindingList<RealTimeProxyForObject>, ITypedList
+    {
+        readonly PropertyDescriptorCollection properties;
+        internal RealTimeRows(PropertyDescriptorCollection properties) { this.properties = properties; }
+        public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) => properties;
+        public string GetListName(PropertyDescriptor[] listAccessors) => "";
+    }
+
     /// <summary>Gives a grid snapshots of its data source's rows.</summary>
     public class RealTimeSource : Component, IListSource
     {
@@ -68,11 +77,11 @@ namespace DevExpress.Data
 
         IList Snapshot()
         {
-            var list = new BindingList<RealTimeProxyForObject>();
-            if (dataSource == null) return list;
+            if (dataSource == null) return new BindingList<RealTimeProxyForObject>();
             var names = string.IsNullOrEmpty(DisplayableProperties) ? null : new HashSet<string>(DisplayableProperties.Split(';').Select(n => n.Trim()));
             var properties = ListBindingHelper.GetListItemProperties(dataSource).Cast<PropertyDescriptor>()
                 .Where(p => names == null || names.Contains(p.Name)).Select(p => (p, new RealTimePropertyDescriptor(p))).ToList();
+            var list = new RealTimeRows(new PropertyDescriptorCollection(properties.Select(x => (PropertyDescriptor)x.Item2).ToArray()));
             foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
                 list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
             return list;

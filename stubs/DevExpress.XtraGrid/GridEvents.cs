@@ -32,7 +32,8 @@ namespace DevExpress.XtraGrid
         public void EndUpdate() { ResumeLayout(); Refresh(); }
         public void BeginInit() { }
         public void EndInit() => Refresh();
-        public void RefreshDataSource() => Refresh();
+        /// <summary>Shows the source's rows again; a RealTimeSource takes a new snapshot (the real one passes its source's changes on).</summary>
+        public void RefreshDataSource() { if (dataSource is DevExpress.Data.RealTimeSource realTime) realTime.Reload(); else Refresh(); }
         public event KeyEventHandler ProcessGridKey;
 
         /// <summary>Passes the Windows Forms grid's events on to the main view as the view's own events.</summary>
@@ -259,16 +260,50 @@ namespace DevExpress.XtraGrid.Views.Base
             if (e.RowIndex < 0) return;
             var column = Columns.ColumnByName(gridColumn.Name) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
             if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound) return;
-            // An unbound expression is computed from the row's other fields.
+            e.Value = UnboundValue(column, new UnboundRow(this, e.RowIndex));
+        }
+
+        /// <summary>
+        /// An unbound column's value in a row: its expression computed from the row's fields and the view's
+        /// other unbound columns (named by their field names), else what CustomUnboundColumnData gives.
+        /// </summary>
+        object UnboundValue(GridColumn column, UnboundRow row)
+        {
             if (!string.IsNullOrEmpty(column.UnboundExpression))
-            {
-                e.Value = new DevExpress.Data.Filtering.CriteriaEvaluator().Evaluate(GetRow(e.RowIndex), DevExpress.Data.Filtering.CriteriaOperator.Parse(column.UnboundExpression));
-                return;
-            }
-            if (CustomUnboundColumnData == null) return;
-            var args = new CustomColumnDataEventArgs(column, e.RowIndex, GetRow(e.RowIndex), true);
+                return new DevExpress.Data.Filtering.CriteriaEvaluator().Evaluate(row, DevExpress.Data.Filtering.CriteriaOperator.Parse(column.UnboundExpression));
+            if (CustomUnboundColumnData == null) return null;
+            var args = new CustomColumnDataEventArgs(column, row.Handle, GetRow(row.Handle), true);
             CustomUnboundColumnData(this, args);
-            e.Value = args.Value;
+            return args.Value;
+        }
+
+        /// <summary>A row's fields by name as an expression reads them: the row's own, and the unbound columns' (each computed once).</summary>
+        class UnboundRow : System.Collections.Hashtable
+        {
+            readonly ColumnView view;
+            readonly HashSet<string> computing = new HashSet<string>();
+            public UnboundRow(ColumnView view, int handle) { this.view = view; Handle = handle; }
+            public int Handle { get; }
+            public override bool Contains(object key) => true;
+            public override object this[object key]
+            {
+                get
+                {
+                    var name = (string)key;
+                    if (ContainsKey(name)) return base[name];
+                    var column = view.Columns.ColumnByFieldName(name);
+                    object value;
+                    if (column == null || column.UnboundType == DevExpress.Data.UnboundColumnType.Bound)
+                        value = DevExpress.Data.Filtering.CriteriaEvaluator.GetValue(view.GetRow(Handle), name);
+                    else if (!computing.Add(name))
+                        return null;
+                    else
+                        value = view.UnboundValue(column, this);
+                    base[name] = value;
+                    return value;
+                }
+                set => base[key] = value;
+            }
         }
 
         public event FocusedRowChangedEventHandler FocusedRowChanged;

@@ -294,24 +294,46 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void AppointmentsViewListsTheCalendarsAppointments()
+        public void AppointmentsViewShowsEachAppointmentsFieldsAndMarksThem()
         {
-            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
-            appointment.Subject = "Beratung Muster GmbH";
-            appointment.Start = DateTime.Today.AddHours(10);
-            appointment.End = DateTime.Today.AddHours(11);
-            appointment.Save();
+            var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
+            foreach (var subject in new[] { "Beratung Muster GmbH", "Workshop code grün" })
+            {
+                var appointment = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
+                appointment.Subject = subject;
+                appointment.Start = DateTime.Today.AddHours(10);
+                appointment.End = DateTime.Today.AddHours(11);
+                appointment.Save();
+            }
             // As after the program's start, the appointments table is filled (on a task) before the view opens.
             Core.Common.LoadTblAppointments();
-            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count == 0); i++) System.Threading.Thread.Sleep(100);
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count < 2); i++) System.Threading.Thread.Sleep(100);
 
             var form = Shown<AppointmentViewsForm>(() => FormConnector.GetInstance().ShowAppointmentsForm());
-            UiThread.Until(() => form.GridViewTermine.RowCount == 0 ? null : "");
+            UiThread.Until(() => form.GridViewTermine.RowCount < 2 ? null : "");
+            string Status(string subject) => Convert.ToString(calendar.Items.Cast<RDOMail>().Single(m => m.Subject == subject).UserProperties.Find("TerminAbrechnungsStatus")?.Value);
             UiThread.Run(() =>
             {
-                Assert.True(1 == form.GridViewTermine.RowCount, "listed " + form.GridViewTermine.RowCount + " of the table's " + Core.Common.TblAppointments.Rows.Count);
-                Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
+                // Each row shows its appointment's fields, and the cost columns (computed from other computed columns) show.
+                var grid = ControlOf<DataGridView>(form.GridControlAppointment);
+                var shown = grid.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "Subject").FormattedValue)).ToList();
+                Assert.Equal(new[] { "Beratung Muster GmbH", "Workshop code grün" }, shown.OrderBy(x => x));
+                Assert.All(grid.Rows.Cast<DataGridViewRow>(), r => Assert.NotNull(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "colKosten").FormattedValue));
+
+                // "Auf Abgerechnet setzen" marks the selected appointment.
+                var row = shown.IndexOf("Beratung Muster GmbH");
+                form.GridViewTermine.FocusedRowHandle = row;
+                form.GridViewTermine.SelectRow(row);
+                form.BarButtonItemMarkAbgerechnetDropDown.PerformClick();
             });
+            UiThread.Until(() => Status("Beratung Muster GmbH") == "Abgerechnet" ? "" : null);
+            Assert.Equal("", Status("Workshop code grün"));
+
+            // A forced run over the list sets an appointment whose subject says "code grün" to CODE_GRAU.
+            UiThread.Run(() => typeof(AppointmentViewsForm).GetMethod("MarkAppointments", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(form, new object[] { Elledex.Enums.TerminAbrechnungsStatus.Freigegeben, true }));
+            UiThread.Until(() => Status("Workshop code grün") == "CODE_GRAU" ? "" : null);
+            Assert.Equal("Freigegeben", Status("Beratung Muster GmbH"));
             UiThread.NoDialog();
         }
 
