@@ -340,10 +340,10 @@ namespace Elledex.Tests
         [Fact]
         public void TasksViewListsTheIndexedActivities()
         {
-            // A task in the tasks folder, taken into the index as the add-in reports a changed item.
-            var task = (RDOTaskItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks).Items.Add("IPM.Task");
+            // An activity saved as the program saves one, taken into the index as the add-in reports a changed item.
+            var task = ActivityFormController.CreateActivityItem(Core.Common.OIConfig.Outlook.Vorgang.FolderPath);
             task.Subject = "Angebot Muster GmbH";
-            task.Save();
+            Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(task);
             Indexer.AddItemToRefresh(task.EntryID);
             for (int i = 0; i < 40 && new DevExpress.Xpo.XPQuery<XPOActivity>(new DevExpress.Xpo.UnitOfWork()).All(a => a.EntryID != task.EntryID); i++)
                 System.Threading.Thread.Sleep(500);
@@ -354,7 +354,11 @@ namespace Elledex.Tests
             {
                 Assert.Equal(ViewsForm.ViewType.Tasks, form.FormViewType);
                 Assert.Equal("Angebot Muster GmbH", ((XPOActivity)form.GridViewMain.GetRow(0)).Subject);
+                // A double click on the row opens the activity.
+                DoubleClickFirstRow(form.GridControlMain);
             });
+            var activityForm = UiThread.Open<ActivityForm>();
+            Assert.Equal(task.EntryID, UiThread.Run(() => ((ActivityItem)activityForm.Tag).EntryID));
             UiThread.NoDialog();
         }
     }
