@@ -50,6 +50,15 @@ namespace DevExpress.Data
         public override PropertyDescriptorCollection GetProperties(Attribute[] attributes) => GetProperties();
     }
 
+    /// <summary>A snapshot's rows; a grid bound to them reads the source's fields from each row.</summary>
+    internal class RealTimeRows : BindingList<RealTimeProxyForObject>, ITypedList
+    {
+        readonly PropertyDescriptorCollection properties;
+        internal RealTimeRows(PropertyDescriptorCollection properties) { this.properties = properties; }
+        public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) => properties;
+        public string GetListName(PropertyDescriptor[] listAccessors) => "";
+    }
+
     /// <summary>Gives a grid snapshots of its data source's rows.</summary>
     public class RealTimeSource : Component, IListSource
     {
@@ -76,15 +85,6 @@ namespace DevExpress.Data
             foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
                 list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
             return list;
-        }
-
-        /// <summary>The snapshot's rows; a binding (a grid's columns) reads the source's properties from them.</summary>
-        class RealTimeRows : BindingList<RealTimeProxyForObject>, ITypedList
-        {
-            readonly PropertyDescriptorCollection properties;
-            public RealTimeRows(PropertyDescriptorCollection properties) { this.properties = properties; }
-            public PropertyDescriptorCollection GetItemProperties(PropertyDescriptor[] listAccessors) => properties;
-            public string GetListName(PropertyDescriptor[] listAccessors) => "";
         }
     }
 }

@@ -305,7 +305,7 @@ namespace DevExpress.XtraBars
             {
                 if (Equals(editValue, value)) return;
                 editValue = value;
-                foreach (var v in Views.OfType<ToolStripControlHost>()) if (v.Control is DevExpress.XtraEditors.BaseEdit e) Show(e);
+                foreach (var v in Views.OfType<ToolStripControlHost>()) if (EditorOf(v) is DevExpress.XtraEditors.BaseEdit e) Show(e);
                 EditValueChanged?.Invoke(this, EventArgs.Empty);
             }
         }
@@ -318,7 +318,16 @@ namespace DevExpress.XtraBars
             Show(editor);
             editor.EditValueChanged += (s, e) => EditValue = editor.EditValue;
             editor.Enter += (s, e) => ShowingEditor?.Invoke(this, new ItemCancelEventArgs(this, link));
-            var host = new ToolStripControlHost(editor) { Tag = this, AutoSize = false, Width = EditWidth + 4, Height = 24 };
+            // The caption stands left of the editor, as a ribbon shows it.
+            Control shown = editor;
+            if (Caption.Length > 0)
+            {
+                shown = new FlowLayoutPanel { AutoSize = true, WrapContents = false, Margin = Padding.Empty, Padding = Padding.Empty };
+                shown.Controls.Add(new Label { Text = Caption, AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(0, 0, 3, 0) });
+                editor.Margin = Padding.Empty;
+                shown.Controls.Add(editor);
+            }
+            var host = new ToolStripControlHost(shown) { Tag = this, AutoSize = shown != editor, Width = EditWidth + 4, Height = 24 };
             Attach(host);
             return host;
         }
@@ -334,15 +343,14 @@ namespace DevExpress.XtraBars
             try { editor.EditValue = editValue; } finally { editor.Properties.UnLockEvents(); }
         }
 
-        /// <summary>The caption, which stands left of the editor in a bar or ribbon group.</summary>
-        internal ToolStripItem CreateCaptionView()
-        {
-            var label = new ToolStripLabel(Caption) { Tag = this };
-            Attach(label);
-            return label;
-        }
+        static Control EditorOf(ToolStripControlHost view) => view.Control as DevExpress.XtraEditors.BaseEdit ?? view.Control.Controls.OfType<DevExpress.XtraEditors.BaseEdit>().FirstOrDefault();
 
-        protected internal override void UpdateView(ToolStripItem view) { view.Enabled = Enabled; SetAvailable(view, Visibility != BarItemVisibility.Never); }
+        protected internal override void UpdateView(ToolStripItem view)
+        {
+            view.Enabled = Enabled;
+            SetAvailable(view, Visibility != BarItemVisibility.Never);
+            if (view is ToolStripControlHost host && host.Control.Controls.OfType<Label>().FirstOrDefault() is Label label) label.Text = Caption;
+        }
 
         public event EventHandler EditValueChanged;
         public event ItemCancelEventHandler ShowingEditor;
@@ -409,7 +417,6 @@ namespace DevExpress.XtraBars
             foreach (var l in links.Where(l => l.Visible))
             {
                 if (l.BeginGroup && target.Count > 0) target.Add(new ToolStripSeparator());
-                if (!inMenu && l.Item is BarEditItem edit && edit.Caption != "") target.Add(edit.CreateCaptionView());
                 var view = l.Item.CreateView(l, inMenu);
                 if (!inMenu && l.Item.Alignment == BarItemLinkAlignment.Right) view.Alignment = ToolStripItemAlignment.Right;
                 target.Add(view);

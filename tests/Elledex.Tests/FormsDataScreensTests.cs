@@ -155,16 +155,53 @@ namespace Elledex.Tests
             });
         }
 
+        // The view's own controls as the user reaches them: the search box of its quick-access toolbar and
+        // the grid under the main view.
+        private static T ControlOf<T>(Control parent) where T : Control =>
+            parent.Controls.Cast<Control>().Select(c => c as T ?? ControlOf<T>(c)).FirstOrDefault(c => c != null);
+
+        private static void DoubleClickFirstRow(DevExpress.XtraGrid.GridControl grid) =>
+            typeof(DataGridView).GetMethod("OnCellDoubleClick", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(ControlOf<DataGridView>(grid), new object[] { new DataGridViewCellEventArgs(1, 0) });
+
+        [Fact]
+        public void ContactsViewSearchBoxFiltersAndADoubleClickOpensTheContact()
+        {
+            AddContact("Erika", "Dorn", "Dorn GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.IsShown ? "" : null);
+            UiThread.Run(() =>
+            {
+                // The saved (here: the standard) view gives the columns their captions.
+                Assert.Equal("Firma", form.GridViewMain.Columns.ColumnByFieldName("CompanyName").Caption);
+                var search = ControlOf<DevExpress.XtraEditors.SearchControl>(form.RibbonControl1);
+                search.MaskBox.Text = "Dorn";
+                Assert.Equal(1, form.GridViewMain.DataRowCount);
+                Assert.Equal("Dorn", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
+                DoubleClickFirstRow(form.GridControlMain);
+            });
+            var contactForm = UiThread.Until(() => Application.OpenForms.OfType<ContactForm>().FirstOrDefault());
+            Assert.Equal("Dorn GmbH", UiThread.Run(() => contactForm.ContactItem.CompanyName));
+            // The preview shows the focused contact.
+            UiThread.Until(() => form.PreviewControl1.RichEditControl1.Text.Contains("Dorn GmbH") ? "" : null);
+        }
+
         [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
-            Directory.CreateDirectory(Core.Common.LocalTemplatesPath);
-            File.WriteAllText(Path.Combine(Core.Common.LocalTemplatesPath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
+            // A template in the configured template folder.
+            Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen")).FullName;
+            File.WriteAllText(Path.Combine(Core.Common.OIConfig.Documents.TemplatePath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            UiThread.Until(() => views.IsShown ? "" : null);
 
-            // The serial-letter menu offers the template; a click opens the mail merge for the selected contacts.
+            // In the serial-letter view the serial-letter menu offers the template; a click opens the mail
+            // merge for the selected contacts.
+            UiThread.Run(() => views.SetView("Seriendruck"));
+            Assert.True(UiThread.Run(() => views.BarButtonItemMailMerge.Enabled));
             var mailMerge = Shown<MailMergeForm>(() =>
             {
                 views.GridViewMain.SelectAll();
@@ -280,34 +317,56 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void AppointmentsViewListsTheCalendarsAppointments()
+        public void AppointmentsViewShowsEachAppointmentsFieldsAndMarksThem()
         {
-            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
-            appointment.Subject = "Beratung Muster GmbH";
-            appointment.Start = DateTime.Today.AddHours(10);
-            appointment.End = DateTime.Today.AddHours(11);
-            appointment.Save();
+            var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
+            foreach (var subject in new[] { "Beratung Muster GmbH", "Workshop code grün" })
+            {
+                var appointment = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
+                appointment.Subject = subject;
+                appointment.Start = DateTime.Today.AddHours(10);
+                appointment.End = DateTime.Today.AddHours(11);
+                appointment.Save();
+            }
             // As after the program's start, the appointments table is filled (on a task) before the view opens.
             Core.Common.LoadTblAppointments();
-            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count == 0); i++) System.Threading.Thread.Sleep(100);
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count < 2); i++) System.Threading.Thread.Sleep(100);
 
             var form = Shown<AppointmentViewsForm>(() => FormConnector.GetInstance().ShowAppointmentsForm());
-            UiThread.Until(() => form.GridViewTermine.RowCount == 0 ? null : "");
+            UiThread.Until(() => form.GridViewTermine.RowCount < 2 ? null : "");
+            string Status(string subject) => Convert.ToString(calendar.Items.Cast<RDOMail>().Single(m => m.Subject == subject).UserProperties.Find("TerminAbrechnungsStatus")?.Value);
             UiThread.Run(() =>
             {
-                Assert.True(1 == form.GridViewTermine.RowCount, "listed " + form.GridViewTermine.RowCount + " of the table's " + Core.Common.TblAppointments.Rows.Count);
-                Assert.Equal("Beratung Muster GmbH", form.GridViewTermine.GetRowCellValue(0, "Subject"));
+                // Each row shows its appointment's fields, and the cost columns (computed from other computed columns) show.
+                var grid = ControlOf<DataGridView>(form.GridControlAppointment);
+                var shown = grid.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "Subject").FormattedValue)).ToList();
+                Assert.Equal(new[] { "Beratung Muster GmbH", "Workshop code grün" }, shown.OrderBy(x => x));
+                Assert.All(grid.Rows.Cast<DataGridViewRow>(), r => Assert.NotNull(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "colKosten").FormattedValue));
+
+                // "Auf Abgerechnet setzen" marks the selected appointment.
+                var row = shown.IndexOf("Beratung Muster GmbH");
+                form.GridViewTermine.FocusedRowHandle = row;
+                form.GridViewTermine.SelectRow(row);
+                form.BarButtonItemMarkAbgerechnetDropDown.PerformClick();
             });
+            UiThread.Until(() => Status("Beratung Muster GmbH") == "Abgerechnet" ? "" : null);
+            Assert.Equal("", Status("Workshop code grün"));
+
+            // A forced run over the list sets an appointment whose subject says "code grün" to CODE_GRAU.
+            UiThread.Run(() => typeof(AppointmentViewsForm).GetMethod("MarkAppointments", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(form, new object[] { Elledex.Enums.TerminAbrechnungsStatus.Freigegeben, true }));
+            UiThread.Until(() => Status("Workshop code grün") == "CODE_GRAU" ? "" : null);
+            Assert.Equal("Freigegeben", Status("Beratung Muster GmbH"));
             UiThread.NoDialog();
         }
 
         [Fact]
         public void TasksViewListsTheIndexedActivities()
         {
-            // A task in the tasks folder, taken into the index as the add-in reports a changed item.
-            var task = (RDOTaskItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks).Items.Add("IPM.Task");
+            // An activity saved as the program saves one, taken into the index as the add-in reports a changed item.
+            var task = ActivityFormController.CreateActivityItem(Core.Common.OIConfig.Outlook.Vorgang.FolderPath);
             task.Subject = "Angebot Muster GmbH";
-            task.Save();
+            Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(task);
             Indexer.AddItemToRefresh(task.EntryID);
             for (int i = 0; i < 40 && new DevExpress.Xpo.XPQuery<XPOActivity>(new DevExpress.Xpo.UnitOfWork()).All(a => a.EntryID != task.EntryID); i++)
                 System.Threading.Thread.Sleep(500);
@@ -318,7 +377,11 @@ namespace Elledex.Tests
             {
                 Assert.Equal(ViewsForm.ViewType.Tasks, form.FormViewType);
                 Assert.Equal("Angebot Muster GmbH", ((XPOActivity)form.GridViewMain.GetRow(0)).Subject);
+                // A double click on the row opens the activity.
+                DoubleClickFirstRow(form.GridControlMain);
             });
+            var activityForm = UiThread.Open<ActivityForm>();
+            Assert.Equal(task.EntryID, UiThread.Run(() => ((ActivityItem)activityForm.Tag).EntryID));
             UiThread.NoDialog();
         }
     }
