@@ -1,17 +1,12 @@
-// The designer layout this class had no copy of: every control it declares, created, placed in the
-// plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
-// their views) and hooked to the handlers the class holds.
+// The designer layout this class had no copy of: every control it declares, created, captioned and placed
+// once (ribbon items in their page groups, each editor in its own layout item in the group its name belongs
+// to, the side panels docked), and hooked to the handlers the class holds.
 using Elledex.Core;
 using PGK.Extensions;
 namespace Elledex.Forms
 {
     public partial class ContactForm
     {
-        internal virtual DevExpress.XtraEditors.GridLookUpEdit AdrFieldGridLookUpEdit { get; set; }
-        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemDesignForm { get; set; }
-        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemExportAsBusinessCard { get; set; }
-        internal virtual DevExpress.XtraBars.BarButtonItem BarButtonItemExportAsVCFAttachment { get; set; }
-        internal virtual DevExpress.XtraEditors.TextEdit PhoneNumberTextEdit { get; set; }
         internal virtual DevExpress.XtraBars.PopupMenu PopupMenuIndexFields { get; set; }
         internal virtual DevExpress.XtraBars.Ribbon.RibbonControl RibbonControl1 { get => _RibbonControl1; set => _RibbonControl1 = value; }
         internal virtual DevExpress.XtraBars.Ribbon.RibbonPage RibbonPageContact { get => _RibbonPageContact; set => _RibbonPageContact = value; }
@@ -233,7 +228,6 @@ namespace Elledex.Forms
             LayoutControlItemIndex5 = new DevExpress.XtraLayout.LayoutControlItem();
             LayoutControlItemIndex6 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItemZuständig = new DevExpress.XtraLayout.LayoutControlItem();
-            _item8 = new DevExpress.XtraLayout.EmptySpaceItem();
             LayoutControlItemAdrUser4 = new DevExpress.XtraLayout.LayoutControlItem();
             LayoutControlItemAdrUser3 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem8 = new DevExpress.XtraLayout.LayoutControlItem();
@@ -245,14 +239,6 @@ namespace Elledex.Forms
             _LayoutControlItem6 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItemSuffix = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem5 = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem5 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item0 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _Leerraum = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item1 = new DevExpress.XtraLayout.SimpleSeparator();
-            _item2 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item4 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item6 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item7 = new DevExpress.XtraLayout.EmptySpaceItem();
             _GroupControlAnsprechpartner = new DevExpress.XtraLayout.LayoutControlGroup();
             _LayoutControlItemTitle = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItemFirstName = new DevExpress.XtraLayout.LayoutControlItem();
@@ -263,17 +249,12 @@ namespace Elledex.Forms
             _LayoutControlItem21 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem31 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem32 = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem3 = new DevExpress.XtraLayout.EmptySpaceItem();
             _LayoutControlItem11 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem12 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem33 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem51 = new DevExpress.XtraLayout.LayoutControlItem();
-            _SimpleSeparator2 = new DevExpress.XtraLayout.SimpleSeparator();
-            _SimpleSeparator3 = new DevExpress.XtraLayout.SimpleSeparator();
             _LayoutControlItemTitleAcademic = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItemJobTitle = new DevExpress.XtraLayout.LayoutControlItem();
-            _item10 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item9 = new DevExpress.XtraLayout.EmptySpaceItem();
             _LayoutControlGroupPhoneDetails = new DevExpress.XtraLayout.LayoutControlGroup();
             _LayoutControlItem24 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem20 = new DevExpress.XtraLayout.LayoutControlItem();
@@ -289,10 +270,6 @@ namespace Elledex.Forms
             _LayoutControlItem16 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem18 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem14 = new DevExpress.XtraLayout.LayoutControlItem();
-            _item3 = new DevExpress.XtraLayout.SimpleSeparator();
-            _item5 = new DevExpress.XtraLayout.SimpleSeparator();
-            _item11 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _item12 = new DevExpress.XtraLayout.EmptySpaceItem();
             _LayoutControlGroupAppointmentInfo = new DevExpress.XtraLayout.LayoutControlGroup();
             _LayoutControlItem53 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem55 = new DevExpress.XtraLayout.LayoutControlItem();
@@ -300,13 +277,8 @@ namespace Elledex.Forms
             _LayoutControlItem61 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem57 = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlItem54 = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem1 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _SimpleSeparator11 = new DevExpress.XtraLayout.SimpleSeparator();
-            _item13 = new DevExpress.XtraLayout.EmptySpaceItem();
             _LayoutControlItemFileAs = new DevExpress.XtraLayout.LayoutControlItem();
-            _SimpleSeparator5 = new DevExpress.XtraLayout.SimpleSeparator();
             LayoutControlGroupBody = new DevExpress.XtraLayout.LayoutControlGroup();
-            _EmptySpaceItem8 = new DevExpress.XtraLayout.EmptySpaceItem();
             _LayoutControlItemNewTextButton = new DevExpress.XtraLayout.LayoutControlItem();
             _LayoutControlGroupAdrFields = new DevExpress.XtraLayout.LayoutControlGroup();
             LayoutControlItemAdrField2 = new DevExpress.XtraLayout.LayoutControlItem();
@@ -317,8 +289,6 @@ namespace Elledex.Forms
             LayoutControlItemAdrField6 = new DevExpress.XtraLayout.LayoutControlItem();
             LayoutControlItemAdrField5 = new DevExpress.XtraLayout.LayoutControlItem();
             LayoutControlItemAdrField8 = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem2 = new DevExpress.XtraLayout.EmptySpaceItem();
-            _EmptySpaceItem4 = new DevExpress.XtraLayout.EmptySpaceItem();
             _TerminTaetigkeitComboBoxEdit = new DevExpress.XtraEditors.LookUpEdit();
             _WorkingsBindingSource = new System.Windows.Forms.BindingSource();
             _BarButtonItemResetWindow = new DevExpress.XtraBars.BarButtonItem();
@@ -326,7 +296,6 @@ namespace Elledex.Forms
             LayoutControlItemBody = new DevExpress.XtraLayout.LayoutControlItem();
             _CopyBodyCheckEdit = new DevExpress.XtraEditors.CheckEdit();
             _LayoutControlItemCopyBody = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem7 = new DevExpress.XtraLayout.EmptySpaceItem();
             _ApplicationMenu1 = new DevExpress.XtraBars.Ribbon.ApplicationMenu();
             _BarButtonItemPrint = new DevExpress.XtraBars.BarButtonItem();
             _BarButtonItemDesignReport = new DevExpress.XtraBars.BarButtonItem();
@@ -415,11 +384,8 @@ namespace Elledex.Forms
             _ControlContainer4 = new DevExpress.XtraBars.Docking.ControlContainer();
             TaskViewAp = new TaskViewControl();
             TaskViewCompany = new TaskViewControl();
-            _TextEdit1 = new DevExpress.XtraEditors.TextEdit();
-            _LayoutControlItem1 = new DevExpress.XtraLayout.LayoutControlItem();
             _CheckEditTerminCreateReport = new DevExpress.XtraEditors.CheckEdit();
             _LayoutControlItemCreateAppointmentReport = new DevExpress.XtraLayout.LayoutControlItem();
-            _EmptySpaceItem6 = new DevExpress.XtraLayout.EmptySpaceItem();
             ImageCollectionAttachments = new DevExpress.Utils.ImageCollection();
             RibbonPageGroupMoveActivity = new DevExpress.XtraBars.Ribbon.RibbonPageGroup();
             _BarButtonItemMoveContact = new DevExpress.XtraBars.BarButtonItem();
@@ -431,454 +397,302 @@ namespace Elledex.Forms
             _PopupMenuOutlookFolderConfigContacts = new PopupMenuOutlookFolderConfig();
             _ContactItem = new Elledex.Core.Items.ContactItem();
             ContactItem = new Elledex.Core.Items.ContactItem();
-            AdrFieldGridLookUpEdit = new DevExpress.XtraEditors.GridLookUpEdit();
-            BarButtonItemDesignForm = new DevExpress.XtraBars.BarButtonItem();
-            BarButtonItemExportAsBusinessCard = new DevExpress.XtraBars.BarButtonItem();
-            BarButtonItemExportAsVCFAttachment = new DevExpress.XtraBars.BarButtonItem();
-            PhoneNumberTextEdit = new DevExpress.XtraEditors.TextEdit();
             PopupMenuIndexFields = new DevExpress.XtraBars.PopupMenu();
 
+            // Ribbon: the contact's page with its groups, the customizing page (shown when the form is opened to
+            // design it) and the activity contact's page, each item captioned.
             Controls.Add(RibbonControl1);
             Ribbon = RibbonControl1;
-            RibbonControl1.Pages.Add(RibbonPageActivityContact);
-            RibbonControl1.Pages.Add(RibbonPageCustomize);
             RibbonControl1.Pages.Add(RibbonPageContact);
-            RibbonPageActivityContact.Groups.Add(RibbonPageGroupActionActivityContact);
-            RibbonPageCustomize.Groups.Add(RibbonPageGroupcustomizeActions);
-            RibbonPageCustomize.Groups.Add(RibbonPageGroupForm);
-            RibbonPageContact.Groups.Add(_RibbonPageGroupActions);
-            RibbonPageContact.Groups.Add(RibbonPageGroupCommunicate);
-            RibbonPageContact.Groups.Add(RibbonPageGroupUmsatz);
-            RibbonPageContact.Groups.Add(RibbonPageGroupProcessStart);
-            RibbonPageContact.Groups.Add(_RibbonPageGroupDocs);
-            RibbonPageContact.Groups.Add(RibbonPageGroupMoveActivity);
-            RibbonControl1.Items.Add(BarButtonItemShowOlContact);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemShowOlContact);
-            RibbonControl1.Items.Add(BarButtonItemSave);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemSave);
-            RibbonControl1.Items.Add(BarButtonItemNewMail);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemNewMail);
-            RibbonControl1.Items.Add(BarButtonItemApply);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemApply);
-            RibbonControl1.Items.Add(BarButtonItemCancel);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemCancel);
-            RibbonControl1.Items.Add(BarStaticItemLizenz);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarStaticItemLizenz);
-            RibbonControl1.Items.Add(BarButtonItemNewAppointment);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemNewAppointment);
-            RibbonControl1.Items.Add(BarButtonItemNewMeetingRequest);
-            RibbonPageGroupActionActivityContact.ItemLinks.Add(BarButtonItemNewMeetingRequest);
-            RibbonControl1.Items.Add(BarButtonItemSaveAs);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemSaveAs);
-            RibbonControl1.Items.Add(BarButtonItemCustomizeClose);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemCustomizeClose);
-            RibbonControl1.Items.Add(BarButtonItemdesignForm);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemdesignForm);
-            RibbonControl1.Items.Add(BarButtonItemPublishForm);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemPublishForm);
-            RibbonControl1.Items.Add(BarButtonItemCustomizeUndo);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemCustomizeUndo);
-            RibbonControl1.Items.Add(BarButtonItemCustomizeOrgDesign);
-            RibbonPageGroupForm.ItemLinks.Add(BarButtonItemCustomizeOrgDesign);
-            RibbonControl1.Items.Add(BarButtonItemSaveAndClose);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemSaveAndClose);
-            RibbonControl1.Items.Add(BarButtonItemDelete);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemDelete);
-            RibbonControl1.Items.Add(BarButtonItemNewAP);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemNewAP);
-            RibbonControl1.Items.Add(BarButtonItemNewActivity);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemNewActivity);
-            RibbonControl1.Items.Add(BarButtonItemNewCall);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemNewCall);
-            RibbonControl1.Items.Add(BarButtonItemWebsite);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemWebsite);
-            RibbonControl1.Items.Add(BarButtonItemLandscape);
-            _RibbonPageGroupActions.ItemLinks.Add(BarButtonItemLandscape);
-            RibbonControl1.Items.Add(_BarButtonItemResetWindow);
-            RibbonPageGroupCommunicate.ItemLinks.Add(_BarButtonItemResetWindow);
-            RibbonControl1.Items.Add(_BarButtonItemPrint);
-            RibbonPageGroupCommunicate.ItemLinks.Add(_BarButtonItemPrint);
-            RibbonControl1.Items.Add(_BarButtonItemDesignReport);
-            RibbonPageGroupCommunicate.ItemLinks.Add(_BarButtonItemDesignReport);
-            RibbonControl1.Items.Add(_BarButtonItemExport);
-            RibbonPageGroupCommunicate.ItemLinks.Add(_BarButtonItemExport);
-            RibbonControl1.Items.Add(BarButtonItemNewAdrField);
-            RibbonPageGroupCommunicate.ItemLinks.Add(BarButtonItemNewAdrField);
-            RibbonControl1.Items.Add(BarStaticItemErstelltAmVon);
-            RibbonPageGroupCommunicate.ItemLinks.Add(BarStaticItemErstelltAmVon);
-            RibbonControl1.Items.Add(BarStaticItemFolder);
-            RibbonPageGroupCommunicate.ItemLinks.Add(BarStaticItemFolder);
-            RibbonControl1.Items.Add(_BarButtonItemHistory);
-            RibbonPageGroupCommunicate.ItemLinks.Add(_BarButtonItemHistory);
-            RibbonControl1.Items.Add(BarButtonItemEnableAutoTabOrder);
-            RibbonPageGroupCommunicate.ItemLinks.Add(BarButtonItemEnableAutoTabOrder);
-            RibbonControl1.Items.Add(BarButtonItemUmsatz);
-            RibbonPageGroupCommunicate.ItemLinks.Add(BarButtonItemUmsatz);
-            RibbonControl1.Items.Add(BarButtonItemGenerateFromClipboard);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemGenerateFromClipboard);
-            RibbonControl1.Items.Add(BarButtonItemForwardAsVCard);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemForwardAsVCard);
-            RibbonControl1.Items.Add(BarButtonItemNewDocument);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemNewDocument);
-            RibbonControl1.Items.Add(BarButtonItemLoadFormular);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemLoadFormular);
-            RibbonControl1.Items.Add(BarButtonItemGenerateFromClipboardOverwrite);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemGenerateFromClipboardOverwrite);
-            RibbonControl1.Items.Add(_BarButtonItemNewAppointmentWithBody);
-            RibbonPageGroupUmsatz.ItemLinks.Add(_BarButtonItemNewAppointmentWithBody);
-            RibbonControl1.Items.Add(BarButtonItemProcessStart);
-            RibbonPageGroupUmsatz.ItemLinks.Add(BarButtonItemProcessStart);
-            RibbonControl1.Items.Add(_BarButtonItemSupportanfrage);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemSupportanfrage);
-            RibbonControl1.Items.Add(_BarButtonItemFernwartung);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemFernwartung);
-            RibbonControl1.Items.Add(_BarButtonItemInfo);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemInfo);
-            RibbonControl1.Items.Add(_BarButtonItemClose);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemClose);
-            RibbonControl1.Items.Add(_BarButtonItemShowMasterData);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemShowMasterData);
-            RibbonControl1.Items.Add(_BarButtonItemShowUserConfig);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemShowUserConfig);
-            RibbonControl1.Items.Add(_BarButtonItemShowConfig);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemShowConfig);
-            RibbonControl1.Items.Add(_BarButtonItemCheckUpdate);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemCheckUpdate);
-            RibbonControl1.Items.Add(_BarButtonItemSupport);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemSupport);
-            RibbonControl1.Items.Add(_BarButtonItemInfoDokument);
-            RibbonPageGroupProcessStart.ItemLinks.Add(_BarButtonItemInfoDokument);
-            RibbonControl1.Items.Add(_BarButtonItemForwardAsBusinessCard);
-            _RibbonPageGroupDocs.ItemLinks.Add(_BarButtonItemForwardAsBusinessCard);
-            RibbonControl1.Items.Add(_BarButtonItemMoveContact);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(_BarButtonItemMoveContact);
-            RibbonControl1.Items.Add(_BarButtonItemAddCertificate);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(_BarButtonItemAddCertificate);
-            RibbonControl1.Items.Add(_BarButtonItemShowCertificates);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(_BarButtonItemShowCertificates);
-            RibbonControl1.Items.Add(BarButtonItemDesignForm);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(BarButtonItemDesignForm);
-            RibbonControl1.Items.Add(BarButtonItemExportAsBusinessCard);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(BarButtonItemExportAsBusinessCard);
-            RibbonControl1.Items.Add(BarButtonItemExportAsVCFAttachment);
-            RibbonPageGroupMoveActivity.ItemLinks.Add(BarButtonItemExportAsVCFAttachment);
-            PopupMenuAppointment.Ribbon = RibbonControl1;
-            PopupMenuSelectedAddress.Ribbon = RibbonControl1;
-            _ApplicationMenu1.Ribbon = RibbonControl1;
-            _PopupMenuAdrFields.Ribbon = RibbonControl1;
-            PopupMenuRefreshClipboard.Ribbon = RibbonControl1;
-            PopupMenuSaveAndNewActivity.Ribbon = RibbonControl1;
-            _PopupMenuOutlookFolderConfigTasks.Ribbon = RibbonControl1;
-            ArchiveMoveContactPopupMenu.Ribbon = RibbonControl1;
-            _PopUpMenuCertificates.Ribbon = RibbonControl1;
-            _PopupMenuOutlookFolderConfigContacts.Ribbon = RibbonControl1;
-            PopupMenuIndexFields.Ribbon = RibbonControl1;
+            RibbonPageContact.Text = "Kontakt";
+            RibbonControl1.PageCategories.Add(RibbonPageCategoryCustomize);
+            RibbonPageCategoryCustomize.Text = "Formular anpassen";
+            RibbonPageCategoryCustomize.Visible = false;
+            RibbonPageCategoryCustomize.Pages.Add(RibbonPageCustomize);
+            RibbonPageCustomize.Text = "Anpassen";
+            RibbonControl1.PageCategories.Add(RibbonPageCategoryActivityContact);
+            RibbonPageCategoryActivityContact.Text = "Kontakt des Vorgangs";
+            RibbonPageCategoryActivityContact.Visible = false;
+            RibbonPageCategoryActivityContact.Pages.Add(RibbonPageActivityContact);
+            RibbonPageActivityContact.Text = "Kontakt des Vorgangs";
+            AddRibbonGroup(RibbonPageActivityContact, RibbonPageGroupActionActivityContact, "Aktionen",
+                (BarButtonItemApply, "Übernehmen"), (BarButtonItemCancel, "Abbrechen"));
+            AddRibbonGroup(RibbonPageCustomize, RibbonPageGroupcustomizeActions, "Aktionen",
+                (BarButtonItemCustomizeClose, "Schließen"), (BarButtonItemCustomizeUndo, "Rückgängig"),
+                (BarButtonItemCustomizeOrgDesign, "Originalformular"));
+            AddRibbonGroup(RibbonPageCustomize, RibbonPageGroupForm, "Formular",
+                (BarButtonItemdesignForm, "Formular entwerfen"), (BarButtonItemEnableAutoTabOrder, "Automatische Tab-Reihenfolge"),
+                (BarButtonItemSaveAs, "Speichern unter"), (BarButtonItemLoadFormular, "Formular laden"),
+                (BarButtonItemPublishForm, "Veröffentlichen"));
+            BarButtonItemdesignForm.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.Check;
+            BarButtonItemEnableAutoTabOrder.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.Check;
+            AddRibbonGroup(RibbonPageContact, _RibbonPageGroupActions, "Aktionen",
+                (BarButtonItemSaveAndClose, "Speichern und Schließen"), (BarButtonItemSave, "Speichern"),
+                (BarButtonItemDelete, "Löschen"), (BarButtonItemShowOlContact, "In Outlook öffnen"),
+                (_BarButtonItemHistory, "Historie"));
+            AddRibbonGroup(RibbonPageContact, RibbonPageGroupCommunicate, "Neu",
+                (BarButtonItemNewAP, "Neuer Ansprechpartner"), (BarButtonItemNewActivity, "Vorgang zum Kontakt erstellen"),
+                (BarButtonItemNewMail, "E-Mail"), (BarButtonItemNewAppointment, "Termin"),
+                (BarButtonItemNewMeetingRequest, "Besprechung"), (BarButtonItemNewCall, "Anrufen"),
+                (BarButtonItemNewDocument, "Dokument"));
+            AddRibbonGroup(RibbonPageContact, _RibbonPageGroupDocs, "Weitere",
+                (BarButtonItemGenerateFromClipboard, "Aus Zwischenablage"), (_BarButtonItemForwardAsBusinessCard, "Als Visitenkarte senden"),
+                (BarButtonItemForwardAsVCard, "Als vCard senden"), (_BarButtonItemInfoDokument, "Infodokumente"),
+                (_BarButtonItemShowCertificates, "Zertifikate"), (BarButtonItemWebsite, "Webseite"),
+                (BarButtonItemLandscape, "Karte"));
+            AddRibbonGroup(RibbonPageContact, RibbonPageGroupUmsatz, "Umsatz", (BarButtonItemUmsatz, "Umsatz"));
+            AddRibbonGroup(RibbonPageContact, RibbonPageGroupProcessStart, "Ausführen", (BarButtonItemProcessStart, "Ausführen"));
+            AddRibbonGroup(RibbonPageContact, RibbonPageGroupMoveActivity, "Verschieben", (_BarButtonItemMoveContact, "Kontakt verschieben"));
+            RibbonPageGroupMoveActivity.Visible = false;
+            // Items whose job nothing in the form does: kept, captioned, not shown.
+            foreach (var idle in new DevExpress.XtraBars.BarItem[] { BarButtonItemNewMeetingRequest, BarButtonItemNewCall, BarButtonItemNewDocument, BarButtonItemWebsite, BarButtonItemLandscape, BarButtonItemCancel, _BarButtonItemSupport })
+                idle.Visibility = DevExpress.XtraBars.BarItemVisibility.Never;
+            // Drop-downs: the folders for a new contact person or activity, the appointment with the notes,
+            // the clipboard's overwriting variant, adding a certificate, the folders to move the contact to.
+            NewContactItemController.SplittButton = BarButtonItemNewAP;
+            NewContactItemController.PopupMenu = _PopupMenuOutlookFolderConfigContacts;
+            NewTaskItemController.SplittButton = BarButtonItemNewActivity;
+            NewTaskItemController.PopupMenu = _PopupMenuOutlookFolderConfigTasks;
+            AddMenu(BarButtonItemNewAppointment, PopupMenuAppointment, (_BarButtonItemNewAppointmentWithBody, "Termin mit Notizen"));
+            AddMenu(BarButtonItemGenerateFromClipboard, PopupMenuRefreshClipboard, (BarButtonItemGenerateFromClipboardOverwrite, "Aus Zwischenablage (überschreiben)"));
+            AddMenu(_BarButtonItemShowCertificates, _PopUpMenuCertificates, (_BarButtonItemAddCertificate, "Zertifikat hinzufügen"));
+            AddMenu(_BarButtonItemMoveContact, ArchiveMoveContactPopupMenu);
+            _BarButtonItemMoveContact.ActAsDropDown = true;
+            // The application menu ("Datei").
+            RibbonControl1.ApplicationButtonDropDownControl = _ApplicationMenu1;
+            RibbonControl1.ApplicationButtonText = "Datei";
+            AddMenu(null, _ApplicationMenu1, (_BarButtonItemPrint, "Drucken"), (_BarButtonItemExport, "Vorschau / Export"),
+                (_BarButtonItemDesignReport, "Report anpassen"), (_BarButtonItemResetWindow, "Fenster wiederherstellen"),
+                (_BarButtonItemShowMasterData, "Stammdaten"), (_BarButtonItemShowUserConfig, "Benutzer Konfiguration"),
+                (_BarButtonItemShowConfig, "Globale Konfiguration"), (_BarButtonItemSupportanfrage, "Supportanfrage"),
+                (_BarButtonItemFernwartung, "Fernwartung starten"), (_BarButtonItemCheckUpdate, "Auf Update prüfen"),
+                (_BarButtonItemInfo, "Info"), (_BarButtonItemSupport, "Support"), (_BarButtonItemClose, "Schließen"));
+            // The address fields' right-click menu: a new entry in the master data.
+            AddMenu(null, PopupMenuIndexFields, (BarButtonItemNewAdrField, "Neuer Eintrag in den Stammdaten"));
+            foreach (var menu in new DevExpress.XtraBars.PopupMenu[] { PopupMenuSelectedAddress, PopupMenuSaveAndNewActivity, _PopupMenuAdrFields, PopupMenuDailer1, PopupMenuTemplates1 })
+                if (menu != null) menu.Ribbon = RibbonControl1;
+            // Status bar: who made and changed the contact, its folder, the licence.
             RibbonStatusBar.Ribbon = RibbonControl1;
             Controls.Add(RibbonStatusBar);
             StatusBar = RibbonStatusBar;
-            DockManager1.Form = this;
-            DockPanelTasksCompany.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelTasksCompany });
-            DockPanelUserProperties.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelUserProperties });
-            _DockPanelLetterTitle.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { _DockPanelLetterTitle });
-            DockPanelCategories.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelCategories });
-            DockPanelContactLinks.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelContactLinks });
-            DockPanelTasksAp.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            DockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelTasksAp });
-            DockPanelTasksCompany.Controls.Add(ControlContainer1);
-            DockPanelUserProperties.Controls.Add(ControlContainer2);
-            _DockPanelLetterTitle.Controls.Add(_DockPanel1_Container);
-            foreach (var letterEdit in new[] { LetterCloseComboBoxEdit, LetterTitle3ComboBoxEdit, LetterTitle2ComboBoxEdit, LetterTitleComboBoxEdit })
+            foreach (var status in new DevExpress.XtraBars.BarItem[] { BarStaticItemErstelltAmVon, BarStaticItemFolder, BarStaticItemLizenz })
             {
-                letterEdit.Dock = System.Windows.Forms.DockStyle.Top;
-                _DockPanel1_Container.Controls.Add(letterEdit);
+                RibbonControl1.Items.Add(status);
+                RibbonStatusBar.ItemLinks.Add(status);
             }
-            DockPanelCategories.Controls.Add(ControlContainer3);
-            DockPanelContactLinks.Controls.Add(ControlContainer5);
-            DockPanelTasksAp.Controls.Add(_ControlContainer4);
+
+            // Dock panels: the task lists below the fields, the letter data, categories, links and the user-defined
+            // fields at the right, each shown by its caption until opened.
+            DockManager1.Form = this;
+            AddDockPanel(DockPanelTasksCompany, "DockPanelTasksCompany", "Vorgänge der Firma", DevExpress.XtraBars.Docking.DockingStyle.Bottom, ControlContainer1, TaskViewCompany);
+            AddDockPanel(DockPanelTasksAp, "DockPanelTasksAp", "Vorgänge des Ansprechpartners", DevExpress.XtraBars.Docking.DockingStyle.Bottom, _ControlContainer4, TaskViewAp);
+            AddDockPanel(_DockPanelLetterTitle, "DockPanelLetterTitle", "Briefanrede", DevExpress.XtraBars.Docking.DockingStyle.Right, _DockPanel1_Container, null);
+            AddDockPanel(DockPanelCategories, "DockPanelCategories", "Kategorien", DevExpress.XtraBars.Docking.DockingStyle.Right, ControlContainer3, CategoriesControl1);
+            AddDockPanel(DockPanelContactLinks, "DockPanelContactLinks", "Beziehungen", DevExpress.XtraBars.Docking.DockingStyle.Right, ControlContainer5, ContactLinkControl1);
+            AddDockPanel(DockPanelUserProperties, "DockPanelUserProperties", "Benutzerdefinierte Felder", DevExpress.XtraBars.Docking.DockingStyle.Right, ControlContainer2, LayoutControlUserProperties);
+            LayoutControlUserProperties.Root = LayoutControlGroupUserProperties;
+            LayoutControlGroupUserProperties.TextVisible = false;
+            LayoutControlGroupUserProperties.GroupBordersVisible = false;
+            // The letter data: three sets of salutation, closing and company line, each with its refresh button.
+            var letterSets = new (DevExpress.XtraEditors.GroupControl group, string text, (System.Windows.Forms.Control control, string name, string caption)[] items)[]
+            {
+                (_gpBriefStandard, "Standard", new (System.Windows.Forms.Control, string, string)[] { (LetterTitleComboBoxEdit, "LetterTitleComboBoxEdit", "Briefanrede"), (LetterCloseComboBoxEdit, "LetterCloseComboBoxEdit", "Grußformel"), (CompanyNameTotalMemoEdit, "CompanyNameTotalMemoEdit", "Firma (Anschrift)"), (btnRefreshCompanyNameTotal, "btnRefreshCompanyNameTotal", "Aktualisieren") }),
+                (_gpBriefWeitere2, "Weitere 2", new (System.Windows.Forms.Control, string, string)[] { (LetterTitle2ComboBoxEdit, "LetterTitle2ComboBoxEdit", "Briefanrede 2"), (_CompanyNameTotal2MemoEdit, "CompanyNameTotal2MemoEdit", "Firma (Anschrift) 2"), (btnRefreshCompanyNameTotal2, "btnRefreshCompanyNameTotal2", "Aktualisieren") }),
+                (_gpBriefWeitere3, "Weitere 3", new (System.Windows.Forms.Control, string, string)[] { (LetterTitle3ComboBoxEdit, "LetterTitle3ComboBoxEdit", "Briefanrede 3"), (_CompanyNameTotal3MemoEdit, "CompanyNameTotal3MemoEdit", "Firma (Anschrift) 3"), (btnRefreshCompanyNameTotal3, "btnRefreshCompanyNameTotal3", "Aktualisieren") }),
+            };
+            var letterTop = 0;
+            foreach (var (group, text, items) in letterSets)
+            {
+                group.Text = text;
+                group.SetBounds(4, letterTop, 252, 20 + items.Length * 46);
+                group.Anchor = System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Left | System.Windows.Forms.AnchorStyles.Right;
+                _DockPanel1_Container.Controls.Add(group);
+                var y = 18;
+                foreach (var (control, name, caption) in items)
+                {
+                    control.Name = name;
+                    control.Anchor = group.Anchor;
+                    if (control is System.Windows.Forms.Button button) { button.Text = caption; button.SetBounds(6, y, 120, 26); y += 30; }
+                    else
+                    {
+                        group.Controls.Add(new System.Windows.Forms.Label { Text = caption + ":", AutoSize = false, Bounds = new System.Drawing.Rectangle(6, y, 238, 16) });
+                        control.SetBounds(6, y + 17, 238, control is DevExpress.XtraEditors.MemoEdit ? 40 : 22);
+                        y += control.Height + 22;
+                    }
+                    group.Controls.Add(control);
+                }
+                group.Height = y + 6;
+                letterTop = group.Bottom + 6;
+            }
+            _DockPanel1_Container.AutoScroll = true;
             _DocumentManager1.View = _NoDocumentsView1;
             _DocumentManager1.ViewCollection.Add(_NoDocumentsView1);
             _DocumentManager1.ViewCollection.Add(_TabbedView1);
-            LayoutControlUserProperties.Root = LayoutControlGroupUserProperties;
+            // Closes the form with Esc.
+            cmdClose.Name = "cmdClose";
+            cmdClose.Text = "Schließen";
+            cmdClose.SetBounds(-200, -200, 80, 24);
+            cmdClose.TabStop = false;
+            Controls.Add(cmdClose);
+            CancelButton = cmdClose;
+
+            // The fields: tabs of groups, each editor in its own item, captioned, in the group its name belongs to.
+            ElledexItemFormLayoutControl.Name = "ElledexItemFormLayoutControl";
             ElledexItemFormLayoutControl.Root = _LayoutControlGroup1;
-            LayoutControlGroupUserProperties.AddItem(LayoutControlGroupCompany);
+            _LayoutControlGroup1.TextVisible = false;
+            _LayoutControlGroup1.GroupBordersVisible = false;
             _LayoutControlGroup1.AddItem(_TabbedControlGroupMain);
-            _LayoutControlGroup1.AddItem(_LayoutControlGroupDetails);
-            _LayoutControlGroup1.AddItem(_LayoutControlGroupVorbelegung);
-            _LayoutControlGroup1.AddItem(_GroupControlAnsprechpartner);
-            _LayoutControlGroup1.AddItem(_LayoutControlGroupPhoneDetails);
-            _LayoutControlGroup1.AddItem(_LayoutControlGroupAppointmentInfo);
-            _LayoutControlGroup1.AddItem(LayoutControlGroupBody);
-            _LayoutControlGroup1.AddItem(_LayoutControlGroupAdrFields);
-            _LayoutControlGroup1.AddItem(LayoutControlGroupAddress);
-            LayoutControlGroupUserProperties.AddItem(MiddleNameTextEdititem);
-            LayoutControlUserProperties.Controls.Add(_MiddleNameTextEdit);
-            MiddleNameTextEdititem.Control = _MiddleNameTextEdit;
-            LayoutControlGroupUserProperties.AddItem(SpouseTextEdititem);
-            LayoutControlUserProperties.Controls.Add(_SpouseTextEdit);
-            SpouseTextEdititem.Control = _SpouseTextEdit;
-            LayoutControlGroupCompany.AddItem(CompanyNameTextEdititem);
-            LayoutControlUserProperties.Controls.Add(CompanyNameTextEdit);
-            CompanyNameTextEdititem.Control = CompanyNameTextEdit;
-            LayoutControlGroupCompany.AddItem(DepartmentTextEdititem);
-            LayoutControlUserProperties.Controls.Add(_DepartmentTextEdit);
-            DepartmentTextEdititem.Control = _DepartmentTextEdit;
-            _LayoutControlGroup1.AddItem(_OfficeTextEdititem);
-            ElledexItemFormLayoutControl.Controls.Add(_OfficeTextEdit);
-            _OfficeTextEdititem.Control = _OfficeTextEdit;
-            _LayoutControlGroupDetails.AddItem(_LayoutControlItem9);
-            ElledexItemFormLayoutControl.Controls.Add(_TerminTaetigkeitComboBoxEdit);
-            _LayoutControlItem9.Control = _TerminTaetigkeitComboBoxEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex1);
-            ElledexItemFormLayoutControl.Controls.Add(Index1GridLookUpEdit);
-            LayoutControlItemIndex1.Control = Index1GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex2);
-            ElledexItemFormLayoutControl.Controls.Add(Index2GridLookUpEdit);
-            LayoutControlItemIndex2.Control = Index2GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex3);
-            ElledexItemFormLayoutControl.Controls.Add(Index3GridLookUpEdit);
-            LayoutControlItemIndex3.Control = Index3GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex4);
-            ElledexItemFormLayoutControl.Controls.Add(Index4GridLookUpEdit);
-            LayoutControlItemIndex4.Control = Index4GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex5);
-            ElledexItemFormLayoutControl.Controls.Add(Index5GridLookUpEdit);
-            LayoutControlItemIndex5.Control = Index5GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemIndex6);
-            ElledexItemFormLayoutControl.Controls.Add(Index6GridLookUpEdit);
-            LayoutControlItemIndex6.Control = Index6GridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItemZuständig);
-            ElledexItemFormLayoutControl.Controls.Add(ImageListBoxControlAttachments);
-            _LayoutControlItemZuständig.Control = ImageListBoxControlAttachments;
-            _LayoutControlGroupVorbelegung.AddItem(_item8);
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemAdrUser4);
-            ElledexItemFormLayoutControl.Controls.Add(CheckEditBusinessAdress);
-            LayoutControlItemAdrUser4.Control = CheckEditBusinessAdress;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemAdrUser3);
-            ElledexItemFormLayoutControl.Controls.Add(CheckEditHomeAdresss);
-            LayoutControlItemAdrUser3.Control = CheckEditHomeAdresss;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItem8);
-            ElledexItemFormLayoutControl.Controls.Add(CheckEditOtherAdress);
-            _LayoutControlItem8.Control = CheckEditOtherAdress;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemAdrUser1);
-            ElledexItemFormLayoutControl.Controls.Add(ButtonEditBusinessAdress);
-            LayoutControlItemAdrUser1.Control = ButtonEditBusinessAdress;
-            _LayoutControlGroupVorbelegung.AddItem(LayoutControlItemAdrUser2);
-            ElledexItemFormLayoutControl.Controls.Add(ButtonEditHomeAdress);
-            LayoutControlItemAdrUser2.Control = ButtonEditHomeAdress;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItemProfession);
-            ElledexItemFormLayoutControl.Controls.Add(ProfessionComboBoxEdit);
-            _LayoutControlItemProfession.Control = ProfessionComboBoxEdit;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItem7);
-            ElledexItemFormLayoutControl.Controls.Add(ButtonEditOtherAdress);
-            _LayoutControlItem7.Control = ButtonEditOtherAdress;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItemTitlePredicate);
-            ElledexItemFormLayoutControl.Controls.Add(TitlePredicateGridLookUpEdit);
-            _LayoutControlItemTitlePredicate.Control = TitlePredicateGridLookUpEdit;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItem6);
-            ElledexItemFormLayoutControl.Controls.Add(_TextEdit1);
-            _LayoutControlItem6.Control = _TextEdit1;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItemSuffix);
-            ElledexItemFormLayoutControl.Controls.Add(SuffixComboBoxEdit);
-            _LayoutControlItemSuffix.Control = SuffixComboBoxEdit;
-            _LayoutControlGroupVorbelegung.AddItem(_LayoutControlItem5);
-            ElledexItemFormLayoutControl.Controls.Add(_CheckEditTerminCreateReport);
-            _LayoutControlItem5.Control = _CheckEditTerminCreateReport;
-            _LayoutControlGroupVorbelegung.AddItem(_EmptySpaceItem5);
-            _LayoutControlGroupVorbelegung.AddItem(_item0);
-            _LayoutControlGroupVorbelegung.AddItem(_Leerraum);
-            _LayoutControlGroupVorbelegung.AddItem(_item1);
-            _LayoutControlGroupVorbelegung.AddItem(_item2);
-            _LayoutControlGroupVorbelegung.AddItem(_item4);
-            _LayoutControlGroupVorbelegung.AddItem(_item6);
-            _LayoutControlGroupVorbelegung.AddItem(_item7);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItemTitle);
-            ElledexItemFormLayoutControl.Controls.Add(TitleAcademicGridLookUpEdit);
-            _LayoutControlItemTitle.Control = TitleAcademicGridLookUpEdit;
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItemFirstName);
-            ElledexItemFormLayoutControl.Controls.Add(FirstNameTextEdit);
-            _LayoutControlItemFirstName.Control = FirstNameTextEdit;
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItemLastName);
-            ElledexItemFormLayoutControl.Controls.Add(_LastNameTextEdit);
-            _LayoutControlItemLastName.Control = _LastNameTextEdit;
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem13);
-            ElledexItemFormLayoutControl.Controls.Add(AdrFieldGridLookUpEdit);
-            _LayoutControlItem13.Control = AdrFieldGridLookUpEdit;
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem17);
-            ElledexItemFormLayoutControl.Controls.Add(PhoneNumberTextEdit);
-            _LayoutControlItem17.Control = PhoneNumberTextEdit;
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem19);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem21);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem31);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem32);
-            _GroupControlAnsprechpartner.AddItem(_EmptySpaceItem3);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem11);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem12);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem33);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItem51);
-            _GroupControlAnsprechpartner.AddItem(_SimpleSeparator2);
-            _GroupControlAnsprechpartner.AddItem(_SimpleSeparator3);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItemTitleAcademic);
-            _GroupControlAnsprechpartner.AddItem(_LayoutControlItemJobTitle);
-            ElledexItemFormLayoutControl.Controls.Add(JobTitleComboBoxEdit);
-            _LayoutControlItemJobTitle.Control = JobTitleComboBoxEdit;
-            _GroupControlAnsprechpartner.AddItem(_item10);
-            _GroupControlAnsprechpartner.AddItem(_item9);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem24);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem20);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem23);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem29);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem28);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem22);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem15);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem26);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem27);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem30);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem25);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem16);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem18);
-            _LayoutControlGroupPhoneDetails.AddItem(_LayoutControlItem14);
-            _LayoutControlGroupPhoneDetails.AddItem(_item3);
-            _LayoutControlGroupPhoneDetails.AddItem(_item5);
-            _LayoutControlGroupPhoneDetails.AddItem(_item11);
-            _LayoutControlGroupPhoneDetails.AddItem(_item12);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem53);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem55);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem59);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem61);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem57);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItem54);
-            _LayoutControlGroupAppointmentInfo.AddItem(_EmptySpaceItem1);
-            _LayoutControlGroupAppointmentInfo.AddItem(_SimpleSeparator11);
-            _LayoutControlGroupAppointmentInfo.AddItem(_item13);
-            _LayoutControlGroupAppointmentInfo.AddItem(_LayoutControlItemFileAs);
-            ElledexItemFormLayoutControl.Controls.Add(FileAsComboxEdit);
-            _LayoutControlItemFileAs.Control = FileAsComboxEdit;
-            _LayoutControlGroupAppointmentInfo.AddItem(_SimpleSeparator5);
-            LayoutControlGroupBody.AddItem(_EmptySpaceItem8);
-            LayoutControlGroupBody.AddItem(_LayoutControlItemNewTextButton);
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField2);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField2GridLookUpEdit);
-            LayoutControlItemAdrField2.Control = AdrField2GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField1);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField1GridLookUpEdit);
-            LayoutControlItemAdrField1.Control = AdrField1GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField3);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField3GridLookUpEdit);
-            LayoutControlItemAdrField3.Control = AdrField3GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField4);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField4GridLookUpEdit);
-            LayoutControlItemAdrField4.Control = AdrField4GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField7);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField7GridLookUpEdit);
-            LayoutControlItemAdrField7.Control = AdrField7GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField6);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField6GridLookUpEdit);
-            LayoutControlItemAdrField6.Control = AdrField6GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField5);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField5GridLookUpEdit);
-            LayoutControlItemAdrField5.Control = AdrField5GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAdrField8);
-            ElledexItemFormLayoutControl.Controls.Add(AdrField8GridLookUpEdit);
-            LayoutControlItemAdrField8.Control = AdrField8GridLookUpEdit;
-            _LayoutControlGroupAdrFields.AddItem(_EmptySpaceItem2);
-            _LayoutControlGroupAdrFields.AddItem(_EmptySpaceItem4);
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemBody);
-            ElledexItemFormLayoutControl.Controls.Add(RichEditControlBody);
-            LayoutControlItemBody.Control = RichEditControlBody;
-            _LayoutControlGroupAdrFields.AddItem(_LayoutControlItemCopyBody);
-            ElledexItemFormLayoutControl.Controls.Add(_CopyBodyCheckEdit);
-            _LayoutControlItemCopyBody.Control = _CopyBodyCheckEdit;
-            _LayoutControlGroupAdrFields.AddItem(_EmptySpaceItem7);
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemAttachments);
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemReferredBy);
-            ElledexItemFormLayoutControl.Controls.Add(ReferredByTextEdit);
-            LayoutControlItemReferredBy.Control = ReferredByTextEdit;
-            _LayoutControlGroupAdrFields.AddItem(LayoutControlItemHobby);
-            ElledexItemFormLayoutControl.Controls.Add(HobbyTextEdit);
-            LayoutControlItemHobby.Control = HobbyTextEdit;
-            LayoutControlGroupAddress.AddItem(LayoutControlItemCheckBusiness);
-            LayoutControlGroupAddress.AddItem(LayoutControlItemCheckPrivate);
-            LayoutControlGroupAddress.AddItem(LayoutControlItemCheckOther);
-            LayoutControlGroupAddress.AddItem(LayoutControlItemBusinessAddr);
-            LayoutControlGroupAddress.AddItem(LayoutControlItemPrivateAddr);
-            LayoutControlGroupAddress.AddItem(LayoutControlItemOthherAddr);
-            LayoutControlGroupAddress.AddItem(_LayoutControlItem1);
-            LayoutControlGroupAddress.AddItem(_LayoutControlItemCreateAppointmentReport);
-            LayoutControlGroupAddress.AddItem(_EmptySpaceItem6);
-            Controls.Add(LayoutControlUserProperties);
-            LayoutControlUserProperties.Dock = System.Windows.Forms.DockStyle.Top;
+            var pageGeneral = new DevExpress.XtraLayout.LayoutControlGroup { Name = "LayoutControlGroupGeneral", Text = "Allgemein", GroupBordersVisible = false, TextVisible = false };
+            var pagePhone = new DevExpress.XtraLayout.LayoutControlGroup { Name = "LayoutControlGroupPhone", Text = "Telefon", GroupBordersVisible = false, TextVisible = false };
+            var pageAddress = new DevExpress.XtraLayout.LayoutControlGroup { Name = "LayoutControlGroupAddresses", Text = "Adressen", GroupBordersVisible = false, TextVisible = false };
+            var groupInternet = new DevExpress.XtraLayout.LayoutControlGroup { Name = "LayoutControlGroupInternet" };
+            var pageMore = new DevExpress.XtraLayout.LayoutControlGroup { Name = "LayoutControlGroupMore", Text = "Details", GroupBordersVisible = false, TextVisible = false };
+            _TabbedControlGroupMain.TabPages.AddRange(new[] { pageGeneral, pageAddress, pagePhone, _LayoutControlGroupVorbelegung, pageMore, _LayoutControlGroupAppointmentInfo, LayoutControlGroupBody });
+            _TabbedControlGroupMain.SelectedTabPage = pageGeneral;
+            pageGeneral.AddItem(LayoutControlGroupCompany);
+            pageGeneral.AddItem(_GroupControlAnsprechpartner);
+            pageGeneral.AddItem(groupInternet);
+            pageAddress.AddItem(LayoutControlGroupAddress);
+            pagePhone.AddItem(_LayoutControlGroupPhoneDetails);
+            pageMore.AddItem(_LayoutControlGroupDetails);
+            pageMore.AddItem(_LayoutControlGroupAdrFields);
+            AddFields(LayoutControlGroupCompany, "Firma",
+                (CompanyNameTextEdititem, CompanyNameTextEdit, "CompanyNameTextEdit", "Firma"),
+                (DepartmentTextEdititem, _DepartmentTextEdit, "DepartmentTextEdit", "Abteilung"),
+                (_OfficeTextEdititem, _OfficeTextEdit, "OfficeTextEdit", "Büro"),
+                (_LayoutControlItem11, _CustomerIDTextEdit, "CustomerIDTextEdit", "Kundennummer"));
+            AddFields(_GroupControlAnsprechpartner, "Ansprechpartner",
+                (_LayoutControlItemTitle, TitleComboBoxEdit, "TitleComboBoxEdit", "Anrede"),
+                (_LayoutControlItemTitleAcademic, TitleAcademicGridLookUpEdit, "TitleAcademicGridLookUpEdit", "Titel"),
+                (_LayoutControlItemFirstName, FirstNameTextEdit, "FirstNameTextEdit", "Vorname"),
+                (MiddleNameTextEdititem, _MiddleNameTextEdit, "MiddleNameTextEdit", "Weitere Vornamen"),
+                (_LayoutControlItemLastName, _LastNameTextEdit, "LastNameTextEdit", "Nachname"),
+                (_LayoutControlItemSuffix, SuffixComboBoxEdit, "SuffixComboBoxEdit", "Namenszusatz"),
+                (_LayoutControlItemTitlePredicate, TitlePredicateGridLookUpEdit, "TitlePredicateGridLookUpEdit", "Prädikat"),
+                (_LayoutControlItemJobTitle, JobTitleComboBoxEdit, "JobTitleComboBoxEdit", "Position"),
+                (_LayoutControlItemProfession, ProfessionComboBoxEdit, "ProfessionComboBoxEdit", "Beruf"),
+                (_LayoutControlItemFileAs, FileAsComboxEdit, "FileAsComboxEdit", "Speichern unter"));
+            AddFields(groupInternet, "E-Mail und Internet",
+                (_LayoutControlItem13, EmailAddressTextEdit, "EmailAddressTextEdit", "E-Mail"),
+                (_LayoutControlItem17, EmailAddressTextEdit1, "EmailAddressTextEdit1", "E-Mail 2"),
+                (_LayoutControlItem19, EmailAddressTextEdit2, "EmailAddressTextEdit2", "E-Mail 3"),
+                (_LayoutControlItem21, WebPageTextEdit, "WebPageTextEdit", "Webseite"));
+            AddFields(LayoutControlGroupAddress, "Adressen (Auswahl Postanschrift)",
+                (LayoutControlItemCheckBusiness, CheckEditBusinessAdress, "CheckEditBusinessAdress", "Postanschrift geschäftlich"),
+                (LayoutControlItemBusinessAddr, ButtonEditBusinessAdress, "ButtonEditBusinessAdress", "Adresse geschäftlich"),
+                (LayoutControlItemCheckPrivate, CheckEditHomeAdresss, "CheckEditHomeAdresss", "Postanschrift privat"),
+                (LayoutControlItemPrivateAddr, ButtonEditHomeAdress, "ButtonEditHomeAdress", "Adresse privat"),
+                (LayoutControlItemCheckOther, CheckEditOtherAdress, "CheckEditOtherAdress", "Postanschrift weitere"),
+                (LayoutControlItemOthherAddr, ButtonEditOtherAdress, "ButtonEditOtherAdress", "Weitere Adresse"));
+            AddFields(_LayoutControlGroupPhoneDetails, "Telefonnummern",
+                (_LayoutControlItem24, _BusinessTelephoneNumberTextEdit, "BusinessTelephoneNumberTextEdit", "Geschäftlich"),
+                (_LayoutControlItem20, Business2TelephoneNumberTextEdit, "Business2TelephoneNumberTextEdit", "Geschäftlich 2"),
+                (_LayoutControlItem23, _CompanyMainTelephoneNumberTextEdit, "CompanyMainTelephoneNumberTextEdit", "Firma / Zentrale"),
+                (_LayoutControlItem29, _BusinessFaxNumberTextEdit, "BusinessFaxNumberTextEdit", "Fax geschäftlich"),
+                (_LayoutControlItem28, _MobileTelephoneNumberTextEdit, "MobileTelephoneNumberTextEdit", "Mobil"),
+                (_LayoutControlItem22, _HomeTelephoneNumberTextEdit, "HomeTelephoneNumberTextEdit", "Privat"),
+                (_LayoutControlItem15, Home2TelephoneNumberTextEdit, "Home2TelephoneNumberTextEdit", "Privat 2"),
+                (_LayoutControlItem26, _HomeFaxNumberTextEdit, "HomeFaxNumberTextEdit", "Fax privat"),
+                (_LayoutControlItem30, PrimaryTelephoneNumberTextEdit, "PrimaryTelephoneNumberTextEdit", "Haupttelefon"),
+                (_LayoutControlItem25, _OtherTelephoneNumberTextEdit, "OtherTelephoneNumberTextEdit", "Weitere"),
+                (_LayoutControlItem16, _OtherFaxNumberTextEdit, "OtherFaxNumberTextEdit", "Weiteres Fax"),
+                (_LayoutControlItem27, _CarTelephoneNumberTextEdit, "CarTelephoneNumberTextEdit", "Autotelefon"),
+                (_LayoutControlItem18, _AssistantTelephoneNumberTextEdit, "AssistantTelephoneNumberTextEdit", "Assistent Telefon"),
+                (_LayoutControlItem14, _CallbackTelephoneNumberTextEdit, "CallbackTelephoneNumberTextEdit", "Rückmeldung"),
+                (new DevExpress.XtraLayout.LayoutControlItem(), _ISDNNumberTextEdit, "ISDNNumberTextEdit", "ISDN"),
+                (new DevExpress.XtraLayout.LayoutControlItem(), _PagerNumberTextEdit, "PagerNumberTextEdit", "Pager"),
+                (new DevExpress.XtraLayout.LayoutControlItem(), RadioTelephoneNumberTextEdit, "RadioTelephoneNumberTextEdit", "Funkruf"),
+                (new DevExpress.XtraLayout.LayoutControlItem(), TelexNumberTextEdit, "TelexNumberTextEdit", "Telex"),
+                (new DevExpress.XtraLayout.LayoutControlItem(), TTYTDDTelephoneNumberTextEdit, "TTYTDDTelephoneNumberTextEdit", "Texttelefon"));
+            AddFields(_LayoutControlGroupVorbelegung, "Vorbelegung",
+                (LayoutControlItemIndex1, Index1GridLookUpEdit, "Index1GridLookUpEdit", "Index1:"),
+                (LayoutControlItemIndex2, Index2GridLookUpEdit, "Index2GridLookUpEdit", "Index2:"),
+                (LayoutControlItemIndex3, Index3GridLookUpEdit, "Index3GridLookUpEdit", "Index3:"),
+                (LayoutControlItemIndex4, Index4GridLookUpEdit, "Index4GridLookUpEdit", "Index4:"),
+                (LayoutControlItemIndex5, Index5GridLookUpEdit, "Index5GridLookUpEdit", "Index5:"),
+                (LayoutControlItemIndex6, Index6GridLookUpEdit, "Index6GridLookUpEdit", "Index6:"),
+                (_LayoutControlItemZuständig, AdrZustaendigGridLookUpEdit, "AdrZustaendigGridLookUpEdit", "Zuständig"),
+                (LayoutControlItemAdrUser1, User1TextEdit, "User1TextEdit", "Benutzerfeld 1 (AdrUser1):"),
+                (LayoutControlItemAdrUser2, User2TextEdit, "User2TextEdit", "Benutzerfeld 2 (AdrUser2):"),
+                (LayoutControlItemAdrUser3, User3TextEdit, "User3TextEdit", "Benutzerfeld 3 (AdrUser3):"),
+                (LayoutControlItemAdrUser4, User4TextEdit, "User4TextEdit", "Benutzerfeld 4 (AdrUser4):"));
+            AddFields(_LayoutControlGroupDetails, "Persönliches",
+                (_LayoutControlItem31, _NickNameTextEdit, "NickNameTextEdit", "Spitzname"),
+                (SpouseTextEdititem, _SpouseTextEdit, "SpouseTextEdit", "Partner"),
+                (_LayoutControlItem32, BirthdayDateEdit, "BirthdayDateEdit", "Geburtstag"),
+                (LayoutControlItemHobby, HobbyTextEdit, "HobbyTextEdit", "Hobbys"),
+                (LayoutControlItemReferredBy, ReferredByTextEdit, "ReferredByTextEdit", "Empfohlen von"),
+                (_LayoutControlItem12, _AssistantNameTextEdit, "AssistantNameTextEdit", "Assistent"),
+                (_LayoutControlItem33, ManagerNameTextEdit, "ManagerNameTextEdit", "Vorgesetzter"),
+                (_LayoutControlItem51, _PictureEdit1, "PictureEdit1", "Foto"));
+            AddFields(_LayoutControlGroupAdrFields, "Adressfelder",
+                (LayoutControlItemAdrField1, AdrField1GridLookUpEdit, "AdrField1GridLookUpEdit", "AdrFeld 1:"),
+                (LayoutControlItemAdrField2, AdrField2GridLookUpEdit, "AdrField2GridLookUpEdit", "AdrFeld 2:"),
+                (LayoutControlItemAdrField3, AdrField3GridLookUpEdit, "AdrField3GridLookUpEdit", "AdrFeld 3:"),
+                (LayoutControlItemAdrField4, AdrField4GridLookUpEdit, "AdrField4GridLookUpEdit", "AdrFeld 4:"),
+                (LayoutControlItemAdrField5, AdrField5GridLookUpEdit, "AdrField5GridLookUpEdit", "AdrFeld 5:"),
+                (LayoutControlItemAdrField6, AdrField6GridLookUpEdit, "AdrField6GridLookUpEdit", "AdrFeld 6:"),
+                (LayoutControlItemAdrField7, AdrField7GridLookUpEdit, "AdrField7GridLookUpEdit", "AdrFeld 7:"),
+                (LayoutControlItemAdrField8, AdrField8GridLookUpEdit, "AdrField8GridLookUpEdit", "AdrFeld 8:"));
+            AddFields(_LayoutControlGroupAppointmentInfo, "Termine",
+                (_LayoutControlItem53, _TerminTaetigkeitComboBoxEdit, "TerminTaetigkeitComboBoxEdit", "Tätigkeit"),
+                (_LayoutControlItem55, TerminFahrzeitTextEdit, "TerminFahrzeitTextEdit", "Fahrzeit"),
+                (_LayoutControlItem59, TerminKmTextEdit, "TerminKmTextEdit", "Kilometer"),
+                (_LayoutControlItem61, TerminKostenhTextEdit, "TerminKostenhTextEdit", "Kosten je Stunde"),
+                (_LayoutControlItem57, TerminKostenKmTextEdit, "TerminKostenKmTextEdit", "Kosten je km"),
+                (_LayoutControlItem54, TerminRabattTextEdit, "TerminRabattTextEdit", "Rabatt"),
+                (_LayoutControlItemCreateAppointmentReport, _CheckEditTerminCreateReport, "CheckEditTerminCreateReport", "Terminbericht erstellen"));
+            AddFields(LayoutControlGroupBody, "Notizen",
+                (_LayoutControlItemNewTextButton, SimpleButtonNewText, "SimpleButtonNewText", ""),
+                (LayoutControlItemBody, RichEditControlBody, "RichEditControlBody", "Notizen"),
+                (_LayoutControlItemCopyBody, _CopyBodyCheckEdit, "CopyBodyCheckEdit", "Notizen in neue Ansprechpartner übernehmen"),
+                (LayoutControlItemAttachments, ImageListBoxControlAttachments, "ImageListBoxControlAttachments", "Anhänge"));
+            SimpleButtonNewText.Text = "Neuer Eintrag";
+            RichEditControlBody.Height = 200;
+            ImageListBoxControlAttachments.Height = 60;
+            _PictureEdit1.Height = 100;
+            foreach (var check in new[] { CheckEditBusinessAdress, CheckEditHomeAdresss, CheckEditOtherAdress, _CheckEditTerminCreateReport, _CopyBodyCheckEdit })
+                check.Text = ElledexItemFormLayoutControl.GetItemByControl(check).Text;
+            // The phone numbers are formatted as the user leaves them (SetHandlerPhoneTextEdit).
+            foreach (var phone in System.Linq.Enumerable.OfType<DevExpress.XtraLayout.LayoutControlItem>(_LayoutControlGroupPhoneDetails.Items))
+                phone.Control.Tag = "PhoneNumberValidator";
+            // The address fields' right-click menu adds an entry to their master data list.
+            foreach (var adrField in new[] { AdrField1GridLookUpEdit, AdrField2GridLookUpEdit, AdrField3GridLookUpEdit, AdrField4GridLookUpEdit, AdrField5GridLookUpEdit, AdrField6GridLookUpEdit, AdrField7GridLookUpEdit, AdrField8GridLookUpEdit })
+            {
+                adrField.MouseDown += AdrFieldGridLookUpEdit_MouseDown;
+                adrField.Validated += AdrFieldGridLookUpEdit_Validated;
+                RibbonControl1.Manager.SetPopupContextMenu(adrField, PopupMenuIndexFields);
+            }
+            // The lookups list their master data (MasterDataBindingSource holds the contact folder's master data).
+            MasterDataBindingSource.DataSource = new Elledex.Core.Items.MasterData();
+            foreach (var (lookup, source, member) in new (DevExpress.XtraEditors.LookUpEditBase, System.Windows.Forms.BindingSource, string)[] {
+                (Index1GridLookUpEdit, Index1BindingSource, "Index1"), (Index2GridLookUpEdit, Index2BindingSource, "Index2"),
+                (Index3GridLookUpEdit, Index3BindingSource, "Index3"), (Index4GridLookUpEdit, Index4BindingSource, "Index4"),
+                (Index5GridLookUpEdit, Index5BindingSource, "Index5"), (Index6GridLookUpEdit, Index6BindingSource, "Index6"),
+                (AdrField1GridLookUpEdit, AdrField1BindingSource, "AdrField1"), (AdrField2GridLookUpEdit, AdrField2BindingSource, "AdrField2"),
+                (AdrField3GridLookUpEdit, AdrField3BindingSource, "AdrField3"), (AdrField4GridLookUpEdit, AdrField4BindingSource, "AdrField4"),
+                (AdrField5GridLookUpEdit, AdrField5BindingSource, "AdrField5"), (AdrField6GridLookUpEdit, AdrField6BindingSource, "AdrField6"),
+                (AdrField7GridLookUpEdit, AdrField7BindingSource, "AdrField7"), (AdrField8GridLookUpEdit, AdrField8BindingSource, "AdrField8"),
+                (AdrZustaendigGridLookUpEdit, ZustaendigBindingSource, "Users"), (TitleComboBoxEdit, _SalutionsBindingSource, "Salutions"),
+                (JobTitleComboBoxEdit, JobTitleBindingSource, "JobTitle"), (TitleAcademicGridLookUpEdit, TitelAcademicBindingSource, "TitleAcademic"),
+                (ProfessionComboBoxEdit, ProfessionBindingSource, "Profession"), (TitlePredicateGridLookUpEdit, TitlePredicateBindingSource, "TitlePredicate"),
+                (SuffixComboBoxEdit, SuffixBindingSource, "Suffix"), (_TerminTaetigkeitComboBoxEdit, _WorkingsBindingSource, "Workings") })
+            {
+                source.DataSource = MasterDataBindingSource;
+                source.DataMember = member;
+                lookup.Properties.DataSource = source;
+                lookup.Properties.DisplayMember = "Name";
+                lookup.Properties.ValueMember = "Name";
+            }
             Controls.Add(ElledexItemFormLayoutControl);
             ElledexItemFormLayoutControl.Dock = System.Windows.Forms.DockStyle.Fill;
-            Controls.Add(SimpleButtonNewText);
-            Controls.Add(cmdClose);
-            Controls.Add(_gpBriefWeitere3);
-            Controls.Add(btnRefreshCompanyNameTotal3);
-            Controls.Add(_CompanyNameTotal3MemoEdit);
-            Controls.Add(_gpBriefStandard);
-            Controls.Add(btnRefreshCompanyNameTotal);
-            Controls.Add(CompanyNameTotalMemoEdit);
-            Controls.Add(_gpBriefWeitere2);
-            Controls.Add(btnRefreshCompanyNameTotal2);
-            Controls.Add(_CompanyNameTotal2MemoEdit);
-            Controls.Add(_PictureEdit1);
-            Controls.Add(_NickNameTextEdit);
-            Controls.Add(_CustomerIDTextEdit);
-            Controls.Add(_AssistantNameTextEdit);
-            Controls.Add(_AssistantTelephoneNumberTextEdit);
-            Controls.Add(Business2TelephoneNumberTextEdit);
-            Controls.Add(_BusinessFaxNumberTextEdit);
-            Controls.Add(_BusinessTelephoneNumberTextEdit);
-            Controls.Add(_CallbackTelephoneNumberTextEdit);
-            Controls.Add(_CarTelephoneNumberTextEdit);
-            Controls.Add(_CompanyMainTelephoneNumberTextEdit);
-            Controls.Add(Home2TelephoneNumberTextEdit);
-            Controls.Add(_HomeFaxNumberTextEdit);
-            Controls.Add(_HomeTelephoneNumberTextEdit);
-            Controls.Add(_ISDNNumberTextEdit);
-            Controls.Add(_MobileTelephoneNumberTextEdit);
-            Controls.Add(_OtherFaxNumberTextEdit);
-            Controls.Add(_OtherTelephoneNumberTextEdit);
-            Controls.Add(_PagerNumberTextEdit);
-            Controls.Add(PrimaryTelephoneNumberTextEdit);
-            Controls.Add(RadioTelephoneNumberTextEdit);
-            Controls.Add(TelexNumberTextEdit);
-            Controls.Add(TTYTDDTelephoneNumberTextEdit);
-            Controls.Add(ManagerNameTextEdit);
-            Controls.Add(BirthdayDateEdit);
-            Controls.Add(EmailAddressTextEdit2);
-            Controls.Add(EmailAddressTextEdit1);
-            Controls.Add(EmailAddressTextEdit);
-            Controls.Add(WebPageTextEdit);
-            Controls.Add(User4TextEdit);
-            Controls.Add(User3TextEdit);
-            Controls.Add(User2TextEdit);
-            Controls.Add(User1TextEdit);
-            Controls.Add(TerminFahrzeitTextEdit);
-            Controls.Add(TerminKmTextEdit);
-            Controls.Add(TerminKostenhTextEdit);
-            Controls.Add(TerminKostenKmTextEdit);
-            Controls.Add(TerminRabattTextEdit);
-            Controls.Add(AdrZustaendigGridLookUpEdit);
-            Controls.Add(TitleComboBoxEdit);
-            ControlContainer1.Controls.Add(CategoriesControl1);
-            CategoriesControl1.Dock = System.Windows.Forms.DockStyle.Fill;
-            ControlContainer2.Controls.Add(ContactLinkControl1);
-            ContactLinkControl1.Dock = System.Windows.Forms.DockStyle.Fill;
-            _DockPanel1_Container.Controls.Add(TaskViewAp);
-            TaskViewAp.Dock = System.Windows.Forms.DockStyle.Fill;
-            ControlContainer3.Controls.Add(TaskViewCompany);
-            TaskViewCompany.Dock = System.Windows.Forms.DockStyle.Fill;
+            ElledexItemFormLayoutControl.BringToFront();
+
             _BarButtonItemCheckUpdate.ItemClick += BarButtonItemCheckUpdate_ItemClick;
             _BarButtonItemClose.ItemClick += BarButtonItemClose_ItemClick;
             _BarButtonItemDesignReport.ItemClick += BarButtonItemDesignReport_ItemClick;
             BarButtonItemEnableAutoTabOrder.DownChanged += BarButtonItemEnableAutoTabOrder_DownChanged;
             BarButtonItemEnableAutoTabOrder.ItemClick += BarButtonItemEnableAutoTabOrder_ItemClick;
-            BarButtonItemExportAsBusinessCard.ItemClick += BarButtonItemExportAsBusinessCard_ItemClick;
             _BarButtonItemExport.ItemClick += BarButtonItemExport_ItemClick;
             _BarButtonItemFernwartung.ItemClick += BarButtonItemFernwartung_ItemClick;
             _BarButtonItemHistory.ItemClick += BarButtonItemHistory_ItemClick;
@@ -914,6 +728,7 @@ namespace Elledex.Forms
             RichEditControlBody.KeyDown += RichEditControlBody_KeyDown;
             btnRefreshCompanyNameTotal.Click += btnRefreshCompanyNameTotal_Click;
 
+            var parts = new System.Collections.Generic.Dictionary<string, System.Windows.Forms.BindingSource>();
             // The editors show and edit the contact's field their name gives (its phone numbers, index and address fields by path).
             foreach (var (edit, member) in new (DevExpress.XtraEditors.BaseEdit, string)[] {
                 (FirstNameTextEdit, "FirstName"), (_MiddleNameTextEdit, "MiddleName"), (_LastNameTextEdit, "LastName"),
@@ -959,10 +774,98 @@ namespace Elledex.Forms
                 (AdrField5GridLookUpEdit, "AdrFields.AdrField5"), (AdrField6GridLookUpEdit, "AdrFields.AdrField6"),
                 (AdrField7GridLookUpEdit, "AdrFields.AdrField7"), (AdrField8GridLookUpEdit, "AdrFields.AdrField8")
             })
-                edit.DataBindings.Add("EditValue", ContactItemBindingSource, member, true, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged);
+            {
+                // A field of a part of the contact (its phone numbers, index, address fields) is bound through a
+                // source of that part, which follows the contact shown: Mono's bindings write no value through a
+                // dotted member path, and a source on the contact's source keeps the first contact's part.
+                var path = member.Split('.');
+                var source = ContactItemBindingSource;
+                if (path.Length > 1 && !parts.TryGetValue(path[0], out source))
+                    parts[path[0]] = source = new System.Windows.Forms.BindingSource { DataSource = PartOfContact(path[0]) };
+                edit.DataBindings.Add("EditValue", source, path[path.Length - 1], true, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged);
+            }
+            void FollowContact()
+            {
+                foreach (var part in parts)
+                    if (part.Value.DataSource != PartOfContact(part.Key)) part.Value.DataSource = PartOfContact(part.Key);
+            }
+            ContactItemBindingSource.DataSourceChanged += (s, e) => FollowContact();
+            ContactItemBindingSource.ListChanged += (s, e) => FollowContact();
+
+            _BarButtonItemForwardAsBusinessCard.ItemClick += BarButtonItemExportAsBusinessCard_ItemClick;
+            _BarButtonItemShowCertificates.ItemClick += BarButtonItemShowCertificates_ItemClick;
+            _BarButtonItemAddCertificate.ItemClick += BarButtonItemAddCertificate_ItemClick;
 
             Name = "ContactForm";
+            Text = "Kontakt";
             ClientSize = new System.Drawing.Size(1000, 700);
+        }
+
+        /// <summary>A part of the contact shown (its phone numbers, index or address fields).</summary>
+        private object PartOfContact(string name) => _ContactItem?.GetType().GetProperty(name)?.GetValue(_ContactItem);
+
+        /// <summary>A ribbon group on its page, with its items captioned.</summary>
+        private void AddRibbonGroup(DevExpress.XtraBars.Ribbon.RibbonPage page, DevExpress.XtraBars.Ribbon.RibbonPageGroup group, string text, params (DevExpress.XtraBars.BarItem item, string caption)[] items)
+        {
+            group.Text = text;
+            page.Groups.Add(group);
+            foreach (var (item, caption) in items)
+            {
+                item.Caption = caption;
+                RibbonControl1.Items.Add(item);
+                group.ItemLinks.Add(item);
+            }
+        }
+
+        /// <summary>A drop-down menu with its items captioned; with a button, the button opens it.</summary>
+        private void AddMenu(DevExpress.XtraBars.BarButtonItem button, DevExpress.XtraBars.PopupMenu menu, params (DevExpress.XtraBars.BarItem item, string caption)[] items)
+        {
+            menu.Ribbon = RibbonControl1;
+            foreach (var (item, caption) in items)
+            {
+                item.Caption = caption;
+                RibbonControl1.Items.Add(item);
+                menu.ItemLinks.Add(item);
+            }
+            if (button == null) return;
+            button.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown;
+            button.DropDownControl = menu;
+        }
+
+        /// <summary>A dock panel at a side of the form, holding its control; shown by its caption until opened.</summary>
+        private void AddDockPanel(DevExpress.XtraBars.Docking.DockPanel panel, string name, string text, DevExpress.XtraBars.Docking.DockingStyle dock, DevExpress.XtraBars.Docking.ControlContainer container, System.Windows.Forms.Control content)
+        {
+            panel.Name = name;
+            panel.Text = text;
+            panel.Dock = dock;
+            panel.Size = new System.Drawing.Size(260, 220);
+            panel.Controls.Add(container);
+            container.Dock = System.Windows.Forms.DockStyle.Fill;
+            container.BringToFront();
+            if (content != null)
+            {
+                container.Controls.Add(content);
+                content.Dock = System.Windows.Forms.DockStyle.Fill;
+            }
+            DockManager1.RootPanels.Add(panel);
+            panel.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide;
+        }
+
+        /// <summary>A captioned layout group whose items each hold one editor under its caption.</summary>
+        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items)
+        {
+            group.Text = text;
+            group.Name = group.Name.IfEmpty("LayoutControlGroup" + text);
+            foreach (var (item, control, name, caption) in items)
+            {
+                control.Name = name;
+                item.Name = item.Name.IfEmpty(name + "item");
+                item.Text = caption;
+                item.TextVisible = caption != "" && !(control is DevExpress.XtraEditors.CheckEdit);
+                group.AddItem(item);
+                ElledexItemFormLayoutControl.Controls.Add(control);
+                item.Control = control;
+            }
         }
     }
 }

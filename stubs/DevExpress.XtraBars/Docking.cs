@@ -92,7 +92,20 @@ namespace DevExpress.XtraBars.Docking
     {
         DockingStyle dock = DockingStyle.Left;
         DockVisibility visibility;
-        readonly Label caption = new Label { Dock = System.Windows.Forms.DockStyle.Top, Height = 20, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText, TextAlign = ContentAlignment.MiddleLeft };
+        readonly Label caption = new Caption { Dock = System.Windows.Forms.DockStyle.Top, Height = 20, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText, TextAlign = ContentAlignment.MiddleLeft };
+
+        /// <summary>The panel's caption; collapsed at a side, it fills the panel and reads from top to bottom.</summary>
+        class Caption : Label
+        {
+            protected override void OnPaint(PaintEventArgs e)
+            {
+                if (Dock != System.Windows.Forms.DockStyle.Fill) { base.OnPaint(e); return; }
+                e.Graphics.Clear(BackColor);
+                e.Graphics.TranslateTransform(Width, 0);
+                e.Graphics.RotateTransform(90);
+                using (var brush = new SolidBrush(ForeColor)) e.Graphics.DrawString(Text, Font, brush, 4, 4);
+            }
+        }
 
         public DockPanel()
         {
@@ -174,8 +187,11 @@ namespace DevExpress.XtraBars.Docking
                     if (e.Cancel) return;
                 }
                 expanded = value;
+                bool side = dock == DockingStyle.Left || dock == DockingStyle.Right;
+                foreach (Control c in Controls) if (c != caption && side) c.Visible = value;
+                caption.Dock = value || !side ? System.Windows.Forms.DockStyle.Top : System.Windows.Forms.DockStyle.Fill;
                 if (value) { if (fullSize != Size.Empty) Size = fullSize; Expanded?.Invoke(this, new DockPanelEventArgs(this)); }
-                else { fullSize = Size; if (dock == DockingStyle.Top || dock == DockingStyle.Bottom) Height = caption.Height; else Width = 24; Collapsed?.Invoke(this, new DockPanelEventArgs(this)); }
+                else { fullSize = Size; if (!side) Height = caption.Height; else Width = 24; Collapsed?.Invoke(this, new DockPanelEventArgs(this)); }
             }
         }
 

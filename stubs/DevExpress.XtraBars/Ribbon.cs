@@ -150,7 +150,7 @@ namespace DevExpress.XtraBars.Ribbon
                 foreach (var page in AllPages.Where(p => p.Visible))
                 {
                     var tab = new TabPage(page.Text) { Tag = page };
-                    var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, ImageScalingSize = new Size(24, 24), AutoSize = false };
+                    var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, ImageScalingSize = new Size(24, 24), AutoSize = false, LayoutStyle = ToolStripLayoutStyle.Flow };
                     foreach (var group in page.Groups.Where(g => g.Visible))
                     {
                         if (strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());

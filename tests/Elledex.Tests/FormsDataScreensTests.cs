@@ -86,28 +86,41 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void ContactOpenedEditedAndSavedBackToTheMailStore()
+        public void NewContactTypedSavedReopenedEditedAndSavedToTheMailStore()
         {
-            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
-            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            // As 008's "Kontakt erstellen": a new contact of the contacts folder, typed in and saved with the ribbon's button.
+            var form = UiThread.Run(() => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(Core.Common.OIConfig.Outlook.Adresse)));
+            UiThread.Until(() => form.Visible ? "" : null);
+            UiThread.Run(() =>
+            {
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Muster GmbH");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Vorname", "Erika");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "Mustermann");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Geschäftlich", "0711 123456");
+                UserInput.Click(form, "Speichern");
+            });
             UiThread.NoDialog();
-            Assert.NotNull(form);
+            var stored = UiThread.Run(() => form.EntryID);
+            var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
+            Assert.Equal(("Muster GmbH", "Erika", "Mustermann", "0711 123456"), (read.CompanyName, read.FirstName, read.LastName, read.BusinessTelephoneNumber));
+            UiThread.Run(() => form.Dispose());
+
+            // Opened again (as the contacts view opens it), a field changed and saved.
+            form = UiThread.Run(() => ContactFormController.ShowForm(stored, (string)null));
+            UiThread.NoDialog();
             UiThread.Run(() =>
             {
                 Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
-                form.CompanyNameTextEdit.EditValue = "Beispiel AG";
-                Assert.Equal("Beispiel AG", form.ContactItem.CompanyName);
-                Assert.Equal(Thinktecture.DataObjectModel.DataObjectStateType.Modified, form.ContactItem.State);
-                Assert.True(form.SaveItem());
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Beispiel AG");
+                UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
-
-            var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
-            Assert.Equal("Beispiel AG", read.CompanyName);
+            read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
+            Assert.Equal(("Beispiel AG", "0711 123456"), (read.CompanyName, read.BusinessTelephoneNumber));
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
             ContactForm missing = form;
-            UiThread.Post(() => missing = ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
+            UiThread.Post(() => missing = ContactFormController.ShowForm(stored + "0", (string)null));
             Assert.Contains("gelöscht oder verschoben", UiThread.Until(() => UiThread.CloseDialogs().FirstOrDefault()));
             // ShowForm returns once the box is closed (a call handed to the interface thread may run while the box is open).
             UiThread.Until(() => missing != form ? "returned" : null);

@@ -1,0 +1,73 @@
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.XtraLayout;
+using Xunit;
+
+namespace Elledex.Tests
+{
+    /// <summary>
+    /// What a user does on a screen: a ribbon button clicked by its caption, a text typed into the editor that
+    /// stands under a caption. A blank, hidden, covered or misplaced control fails the step. Runs on the interface thread.
+    /// </summary>
+    internal static class UserInput
+    {
+        /// <summary>Clicks the visible, enabled ribbon or menu item of the form that shows this caption.</summary>
+        public static void Click(Form form, string caption)
+        {
+            var item = Items(form).FirstOrDefault(i => i.Text == caption && i.Available && i.Enabled);
+            Assert.True(item != null, "no item '" + caption + "' in " + form.Name + ": " + string.Join(" | ", Items(form).Where(i => i.Available).Select(i => i.Text)));
+            if (item is ToolStripSplitButton split) split.PerformButtonClick(); else item.PerformClick();
+        }
+
+        /// <summary>The items of the form's tool strips (the ribbon's pages, its application menu) and of their drop-downs.</summary>
+        private static System.Collections.Generic.IEnumerable<ToolStripItem> Items(Form form) =>
+            Controls(form).OfType<ToolStrip>().Where(s => s.Visible || s.Parent is TabPage).SelectMany(s => Expand(s.Items.Cast<ToolStripItem>()));
+
+        private static System.Collections.Generic.IEnumerable<ToolStripItem> Expand(System.Collections.Generic.IEnumerable<ToolStripItem> items)
+        {
+            foreach (var item in items)
+            {
+                yield return item;
+                if (item is ToolStripDropDownItem drop)
+                {
+                    // The drop-down is filled as it opens.
+                    drop.ShowDropDown();
+                    foreach (var sub in Expand(drop.DropDownItems.Cast<ToolStripItem>().ToList())) yield return sub;
+                    drop.HideDropDown();
+                }
+            }
+        }
+
+        private static System.Collections.Generic.IEnumerable<Control> Controls(Control parent) =>
+            parent.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(Controls(c)));
+
+        /// <summary>
+        /// Types into the editor under the caption: its tab is selected first, as a click on the tab's header does;
+        /// the editor must show inside the layout, beside its caption, over no other control.
+        /// </summary>
+        public static void Type(LayoutControl layout, string caption, string text)
+        {
+            var item = layout.Items.OfType<LayoutControlItem>().SingleOrDefault(i => i.Text == caption);
+            Assert.True(item != null, "no field '" + caption + "'");
+            for (BaseLayoutItem page = item; page != null; page = page.Parent)
+                if (page is LayoutControlGroup group && group.Parent == null && layout.Root != group)
+                    TabOf(layout, group).SelectedTabPage = group;
+            layout.PerformLayout();
+            var editor = item.Control;
+            Assert.True(editor.Visible && editor.Parent == layout, caption + ": not shown in the layout");
+            var bounds = editor.Bounds;
+            Assert.True(bounds.Left >= 0 && bounds.Right <= layout.ClientSize.Width && bounds.Width > 20 && bounds.Height >= 15, caption + ": outside the layout " + bounds);
+            var covered = layout.Controls.Cast<Control>().FirstOrDefault(c => c != editor && c.Visible && c.Bounds.IntersectsWith(bounds));
+            Assert.True(covered == null, caption + ": covered by " + covered?.Name + " '" + covered?.Text + "'");
+            var input = Controls(editor).FirstOrDefault(c => c is TextBoxBase || c is ComboBox) ?? editor;
+            input.Focus();
+            input.Text = text;
+            // Leaving the editor validates it, as the next click does.
+            editor.FindForm()?.Validate();
+        }
+
+        private static TabbedControlGroup TabOf(LayoutControl layout, LayoutControlGroup page) =>
+            layout.Items.OfType<TabbedControlGroup>().Single(t => t.TabPages.Contains(page));
+    }
+}
