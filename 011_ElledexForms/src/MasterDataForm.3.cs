@@ -250,7 +250,8 @@ namespace Elledex.Forms
                 if (di2.Exists)
                 {
                      // Each view file gets its own button in its own "XMLFilter" group on the
-                     // settings page. Calling this again would add them again.
+                     // settings page, where the ribbon has one (this form's has none). Calling
+                     // this again would add them again.
                      di2.GetFiles("*.xml", SearchOption.TopDirectoryOnly).Where(f => !filter.Any(f.Name.Contains)).OrderBy(f => f.Name).ForEach(f =>
                      {
                             var btn = new DevExpress.XtraBars.BarButtonItem();
@@ -261,7 +262,7 @@ namespace Elledex.Forms
                             bgiAdr.Text = "XMLFilter";
                             bgiAdr.ItemLinks.Add(btn);
                             var pag = RibbonControl.Pages["pageSettings"];
-                            pag.Groups.Add(bgiAdr);
+                            pag?.Groups.Add(bgiAdr);
                     });
                 } 
             }

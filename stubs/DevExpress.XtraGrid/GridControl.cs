@@ -40,7 +40,7 @@ namespace DevExpress.XtraGrid
     {
         internal readonly DataGridView Grid = new DataGridView
         {
-            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
+            Dock = DockStyle.Fill, AllowUserToAddRows = false, AllowUserToDeleteRows = false,
             SelectionMode = DataGridViewSelectionMode.FullRowSelect, AutoGenerateColumns = false
         };
         object dataSource;
@@ -77,7 +77,9 @@ namespace DevExpress.XtraGrid
             var columns = view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList() ?? new List<GridColumn>();
             if (columns.Count == 0 && view != null && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
-                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption });
+                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption, ReadOnly = !c.OptionsColumn.AllowEdit || c.OptionsColumn.ReadOnly });
+            // Cells take input where the view's options allow editing.
+            Grid.ReadOnly = !(view is GridView grid && grid.OptionsBehavior.Editable && !grid.OptionsBehavior.ReadOnly);
             base.Refresh();
         }
 

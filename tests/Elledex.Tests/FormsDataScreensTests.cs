@@ -166,20 +166,22 @@ namespace Elledex.Tests
         [Fact]
         public void MasterDataRowAddedAndSavedToTheMasterDataFile()
         {
+            // A Views folder with a dashboard file beside the configuration (the screen lists the view files).
+            Directory.CreateDirectory(Path.Combine(_dir, "Views"));
+            File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
 
-            // Tätigkeiten: a new row, its name entered, saved.
+            // Tätigkeiten: a new row, its name typed into the cell, saved.
             UiThread.Run(() =>
             {
-                form.btnWorkings.PerformClick();
-                form.BarButtonItemNew.PerformClick();
-                var view = (DevExpress.XtraGrid.Views.Grid.GridView)form.MasterDataGridControl.MainView;
-                view.SetRowCellValue(view.FocusedRowHandle, "Name", "Beratung");
-                form.BarButtonItemSave.PerformClick();
+                UserInput.Click(form, "Tätigkeiten");
+                UserInput.Click(form, "Neu hinzufügen");
+                UserInput.TypeCell(form.MasterDataGridControl, "Name", "Montage");
+                UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
 
-            Assert.Contains("Beratung", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            Assert.Contains("Montage", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
             UiThread.Post(() => form.Close());
             UiThread.Answer(DialogResult.No);

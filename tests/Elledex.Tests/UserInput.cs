@@ -67,6 +67,17 @@ namespace Elledex.Tests
             editor.FindForm()?.Validate();
         }
 
+        /// <summary>Types into the focused row's cell under the column header, as a user does after clicking it.</summary>
+        public static void TypeCell(DevExpress.XtraGrid.GridControl grid, string header, string text)
+        {
+            var table = Controls(grid).OfType<DataGridView>().Single();
+            var column = table.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header && c.Visible);
+            table.CurrentCell = table.Rows[table.CurrentCell?.RowIndex ?? table.Rows.Count - 1].Cells[column.Index];
+            Assert.True(table.BeginEdit(true), header + ": the cell takes no input");
+            table.EditingControl.Text = text;
+            Assert.True(table.EndEdit(), header + ": the input is refused");
+        }
+
         private static TabbedControlGroup TabOf(LayoutControl layout, LayoutControlGroup page) =>
             layout.Items.OfType<TabbedControlGroup>().Single(t => t.TabPages.Contains(page));
     }
