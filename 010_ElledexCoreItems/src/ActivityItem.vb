@@ -664,12 +664,14 @@ Public Class ActivityItem
     ActivityEntries.AddNewHistory(userName, ContactItem.CreateHistoryText(Me))
   End Sub
 
-  ''' <summary>A new activity: the user is its creator and last editor, now its creation and change time.</summary>
+  ''' <summary>A new activity: the user is its creator and last editor, now its creation and change time, its start and due date (as the mail merge dates the activities it makes).</summary>
   Public Sub SetCreationProperties(userName As String)
     OICreator = userName
     OIChangedBy = userName
     OICreationTime = Date.Now
     OIChangedTime = OICreationTime
+    StartDate = OICreationTime
+    DueDate = OICreationTime
   End Sub
 
   ''' <summary>Before a save: now is the activity's change time.</summary>

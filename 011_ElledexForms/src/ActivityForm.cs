@@ -34,6 +34,10 @@ namespace Elledex.Forms
         internal CheckEdit CompleteCheckEdit;
         internal TextEdit CategoriesTextEdit;
         internal ListBoxControl ActivityEntriesListBoxControl;
+        internal TextEdit ContactCompanyTextEdit;
+        internal TextEdit ContactNameTextEdit;
+        internal TextEdit ContactPhoneTextEdit;
+        internal TextEdit ContactEmailTextEdit;
 
         public ActivityForm() : this(false)
         {
@@ -88,6 +92,17 @@ namespace Elledex.Forms
         public void SetContactItem(ContactItem contactItem)
         {
             ActivityItem.ContactItem = contactItem;
+            ShowContact();
+        }
+
+        /// <summary>The activity's contact: its company, name, phone and e-mail address.</summary>
+        private void ShowContact()
+        {
+            var contact = _ActivityItem?.ContactItem;
+            ContactCompanyTextEdit.EditValue = contact?.CompanyName;
+            ContactNameTextEdit.EditValue = contact?.FullName;
+            ContactPhoneTextEdit.EditValue = contact?.ContactTelephonePhoneNumbers?.BusinessTelephoneNumber;
+            ContactEmailTextEdit.EditValue = contact?.Email1Address;
         }
 
         /// <summary>Adds a web page to the activity's entries as a link, titled as the page.</summary>
@@ -139,6 +154,7 @@ namespace Elledex.Forms
             CategoriesTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Categories", true, DataSourceUpdateMode.OnPropertyChanged);
             ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? "").ToList();
             VerteilerControl1.Activity = _ActivityItem;
+            ShowContact();
         }
 
         private void BarButtonItemSave_ItemClick(object sender, ItemClickEventArgs e)
@@ -175,6 +191,10 @@ namespace Elledex.Forms
             CompleteCheckEdit = new CheckEdit { Text = "Erledigt" };
             CategoriesTextEdit = new TextEdit();
             ActivityEntriesListBoxControl = new ListBoxControl();
+            ContactCompanyTextEdit = new TextEdit();
+            ContactNameTextEdit = new TextEdit();
+            ContactPhoneTextEdit = new TextEdit();
+            ContactEmailTextEdit = new TextEdit();
 
             RibbonControl1.Items.Add(BarButtonItemSave);
             RibbonControl1.Items.Add(BarButtonItemSaveAndClose);
@@ -186,12 +206,21 @@ namespace Elledex.Forms
             BarButtonItemSaveAndClose.ItemClick += BarButtonItemSaveAndClose_ItemClick;
             InitializeMailButton();
 
-            var root = new LayoutControlGroup();
+            var root = new LayoutControlGroup { TextVisible = false, GroupBordersVisible = false };
             LayoutControl1.Root = root;
+            // The contact the activity was made for, shown above the activity's fields.
+            var contactGroup = root.AddGroup("Kontakt");
+            foreach (var (text, control) in new (string, TextEdit)[] { ("Firma", ContactCompanyTextEdit), ("Name", ContactNameTextEdit), ("Telefon", ContactPhoneTextEdit), ("E-Mail", ContactEmailTextEdit) })
+            {
+                control.ReadOnly = true;
+                LayoutControl1.Controls.Add(control);
+                contactGroup.AddItem(new LayoutControlItem { Text = text, Control = control });
+            }
+            var activityGroup = root.AddGroup("Vorgang");
             foreach (var (text, control) in new (string, Control)[] { ("Betreff", SubjectTextEdit), ("Beginn", StartDateDateEdit), ("Fällig", DueDateDateEdit), ("", CompleteCheckEdit), ("Kategorien", CategoriesTextEdit), ("Einträge", ActivityEntriesListBoxControl) })
             {
                 LayoutControl1.Controls.Add(control);
-                root.AddItem(new LayoutControlItem { Text = text, Control = control });
+                activityGroup.AddItem(new LayoutControlItem { Text = text, Control = control });
             }
 
             Controls.Add(LayoutControl1);

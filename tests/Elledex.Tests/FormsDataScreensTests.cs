@@ -128,6 +128,21 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ActivityMadeFromTheContactFormShowsItsContact()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Run(() => UserInput.Click(form, "Vorgang zum Kontakt erstellen"));
+            UiThread.NoDialog();
+            var activity = UiThread.Open<ActivityForm>();
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Muster GmbH", activity.ContactCompanyTextEdit.Text);
+                Assert.Equal("Erika Mustermann", activity.ContactNameTextEdit.Text);
+            });
+        }
+
+        [Fact]
         public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");

@@ -62,8 +62,11 @@ namespace Elledex.Tests
             var form = UiThread.Open<ActivityForm>();
             UiThread.Run(() =>
             {
-                form.SubjectTextEdit.EditValue = subject;
-                form.BarButtonItemSave.PerformClick();
+                // A new activity starts today.
+                Assert.Equal(DateTime.Today, ((DateTime)form.StartDateDateEdit.EditValue).Date);
+                Assert.Equal(DateTime.Today, ((DateTime)form.DueDateDateEdit.EditValue).Date);
+                UserInput.Type(form.LayoutControl1, "Betreff", subject);
+                UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
             return form;
@@ -84,8 +87,8 @@ namespace Elledex.Tests
             UiThread.Run(() =>
             {
                 Assert.Equal("Angebot Muster GmbH", form.SubjectTextEdit.Text);
-                form.CompleteCheckEdit.Checked = true;
-                form.BarButtonItemSaveAndClose.PerformClick();
+                UserInput.Tick(form.LayoutControl1, "Erledigt");
+                UserInput.Click(form, "Speichern && Schließen");
             });
             UiThread.NoDialog();
             Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);

@@ -48,7 +48,25 @@ namespace Elledex.Tests
         /// </summary>
         public static void Type(LayoutControl layout, string caption, string text)
         {
-            var item = layout.Items.OfType<LayoutControlItem>().SingleOrDefault(i => i.Text == caption);
+            var input = Field(layout, caption);
+            input.Focus();
+            input.Text = text;
+            // Leaving the editor validates it, as the next click does.
+            layout.FindForm()?.Validate();
+        }
+
+        /// <summary>Ticks or clears the check box with this caption in the layout.</summary>
+        public static void Tick(LayoutControl layout, string caption)
+        {
+            // As a click on the box turns it (Mono's click sets CheckState).
+            var box = (CheckBox)Field(layout, caption);
+            box.CheckState = box.Checked ? CheckState.Unchecked : CheckState.Checked;
+        }
+
+        /// <summary>The input control of the field under the caption (a check box under its own caption), where the user can reach it.</summary>
+        private static Control Field(LayoutControl layout, string caption)
+        {
+            var item = layout.Items.OfType<LayoutControlItem>().SingleOrDefault(i => i.Text == caption || (i.Text == "" || !i.TextVisible) && i.Control is DevExpress.XtraEditors.CheckEdit c && c.Text == caption);
             Assert.True(item != null, "no field '" + caption + "'");
             for (BaseLayoutItem page = item; page != null; page = page.Parent)
                 if (page is LayoutControlGroup group && group.Parent == null && layout.Root != group)
@@ -60,11 +78,7 @@ namespace Elledex.Tests
             Assert.True(bounds.Left >= 0 && bounds.Right <= layout.ClientSize.Width && bounds.Width > 20 && bounds.Height >= 15, caption + ": outside the layout " + bounds);
             var covered = layout.Controls.Cast<Control>().FirstOrDefault(c => c != editor && c.Visible && c.Bounds.IntersectsWith(bounds));
             Assert.True(covered == null, caption + ": covered by " + covered?.Name + " '" + covered?.Text + "'");
-            var input = Controls(editor).FirstOrDefault(c => c is TextBoxBase || c is ComboBox) ?? editor;
-            input.Focus();
-            input.Text = text;
-            // Leaving the editor validates it, as the next click does.
-            editor.FindForm()?.Validate();
+            return Controls(editor).FirstOrDefault(c => c is TextBoxBase || c is ComboBox || c is CheckBox) ?? editor;
         }
 
         /// <summary>Types into the focused row's cell under the column header, as a user does after clicking it.</summary>
