@@ -395,8 +395,6 @@ namespace Elledex.Forms
             _BarButtonItemShowCertificates = new DevExpress.XtraBars.BarButtonItem();
             NewContactItemController = new NewItemController();
             _PopupMenuOutlookFolderConfigContacts = new PopupMenuOutlookFolderConfig();
-            _ContactItem = new Elledex.Core.Items.ContactItem();
-            ContactItem = new Elledex.Core.Items.ContactItem();
             PopupMenuIndexFields = new DevExpress.XtraBars.PopupMenu();
 
             // Ribbon: the contact's page with its groups, the customizing page (shown when the form is opened to
@@ -728,6 +726,9 @@ namespace Elledex.Forms
             RichEditControlBody.KeyDown += RichEditControlBody_KeyDown;
             btnRefreshCompanyNameTotal.Click += btnRefreshCompanyNameTotal_Click;
 
+            // An empty contact until the form is given its own.
+            _ContactItem = new Elledex.Core.Items.ContactItem();
+            ContactItem = new Elledex.Core.Items.ContactItem();
             var parts = new System.Collections.Generic.Dictionary<string, System.Windows.Forms.BindingSource>();
             // The editors show and edit the contact's field their name gives (its phone numbers, index and address fields by path).
             foreach (var (edit, member) in new (DevExpress.XtraEditors.BaseEdit, string)[] {

@@ -21,7 +21,13 @@ namespace Elledex.Forms
             foreach (var row in table.ToList())
             {
                 string name = "UserProperty" + row.Name;
-                if (layoutControl.Controls.Find(name, true).Any()) continue;
+                // An editor already there shows and edits the property of the item given now (a form shows another item).
+                if (layoutControl.Controls.Find(name, true).FirstOrDefault() is BaseEdit shown)
+                {
+                    shown.Tag = row;
+                    shown.EditValue = row.Value;
+                    continue;
+                }
                 BaseEdit edit;
                 if (!string.IsNullOrEmpty(row.CBOValues))
                 {
@@ -36,8 +42,8 @@ namespace Elledex.Forms
                 edit.Name = name;
                 edit.EditValue = row.Value;
                 edit.Properties.ReadOnly = readOnly;
-                var propertyRow = row;
-                edit.EditValueChanged += (s, e) => propertyRow.Value = edit.EditValue;
+                edit.Tag = row;
+                edit.EditValueChanged += (s, e) => ((dsUserProperties.UserPropertyRow)edit.Tag).Value = edit.EditValue;
                 var item = new LayoutControlItem { Name = name + "item", Text = (string.IsNullOrEmpty(row.Caption) ? row.Name : row.Caption) + ":", Control = edit };
                 if (toCustomization)
                 {

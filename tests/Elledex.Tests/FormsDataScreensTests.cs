@@ -143,6 +143,65 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactFormShowsTheContactsHistory()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Run(() => form.ContactItem.AdrHistorie = "Angebot geschickt");
+            UiThread.Post(() => UserInput.Click(form, "Historie"));
+            var history = UiThread.Open<HistoryForm>();
+            Assert.Equal("Angebot geschickt", UiThread.Run(() => history.MemoEditHistory.Text));
+            UiThread.Run(() => history.Close());
+        }
+
+        [Fact]
+        public void ContactFormShowsTheContactsCertificates()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            // As 008's start: the Outlook session the certificates are read through.
+            Core.Common.SetOutlookInstance(new Microsoft.Office.Interop.Outlook.Application());
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Post(() => UserInput.Click(form, "Zertifikate"));
+            var certificates = UiThread.Open<CertificatesForm>();
+            Assert.Equal(stored.EntryID, UiThread.Run(() => certificates.OLContactItem.EntryID));
+            UiThread.Run(() => certificates.Close());
+        }
+
+        [Fact]
+        public void UserDefinedFieldTypedInTheContactFormIsSavedToTheContact()
+        {
+            // A user property as 017 defines it (UserProperties.xml, in the local working folder after the start).
+            var properties = new dsUserProperties().UserProperty;
+            var property = (dsUserProperties.UserPropertyRow)properties.NewRow();
+            property.Name = "UPKundennummer";
+            property.Caption = "Kundennummer";
+            property.Type = (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText;
+            properties.Rows.Add(property);
+            var file = Path.Combine(Core.Common.LocalWorkingPath, "UserProperties.xml");
+            Directory.CreateDirectory(Core.Common.LocalWorkingPath);
+            properties.DataSet.WriteXml(file);
+            // As the program's start: the item mappings take the user properties in.
+            ItemPropList.InitializeMappings();
+            try
+            {
+                var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+                var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+                UiThread.Run(() =>
+                {
+                    // The panel of the user-defined fields opens from its caption at the side.
+                    Assert.Equal("Benutzerdefinierte Felder", form.DockPanelUserProperties.Text);
+                    form.DockPanelUserProperties.ShowSliding();
+                    UserInput.Type(form.LayoutControlUserProperties, "Kundennummer:", "K-4711");
+                    UserInput.Click(form, "Speichern");
+                });
+                UiThread.NoDialog();
+                var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
+                Assert.Equal("K-4711", read.UserProperties.Find("UPKundennummer").Value);
+            }
+            finally { File.Delete(file); }
+        }
+
+        [Fact]
         public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
