@@ -1,13 +1,12 @@
-// The designer layout this class had no copy of: every control it declares, created, placed in the
-// plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
-// their views) and hooked to the handlers the class holds.
+// The designer layout this class had no copy of: every control it declares, created, captioned and placed
+// once (ribbon items in their page groups, each editor in its own layout item in the group its name belongs
+// to), and hooked to the handlers the class holds.
 using Elledex.Core;
 using PGK.Extensions;
 namespace Elledex.Forms
 {
     public partial class ItemChangerForm
     {
-        internal virtual DevExpress.XtraEditors.GridLookUpEdit AdrFieldGridLookUpEdit { get; set; }
         internal virtual DevExpress.XtraBars.Ribbon.RibbonControl RibbonControl { get => _RibbonControl; set => _RibbonControl = value; }
         internal virtual DevExpress.XtraBars.Ribbon.RibbonPage RibbonPageStart { get => _RibbonPageStart; set => _RibbonPageStart = value; }
         internal virtual DevExpress.XtraBars.Ribbon.RibbonPageGroup RibbonPageGroupActions { get => _RibbonPageGroupActions; set => _RibbonPageGroupActions = value; }
@@ -404,343 +403,93 @@ namespace Elledex.Forms
             TimeSpanEditTotalWorkTarget = new DevExpress.XtraEditors.TimeSpanEdit();
             LayoutControlItemTotalWorkTarget = new DevExpress.XtraLayout.LayoutControlItem();
             XpCollectionContacts1 = new DevExpress.Xpo.XPCollection();
-            AdrFieldGridLookUpEdit = new DevExpress.XtraEditors.GridLookUpEdit();
 
+            // Ribbon: the start page with the run and the categories, the upload and other options. The numbered
+            // ribbons, pages and items (RibbonControl1 … 14, RibbonPage1 … 14, BarButtonItem1 … 56) are copies
+            // of these that the designer left with the lookups; nothing shows or uses them.
             Controls.Add(RibbonControl);
             Ribbon = RibbonControl;
-            RibbonControl.Pages.Add(RibbonPage11);
-            RibbonControl.Pages.Add(RibbonPage12);
-            RibbonControl.Pages.Add(RibbonPage14);
-            RibbonControl.Pages.Add(RibbonPage10);
-            RibbonControl.Pages.Add(RibbonPage13);
             RibbonControl.Pages.Add(RibbonPageStart);
-            RibbonControl.Pages.Add(RibbonPage1);
-            RibbonControl.Pages.Add(RibbonPage2);
-            RibbonControl.Pages.Add(RibbonPage3);
-            RibbonControl.Pages.Add(RibbonPage4);
-            RibbonControl.Pages.Add(RibbonPage5);
-            RibbonControl.Pages.Add(RibbonPage6);
-            RibbonControl.Pages.Add(RibbonPage7);
-            RibbonControl.Pages.Add(RibbonPage8);
-            RibbonControl.Pages.Add(RibbonPage9);
-            RibbonPage11.Groups.Add(RibbonPageGroup21);
-            RibbonPage11.Groups.Add(RibbonPageGroup22);
-            RibbonPage12.Groups.Add(RibbonPageGroup23);
-            RibbonPage12.Groups.Add(RibbonPageGroup24);
-            RibbonPage14.Groups.Add(RibbonPageGroup27);
-            RibbonPage14.Groups.Add(RibbonPageGroup28);
-            RibbonPage10.Groups.Add(RibbonPageGroup19);
-            RibbonPage10.Groups.Add(RibbonPageGroup20);
-            RibbonPage13.Groups.Add(RibbonPageGroup25);
-            RibbonPage13.Groups.Add(RibbonPageGroup26);
-            RibbonPageStart.Groups.Add(RibbonPageGroupActions);
-            RibbonPageStart.Groups.Add(RibbonPageGroupCats);
-            RibbonPage1.Groups.Add(RibbonPageGroup1);
-            RibbonPage1.Groups.Add(RibbonPageGroup2);
-            RibbonPage2.Groups.Add(RibbonPageGroup3);
-            RibbonPage2.Groups.Add(RibbonPageGroup4);
-            RibbonPage3.Groups.Add(RibbonPageGroup5);
-            RibbonPage3.Groups.Add(RibbonPageGroup6);
-            RibbonPage4.Groups.Add(RibbonPageGroup7);
-            RibbonPage4.Groups.Add(RibbonPageGroup8);
-            RibbonPage5.Groups.Add(RibbonPageGroup9);
-            RibbonPage5.Groups.Add(RibbonPageGroup10);
-            RibbonPage6.Groups.Add(RibbonPageGroup11);
-            RibbonPage6.Groups.Add(RibbonPageGroup12);
-            RibbonPage7.Groups.Add(RibbonPageGroup13);
-            RibbonPage7.Groups.Add(RibbonPageGroup14);
-            RibbonPage8.Groups.Add(RibbonPageGroup15);
-            RibbonPage8.Groups.Add(RibbonPageGroup16);
-            RibbonPage9.Groups.Add(RibbonPageGroup17);
-            RibbonPage9.Groups.Add(RibbonPageGroup18);
-            RibbonPage9.Groups.Add(RibbonPageGroupAPIOI);
-            RibbonPage9.Groups.Add(RibbonPageGroupOther);
-            RibbonControl.Items.Add(BarButtonItem42);
-            RibbonPageGroup21.ItemLinks.Add(BarButtonItem42);
-            RibbonControl.Items.Add(BarStaticItem11);
-            RibbonPageGroup21.ItemLinks.Add(BarStaticItem11);
-            RibbonControl.Items.Add(BarButtonItem43);
-            RibbonPageGroup21.ItemLinks.Add(BarButtonItem43);
-            RibbonControl.Items.Add(BarButtonItem44);
-            RibbonPageGroup21.ItemLinks.Add(BarButtonItem44);
-            RibbonControl.Items.Add(BarCheckItem11);
-            RibbonPageGroup21.ItemLinks.Add(BarCheckItem11);
-            RibbonControl.Items.Add(BarButtonItem45);
-            RibbonPageGroup22.ItemLinks.Add(BarButtonItem45);
-            RibbonControl.Items.Add(BarButtonItem46);
-            RibbonPageGroup22.ItemLinks.Add(BarButtonItem46);
-            RibbonControl.Items.Add(BarStaticItem12);
-            RibbonPageGroup22.ItemLinks.Add(BarStaticItem12);
-            RibbonControl.Items.Add(BarButtonItem47);
-            RibbonPageGroup22.ItemLinks.Add(BarButtonItem47);
-            RibbonControl.Items.Add(BarButtonItem48);
-            RibbonPageGroup22.ItemLinks.Add(BarButtonItem48);
-            RibbonControl.Items.Add(BarCheckItem12);
-            RibbonPageGroup22.ItemLinks.Add(BarCheckItem12);
-            RibbonControl.Items.Add(BarButtonItem53);
-            RibbonPageGroup24.ItemLinks.Add(BarButtonItem53);
-            RibbonControl.Items.Add(BarButtonItem54);
-            RibbonPageGroup24.ItemLinks.Add(BarButtonItem54);
-            RibbonControl.Items.Add(BarStaticItem14);
-            RibbonPageGroup24.ItemLinks.Add(BarStaticItem14);
-            RibbonControl.Items.Add(BarButtonItem55);
-            RibbonPageGroup24.ItemLinks.Add(BarButtonItem55);
-            RibbonControl.Items.Add(BarButtonItem56);
-            RibbonPageGroup24.ItemLinks.Add(BarButtonItem56);
-            RibbonControl.Items.Add(BarCheckItem14);
-            RibbonPageGroup24.ItemLinks.Add(BarCheckItem14);
-            RibbonControl.Items.Add(BarButtonItem37);
-            RibbonPageGroup28.ItemLinks.Add(BarButtonItem37);
-            RibbonControl.Items.Add(BarButtonItem38);
-            RibbonPageGroup28.ItemLinks.Add(BarButtonItem38);
-            RibbonControl.Items.Add(BarStaticItem10);
-            RibbonPageGroup28.ItemLinks.Add(BarStaticItem10);
-            RibbonControl.Items.Add(BarButtonItem39);
-            RibbonPageGroup28.ItemLinks.Add(BarButtonItem39);
-            RibbonControl.Items.Add(BarButtonItem40);
-            RibbonPageGroup28.ItemLinks.Add(BarButtonItem40);
-            RibbonControl.Items.Add(BarCheckItem10);
-            RibbonPageGroup28.ItemLinks.Add(BarCheckItem10);
-            RibbonControl.Items.Add(BarButtonItem49);
-            RibbonPageGroup20.ItemLinks.Add(BarButtonItem49);
-            RibbonControl.Items.Add(BarButtonItem50);
-            RibbonPageGroup20.ItemLinks.Add(BarButtonItem50);
-            RibbonControl.Items.Add(BarStaticItem13);
-            RibbonPageGroup20.ItemLinks.Add(BarStaticItem13);
-            RibbonControl.Items.Add(BarButtonItem51);
-            RibbonPageGroup20.ItemLinks.Add(BarButtonItem51);
-            RibbonControl.Items.Add(BarButtonItem52);
-            RibbonPageGroup20.ItemLinks.Add(BarButtonItem52);
-            RibbonControl.Items.Add(BarCheckItem13);
-            RibbonPageGroup20.ItemLinks.Add(BarCheckItem13);
-            RibbonControl.Items.Add(BarButtonItemStart);
-            RibbonPageGroupActions.ItemLinks.Add(BarButtonItemStart);
-            RibbonControl.Items.Add(BarButtonItemClose);
-            RibbonPageGroupActions.ItemLinks.Add(BarButtonItemClose);
-            RibbonControl.Items.Add(BarStaticItemFilter);
-            RibbonPageGroupActions.ItemLinks.Add(BarStaticItemFilter);
-            RibbonControl.Items.Add(BarButtonItemAddCats);
-            RibbonPageGroupActions.ItemLinks.Add(BarButtonItemAddCats);
-            RibbonControl.Items.Add(BarButtonItemRemoveCats);
-            RibbonPageGroupCats.ItemLinks.Add(BarButtonItemRemoveCats);
-            RibbonControl.Items.Add(BarCheckItemWithActivitiesCategories1);
-            RibbonPageGroupCats.ItemLinks.Add(BarCheckItemWithActivitiesCategories1);
-            RibbonControl.Items.Add(BarButtonItem1);
-            RibbonPageGroupCats.ItemLinks.Add(BarButtonItem1);
-            RibbonControl.Items.Add(BarButtonItem2);
-            RibbonPageGroupCats.ItemLinks.Add(BarButtonItem2);
-            RibbonControl.Items.Add(BarStaticItem1);
-            RibbonPageGroupCats.ItemLinks.Add(BarStaticItem1);
-            RibbonControl.Items.Add(BarButtonItem3);
-            RibbonPageGroupCats.ItemLinks.Add(BarButtonItem3);
-            RibbonControl.Items.Add(BarButtonItem4);
-            RibbonPageGroupCats.ItemLinks.Add(BarButtonItem4);
-            RibbonControl.Items.Add(BarCheckItem1);
-            RibbonPageGroupCats.ItemLinks.Add(BarCheckItem1);
-            RibbonControl.Items.Add(BarButtonItem5);
-            RibbonPageGroup2.ItemLinks.Add(BarButtonItem5);
-            RibbonControl.Items.Add(BarButtonItem6);
-            RibbonPageGroup2.ItemLinks.Add(BarButtonItem6);
-            RibbonControl.Items.Add(BarStaticItem2);
-            RibbonPageGroup2.ItemLinks.Add(BarStaticItem2);
-            RibbonControl.Items.Add(BarButtonItem7);
-            RibbonPageGroup2.ItemLinks.Add(BarButtonItem7);
-            RibbonControl.Items.Add(BarButtonItem8);
-            RibbonPageGroup2.ItemLinks.Add(BarButtonItem8);
-            RibbonControl.Items.Add(BarCheckItem2);
-            RibbonPageGroup2.ItemLinks.Add(BarCheckItem2);
-            RibbonControl.Items.Add(BarButtonItem9);
-            RibbonPageGroup4.ItemLinks.Add(BarButtonItem9);
-            RibbonControl.Items.Add(BarButtonItem10);
-            RibbonPageGroup4.ItemLinks.Add(BarButtonItem10);
-            RibbonControl.Items.Add(BarStaticItem3);
-            RibbonPageGroup4.ItemLinks.Add(BarStaticItem3);
-            RibbonControl.Items.Add(BarButtonItem11);
-            RibbonPageGroup4.ItemLinks.Add(BarButtonItem11);
-            RibbonControl.Items.Add(BarButtonItem12);
-            RibbonPageGroup4.ItemLinks.Add(BarButtonItem12);
-            RibbonControl.Items.Add(BarCheckItem3);
-            RibbonPageGroup4.ItemLinks.Add(BarCheckItem3);
-            RibbonControl.Items.Add(BarButtonItem13);
-            RibbonPageGroup6.ItemLinks.Add(BarButtonItem13);
-            RibbonControl.Items.Add(BarButtonItem14);
-            RibbonPageGroup6.ItemLinks.Add(BarButtonItem14);
-            RibbonControl.Items.Add(BarStaticItem4);
-            RibbonPageGroup6.ItemLinks.Add(BarStaticItem4);
-            RibbonControl.Items.Add(BarButtonItem15);
-            RibbonPageGroup6.ItemLinks.Add(BarButtonItem15);
-            RibbonControl.Items.Add(BarButtonItem16);
-            RibbonPageGroup6.ItemLinks.Add(BarButtonItem16);
-            RibbonControl.Items.Add(BarCheckItem4);
-            RibbonPageGroup6.ItemLinks.Add(BarCheckItem4);
-            RibbonControl.Items.Add(BarButtonItem17);
-            RibbonPageGroup8.ItemLinks.Add(BarButtonItem17);
-            RibbonControl.Items.Add(BarButtonItem18);
-            RibbonPageGroup8.ItemLinks.Add(BarButtonItem18);
-            RibbonControl.Items.Add(BarStaticItem5);
-            RibbonPageGroup8.ItemLinks.Add(BarStaticItem5);
-            RibbonControl.Items.Add(BarButtonItem19);
-            RibbonPageGroup8.ItemLinks.Add(BarButtonItem19);
-            RibbonControl.Items.Add(BarButtonItem20);
-            RibbonPageGroup8.ItemLinks.Add(BarButtonItem20);
-            RibbonControl.Items.Add(BarCheckItem5);
-            RibbonPageGroup8.ItemLinks.Add(BarCheckItem5);
-            RibbonControl.Items.Add(BarButtonItem21);
-            RibbonPageGroup10.ItemLinks.Add(BarButtonItem21);
-            RibbonControl.Items.Add(BarButtonItem22);
-            RibbonPageGroup10.ItemLinks.Add(BarButtonItem22);
-            RibbonControl.Items.Add(BarStaticItem6);
-            RibbonPageGroup10.ItemLinks.Add(BarStaticItem6);
-            RibbonControl.Items.Add(BarButtonItem23);
-            RibbonPageGroup10.ItemLinks.Add(BarButtonItem23);
-            RibbonControl.Items.Add(BarButtonItem24);
-            RibbonPageGroup10.ItemLinks.Add(BarButtonItem24);
-            RibbonControl.Items.Add(BarCheckItem6);
-            RibbonPageGroup10.ItemLinks.Add(BarCheckItem6);
-            RibbonControl.Items.Add(BarButtonItem25);
-            RibbonPageGroup12.ItemLinks.Add(BarButtonItem25);
-            RibbonControl.Items.Add(BarButtonItem26);
-            RibbonPageGroup12.ItemLinks.Add(BarButtonItem26);
-            RibbonControl.Items.Add(BarStaticItem7);
-            RibbonPageGroup12.ItemLinks.Add(BarStaticItem7);
-            RibbonControl.Items.Add(BarButtonItem27);
-            RibbonPageGroup12.ItemLinks.Add(BarButtonItem27);
-            RibbonControl.Items.Add(BarButtonItem28);
-            RibbonPageGroup12.ItemLinks.Add(BarButtonItem28);
-            RibbonControl.Items.Add(BarCheckItem7);
-            RibbonPageGroup12.ItemLinks.Add(BarCheckItem7);
-            RibbonControl.Items.Add(BarButtonItem29);
-            RibbonPageGroup14.ItemLinks.Add(BarButtonItem29);
-            RibbonControl.Items.Add(BarButtonItem30);
-            RibbonPageGroup14.ItemLinks.Add(BarButtonItem30);
-            RibbonControl.Items.Add(BarStaticItem8);
-            RibbonPageGroup14.ItemLinks.Add(BarStaticItem8);
-            RibbonControl.Items.Add(BarButtonItem31);
-            RibbonPageGroup14.ItemLinks.Add(BarButtonItem31);
-            RibbonControl.Items.Add(BarButtonItem32);
-            RibbonPageGroup14.ItemLinks.Add(BarButtonItem32);
-            RibbonControl.Items.Add(BarCheckItem8);
-            RibbonPageGroup14.ItemLinks.Add(BarCheckItem8);
-            RibbonControl.Items.Add(BarButtonItem33);
-            RibbonPageGroup16.ItemLinks.Add(BarButtonItem33);
-            RibbonControl.Items.Add(BarButtonItem34);
-            RibbonPageGroup16.ItemLinks.Add(BarButtonItem34);
-            RibbonControl.Items.Add(BarStaticItem9);
-            RibbonPageGroup16.ItemLinks.Add(BarStaticItem9);
-            RibbonControl.Items.Add(BarButtonItem35);
-            RibbonPageGroup16.ItemLinks.Add(BarButtonItem35);
-            RibbonControl.Items.Add(BarButtonItem36);
-            RibbonPageGroup16.ItemLinks.Add(BarButtonItem36);
-            RibbonControl.Items.Add(BarCheckItem9);
-            RibbonPageGroup16.ItemLinks.Add(BarCheckItem9);
-            RibbonControl.Items.Add(BarButtonItem41);
-            RibbonPageGroup18.ItemLinks.Add(BarButtonItem41);
-            RibbonControl.Items.Add(BarCheckItemAPIUpload);
-            RibbonPageGroup18.ItemLinks.Add(BarCheckItemAPIUpload);
-            RibbonControl.Items.Add(BarCheckItemWithActivities);
-            RibbonPageGroupAPIOI.ItemLinks.Add(BarCheckItemWithActivities);
+            RibbonPageStart.Text = "Start";
+            AddRibbonGroup(RibbonPageGroupActions, "Aktionen", (BarButtonItemStart, "Änderungen ausführen"), (BarButtonItemClose, "Schließen"));
+            AddRibbonGroup(RibbonPageGroupCats, "Kategorien", (BarButtonItemAddCats, "Kategorien hinzufügen"), (BarButtonItemRemoveCats, "Kategorien entfernen"),
+                (BarCheckItemWithActivitiesCategories1, "Auch in den Vorgängen der Kontakte"));
+            AddRibbonGroup(RibbonPageGroupAPIOI, "API", (BarCheckItemAPIUpload, "Dokumente zur API hochladen"));
+            AddRibbonGroup(RibbonPageGroupOther, "Weitere", (BarCheckItemWithActivities, "Adressfelder auch in den Vorgängen ändern"));
             RibbonStatusBar.Ribbon = RibbonControl;
             Controls.Add(RibbonStatusBar);
             StatusBar = RibbonStatusBar;
+            BarStaticItemFilter.Caption = "Filter";
+            RibbonControl.Items.Add(BarStaticItemFilter);
+            RibbonStatusBar.ItemLinks.Add(BarStaticItemFilter);
+
+            // The fields: each editor in its own captioned item, in the group its name belongs to.
             LayoutControl1.Root = LayoutControlGroup1;
-            LayoutControlGroup1.AddItem(LayoutControlGroup2);
-            LayoutControlGroup1.AddItem(LayoutControlGroupAdrFelder);
-            LayoutControlGroup1.AddItem(LayoutControlGroupStatus);
-            LayoutControlGroup1.AddItem(LayoutControlGroupPreSelectionActivity);
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex1VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex1VorbContact);
-            LayoutControlItemIndex1VorbContact.Control = GridLookUpEditIndex1VorbContact;
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex2VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex2VorbContact);
-            LayoutControlItemIndex2VorbContact.Control = GridLookUpEditIndex2VorbContact;
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex3VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex3VorbContact);
-            LayoutControlItemIndex3VorbContact.Control = GridLookUpEditIndex3VorbContact;
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex4VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex4VorbContact);
-            LayoutControlItemIndex4VorbContact.Control = GridLookUpEditIndex4VorbContact;
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex5VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex5VorbContact);
-            LayoutControlItemIndex5VorbContact.Control = GridLookUpEditIndex5VorbContact;
-            LayoutControlGroup1.AddItem(LayoutControlItemIndex6VorbContact);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex6VorbContact);
-            LayoutControlItemIndex6VorbContact.Control = GridLookUpEditIndex6VorbContact;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField1);
-            LayoutControl1.Controls.Add(AdrField1GridLookUpEdit);
-            LayoutControlItemAdrField1.Control = AdrField1GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField2);
-            LayoutControl1.Controls.Add(AdrField2GridLookUpEdit);
-            LayoutControlItemAdrField2.Control = AdrField2GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField3);
-            LayoutControl1.Controls.Add(AdrField3GridLookUpEdit);
-            LayoutControlItemAdrField3.Control = AdrField3GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField4);
-            LayoutControl1.Controls.Add(AdrField4GridLookUpEdit);
-            LayoutControlItemAdrField4.Control = AdrField4GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField5);
-            LayoutControl1.Controls.Add(AdrField5GridLookUpEdit);
-            LayoutControlItemAdrField5.Control = AdrField5GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField6);
-            LayoutControl1.Controls.Add(AdrField6GridLookUpEdit);
-            LayoutControlItemAdrField6.Control = AdrField6GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField7);
-            LayoutControl1.Controls.Add(AdrField7GridLookUpEdit);
-            LayoutControlItemAdrField7.Control = AdrField7GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItemAdrField8);
-            LayoutControl1.Controls.Add(AdrField8GridLookUpEdit);
-            LayoutControlItemAdrField8.Control = AdrField8GridLookUpEdit;
-            LayoutControlGroupAdrFelder.AddItem(EmptySpaceItem2);
-            LayoutControlGroupAdrFelder.AddItem(LayoutControlItem1);
-            LayoutControl1.Controls.Add(GridLookUpEditState);
-            LayoutControlItem1.Control = GridLookUpEditState;
-            LayoutControlGroupStatus.AddItem(LayoutControlItemState);
-            LayoutControl1.Controls.Add(GridLookUpEditDuedate);
-            LayoutControlItemState.Control = GridLookUpEditDuedate;
-            LayoutControlGroupStatus.AddItem(LayoutControlItemPriorität);
-            LayoutControl1.Controls.Add(GridLookUpEditPriorität);
-            LayoutControlItemPriorität.Control = GridLookUpEditPriorität;
-            LayoutControlGroupStatus.AddItem(LayoutControlItemZuständig);
-            LayoutControl1.Controls.Add(GridLookUpEditZuständigkeit);
-            LayoutControlItemZuständig.Control = GridLookUpEditZuständigkeit;
-            LayoutControlGroupStatus.AddItem(LayoutControlItemDueDate);
-            LayoutControl1.Controls.Add(GridLookUpEditPreActZuständig);
-            LayoutControlItemDueDate.Control = GridLookUpEditPreActZuständig;
-            LayoutControlGroupStatus.AddItem(EmptySpaceItem3);
-            LayoutControlGroupStatus.AddItem(EmptySpaceItem4);
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemPreActZuständig);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex1);
-            LayoutControlItemPreActZuständig.Control = GridLookUpEditIndex1;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex1);
-            LayoutControl1.Controls.Add(GridLookUpEditDeadLine);
-            LayoutControlItemIndex1.Control = GridLookUpEditDeadLine;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex2);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex2);
-            LayoutControlItemIndex2.Control = GridLookUpEditIndex2;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex3);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex3);
-            LayoutControlItemIndex3.Control = GridLookUpEditIndex3;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex4);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex4);
-            LayoutControlItemIndex4.Control = GridLookUpEditIndex4;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex5);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex5);
-            LayoutControlItemIndex5.Control = GridLookUpEditIndex5;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemIndex6);
-            LayoutControl1.Controls.Add(GridLookUpEditIndex6);
-            LayoutControlItemIndex6.Control = GridLookUpEditIndex6;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemDeadLine);
-            LayoutControl1.Controls.Add(SearchLookUpEditContactSelection);
-            LayoutControlItemDeadLine.Control = SearchLookUpEditContactSelection;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemContactSelection);
-            LayoutControl1.Controls.Add(TimeSpanEditTotalWorkTarget);
-            LayoutControlItemContactSelection.Control = TimeSpanEditTotalWorkTarget;
-            LayoutControlGroupPreSelectionActivity.AddItem(LayoutControlItemTotalWorkTarget);
-            LayoutControl1.Controls.Add(AdrFieldGridLookUpEdit);
-            LayoutControlItemTotalWorkTarget.Control = AdrFieldGridLookUpEdit;
+            LayoutControlGroup1.TextVisible = false;
+            LayoutControlGroup1.GroupBordersVisible = false;
+            AddFields(LayoutControlGroup2, "Vorbelegung der Kontakte",
+                (LayoutControlItemIndex1VorbContact, GridLookUpEditIndex1VorbContact, "GridLookUpEditIndex1VorbContact", "Index1:"),
+                (LayoutControlItemIndex2VorbContact, GridLookUpEditIndex2VorbContact, "GridLookUpEditIndex2VorbContact", "Index2:"),
+                (LayoutControlItemIndex3VorbContact, GridLookUpEditIndex3VorbContact, "GridLookUpEditIndex3VorbContact", "Index3:"),
+                (LayoutControlItemIndex4VorbContact, GridLookUpEditIndex4VorbContact, "GridLookUpEditIndex4VorbContact", "Index4:"),
+                (LayoutControlItemIndex5VorbContact, GridLookUpEditIndex5VorbContact, "GridLookUpEditIndex5VorbContact", "Index5:"),
+                (LayoutControlItemIndex6VorbContact, GridLookUpEditIndex6VorbContact, "GridLookUpEditIndex6VorbContact", "Index6:"));
+            AddFields(LayoutControlGroupAdrFelder, "Adressfelder",
+                (LayoutControlItemAdrField1, AdrField1GridLookUpEdit, "AdrField1GridLookUpEdit", "AdrFeld 1:"),
+                (LayoutControlItemAdrField2, AdrField2GridLookUpEdit, "AdrField2GridLookUpEdit", "AdrFeld 2:"),
+                (LayoutControlItemAdrField3, AdrField3GridLookUpEdit, "AdrField3GridLookUpEdit", "AdrFeld 3:"),
+                (LayoutControlItemAdrField4, AdrField4GridLookUpEdit, "AdrField4GridLookUpEdit", "AdrFeld 4:"),
+                (LayoutControlItemAdrField5, AdrField5GridLookUpEdit, "AdrField5GridLookUpEdit", "AdrFeld 5:"),
+                (LayoutControlItemAdrField6, AdrField6GridLookUpEdit, "AdrField6GridLookUpEdit", "AdrFeld 6:"),
+                (LayoutControlItemAdrField7, AdrField7GridLookUpEdit, "AdrField7GridLookUpEdit", "AdrFeld 7:"),
+                (LayoutControlItemAdrField8, AdrField8GridLookUpEdit, "AdrField8GridLookUpEdit", "AdrFeld 8:"));
+            AddFields(LayoutControlGroupPreSelectionActivity, "Vorbelegung neuer Vorgänge",
+                (LayoutControlItemPreActZuständig, GridLookUpEditPreActZuständig, "GridLookUpEditPreActZuständig", "Zuständig"));
+            AddFields(LayoutControlGroupStatus, "Vorgänge",
+                (LayoutControlItemState, GridLookUpEditState, "GridLookUpEditState", "Status"),
+                (LayoutControlItemDueDate, GridLookUpEditDuedate, "GridLookUpEditDuedate", "Fälligkeit"),
+                (LayoutControlItemDeadLine, GridLookUpEditDeadLine, "GridLookUpEditDeadLine", "Deadline"),
+                (LayoutControlItemPriorität, GridLookUpEditPriorität, "GridLookUpEditPriorität", "Priorität"),
+                (LayoutControlItemZuständig, GridLookUpEditZuständigkeit, "GridLookUpEditZuständigkeit", "Zuständig"),
+                (LayoutControlItemContactSelection, SearchLookUpEditContactSelection, "SearchLookUpEditContactSelection", "Kontakt"),
+                (LayoutControlItemIndex1, GridLookUpEditIndex1, "GridLookUpEditIndex1", "Index1:"),
+                (LayoutControlItemIndex2, GridLookUpEditIndex2, "GridLookUpEditIndex2", "Index2:"),
+                (LayoutControlItemIndex3, GridLookUpEditIndex3, "GridLookUpEditIndex3", "Index3:"),
+                (LayoutControlItemIndex4, GridLookUpEditIndex4, "GridLookUpEditIndex4", "Index4:"),
+                (LayoutControlItemIndex5, GridLookUpEditIndex5, "GridLookUpEditIndex5", "Index5:"),
+                (LayoutControlItemIndex6, GridLookUpEditIndex6, "GridLookUpEditIndex6", "Index6:"));
+            foreach (var group in new[] { LayoutControlGroup2, LayoutControlGroupAdrFelder, LayoutControlGroupPreSelectionActivity, LayoutControlGroupStatus })
+                LayoutControlGroup1.AddItem(group);
+            AddFields(LayoutControlGroup1, "",
+                (LayoutControlItemTotalWorkTarget, TimeSpanEditTotalWorkTarget, "TimeSpanEditTotalWorkTarget", "Soll-Arbeitszeit"),
+                (LayoutControlItem1, MemoEditLog, "MemoEditLog", "Protokoll"));
+            // The lookups list their master data (LoadCbos… hands the sources the current master data).
+            foreach (var (source, member, lookups) in new (System.Windows.Forms.BindingSource, string, DevExpress.XtraEditors.LookUpEditBase[])[] {
+                (Index1BindingSource, "Index1", new[] { GridLookUpEditIndex1VorbContact, GridLookUpEditIndex1 }), (Index2BindingSource, "Index2", new[] { GridLookUpEditIndex2VorbContact, GridLookUpEditIndex2 }),
+                (Index3BindingSource, "Index3", new[] { GridLookUpEditIndex3VorbContact, GridLookUpEditIndex3 }), (Index4BindingSource, "Index4", new[] { GridLookUpEditIndex4VorbContact, GridLookUpEditIndex4 }),
+                (Index5BindingSource, "Index5", new[] { GridLookUpEditIndex5VorbContact, GridLookUpEditIndex5 }), (Index6BindingSource, "Index6", new[] { GridLookUpEditIndex6VorbContact, GridLookUpEditIndex6 }),
+                (StatesBindingSource, null, new[] { GridLookUpEditState }), (ZustaendigBindingSource, null, new[] { GridLookUpEditZuständigkeit, GridLookUpEditPreActZuständig }),
+                (null, null, new[] { AdrField1GridLookUpEdit, AdrField2GridLookUpEdit, AdrField3GridLookUpEdit, AdrField4GridLookUpEdit, AdrField5GridLookUpEdit, AdrField6GridLookUpEdit, AdrField7GridLookUpEdit, AdrField8GridLookUpEdit }) })
+            {
+                if (member != null)
+                {
+                    source.DataSource = new Elledex.Core.Items.MasterData();
+                    source.DataMember = member;
+                }
+                foreach (var lookup in lookups)
+                {
+                    if (source != null) lookup.Properties.DataSource = source;
+                    lookup.Properties.DisplayMember = "Name";
+                    lookup.Properties.ValueMember = "Name";
+                }
+            }
+            // The importance by its index, as Outlook counts it (low, normal, high).
+            GridLookUpEditPriorität.Properties.Items.AddRange(new[] { "Niedrig", "Normal", "Hoch" });
             Controls.Add(LayoutControl1);
             LayoutControl1.Dock = System.Windows.Forms.DockStyle.Fill;
-            Controls.Add(MemoEditLog);
-            AdrFieldGridLookUpEdit.Validated += AdrFieldGridLookUpEdit_Validated;
+            LayoutControl1.BringToFront();
+            foreach (var adrField in new[] { AdrField1GridLookUpEdit, AdrField2GridLookUpEdit, AdrField3GridLookUpEdit, AdrField4GridLookUpEdit, AdrField5GridLookUpEdit, AdrField6GridLookUpEdit, AdrField7GridLookUpEdit, AdrField8GridLookUpEdit })
+                adrField.Validated += AdrFieldGridLookUpEdit_Validated;
             BarButtonItemAddCats.ItemClick += BarButtonItemAddCats_ItemClick;
             BarButtonItemClose.ItemClick += BarButtonItemClose_ItemClick;
             BarButtonItemRemoveCats.ItemClick += BarButtonItemRemoveCats_ItemClick;
@@ -748,7 +497,36 @@ namespace Elledex.Forms
             GridLookUpEditState.Popup += GridLookUpEditState_Popup;
 
             Name = "ItemChangerForm";
+            Text = "Massenänderung";
             ClientSize = new System.Drawing.Size(1000, 700);
+        }
+
+        /// <summary>A ribbon group on the start page, with its items captioned.</summary>
+        private void AddRibbonGroup(DevExpress.XtraBars.Ribbon.RibbonPageGroup group, string text, params (DevExpress.XtraBars.BarItem item, string caption)[] items)
+        {
+            group.Text = text;
+            RibbonPageStart.Groups.Add(group);
+            foreach (var (item, caption) in items)
+            {
+                item.Caption = caption;
+                RibbonControl.Items.Add(item);
+                group.ItemLinks.Add(item);
+            }
+        }
+
+        /// <summary>A captioned layout group whose items each hold one editor under its caption.</summary>
+        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items)
+        {
+            group.Text = text;
+            foreach (var (item, control, name, caption) in items)
+            {
+                control.Name = name;
+                item.Name = name + "item";
+                item.Text = caption;
+                group.AddItem(item);
+                LayoutControl1.Controls.Add(control);
+                item.Control = control;
+            }
         }
     }
 }

@@ -264,6 +264,9 @@ namespace Elledex.Tests
         [Fact]
         public void BulkChangeOfTheFilteredContactsSetsTheirIndex()
         {
+            // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
+            Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
+            Core.Common.MDB.Index1.Add(new MasterData.Index { Name = "Projekt A" });
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
@@ -275,13 +278,10 @@ namespace Elledex.Tests
                 closed = true;
             });
 
-            // In the change dialog: index 1 "Projekt A", start (its question is answered).
+            // In the change dialog: "Projekt A" picked for the index, start (its question is answered).
             var changer = UiThread.Open<ItemChangerForm>();
-            UiThread.Post(() =>
-            {
-                changer.GridLookUpEditIndex1VorbContact.EditValue = "Projekt A";
-                changer.BarButtonItemStart.PerformClick();
-            });
+            UiThread.Run(() => UserInput.Type(changer.LayoutControl1, "Projekt:", "Projekt A"));
+            UiThread.Post(() => UserInput.Click(changer, "Änderungen ausführen"));
             UiThread.Answer(DialogResult.Yes);
             UiThread.Until(() => closed ? "" : null);
 
