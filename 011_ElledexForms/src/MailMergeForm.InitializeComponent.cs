@@ -1,6 +1,6 @@
-// The designer layout this class had no copy of: every control it declares, created, placed in the
-// plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
-// their views) and hooked to the handlers the class holds.
+// The designer layout this class had no copy of: every control it declares, created, captioned and placed
+// once (ribbon items in their page group, the options' editors in their own layout items, grid columns in
+// their view), and hooked to the handlers the class holds.
 namespace Elledex.Forms
 {
     public partial class MailMergeForm
@@ -102,74 +102,71 @@ namespace Elledex.Forms
             SnapControl1 = new DevExpress.Snap.SnapControl();
             SubjectMRUEdit = new DevExpress.XtraEditors.MRUEdit();
             TestEmailAddressMRUEdit = new DevExpress.XtraEditors.MRUEdit();
-            MailMergeMenu = new DevExpress.XtraBars.BarSubItem { Caption = "Serienvorlagen" };
+            MailMergeMenu = new DevExpress.XtraBars.BarSubItem();
 
+            // The contacts of the mailing in a panel at the left; the Snap editor's own field list and report
+            // explorer panels (its designer, not rebuilt) stay off the form.
             SnapDockManager1.Form = this;
-            FieldListDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            SnapDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { FieldListDockPanel1 });
-            ReportExplorerDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            SnapDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { ReportExplorerDockPanel1 });
+            DockPanelContacts.Text = "Kontakte";
             DockPanelContacts.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            SnapDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { DockPanelContacts });
-            FieldListDockPanel1.Controls.Add(FieldListDockPanel1_Container);
-            ReportExplorerDockPanel1.Controls.Add(ReportExplorerDockPanel1_Container);
+            DockPanelContacts.Width = 300;
+            SnapDockManager1.RootPanels.Add(DockPanelContacts);
             DockPanelContacts.Controls.Add(DockPanel1_Container);
-            GridControl1.MainView = GridView1;
-            GridControl1.ViewCollection.Add(GridView1);
-            GridView1.Columns.Add(colOid);
-            colOid.FieldName = "Oid";
-            colOid.Visible = true;
-            GridView1.Columns.Add(colAdrFeld1);
-            colAdrFeld1.FieldName = "AdrFeld1";
-            colAdrFeld1.Visible = true;
-            GridView1.Columns.Add(colAdrFeld2);
-            colAdrFeld2.FieldName = "AdrFeld2";
-            colAdrFeld2.Visible = true;
-            GridView1.Columns.Add(colAdrFeld3);
-            colAdrFeld3.FieldName = "AdrFeld3";
-            colAdrFeld3.Visible = true;
-            GridView1.Columns.Add(colAdrFeld4);
-            colAdrFeld4.FieldName = "AdrFeld4";
-            colAdrFeld4.Visible = true;
-            GridView1.Columns.Add(colAdrFeld5);
-            colAdrFeld5.FieldName = "AdrFeld5";
-            colAdrFeld5.Visible = true;
-            GridView1.Columns.Add(colAdrFeld6);
-            colAdrFeld6.FieldName = "AdrFeld6";
-            colAdrFeld6.Visible = true;
-            GridView1.Columns.Add(colAdrFeld7);
-            colAdrFeld7.FieldName = "AdrFeld7";
-            colAdrFeld7.Visible = true;
-            GridView1.Columns.Add(colAdrFeld8);
-            colAdrFeld8.FieldName = "AdrFeld8";
-            colAdrFeld8.Visible = true;
-            GridView1.Columns.Add(colIndex1);
-            colIndex1.FieldName = "Index";
-            colIndex1.Visible = true;
-            // The form's own buttons in one ribbon page above the editor.
-            BarButtonItemStartMailMerge.Caption = "Serienmail senden";
-            BarButtonItemStartMailMergeDocument.Caption = "Seriendokument erstellen";
-            BarButtonItemInsertDokument.Caption = "Dokument einfügen";
-            BarButtonItemAddStandardsignatur.Caption = "Standardsignatur";
-            BarButtonItemExportList.Caption = "Liste exportieren";
-            var mailMergeGroup = new DevExpress.XtraBars.Ribbon.RibbonPageGroup("Serienbrief");
-            mailMergeGroup.ItemLinks.AddRange(new DevExpress.XtraBars.BarItem[] { BarButtonItemStartMailMerge, BarButtonItemStartMailMergeDocument, MailMergeMenu, BarButtonItemInsertDokument, BarButtonItemAddStandardsignatur, BarButtonItemExportList, BarStaticItemCount });
-            var mailMergePage = new DevExpress.XtraBars.Ribbon.RibbonPage { Text = "Serienbrief" };
-            mailMergePage.Groups.Add(mailMergeGroup);
-            var mailMergeRibbon = new DevExpress.XtraBars.Ribbon.RibbonControl { Dock = System.Windows.Forms.DockStyle.Top };
-            mailMergeRibbon.Pages.Add(mailMergePage);
-            Controls.Add(SnapControl1);
-            Controls.Add(mailMergeRibbon);
-            SnapControl1.Dock = System.Windows.Forms.DockStyle.Fill;
             DockPanel1_Container.Controls.Add(GridControl1);
             GridControl1.Dock = System.Windows.Forms.DockStyle.Fill;
-            Controls.Add(AccountComboBoxEdit);
-            Controls.Add(SaveSentMessageFolderOptionImageComboBoxEdit);
-            Controls.Add(SentOnBehalfOfNameMRUEdit);
-            Controls.Add(SimpleButtonAddAttachments);
-            Controls.Add(SimpleButtonRemoveAttachment);
-            Controls.Add(SubjectMRUEdit);
-            Controls.Add(TestEmailAddressMRUEdit);
+            GridControl1.MainView = GridView1;
+            GridControl1.ViewCollection.Add(GridView1);
+            foreach (var (column, field, caption) in new[] { (colOid, "Oid", "Nr."), (colAdrFeld1, "AdrFeld1", "AdrFeld 1"), (colAdrFeld2, "AdrFeld2", "AdrFeld 2"),
+                (colAdrFeld3, "AdrFeld3", "AdrFeld 3"), (colAdrFeld4, "AdrFeld4", "AdrFeld 4"), (colAdrFeld5, "AdrFeld5", "AdrFeld 5"), (colAdrFeld6, "AdrFeld6", "AdrFeld 6"),
+                (colAdrFeld7, "AdrFeld7", "AdrFeld 7"), (colAdrFeld8, "AdrFeld8", "AdrFeld 8"), (colIndex1, "Index", "Index") })
+            {
+                GridView1.Columns.Add(column);
+                column.FieldName = field;
+                column.Caption = caption;
+                column.Visible = true;
+            }
+            // The form's own buttons in one ribbon page above the editor.
+            var mailMergeRibbon = new DevExpress.XtraBars.Ribbon.RibbonControl { Dock = System.Windows.Forms.DockStyle.Top };
+            var mailMergePage = new DevExpress.XtraBars.Ribbon.RibbonPage { Text = "Serienbrief" };
+            var mailMergeGroup = new DevExpress.XtraBars.Ribbon.RibbonPageGroup("Serienbrief");
+            foreach (var (item, caption) in new (DevExpress.XtraBars.BarItem, string)[] { (BarButtonItemStartMailMerge, "Serienmail senden"), (BarButtonItemStartMailMergeDocument, "Seriendokument erstellen"),
+                (MailMergeMenu, "Serienvorlagen"), (BarButtonItemInsertDokument, "Dokument einfügen"), (BarButtonItemAddStandardsignatur, "Standardsignatur"),
+                (BarButtonItemExportList, "Liste exportieren"), (BarStaticItemCount, "Elemente: 0") })
+            {
+                item.Caption = caption;
+                mailMergeRibbon.Items.Add(item);
+                mailMergeGroup.ItemLinks.Add(item);
+            }
+            mailMergePage.Groups.Add(mailMergeGroup);
+            mailMergeRibbon.Pages.Add(mailMergePage);
+            Controls.Add(SnapControl1);
+            SnapControl1.Dock = System.Windows.Forms.DockStyle.Fill;
+            Controls.Add(mailMergeRibbon);
+            Ribbon = mailMergeRibbon;
+            // The mailing's options, its attachments and the run's log in a panel at the right, each captioned.
+            var optionsPanel = SnapDockManager1.AddPanel(DevExpress.XtraBars.Docking.DockingStyle.Right);
+            optionsPanel.Name = "DockPanelOptions";
+            optionsPanel.Text = "Serienmail";
+            optionsPanel.Width = 320;
+            var options = new DevExpress.XtraLayout.LayoutControl { Name = "LayoutControlOptions", Dock = System.Windows.Forms.DockStyle.Fill };
+            optionsPanel.Controls.Add(options);
+            options.BringToFront();
+            SimpleButtonAddAttachments.Text = "Anhänge hinzufügen";
+            SimpleButtonRemoveAttachment.Text = "Anhang entfernen";
+            AttachmentsListBoxControl.Height = 80;
+            MemoEdit1.Height = 120;
+            foreach (var (caption, control, name) in new (string, System.Windows.Forms.Control, string)[] {
+                ("Betreff", SubjectMRUEdit, "SubjectMRUEdit"), ("Konto", AccountComboBoxEdit, "AccountComboBoxEdit"),
+                ("Senden im Auftrag von", SentOnBehalfOfNameMRUEdit, "SentOnBehalfOfNameMRUEdit"), ("Test-E-Mail an", TestEmailAddressMRUEdit, "TestEmailAddressMRUEdit"),
+                ("Gesendete E-Mails", SaveSentMessageFolderOptionImageComboBoxEdit, "SaveSentMessageFolderOptionImageComboBoxEdit"),
+                ("Kontaktkategorie", ContactCategoryMRUEdit, "ContactCategoryMRUEdit"), ("Anhänge", AttachmentsListBoxControl, "AttachmentsListBoxControl"),
+                ("", SimpleButtonAddAttachments, "SimpleButtonAddAttachments"), ("", SimpleButtonRemoveAttachment, "SimpleButtonRemoveAttachment"),
+                ("Protokoll", MemoEdit1, "MemoEdit1") })
+            {
+                control.Name = name;
+                options.Controls.Add(control);
+                options.Root.AddItem(new DevExpress.XtraLayout.LayoutControlItem { Name = name + "item", Text = caption, Control = control });
+            }
             BarButtonItemAddStandardsignatur.ItemClick += BarButtonItemAddStandardsignatur_ItemClick;
             BarButtonItemExportList.ItemClick += BarButtonItemExportList_ItemClick;
             BarButtonItemInsertDokument.ItemClick += BarButtonItemInsertDokument_ItemClick;
@@ -183,6 +180,7 @@ namespace Elledex.Forms
             TestEmailAddressMRUEdit.ButtonClick += TestEmailAddressMRUEdit_ButtonClick;
 
             Name = "MailMergeForm";
+            Text = "Serienbrief";
             ClientSize = new System.Drawing.Size(1000, 700);
         }
     }

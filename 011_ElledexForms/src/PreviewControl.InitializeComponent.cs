@@ -1,6 +1,6 @@
-// The designer layout this class had no copy of: every control it declares, created, placed in the
-// plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
-// their views) and hooked to the handlers the class holds.
+// The designer layout this class had no copy of: every control it declares, created, captioned and placed
+// once (the viewers filling the control, the appointment's subject, time tracking and save button in their
+// own layout items), and hooked to the handlers the class holds.
 namespace Elledex.Forms
 {
     public partial class PreviewControl
@@ -33,23 +33,33 @@ namespace Elledex.Forms
             _LayoutControlItem2 = new DevExpress.XtraLayout.LayoutControlItem();
             WebView21 = new Microsoft.Web.WebView2.WinForms.WebView2();
 
+            // An appointment: its subject, its time tracking and the button that saves it, each in its own item.
+            LayoutControlAppointment.Name = "LayoutControlAppointment";
             LayoutControlAppointment.Root = _LayoutControlGroupAppointment;
-            _LayoutControlGroupAppointment.AddItem(_LayoutControlItem1);
-            LayoutControlAppointment.Controls.Add(_SimpleButtonSaveAppointment);
-            _LayoutControlItem1.Control = _SimpleButtonSaveAppointment;
-            _LayoutControlGroupAppointment.AddItem(_LayoutControlItemAppointmentSubject);
-            LayoutControlAppointment.Controls.Add(TextEditAppointmentSubject);
-            _LayoutControlItemAppointmentSubject.Control = TextEditAppointmentSubject;
-            _LayoutControlGroupAppointment.AddItem(_LayoutControlItem2);
-            Controls.Add(LayoutControlAppointment);
-            LayoutControlAppointment.Dock = System.Windows.Forms.DockStyle.Top;
-            Controls.Add(RichEditControl1);
-            RichEditControl1.Dock = System.Windows.Forms.DockStyle.Fill;
-            Controls.Add(PreviewHandlerHostControl1);
-            Controls.Add(SpreadsheetControl1);
-            Controls.Add(PictureEdit1);
-            Controls.Add(TimerControl1);
-            Controls.Add(WebView21);
+            _LayoutControlGroupAppointment.TextVisible = false;
+            _LayoutControlGroupAppointment.GroupBordersVisible = false;
+            TextEditAppointmentSubject.Name = "TextEditAppointmentSubject";
+            TimerControl1.Name = "TimerControl1";
+            TimerControl1.Height = 560;
+            _SimpleButtonSaveAppointment.Name = "SimpleButtonSaveAppointment";
+            _SimpleButtonSaveAppointment.Text = "Speichern";
+            foreach (var (item, control, caption) in new (DevExpress.XtraLayout.LayoutControlItem, System.Windows.Forms.Control, string)[] {
+                (_LayoutControlItemAppointmentSubject, TextEditAppointmentSubject, "Betreff"), (_LayoutControlItem2, TimerControl1, ""), (_LayoutControlItem1, _SimpleButtonSaveAppointment, "") })
+            {
+                item.Name = control.Name + "item";
+                item.Text = caption;
+                _LayoutControlGroupAppointment.AddItem(item);
+                LayoutControlAppointment.Controls.Add(control);
+                item.Control = control;
+            }
+            // The viewers fill the control, one shown at a time (the document's kind picks it).
+            WebView21.Name = "WebView21";
+            foreach (var viewer in new System.Windows.Forms.Control[] { LayoutControlAppointment, RichEditControl1, PreviewHandlerHostControl1, SpreadsheetControl1, PictureEdit1, WebView21 })
+            {
+                viewer.Dock = System.Windows.Forms.DockStyle.Fill;
+                viewer.Visible = viewer == RichEditControl1;
+                Controls.Add(viewer);
+            }
             PictureEdit1.ImageEditorDialogClosed += PictureEdit1_ImageEditorDialogClosed;
             PictureEdit1.PopupMenuShowing += PictureEdit1_PopupMenuShowing;
             RichEditControl1.DocumentLoaded += RichEditControl1_DocumentLoaded;

@@ -1,6 +1,6 @@
-// The designer layout this class had no copy of: every control it declares, created, placed in the
-// plainest way (ribbon items in their page groups, layout items around their editors, grid columns in
-// their views) and hooked to the handlers the class holds.
+// The designer layout this class had no copy of: every control it declares, created, captioned and placed
+// once (ribbon items in their page groups, the designer's panels docked, the signature panel), and hooked to
+// the handlers the class holds.
 namespace Elledex.Forms
 {
     public partial class ReportDesignerForm
@@ -85,33 +85,71 @@ namespace Elledex.Forms
             TabbedView9 = new DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView();
             TabbedView10 = new DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView();
 
+            // Ribbon: the designer's page (hidden when only the preview is shown) and the preview's page with
+            // saving to the activity; the mass billing's hints and mail switch belong to a run that nothing starts.
+            var ribbon = new DevExpress.XtraBars.Ribbon.RibbonControl();
+            Controls.Add(ribbon);
+            Ribbon = ribbon;
+            XrDesignRibbonController1.RibbonControl = ribbon;
+            XrDesignRibbonPage1.Text = "Berichtsdesigner";
+            PrintPreviewRibbonPage1.Text = "Vorschau";
+            ribbon.Pages.Add(XrDesignRibbonPage1);
+            ribbon.Pages.Add(PrintPreviewRibbonPage1);
+            foreach (var (page, group, text, items) in new (DevExpress.XtraBars.Ribbon.RibbonPage, DevExpress.XtraBars.Ribbon.RibbonPageGroup, string, (DevExpress.XtraBars.BarItem, string)[])[] {
+                (XrDesignRibbonPage1, XrDesignRibbonPageGroup1, "Bericht", new (DevExpress.XtraBars.BarItem, string)[] { (PrintPreviewBarItem2, "Vorschau") }),
+                (PrintPreviewRibbonPage1, RibbonPageGroupSaveToTask, "Vorgang", new (DevExpress.XtraBars.BarItem, string)[] { (BarButtonItemSaveToTask, "In Vorgang speichern") }),
+                (PrintPreviewRibbonPage1, RibbonPageGroupMassenauswertungInfo, "Massenauswertung", new (DevExpress.XtraBars.BarItem, string)[] { (BarStaticItemMassenauswertung1, "1. Vorschau prüfen"), (BarStaticItemMassenauswertung2, "2. E-Mails öffnen (optional)"), (BarStaticItemMassenauswertung3, "3. Massenabrechnung starten") }),
+                (PrintPreviewRibbonPage1, RibbonPageGroup1, "E-Mails", new (DevExpress.XtraBars.BarItem, string)[] { (BarButtonItemShowEMails, "E-Mails öffnen") }) })
+            {
+                group.Text = text;
+                page.Groups.Add(group);
+                foreach (var (item, caption) in items)
+                {
+                    item.Caption = caption;
+                    ribbon.Items.Add(item);
+                    group.ItemLinks.Add(item);
+                }
+            }
+            BarButtonItemShowEMails.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.Check;
+            RibbonPageGroupMassenauswertungInfo.Visible = false;
+            RibbonPageGroup1.Visible = false;
+            // The report opens in a design panel on the form.
+            XrDesignMdiController1.Form = this;
+            // The designer's panels (the designer host is not rebuilt: they stay empty), shown by their captions.
             XrDesignDockManager1.Form = this;
-            panelContainer3.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { panelContainer3 });
-            GroupAndSortDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { GroupAndSortDockPanel1 });
-            ErrorListDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { ErrorListDockPanel1 });
-            ToolBoxDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { ToolBoxDockPanel1 });
-            panelContainer1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { panelContainer1 });
-            panelContainer2.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { panelContainer2 });
-            ReportExplorerDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { ReportExplorerDockPanel1 });
-            FieldListDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { FieldListDockPanel1 });
-            PropertyGridDockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left;
-            XrDesignDockManager1.RootPanels.AddRange(new DevExpress.XtraBars.Docking.DockPanel[] { PropertyGridDockPanel1 });
+            foreach (var (panel, name, text, dock) in new (DevExpress.XtraBars.Docking.DockPanel, string, string, DevExpress.XtraBars.Docking.DockingStyle)[] {
+                (ToolBoxDockPanel1, "ToolBoxDockPanel1", "Werkzeugkasten", DevExpress.XtraBars.Docking.DockingStyle.Left),
+                (FieldListDockPanel1, "FieldListDockPanel1", "Feldliste", DevExpress.XtraBars.Docking.DockingStyle.Right),
+                (ReportExplorerDockPanel1, "ReportExplorerDockPanel1", "Berichtsexplorer", DevExpress.XtraBars.Docking.DockingStyle.Right),
+                (PropertyGridDockPanel1, "PropertyGridDockPanel1", "Eigenschaften", DevExpress.XtraBars.Docking.DockingStyle.Right),
+                (GroupAndSortDockPanel1, "GroupAndSortDockPanel1", "Gruppieren und Sortieren", DevExpress.XtraBars.Docking.DockingStyle.Bottom),
+                (ErrorListDockPanel1, "ErrorListDockPanel1", "Fehlerliste", DevExpress.XtraBars.Docking.DockingStyle.Bottom) })
+            {
+                panel.Name = name;
+                panel.Text = text;
+                panel.Dock = dock;
+                XrDesignDockManager1.RootPanels.Add(panel);
+                panel.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide;
+            }
+            // The signature of the time sheet, below the preview (GetSignature shows it).
+            PanelControlSignature.Name = "PanelControlSignature";
+            PanelControlSignature.Dock = System.Windows.Forms.DockStyle.Bottom;
+            PanelControlSignature.Height = 190;
+            PanelControlSignature.Visible = false;
             Controls.Add(PanelControlSignature);
-            Controls.Add(PictureEditSignature);
-            Controls.Add(SimpleButtonSignatureOK);
-            Controls.Add(CheckEditWorkOK);
-            Controls.Add(CheckEditWorkNotOK);
-            // no control declared for CommandBarItem32_ItemClick
+            PictureEditSignature.SetBounds(4, 4, 450, 150);
+            CheckEditWorkOK.Text = "Arbeiten ordnungsgemäß ausgeführt";
+            CheckEditWorkOK.SetBounds(462, 4, 300, 22);
+            CheckEditWorkNotOK.Text = "Arbeiten nicht ordnungsgemäß ausgeführt";
+            CheckEditWorkNotOK.SetBounds(462, 30, 300, 22);
+            SimpleButtonSignatureOK.Text = "Unterschrift übernehmen";
+            SimpleButtonSignatureOK.SetBounds(462, 126, 200, 28);
+            SimpleButtonSignatureOK.Visible = false;
+            PanelControlSignature.Controls.AddRange(new System.Windows.Forms.Control[] { PictureEditSignature, CheckEditWorkOK, CheckEditWorkNotOK, SimpleButtonSignatureOK });
+            ribbon.SendToBack();
 
             Name = "ReportDesignerForm";
+            Text = "Berichtsdesigner";
             ClientSize = new System.Drawing.Size(1000, 700);
         }
     }

@@ -179,7 +179,7 @@ namespace Elledex.Tests
                 form.Show();
                 return form;
             });
-            UiThread.Run(() => designer.BarButtonItemSaveToTask.PerformClick());
+            UiThread.Run(() => UserInput.Click(designer, "In Vorgang speichern"));
             UiThread.NoDialog();
 
             var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
