@@ -730,7 +730,8 @@ namespace Elledex.Forms
             _ContactItem = new Elledex.Core.Items.ContactItem();
             ContactItem = new Elledex.Core.Items.ContactItem();
             var parts = new System.Collections.Generic.Dictionary<string, System.Windows.Forms.BindingSource>();
-            // The editors show and edit the contact's field their name gives (its phone numbers, index and address fields by path).
+            // The editors show and edit the contact's field their name gives (its phone numbers, index and address
+            // fields by path); the "file as" list is the form's own (FillFileAsComboxEdit, SetFileAs).
             foreach (var (edit, member) in new (DevExpress.XtraEditors.BaseEdit, string)[] {
                 (FirstNameTextEdit, "FirstName"), (_MiddleNameTextEdit, "MiddleName"), (_LastNameTextEdit, "LastName"),
                 (CompanyNameTextEdit, "CompanyName"), (CompanyNameTotalMemoEdit, "CompanyNameTotal"),
@@ -738,7 +739,7 @@ namespace Elledex.Forms
                 (_DepartmentTextEdit, "Department"), (JobTitleComboBoxEdit, "JobTitle"),
                 (ProfessionComboBoxEdit, "Profession"), (TitleComboBoxEdit, "Title"),
                 (TitleAcademicGridLookUpEdit, "TitleAcademic"), (TitlePredicateGridLookUpEdit, "TitlePredicate"),
-                (SuffixComboBoxEdit, "Suffix"), (FileAsComboxEdit, "FileAs"), (_NickNameTextEdit, "NickName"),
+                (SuffixComboBoxEdit, "Suffix"), (_NickNameTextEdit, "NickName"),
                 (_SpouseTextEdit, "Spouse"), (HobbyTextEdit, "Hobby"), (ReferredByTextEdit, "ReferredBy"),
                 (_AssistantNameTextEdit, "AssistantName"), (ManagerNameTextEdit, "ManagerName"),
                 (_CustomerIDTextEdit, "CustomerID"), (WebPageTextEdit, "WebPage"), (BirthdayDateEdit, "Birthday"),
