@@ -114,6 +114,8 @@ namespace DevExpress.XtraLayout
                     int x = area.Left + indent;
                     foreach (var p in tabs.TabPages)
                     {
+                        // Headers that don't fit beside the others start a new row.
+                        if (x > area.Left + indent && x + 100 > area.Right) { x = area.Left + indent; y += 22; }
                         var header = Label(p, p.Text, true);
                         header.SetBounds(x, y, 100, 20);
                         used.Add(header);
