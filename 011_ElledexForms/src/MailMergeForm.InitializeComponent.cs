@@ -165,7 +165,8 @@ namespace Elledex.Forms
             {
                 control.Name = name;
                 options.Controls.Add(control);
-                options.Root.AddItem(new DevExpress.XtraLayout.LayoutControlItem { Name = name + "item", Text = caption, Control = control });
+                // The attachments' list and the log keep their height.
+                options.Root.AddItem(new DevExpress.XtraLayout.LayoutControlItem { Name = name + "item", Text = caption, Control = control, MinSize = new System.Drawing.Size(0, control.Height > 40 ? control.Height : 0) });
             }
             BarButtonItemAddStandardsignatur.ItemClick += BarButtonItemAddStandardsignatur_ItemClick;
             BarButtonItemExportList.ItemClick += BarButtonItemExportList_ItemClick;

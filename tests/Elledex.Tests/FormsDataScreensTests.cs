@@ -307,11 +307,8 @@ namespace Elledex.Tests
                 views.GridViewMain.SelectAll();
                 views.BarButtonItemStartMailMerge.PerformClick();
             });
-            UiThread.Post(() =>
-            {
-                mailMerge.SubjectMRUEdit.Text = "Einladung";
-                mailMerge.BarButtonItemStartMailMerge.PerformClick();
-            });
+            UiThread.Run(() => UserInput.Type((DevExpress.XtraLayout.LayoutControl)mailMerge.Controls.Find("LayoutControlOptions", true).Single(), "Betreff", "Einladung"));
+            UiThread.Post(() => UserInput.Click(mailMerge, "Serienmail senden"));
             if (inDialog != null)
             {
                 var dialog = UiThread.Open<FileCreationForm>();
