@@ -86,28 +86,42 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void ContactOpenedEditedAndSavedBackToTheMailStore()
+        public void NewContactTypedSavedReopenedEditedAndSavedToTheMailStore()
         {
-            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
-            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            // As 008's "Kontakt erstellen": a new contact of the contacts folder, typed in and saved with the ribbon's button.
+            var form = UiThread.Run(() => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(Core.Common.OIConfig.Outlook.Adresse)));
+            UiThread.Until(() => form.Visible ? "" : null);
+            UiThread.Run(() =>
+            {
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Muster GmbH");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Vorname", "Erika");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "Mustermann");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Geschäftlich", "0711 123456");
+                UserInput.Click(form, "Speichern");
+            });
             UiThread.NoDialog();
-            Assert.NotNull(form);
+            var stored = UiThread.Run(() => form.EntryID);
+            var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
+            Assert.Equal(("Muster GmbH", "Erika", "Mustermann", "0711 123456", "Muster GmbH\nMustermann, Erika"), (read.CompanyName, read.FirstName, read.LastName, read.BusinessTelephoneNumber, read.FileAs));
+            // Saved, it closes without asking to save (Run fails on a question that blocks it).
+            UiThread.Run(() => form.Close());
+
+            // Opened again (as the contacts view opens it), a field changed and saved.
+            form = UiThread.Run(() => ContactFormController.ShowForm(stored, (string)null));
+            UiThread.NoDialog();
             UiThread.Run(() =>
             {
                 Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
-                form.CompanyNameTextEdit.EditValue = "Beispiel AG";
-                Assert.Equal("Beispiel AG", form.ContactItem.CompanyName);
-                Assert.Equal(Thinktecture.DataObjectModel.DataObjectStateType.Modified, form.ContactItem.State);
-                Assert.True(form.SaveItem());
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Beispiel AG");
+                UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
-
-            var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
-            Assert.Equal("Beispiel AG", read.CompanyName);
+            read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
+            Assert.Equal(("Beispiel AG", "0711 123456"), (read.CompanyName, read.BusinessTelephoneNumber));
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
             ContactForm missing = form;
-            UiThread.Post(() => missing = ContactFormController.ShowForm(stored.EntryID + "0", (string)null));
+            UiThread.Post(() => missing = ContactFormController.ShowForm(stored + "0", (string)null));
             Assert.Contains("gelöscht oder verschoben", UiThread.Until(() => UiThread.CloseDialogs().FirstOrDefault()));
             // ShowForm returns once the box is closed (a call handed to the interface thread may run while the box is open).
             UiThread.Until(() => missing != form ? "returned" : null);
@@ -135,6 +149,80 @@ namespace Elledex.Tests
             Assert.Contains("<FormatCondition ", File.ReadAllText(FormatConditionsController.GetFormatConditionPath()));
             // The view's other lists took the condition from the shared file.
             Assert.Single(UiThread.Run(() => form.TaskViewAp.GridView.FormatConditions.ToList()));
+        }
+
+        [Fact]
+        public void ActivityMadeFromTheContactFormShowsItsContact()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Run(() => UserInput.Click(form, "Vorgang zum Kontakt erstellen"));
+            UiThread.NoDialog();
+            var activity = UiThread.Open<ActivityForm>();
+            UiThread.Run(() =>
+            {
+                Assert.Equal("Muster GmbH", activity.ContactCompanyTextEdit.Text);
+                Assert.Equal("Erika Mustermann", activity.ContactNameTextEdit.Text);
+            });
+        }
+
+        [Fact]
+        public void ContactFormShowsTheContactsHistory()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Run(() => form.ContactItem.AdrHistorie = "Angebot geschickt");
+            UiThread.Post(() => UserInput.Click(form, "Historie"));
+            var history = UiThread.Open<HistoryForm>();
+            Assert.Equal("Angebot geschickt", UiThread.Run(() => history.MemoEditHistory.Text));
+            UiThread.Run(() => history.Close());
+        }
+
+        [Fact]
+        public void ContactFormShowsTheContactsCertificates()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            // As 008's start: the Outlook session the certificates are read through.
+            Core.Common.SetOutlookInstance(new Microsoft.Office.Interop.Outlook.Application());
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Post(() => UserInput.Click(form, "Zertifikate"));
+            var certificates = UiThread.Open<CertificatesForm>();
+            Assert.Equal(stored.EntryID, UiThread.Run(() => certificates.OLContactItem.EntryID));
+            UiThread.Run(() => certificates.Close());
+        }
+
+        [Fact]
+        public void UserDefinedFieldTypedInTheContactFormIsSavedToTheContact()
+        {
+            // A user property as 017 defines it (UserProperties.xml, in the local working folder after the start).
+            var properties = new dsUserProperties().UserProperty;
+            var property = (dsUserProperties.UserPropertyRow)properties.NewRow();
+            property.Name = "UPKundennummer";
+            property.Caption = "Kundennummer";
+            property.Type = (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText;
+            properties.Rows.Add(property);
+            var file = Path.Combine(Core.Common.LocalWorkingPath, "UserProperties.xml");
+            Directory.CreateDirectory(Core.Common.LocalWorkingPath);
+            properties.DataSet.WriteXml(file);
+            // As the program's start: the item mappings take the user properties in.
+            ItemPropList.InitializeMappings();
+            try
+            {
+                var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+                var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+                UiThread.Run(() =>
+                {
+                    // The panel of the user-defined fields opens from its caption at the side.
+                    Assert.Equal("Benutzerdefinierte Felder", form.DockPanelUserProperties.Text);
+                    form.DockPanelUserProperties.ShowSliding();
+                    UserInput.Type(form.LayoutControlUserProperties, "Kundennummer:", "K-4711");
+                    UserInput.Click(form, "Speichern");
+                });
+                UiThread.NoDialog();
+                var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored.EntryID);
+                Assert.Equal("K-4711", read.UserProperties.Find("UPKundennummer").Value);
+            }
+            finally { File.Delete(file); }
         }
 
         [Fact]
@@ -213,20 +301,22 @@ namespace Elledex.Tests
         [Fact]
         public void MasterDataRowAddedAndSavedToTheMasterDataFile()
         {
+            // A Views folder with a dashboard file beside the configuration (the screen lists the view files).
+            Directory.CreateDirectory(Path.Combine(_dir, "Views"));
+            File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
 
-            // Tätigkeiten: a new row, its name entered, saved.
+            // Tätigkeiten: a new row, its name typed into the cell, saved.
             UiThread.Run(() =>
             {
-                form.btnWorkings.PerformClick();
-                form.BarButtonItemNew.PerformClick();
-                var view = (DevExpress.XtraGrid.Views.Grid.GridView)form.MasterDataGridControl.MainView;
-                view.SetRowCellValue(view.FocusedRowHandle, "Name", "Beratung");
-                form.BarButtonItemSave.PerformClick();
+                UserInput.Click(form, "Tätigkeiten");
+                UserInput.Click(form, "Neu hinzufügen");
+                UserInput.TypeCell(form.MasterDataGridControl, "Name", "Montage");
+                UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
 
-            Assert.Contains("Beratung", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            Assert.Contains("Montage", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
             UiThread.Post(() => form.Close());
             UiThread.Answer(DialogResult.No);
@@ -235,6 +325,9 @@ namespace Elledex.Tests
         [Fact]
         public void BulkChangeOfTheFilteredContactsSetsTheirIndex()
         {
+            // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
+            Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
+            Core.Common.MDB.Index1.Add(new MasterData.Index { Name = "Projekt A" });
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
@@ -246,13 +339,10 @@ namespace Elledex.Tests
                 closed = true;
             });
 
-            // In the change dialog: index 1 "Projekt A", start (its question is answered).
+            // In the change dialog: "Projekt A" picked for the index, start (its question is answered).
             var changer = UiThread.Open<ItemChangerForm>();
-            UiThread.Post(() =>
-            {
-                changer.GridLookUpEditIndex1VorbContact.EditValue = "Projekt A";
-                changer.BarButtonItemStart.PerformClick();
-            });
+            UiThread.Run(() => UserInput.Type(changer.LayoutControl1, "Projekt:", "Projekt A"));
+            UiThread.Post(() => UserInput.Click(changer, "Änderungen ausführen"));
             UiThread.Answer(DialogResult.Yes);
             UiThread.Until(() => closed ? "" : null);
 
@@ -277,11 +367,8 @@ namespace Elledex.Tests
                 views.GridViewMain.SelectAll();
                 views.BarButtonItemStartMailMerge.PerformClick();
             });
-            UiThread.Post(() =>
-            {
-                mailMerge.SubjectMRUEdit.Text = "Einladung";
-                mailMerge.BarButtonItemStartMailMerge.PerformClick();
-            });
+            UiThread.Run(() => UserInput.Type((DevExpress.XtraLayout.LayoutControl)mailMerge.Controls.Find("LayoutControlOptions", true).Single(), "Betreff", "Einladung"));
+            UiThread.Post(() => UserInput.Click(mailMerge, "Serienmail senden"));
             if (inDialog != null)
             {
                 var dialog = UiThread.Open<FileCreationForm>();
