@@ -263,7 +263,9 @@ namespace DevExpress.XtraEditors.Repository
 
     public class RepositoryItemCheckEdit : RepositoryItem
     {
-        public string Caption { get; set; } = "";
+        string caption = "";
+        /// <summary>The text beside the box, shown by the editor that owns these settings.</summary>
+        public string Caption { get => caption; set { caption = value ?? ""; if (OwnerEdit?.Inner is CheckBox box) box.Text = caption; } }
         public object ValueChecked { get; set; } = true;
         public object ValueUnchecked { get; set; } = false;
         public object ValueGrayed { get; set; }

@@ -100,10 +100,11 @@ namespace DevExpress.XtraLayout
                 y += 22;
             }
             int indent = group != root && group.GroupBordersVisible ? 8 : 0;
-            // Controls that all stand in one row of the designer (the same top) stand side by side, each as wide as
-            // its designed share of the row, its caption above it.
+            // Controls that all stand in one row of the designer (the same top, each at its own left) stand side by
+            // side, each as wide as its designed share of the row, its caption above it.
             var shown = group.Items.Where(i => i.Visibility != LayoutVisibility.Never && i.Visibility != LayoutVisibility.OnlyInCustomization).ToList();
-            if (shown.OfType<LayoutControlItem>().Count(i => i.Control != null) > 1 && shown.All(i => i.Location.Y == shown[0].Location.Y))
+            if (shown.OfType<LayoutControlItem>().Count(i => i.Control != null) > 1 && shown.All(i => i.Location.Y == shown[0].Location.Y)
+                && shown.Select(i => i.Location.X).Distinct().Count() == shown.Count)
                 return PlaceRow(shown, new Rectangle(area.Left + indent, y, area.Width - indent, 0), used);
             foreach (var item in group.Items)
             {

@@ -132,6 +132,8 @@ namespace Elledex.Tests
         public void FormatConditionFromTheViewsItemIsSavedForAllLists()
         {
             Directory.CreateDirectory(Core.Common.PublicViewsPath);
+            // No conditions yet: the lists load the local copy of the shared file when they are made.
+            File.Delete(FormatConditionsController.GetWorkingPath());
             // The item is an administrator's (as the first user of a fresh configuration is).
             Core.Common.MDB.GetUserFromName(Core.Common.Benutzer).AdminModus = true;
             var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
