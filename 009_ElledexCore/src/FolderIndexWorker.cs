@@ -29,6 +29,12 @@ namespace Elledex.Core
             session = RDOExtension.CreateRDOSession(true);
             var folder = (RDOFolder2)session.GetFolderFromID(folderConfig.EntryID, folderConfig.StoreID);
             var entryIDs = folder.Items.Cast<RDOMail>().Select(m => m.EntryID).ToList();
+            // The folder's own record, also while it holds no items yet (a working folder needs it).
+            using (var uow = UnitOfWorkExtensions.CreateUnitOfWork())
+            {
+                new Indexer.IndexSession<XPOBaseItem> { Session = uow }.ResolveFolder(folderConfig);
+                uow.CommitChanges();
+            }
 
             switch ((OlItemType)folder.DefaultItemType)
             {

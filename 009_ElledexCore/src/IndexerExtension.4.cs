@@ -303,6 +303,8 @@ internal static partial class IndexerExtension
                 if (folder.IsNotNull())
                 {
                     xpoItem.Folder = folder;
+                    // The configured folder's path, by which GetStoreID finds the item's store.
+                    xpoItem.SessionPath = folder.FolderPath;
                 }
             }
         }

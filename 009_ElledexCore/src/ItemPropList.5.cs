@@ -129,7 +129,7 @@ public partial class ItemPropList : List<MappingItem>
 
                 else if (p.Name.Contains("Status"))
                 {
-                    var p1 = this.FirstOrDefault(m => m.Value != null);
+                    var p1 = this.FirstOrDefault(m => m.OlPropertyName == "OIStatus" && m.Value != null);
                     if (p1.IsNotNull() && p1.Value != null)
                     {
                         value = NewLateBinding.LateGet(Common.MDB, null, "GetStatus", new[] { p1.Value }, null, null, null);

@@ -17,11 +17,12 @@ Public Class XPOBaseFolder
     End Sub
 
     ''' <summary>
-    ''' The kinds of folder, as the folder configuration numbers them (OLFolderConfig.FolderType):
-    ''' what is neither appointments, contacts nor activities counts as Sonstige.
+    ''' The kinds of folder, as the folder configuration numbers them (OLFolderConfig.FolderType, the
+    ''' folder's Outlook item type). Sonstige is the kind whose missing items the deleted-items check
+    ''' hands on to the refresh as contacts (IndexerExtension.CheckDeletedItems): the contact folder's.
     ''' </summary>
     Public NotInheritable Class FolderTypes
-        Public Const Sonstige As Integer = 0
+        Public Const Sonstige As Integer = 2
         Public Const Termine As Integer = 1
         Public Const Kontakte As Integer = 2
         Public Const Vorgaenge As Integer = 3

@@ -577,6 +577,12 @@ Public Class XPOBaseItem
             SetPropertyValue("OfficeLocation", _officeLocation, value)
         End Set
     End Property
+    ''' <summary>The key of the index's record of the item's folder, as the configured folder gives it (OLFolderConfig.FolderIndex); the deleted-items check selects a folder's items by it.</summary>
+    <PersistentAlias("[Folder.Oid]")> Public ReadOnly Property FolderIndex As Integer?
+        Get
+            Return EvaluateAlias("FolderIndex")
+        End Get
+    End Property
     Private _sessionPath As String
     <Size(500)> Public Property SessionPath As String
         Get

@@ -283,7 +283,9 @@ namespace Elledex.Forms
 						bool flag2 = contactByContactID.IsNotNull<XPOContact>();
 						if (flag2)
 						{
-							ContactFormController.ShowForm(contactByContactID.EntryID, contactByContactID.GetStoreID());
+							// The form opens on the interface thread, also for a call over IPC.
+							string entryID = contactByContactID.EntryID, storeID = contactByContactID.GetStoreID();
+							this.RunInUIThread(delegate() { ContactFormController.ShowForm(entryID, storeID); });
 						}
 					}
 				}

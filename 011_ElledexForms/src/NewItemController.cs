@@ -13,7 +13,7 @@ namespace Elledex.Forms
     /// </summary>
     public class NewItemController : Component
     {
-        private IList<OLFolderConfig> folders = new List<OLFolderConfig>();
+        private IEnumerable<OLFolderConfig> folders = Enumerable.Empty<OLFolderConfig>();
         private Action<OLFolderConfig> createItem;
         private string preselectedFolderPath;
 
@@ -32,7 +32,9 @@ namespace Elledex.Forms
 
         public void Initialize(IEnumerable<OLFolderConfig> workingFolders, Action<OLFolderConfig> action, string preselectedPath, string caption)
         {
-            folders = workingFolders?.ToList() ?? new List<OLFolderConfig>();
+            // Kept as given: the working folders are read again at each click and drop-down (a folder
+            // counts once the index holds it).
+            folders = workingFolders ?? Enumerable.Empty<OLFolderConfig>();
             createItem = action;
             preselectedFolderPath = preselectedPath;
             if (SplittButton != null)
@@ -44,6 +46,16 @@ namespace Elledex.Forms
                 SplittButton.ItemClick += SplittButton_ItemClick;
             }
             if (PopupMenu == null) return;
+            PopupMenu.BeforePopup -= PopupMenu_BeforePopup;
+            PopupMenu.BeforePopup += PopupMenu_BeforePopup;
+            FillPopupMenu();
+        }
+
+        private void PopupMenu_BeforePopup(object sender, CancelEventArgs e) => FillPopupMenu();
+
+        private void FillPopupMenu()
+        {
+            foreach (var link in PopupMenu.ItemLinks.ToList()) PopupMenu.Ribbon?.Items.Remove(link.Item);
             PopupMenu.ItemLinks.Clear();
             foreach (OLFolderConfig folder in folders)
             {
