@@ -58,6 +58,8 @@ namespace Elledex.Core
                         // it can replace files in the install directory; if the copy fails, an
                         // existing copy there is still started.
                         File.Copy(Path.Combine(My.MyProject.Application.Info.DirectoryPath, "Elledex.Updater.exe"), updaterExe, true);
+                        // Its settings (the update server's URLs) go along, so the copy reads the same ones.
+                        File.Copy(Path.Combine(My.MyProject.Application.Info.DirectoryPath, "Elledex.Updater.exe.config"), updaterExe + ".config", true);
                     }
                     catch (Exception ex)
                     {
