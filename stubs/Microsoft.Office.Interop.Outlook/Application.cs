@@ -28,7 +28,8 @@ namespace Microsoft.Office.Interop.Outlook
 
         public Microsoft.Office.Core.COMAddIns COMAddIns { get; } = new Microsoft.Office.Core.COMAddIns();
         public Explorer ActiveExplorer() => Explorer.Active;
-        public Inspector ActiveInspector() => null;
+        /// <summary>The item window opened last that is still open.</summary>
+        public Inspector ActiveInspector() => Inspectors.Open.LastOrDefault();
         public Explorers Explorers { get; } = new Explorers();
         public Inspectors Inspectors { get; } = new Inspectors();
         public void Quit() { }

@@ -58,9 +58,9 @@ namespace Microsoft.Office.Interop.Outlook
         public object Move(MAPIFolder destFldr) => Wrap(item.MoveTo(destFldr.folder));
         public object Copy() => Wrap(item.CopyTo(item.Folder));
         /// <summary>Shows the item in its window: it stands in the application's Inspectors until the window closes.</summary>
-        public void Display(object modal = null) { if (!Inspectors.Open.Any(i => i.CurrentItem == this)) Inspectors.Open.Add(new Inspector(this)); }
-        public void Close(OlInspectorClose saveMode) { if (saveMode == OlInspectorClose.olSave) Save(); Inspectors.Open.RemoveAll(i => i.CurrentItem == this); }
-        public Inspector GetInspector => new Inspector(this);
+        public void Display(object modal = null) => GetInspector.Display(modal);
+        public void Close(OlInspectorClose saveMode) { if (saveMode == OlInspectorClose.olSave) Save(); Inspectors.Open.Where(i => i.CurrentItem == this).ToList().ForEach(i => i.Close(OlInspectorClose.olDiscard)); }
+        public Inspector GetInspector => Inspectors.Open.FirstOrDefault(i => i.CurrentItem == this) ?? new Inspector(this);
 
         public void SaveAs(string path, object type = null) =>
             File.WriteAllText(path, "Subject: " + Subject + Environment.NewLine + Environment.NewLine + Body);
@@ -275,16 +275,32 @@ namespace Microsoft.Office.Interop.Outlook
         public void SaveAsFile(string path) => File.WriteAllBytes(path, attachment.Data);
     }
 
-    /// <summary>Outlook's windows: none are shown here.</summary>
+    /// <summary>An item's window (ItemWindow): Display shows it, and while it is open it is among the Inspectors.</summary>
     public class Inspector
     {
+        ItemWindow window;
         internal Inspector(object item) { CurrentItem = item; }
         public object CurrentItem { get; }
         public Microsoft.Office.Core.CommandBars CommandBars { get; } = new Microsoft.Office.Core.CommandBars();
         /// <summary>Word's editor of the window: there is no Word here.</summary>
         public object WordEditor => null;
-        public void Activate() { }
-        public void Close(OlInspectorClose saveMode) { }
+        public void Display(object modal = null)
+        {
+            if (window == null)
+            {
+                window = new ItemWindow((OutlookItem)CurrentItem);
+                window.FormClosed += (s, e) => { Inspectors.Open.Remove(this); window = null; };
+                Inspectors.Open.Add(this);
+            }
+            if (modal is bool m && m) window.ShowDialog(); else { window.Show(); window.Activate(); }
+        }
+        /// <summary>Brings the window to the front, showing it first where it is not shown yet.</summary>
+        public void Activate() => Display();
+        public void Close(OlInspectorClose saveMode)
+        {
+            if (saveMode == OlInspectorClose.olSave) ((OutlookItem)CurrentItem).Save();
+            window?.Close();
+        }
     }
 
     public partial class Explorer

@@ -4,7 +4,8 @@
 // and then does what the user and Outlook would, one command a line (arguments first, then standard input):
 //   click <caption or id>      the user clicks that ribbon control or command bar button (in the last inspector opened)
 //   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
-//   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions, the item's Open)
+//   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions, the item's Open;
+//                              not cancelled, its window shows and is the active inspector)
 //   send <entry id>            Outlook sends the mail (ItemSend, then the mail goes to the sent items)
 //   save <entry id>            the user saves the item again (ItemChange on its folder's Items)
 //   newmail <entry ids>        new mail arrives (NewMailEx)
@@ -45,7 +46,8 @@ namespace OutlookHost
                         dynamic inspector = item.GetInspector;
                         lastInspector = inspector;
                         var forms = module.OpenInspector(inspector, (string)item.Parent.FolderPath);
-                        if (item.RaiseOpen()) Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)");
+                        // An open that no handler cancels shows the item's window, the active inspector from then on.
+                        if (item.RaiseOpen()) { inspector.Display(); Console.WriteLine("opened " + arg + " with " + forms.Count + " form(s)"); }
                         else Console.WriteLine("open of " + arg + " cancelled");
                         break;
                     case "explorer":
