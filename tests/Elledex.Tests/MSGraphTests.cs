@@ -189,8 +189,9 @@ namespace Elledex.Tests
             {
                 File.Delete(world.ConfigFile);
                 Assert.True(world.StartApi().WaitForExit(20000));
-                Assert.Contains("Die Konfigurationsdatei von Outlook Elledex konnte nicht gefunden werden.",
-                    File.ReadAllText(Path.Combine(world.LocalFolder, "API", "MSGraph", "ErrorLogFile.txt")));
+                // 007 takes 008's local folder once 008 has put its local files there.
+                Assert.Contains(Directory.GetFiles(world.Home, "ErrorLogFile.txt", SearchOption.AllDirectories), log =>
+                    File.ReadAllText(log).Contains("Die Konfigurationsdatei von Outlook Elledex konnte nicht gefunden werden."));
             }
         }
 

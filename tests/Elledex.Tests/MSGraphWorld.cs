@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
+using System.Linq;
 using System.Net;
 using System.Net.Sockets;
 using System.Security;
@@ -12,8 +13,9 @@ namespace Elledex.Tests
 {
     /// <summary>
     /// A user of 007 in a folder of its own: HOME with the registry and the local folder of Outlook Elledex,
-    /// the SharePoint stand-in on 127.0.0.1 over a library folder, the sign-in stand-in's token, a process
-    /// named Elledex.Application for the watchdog, and Elledex.API.MSGraph.exe answering request files.
+    /// the SharePoint stand-in on 127.0.0.1 over a library folder, the sign-in stand-in's token, the main
+    /// program 008 running under its process name for the watchdog, and Elledex.API.MSGraph.exe answering
+    /// request files (online started by 008's start).
     /// </summary>
     public sealed class MSGraphWorld : IDisposable
     {
@@ -23,7 +25,9 @@ namespace Elledex.Tests
         public string Home => Path.Combine(Dir, "home");
         /// <summary>The folder of the library "Shared Documents" of the site Elledex; OI root S:\Projekte\ is its folder Projekte.</summary>
         public string Library => Path.Combine(Dir, "sharepoint", "sites", "Elledex", "Shared Documents");
-        public string LocalFolder => Path.Combine(Home, ".config", "Pelnenix Software", "Outlook Elledex");
+        /// <summary>007's local folder: the roaming one, or 008's local folder once that holds config files (where 007 made its transfer folder).</summary>
+        public string LocalFolder => new[] { Path.Combine(Home, ".local", "share", "Outlook Elledex"), Path.Combine(Home, ".config", "Pelnenix Software", "Outlook Elledex") }
+            .FirstOrDefault(f => Directory.Exists(Path.Combine(f, "API", "MSGraph", "MSGraphOI"))) ?? Path.Combine(Home, ".config", "Pelnenix Software", "Outlook Elledex");
         public string TransferFolder => Path.Combine(LocalFolder, "API", "MSGraph", "MSGraphOI");
         public Process Api, MainProgram;
         readonly List<Process> processes = new List<Process>();
@@ -39,8 +43,9 @@ namespace Elledex.Tests
             Directory.CreateDirectory(Path.Combine(configFolder, "API", "MSGraph"));
             Directory.CreateDirectory(Path.Combine(Library, "Projekte"));
             Directory.CreateDirectory(Path.Combine(Dir, "responses"));
+            File.WriteAllText(Path.Combine(configFolder, "MasterData.xml"), "<MasterData />");
             File.WriteAllText(Path.Combine(configFolder, "Outlook Elledex Config.xml"),
-                "<Config><SharePointConfigs><SharePointConfig>" +
+                $"<Config><MasterDataPath>{Path.Combine(configFolder, "MasterData.xml")}</MasterDataPath><SharePointConfigs><SharePointConfig>" +
                 "<SharepointRoot>https://contoso.example/sites/Elledex/Shared%20Documents/Forms/AllItems.aspx?id=/sites/Elledex/Shared%20Documents/Projekte</SharepointRoot>" +
                 @"<Root>S:\Projekte\</Root><SharepointSufffix></SharepointSufffix></SharePointConfig></SharePointConfigs></Config>");
             File.WriteAllText(Path.Combine(configFolder, "API", "MSGraph", "MSGraph.xml"),
@@ -48,6 +53,7 @@ namespace Elledex.Tests
             SetRegistry(@"software\outlook elledex", "OIConfigPath", online
                 ? "https://contoso.example/sites/Elledex/Shared%20Documents/Config/Outlook%20Elledex%20Config.xml"
                 : Path.Combine(configFolder, "Outlook Elledex Config.xml"));
+            AddRegistryValue(@"software\outlook elledex", "AutoUpdate", "False");
             if (online)
             {
                 SetRegistry(@"software\pelnenix software\outlook elledex", "APIMSGraphClientID", ClientId);
@@ -57,12 +63,16 @@ namespace Elledex.Tests
             Start("SharePointStandIn.exe", Path.Combine(Dir, "sharepoint") + " " + port);
             var signIn = Start("SignInStandIn.exe", ClientId);
             signIn.WaitForExit(30000);
-            // The watchdog of 007 ends it when no process named Elledex.Application runs.
-            string mainProgram = Path.Combine(Dir, "Elledex.Application");
-            File.Copy("/bin/sleep", mainProgram);
-            MainProgram = Start(mainProgram, "3600", mono: false);
-            Api = StartApi();
-            for (int i = 0; i < 300 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
+            // The main program, 008, which 007's watchdog looks for by its process name: Mono names a process
+            // after its runtime's file, so 008 runs on a copy of the runtime named Elledex.Application.
+            string runtime = Path.Combine(Dir, "Elledex.Application");
+            File.Copy(Process.GetCurrentProcess().MainModule.FileName, runtime);
+            // Xvfb starts anew when its last window closes: a start that meets that moment ends at once, and goes again.
+            for (int i = 0; i < 5 && (MainProgram == null || MainProgram.WaitForExit(3000)); i++)
+                MainProgram = Start(runtime, $"\"{Path.Combine(TestPaths.Bin, "Elledex.Application.exe")}\"", mono: false);
+            // Online, 008's start starts 007, which fetches the config folder; else 007 is started here.
+            if (!online) Api = StartApi();
+            for (int i = 0; i < 900 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
             Thread.Sleep(1000);
         }
 
@@ -99,6 +109,7 @@ namespace Elledex.Tests
                 UseShellExecute = false, RedirectStandardOutput = true, RedirectStandardError = true, WorkingDirectory = Dir
             };
             info.EnvironmentVariables["HOME"] = Home;
+            info.EnvironmentVariables["TMPDIR"] = Directory.CreateDirectory(Path.Combine(Dir, "tmp")).FullName;
             info.EnvironmentVariables["MONO_IOMAP"] = "all";
             info.EnvironmentVariables.Remove("XDG_CONFIG_HOME");
             info.EnvironmentVariables.Remove("XDG_DATA_HOME");
@@ -143,6 +154,8 @@ namespace Elledex.Tests
 
         public void Dispose()
         {
+            // A 007 that 008 started ends on the shutdown request (it runs on 008's runtime copy, under its name).
+            if (Api == null && Directory.Exists(TransferFolder)) File.WriteAllText(Path.Combine(TransferFolder, "APIShutdown-0"), "");
             foreach (var process in processes)
                 try { if (!process.HasExited) process.Kill(); } catch (InvalidOperationException) { }
             try { Directory.Delete(Dir, true); } catch (IOException) { }
