@@ -115,6 +115,20 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void UpdateCheckStartsTheUpdatersCopyWithItsSettings()
+        {
+            // 009 starts a copy of the updater from the local working folder: it asks the server that the
+            // settings beside the installed updater name.
+            var copy = Path.Combine(Core.Common.LocalWorkingPath, "Elledex.Updater.exe");
+            File.Delete(copy + ".config");
+            Core.Common.CheckForUpdates(true);
+            var started = System.Diagnostics.Process.GetProcesses().Where(p => { try { return File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(copy); } catch (IOException) { return false; } }).ToList();
+            started.ForEach(p => p.Kill());
+            Assert.NotEmpty(started);
+            Assert.Equal(File.ReadAllText(Path.Combine(Path.GetDirectoryName(typeof(Core.Common).Assembly.Location), "Elledex.Updater.exe.config")), File.ReadAllText(copy + ".config"));
+        }
+
+        [Fact]
         public void FeiertageOf2025()
         {
             // The fixed dates are read as German dates, as on the program's machines.

@@ -15,7 +15,7 @@ namespace Elledex.Tests
     // store (MAILSTORE_PATH), a configuration, master data and an SQLite index in a temp folder, under Xvfb.
     // The screens live on one interface thread (UiThread), as in the program.
     [Collection("XpoDefault")]
-    public class FormsDataScreensTests : IDisposable
+    public partial class FormsDataScreensTests : IDisposable
     {
         private readonly string _dir = Path.Combine(Path.GetTempPath(), "elledex-forms-" + Guid.NewGuid().ToString("N"));
         private readonly RDOSession _session;

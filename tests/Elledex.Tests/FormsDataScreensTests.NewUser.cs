@@ -1,0 +1,110 @@
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.Xpo;
+using DevExpress.XtraBars;
+using Elledex.Core;
+using Elledex.Core.Items;
+using Elledex.Forms;
+using Redemption;
+using Xunit;
+using OLFolderConfig = Elledex.Core.Configuration.Config.OutlookConfig.OLFolderConfig;
+
+namespace Elledex.Tests
+{
+    // 008's jobs for a new user on the configured folders: the first contact, the index's check of deleted
+    // items, an activity opened with its status, a contact opened by its id over IPC, the support mail.
+    public partial class FormsDataScreensTests
+    {
+        private static T Indexed<T>(string entryID) where T : XPOBaseItem
+        {
+            for (int i = 0; i < 60; i++, System.Threading.Thread.Sleep(500))
+                using (var uow = new UnitOfWork())
+                {
+                    var item = uow.Query<T>().FirstOrDefault(x => x.EntryID == entryID);
+                    if (item != null) return item;
+                }
+            return null;
+        }
+
+        [Fact]
+        public void NewContactButtonReachesTheEmptyContactFolderOnceTheIndexHoldsIt()
+        {
+            // As MainForm's load: the button takes the working folders before the first index run.
+            OLFolderConfig picked = null;
+            var button = new BarButtonItem();
+            new NewItemController { SplittButton = button }.Initialize(Core.Common.OIConfig.GetWorkingContactFolders(), f => picked = f, "", "Kontakt erstellen");
+            button.PerformClick();
+            Assert.Null(picked);
+
+            using (var worker = new FolderIndexWorker(Core.Common.OIConfig.Outlook.Adresse)) worker.DoWork();
+            button.PerformClick();
+            Assert.Equal(Core.Common.OIConfig.Outlook.Adresse.EntryID, picked?.EntryID);
+        }
+
+        [Fact]
+        public void DeletedItemsCheckTakesTheContactFoldersItemsBackAsContacts()
+        {
+            var contact = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var before = Indexed<XPOContact>(contact.EntryID);
+            Assert.Equal(Core.Common.OIConfig.Outlook.Adresse.FolderIndex, before.FolderIndex);
+
+            Indexer.CheckDeletedItems = true;
+            Indexer.GetInstance().StartIndexAll(0).Wait();
+            // The check drops the folders' entries and has the items refreshed: the contact comes back as one.
+            XPOContact after = null;
+            for (int i = 0; i < 60 && (after == null || after.Oid == before.Oid); i++, System.Threading.Thread.Sleep(500))
+                after = Indexed<XPOContact>(contact.EntryID);
+            Assert.NotEqual(before.Oid, after.Oid);
+            using (var uow = new UnitOfWork()) Assert.DoesNotContain(uow.Query<XPOActivity>(), a => a.EntryID == contact.EntryID);
+        }
+
+        [Fact]
+        public void ActivityWithoutDatesIsSavedAndOpensWithItsStatus()
+        {
+            var activity = ActivityFormController.CreateActivityItem(Core.Common.OIConfig.Outlook.Vorgang);
+            activity.Subject = "Angebot Muster GmbH";
+            activity.Status = Core.Common.MDB.GetStatus(1);
+            UiThread.Run(() => Core.OutlookHelper.OutlookController.SaveActivityItem(activity));
+            UiThread.NoDialog();
+
+            // The status mapping wherever it stands in the mapping list (user properties add theirs after it).
+            var mapping = ItemPropList.GetTaskMapping();
+            var status = mapping.First(m => m.OlPropertyName == "OIStatus");
+            mapping.Remove(status);
+            mapping.Add(status);
+            var opened = new ActivityItem();
+            mapping.LoadValuesByOlItem(_session.GetMessageFromID(activity.EntryID)).FillElledexItem(opened);
+            Assert.Equal("In Bearbeitung", opened.Status?.Name);
+        }
+
+        [Fact]
+        public void ContactAskedForByItsIdFromAnotherThreadOpensOnTheInterfaceThread()
+        {
+            var contact = new ContactItem { FolderPath = Core.Common.OIConfig.Outlook.Adresse.FolderPath, LastName = "Mustermann" };
+            contact.BeginEdit();
+            contact.GetOIContactID();
+            Core.OutlookHelper.OutlookController.SaveContactItem(contact);
+            Assert.Equal(Core.Common.OIConfig.Outlook.Adresse.StoreID, Indexed<XPOContact>(contact.EntryID).GetStoreID());
+
+            // As 008's IPC server takes the call of another process: on a thread of its own.
+            var call = new System.Threading.Thread(() => FormConnector.GetInstance().ShowContactFromOIContactID(contact.OIContactID));
+            call.Start();
+            Assert.True(call.Join(10000));
+            var form = UiThread.Until(() => Application.OpenForms.OfType<ContactForm>().FirstOrDefault());
+            Assert.Equal(contact.EntryID, form.ContactItem.EntryID);
+            UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void SupportMailShowsInOutlooksWindowWithTheErrorLog()
+        {
+            // As 008's start: the Outlook application.
+            Core.Common.StartOutlook();
+            UiThread.Run(() => Core.Common.CreateSupportMail());
+            var mail = (Microsoft.Office.Interop.Outlook.MailItem)Core.Common.OutlookInstance.ActiveInspector().CurrentItem;
+            Assert.StartsWith("Supportanfrage Outlook Elledex", mail.Subject);
+            Assert.EndsWith(".zip", mail.Attachments[1].FileName);
+            UiThread.Run(() => mail.Close(Microsoft.Office.Interop.Outlook.OlInspectorClose.olDiscard));
+        }
+    }
+}
