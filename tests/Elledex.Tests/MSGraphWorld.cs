@@ -67,11 +67,12 @@ namespace Elledex.Tests
             // after its runtime's file, so 008 runs on a copy of the runtime named Elledex.Application.
             string runtime = Path.Combine(Dir, "Elledex.Application");
             File.Copy(Process.GetCurrentProcess().MainModule.FileName, runtime);
+            // Online, 008's start starts 007, which fetches the config folder; else 007 is started here, first
+            // (it takes 008's local folder for its own once 008 has put its files there).
+            if (!online) Api = StartApi();
             // Xvfb starts anew when its last window closes: a start that meets that moment ends at once, and goes again.
             for (int i = 0; i < 5 && (MainProgram == null || MainProgram.WaitForExit(3000)); i++)
                 MainProgram = Start(runtime, $"\"{Path.Combine(TestPaths.Bin, "Elledex.Application.exe")}\"", mono: false);
-            // Online, 008's start starts 007, which fetches the config folder; else 007 is started here.
-            if (!online) Api = StartApi();
             for (int i = 0; i < 900 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
             Thread.Sleep(1000);
         }
