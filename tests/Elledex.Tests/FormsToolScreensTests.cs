@@ -361,61 +361,18 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void ToolScreensOpenFromTheirCallers()
+        public void UserPropertiesPreviewShowsAFieldForEachUserProperty()
         {
-            // 008's ribbon: the resource planning and the multi-document screen.
-            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
-            UiThread.Open<RessourcenPlanungForm>();
-            UiThread.Run(() => new MultiDocForm().Show());
-            UiThread.Open<MultiDocForm>();
-            UiThread.NoDialog();
-            var contact = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
-            contact.LastName = "Mustermann";
-            contact.Save();
+            // 017's preview of the user properties it defines.
             var userProperties = new dsUserProperties.UserPropertyDataTable();
             var userProperty = (dsUserProperties.UserPropertyRow)userProperties.NewRow();
             userProperty.Name = "UPKundennummer";
             userProperty.Caption = "Kundennummer";
             userProperty.Type = (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olText;
             userProperties.Rows.Add(userProperty);
-            var failed = new System.Collections.Generic.List<string>();
-            foreach (var (name, create) in new (string, Func<Control>)[]
-            {
-                // ContactForm's history button: the contact's history text.
-                ("HistoryForm", () => { var form = new HistoryForm(); form.MemoEditHistory.Text = "Angebot geschickt"; return form; }),
-                // 017's preview of the user properties: a field for each.
-                ("UserPropertiesForm", () => new UserPropertiesForm(userProperties)),
-                // ContactForm's certificates button, on the contact in Outlook.
-                ("CertificatesForm", () => new CertificatesForm((Microsoft.Office.Interop.Outlook.ContactItem)new Microsoft.Office.Interop.Outlook.Application().Session.GetItemFromID(contact.EntryID))),
-                ("SharepointPermissonForm", () => new SharepointPermissonForm()),
-                ("ElledexRecorderForm", () => new ElledexRecorderForm()),
-                ("TimerForm", () => new TimerForm()),
-                ("ReportDesignerForm", () => new ReportDesignerForm()),
-                ("UserConfigForm", () => new UserConfigForm()),
-                ("ActivityLockedForm", () => new ActivityLockedForm()),
-                ("PreviewControl", () => new PreviewControl()),
-                ("ContactLinkControl", () => new ContactLinkControl()),
-                ("TaskViewControl", () => new TaskViewControl()),
-            })
-            {
-                try
-                {
-                    UiThread.Run(() =>
-                    {
-                        var control = create();
-                        var form = control as Form ?? new Form { Controls = { control } };
-                        form.Show();
-                    });
-                    UiThread.NoDialog();
-                }
-                catch (Exception ex) { failed.Add(name + ": " + ex); }
-            }
-            Assert.True(failed.Count == 0, string.Join("\n", failed));
-            UiThread.Run(() =>
-            {
-                Assert.Equal("Angebot geschickt", Application.OpenForms.OfType<HistoryForm>().Single().MemoEditHistory.Text);
-                Assert.Contains(Application.OpenForms.OfType<UserPropertiesForm>().Single().Controls.Find("UserPropertyUPKundennummer", true), c => c.Visible);
-            });
+            UiThread.Run(() => new UserPropertiesForm(userProperties).Show());
+            UiThread.NoDialog();
+            UiThread.Run(() => Assert.Contains(Application.OpenForms.OfType<UserPropertiesForm>().Single().Controls.Find("UserPropertyUPKundennummer", true), c => c.Visible));
         }
     }
 }

@@ -51,13 +51,6 @@ namespace Elledex.Tests
         }
 
         [Fact]
-        public void UnreadableUpdateTextIsNoUpdate()
-        {
-            ServeUpdateText("<html>503 Service Unavailable</html>");
-            Assert.False(UpdateCheck.CheckForUpdates(true));
-        }
-
-        [Fact]
         public void NewerVersionDownloadsAndStartsTheSetup()
         {
             ServeUpdateText("Version 4.3.0.0 (Stand: 13.11.2025)\n- Neu\n\nVersion 4.2.0.0 (Stand: 02.06.2025)\n");

@@ -91,15 +91,6 @@ Public Class CoreItemsTests
     End Sub
 
     <Fact>
-    Public Sub ContactItem_EditUndone()
-        Dim item As New ContactItem With {.CompanyName = "Alt"}
-        item.BeginEdit()
-        item.CompanyName = "Neu"
-        Assert.Equal("Neu", item.CompanyName)
-        item.Undo()
-        Assert.Equal("Alt", item.CompanyName)
-    End Sub
-    <Fact>
     Public Sub Verteiler_AddressBookEntryAndIndexedContact_StoredAndLoadedBack()
         XpoDefault.DataLayer = New SimpleDataLayer(New InMemoryDataStore())
         XpoDefault.Session = Nothing

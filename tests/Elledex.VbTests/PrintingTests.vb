@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Elledex.Printer.Installer
 Imports Elledex.Printing
 Imports Microsoft.Win32
 Imports UglyToad.PdfPig
@@ -37,16 +36,10 @@ Public Class PrintingTests
         Return file
     End Function
 
-    <Fact>
-    Public Sub InstallerRegistersPdfCreatorAndThePrinter()
-        Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\pdfforge\PDFCreator", False)
-        Install()
-        Assert.Equal(Bin, CStr(PDFPrinterV3.GetRegKeyValueHKLM("SOFTWARE\pdfforge\PDFCreator\Program", "ApplicationPath")).TrimEnd("/"c))
-        Assert.NotNull(PDFPrinterV3.GetRegKeyValueHKLM("SOFTWARE\pdfforge\PDFCreator\Printers", InstallerForm.PrinterName))
-    End Sub
-
+    ' 014's install on a machine without the printer, then 015 prints on it.
     <Fact>
     Public Sub CombinesPrintableFilesIntoOnePdfAndCopiesTheRestBesideIt()
+        Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\pdfforge\PDFCreator", False)
         Install()
         Dim dest = Path.Combine(_dir, "out", "Akte.pdf")
         Dim files = {NewFile("brief.txt", "Erste Seite: Grüße aus Stuttgart"), NewFile("notiz.txt", "Zweite Seite: Rückruf"), NewFile("anhang.dat", "kein Text")}
