@@ -1,4 +1,4 @@
-// Stand-in for Redemption's RDO library: the members 017 AlroNex calls (GetRDOObjectFromOutlookObject: P012.cs).
+// Stand-in for Redemption's RDO library: the members 017 AlroNex calls (GetRDOObjectFromOutlookObject: RDOObjectOfItem.cs).
 // The file store has one user, so another user's shared folder is the store's own default folder; the address
 // book dialog takes names as text.
 using System.Collections.Generic;
