@@ -1,4 +1,4 @@
-// Stands in for DevExpress Snap (members the 011 mail-merge form calls; helper HX).
+// Stands in for DevExpress Snap (members the 011 mail-merge form calls).
 namespace DevExpress.Snap.Core.Native.Data
 {
     public partial class SNDataInfo

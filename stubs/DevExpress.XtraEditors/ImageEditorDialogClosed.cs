@@ -1,4 +1,4 @@
-// Stands in for DevExpress XtraEditors (members the 011 preview control calls; helper HX).
+// Stands in for DevExpress XtraEditors (members the 011 preview control calls).
 namespace DevExpress.XtraEditors.ImageEditor
 {
     public partial class ImageEditorDialogClosedEventArgs

@@ -1,4 +1,4 @@
-// Stands in for DevExpress XtraRichEdit (members the 011 preview control calls; helper HX).
+// Stands in for DevExpress XtraRichEdit (members the 011 preview control calls).
 namespace DevExpress.XtraRichEdit
 {
     public partial class SimpleView
