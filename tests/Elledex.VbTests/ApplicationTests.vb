@@ -191,12 +191,18 @@ Public Class ApplicationTests
         Core.Common.ShowError(text, show:=False)
         Dim dayFolder = Path.Combine(Core.Common.GetLocalPath("log"), "Error_" & Date.Now.ToString("yyyyMMdd"))
         Dim logFile = Path.Combine(dayFolder, "Log.txt")
-        ' The log is written by a task on the thread pool, which other tests may keep busy for a while.
+        ' The log is written by a task on the thread pool. Read it as the support mail's zip does, leaving it open to
+        ' writers: a reader that shuts them out makes the task's quick retries fail and its entry is lost.
+        Dim readLog = Function()
+                          Using reader As New StreamReader(New FileStream(logFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                              Return reader.ReadToEnd()
+                          End Using
+                      End Function
         For i = 1 To 300
-            If File.Exists(logFile) AndAlso File.ReadAllText(logFile).Contains(text) Then Exit For
+            If File.Exists(logFile) AndAlso readLog().Contains(text) Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Contains(text, File.ReadAllText(logFile))
+        Assert.Contains(text, readLog())
 
         Using zip = IO.Compression.ZipFile.OpenRead(Core.Common.GetErrorLogFileZip())
             Assert.Contains(zip.Entries, Function(entry) entry.FullName = "log/" & Path.GetFileName(dayFolder) & "/Log.txt")
