@@ -45,6 +45,9 @@ namespace Elledex.Tests
             Initializations.LoadOIConfigUser();
             Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
             Indexer.InitDataLayer();
+            // XPO's default session keeps the data layer it was made on: one made in an earlier test reads that test's
+            // index, which its tear-down deleted. It is made anew on this test's index.
+            DevExpress.Xpo.XpoDefault.Session = null;
         }
 
         private Config.OutlookConfig.OLFolderConfig Folder(rdoDefaultFolders kind, OlFolderSelectionForm.OlFolderType type)
