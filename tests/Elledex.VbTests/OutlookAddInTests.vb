@@ -38,7 +38,9 @@ Public Class OutlookAddInTests
 
     ''' <summary>Runs the add-in in the host with the commands; answers what the host printed.</summary>
     Private Function Host(ParamArray commands As String()) As String
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(dir, "bin", "outlook.exe") & """ Elledex.OutlookAddIn.AddinModule") With {
+        ' The add-in counts the processes named Elledex.Application and waits while more than three run: the host runs
+        ' in a process namespace of its own, where those of other runs on this machine stay out of sight.
+        Dim psi As New ProcessStartInfo("unshare", "--pid --fork --mount-proc mono """ & Path.Combine(dir, "bin", "outlook.exe") & """ Elledex.OutlookAddIn.AddinModule") With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("HOME") = Path.Combine(dir, "home")
         psi.EnvironmentVariables("MAILSTORE_PATH") = Path.Combine(dir, "store")
