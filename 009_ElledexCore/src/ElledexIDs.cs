@@ -8,8 +8,8 @@ namespace Elledex.Core
 {
     /// <summary>
     /// Elledex's ids: new ids for activities ("T" and digits, as the add-in finds them in mails as
-    /// VorgangID:T4711), contacts ("K…") and appointments ("A…"), and the ids a filed document carries
-    /// as its user properties (through Elledex.FileProperties), where the file search finds them.
+    /// VorgangID:T4711), contacts ("A…", as 008's oiopen: reads them) and appointments ("A…"), and the ids a
+    /// filed document carries as its user properties (through Elledex.FileProperties), where the file search finds them.
     /// </summary>
     public static class ElledexIDs
     {
@@ -48,7 +48,7 @@ namespace Elledex.Core
         public static string GetOIContactID(this ContactItem item)
         {
             if (string.IsNullOrEmpty(item.OIContactID))
-                item.OIContactID = NewID("K");
+                item.OIContactID = NewID("A");
             return item.OIContactID;
         }
 
