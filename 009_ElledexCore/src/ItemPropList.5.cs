@@ -56,7 +56,7 @@ public partial class ItemPropList : List<MappingItem>
 
                 // Achtung muss vor DateTime kommen
                 if (p.TypeName.Contains("MailingAddressSelection"))
-                    type = typeof(Items.Properties.ContactAddress.AddressTypeSelection);
+                    type = typeof(Items.ContactItem.MailingAddressSelection);
                 else if (
                     p.TypeName.Contains("Date") | p.Value is DateTime)
                 {
