@@ -172,8 +172,9 @@ namespace Elledex.Forms
                     {
                     }
 
-                    // Timer buttons appear only when the licence has the time module.
-                    BarButtonItemTimerBtns.SetVisibility(LicenceInfo.GetLicenceInfo().ModulTime > 0);
+                    // Timer buttons appear only when the licence has the time module: the one the program
+                    // checked at its start (a new one would replace it, and a trial's values come from its check).
+                    BarButtonItemTimerBtns.SetVisibility((Common.LicInfo ?? LicenceInfo.GetLicenceInfo()).ModulTime > 0);
 
                     return true;
                 }
