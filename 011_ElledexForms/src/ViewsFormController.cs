@@ -52,14 +52,14 @@ namespace Elledex.Forms
             }
         }
 
-        /// <summary>Adds the mails to a new activity, or to the one the user picks from the task list.</summary>
+        /// <summary>Adds the mails (read from Outlook, as the importer adds one) to a new activity, or to the one the user picks from the task list.</summary>
         public static void ShowActivitiesFromEntryIDs(ICollection<string> entryIDs, bool createNewActivity, bool showActivity = false)
         {
             AddToActivity(createNewActivity, null, null, showActivity, activity =>
             {
                 foreach (string entryID in entryIDs)
                 {
-                    activity.ActivityEntries.AddNewMailItem(ActivityEntry.ActivityEntryDirectionType.Incoming, new MailItem { EntryID = entryID }, Common.Benutzer);
+                    activity.ActivityEntries.AddNewMailItem(ActivityEntry.ActivityEntryDirectionType.Incoming, MailItemController.GetMailItemFromEntryID(entryID, true), Common.Benutzer);
                 }
             });
         }
