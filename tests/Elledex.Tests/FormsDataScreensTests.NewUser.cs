@@ -1,3 +1,4 @@
+extern alias ElledexApplication;
 using System.Linq;
 using System.Windows.Forms;
 using DevExpress.Xpo;
@@ -12,7 +13,8 @@ using OLFolderConfig = Elledex.Core.Configuration.Config.OutlookConfig.OLFolderC
 namespace Elledex.Tests
 {
     // 008's jobs for a new user on the configured folders: the first contact, the index's check of deleted
-    // items, an activity opened with its status, a contact opened by its id over IPC, the support mail.
+    // items, an activity opened with its status, a contact opened by its id over IPC and by oiopen:, the
+    // support mail, the add-in's new activity for the open mail.
     public partial class FormsDataScreensTests
     {
         private static T Indexed<T>(string entryID) where T : XPOBaseItem
@@ -92,6 +94,36 @@ namespace Elledex.Tests
             Assert.True(call.Join(10000));
             var form = UiThread.Until(() => Application.OpenForms.OfType<ContactForm>().FirstOrDefault());
             Assert.Equal(contact.EntryID, form.ContactItem.EntryID);
+            UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void OiopenWithTheIdANewContactGotOpensTheContact()
+        {
+            // "oiopen:<id>" (a status mail's link, 013's "Kontakt öffnen") as 008 reads it: "A…" a contact, "T…" an activity.
+            var contact = AddContact("Erika", "Mustermann", "Muster GmbH");
+            Indexed<XPOContact>(contact.EntryID);
+            var app = ElledexApplication::Elledex.Application.ElledexApp.GetInstance();
+            app.CommandLineArgs.Clear();
+            app.CommandLineArgs.Add("oiopen:" + contact.OIContactID);
+            UiThread.Run(() => app.CheckCommandLineArgs());
+            var form = UiThread.Until(() => Application.OpenForms.OfType<ContactForm>().FirstOrDefault());
+            Assert.Equal(contact.EntryID, form.ContactItem.EntryID);
+            UiThread.NoDialog();
+        }
+
+        [Fact]
+        public void AddInsNewActivityForTheOpenMailShowsTheMailAsItsEntry()
+        {
+            var mail = (RDOMail)_session.GetDefaultFolder(rdoDefaultFolders.olFolderInbox).Items.Add("IPM.Note");
+            mail.Subject = "Anfrage Angebot";
+            mail.Save();
+            // The call of 012's "Neuen Vorgang zuordnen" as 008's IPC server takes it: on a thread of its own.
+            var call = new System.Threading.Thread(() => FormConnector.GetInstance().AddMailsToActivity(new[] { mail.EntryID }, true));
+            call.Start();
+            Assert.True(call.Join(10000));
+            var form = UiThread.Open<ActivityForm>();
+            Assert.Contains("Anfrage Angebot", UiThread.Run(() => form.ActivityEntriesListBoxControl.Items.Cast<object>().Select(e => e.ToString()).ToList()));
             UiThread.NoDialog();
         }
 

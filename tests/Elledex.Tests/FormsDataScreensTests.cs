@@ -97,6 +97,7 @@ namespace Elledex.Tests
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Vorname", "Erika");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "Mustermann");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Geschäftlich", "0711 123456");
+                UserInput.Tick(form.ElledexItemFormLayoutControl, "Postanschrift privat");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
@@ -112,6 +113,7 @@ namespace Elledex.Tests
             UiThread.Run(() =>
             {
                 Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
+                Assert.Equal(ContactItem.MailingAddressSelection.Home, form.ContactItem.SelectedMailingAddress);
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Beispiel AG");
                 UserInput.Click(form, "Speichern");
             });
@@ -319,6 +321,8 @@ namespace Elledex.Tests
             UiThread.NoDialog();
 
             Assert.Contains("Montage", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            // The trial the start checked stays in force (the contact form's status bar shows this text).
+            Assert.Contains("für 5 User gültig bis", Core.Common.LicInfo.Text);
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
             UiThread.Post(() => form.Close());
             UiThread.Answer(DialogResult.No);
