@@ -13,9 +13,11 @@ namespace Elledex.API.MSGraph
 {
     /// <summary>
     /// Online mode: the Outlook Elledex config path in the registry is the https URL of the config file
-    /// in a SharePoint library. At the first start its folder is downloaded into the local folder of
-    /// Outlook Elledex, and the marker file API-HTTPS-InitCompleted tells the main program that it is
-    /// there. The config editor uploads the local files back after saving.
+    /// in a SharePoint library. At the first start its folder is downloaded into the main program's local
+    /// folder (%LOCALAPPDATA%\Outlook Elledex, where the main program reads its copy of the config), and the
+    /// marker file API-HTTPS-InitCompleted tells the main program that it is there. With the config files
+    /// there, that folder is also the local folder of this program. The config editor uploads the local files
+    /// back after saving.
     /// The client id comes from HKCU\Software\Pelnenix Software\Outlook Elledex\APIMSGraphClientID
     /// (and the Graph base URL, if set, from APIMSGraphBaseUrl beside it).
     /// </summary>
@@ -37,7 +39,7 @@ namespace Elledex.API.MSGraph
                 Task.Run(async () =>
                 {
                     var (driveId, folder) = await ConnectAsync(GetOIConfigPathFromRegistry(), CancellationToken.None);
-                    string localFolder = ElledexPaths.GetLocalPath();
+                    string localFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Outlook Elledex");
                     var folderItem = folder.Length == 0 ? Common.graphServiceClient.Drives[driveId].Root : Common.graphServiceClient.Drives[driveId].Root.ItemWithPath(folder);
                     await DownloadFolderAsync(driveId, folderItem, localFolder);
                     System.IO.File.WriteAllText(Path.Combine(localFolder, CompleteFileName), DateTime.Now.ToString());

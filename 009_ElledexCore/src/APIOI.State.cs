@@ -56,8 +56,10 @@ namespace Elledex.Core
         /// <summary>Where the API's answers are asked for: API\&lt;Kind&gt;\&lt;Kind&gt;API.</summary>
         public static string TransFolderPathAPIResponse => Path.Combine(APIFolder, ApiType + "API");
         public static string tmpFolderPath => Path.Combine(APIFolder, "Temp");
-        public static string APIConfigPathGlobal => Common.GetPublicPath(Path.Combine("API", ApiType + "Config.xml"));
-        public static string APIConfigPathLocal => Path.Combine(APIFolder, ApiType + "Config.xml");
+        /// <summary>The API program's configuration beside the global configuration, API\&lt;Kind&gt;\&lt;Kind&gt;.xml (007 reads API\MSGraph\MSGraph.xml).</summary>
+        public static string APIConfigPathGlobal => Common.GetPublicPath(Path.Combine("API", ApiType.ToString(), ApiType + ".xml"));
+        /// <summary>Its copy in the API's local folder, where the online start also puts it.</summary>
+        public static string APIConfigPathLocal => Path.Combine(APIFolder, ApiType + ".xml");
 
         private static TransDataTask currTransData;
 

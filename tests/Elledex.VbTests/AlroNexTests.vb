@@ -141,8 +141,8 @@ Public Class AlroNexTests
             End Sub)
     End Sub
 
-    ' Job: the Sharepoint tab saves the Microsoft Graph settings to API\DeviceCodeConfig.xml beside the
-    ' configuration, where 007 reads them. The tab is there with the licence's API module only: the test starts
+    ' Job: the Sharepoint tab saves the Microsoft Graph settings to API\DeviceCode\DeviceCode.xml beside the
+    ' configuration (the API kind's configuration file). The tab is there with the licence's API module only: the test starts
     ' behind that check, with the API type it would set.
     <Fact>
     Public Sub SharepointSettings_SavedForMSGraph()
@@ -163,7 +163,7 @@ Public Class AlroNexTests
                         frm.SpeichernToolStripMenuItem.PerformClick()
                     End Using
                     Dim saved As New Elledex.API.MSGraph.ConfigMSGraph()
-                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(saved, Path.Combine(Path.GetDirectoryName(configPath), "API", "DeviceCodeConfig.xml"))
+                    Global.Elledex.Common.Extensions.Extensions.LoadFromFile(saved, Path.Combine(Path.GetDirectoryName(configPath), "API", "DeviceCode", "DeviceCode.xml"))
                     Assert.Equal("client-1", saved.ClientId)
                 Finally
                     APIOI.APITyp = oldApi
