@@ -188,6 +188,9 @@ namespace Elledex.Tests
             using (var world = new MSGraphWorld())
             {
                 File.Delete(world.ConfigFile);
+                // One 007 at a time: the running one goes first.
+                world.Api.Kill();
+                world.Api.WaitForExit();
                 Assert.True(world.StartApi().WaitForExit(20000));
                 // 007 takes 008's local folder once 008 has put its local files there.
                 Assert.Contains(Directory.GetFiles(world.Home, "ErrorLogFile.txt", SearchOption.AllDirectories), log =>
@@ -196,15 +199,47 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void SecondStartEndsWhileOneRuns()
+        {
+            using (var world = new MSGraphWorld())
+            {
+                Assert.True(world.StartApi().WaitForExit(20000));
+                Assert.False(world.Api.HasExited);
+            }
+        }
+
+        // A brand-new user: the config folder lands where 008 reads its local copy, which is then 007's local folder too.
+        [Fact]
         public void OnlineFirstStartDownloadsTheConfigFolder()
         {
             using (var world = new MSGraphWorld(online: true))
             {
-                Assert.True(File.Exists(Path.Combine(world.LocalFolder, "API-HTTPS-InitCompleted")));
-                Assert.True(File.Exists(Path.Combine(world.LocalFolder, "Outlook Elledex Config.xml")));
-                Assert.True(File.Exists(Path.Combine(world.LocalFolder, "API", "MSGraph", "MSGraph.xml")));
+                string mainLocalFolder = Path.Combine(world.Home, ".local", "share", "Outlook Elledex");
+                Assert.Equal(mainLocalFolder, world.LocalFolder);
+                Assert.True(File.Exists(Path.Combine(mainLocalFolder, "API-HTTPS-InitCompleted")));
+                Assert.True(File.Exists(Path.Combine(mainLocalFolder, "Outlook Elledex Config.xml")));
+                Assert.True(File.Exists(Path.Combine(mainLocalFolder, "API", "MSGraph", "MSGraph.xml")));
                 File.WriteAllText(world.InLibrary(@"Projekte\Online.txt"), "online");
                 Assert.Equal(new[] { "OK", "True" }, world.Ask("APIFileExist", @"S:\Projekte\Online.txt", Response));
+            }
+        }
+
+        // 007's watchdog waits while any other process has 008's name (on Mono: also another user's, and 007 itself when
+        // 008 started it): 008's end ends the 007 it started by the APIShutdown request.
+        [Fact]
+        public void MainProgramsEndEndsTheApiItStarted()
+        {
+            using (var world = new MSGraphWorld(online: true))
+            {
+                var api = world.StartedByMainProgram();
+                Assert.NotEmpty(api);
+                world.StartUnderMainProgramsName();
+                // 008 has set up its API bridge once it has left the user's name for it.
+                string userFile = Path.Combine(world.Dir, "tmp", "ShPointApi", "APIUsername");
+                for (int i = 0; i < 600 && !File.Exists(userFile); i++) Thread.Sleep(100);
+                world.StartMainProgram("/q").WaitForExit(30000);
+                Assert.True(world.MainProgram.WaitForExit(30000));
+                Assert.All(api, pid => Assert.True(Ended(pid, 20000)));
             }
         }
     }

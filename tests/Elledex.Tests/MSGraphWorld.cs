@@ -65,19 +65,50 @@ namespace Elledex.Tests
             signIn.WaitForExit(30000);
             // The main program, 008, which 007's watchdog looks for by its process name: Mono names a process
             // after its runtime's file, so 008 runs on a copy of the runtime named Elledex.Application.
-            string runtime = Path.Combine(Dir, "Elledex.Application");
-            File.Copy(Process.GetCurrentProcess().MainModule.FileName, runtime);
+            File.Copy(Process.GetCurrentProcess().MainModule.FileName, Runtime);
             // Online, 008's start starts 007, which fetches the config folder; else 007 is started here, first
             // (it takes 008's local folder for its own once 008 has put its files there).
             if (!online) Api = StartApi();
             // Xvfb starts anew when its last window closes: a start that meets that moment ends at once, and goes again.
             for (int i = 0; i < 5 && (MainProgram == null || MainProgram.WaitForExit(3000)); i++)
-                MainProgram = Start(runtime, $"\"{Path.Combine(TestPaths.Bin, "Elledex.Application.exe")}\"", mono: false);
+                MainProgram = StartMainProgram("");
             for (int i = 0; i < 900 && !Directory.Exists(TransferFolder); i++) Thread.Sleep(100);
             Thread.Sleep(1000);
         }
 
         public Process StartApi() => Start("Elledex.API.MSGraph.exe", "");
+
+        string Runtime => Path.Combine(Dir, "Elledex.Application");
+
+        /// <summary>008 with the given switches (a second start hands them to the running one).</summary>
+        public Process StartMainProgram(string arguments) =>
+            Start(Runtime, $"\"{Path.Combine(TestPaths.Bin, "Elledex.Application.exe")}\" {arguments}", mono: false);
+
+        /// <summary>
+        /// Another program under the main program's process name, as another user's 008 would be (on Mono every process
+        /// has session id 0): the SharePoint stand-in on the runtime copy.
+        /// </summary>
+        public Process StartUnderMainProgramsName() =>
+            Start(Runtime, $"\"{Path.Combine(TestPaths.Bin, "SharePointStandIn.exe")}\" \"{Path.Combine(Dir, "other")}\" {FreePort()}", mono: false);
+
+        /// <summary>The ids of the processes that the main program started (read from /proc: their parent).</summary>
+        public List<int> StartedByMainProgram() => Directory.GetDirectories("/proc").Select(Path.GetFileName).Where(n => n.All(char.IsDigit))
+            .Where(n => Stat(int.Parse(n)) is string[] stat && stat[2] == MainProgram.Id.ToString()).Select(int.Parse).ToList();
+
+        /// <summary>Whether the process has ended (is gone or a zombie), within the time given.</summary>
+        public static bool Ended(int pid, int milliseconds)
+        {
+            for (int i = 0; i < milliseconds / 100 && Stat(pid) is string[] stat && stat[1] != "Z"; i++) Thread.Sleep(100);
+            return !(Stat(pid) is string[] last) || last[1] == "Z";
+        }
+
+        // The fields after the name in /proc/<pid>/stat: "", state, parent id, ...
+        static string[] Stat(int pid)
+        {
+            try { string stat = File.ReadAllText($"/proc/{pid}/stat"); return stat.Substring(stat.LastIndexOf(')') + 1).Split(' '); }
+            catch (IOException) { return null; }
+            catch (UnauthorizedAccessException) { return null; }
+        }
 
         public string ConfigFile => Path.Combine(Dir, "config", "Outlook Elledex Config.xml");
 
