@@ -853,21 +853,6 @@ namespace Elledex.Forms
             panel.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide;
         }
 
-        /// <summary>A captioned layout group whose items each hold one editor under its caption.</summary>
-        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items)
-        {
-            group.Text = text;
-            group.Name = group.Name.IfEmpty("LayoutControlGroup" + text);
-            foreach (var (item, control, name, caption) in items)
-            {
-                control.Name = name;
-                item.Name = item.Name.IfEmpty(name + "item");
-                item.Text = caption;
-                item.TextVisible = caption != "" && !(control is DevExpress.XtraEditors.CheckEdit);
-                group.AddItem(item);
-                ElledexItemFormLayoutControl.Controls.Add(control);
-                item.Control = control;
-            }
-        }
+        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items) => ElledexItemFormLayoutControl.AddFields(group, text, items);
     }
 }

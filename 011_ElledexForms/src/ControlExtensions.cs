@@ -10,6 +10,26 @@ namespace Elledex.Forms
     /// <summary>Helpers the screens call on controls: the ribbon style the user chose, a control tree as a list, a control's parent cast.</summary>
     public static class ControlExtensions
     {
+        /// <summary>
+        /// A captioned layout group whose items each hold one editor under its caption (the written layouts of the
+        /// contact and bulk-change forms); a name the designer gave the group or an item stays.
+        /// </summary>
+        internal static void AddFields(this DevExpress.XtraLayout.LayoutControl layout, DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, Control control, string name, string caption)[] items)
+        {
+            group.Text = text;
+            if (string.IsNullOrEmpty(group.Name)) group.Name = "LayoutControlGroup" + text;
+            foreach (var (item, control, name, caption) in items)
+            {
+                control.Name = name;
+                if (string.IsNullOrEmpty(item.Name)) item.Name = name + "item";
+                item.Text = caption;
+                item.TextVisible = caption != "" && !(control is DevExpress.XtraEditors.CheckEdit);
+                group.AddItem(item);
+                layout.Controls.Add(control);
+                item.Control = control;
+            }
+        }
+
         static string RibbonStylePath => Path.Combine(FormSettingsExtensions.GetFormSettingsFolderPath(false), "RibbonStyle.txt");
 
         /// <summary>Keeps the ribbon's style for the user, so every screen's ribbon opens in it (LoadRibbonStyle).</summary>

@@ -514,19 +514,6 @@ namespace Elledex.Forms
             }
         }
 
-        /// <summary>A captioned layout group whose items each hold one editor under its caption.</summary>
-        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items)
-        {
-            group.Text = text;
-            foreach (var (item, control, name, caption) in items)
-            {
-                control.Name = name;
-                item.Name = name + "item";
-                item.Text = caption;
-                group.AddItem(item);
-                LayoutControl1.Controls.Add(control);
-                item.Control = control;
-            }
-        }
+        private void AddFields(DevExpress.XtraLayout.LayoutControlGroup group, string text, params (DevExpress.XtraLayout.LayoutControlItem item, System.Windows.Forms.Control control, string name, string caption)[] items) => LayoutControl1.AddFields(group, text, items);
     }
 }
