@@ -320,14 +320,18 @@ namespace DevExpress.XtraBars
             editor.Enter += (s, e) => ShowingEditor?.Invoke(this, new ItemCancelEventArgs(this, link));
             // The caption stands left of the editor, as a ribbon shows it.
             Control shown = editor;
+            int captionWidth = 0;
             if (Caption.Length > 0)
             {
-                shown = new FlowLayoutPanel { AutoSize = true, WrapContents = false, Margin = Padding.Empty, Padding = Padding.Empty };
-                shown.Controls.Add(new Label { Text = Caption, AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(0, 0, 3, 0) });
+                var label = new Label { Text = Caption, AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(0, 0, 3, 0) };
+                captionWidth = TextRenderer.MeasureText(Caption, label.Font).Width + 6;
+                shown = new FlowLayoutPanel { WrapContents = false, Margin = Padding.Empty, Padding = Padding.Empty };
+                shown.Controls.Add(label);
                 editor.Margin = Padding.Empty;
                 shown.Controls.Add(editor);
             }
-            var host = new ToolStripControlHost(shown) { Tag = this, AutoSize = shown != editor, Width = EditWidth + 4, Height = 24 };
+            // Wide enough for the caption and the editor at its EditWidth.
+            var host = new ToolStripControlHost(shown) { Tag = this, AutoSize = false, Width = captionWidth + EditWidth + 4, Height = 24 };
             Attach(host);
             return host;
         }
