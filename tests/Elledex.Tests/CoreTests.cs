@@ -147,6 +147,7 @@ namespace Elledex.Tests
             // 009 starts a copy of the updater from the local working folder: it asks the server that the
             // settings beside the installed updater name.
             var copy = Path.Combine(Core.Common.LocalWorkingPath, "Elledex.Updater.exe");
+            Directory.CreateDirectory(Core.Common.LocalWorkingPath); // as 008's start leaves it
             File.Delete(copy + ".config");
             Core.Common.CheckForUpdates(true);
             var started = System.Diagnostics.Process.GetProcesses().Where(p => { try { return File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(copy); } catch (IOException) { return false; } }).ToList();
