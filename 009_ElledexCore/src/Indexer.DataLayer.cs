@@ -24,6 +24,8 @@ namespace Elledex.Core
                 _store = XpoDefault.GetConnectionProvider(connectionString, AutoCreateOption.DatabaseAndSchema);
 
             XpoDefault.DataLayer = new SimpleDataLayer(_store);
+            // The cache node in front of the store, which the index rebuilds reset (ResetDataCacheNode).
+            _cacheNode = new DataCacheNode();
         }
     }
 }

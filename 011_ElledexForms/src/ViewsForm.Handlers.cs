@@ -188,7 +188,15 @@ namespace Elledex.Forms
             }
         }
 
-        private void BarButtonItemRefeshContacts_ItemClick(object sender, ItemClickEventArgs e) => BarButtonItemRefreshAllContacts.PerformClick();
+        /// <summary>As "Vorgänge aktualisieren": the contact folders are read into the index again, then the list.</summary>
+        private void BarButtonItemRefeshContacts_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            Indexer.GetInstance().CreateNewIndexOf<XPOContact>(false);
+            BarButtonItemRefresh.PerformClick();
+        }
+
+        /// <summary>"Aktualisieren", as the index's refreshes click it: the list reads the index again.</summary>
+        private void BarButtonItemRefresh_ItemClick(object sender, ItemClickEventArgs e) => RefreshGrid();
 
         private void BarButtonItemRefreshAndMDBRefresh_ItemClick(object sender, ItemClickEventArgs e)
         {
@@ -212,7 +220,10 @@ namespace Elledex.Forms
 
         private void RefreshGrid()
         {
+            XpCollectionContacts.Reload();
+            XpInstantFeedbackSourceTask.Refresh();
             GridControlMain.RefreshDataSource();
+            ShowRowCount();
         }
 
         private void BarEditItemChangeDueDate_EditValueChanged(object sender, EventArgs e)

@@ -1055,6 +1055,7 @@ namespace Elledex.Forms
             RepositoryItemButtonEdit.Visible = false;
             Controls.Add(RepositoryItemButtonEdit);
             BarButtonItemPrint.ItemClick += BarButtonItemPrint_ItemClick;
+            BarButtonItemRefresh.ItemClick += BarButtonItemRefresh_ItemClick;
             BarButtonItemSendStatusMails.ItemClick += BarButtonItemSendStatusMails_ItemClick;
             BarButtonItemShowActivityAppointments.ItemClick += BarButtonItemShowActivityAppointments_ItemClick;
             BarCheckItemGridBandedRows.CheckedChanged += BarCheckItemGridBandedRows_CheckedChanged;

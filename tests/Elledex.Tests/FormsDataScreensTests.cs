@@ -283,6 +283,28 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactsViewRefreshListsAContactMadeInOutlookMeanwhile()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.IsShown ? "" : null);
+            // Made in Outlook while the view is open: the index doesn't hold it yet.
+            var made = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            made.CompanyName = "Beispiel AG";
+            made.LastName = "Beispiel";
+            made.Save();
+
+            UiThread.Run(() => UserInput.Click(form, "Kontakte aktualisieren"));
+            UiThread.NoDialog();
+            UiThread.Run(() =>
+            {
+                Assert.Equal(new[] { "Beispiel AG", "Muster GmbH" },
+                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName).OrderBy(c => c));
+                Assert.Equal("Elemente: 2", form.BarStaticItemCount.Caption);
+            });
+        }
+
+        [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
