@@ -61,6 +61,25 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void TaskMadeInOutlookOpensFromItsRowWithOutlooksStatus()
+        {
+            // Made in Outlook: Outlook's own status, no OIStatus; listed by the index run.
+            var made = (RDOTaskItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks).Items.Add("IPM.Task");
+            made.Subject = "Outlook-Aufgabe";
+            made.Status = rdoTaskStatus.olTaskInProgress;
+            made.Save();
+            using (var worker = new FolderIndexWorker(Core.Common.OIConfig.Outlook.Vorgang)) worker.DoWork();
+
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowActivitiesForm());
+            UiThread.Until(() => form.GridViewMain.RowCount == 0 ? null : "");
+            UiThread.Run(() => DoubleClickFirstRow(form.GridControlMain));
+            var activityForm = UiThread.Open<ActivityForm>();
+            Assert.Equal("In Bearbeitung", UiThread.Run(() => ((ActivityItem)activityForm.Tag).Status?.Name));
+            UiThread.Run(() => UserInput.Click(activityForm, "Speichern"));
+            UiThread.NoDialog();
+        }
+
+        [Fact]
         public void ActivityWithoutDatesIsSavedAndOpensWithItsStatus()
         {
             var activity = ActivityFormController.CreateActivityItem(Core.Common.OIConfig.Outlook.Vorgang);
