@@ -141,6 +141,13 @@ Public Class XPOContact
             Return OIContactID
         End Get
     End Property
+    ''' <summary>The contact itself, under the name the index's criteria on a distribution list's contacts read (Contact.ContactID).</summary>
+    <PersistentAlias("This"), ComponentModel.Browsable(False)>
+    Public ReadOnly Property Contact As XPOContact
+        Get
+            Return Me
+        End Get
+    End Property
     <NonPersistent, ComponentModel.Browsable(False)>
     Public ReadOnly Property EMailAddress1 As String
         Get

@@ -41,6 +41,9 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             var entryID = form.EntryID;
             UiThread.Run(() => form.Dispose());
+            // The index's activity holds the known contact, found by its id, in its Verteiler fields.
+            using (var uow = new UnitOfWork())
+                Assert.Equal("erika@muster.de", uow.Query<XPOActivity>().Single(a => a.EntryID == entryID).VerteilerEmailAddresses);
 
             // Opened again from the mail store, the activity shows both in its "Verteiler Extern" panel.
             FormConnector.GetInstance().ShowActivityForm(entryID, null);
