@@ -354,7 +354,8 @@ namespace Elledex.Forms
             if (cboSearchPathFilter.Properties.Items.Count == 0) InitSearchPathFilter();
         }
 
-        private void DockPanelPreview_Expanding(object sender, DockPanelCancelEventArgs e) => LoadPreviewFromActivityEntries(true);
+        /// <summary>The preview slid in shows the focused row's item (a contact's text, an activity's newest entry).</summary>
+        private void DockPanelPreview_Expanding(object sender, DockPanelCancelEventArgs e) => LoadFocusedItemPanels();
 
         /// <summary>The preview of the focused row: its mail, task or contact in the preview panel.</summary>
         private void ShowPreviewAsync()

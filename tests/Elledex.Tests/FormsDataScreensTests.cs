@@ -305,6 +305,20 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactsViewPreviewShowsTheFocusedContactFromTheStart()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.PreviewControl1.RichEditControl1.Text.Contains("Muster GmbH") ? "" : null);
+            // The collapsed panel slides in, as a click on its caption does, and still shows the focused contact.
+            UiThread.Run(() =>
+            {
+                form.DockPanelPreview.ShowSliding();
+                Assert.Contains("Muster GmbH", form.PreviewControl1.RichEditControl1.Text);
+            });
+        }
+
+        [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
