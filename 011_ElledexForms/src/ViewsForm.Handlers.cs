@@ -188,6 +188,19 @@ namespace Elledex.Forms
             }
         }
 
+        /// <summary>Resource planning, as the main window's button opens it.</summary>
+        private void BarButtonItemOpenRessourcePlaning_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            try
+            {
+                RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow();
+            }
+            catch (Exception ex)
+            {
+                ex.Show("");
+            }
+        }
+
         /// <summary>As "Vorgänge aktualisieren": the contact folders are read into the index again, then the list.</summary>
         private void BarButtonItemRefeshContacts_ItemClick(object sender, ItemClickEventArgs e)
         {

@@ -1056,6 +1056,7 @@ namespace Elledex.Forms
             Controls.Add(RepositoryItemButtonEdit);
             BarButtonItemPrint.ItemClick += BarButtonItemPrint_ItemClick;
             BarButtonItemRefresh.ItemClick += BarButtonItemRefresh_ItemClick;
+            BarButtonItemOpenRessourcePlaning.ItemClick += BarButtonItemOpenRessourcePlaning_ItemClick;
             BarButtonItemSendStatusMails.ItemClick += BarButtonItemSendStatusMails_ItemClick;
             BarButtonItemShowActivityAppointments.ItemClick += BarButtonItemShowActivityAppointments_ItemClick;
             BarCheckItemGridBandedRows.CheckedChanged += BarCheckItemGridBandedRows_CheckedChanged;

@@ -319,6 +319,21 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ResourcePlanningOpensFromTheContactsView()
+        {
+            // The user has the resource module, as the start finds it.
+            Core.Common.ModulResources = true;
+            try
+            {
+                var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+                UiThread.Run(() => UserInput.Click(form, "Ressourcen planen"));
+                UiThread.Open<RessourcenPlanungForm>();
+                UiThread.NoDialog();
+            }
+            finally { Core.Common.ModulResources = false; }
+        }
+
+        [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
