@@ -188,7 +188,28 @@ namespace Elledex.Forms
             }
         }
 
-        private void BarButtonItemRefeshContacts_ItemClick(object sender, ItemClickEventArgs e) => BarButtonItemRefreshAllContacts.PerformClick();
+        /// <summary>Resource planning, as the main window's button opens it.</summary>
+        private void BarButtonItemOpenRessourcePlaning_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            try
+            {
+                RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow();
+            }
+            catch (Exception ex)
+            {
+                ex.Show("");
+            }
+        }
+
+        /// <summary>As "Vorgänge aktualisieren": the contact folders are read into the index again, then the list.</summary>
+        private void BarButtonItemRefeshContacts_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            Indexer.GetInstance().CreateNewIndexOf<XPOContact>(false);
+            BarButtonItemRefresh.PerformClick();
+        }
+
+        /// <summary>"Aktualisieren", as the index's refreshes click it: the list reads the index again.</summary>
+        private void BarButtonItemRefresh_ItemClick(object sender, ItemClickEventArgs e) => RefreshGrid();
 
         private void BarButtonItemRefreshAndMDBRefresh_ItemClick(object sender, ItemClickEventArgs e)
         {
@@ -212,7 +233,10 @@ namespace Elledex.Forms
 
         private void RefreshGrid()
         {
+            XpCollectionContacts.Reload();
+            XpInstantFeedbackSourceTask.Refresh();
             GridControlMain.RefreshDataSource();
+            ShowRowCount();
         }
 
         private void BarEditItemChangeDueDate_EditValueChanged(object sender, EventArgs e)
@@ -343,7 +367,8 @@ namespace Elledex.Forms
             if (cboSearchPathFilter.Properties.Items.Count == 0) InitSearchPathFilter();
         }
 
-        private void DockPanelPreview_Expanding(object sender, DockPanelCancelEventArgs e) => LoadPreviewFromActivityEntries(true);
+        /// <summary>The preview slid in shows the focused row's item (a contact's text, an activity's newest entry).</summary>
+        private void DockPanelPreview_Expanding(object sender, DockPanelCancelEventArgs e) => LoadFocusedItemPanels();
 
         /// <summary>The preview of the focused row: its mail, task or contact in the preview panel.</summary>
         private void ShowPreviewAsync()

@@ -283,6 +283,57 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactsViewRefreshListsAContactMadeInOutlookMeanwhile()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.IsShown ? "" : null);
+            // Made in Outlook while the view is open: the index doesn't hold it yet.
+            var made = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            made.CompanyName = "Beispiel AG";
+            made.LastName = "Beispiel";
+            made.Save();
+
+            UiThread.Run(() => UserInput.Click(form, "Kontakte aktualisieren"));
+            UiThread.NoDialog();
+            UiThread.Run(() =>
+            {
+                Assert.Equal(new[] { "Beispiel AG", "Muster GmbH" },
+                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName).OrderBy(c => c));
+                Assert.Equal("Elemente: 2", form.BarStaticItemCount.Caption);
+            });
+        }
+
+        [Fact]
+        public void ContactsViewPreviewShowsTheFocusedContactFromTheStart()
+        {
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+            UiThread.Until(() => form.PreviewControl1.RichEditControl1.Text.Contains("Muster GmbH") ? "" : null);
+            // The collapsed panel slides in, as a click on its caption does, and still shows the focused contact.
+            UiThread.Run(() =>
+            {
+                form.DockPanelPreview.ShowSliding();
+                Assert.Contains("Muster GmbH", form.PreviewControl1.RichEditControl1.Text);
+            });
+        }
+
+        [Fact]
+        public void ResourcePlanningOpensFromTheContactsView()
+        {
+            // The user has the resource module, as the start finds it.
+            Core.Common.ModulResources = true;
+            try
+            {
+                var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+                UiThread.Run(() => UserInput.Click(form, "Ressourcen planen"));
+                UiThread.Open<RessourcenPlanungForm>();
+                UiThread.NoDialog();
+            }
+            finally { Core.Common.ModulResources = false; }
+        }
+
+        [Fact]
         public void SerialLetterFromTheContactsViewOpensTheMailMergeWithItsContacts()
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
