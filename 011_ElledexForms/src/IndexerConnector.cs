@@ -7,13 +7,15 @@ using DevExpress.Xpo;
 using DevExpress.XtraBars;
 using DevExpress.XtraGrid.Views.Grid;
 using Elledex.Core;
+using Elledex.Core.Items;
 
 namespace Elledex.Forms
 {
     /// <summary>
     /// Connects a window to the indexer: its refresh button starts a full index run, the message and
     /// progress items show the folder and item being indexed, and the lists and dashboard it names are
-    /// reloaded when the indexer has refreshed items or completed.
+    /// reloaded when the indexer has refreshed items or completed (the dashboard's contact or activity items, unless the
+    /// user configuration's DisableDashboardAutoRefresh is set).
     /// </summary>
     public class IndexerConnector : Component
     {
@@ -55,18 +57,29 @@ namespace Elledex.Forms
             {
                 if (ProgressControl != null && folderItemsCount > 0) ProgressControl.EditValue = Math.Min(100, item * 100 / folderItemsCount);
             })));
-            subscriptions.Add(Indexer.GetRefreshedContacts().Subscribe(oid => OnUI(ReloadContacts)));
+            subscriptions.Add(Indexer.GetRefreshedContacts().Subscribe(oid => OnUI(() =>
+            {
+                ReloadContacts();
+                if (IsDashboardAutoRefresh) DashboardViewer.ReloadDataForDataDashboardItemsWithDashboardXpoDataSource<XPOContact>();
+            })));
             if (!IsReloadContactOnly)
             {
-                subscriptions.Add(Indexer.GetRefreshedActivityies().Subscribe(oid => OnUI(ReloadActivities)));
+                subscriptions.Add(Indexer.GetRefreshedActivityies().Subscribe(oid => OnUI(() =>
+                {
+                    ReloadActivities();
+                    if (IsDashboardAutoRefresh) DashboardViewer.ReloadDataForDataDashboardItemsWithDashboardXpoDataSource<XPOActivity>();
+                })));
             }
             subscriptions.Add(Indexer.GetIndexerIsCompleted().Where(completed => completed).Subscribe(completed => OnUI(() =>
             {
                 ReloadContacts();
                 if (!IsReloadContactOnly) ReloadActivities();
-                DashboardViewer?.ReloadData();
+                if (IsDashboardAutoRefresh) DashboardViewer.ReloadDataForDataDashboardItemsWithDashboardXpoDataSource();
             })));
         }
+
+        /// <summary>The dashboard follows the index unless the user configuration turns that off (DisableDashboardAutoRefresh).</summary>
+        private bool IsDashboardAutoRefresh => DashboardViewer != null && Common.OIConfigUser?.DisableDashboardAutoRefresh != true;
 
         private void ReloadContacts()
         {

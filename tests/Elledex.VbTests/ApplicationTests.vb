@@ -112,9 +112,9 @@ Public Class ApplicationTests
 
     ' Job: a dashboard the administrator puts into the public Views folder (beside the configuration) reaches the
     ' user's local Views at the start, and the main window's viewer shows it with the number of contacts its data
-    ' source reads from the index.
+    ' source reads from the index, and again when the index takes contacts back.
     <Fact>
-    Public Sub PublicDashboard_ReachesTheUser_AndShowsTheIndexedContacts()
+    Public Sub PublicDashboard_ReachesTheUser_AndShowsTheIndexedContacts_AlsoAfterTheIndexRun()
         WithConfigPath(Sub()
                            Dim configPath = NewWizardConfig()
                            Dim views = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(configPath), "Views")).FullName
@@ -131,11 +131,28 @@ Public Class ApplicationTests
                                    Next
                                    unitOfWork.CommitChanges()
                                End Using
-                               Using viewer As New Global.Elledex.Forms.DashboardViewerControl()
+                               Using viewer As New Global.Elledex.Forms.DashboardViewerControl(),
+                                     connector As New Global.Elledex.Forms.IndexerConnector With {.DashboardViewer = viewer}
                                    Global.Elledex.Application.DashboardViewerExtensions.LoadDashboardEx(viewer, "Dashboard - Vertrieb.xml")
                                    Assert.Equal({"Vertrieb", "Kunden (2)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                                   ' As the main window joins them: a contact the index takes back (as the start's check of
+                                   ' deleted items does) shows, unless the user configuration turns the dashboard's refresh off.
+                                   connector.Initialize()
+                                   Dim indexAgain = Sub(name As String)
+                                                        Using unitOfWork As New DevExpress.Xpo.UnitOfWork()
+                                                            Dim contact As New Core.Items.XPOContact(unitOfWork) With {.CompanyName = name}
+                                                            unitOfWork.CommitChanges()
+                                                            Indexer.AddRefreshedContact(contact.Oid)
+                                                        End Using
+                                                    End Sub
+                                   indexAgain("Eck KG")
+                                   Assert.Equal({"Vertrieb", "Kunden (3)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                                   Core.Common.OIConfigUser.DisableDashboardAutoRefresh = True
+                                   indexAgain("Falk OHG")
+                                   Assert.Equal({"Vertrieb", "Kunden (3)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
                                End Using
                            Finally
+                               Core.Common.OIConfigUser.DisableDashboardAutoRefresh = False
                                DevExpress.Xpo.XpoDefault.DataLayer = Nothing
                            End Try
                        End Sub)
