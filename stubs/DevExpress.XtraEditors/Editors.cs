@@ -76,6 +76,7 @@ namespace DevExpress.XtraEditors
             set
             {
                 if (value is DBNull) value = null; // a bound null value arrives as DBNull: the editor holds null
+                if (!Updating) OldEditValue = value; // a value set by code (or a binding) is no change of the user's
                 if (Equals(editValue, value)) return;
                 var e = new ChangingEventArgs(editValue, value);
                 OnEditValueChanging(e);
@@ -86,7 +87,14 @@ namespace DevExpress.XtraEditors
             }
         }
 
+        /// <summary>The value before the user's change, until that change is validated (Validated sees it once).</summary>
         public object OldEditValue { get; private set; }
+
+        protected override void OnValidated(EventArgs e)
+        {
+            base.OnValidated(e);
+            OldEditValue = editValue;
+        }
         public bool IsModified { get; set; }
         public bool ReadOnly { get => Properties.ReadOnly; set => Properties.ReadOnly = value; }
         public BorderStyles BorderStyle { get; set; }

@@ -94,23 +94,23 @@ namespace Elledex.Tests
             Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
         }
 
-        /// <summary>An appointment in the configured calendar.</summary>
-        private RDOAppointmentItem CalendarAppointment()
+        /// <summary>An appointment in the configured calendar (today, or that many days later).</summary>
+        private RDOAppointmentItem CalendarAppointment(int days = 0)
         {
             var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
             Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = 1 };
             var appointment = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
             appointment.Subject = "Montage Muster GmbH";
-            appointment.Start = DateTime.Today.AddHours(9);
-            appointment.End = DateTime.Today.AddHours(11);
+            appointment.Start = DateTime.Today.AddDays(days).AddHours(9);
+            appointment.End = DateTime.Today.AddDays(days).AddHours(11);
             appointment.Save();
             return appointment;
         }
 
         /// <summary>An appointment in the configured calendar, loaded as 008 loads them at its start (with the time module).</summary>
-        private RDOAppointmentItem LoadedAppointment()
+        private RDOAppointmentItem LoadedAppointment(int days = 0)
         {
-            var appointment = CalendarAppointment();
+            var appointment = CalendarAppointment(days);
             var filled = new ManualResetEventSlim();
             EventHandler onFilled = (s, e) => filled.Set();
             Core.Common.AppointmentsTableComplete += onFilled;
@@ -148,6 +148,57 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             var saved = (RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(appointment.EntryID);
             Assert.Equal("Gerüst aufgebaut", ((IRDOUserProperties)saved.UserProperties).Find("TerminText")?.Value);
+        }
+
+        [Fact]
+        public void ResourcePlanningsTimePaneSavesOneAppointmentAfterTheOther()
+        {
+            // Two coming appointments, as the planning lists them.
+            var first = LoadedAppointment(1);
+            var next = LoadedAppointment(2);
+            var started = DateTime.Now;
+            Core.Common.MDB.Users.Add(new MasterData.User { Name = Core.Common.Benutzer, EMail = "planer@example.invalid" });
+            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
+            var form = UiThread.Open<RessourcenPlanungForm>();
+            var list = UiThread.Run(() => form.SchedulerControl1.Controls.OfType<ListView>().Single());
+            var preview = form.PreviewControl1;
+            var save = Private<DevExpress.XtraEditors.SimpleButton>(preview, "_SimpleButtonSaveAppointment");
+            // The user clicks the appointment in the list, types into the description and presses "Speichern".
+            void RecordTime(RDOAppointmentItem appointment, string text, string type = null)
+            {
+                UiThread.Until(() => list.Items.Cast<ListViewItem>().FirstOrDefault(i => ((DevExpress.XtraScheduler.Appointment)i.Tag).CustomFields["EntryID"] as string == appointment.EntryID));
+                UiThread.Run(() =>
+                {
+                    list.Focus();
+                    list.SelectedItems.Clear();
+                    list.Items.Cast<ListViewItem>().First(i => ((DevExpress.XtraScheduler.Appointment)i.Tag).CustomFields["EntryID"] as string == appointment.EntryID).Selected = true;
+                    Assert.True(list.Focused);
+                });
+                UiThread.Until(() => preview.TimerControl1.TimerInfos?.EntryID == appointment.EntryID && preview.TimerControl1.Enabled ? "" : null);
+                UiThread.Run(() =>
+                {
+                    if (type != null)
+                    {
+                        preview.TimerControl1.ComboBoxEditTyp.Focus();
+                        ((ComboBox)preview.TimerControl1.ComboBoxEditTyp.Controls[0]).SelectedItem = type;
+                    }
+                    preview.TimerControl1.TerminTextMemoEdit.Focus();
+                    preview.TimerControl1.TerminTextMemoEdit.MaskBox.Text = text;
+                    save.Focus();
+                    save.PerformClick();
+                });
+            }
+            RecordTime(first, "Gerüst aufgebaut");
+            RecordTime(next, "Gerüst abgebaut", "TerminAbrechnung");
+            UiThread.Run(() => form.Close());
+            UiThread.NoDialog();
+
+            Assert.Equal("Gerüst aufgebaut", ((IRDOUserProperties)((RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(first.EntryID)).UserProperties).Find("TerminText")?.Value);
+            var saved = (IRDOUserProperties)((RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(next.EntryID)).UserProperties;
+            Assert.Equal(new object[] { "Gerüst abgebaut", "TerminAbrechnung" }, new[] { saved.Find("TerminText")?.Value, saved.Find("TerminType")?.Value });
+            // Nothing went wrong on the way (the program logs what it does not show).
+            Assert.DoesNotContain(Directory.GetFiles(Core.Common.GetLocalPath("log"), "*.txt", SearchOption.AllDirectories),
+                f => File.GetLastWriteTime(f) >= started && File.ReadAllText(f).Contains("TimerControl"));
         }
 
         [Fact]
