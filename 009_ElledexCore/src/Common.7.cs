@@ -31,7 +31,8 @@ public static partial class Common
             if (TblAppointments.Rows.Count < 10)
                 TblAppointmentsLastRefresh = null; // if the table has fewer than 10 appointments, we need to reload it
             // The refresh runs on a thread-pool task, so this method returns before the table is
-            // filled.
+            // filled; the fill counts as running from here, so a call meanwhile starts no second one.
+            flagAppointmentsTableIsFilling = true;
             Task.Run(() => RefreshTblAppointments(minDate));
         }
         catch (Exception ex)
