@@ -30,15 +30,17 @@ namespace DevExpress.XtraBars.Ribbon
         public bool AllowMdiBar { get; set; }
     }
 
-    /// <summary>The ribbon: pages as tabs, each showing its groups' items on a tool strip.</summary>
+    /// <summary>The ribbon: pages as tabs (headers as ShowPageHeadersMode says), each showing its groups' items on a tool strip.</summary>
     public class RibbonControl : Control, ISupportInitialize
     {
         readonly TabControl tabs = new TabControl { Dock = DockStyle.Fill };
         readonly ToolStrip quickAccess = new ToolStrip { Dock = DockStyle.Top, GripStyle = ToolStripGripStyle.Hidden };
         bool built, selecting;
+        readonly Size headerSize;
 
         public RibbonControl()
         {
+            headerSize = tabs.ItemSize;
             Toolbar.Ribbon = this;
             Dock = DockStyle.Top;
             Height = 120;
@@ -155,6 +157,9 @@ namespace DevExpress.XtraBars.Ribbon
                     foreach (var group in page.Groups.Where(g => g.Visible))
                     {
                         if (strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());
+                        // A ribbon draws a group's caption below its items: it labels a lone editor without a caption of its own.
+                        if (group.ItemLinks.Count == 1 && group.ItemLinks[0].Item is BarEditItem edit && edit.Caption == "" && group.Text.Trim() != "")
+                            strip.Items.Add(new ToolStripLabel(group.Text + ":"));
                         group.ItemLinks.Fill(strip.Items, false);
                     }
                     // Items that do not fit in one row wrap into the rows below, as a ribbon's groups stack their small items.
@@ -167,6 +172,13 @@ namespace DevExpress.XtraBars.Ribbon
                     tabs.TabPages.Add(tab);
                 }
                 if (selected != null) SelectedPage = selected;
+                // Page headers show unless hidden, or a lone page's with ShowOnMultiplePages.
+                var headers = ShowPageHeadersMode != ShowPageHeadersMode.Hide && (ShowPageHeadersMode != ShowPageHeadersMode.ShowOnMultiplePages || tabs.TabCount > 1);
+                if (headers == (tabs.SizeMode == TabSizeMode.Fixed))
+                {
+                    tabs.SizeMode = headers ? TabSizeMode.Normal : TabSizeMode.Fixed;
+                    tabs.ItemSize = headers ? headerSize : new Size(0, 1);
+                }
                 // The ribbon grows to show every row of its fullest page.
                 if (flowHeight > 0) Height = Math.Max(Height, flowHeight + tabs.ItemSize.Height + 10 + (quickAccess.Visible ? quickAccess.Height : 0));
             }

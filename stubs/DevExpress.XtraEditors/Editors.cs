@@ -214,7 +214,8 @@ namespace DevExpress.XtraEditors
         void ShowButtons()
         {
             buttonPanel.Controls.Clear();
-            foreach (var b in Properties.Buttons.Where(b => b.Visible))
+            // A combo box has its own drop-down button: a combo editor's Combo button is that one.
+            foreach (var b in Properties.Buttons.Where(b => b.Visible && !(b.Kind == ButtonPredefines.Combo && Inner is ComboBox)))
             {
                 var button = new Button { Text = b.Caption == "" ? ButtonText(b.Kind) : b.Caption, Width = 22, Height = 18, Margin = Padding.Empty, Tag = b, Enabled = b.Enabled, FlatStyle = FlatStyle.System };
                 button.Click += (s, e) => PerformClick(b);

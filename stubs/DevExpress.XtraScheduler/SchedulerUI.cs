@@ -1,6 +1,7 @@
 // Stand-in for DevExpress.XtraScheduler.UI (the scheduler's ribbon items, pages and editors): each command
-// item is a bar button that, when clicked, does its command on the controller's scheduler (switch view,
-// go to today, move back and forth, delete the selected appointments); pages and groups are ribbon ones.
+// item is a bar button, captioned in German after its command, that, when clicked, does its command on the
+// controller's scheduler (switch view, go to today, move back and forth, delete the selected appointments);
+// pages and groups are ribbon ones.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -31,57 +32,59 @@ namespace DevExpress.XtraScheduler.UI
         public SchedulerControl Control { get; set; }
         public LinkPersistInfoCollection LinksPersistInfo { get; } = new LinkPersistInfoCollection();
         public SchedulerCommandBarItem() { ItemClick += (s, e) => { if (Control != null) Execute(Control); }; }
+        /// <summary>The command's own caption, which a designer's Caption replaces.</summary>
+        protected SchedulerCommandBarItem(string caption) : this() { Caption = caption; }
         protected virtual void Execute(SchedulerControl scheduler) { }
     }
 
     public class SchedulerViewSwitchItem : SchedulerCommandBarItem
     {
         readonly SchedulerViewType view;
-        protected SchedulerViewSwitchItem(SchedulerViewType view) { this.view = view; ButtonStyle = BarButtonStyle.Check; }
+        protected SchedulerViewSwitchItem(SchedulerViewType view, string caption) : base(caption) { this.view = view; ButtonStyle = BarButtonStyle.Check; }
         protected override void Execute(SchedulerControl s) => s.ActiveViewType = view;
     }
 
-    public class SwitchToDayViewItem : SchedulerViewSwitchItem { public SwitchToDayViewItem() : base(SchedulerViewType.Day) { } }
-    public class SwitchToWorkWeekViewItem : SchedulerViewSwitchItem { public SwitchToWorkWeekViewItem() : base(SchedulerViewType.WorkWeek) { } }
-    public class SwitchToWeekViewItem : SchedulerViewSwitchItem { public SwitchToWeekViewItem() : base(SchedulerViewType.Week) { } }
-    public class SwitchToFullWeekViewItem : SchedulerViewSwitchItem { public SwitchToFullWeekViewItem() : base(SchedulerViewType.FullWeek) { } }
-    public class SwitchToMonthViewItem : SchedulerViewSwitchItem { public SwitchToMonthViewItem() : base(SchedulerViewType.Month) { } }
-    public class SwitchToTimelineViewItem : SchedulerViewSwitchItem { public SwitchToTimelineViewItem() : base(SchedulerViewType.Timeline) { } }
-    public class SwitchToGanttViewItem : SchedulerViewSwitchItem { public SwitchToGanttViewItem() : base(SchedulerViewType.Gantt) { } }
-    public class SwitchToAgendaViewItem : SchedulerViewSwitchItem { public SwitchToAgendaViewItem() : base(SchedulerViewType.Agenda) { } }
+    public class SwitchToDayViewItem : SchedulerViewSwitchItem { public SwitchToDayViewItem() : base(SchedulerViewType.Day, "Tag") { } }
+    public class SwitchToWorkWeekViewItem : SchedulerViewSwitchItem { public SwitchToWorkWeekViewItem() : base(SchedulerViewType.WorkWeek, "Arbeitswoche") { } }
+    public class SwitchToWeekViewItem : SchedulerViewSwitchItem { public SwitchToWeekViewItem() : base(SchedulerViewType.Week, "Woche") { } }
+    public class SwitchToFullWeekViewItem : SchedulerViewSwitchItem { public SwitchToFullWeekViewItem() : base(SchedulerViewType.FullWeek, "Ganze Woche") { } }
+    public class SwitchToMonthViewItem : SchedulerViewSwitchItem { public SwitchToMonthViewItem() : base(SchedulerViewType.Month, "Monat") { } }
+    public class SwitchToTimelineViewItem : SchedulerViewSwitchItem { public SwitchToTimelineViewItem() : base(SchedulerViewType.Timeline, "Zeitachse") { } }
+    public class SwitchToGanttViewItem : SchedulerViewSwitchItem { public SwitchToGanttViewItem() : base(SchedulerViewType.Gantt, "Gantt") { } }
+    public class SwitchToAgendaViewItem : SchedulerViewSwitchItem { public SwitchToAgendaViewItem() : base(SchedulerViewType.Agenda, "Agenda") { } }
 
-    public class GotoTodayItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.Start = DateTime.Today; }
-    public class NavigateViewBackwardItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.Start = s.Start.AddDays(-7); }
-    public class NavigateViewForwardItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.Start = s.Start.AddDays(7); }
-    public class DeleteAppointmentsItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) { foreach (var a in s.SelectedAppointments.ToList()) a.Delete(); } }
-    public class NewAppointmentItem : SchedulerCommandBarItem { }
-    public class NewRecurringAppointmentItem : SchedulerCommandBarItem { }
-    public class ViewZoomInItem : SchedulerCommandBarItem { }
-    public class ViewZoomOutItem : SchedulerCommandBarItem { }
-    public class GroupByNoneItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.None; }
-    public class GroupByResourceItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.Resource; }
-    public class SwitchTimeScalesItem : SchedulerCommandBarItem { }
-    public class ChangeScaleWidthItem : BarEditItem { public bool UseCommandCaption { get; set; } }
-    public class SwitchTimeScalesCaptionItem : SchedulerCommandBarItem { }
-    public class SwitchCompressWeekendItem : SchedulerCommandBarItem { }
-    public class SwitchShowWorkTimeOnlyItem : SchedulerCommandBarItem { protected override void Execute(SchedulerControl s) => s.ActiveView.ShowWorkTimeOnly = !s.ActiveView.ShowWorkTimeOnly; }
-    public class SwitchCellsAutoHeightItem : SchedulerCommandBarItem { }
-    public class ChangeSnapToCellsUIItem : SchedulerCommandBarItem { }
-    public class EditAppointmentQueryItem : SchedulerCommandBarItem { }
-    public class EditOccurrenceUICommandItem : SchedulerCommandBarItem { }
-    public class EditSeriesUICommandItem : SchedulerCommandBarItem { }
-    public class DeleteOccurrenceItem : SchedulerCommandBarItem { }
-    public class DeleteSeriesItem : SchedulerCommandBarItem { }
-    public class SplitAppointmentItem : SchedulerCommandBarItem { }
-    public class ChangeAppointmentStatusItem : SchedulerCommandBarItem { }
-    public class ChangeAppointmentLabelItem : SchedulerCommandBarItem { }
-    public class ToggleRecurrenceItem : SchedulerCommandBarItem { }
-    public class ChangeAppointmentReminderItem : BarEditItem { }
-    public class OpenScheduleItem : SchedulerCommandBarItem { }
-    public class SaveScheduleItem : SchedulerCommandBarItem { }
-    public class PrintPreviewItem : SchedulerCommandBarItem { }
-    public class PrintItem : SchedulerCommandBarItem { }
-    public class PrintPageSetupItem : SchedulerCommandBarItem { }
+    public class GotoTodayItem : SchedulerCommandBarItem { public GotoTodayItem() : base("Heute") { } protected override void Execute(SchedulerControl s) => s.Start = DateTime.Today; }
+    public class NavigateViewBackwardItem : SchedulerCommandBarItem { public NavigateViewBackwardItem() : base("Zurück") { } protected override void Execute(SchedulerControl s) => s.Start = s.Start.AddDays(-7); }
+    public class NavigateViewForwardItem : SchedulerCommandBarItem { public NavigateViewForwardItem() : base("Vor") { } protected override void Execute(SchedulerControl s) => s.Start = s.Start.AddDays(7); }
+    public class DeleteAppointmentsItem : SchedulerCommandBarItem { public DeleteAppointmentsItem() : base("Löschen") { } protected override void Execute(SchedulerControl s) { foreach (var a in s.SelectedAppointments.ToList()) a.Delete(); } }
+    public class NewAppointmentItem : SchedulerCommandBarItem { public NewAppointmentItem() : base("Neuer Termin") { } }
+    public class NewRecurringAppointmentItem : SchedulerCommandBarItem { public NewRecurringAppointmentItem() : base("Neue Terminserie") { } }
+    public class ViewZoomInItem : SchedulerCommandBarItem { public ViewZoomInItem() : base("Vergrößern") { } }
+    public class ViewZoomOutItem : SchedulerCommandBarItem { public ViewZoomOutItem() : base("Verkleinern") { } }
+    public class GroupByNoneItem : SchedulerCommandBarItem { public GroupByNoneItem() : base("Keine Gruppierung") { } protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.None; }
+    public class GroupByResourceItem : SchedulerCommandBarItem { public GroupByResourceItem() : base("Nach Ressource") { } protected override void Execute(SchedulerControl s) => s.GroupType = SchedulerGroupType.Resource; }
+    public class SwitchTimeScalesItem : SchedulerCommandBarItem { public SwitchTimeScalesItem() : base("Zeitskalen") { } }
+    public class ChangeScaleWidthItem : BarEditItem { bool useCommandCaption; public bool UseCommandCaption { get => useCommandCaption; set { useCommandCaption = value; if (value) Caption = "Skalenbreite"; } } }
+    public class SwitchTimeScalesCaptionItem : SchedulerCommandBarItem { public SwitchTimeScalesCaptionItem() : base("Zeitskalen beschriften") { } }
+    public class SwitchCompressWeekendItem : SchedulerCommandBarItem { public SwitchCompressWeekendItem() : base("Wochenende zusammenfassen") { } }
+    public class SwitchShowWorkTimeOnlyItem : SchedulerCommandBarItem { public SwitchShowWorkTimeOnlyItem() : base("Nur Arbeitszeit") { } protected override void Execute(SchedulerControl s) => s.ActiveView.ShowWorkTimeOnly = !s.ActiveView.ShowWorkTimeOnly; }
+    public class SwitchCellsAutoHeightItem : SchedulerCommandBarItem { public SwitchCellsAutoHeightItem() : base("Zellenhöhe anpassen") { } }
+    public class ChangeSnapToCellsUIItem : SchedulerCommandBarItem { public ChangeSnapToCellsUIItem() : base("An Zellen ausrichten") { } }
+    public class EditAppointmentQueryItem : SchedulerCommandBarItem { public EditAppointmentQueryItem() : base("Bearbeiten") { } }
+    public class EditOccurrenceUICommandItem : SchedulerCommandBarItem { public EditOccurrenceUICommandItem() : base("Termin bearbeiten") { } }
+    public class EditSeriesUICommandItem : SchedulerCommandBarItem { public EditSeriesUICommandItem() : base("Serie bearbeiten") { } }
+    public class DeleteOccurrenceItem : SchedulerCommandBarItem { public DeleteOccurrenceItem() : base("Termin löschen") { } }
+    public class DeleteSeriesItem : SchedulerCommandBarItem { public DeleteSeriesItem() : base("Serie löschen") { } }
+    public class SplitAppointmentItem : SchedulerCommandBarItem { public SplitAppointmentItem() : base("Teilen") { } }
+    public class ChangeAppointmentStatusItem : SchedulerCommandBarItem { public ChangeAppointmentStatusItem() : base("Anzeigen als") { } }
+    public class ChangeAppointmentLabelItem : SchedulerCommandBarItem { public ChangeAppointmentLabelItem() : base("Kennzeichnung") { } }
+    public class ToggleRecurrenceItem : SchedulerCommandBarItem { public ToggleRecurrenceItem() : base("Serie") { } }
+    public class ChangeAppointmentReminderItem : BarEditItem { public ChangeAppointmentReminderItem() { Caption = "Erinnerung"; } }
+    public class OpenScheduleItem : SchedulerCommandBarItem { public OpenScheduleItem() : base("Öffnen") { } }
+    public class SaveScheduleItem : SchedulerCommandBarItem { public SaveScheduleItem() : base("Speichern") { } }
+    public class PrintPreviewItem : SchedulerCommandBarItem { public PrintPreviewItem() : base("Seitenansicht") { } }
+    public class PrintItem : SchedulerCommandBarItem { public PrintItem() : base("Drucken") { } }
+    public class PrintPageSetupItem : SchedulerCommandBarItem { public PrintPageSetupItem() : base("Seite einrichten") { } }
 
     public class HomeRibbonPage : RibbonPage { }
     public class CalendarToolsRibbonPageCategory : RibbonPageCategory { public SchedulerControl Control { get; set; } }

@@ -22,6 +22,8 @@ namespace Elledex.Tests
             UiThread.Post(() => ActivityFormController.ShowFormAndCreateInfoDokument(activity.EntryID, activity.ActivityItem.StoreID));
             var dialog = UiThread.Open<MultiDocForm>();
             var node = UiThread.Until(() => dialog.TreeListInfoDocs.GetNodeList().FirstOrDefault(n => n.GetValue("Path") as string == sheet));
+            // Its one ribbon page shows no header; the author's box is captioned by its group.
+            Assert.Equal(new[] { "Dokument erstellen", "Nach oben", "Nach unten", "Entfernen", "Auswahl Benutzer:" }, UiThread.Run(() => UserInput.RibbonTexts(dialog)));
             UiThread.Run(() =>
             {
                 Assert.False(dialog.BarButtonItemCreateDokument.Enabled);

@@ -391,6 +391,10 @@ namespace Elledex.Tests
             var list = Private<DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl>(form, "_ResourcesCheckedListBoxControl1");
             UiThread.Run(() => Assert.Equal(new[] { Core.Common.Benutzer + ":True", "_Unbekannt:False" },
                 Enumerable.Range(0, list.Items.Count).Select(i => list.Items[i] + ":" + list.GetItemChecked(i))));
+            // Its ribbon's items each say what they do.
+            var ribbon = UiThread.Run(() => UserInput.RibbonTexts(form));
+            Assert.DoesNotContain("", ribbon);
+            Assert.Contains("Heute", ribbon);
             UiThread.NoDialog();
         }
 

@@ -24,6 +24,29 @@ namespace Elledex.Tests
         private static System.Collections.Generic.IEnumerable<ToolStripItem> Items(Form form) =>
             Controls(form).OfType<ToolStrip>().Where(s => s.Visible || s.Parent is TabPage).SelectMany(s => Expand(s.Items.Cast<ToolStripItem>()));
 
+        /// <summary>
+        /// What the user reads on the form's ribbon: the page headers it shows, then each item of the shown page, an edit box
+        /// by the caption beside it and its buttons ("" for a blank item or an unlabelled box).
+        /// </summary>
+        public static System.Collections.Generic.List<string> RibbonTexts(Form form)
+        {
+            var tabs = Controls(form).OfType<TabControl>().First(t => t.TabPages.Cast<TabPage>().Any(p => p.Controls.OfType<ToolStrip>().Any()));
+            var texts = tabs.ItemSize.Height > 1 ? tabs.TabPages.Cast<TabPage>().Select(p => p.Text).ToList() : new System.Collections.Generic.List<string>();
+            ToolStripItem before = null;
+            foreach (var item in tabs.SelectedTab.Controls.OfType<ToolStrip>().Single().Items.Cast<ToolStripItem>().Where(i => i.Available && !(i is ToolStripSeparator)))
+            {
+                if (item is ToolStripControlHost host)
+                {
+                    // Its caption stands in the box's host, or just before it.
+                    if (!(before is ToolStripLabel)) texts.Add(string.Concat(host.Control.Controls.OfType<Label>().Select(l => l.Text)));
+                    texts.AddRange(Controls(host.Control).OfType<Button>().Select(b => b.Text));
+                }
+                else texts.Add(item.Text);
+                before = item;
+            }
+            return texts;
+        }
+
         private static System.Collections.Generic.IEnumerable<ToolStripItem> Expand(System.Collections.Generic.IEnumerable<ToolStripItem> items)
         {
             foreach (var item in items)
