@@ -175,6 +175,9 @@ namespace Elledex.Forms
                     default:
                         {
                             loc_OnShowLayoutSubjectBtnsCols();
+                            // The shared grid holds the columns of every table: this page shows those of its own rows' fields.
+                            var loc_Fields = System.Windows.Forms.ListBindingHelper.GetListItemProperties(this.MasterDataBindingSource.List);
+                            this.GridViewMain.Columns.ForEach(p_x => p_x.Visible = p_x.FieldName.Split('.').Aggregate(loc_Fields, (p_props, p_name) => p_props?.Find(p_name, false)?.GetChildProperties()) != null);
                             this.MasterDataGridControl.MainView.Name = p_sender.ToString();
                             break;
                         }

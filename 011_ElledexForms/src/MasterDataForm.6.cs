@@ -139,6 +139,8 @@ namespace Elledex.Forms
                     // Set after the layout has loaded, so handlers that check this flag ignore the
                     // events raised during setup.
                     isInitialized = true;
+                    // The first table of the ribbon shows at once: the users, or the subjects where the user may not edit them.
+                    (RibbonPageGroupUsers.Visible ? btnUser : btnSubject).PerformClick();
                     // The alpha values 30 and 20 make the blue row highlights translucent, so the
                     // cell content stays readable, and the focused row stands out a little more
                     // than other selected rows.

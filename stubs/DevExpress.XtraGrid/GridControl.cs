@@ -101,7 +101,9 @@ namespace DevExpress.XtraGrid.Columns
         public string FieldName { get; set; } = "";
         string caption;
         public string Caption { get => caption ?? FieldName; set => caption = value; }
-        public bool Visible { get; set; } = true;
+        bool visible = true;
+        /// <summary>A column shown or hidden shows so at once in its grid.</summary>
+        public bool Visible { get => visible; set { if (visible == value) return; visible = value; View?.GridControl?.Refresh(); } }
         public int VisibleIndex { get; set; }
         public int Width { get; set; } = 75;
         public OptionsColumn OptionsColumn { get; } = new OptionsColumn();

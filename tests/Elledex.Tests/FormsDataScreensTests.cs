@@ -313,17 +313,22 @@ namespace Elledex.Tests
             File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
 
-            // Tätigkeiten: a new row, its name typed into the cell, saved.
+            // The first table shows on opening with its own columns: the users, the user's short sign typed in. Tätigkeiten: a
+            // new row, its name and cost typed into its cells, saved.
             UiThread.Run(() =>
             {
+                UserInput.TypeCell(form.MasterDataGridControl, "Kurzzeichen", "EM");
                 UserInput.Click(form, "Tätigkeiten");
                 UserInput.Click(form, "Neu hinzufügen");
                 UserInput.TypeCell(form.MasterDataGridControl, "Name", "Montage");
+                UserInput.TypeCell(form.MasterDataGridControl, "Kostensatz", "45");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
 
-            Assert.Contains("Montage", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            var saved = MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath);
+            Assert.Equal(45m, saved.Workings.Single(w => w.Name == "Montage").Cost);
+            Assert.Equal("EM", saved.Users.Single().ShortSign);
             // The trial the start checked stays in force (the contact form's status bar shows this text).
             Assert.Contains("für 5 User gültig bis", Core.Common.LicInfo.Text);
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
