@@ -146,6 +146,30 @@ namespace Elledex.Forms
             }
         }
 
+        /// <summary>
+        /// Merges the letter with the listed contacts into one document, saved where the user says: the merge
+        /// that "Serienmail senden" sends as mails.
+        /// </summary>
+        private async void BarButtonItemStartMailMergeDocument_ItemClick(object sender, ItemClickEventArgs e)
+        {
+            using var dialog = new SaveFileDialog { Filter = "Word-Dokument (*.docx)|*.docx", FileName = "Serienbrief.docx" };
+            if (!taskRunner.TaskStart() || dialog.ShowDialog(this) != DialogResult.OK)
+                return;
+            InitMailMergeProcess();
+            var fileName = dialog.FileName;
+            var syncContext = SynchronizationContext.Current;
+            using var mailMergeServer = new SnapEmailServer();
+            await taskRunner.RunInTask(
+                action: ct =>
+                {
+                    using (mailMergeServer.Logger.ObserveOn(syncContext).Subscribe(LogMailMergeMessage))
+                        mailMergeServer.MailMergeDocument(mailMergeSendOptions, fileName, ct);
+                },
+                completed: x => WriteLog($"Seriendokument gespeichert: {fileName}"),
+                error: x => x.Show(),
+                owner: this);
+        }
+
         [Log]
         internal async Task SaveLayoutAsync(ItemClickEventArgs e)
         {

@@ -171,6 +171,7 @@ namespace Elledex.Forms
             BarButtonItemAddStandardsignatur.ItemClick += BarButtonItemAddStandardsignatur_ItemClick;
             BarButtonItemExportList.ItemClick += BarButtonItemExportList_ItemClick;
             BarButtonItemInsertDokument.ItemClick += BarButtonItemInsertDokument_ItemClick;
+            BarButtonItemStartMailMergeDocument.ItemClick += BarButtonItemStartMailMergeDocument_ItemClick;
             SentOnBehalfOfNameMRUEdit.ButtonClick += SentOnBehalfOfNameMRUEdit_ButtonClick;
             SimpleButtonAddAttachments.Click += SimpleButtonAddAttachments_Click;
             SimpleButtonRemoveAttachment.Click += SimpleButtonRemoveAttachment_Click;

@@ -164,6 +164,29 @@ namespace Elledex.Forms
             }
         }
         /// <summary>
+        /// Merges the template with the listed contacts into one document, a letter for each (also without an
+        /// e-mail address), saved as fileName: the merge of MailMerge without the mails.
+        /// </summary>
+        public void MailMergeDocument(MailMergeSendOptions options, string fileName, CancellationToken ct = default)
+        {
+            cancel = ct;
+            server.SnapMailMergeRecordFinished -= server_SnapMailMergeRecordFinished;
+            server.SnapMailMergeRecordFinished += (s, e) => e.Cancel = ct.IsCancellationRequested;
+            server.LoadDocument(options.TemplateFileName);
+            using (UnitOfWork uow = UnitOfWorkExtensions.CreateUnitOfWork())
+            {
+                _logger.OnNext("Datenquelle wird geladen...\r\n");
+                dataSource = new XPCollection<XPOContact>(uow) { LoadingEnabled = false };
+                dataSource.AddRange(uow.GetObjectsByKey(uow.GetClassInfo<XPOContact>(), (ICollection)options.ContactOids, false).Cast<XPOContact>());
+                server.Document.DataSources.RemoveWhere(x => x.DataSourceName == "Kontakte");
+                server.Document.DataSources.First().DataSource = dataSource;
+                server.Document.DataSources.First().DataSourceName = "Kontakte";
+                using (var file = File.Create(fileName))
+                    server.SnapMailMerge(file, DocumentFormat.OpenXml);
+            }
+        }
+
+        /// <summary>
         /// Sets the configured category on the selected contacts.
         /// </summary>
         public void SetCategories(MailMergeSendOptions options, CancellationToken ct)

@@ -75,6 +75,8 @@ namespace Elledex.Forms
                     frmMailMerge = new MailMergeForm();
                     frmMailMerge.LoadContacts(ids);
                     frmMailMerge.Show();
+                    // The template becomes the form's document, as the form's own template buttons load one.
+                    frmMailMerge.SnapControl1.LoadDocument(templatePath);
                     frmMailMerge.Text = "{0} ({1} Kontakte)".FormatWith(Path.GetFileNameWithoutExtension(templatePath), ids.Count);
                     return;
                 }

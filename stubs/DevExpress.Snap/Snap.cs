@@ -33,6 +33,8 @@ namespace DevExpress.Snap
             box.DragDrop += (s, e) => OnDragDrop(e);
             box.DragEnter += (s, e) => OnDragEnter(e);
             box.OnCaretMoved(() => Document.CaretOffset = box.SelectionStart);
+            // Mono gives a multiline text box the height of its native window when that is made: it fills the editor again.
+            box.SizeChanged += (s, e) => { if (box.Height != ClientSize.Height) PerformLayout(); };
         }
         public SnapDocument Document { get; } = new SnapDocument();
         public SnapControlOptions Options { get; } = new SnapControlOptions();

@@ -174,7 +174,12 @@ namespace DevExpress.XtraEditors
 
     public class MemoEdit : TextEdit
     {
-        public MemoEdit() { Size = new Size(100, 96); }
+        public MemoEdit()
+        {
+            Size = new Size(100, 96);
+            // Mono gives a multiline text box the height of its native window when that is made: it fills the editor again.
+            Inner.SizeChanged += (s, e) => { if (Inner.Height != ClientSize.Height) PerformLayout(); };
+        }
         protected override Control CreateInner() => new TextBox { Multiline = true, ScrollBars = ScrollBars.Vertical, AcceptsReturn = true };
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemMemoEdit();
         public new RepositoryItemMemoEdit Properties => (RepositoryItemMemoEdit)base.Properties;

@@ -106,6 +106,9 @@ namespace DevExpress.XtraLayout
             if (shown.OfType<LayoutControlItem>().Count(i => i.Control != null) > 1 && shown.All(i => i.Location.Y == shown[0].Location.Y)
                 && shown.Select(i => i.Location.X).Distinct().Count() == shown.Count)
                 return PlaceRow(shown, new Rectangle(area.Left + indent, y, area.Width - indent, 0), used);
+            // The captions stand as wide as the group's widest (up to half its width), so that none is cut.
+            int captionWidth = Math.Min(area.Width / 2, shown.OfType<LayoutControlItem>().Where(i => i.Control != null && i.TextVisible && i.Text != "")
+                .Select(i => TextRenderer.MeasureText(i.Text, Font).Width + 4).DefaultIfEmpty(0).Max());
             foreach (var item in group.Items)
             {
                 bool visible = item.Visibility != LayoutVisibility.Never && item.Visibility != LayoutVisibility.OnlyInCustomization;
@@ -140,7 +143,7 @@ namespace DevExpress.XtraLayout
                     control.Visible = true;
                     if (control.Parent != this) Controls.Add(control);
                     int h = Math.Max(ci.MinSize.Height, control.Height < 20 ? 20 : Math.Min(control.Height, ci.MaxSize.Height > 0 ? ci.MaxSize.Height : int.MaxValue));
-                    int labelWidth = ci.TextVisible && ci.Text != "" ? Math.Max(ci.TextSize.Width, 100) : 0;
+                    int labelWidth = ci.TextVisible && ci.Text != "" ? Math.Max(Math.Max(ci.TextSize.Width, 100), captionWidth) : 0;
                     if (labelWidth > 0)
                     {
                         var label = Label(ci, ci.Text, false);

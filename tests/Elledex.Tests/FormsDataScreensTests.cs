@@ -303,6 +303,8 @@ namespace Elledex.Tests
                 views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
             });
             Assert.Equal(new[] { "Beispiel", "Mustermann" }, UiThread.Run(() => mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n).ToList()));
+            // The picked template is the letter in the form's editor.
+            Assert.Equal("Sehr geehrte/r {DOCPROPERTY LastName}", UiThread.Run(() => mailMerge.SnapControl1.Document.Text));
         }
 
         [Fact]
@@ -401,6 +403,38 @@ namespace Elledex.Tests
             var mails = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems).Items.Cast<RDOMail>().ToList();
             Assert.Equal(new[] { "erika@example.org", "hans@example.org" }, mails.Select(m => m.Recipients[1].Address).OrderBy(a => a));
             Assert.All(mails, m => Assert.Equal("Einladung", m.Subject));
+        }
+
+        [Fact]
+        public void MailMergeDocumentHoldsEachContactsLetterWhereTheUserSavesIt()
+        {
+            // A mail-merge template in the templates' "Serienmail" folder.
+            Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen", "Serienmail")).Parent.FullName;
+            File.WriteAllText(Path.Combine(_dir, "Vorlagen", "Serienmail", "Einladung.snx"), "Liebe/r {SNTEXT \"FirstName\"}");
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            var mailMerge = Shown<MailMergeForm>(() =>
+            {
+                views.GridViewMain.SelectAll();
+                views.BarButtonItemStartMailMerge.PerformClick();
+            });
+            // At its opening size the letter's editor and the log show more than one line.
+            Assert.True(UiThread.Run(() => mailMerge.SnapControl1.Controls[0].Height > 100 && mailMerge.MemoEdit1.Controls[0].Height > 100));
+
+            // The template picked in "Serienvorlagen", the document made and saved as the user names it.
+            var document = Path.Combine(_dir, "Einladung.docx");
+            UiThread.Run(() => UserInput.Click(mailMerge, "Einladung"));
+            UiThread.Post(() => UserInput.Click(mailMerge, "Seriendokument erstellen"));
+            var save = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "DialogForm" && f.Visible));
+            UiThread.Run(() =>
+            {
+                save.Controls.OfType<ComboBox>().Single(c => c.Text == "Serienbrief.docx").Text = document;
+                save.Controls.OfType<Button>().Single(b => b.Text == "Save").PerformClick();
+            });
+            UiThread.Until(() => mailMerge.MemoEdit1.Text.Contains("Seriendokument gespeichert") ? "" : null);
+            UiThread.NoDialog();
+            Assert.Equal(new[] { "Liebe/r Erika", "Liebe/r Hans" }, File.ReadAllLines(document).OrderBy(l => l));
         }
 
         [Fact]
