@@ -28,8 +28,10 @@ namespace Elledex.Tests
                 control = new Control();
                 control.CreateControl();
                 // Posts go to this thread's loop (Mono's WindowsFormsSynchronizationContext posts to the first
-                // thread that made a control, which may be another test's).
+                // thread that made a control, which may be another test's); a control made later (a dialog a
+                // screen opens before it awaits) keeps it.
                 SynchronizationContext.SetSynchronizationContext(new Context(control));
+                WindowsFormsSynchronizationContext.AutoInstall = false;
                 SynchronizationContextManager.Initialize();
                 Application.ThreadException += (s, e) => Errors.Add(e.Exception.ToString() + "\n" + e.Exception.StackTrace);
                 ready.Set();
