@@ -169,7 +169,7 @@ namespace Elledex.Forms
         /// </summary>
         public void MailMergeDocument(MailMergeSendOptions options, string fileName, CancellationToken ct = default)
         {
-            cancel = ct;
+            // Its records become no mails: the merge only stops when cancelled.
             server.SnapMailMergeRecordFinished -= server_SnapMailMergeRecordFinished;
             server.SnapMailMergeRecordFinished += (s, e) => e.Cancel = ct.IsCancellationRequested;
             server.LoadDocument(options.TemplateFileName);

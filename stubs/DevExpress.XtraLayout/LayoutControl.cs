@@ -82,12 +82,18 @@ namespace DevExpress.XtraLayout
             lastTall = null;
             // Mono counts the scroll bar in the client area: the items keep beside it.
             int width = ClientSize.Width - 8 - (VerticalScroll.Visible ? SystemInformation.VerticalScrollBarWidth : 0);
+            // The captions stand as wide as the widest shown one (up to half the width), so that none is cut.
+            captionWidth = Math.Min(width / 2, root.AllItems().OfType<LayoutControlItem>().Where(i => i.Control != null && i.TextVisible && i.Text != ""
+                && i.Visibility != LayoutVisibility.Never && i.Visibility != LayoutVisibility.OnlyInCustomization)
+                .Select(i => TextRenderer.MeasureText(i.Text, Font).Width + 4).DefaultIfEmpty(0).Max());
             int bottom = Place(root, new Rectangle(Padding.Left + 4, Padding.Top + 4 + AutoScrollPosition.Y, Math.Max(50, width), 0), used);
             // The last tall control (a grid, list or memo) takes the height that is left.
             if (lastTall != null && AutoScrollPosition.Y == 0 && bottom < ClientSize.Height && lastTall.Bottom >= bottom - 12) lastTall.Height += ClientSize.Height - bottom;
             foreach (var pair in labels.Where(p => !used.Contains(p.Value)).ToList()) { pair.Value.Visible = false; }
         }
 
+
+        int captionWidth;
 
         int Place(LayoutControlGroup group, Rectangle area, HashSet<Control> used)
         {
@@ -106,9 +112,6 @@ namespace DevExpress.XtraLayout
             if (shown.OfType<LayoutControlItem>().Count(i => i.Control != null) > 1 && shown.All(i => i.Location.Y == shown[0].Location.Y)
                 && shown.Select(i => i.Location.X).Distinct().Count() == shown.Count)
                 return PlaceRow(shown, new Rectangle(area.Left + indent, y, area.Width - indent, 0), used);
-            // The captions stand as wide as the group's widest (up to half its width), so that none is cut.
-            int captionWidth = Math.Min(area.Width / 2, shown.OfType<LayoutControlItem>().Where(i => i.Control != null && i.TextVisible && i.Text != "")
-                .Select(i => TextRenderer.MeasureText(i.Text, Font).Width + 4).DefaultIfEmpty(0).Max());
             foreach (var item in group.Items)
             {
                 bool visible = item.Visibility != LayoutVisibility.Never && item.Visibility != LayoutVisibility.OnlyInCustomization;
