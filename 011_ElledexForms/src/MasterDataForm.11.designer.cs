@@ -69,6 +69,15 @@ namespace Elledex.Forms
                     this.colIsContactModulTaskUser.Visible = false;
                     this.colID.ToolTip = "";
 				});
+                // The shared grid holds the columns of every table: a table shows those of its rows' fields, and a table of
+                // buttons the columns that GridViewMain_CustomUnboundColumnData fills from them.
+                var loc_OnShowLayoutOwnCols = new Action(() =>
+                {
+                    var loc_Fields = System.Windows.Forms.ListBindingHelper.GetListItemProperties(this.MasterDataBindingSource.List);
+                    var loc_Buttons = System.Windows.Forms.ListBindingHelper.GetListItemType(this.MasterDataBindingSource.List) == typeof(Core.Items.MasterData.Button);
+                    this.GridViewMain.Columns.ForEach(p_x => p_x.Visible = loc_Buttons && new[] { this.colActivityBtnColor, this.colLongText, this.colShortCutSTRG }.Contains(p_x)
+                        || p_x.FieldName.Split('.').Aggregate(loc_Fields, (p_props, p_name) => p_props?.Find(p_name, false)?.GetChildProperties()) != null);
+                });
                 if (this.lastView != ButtonSender.None)
                     this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().SaveLayoutToXml(true, "", false, false);
 
@@ -168,6 +177,7 @@ namespace Elledex.Forms
                     case ButtonSender.TimerBtn:
                         {
                             loc_OnShowLayoutSubjectBtnsCols();
+                            loc_OnShowLayoutOwnCols();
                             this.MasterDataGridControl.MainView.Name = p_sender.ToString();
                             break;
                         }
@@ -175,9 +185,7 @@ namespace Elledex.Forms
                     default:
                         {
                             loc_OnShowLayoutSubjectBtnsCols();
-                            // The shared grid holds the columns of every table: this page shows those of its own rows' fields.
-                            var loc_Fields = System.Windows.Forms.ListBindingHelper.GetListItemProperties(this.MasterDataBindingSource.List);
-                            this.GridViewMain.Columns.ForEach(p_x => p_x.Visible = p_x.FieldName.Split('.').Aggregate(loc_Fields, (p_props, p_name) => p_props?.Find(p_name, false)?.GetChildProperties()) != null);
+                            loc_OnShowLayoutOwnCols();
                             this.MasterDataGridControl.MainView.Name = p_sender.ToString();
                             break;
                         }
