@@ -147,7 +147,7 @@ namespace Elledex.Forms
             var optionsPanel = SnapDockManager1.AddPanel(DevExpress.XtraBars.Docking.DockingStyle.Right);
             optionsPanel.Name = "DockPanelOptions";
             optionsPanel.Text = "Serienmail";
-            optionsPanel.Width = 320;
+            optionsPanel.Width = 380;
             var options = new DevExpress.XtraLayout.LayoutControl { Name = "LayoutControlOptions", Dock = System.Windows.Forms.DockStyle.Fill };
             optionsPanel.Controls.Add(options);
             options.BringToFront();
@@ -183,7 +183,7 @@ namespace Elledex.Forms
 
             Name = "MailMergeForm";
             Text = "Serienbrief";
-            ClientSize = new System.Drawing.Size(1000, 700);
+            ClientSize = new System.Drawing.Size(1100, 700);
         }
     }
 }
