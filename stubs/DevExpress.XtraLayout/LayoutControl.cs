@@ -82,12 +82,18 @@ namespace DevExpress.XtraLayout
             lastTall = null;
             // Mono counts the scroll bar in the client area: the items keep beside it.
             int width = ClientSize.Width - 8 - (VerticalScroll.Visible ? SystemInformation.VerticalScrollBarWidth : 0);
+            // The captions stand as wide as the widest shown one (up to half the width), so that none is cut.
+            captionWidth = Math.Min(width / 2, root.AllItems().OfType<LayoutControlItem>().Where(i => i.Control != null && i.TextVisible && i.Text != ""
+                && i.Visibility != LayoutVisibility.Never && i.Visibility != LayoutVisibility.OnlyInCustomization)
+                .Select(i => TextRenderer.MeasureText(i.Text, Font).Width + 4).DefaultIfEmpty(0).Max());
             int bottom = Place(root, new Rectangle(Padding.Left + 4, Padding.Top + 4 + AutoScrollPosition.Y, Math.Max(50, width), 0), used);
             // The last tall control (a grid, list or memo) takes the height that is left.
             if (lastTall != null && AutoScrollPosition.Y == 0 && bottom < ClientSize.Height && lastTall.Bottom >= bottom - 12) lastTall.Height += ClientSize.Height - bottom;
             foreach (var pair in labels.Where(p => !used.Contains(p.Value)).ToList()) { pair.Value.Visible = false; }
         }
 
+
+        int captionWidth;
 
         int Place(LayoutControlGroup group, Rectangle area, HashSet<Control> used)
         {
@@ -140,7 +146,7 @@ namespace DevExpress.XtraLayout
                     control.Visible = true;
                     if (control.Parent != this) Controls.Add(control);
                     int h = Math.Max(ci.MinSize.Height, control.Height < 20 ? 20 : Math.Min(control.Height, ci.MaxSize.Height > 0 ? ci.MaxSize.Height : int.MaxValue));
-                    int labelWidth = ci.TextVisible && ci.Text != "" ? Math.Max(ci.TextSize.Width, 100) : 0;
+                    int labelWidth = ci.TextVisible && ci.Text != "" ? Math.Max(Math.Max(ci.TextSize.Width, 100), captionWidth) : 0;
                     if (labelWidth > 0)
                     {
                         var label = Label(ci, ci.Text, false);

@@ -354,6 +354,8 @@ namespace Elledex.Tests
                 views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
             });
             Assert.Equal(new[] { "Beispiel", "Mustermann" }, UiThread.Run(() => mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n).ToList()));
+            // The picked template is the letter in the form's editor.
+            Assert.Equal("Sehr geehrte/r {DOCPROPERTY LastName}", UiThread.Run(() => mailMerge.SnapControl1.Document.Text));
         }
 
         [Fact]
@@ -364,17 +366,22 @@ namespace Elledex.Tests
             File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
 
-            // Tätigkeiten: a new row, its name typed into the cell, saved.
+            // The first table shows on opening with its own columns: the users, the user's short sign typed in. Tätigkeiten: a
+            // new row, its name and cost typed into its cells, saved.
             UiThread.Run(() =>
             {
+                UserInput.TypeCell(form.MasterDataGridControl, "Kurzzeichen", "EM");
                 UserInput.Click(form, "Tätigkeiten");
                 UserInput.Click(form, "Neu hinzufügen");
                 UserInput.TypeCell(form.MasterDataGridControl, "Name", "Montage");
+                UserInput.TypeCell(form.MasterDataGridControl, "Kostensatz", "45");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
 
-            Assert.Contains("Montage", MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath).Workings.Select(w => w.Name));
+            var saved = MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath);
+            Assert.Equal(45m, saved.Workings.Single(w => w.Name == "Montage").Cost);
+            Assert.Equal("EM", saved.Users.Single().ShortSign);
             // The trial the start checked stays in force (the contact form's status bar shows this text).
             Assert.Contains("für 5 User gültig bis", Core.Common.LicInfo.Text);
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.
@@ -447,6 +454,38 @@ namespace Elledex.Tests
             var mails = _session.GetDefaultFolder(rdoDefaultFolders.olFolderDeletedItems).Items.Cast<RDOMail>().ToList();
             Assert.Equal(new[] { "erika@example.org", "hans@example.org" }, mails.Select(m => m.Recipients[1].Address).OrderBy(a => a));
             Assert.All(mails, m => Assert.Equal("Einladung", m.Subject));
+        }
+
+        [Fact]
+        public void MailMergeDocumentHoldsEachContactsLetterWhereTheUserSavesIt()
+        {
+            // A mail-merge template in the templates' "Serienmail" folder.
+            Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen", "Serienmail")).Parent.FullName;
+            File.WriteAllText(Path.Combine(_dir, "Vorlagen", "Serienmail", "Einladung.snx"), "Liebe/r {SNTEXT \"FirstName\"}");
+            AddContact("Erika", "Mustermann", "Muster GmbH");
+            AddContact("Hans", "Beispiel", "Beispiel AG");
+            var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
+            var mailMerge = Shown<MailMergeForm>(() =>
+            {
+                views.GridViewMain.SelectAll();
+                views.BarButtonItemStartMailMerge.PerformClick();
+            });
+            // At its opening size the letter's editor and the log show more than one line.
+            Assert.True(UiThread.Run(() => mailMerge.SnapControl1.Controls[0].Height > 100 && mailMerge.MemoEdit1.Controls[0].Height > 100));
+
+            // The template picked in "Serienvorlagen", the document made and saved as the user names it.
+            var document = Path.Combine(_dir, "Einladung.docx");
+            UiThread.Run(() => UserInput.Click(mailMerge, "Einladung"));
+            UiThread.Post(() => UserInput.Click(mailMerge, "Seriendokument erstellen"));
+            var save = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "DialogForm" && f.Visible));
+            UiThread.Run(() =>
+            {
+                save.Controls.OfType<ComboBox>().Single(c => c.Text == "Serienbrief.docx").Text = document;
+                save.Controls.OfType<Button>().Single(b => b.Text == "Save").PerformClick();
+            });
+            UiThread.Until(() => mailMerge.MemoEdit1.Text.Contains("Seriendokument gespeichert") ? "" : null);
+            UiThread.NoDialog();
+            Assert.Equal(new[] { "Liebe/r Erika", "Liebe/r Hans" }, File.ReadAllLines(document).OrderBy(l => l));
         }
 
         [Fact]
