@@ -129,7 +129,7 @@ public static partial class FormSettingsExtensions
         {
             try
             {
-                _ = view.GridControl.FindForm().LuzNotification("Das Layout der Tabelle wurde gespeichert in: {0}".FormatWith(Path), GetNotificationImage(), "", 6000);
+                _ = view.GridControl.FindForm().LuzNotification("Layout grid byl uložen do: {0}".FormatWith(Path.ToAdvancedPath().MakeTitle()), GetNotificationImage(), "", 6000);
             }
             catch (System.Exception ex)
             {

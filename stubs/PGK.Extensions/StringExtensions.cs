@@ -63,6 +63,10 @@ namespace PGK.Extensions
         public static string Right(this string value, int length) => value.Length <= length ? value : value.Substring(value.Length - length);
         public static string TrimToMaxLength(this string value, int maxLength) => value == null || value.Length <= maxLength ? value : value.Substring(0, maxLength);
         public static string ToUpperFirstLetter(this string value) => string.IsNullOrEmpty(value) ? value : char.ToUpper(value[0]) + value.Substring(1);
+        /// <summary>The path made full: absolute, its "." and ".." parts resolved.</summary>
+        public static string ToAdvancedPath(this string path) => System.IO.Path.GetFullPath(path);
+        /// <summary>The text as a title: its first letter upper-case.</summary>
+        public static string MakeTitle(this string value) => value.ToUpperFirstLetter();
         public static bool IsNumeric(this string value) => double.TryParse(value, out _);
         /// <summary>The number, or 0 when the text is none.</summary>
         public static int ToInteger(this string value) => int.TryParse(value, out var i) ? i : 0;
