@@ -61,6 +61,7 @@ namespace Microsoft.Office.Interop.Outlook
             for (int i = 0; i < items.Count; i++) if (wasSelected.Contains(items[i].EntryID)) list.SetSelected(i, true);
             if (!window.Visible) window.Show();
             window.Activate();
+            window.BringToFront();   // raised over the caller's windows, also where no window manager does it on Activate
         }
     }
 

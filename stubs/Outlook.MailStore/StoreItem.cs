@@ -100,7 +100,9 @@ namespace MailStore
                 Properties.Select(p => ValueElement("prop", p.Key, p.Value)),
                 UserProperties.Select(p => ValueElement("user", p.Name, p.Value, new XAttribute("usertype", p.Type))),
                 Attachments.Select(a => new XElement("attachment", new XAttribute("name", a.FileName), new XAttribute("cid", a.ContentID ?? ""), new XAttribute("hidden", a.Hidden), new XAttribute("position", a.Position), Convert.ToBase64String(a.Data ?? new byte[0]))));
-            doc.Save(FilePath);
+            // Line ends kept as given: a CR is written as &#xD;, which the XML reader gives back (a body's CRLF stays CRLF).
+            using (var writer = System.Xml.XmlWriter.Create(FilePath, new System.Xml.XmlWriterSettings { Indent = true, NewLineHandling = System.Xml.NewLineHandling.Entitize }))
+                doc.Save(writer);
             Saved = true;
         }
 

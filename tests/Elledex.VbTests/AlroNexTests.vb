@@ -195,7 +195,7 @@ Public Class AlroNexTests
                 Dim inbox = New Outlook.Application().Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderInbox)
                 Dim mail = DirectCast(inbox.Items.Add(Outlook.OlItemType.olMailItem), Outlook.MailItem)
                 mail.Subject = "Kontaktformular"
-                mail.Body = "Name: Erika Muster"
+                mail.Body = "Name: Erika Muster" & vbCrLf & "Ort: Berlin"
                 mail.Save()
                 Using frm As New MainForm()
                     frm.Show()
@@ -229,6 +229,7 @@ Public Class AlroNexTests
                         frm.ReadFormMail()
                     End Using
                     Assert.Equal("Kontaktformular", frm.txtSubjectFormMail.Text)
+                    Assert.Contains("Ort", frm.RepositoryItemComboBox1.Items.Cast(Of String)()) ' the second field: the body's CRLF kept by the store
                     Assert.Equal(2, explorers.Count)
                     Assert.Same(explorers(0), explorers(1))
                     Assert.True(ticks < 25)
