@@ -52,6 +52,7 @@ namespace Elledex.Core
                     // so the "outlook.exe" comparison does not match it.
                     foreach (Process process in Process.GetProcesses())
                     {
+                        try { _ = process.ProcessName; } catch (InvalidOperationException) { continue; } // ended since the list was taken: passed over
                         if (process.ProcessName.IsNotEmptyOrWhiteSpace() &&
                             process.SessionId == Process.GetCurrentProcess().SessionId &&
                             (String.Equals(process.ProcessName.ToLower(), "outlook.exe") || String.Equals(process.ProcessName.ToLower(), "outlook")))
