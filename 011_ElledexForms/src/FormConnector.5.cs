@@ -303,7 +303,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                row.TerminKostenKm = Conversions.ToDecimal(appointment.UserProperties["TerminFahrzeitMinutes"].Value);
+                                row.TerminFahrzeitMinutes = Conversions.ToInteger(appointment.UserProperties["TerminFahrzeitMinutes"].Value);
                             }
                             catch (Exception ex30)
                             {
@@ -311,7 +311,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                row.TerminKostenKm = Conversions.ToDecimal(appointment.UserProperties["TerminIntern"].Value);
+                                row.TerminIntern = Conversions.ToBoolean(appointment.UserProperties["TerminIntern"].Value);
                             }
                             catch (Exception ex31)
                             {
@@ -319,7 +319,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                row.TerminKostenKm = Conversions.ToDecimal(appointment.UserProperties["TerminKm"].Value);
+                                row.TerminKm = Conversions.ToDecimal(appointment.UserProperties["TerminKm"].Value);
                             }
                             catch (Exception ex32)
                             {
@@ -327,7 +327,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                row.TerminKostenKm = Conversions.ToDecimal(appointment.UserProperties["TerminKostenh"].Value);
+                                row.TerminKostenh = Conversions.ToDecimal(appointment.UserProperties["TerminKostenh"].Value);
                             }
                             catch (Exception ex33)
                             {

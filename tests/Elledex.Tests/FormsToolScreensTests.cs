@@ -187,11 +187,14 @@ namespace Elledex.Tests
             appointment.Start = DateTime.Today.AddHours(9);
             appointment.End = DateTime.Today.AddHours(10);
             appointment.UserProperties.Add("OITaskID", rdoUserPropertyType.olText).Value = activity.ActivityItem.OITaskID;
+            appointment.UserProperties.Add("TerminKm", rdoUserPropertyType.olNumber).Value = 42;
             appointment.Save();
             Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
             Core.Common.SetPublicPathMembers();
             Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx"));
+            // A layout that also prints the kilometres, each value in its own column of the row.
+            var layout = Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx");
+            File.WriteAllText(layout, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx")).Replace("<Field Name=\"Subject\" />", "<Field Name=\"Subject\" /><Field Name=\"TerminKm\" />"));
             // Behind the licence: its time module, which the time sheet needs; the sheet's number is kept in the documents' root.
             Core.Common.OIConfig.Documents.RootPath = _dir;
             Core.Common.ModulElledexTime = true;
@@ -205,6 +208,7 @@ namespace Elledex.Tests
             var page = System.Text.Encoding.ASCII.GetString(PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0].Contents.CreateSingleContent().Stream.UnfilteredValue);
             // The fields the layout binds, not every column of the appointment's row.
             Assert.Contains("Subject: Wartung Heizung", page);
+            Assert.Contains("TerminKm: 42", page);
             Assert.DoesNotContain("EntryID:", page);
         }
 
