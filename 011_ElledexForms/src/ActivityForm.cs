@@ -143,6 +143,8 @@ namespace Elledex.Forms
             Tag = _ActivityItem;
             // Edits are recorded from here on, so that a save writes what changed.
             _ActivityItem.BeginEdit();
+            _ActivityItem.PropertyChanged -= ActivityItem_PropertyChanged;
+            _ActivityItem.PropertyChanged += ActivityItem_PropertyChanged;
             foreach (Control control in new Control[] { SubjectTextEdit, StartDateDateEdit, DueDateDateEdit, CompleteCheckEdit, CategoriesTextEdit })
             {
                 control.DataBindings.Clear();
@@ -155,6 +157,15 @@ namespace Elledex.Forms
             ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? "").ToList();
             VerteilerControl1.Activity = _ActivityItem;
             ShowContact();
+        }
+
+        /// <summary>"Erledigt" ticked gives the activity the done status, its date and 100 % (SetStatusComplete); unticked, SetStatusUnComplete.</summary>
+        private void ActivityItem_PropertyChanged(object sender, System.ComponentModel.PropertyChangedEventArgs e)
+        {
+            if (e.PropertyName != nameof(ActivityItem.Complete)) return;
+            var item = (ActivityItem)sender;
+            if (item.Complete) ActivityExtension.SetStatusComplete(item);
+            else ActivityExtension.SetStatusUnComplete(item);
         }
 
         private void BarButtonItemSave_ItemClick(object sender, ItemClickEventArgs e)

@@ -159,8 +159,19 @@ namespace Microsoft.Office.Interop.Outlook
         internal TaskItem(StoreItem item) : base(item) { }
         public DateTime DueDate { get => Get("DueDate", DateTime.MaxValue); set => Set("DueDate", value); }
         public DateTime StartDate { get => Get("StartDate", DateTime.MaxValue); set => Set("StartDate", value); }
-        public OlTaskStatus Status { get => (OlTaskStatus)Get("Status", 0); set => Set("Status", (int)value); }
-        public bool Complete { get => Get("Complete", false); set => Set("Complete", value); }
+        /// <summary>Sets Complete and the percentage with it, as Outlook does: complete is 100 %, not started 0 %.</summary>
+        public OlTaskStatus Status
+        {
+            get => (OlTaskStatus)Get("Status", 0);
+            set
+            {
+                Set("Status", (int)value);
+                Set("Complete", value == OlTaskStatus.olTaskComplete);
+                if (value == OlTaskStatus.olTaskComplete || value == OlTaskStatus.olTaskNotStarted) Set("PercentComplete", value == OlTaskStatus.olTaskComplete ? 100 : 0);
+            }
+        }
+        /// <summary>Sets the status: a task made complete is olTaskComplete, one no longer complete is not started.</summary>
+        public bool Complete { get => Get("Complete", false); set => Status = value ? OlTaskStatus.olTaskComplete : Complete ? OlTaskStatus.olTaskNotStarted : Status; }
     }
 
     public partial class AppointmentItem : OutlookItem

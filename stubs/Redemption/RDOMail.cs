@@ -240,8 +240,19 @@ namespace Redemption
         internal RDOTaskItem(RDOSession session, StoreItem item) : base(session, item) { }
         public DateTime DueDate { get => Get("DueDate", DateTime.MaxValue); set => Set("DueDate", value); }
         public DateTime StartDate { get => Get("StartDate", DateTime.MaxValue); set => Set("StartDate", value); }
-        public rdoTaskStatus Status { get => (rdoTaskStatus)Get("Status", 0); set => Set("Status", (int)value); }
-        public bool Complete { get => Get("Complete", false); set => Set("Complete", value); }
+        /// <summary>Sets Complete and the percentage with it, as Outlook does: complete is 100 %, not started 0 %.</summary>
+        public rdoTaskStatus Status
+        {
+            get => (rdoTaskStatus)Get("Status", 0);
+            set
+            {
+                Set("Status", (int)value);
+                Set("Complete", value == rdoTaskStatus.olTaskComplete);
+                if (value == rdoTaskStatus.olTaskComplete || value == rdoTaskStatus.olTaskNotStarted) Set("PercentComplete", value == rdoTaskStatus.olTaskComplete ? 100 : 0);
+            }
+        }
+        /// <summary>Sets the status: a task made complete is olTaskComplete, one no longer complete is not started.</summary>
+        public bool Complete { get => Get("Complete", false); set => Status = value ? rdoTaskStatus.olTaskComplete : Complete ? rdoTaskStatus.olTaskNotStarted : Status; }
         public int PercentComplete { get => Get("PercentComplete", 0); set => Set("PercentComplete", value); }
         public string Owner { get => Get("Owner", ""); set => Set("Owner", value); }
     }

@@ -91,7 +91,12 @@ namespace Elledex.Tests
                 UserInput.Click(form, "Speichern && Schließen");
             });
             UiThread.NoDialog();
-            Assert.True(((RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID)).Complete);
+            var saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
+            Assert.True(saved.Complete);
+            // Reopened, the activity has the done status.
+            FormConnector.GetInstance().ShowActivityForm(task.EntryID, null);
+            form = UiThread.Open<ActivityForm>();
+            Assert.Equal((int)OutlookTaskStatus.Complete, UiThread.Run(() => form.ActivityItem.Status.OutlookStatus));
         }
 
         /// <summary>An appointment in the configured calendar.</summary>
