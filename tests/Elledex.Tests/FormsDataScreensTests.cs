@@ -106,7 +106,7 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             var stored = UiThread.Run(() => form.EntryID);
             var read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
-            Assert.Equal(("Muster GmbH", "Erika", "Mustermann", "0711 123456", "Muster GmbH\nMustermann, Erika"), (read.CompanyName, read.FirstName, read.LastName, read.BusinessTelephoneNumber, read.FileAs));
+            Assert.Equal(("Muster GmbH", "Erika", "Mustermann", "0711 123456", "Muster GmbH\r\nMustermann, Erika"), (read.CompanyName, read.FirstName, read.LastName, read.BusinessTelephoneNumber, read.FileAs));
             // Saved, it closes without asking to save (Run fails on a question that blocks it).
             UiThread.Run(() => form.Close());
 
