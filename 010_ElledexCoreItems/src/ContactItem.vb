@@ -852,10 +852,10 @@ Public Class ContactItem
 
   Public Property LastNameAndFirstName As String
     Get
-      ' The computed value is stored in the field without a change notification. It is then
-      ' returned until the property is set again or the field becomes empty.
+      ' An empty stored value falls back to the computed form without storing it, so the result
+      ' follows later name edits.
       If _LastNameAndFirstName.IsEmptyOrWhiteSpace Then
-        _LastNameAndFirstName = GetLastFirstName()
+        Return GetLastFirstName()
       End If
       Return _LastNameAndFirstName
     End Get

@@ -22,6 +22,8 @@ namespace Elledex.Forms
         private void InitForm()
         {
             LadeCbos();
+            // The "file as" list and the window's title from the contact's own filing name.
+            FillFileAsComboxEdit();
             LadeAdrFields();
             LadeIndex();
             CheckCompanyName();

@@ -178,7 +178,7 @@ namespace DevExpress.XtraBars
         {
             if (ButtonStyle == BarButtonStyle.DropDown && DropDownControl is PopupMenu menu && !inMenu)
             {
-                var split = new ToolStripSplitButton { Image = ImageOptions.GetImage(32), TextImageRelation = TextImageRelation.ImageAboveText, Tag = this };
+                var split = new SplitButton { Image = ImageOptions.GetImage(32), TextImageRelation = TextImageRelation.ImageAboveText, Tag = this };
                 split.ButtonClick += (s, e) => { if (ActAsDropDown) split.ShowDropDown(); else OnClick(link); };
                 split.DropDownOpening += (s, e) => menu.Fill(split.DropDown.Items);
                 split.DropDownItems.Add(new ToolStripMenuItem(""));
@@ -198,6 +198,20 @@ namespace DevExpress.XtraBars
         public event ItemClickEventHandler DownChanged;
         public event EventHandler Click;
         public event EventHandler DoubleClick;
+
+        /// <summary>
+        /// A split button whose arrow opens the drop-down in every row of a flowing strip: Mono gives the arrow's
+        /// bounds the first row's height, so a press on the arrow of a lower row reached neither part.
+        /// </summary>
+        class SplitButton : ToolStripSplitButton
+        {
+            protected override void OnMouseDown(MouseEventArgs e)
+            {
+                if (e.X < ButtonBounds.Right) base.OnMouseDown(e);
+                else if (DropDown.Visible) HideDropDown();
+                else ShowDropDown();
+            }
+        }
     }
 
 

@@ -154,9 +154,20 @@ namespace DevExpress.XtraEditors
     /// <summary>A one-line text editor.</summary>
     public class TextEdit : BaseEdit
     {
+        Point? entrySelection;
+
         public TextEdit()
         {
             Inner.TextChanged += (s, e) => { if (!Updating) OnInnerTextChanged(); OnTextChanged(e); };
+            // Entered by a click, the editor keeps the selection that the code set on entry (the text box puts the
+            // caret where the click was).
+            Inner.MouseUp += (s, e) => { if (entrySelection is Point p) Select(p.X, p.Y); entrySelection = null; };
+        }
+
+        protected override void OnEnter(EventArgs e)
+        {
+            base.OnEnter(e);
+            entrySelection = MouseButtons != MouseButtons.None && SelectionLength > 0 ? new Point(SelectionStart, SelectionLength) : (Point?)null;
         }
 
         protected override Control CreateInner() => new TextBox();

@@ -25,8 +25,19 @@ namespace DevExpress.XtraEditors
             Properties.Buttons.Clear();
         }
 
-        protected override Control CreateInner() => new ComboBox { DropDownStyle = ComboBoxStyle.DropDown };
+        protected override Control CreateInner() => new RowList { DropDownStyle = ComboBoxStyle.DropDown, Edit = this };
         protected override RepositoryItem CreateRepositoryItem() => new RepositoryItemLookUpEditBase();
+
+        /// <summary>The lookup's list: a press on its arrow fills it first, as Mono opens no empty list.</summary>
+        class RowList : ComboBox
+        {
+            internal LookUpEditBase Edit;
+            protected override void OnMouseDown(MouseEventArgs e)
+            {
+                if (Items.Count == 0) Edit.Fill();
+                base.OnMouseDown(e);
+            }
+        }
 
         /// <summary>Typed text picks the row whose display text it is; other text leaves EditValue alone.</summary>
         protected override void OnInnerTextChanged()

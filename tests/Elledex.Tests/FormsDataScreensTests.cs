@@ -98,6 +98,8 @@ namespace Elledex.Tests
             {
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Muster GmbH");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Vorname", "Erika");
+                // The last name begun, left and finished: "Speichern unter" follows the whole name.
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "M");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "Mustermann");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Geschäftlich", "0711 123456");
                 UserInput.Tick(form.ElledexItemFormLayoutControl, "Postanschrift privat");
@@ -117,12 +119,14 @@ namespace Elledex.Tests
             {
                 Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
                 Assert.Equal(ContactItem.MailingAddressSelection.Home, form.ContactItem.SelectedMailingAddress);
+                // "Speichern unter" and the title show the stored filing name.
+                Assert.Equal(("Muster GmbH (Mustermann, Erika)", "Muster GmbH (Mustermann, Erika)"), (form.FileAsComboxEdit.Text, form.Text));
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Beispiel AG");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
             read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
-            Assert.Equal(("Beispiel AG", "0711 123456"), (read.CompanyName, read.BusinessTelephoneNumber));
+            Assert.Equal(("Beispiel AG", "0711 123456", "Beispiel AG\nMustermann, Erika"), (read.CompanyName, read.BusinessTelephoneNumber, read.FileAs));
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
             ContactForm missing = form;
