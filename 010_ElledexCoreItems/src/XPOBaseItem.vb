@@ -46,7 +46,7 @@ Public Class XPOBaseItem
     End Property
 
     Private _adrFeld1 As String
-    Public Property AdrFeld1 As String
+    <EasyInfo(HeaderText:="Adressfeld 1", Visible:=False)> Public Property AdrFeld1 As String
         Get
             Return _adrFeld1
         End Get
@@ -55,7 +55,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld2 As String
-    Public Property AdrFeld2 As String
+    <EasyInfo(HeaderText:="Adressfeld 2", Visible:=False)> Public Property AdrFeld2 As String
         Get
             Return _adrFeld2
         End Get
@@ -64,7 +64,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld3 As String
-    Public Property AdrFeld3 As String
+    <EasyInfo(HeaderText:="Adressfeld 3", Visible:=False)> Public Property AdrFeld3 As String
         Get
             Return _adrFeld3
         End Get
@@ -73,7 +73,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld4 As String
-    Public Property AdrFeld4 As String
+    <EasyInfo(HeaderText:="Adressfeld 4", Visible:=False)> Public Property AdrFeld4 As String
         Get
             Return _adrFeld4
         End Get
@@ -82,7 +82,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld5 As String
-    Public Property AdrFeld5 As String
+    <EasyInfo(HeaderText:="Adressfeld 5", Visible:=False)> Public Property AdrFeld5 As String
         Get
             Return _adrFeld5
         End Get
@@ -91,7 +91,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld6 As String
-    Public Property AdrFeld6 As String
+    <EasyInfo(HeaderText:="Adressfeld 6", Visible:=False)> Public Property AdrFeld6 As String
         Get
             Return _adrFeld6
         End Get
@@ -100,7 +100,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld7 As String
-    Public Property AdrFeld7 As String
+    <EasyInfo(HeaderText:="Adressfeld 7", Visible:=False)> Public Property AdrFeld7 As String
         Get
             Return _adrFeld7
         End Get
@@ -109,7 +109,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _adrFeld8 As String
-    Public Property AdrFeld8 As String
+    <EasyInfo(HeaderText:="Adressfeld 8", Visible:=False)> Public Property AdrFeld8 As String
         Get
             Return _adrFeld8
         End Get
@@ -118,7 +118,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _business2TelephoneNumber As String
-    Public Property Business2TelephoneNumber As String
+    <EasyInfo(HeaderText:="Telefon geschäftlich 2", Visible:=False)> Public Property Business2TelephoneNumber As String
         Get
             Return _business2TelephoneNumber
         End Get
@@ -127,7 +127,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _businessFaxNumber As String
-    Public Property BusinessFaxNumber As String
+    <EasyInfo(HeaderText:="Fax geschäftlich", Visible:=False)> Public Property BusinessFaxNumber As String
         Get
             Return _businessFaxNumber
         End Get
@@ -136,7 +136,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _businessTelephoneNumber As String
-    Public Property BusinessTelephoneNumber As String
+    <EasyInfo(HeaderText:="Telefon geschäftlich", VisibleIndex:=5)> Public Property BusinessTelephoneNumber As String
         Get
             Return _businessTelephoneNumber
         End Get
@@ -145,7 +145,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _categories As String
-    <Size(SizeAttribute.Unlimited)> Public Property Categories As String
+    <EasyInfo(HeaderText:="Kategorien", VisibleIndex:=8)> <Size(SizeAttribute.Unlimited)> Public Property Categories As String
         Get
             Return _categories
         End Get
@@ -154,7 +154,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _companyName As String
-    <Indexed> Public Property CompanyName As String
+    <EasyInfo(HeaderText:="Firma", VisibleIndex:=3)> <Indexed> Public Property CompanyName As String
         Get
             Return _companyName
         End Get
@@ -190,7 +190,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _conversationTopic As String
-    Public Property ConversationTopic As String
+    <EasyInfo(HeaderText:="Unterhaltung", Visible:=False)> Public Property ConversationTopic As String
         Get
             Return _conversationTopic
         End Get
@@ -208,7 +208,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _department As String
-    Public Property Department As String
+    <EasyInfo(HeaderText:="Abteilung", VisibleIndex:=9)> Public Property Department As String
         Get
             Return _department
         End Get
@@ -217,7 +217,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _email1Address As String
-    Public Property Email1Address As String
+    <EasyInfo(HeaderText:="E-Mail", VisibleIndex:=4)> Public Property Email1Address As String
         Get
             Return _email1Address
         End Get
@@ -226,7 +226,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _email2Address As String
-    Public Property Email2Address As String
+    <EasyInfo(HeaderText:="E-Mail 2", Visible:=False)> Public Property Email2Address As String
         Get
             Return _email2Address
         End Get
@@ -235,7 +235,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _email3Address As String
-    Public Property Email3Address As String
+    <EasyInfo(HeaderText:="E-Mail 3", Visible:=False)> Public Property Email3Address As String
         Get
             Return _email3Address
         End Get
@@ -244,7 +244,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _entryID As String
-    <Size(255)> <Indexed> Public Property EntryID As String
+    <EasyInfo(HeaderText:="Eintrags-ID", Visible:=False)> <Size(255)> <Indexed> Public Property EntryID As String
         Get
             Return _entryID
         End Get
@@ -253,7 +253,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _fileAs As String
-    <Indexed> Public Property FileAs As String
+    <EasyInfo(HeaderText:="Speichern unter", VisibleIndex:=10)> <Indexed> Public Property FileAs As String
         Get
             Return _fileAs
         End Get
@@ -262,7 +262,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _firstName As String
-    Public Property FirstName As String
+    <EasyInfo(HeaderText:="Vorname", VisibleIndex:=2)> Public Property FirstName As String
         Get
             Return _firstName
         End Get
@@ -271,7 +271,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _folderName As String
-    Public Property FolderName As String
+    <EasyInfo(HeaderText:="Ordner", Visible:=False)> Public Property FolderName As String
         Get
             Return _folderName
         End Get
@@ -280,7 +280,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _folderPath As String
-    <Size(500)> Public Property FolderPath As String
+    <EasyInfo(HeaderText:="Ordnerpfad", Visible:=False)> <Size(500)> Public Property FolderPath As String
         Get
             Return _folderPath
         End Get
@@ -299,7 +299,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _fullName As String
-    Public Property FullName As String
+    <EasyInfo(HeaderText:="Name", Visible:=False)> Public Property FullName As String
         Get
             Return _fullName
         End Get
@@ -317,7 +317,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _homeTelephoneNumber As String
-    Public Property HomeTelephoneNumber As String
+    <EasyInfo(HeaderText:="Telefon privat", VisibleIndex:=6)> Public Property HomeTelephoneNumber As String
         Get
             Return _homeTelephoneNumber
         End Get
@@ -326,7 +326,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index1 As String
-    Public Property Index1 As String
+    <EasyInfo(HeaderText:="Index 1", Visible:=False)> Public Property Index1 As String
         Get
             Return _index1
         End Get
@@ -335,7 +335,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index2 As String
-    Public Property Index2 As String
+    <EasyInfo(HeaderText:="Index 2", Visible:=False)> Public Property Index2 As String
         Get
             Return _index2
         End Get
@@ -344,7 +344,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index3 As String
-    Public Property Index3 As String
+    <EasyInfo(HeaderText:="Index 3", Visible:=False)> Public Property Index3 As String
         Get
             Return _index3
         End Get
@@ -353,7 +353,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index4 As String
-    Public Property Index4 As String
+    <EasyInfo(HeaderText:="Index 4", Visible:=False)> Public Property Index4 As String
         Get
             Return _index4
         End Get
@@ -362,7 +362,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index5 As String
-    Public Property Index5 As String
+    <EasyInfo(HeaderText:="Index 5", Visible:=False)> Public Property Index5 As String
         Get
             Return _index5
         End Get
@@ -371,7 +371,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _index6 As String
-    Public Property Index6 As String
+    <EasyInfo(HeaderText:="Index 6", Visible:=False)> Public Property Index6 As String
         Get
             Return _index6
         End Get
@@ -380,7 +380,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _jobTitle As String
-    Public Property JobTitle As String
+    <EasyInfo(HeaderText:="Position", VisibleIndex:=11)> Public Property JobTitle As String
         Get
             Return _jobTitle
         End Get
@@ -389,7 +389,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _lastName As String
-    Public Property LastName As String
+    <EasyInfo(HeaderText:="Nachname", VisibleIndex:=1)> Public Property LastName As String
         Get
             Return _lastName
         End Get
@@ -452,7 +452,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressCity As String
-    Public Property MailingAddressCity As String
+    <EasyInfo(HeaderText:="Ort", Visible:=False)> Public Property MailingAddressCity As String
         Get
             Return _mailingAddressCity
         End Get
@@ -461,7 +461,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressCountry As String
-    Public Property MailingAddressCountry As String
+    <EasyInfo(HeaderText:="Land", Visible:=False)> Public Property MailingAddressCountry As String
         Get
             Return _mailingAddressCountry
         End Get
@@ -470,7 +470,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressPostOfficeBox As String
-    Public Property MailingAddressPostOfficeBox As String
+    <EasyInfo(HeaderText:="Postfach", Visible:=False)> Public Property MailingAddressPostOfficeBox As String
         Get
             Return _mailingAddressPostOfficeBox
         End Get
@@ -479,7 +479,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressPostalCode As String
-    Public Property MailingAddressPostalCode As String
+    <EasyInfo(HeaderText:="PLZ", Visible:=False)> Public Property MailingAddressPostalCode As String
         Get
             Return _mailingAddressPostalCode
         End Get
@@ -488,7 +488,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressState As String
-    Public Property MailingAddressState As String
+    <EasyInfo(HeaderText:="Bundesland", Visible:=False)> Public Property MailingAddressState As String
         Get
             Return _mailingAddressState
         End Get
@@ -497,7 +497,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mailingAddressStreet As String
-    Public Property MailingAddressStreet As String
+    <EasyInfo(HeaderText:="Straße", Visible:=False)> Public Property MailingAddressStreet As String
         Get
             Return _mailingAddressStreet
         End Get
@@ -506,7 +506,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _mobileTelephoneNumber As String
-    Public Property MobileTelephoneNumber As String
+    <EasyInfo(HeaderText:="Mobil", VisibleIndex:=7)> Public Property MobileTelephoneNumber As String
         Get
             Return _mobileTelephoneNumber
         End Get
@@ -542,7 +542,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _oIContactID As String
-    <Indexed> Public Property OIContactID As String
+    <EasyInfo(HeaderText:="Kontakt-ID", Visible:=False)> <Indexed> Public Property OIContactID As String
         Get
             Return _oIContactID
         End Get
@@ -569,7 +569,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _officeLocation As String
-    Public Property OfficeLocation As String
+    <EasyInfo(HeaderText:="Büro", Visible:=False)> Public Property OfficeLocation As String
         Get
             Return _officeLocation
         End Get
@@ -593,7 +593,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _title As String
-    Public Property Title As String
+    <EasyInfo(HeaderText:="Anrede", Visible:=False)> Public Property Title As String
         Get
             Return _title
         End Get
@@ -602,7 +602,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _titleAcademic As String
-    Public Property TitleAcademic As String
+    <EasyInfo(HeaderText:="Titel", Visible:=False)> Public Property TitleAcademic As String
         Get
             Return _titleAcademic
         End Get
@@ -611,7 +611,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _titlePredicate As String
-    Public Property TitlePredicate As String
+    <EasyInfo(HeaderText:="Prädikat", Visible:=False)> Public Property TitlePredicate As String
         Get
             Return _titlePredicate
         End Get
@@ -620,7 +620,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _user1 As String
-    Public Property User1 As String
+    <EasyInfo(HeaderText:="Benutzer 1", Visible:=False)> Public Property User1 As String
         Get
             Return _user1
         End Get
@@ -629,7 +629,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _user2 As String
-    Public Property User2 As String
+    <EasyInfo(HeaderText:="Benutzer 2", Visible:=False)> Public Property User2 As String
         Get
             Return _user2
         End Get
@@ -638,7 +638,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _user3 As String
-    Public Property User3 As String
+    <EasyInfo(HeaderText:="Benutzer 3", Visible:=False)> Public Property User3 As String
         Get
             Return _user3
         End Get
@@ -647,7 +647,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _user4 As String
-    Public Property User4 As String
+    <EasyInfo(HeaderText:="Benutzer 4", Visible:=False)> Public Property User4 As String
         Get
             Return _user4
         End Get
@@ -656,7 +656,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _vorgangZustaendig As String
-    Public Property VorgangZustaendig As String
+    <EasyInfo(HeaderText:="Zuständig", Visible:=False)> Public Property VorgangZustaendig As String
         Get
             Return _vorgangZustaendig
         End Get
@@ -665,7 +665,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _webPage As String
-    Public Property WebPage As String
+    <EasyInfo(HeaderText:="Webseite", Visible:=False)> Public Property WebPage As String
         Get
             Return _webPage
         End Get
@@ -674,7 +674,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _creationTime As Date
-    Public Property CreationTime As Date
+    <EasyInfo(HeaderText:="Erstellt am", Visible:=False)> Public Property CreationTime As Date
         Get
             Return _creationTime
         End Get
@@ -683,7 +683,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _lastModificationTime As Date
-    Public Property LastModificationTime As Date
+    <EasyInfo(HeaderText:="Geändert am", Visible:=False)> Public Property LastModificationTime As Date
         Get
             Return _lastModificationTime
         End Get
@@ -701,7 +701,7 @@ Public Class XPOBaseItem
         End Set
     End Property
     Private _birthday As Date?
-    Public Property Birthday As Date?
+    <EasyInfo(HeaderText:="Geburtstag", Visible:=False)> Public Property Birthday As Date?
         Get
             Return _birthday
         End Get

@@ -131,14 +131,18 @@ namespace Elledex.Forms
             // A new activity writes all its fields; a stored one those edited since it was opened.
             OutlookController.SaveActivityItem(ActivityItem, string.IsNullOrEmpty(ActivityItem.EntryID));
             EntryID = ActivityItem.EntryID;
+            ShowTitle();
             ActivityItem.BeginEdit();
             return true;
         }
 
+        /// <summary>The window is titled with the activity's subject ("Vorgang" while it has none).</summary>
+        private void ShowTitle() => Text = string.IsNullOrEmpty(_ActivityItem.Subject) ? "Vorgang" : _ActivityItem.Subject;
+
         private void BindItem()
         {
             if (_ActivityItem is null || SubjectTextEdit is null) return;
-            Text = _ActivityItem.Subject;
+            ShowTitle();
             // The open activity forms are found by the item in their Tag (ActivityExtension.FindActivityForm).
             Tag = _ActivityItem;
             // Edits are recorded from here on, so that a save writes what changed.
@@ -228,7 +232,8 @@ namespace Elledex.Forms
             InitializeVerteiler();
             Ribbon = RibbonControl1;
             Name = "ActivityForm";
-            ClientSize = new System.Drawing.Size(800, 600);
+            // Tall enough for the activity's entries and, below them, the external recipients.
+            ClientSize = new System.Drawing.Size(800, 720);
         }
     }
 }

@@ -5,24 +5,10 @@ using System.Windows.Forms;
 using DevExpress.Data;
 using DevExpress.Xpo.Metadata;
 using DevExpress.XtraGrid.Columns;
+using Elledex.Core.Items;
 
 namespace Elledex.Forms
 {
-    /// <summary>
-    /// A list column's default look, put on the property that the column shows (VerteilerControl.LoadCaptions
-    /// reads it): member name, header text, tooltip, visibility, width and position.
-    /// </summary>
-    [AttributeUsage(AttributeTargets.Property)]
-    public class EasyInfoAttribute : Attribute
-    {
-        public string Name { get; set; }
-        public string HeaderText { get; set; }
-        public string ToolTip { get; set; }
-        public bool Visible { get; set; } = true;
-        public int Width { get; set; } = 100;
-        public int VisibleIndex { get; set; } = -1;
-    }
-
     public static class EasyInfoExtensions
     {
         /// <summary>The EasyInfo of the property the column shows, in the rows of its grid's data source (Nothing when it has none).</summary>

@@ -52,9 +52,13 @@ namespace Elledex.Tests
                 Assert.Equal(new[] { "erika@muster.de", "info@beispiel.de" },
                     Enumerable.Range(0, control.VerteilerGridView.DataRowCount).Select(i => control.VerteilerGridView.GetRowCellValue(i, "Email1Address")));
                 Assert.Equal(VerteilerType.Contact, control.VerteilerGridView.GetRowCellValue(0, "VerteilerType"));
-                // The row shows its recipient.
+                // The row shows its recipient under the German headers.
                 var shown = control.VerteilerGridControl.Controls.OfType<DataGridView>().Single();
-                Assert.Equal("Mustermann", shown.Rows[0].Cells.Cast<DataGridViewCell>().Single(c => c.OwningColumn.DataPropertyName == "LastName").FormattedValue);
+                var lastName = shown.Rows[0].Cells.Cast<DataGridViewCell>().Single(c => c.OwningColumn.DataPropertyName == "LastName");
+                Assert.Equal(("Mustermann", "Nachname"), (lastName.FormattedValue, lastName.OwningColumn.HeaderText));
+                // Above the panel, the activity's entries show whole at the opening size.
+                var entries = form.ActivityEntriesListBoxControl;
+                Assert.True(entries.Height >= 60 && form.LayoutControl1.ClientRectangle.Contains(entries.Bounds), "Einträge: " + entries.Bounds);
                 return control;
             });
 

@@ -79,6 +79,8 @@ namespace Elledex.Tests
 
             var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
             Assert.Equal("Angebot Muster GmbH", task.Subject);
+            // Saved, the window is titled with its subject.
+            Assert.Equal("Angebot Muster GmbH", UiThread.Run(() => form.Text));
 
             // Opened again by its entry ID (as 008's command line and the add-in do), edited and saved.
             UiThread.Run(() => form.Dispose());
