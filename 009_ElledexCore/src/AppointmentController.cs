@@ -6,8 +6,8 @@ using System.Text;
 using System.Threading;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
-using Clipboard = System.Windows.Clipboard;
-using DataFormats = System.Windows.DataFormats;
+using Clipboard = System.Windows.Forms.Clipboard;
+using DataFormats = System.Windows.Forms.DataFormats;
 using File = System.IO.File;
 using Path = System.IO.Path;
 

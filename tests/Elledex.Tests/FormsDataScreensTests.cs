@@ -190,6 +190,20 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void AppointmentWithNotesFromTheContactFormShowsInOutlooksWindow()
+        {
+            var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
+            // As 008's start: the Outlook application that shows the new appointment.
+            Core.Common.StartOutlook();
+            var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
+            UiThread.Run(() => UserInput.Click(form, "Termin mit Notizen"));
+            UiThread.NoDialog();
+            var appointment = (Microsoft.Office.Interop.Outlook.AppointmentItem)Core.Common.OutlookInstance.ActiveInspector().CurrentItem;
+            Assert.Contains("Termin erstellt aus", appointment.Body);
+            UiThread.Run(() => appointment.Close(Microsoft.Office.Interop.Outlook.OlInspectorClose.olDiscard));
+        }
+
+        [Fact]
         public void ContactFormShowsTheContactsCertificates()
         {
             var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
