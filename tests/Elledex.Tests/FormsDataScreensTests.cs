@@ -126,7 +126,7 @@ namespace Elledex.Tests
             });
             UiThread.NoDialog();
             read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
-            Assert.Equal(("Beispiel AG", "0711 123456", "Beispiel AG\nMustermann, Erika"), (read.CompanyName, read.BusinessTelephoneNumber, read.FileAs));
+            Assert.Equal(("Beispiel AG", "0711 123456", "Beispiel AG\r\nMustermann, Erika"), (read.CompanyName, read.BusinessTelephoneNumber, read.FileAs));
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
             ContactForm missing = form;
