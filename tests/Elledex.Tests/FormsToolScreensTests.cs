@@ -204,7 +204,8 @@ namespace Elledex.Tests
             var saved = (IRDOUserProperties)((RDOAppointmentItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(next.EntryID)).UserProperties;
             Assert.Equal(new object[] { "Gerüst abgebaut", "TerminAbrechnung" }, new[] { saved.Find("TerminText")?.Value, saved.Find("TerminType")?.Value });
             // Nothing went wrong on the way (the program logs what it does not show).
-            Assert.DoesNotContain(Directory.GetFiles(Core.Common.GetLocalPath("log"), "*.txt", SearchOption.AllDirectories),
+            var log = Core.Common.GetLocalPath("log");
+            if (Directory.Exists(log)) Assert.DoesNotContain(Directory.GetFiles(log, "*.txt", SearchOption.AllDirectories),
                 f => File.GetLastWriteTime(f) >= started && File.ReadAllText(f).Contains("TimerControl"));
         }
 
