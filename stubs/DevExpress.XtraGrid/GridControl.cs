@@ -101,8 +101,8 @@ namespace DevExpress.XtraGrid.Columns
         public string FieldName { get; set; } = "";
         string caption;
         public string Caption { get => caption ?? FieldName; set => caption = value; }
-        bool visible = true;
-        /// <summary>A column shown or hidden shows so at once in its grid.</summary>
+        bool visible;
+        /// <summary>A column shown or hidden shows so at once in its grid; a new column is hidden until it is shown (a column made from the data source's fields shows).</summary>
         public bool Visible { get => visible; set { if (visible == value) return; visible = value; View?.GridControl?.Refresh(); } }
         public int VisibleIndex { get; set; }
         public int Width { get; set; } = 75;
@@ -142,7 +142,7 @@ namespace DevExpress.XtraGrid.Columns
         public GridColumn ColumnByName(string name) => list.FirstOrDefault(c => c.Name == name);
         public GridColumn AddField(string fieldName)
         {
-            var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName, VisibleIndex = list.Count, View = Owner };
+            var c = new GridColumn { FieldName = fieldName, Name = "col" + fieldName, VisibleIndex = list.Count, Visible = true, View = Owner };
             list.Add(c);
             return c;
         }

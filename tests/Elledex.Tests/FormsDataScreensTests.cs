@@ -541,9 +541,10 @@ namespace Elledex.Tests
             string Status(string subject) => Convert.ToString(calendar.Items.Cast<RDOMail>().Single(m => m.Subject == subject).UserProperties.Find("TerminAbrechnungsStatus")?.Value);
             UiThread.Run(() =>
             {
-                // Each row shows its appointment's fields, and the cost columns (computed from other computed columns) show.
+                // Each row holds its appointment's fields (Betreff is hidden in the view's layout) and shows its start, and the cost columns (computed from other computed columns) show.
                 var grid = ControlOf<DataGridView>(form.GridControlAppointment);
-                var shown = grid.Rows.Cast<DataGridViewRow>().Select(r => Convert.ToString(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "Subject").FormattedValue)).ToList();
+                var shown = Enumerable.Range(0, form.GridViewTermine.RowCount).Select(i => Convert.ToString(form.GridViewTermine.GetRowCellValue(i, "Subject"))).ToList();
+                Assert.All(grid.Rows.Cast<DataGridViewRow>(), r => Assert.Contains("10:00", Convert.ToString(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "Start").FormattedValue)));
                 Assert.Equal(new[] { "Beratung Muster GmbH", "Workshop code grün" }, shown.OrderBy(x => x));
                 Assert.All(grid.Rows.Cast<DataGridViewRow>(), r => Assert.NotNull(r.Cells.Cast<DataGridViewCell>().First(c => c.OwningColumn.DataPropertyName == "colKosten").FormattedValue));
 

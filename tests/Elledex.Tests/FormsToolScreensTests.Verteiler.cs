@@ -59,6 +59,7 @@ namespace Elledex.Tests
                 var shown = control.VerteilerGridControl.Controls.OfType<DataGridView>().Single();
                 var lastName = shown.Rows[0].Cells.Cast<DataGridViewCell>().Single(c => c.OwningColumn.DataPropertyName == "LastName");
                 Assert.Equal(("Mustermann", "Nachname"), (lastName.FormattedValue, lastName.OwningColumn.HeaderText));
+                Assert.DoesNotContain(shown.Columns.Cast<DataGridViewColumn>(), c => c.HeaderText == "Oid");
                 // Above the panel, the activity's entries show whole at the opening size.
                 var entries = form.ActivityEntriesListBoxControl;
                 Assert.True(entries.Height >= 60 && form.LayoutControl1.ClientRectangle.Contains(entries.Bounds), "Einträge: " + entries.Bounds);
