@@ -103,7 +103,7 @@ namespace DevExpress.XtraGrid.Columns
         public string Caption { get => caption ?? FieldName; set => caption = value; }
         bool visible;
         /// <summary>A column shown or hidden shows so at once in its grid; a new column is hidden until it is shown (a column made from the data source's fields shows).</summary>
-        public bool Visible { get => visible; set { if (visible == value) return; visible = value; View?.GridControl?.Refresh(); } }
+        public bool Visible { get => visible; set { if (visible == value) return; visible = value; if (View?.Initializing == false) View.GridControl?.Refresh(); } }
         public int VisibleIndex { get; set; }
         public int Width { get; set; } = 75;
         public OptionsColumn OptionsColumn { get; } = new OptionsColumn();
@@ -159,8 +159,10 @@ namespace DevExpress.XtraGrid.Views.Base
 
     public abstract partial class BaseView : Component, ISupportInitialize
     {
-        public void BeginInit() { }
-        public void EndInit() { (this as ColumnView)?.TakeColumnFilter(); GridControl?.Refresh(); }
+        /// <summary>Between BeginInit and EndInit (a designer setting the view up), which refreshes the grid once.</summary>
+        internal bool Initializing { get; private set; }
+        public void BeginInit() => Initializing = true;
+        public void EndInit() { Initializing = false; (this as ColumnView)?.TakeColumnFilter(); GridControl?.Refresh(); }
         public string Name { get; set; } = "";
         public GridControl GridControl { get; set; }
         public bool IsDisposing { get; private set; }
