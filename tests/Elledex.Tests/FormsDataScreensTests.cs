@@ -198,9 +198,20 @@ namespace Elledex.Tests
             var form = UiThread.Run(() => ContactFormController.ShowForm(stored.EntryID, (string)null));
             UiThread.Run(() => UserInput.Click(form, "Termin mit Notizen"));
             UiThread.NoDialog();
-            var appointment = (Microsoft.Office.Interop.Outlook.AppointmentItem)Core.Common.OutlookInstance.ActiveInspector().CurrentItem;
-            Assert.Contains("Termin erstellt aus", appointment.Body);
-            UiThread.Run(() => appointment.Close(Microsoft.Office.Interop.Outlook.OlInspectorClose.olDiscard));
+            // Outlook's window shows the appointment as the program leaves it: its subject names the contact.
+            var window = UiThread.Run(() => Application.OpenForms.Cast<Form>().Single(f => f.GetType().Name == "ItemWindow"));
+            var subject = "[" + Core.Common.BenutzerAbs.ShortSign + "]: Muster GmbH, Erika Mustermann";
+            UiThread.Run(() =>
+            {
+                Assert.Equal(subject + " - Termin", window.Text);
+                var fields = window.Controls.OfType<TableLayoutPanel>().Single();
+                // The box beside the caption "Betreff" (the table places its controls in pairs, caption first).
+                Assert.Equal(subject, fields.Controls[fields.Controls.IndexOf(fields.Controls.Cast<Control>().Single(c => c.Text == "Betreff")) + 1].Text);
+                Assert.Contains("Termin erstellt aus", window.Controls.OfType<TextBox>().Single(t => t.Multiline).Text);
+                // Saved from the window, it stands in the calendar.
+                window.Controls.OfType<Button>().Single(b => b.Text == "Speichern && schließen").PerformClick();
+            });
+            Assert.Equal(subject, _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Cast<RDOAppointmentItem>().Single().Subject);
         }
 
         [Fact]
