@@ -1,8 +1,9 @@
 // Stand-in for DevExpress Snap (DevExpress's mail-merge document engine and its editor): a plain document
 // whose fields stand in its text as {CODE} (e.g. {SNTEXT "LastName" \p}); the control edits that text in a
 // Windows Forms text box; mail merge gives one document per row of the first data source with each SNTEXT
-// field replaced by the row's value and raises SnapMailMergeRecordFinished for it. Documents are saved
-// and loaded as that text.
+// or MERGEFIELD field replaced by the row's value and raises SnapMailMergeRecordFinished for it. Documents
+// are saved as that text; a Word document (.docx/.dotx/.rtf) loads as its text (WordFile.cs), and a merge
+// asked for as OpenXml is written as a Word document.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -72,16 +73,19 @@ namespace DevExpress.Snap
         {
             var source = Document.DataSources.FirstOrDefault()?.DataSource;
             var rows = (source == null ? null : ListBindingHelper.GetList(source) as IEnumerable)?.Cast<object>().ToList() ?? new List<object>();
-            var writer = new StreamWriter(output);
+            var letters = new List<string>();
             for (int i = 0; i < rows.Count; i++)
             {
                 var record = new SnapDocument();
                 record.SetContent(Document.Merge(rows[i]));
                 var e = new SnapMailMergeRecordFinishedEventArgs(record, i);
                 SnapMailMergeRecordFinished?.Invoke(this, e);
-                writer.WriteLine(record.Text);
+                letters.Add(record.Text);
                 if (e.Cancel) break;
             }
+            if (format == DocumentFormat.OpenXml) { WordFile.Write(output, letters); return; }
+            var writer = new StreamWriter(output);
+            letters.ForEach(writer.WriteLine);
             writer.Flush();
         }
 
@@ -116,12 +120,12 @@ namespace DevExpress.Snap.Core.API
         internal void SetContent(string text) { ReplaceText(text); Changed?.Invoke(this, EventArgs.Empty); }
         internal void Insert(int offset, string text) { ReplaceText(Text.Insert(Math.Min(offset, Text.Length), text)); Changed?.Invoke(this, EventArgs.Empty); }
         public void RemoveField(int index) => Fields.RemoveAt(index);
-        public void InsertDocumentContent(DocumentPosition position, string fileName, DocumentFormat format) => Insert(position.ToInt(), File.Exists(fileName) ? File.ReadAllText(fileName) : "");
+        public void InsertDocumentContent(DocumentPosition position, string fileName, DocumentFormat format) => Insert(position.ToInt(), WordFile.ReadText(fileName));
         // The file keeps the data sources' names (a line {SNDATASOURCE "name"} each, before the text), not their data.
         static readonly Regex DataSourceLine = new Regex("^\\{SNDATASOURCE \"([^\"]*)\"\\}\r?\n", RegexOptions.Multiline);
         public void SaveDocument(string fileName) => File.WriteAllText(fileName, string.Concat(DataSources.Select(d => "{SNDATASOURCE \"" + d.DataSourceName + "\"}\n")) + Text);
         public void SaveDocument(string fileName, DocumentFormat format) => SaveDocument(fileName);
-        public void LoadDocument(string fileName) => LoadContent(File.Exists(fileName) ? File.ReadAllText(fileName) : "");
+        public void LoadDocument(string fileName) => LoadContent(WordFile.ReadText(fileName));
         public void LoadDocument(Stream stream) => LoadContent(new StreamReader(stream).ReadToEnd());
         void LoadContent(string text)
         {
@@ -132,12 +136,13 @@ namespace DevExpress.Snap.Core.API
         public void BeginUpdate() { }
         public void EndUpdate() { }
 
-        /// <summary>The text with each SNTEXT field replaced by the row's value and each parameter field by the parameter's value.</summary>
+        /// <summary>The text with each SNTEXT or MERGEFIELD field replaced by the row's value and each parameter field by the parameter's value.</summary>
         internal string Merge(object row) => SnapFieldCollection.FieldPattern.Replace(Text, m =>
         {
             var code = m.Groups[1].Value.Trim();
-            var name = Regex.Match(code, "\"([^\"]*)\"").Groups[1].Value;
-            if (code.StartsWith("SNTEXT", StringComparison.OrdinalIgnoreCase))
+            var argument = Regex.Match(code, "^\\w+\\s+(?:\"([^\"]*)\"|([^\\s\\\\]+))");
+            var name = argument.Groups[1].Success ? argument.Groups[1].Value : argument.Groups[2].Value;
+            if (code.StartsWith("SNTEXT", StringComparison.OrdinalIgnoreCase) || code.StartsWith("MERGEFIELD", StringComparison.OrdinalIgnoreCase))
             {
                 var p = Parameters.FirstOrDefault(x => x.Name == name);
                 if (p != null) return Convert.ToString(p.Value);

@@ -99,19 +99,26 @@ namespace DevExpress.XtraPrinting
             return rtf.Append('}').ToString();
         }
 
-        /// <summary>The text of an RTF document: paragraphs as lines, the tables of fonts, colours and styles left out.</summary>
-        public static string RtfToText(string rtf)
+        /// <summary>The text of an RTF document: paragraphs as lines, the tables of fonts, colours and styles left out; with
+        /// fieldCodes each field as its code in braces ({ MERGEFIELD Name }) in place of its result.</summary>
+        public static string RtfToText(string rtf, bool fieldCodes = false)
         {
             if (string.IsNullOrEmpty(rtf) || !rtf.TrimStart().StartsWith("{\\rtf")) return rtf ?? "";
             var text = new StringBuilder();
             var skip = new Stack<bool>();
+            var fields = new Stack<int>();
             bool skipping = false;
             int ucSkip = 0;
             for (int i = 0; i < rtf.Length; i++)
             {
                 char c = rtf[i];
                 if (c == '{') { skip.Push(skipping); continue; }
-                if (c == '}') { skipping = skip.Count > 0 && skip.Pop(); continue; }
+                if (c == '}')
+                {
+                    if (fields.Count > 0 && fields.Peek() == skip.Count) { fields.Pop(); text.Append('}'); }
+                    skipping = skip.Count > 0 && skip.Pop();
+                    continue;
+                }
                 if (c == '\r' || c == '\n') continue;
                 if (c != '\\')
                 {
@@ -122,7 +129,12 @@ namespace DevExpress.XtraPrinting
                 if (++i >= rtf.Length) break;
                 c = rtf[i];
                 if (c == '\\' || c == '{' || c == '}') { if (!skipping) text.Append(c); continue; }
-                if (c == '*') { skipping = true; continue; }
+                if (c == '*')
+                {
+                    if (fieldCodes && !skipping && string.CompareOrdinal(rtf, i + 1, "\\fldinst", 0, 8) == 0) { fields.Push(skip.Count); text.Append('{'); }
+                    else skipping = true;
+                    continue;
+                }
                 if (c == '\'')
                 {
                     if (i + 2 < rtf.Length && !skipping && ucSkip == 0)
@@ -142,6 +154,7 @@ namespace DevExpress.XtraPrinting
                         if (!skipping) text.Append((char)(ushort)short.Parse(word.Groups[2].Value));
                         ucSkip = 1;
                         break;
+                    case "fldrslt": if (fieldCodes) skipping = true; break;
                     case "fonttbl": case "colortbl": case "stylesheet": case "info": case "pict": case "header": case "footer":
                         skipping = true;
                         break;

@@ -1,7 +1,9 @@
 using System;
 using System.IO;
+using System.IO.Compression;
 using System.Linq;
 using System.Windows.Forms;
+using System.Xml.Linq;
 using Elledex.Core;
 using Elledex.Core.Configuration;
 using Elledex.Core.Items;
@@ -356,9 +358,12 @@ namespace Elledex.Tests
         {
             AddContact("Erika", "Mustermann", "Muster GmbH");
             AddContact("Hans", "Beispiel", "Beispiel AG");
-            // A template in the configured template folder.
-            Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen")).FullName;
-            File.WriteAllText(Path.Combine(Core.Common.OIConfig.Documents.TemplatePath, "Rundbrief.dotx"), "Sehr geehrte/r {DOCPROPERTY LastName}");
+            // Word templates with merge fields in the configured template folder: a .dotx (made with the Open XML SDK, as a
+            // word processor writes one) and an RTF letter.
+            var templates = Core.Common.OIConfig.Documents.TemplatePath = Directory.CreateDirectory(Path.Combine(_dir, "Vorlagen")).FullName;
+            File.Copy(Path.Combine(TestPaths.Root, "tests", "Elledex.Tests", "Rundbrief.dotx"), Path.Combine(templates, "Rundbrief.dotx"));
+            File.WriteAllText(Path.Combine(templates, "Gruss.rtf"), @"{\rtf1\ansi\ansicpg1252\deff0{\fonttbl{\f0\fswiss Arial;}}\f0\fs22 Liebe/r "
+                + @"{\field{\*\fldinst {\rtlch\insrsid1  MERGEFIELD FirstName }}{\fldrslt {\insrsid1 \'abFirstName\'bb}}},\par Gr\'fc\'dfe\par }");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
             UiThread.Until(() => views.IsShown ? "" : null);
 
@@ -366,14 +371,40 @@ namespace Elledex.Tests
             // merge for the selected contacts.
             UiThread.Run(() => views.SetView("Seriendruck"));
             Assert.True(UiThread.Run(() => views.BarButtonItemMailMerge.Enabled));
-            var mailMerge = Shown<MailMergeForm>(() =>
+            MailMergeForm Pick(string template) => Shown<MailMergeForm>(() =>
             {
                 views.GridViewMain.SelectAll();
-                views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == "Rundbrief").Item.PerformClick();
+                views.PopupMenuTemplatesMailMerge.ItemLinks.Single(l => l.Item.Caption == template).Item.PerformClick();
             });
+            var mailMerge = Pick("Gruss");
             Assert.Equal(new[] { "Beispiel", "Mustermann" }, UiThread.Run(() => mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).OrderBy(n => n).ToList()));
-            // The picked template is the letter in the form's editor.
-            Assert.Equal("Sehr geehrte/r {DOCPROPERTY LastName}", UiThread.Run(() => mailMerge.SnapControl1.Document.Text));
+            // The picked template's text is the letter in the form's editor, its merge fields as codes.
+            Assert.Equal("Liebe/r { MERGEFIELD FirstName },\r\nGrüße\r\n", UiThread.Run(() => mailMerge.SnapControl1.Document.Text));
+            UiThread.Run(() => mailMerge.Close());
+            mailMerge = Pick("Rundbrief");
+            Assert.Equal("Sehr geehrte/r { MERGEFIELD LastName \\* MERGEFORMAT },\r\nIhre { MERGEFIELD CompanyName } ist eingeladen.", UiThread.Run(() => mailMerge.SnapControl1.Document.Text));
+            // The serial document is a Word document with each contact's letter.
+            var letters = SaveMailMergeDocument(mailMerge, Path.Combine(_dir, "Rundbrief.docx"));
+            Assert.Equal(new[] { "Sehr geehrte/r Mustermann,", "Ihre Muster GmbH ist eingeladen.", "", "Sehr geehrte/r Beispiel,", "Ihre Beispiel AG ist eingeladen." }, letters);
+        }
+
+        /// <summary>"Seriendokument erstellen" clicked, the document saved as the user names it; its paragraphs' text.</summary>
+        static string[] SaveMailMergeDocument(MailMergeForm mailMerge, string document)
+        {
+            UiThread.Post(() => UserInput.Click(mailMerge, "Seriendokument erstellen"));
+            var save = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "DialogForm" && f.Visible));
+            UiThread.Run(() =>
+            {
+                save.Controls.OfType<ComboBox>().Single(c => c.Text == "Serienbrief.docx").Text = document;
+                save.Controls.OfType<Button>().Single(b => b.Text == "Save").PerformClick();
+            });
+            UiThread.Until(() => mailMerge.MemoEdit1.Text.Contains("Seriendokument gespeichert") ? "" : null);
+            UiThread.NoDialog();
+            using (var zip = ZipFile.OpenRead(document))
+            {
+                XNamespace w = "http://schemas.openxmlformats.org/wordprocessingml/2006/main";
+                return XDocument.Load(zip.GetEntry("word/document.xml").Open()).Descendants(w + "p").Select(p => string.Concat(p.Descendants(w + "t").Select(t => t.Value))).ToArray();
+            }
         }
 
         [Fact]
@@ -492,18 +523,9 @@ namespace Elledex.Tests
             Assert.True(UiThread.Run(() => mailMerge.SnapControl1.Controls[0].Height > 100 && mailMerge.MemoEdit1.Controls[0].Height > 100));
 
             // The template picked in "Serienvorlagen", the document made and saved as the user names it.
-            var document = Path.Combine(_dir, "Einladung.docx");
             UiThread.Run(() => UserInput.Click(mailMerge, "Einladung"));
-            UiThread.Post(() => UserInput.Click(mailMerge, "Seriendokument erstellen"));
-            var save = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "DialogForm" && f.Visible));
-            UiThread.Run(() =>
-            {
-                save.Controls.OfType<ComboBox>().Single(c => c.Text == "Serienbrief.docx").Text = document;
-                save.Controls.OfType<Button>().Single(b => b.Text == "Save").PerformClick();
-            });
-            UiThread.Until(() => mailMerge.MemoEdit1.Text.Contains("Seriendokument gespeichert") ? "" : null);
-            UiThread.NoDialog();
-            Assert.Equal(new[] { "Liebe/r Erika", "Liebe/r Hans" }, File.ReadAllLines(document).OrderBy(l => l));
+            var letters = SaveMailMergeDocument(mailMerge, Path.Combine(_dir, "Einladung.docx"));
+            Assert.Equal(new[] { "Liebe/r Erika", "Liebe/r Hans" }, letters.Where(l => l != "").OrderBy(l => l));
         }
 
         [Fact]
