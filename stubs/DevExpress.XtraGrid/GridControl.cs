@@ -76,7 +76,16 @@ namespace DevExpress.XtraGrid
             Grid.DataSource = view?.FilterRows(source) ?? source;
             if (view != null && view.Columns.Count == 0 && dataSource != null) view.PopulateColumns();
             foreach (var c in view?.Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex) ?? Enumerable.Empty<GridColumn>())
-                Grid.Columns.Add(new DataGridViewTextBoxColumn { Name = c.Name, DataPropertyName = c.FieldName, HeaderText = c.Caption != "" ? c.Caption : DisplayName(c.FieldName), ReadOnly = !c.OptionsColumn.AllowEdit || c.OptionsColumn.ReadOnly });
+            {
+                // A yes/no column (a check editor, or a Boolean field with no editor of its own) shows check boxes.
+                var yesNo = c.ColumnEdit is DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit || c.ColumnEdit == null && (c.ColumnType == typeof(bool) || c.ColumnType == typeof(bool?));
+                var column = yesNo ? new DataGridViewCheckBoxColumn() : (DataGridViewColumn)new DataGridViewTextBoxColumn();
+                column.Name = c.Name;
+                column.DataPropertyName = c.FieldName;
+                column.HeaderText = c.Caption != "" ? c.Caption : DisplayName(c.FieldName);
+                column.ReadOnly = !c.OptionsColumn.AllowEdit || c.OptionsColumn.ReadOnly;
+                Grid.Columns.Add(column);
+            }
             // Cells take input where the view's options allow editing.
             Grid.ReadOnly = !(view is GridView grid && grid.OptionsBehavior.Editable && !grid.OptionsBehavior.ReadOnly);
             base.Refresh();

@@ -55,6 +55,23 @@ namespace DevExpress.XtraGrid
             Grid.MouseUp += (s, a) => { if (a.Button == MouseButtons.Right) (MainView as GridView)?.RaisePopupMenuShowing(a.Location); };
             Grid.Scroll += (s, a) => (MainView as ColumnView)?.RaiseTopRowChanged();
             Grid.CellFormatting += (s, a) => (MainView as ColumnView)?.FormatCell(Grid.Columns[a.ColumnIndex], a);
+            // A click on a check box ticks it in the row at once (Mono's grid keeps the tick in the cell's editor until the cell is left).
+            Grid.CellContentClick += (s, a) => { if (a.RowIndex >= 0 && Grid.Columns[a.ColumnIndex] is DataGridViewCheckBoxColumn) Grid.EndEdit(); };
+            Grid.CellPainting += (s, a) => PaintText(a);
+        }
+
+        /// <summary>A text cell shows its text as it is ("Haas & Söhne"); Mono's grid draws "&" as a mnemonic prefix.</summary>
+        void PaintText(DataGridViewCellPaintingEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.ColumnIndex < 0 || !(e.FormattedValue is string text) || !text.Contains("&") || !(Grid.Columns[e.ColumnIndex] is DataGridViewTextBoxColumn)) return;
+            e.Paint(e.ClipBounds, e.PaintParts & ~DataGridViewPaintParts.ContentForeground);
+            var alignment = e.CellStyle.Alignment.ToString();
+            var flags = TextFormatFlags.NoPrefix | TextFormatFlags.EndEllipsis | TextFormatFlags.VerticalCenter | TextFormatFlags.TextBoxControl
+                | (alignment.EndsWith("Right") ? TextFormatFlags.Right : alignment.EndsWith("Center") ? TextFormatFlags.HorizontalCenter : TextFormatFlags.Left);
+            var selected = (e.State & DataGridViewElementStates.Selected) != 0;
+            var bounds = new Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width - 2, e.CellBounds.Height - 2);
+            TextRenderer.DrawText(e.Graphics, text, e.CellStyle.Font, bounds, selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor, flags);
+            e.Handled = true;
         }
     }
 

@@ -253,8 +253,8 @@ namespace Elledex.Tests
         [Fact]
         public void ContactsViewListsTheIndexedContactsAndItsSearchFiltersThem()
         {
-            AddContact("Erika", "Mustermann", "Muster GmbH");
-            AddContact("Hans", "Beispiel", "Beispiel AG");
+            AddContact("Erika", "Mustermann", "Haas & Söhne");
+            AddContact("Hans", "Beispiel", "Haas  Söhne");
             var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
             UiThread.Run(() =>
             {
@@ -265,7 +265,26 @@ namespace Elledex.Tests
                 form.GridViewMain.ApplyFindFilter("Muster");
                 Assert.Equal(1, form.GridViewMain.DataRowCount);
                 Assert.Equal("Mustermann", ((XPOContact)form.GridViewMain.GetRow(0)).LastName);
+
+                // The company shows as it is, its "&" drawn: not as the other company, which has a second space in its place.
+                var withAmpersand = FirstRowCell(form.GridControlMain, "Firma");
+                form.GridViewMain.ApplyFindFilter("Beispiel");
+                var withSpaces = FirstRowCell(form.GridControlMain, "Firma");
+                var differing = Enumerable.Range(0, withAmpersand.Width).Sum(x => Enumerable.Range(0, withAmpersand.Height).Count(y => withAmpersand.GetPixel(x, y) != withSpaces.GetPixel(x, y)));
+                Assert.True(differing > 15, differing + " pixels differ");
             });
+        }
+
+        // The first row's cell under the column header, as the grid draws it.
+        private static System.Drawing.Bitmap FirstRowCell(DevExpress.XtraGrid.GridControl grid, string header)
+        {
+            var table = ControlOf<DataGridView>(grid);
+            var bounds = table.GetCellDisplayRectangle(table.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index, 0, false);
+            using (var all = new System.Drawing.Bitmap(table.Width, table.Height))
+            {
+                table.DrawToBitmap(all, new System.Drawing.Rectangle(System.Drawing.Point.Empty, table.Size));
+                return all.Clone(bounds, all.PixelFormat);
+            }
         }
 
         // The view's own controls as the user reaches them: the search box of its quick-access toolbar and
@@ -389,6 +408,7 @@ namespace Elledex.Tests
             UiThread.Run(() =>
             {
                 UserInput.TypeCell(form.MasterDataGridControl, "Kurzzeichen", "EM");
+                UserInput.TickCell(form.MasterDataGridControl, "ElledexTime");
                 UserInput.Click(form, "Tätigkeiten");
                 UserInput.Click(form, "Neu hinzufügen");
                 UserInput.TypeCell(form.MasterDataGridControl, "Name", "Montage");
@@ -400,6 +420,7 @@ namespace Elledex.Tests
             var saved = MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath);
             Assert.Equal(45m, saved.Workings.Single(w => w.Name == "Montage").Cost);
             Assert.Equal("EM", saved.Users.Single().ShortSign);
+            Assert.True(saved.Users.Single().ElledexTime);
             // The trial the start checked stays in force (the contact form's status bar shows this text).
             Assert.Contains("für 5 User gültig bis", Core.Common.LicInfo.Text);
             // The window closes as the user closes it (not saving again), so FormConnector opens a new one next time.

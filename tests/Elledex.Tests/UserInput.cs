@@ -115,6 +115,18 @@ namespace Elledex.Tests
             Assert.True(table.EndEdit(), header + ": the input is refused");
         }
 
+        /// <summary>Clicks the check box in the focused row's cell under the column header.</summary>
+        public static void TickCell(DevExpress.XtraGrid.GridControl grid, string header)
+        {
+            var table = Controls(grid).OfType<DataGridView>().Single();
+            var column = table.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header && c.Visible);
+            Assert.True(column is DataGridViewCheckBoxColumn, header + ": no check box in the cell");
+            table.CurrentCell = table.Rows[table.CurrentCell?.RowIndex ?? table.Rows.Count - 1].Cells[column.Index];
+            // As the grid takes a click on the box.
+            typeof(DataGridView).GetMethod("OnCellContentClick", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(table, new object[] { new DataGridViewCellEventArgs(column.Index, table.CurrentCell.RowIndex) });
+        }
+
         private static TabbedControlGroup TabOf(LayoutControl layout, LayoutControlGroup page) =>
             layout.Items.OfType<TabbedControlGroup>().Single(t => t.TabPages.Contains(page));
     }
