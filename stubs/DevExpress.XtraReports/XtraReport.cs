@@ -1,6 +1,6 @@
 // Stand-in for DevExpress.XtraReports.UI.XtraReport (a report engine, not rebuilt). The layout
 // (.repx) keeps the report's name, data member, filter, parameters, the fields its controls bind
-// and script as plain XML. The document made by CreateDocument lists the parameters, then one line
+// (each with its column's caption, where the layout gives one) and script as plain XML. The document made by CreateDocument lists the parameters, then one line
 // per bound row (the data source, or its DataMember list, filtered by FilterString) with the fields
 // the layout binds (else the row's persistent fields); the exports and the preview write that document.
 using System;
@@ -40,6 +40,8 @@ namespace DevExpress.XtraReports.UI
         public string ScriptsSource { get; set; } = "";
         /// <summary>The fields of a row the layout's controls bind (paths such as "EntryType.Name").</summary>
         public List<string> BoundFields { get; } = new List<string>();
+        /// <summary>The column captions of bound fields (a field without one is headed by its name).</summary>
+        public Dictionary<string, string> FieldCaptions { get; } = new Dictionary<string, string>();
 
         public static XtraReport FromFile(string path, bool loadState)
         {
@@ -61,6 +63,8 @@ namespace DevExpress.XtraReports.UI
             foreach (var p in root.Elements("Parameter"))
                 Parameters.Add(new Parameter { Name = (string)p.Attribute("Name"), Value = (string)p.Attribute("Value"), Visible = (bool?)p.Attribute("Visible") ?? true });
             BoundFields.AddRange(root.Elements("Field").Select(f => (string)f.Attribute("Name")).Where(f => !string.IsNullOrEmpty(f)));
+            foreach (var f in root.Elements("Field").Where(f => !string.IsNullOrEmpty((string)f.Attribute("Name")) && f.Attribute("Caption") != null))
+                FieldCaptions[(string)f.Attribute("Name")] = (string)f.Attribute("Caption");
         }
 
         public void SaveLayoutToXml(string path)
@@ -72,7 +76,8 @@ namespace DevExpress.XtraReports.UI
                 new XElement("ScriptsSource", ScriptsSource ?? ""),
                 Parameters.Select(p => new XElement("Parameter", new XAttribute("Name", p.Name ?? ""),
                     new XAttribute("Value", Format(p.Value)), new XAttribute("Visible", p.Visible))),
-                BoundFields.Select(f => new XElement("Field", new XAttribute("Name", f)))).Save(path);
+                BoundFields.Select(f => new XElement("Field", new XAttribute("Name", f),
+                    FieldCaptions.TryGetValue(f, out var caption) ? new XAttribute("Caption", caption) : null))).Save(path);
         }
 
         /// <summary>Builds the document from the bound rows; the exports build it when it is not there yet.</summary>
@@ -85,7 +90,7 @@ namespace DevExpress.XtraReports.UI
             var criteria = string.IsNullOrWhiteSpace(FilterString) ? null : CriteriaOperator.Parse(FilterString);
             var evaluator = new CriteriaEvaluator();
             foreach (var row in Rows().Where(r => evaluator.Fit(r, criteria)))
-                lines.Add(string.Join("; ", Fields(row).Select(f => f + ": " + Format(Value(row, f)))));
+                lines.Add(string.Join("; ", Fields(row).Select(f => (FieldCaptions.TryGetValue(f, out var caption) ? caption : f) + ": " + Format(Value(row, f)))));
             document = lines;
         }
 

@@ -247,13 +247,15 @@ namespace Elledex.Tests
             appointment.End = DateTime.Today.AddHours(10);
             appointment.UserProperties.Add("OITaskID", rdoUserPropertyType.olText).Value = activity.ActivityItem.OITaskID;
             appointment.UserProperties.Add("TerminKm", rdoUserPropertyType.olNumber).Value = 42;
+            appointment.UserProperties.Add("TerminFahrzeitMinutes", rdoUserPropertyType.olInteger).Value = 35;
+            appointment.UserProperties.Add("TerminKostenh", rdoUserPropertyType.olCurrency).Value = 65;
+            appointment.UserProperties.Add("TerminKostenKm", rdoUserPropertyType.olCurrency).Value = 2;
             appointment.Save();
             Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
             Core.Common.SetPublicPathMembers();
             Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
-            // A layout that also prints the kilometres, each value in its own column of the row.
-            var layout = Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx");
-            File.WriteAllText(layout, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx")).Replace("<Field Name=\"Subject\" />", "<Field Name=\"Subject\" /><Field Name=\"TerminKm\" />"));
+            // The shipped layout, each value in its own column of the row.
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx"), true);
             // Behind the licence: its time module, which the time sheet needs; the sheet's number is kept in the documents' root.
             Core.Common.OIConfig.Documents.RootPath = _dir;
             Core.Common.ModulElledexTime = true;
@@ -265,10 +267,12 @@ namespace Elledex.Tests
 
             var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
             var page = System.Text.Encoding.ASCII.GetString(PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0].Contents.CreateSingleContent().Stream.UnfilteredValue);
-            // The fields the layout binds, not every column of the appointment's row.
-            Assert.Contains("Subject: Wartung Heizung", page);
-            Assert.Contains("TerminKm: 42", page);
-            Assert.DoesNotContain("EntryID:", page);
+            // The fields the layout binds under their German headers, not every column of the appointment's row (the
+            // page's text lines joined, as the row wraps).
+            var text = page.Replace(") Tj T*\n(", "").Replace("\\(", "(").Replace("\\)", ")");
+            Assert.Contains("Betreff: Wartung Heizung", text);
+            Assert.Contains("Km: 42; Fahrzeit (in min): 35; Kosten je Stunde: 65; Kosten je km: 2", text);
+            Assert.DoesNotContain("EntryID:", text);
         }
 
         [Fact]
