@@ -70,13 +70,14 @@ namespace Elledex.Forms
                     this.colID.ToolTip = "";
 				});
                 // The shared grid holds the columns of every table: a table shows those of its rows' fields, and a table of
-                // buttons the columns that GridViewMain_CustomUnboundColumnData fills from them.
+                // buttons the columns that GridViewMain_CustomUnboundColumnData fills from them; not those of an index without a name
+                // (Tag false). The subjects, index and status tables take these first, then their own changes.
                 var loc_OnShowLayoutOwnCols = new Action(() =>
                 {
                     var loc_Fields = System.Windows.Forms.ListBindingHelper.GetListItemProperties(this.MasterDataBindingSource.List);
                     var loc_Buttons = System.Windows.Forms.ListBindingHelper.GetListItemType(this.MasterDataBindingSource.List) == typeof(Core.Items.MasterData.Button);
-                    this.GridViewMain.Columns.ForEach(p_x => p_x.Visible = loc_Buttons && new[] { this.colActivityBtnColor, this.colLongText, this.colShortCutSTRG }.Contains(p_x)
-                        || p_x.FieldName.Split('.').Aggregate(loc_Fields, (p_props, p_name) => p_props?.Find(p_name, false)?.GetChildProperties()) != null);
+                    this.GridViewMain.Columns.ForEach(p_x => p_x.Visible = !Equals(p_x.Tag, false) && (loc_Buttons && new[] { this.colActivityBtnColor, this.colLongText, this.colShortCutSTRG }.Contains(p_x)
+                        || p_x.FieldName.Split('.').Aggregate(loc_Fields, (p_props, p_name) => p_props?.Find(p_name, false)?.GetChildProperties()) != null));
                 });
                 if (this.lastView != ButtonSender.None)
                     this.MasterDataGridControl.MainView.CastTo<DevExpress.XtraGrid.Views.Grid.GridView>().SaveLayoutToXml(true, "", false, false);
@@ -99,6 +100,7 @@ namespace Elledex.Forms
 
                     case ButtonSender.Subject:
                         {
+                            loc_OnShowLayoutOwnCols();
                             loc_OnShowLayoutSubjectBtnsCols();
                             loc_OnShowLayoutIndexBtnsCols();
 
@@ -138,6 +140,7 @@ namespace Elledex.Forms
                     case ButtonSender.Index5:
                     case ButtonSender.Index6:
                         {
+                            loc_OnShowLayoutOwnCols();
                             loc_OnShowLayoutSubjectBtnsCols();
                             loc_OnShowLayoutIndexBtnsCols();
 
@@ -165,6 +168,7 @@ namespace Elledex.Forms
 
                     case ButtonSender.States:
                         {
+                            loc_OnShowLayoutOwnCols();
                             loc_OnShowLayoutSubjectBtnsCols();
 
                             this.colID.Visible = true;

@@ -112,7 +112,8 @@ namespace Elledex.Tests
             // Saved, it closes without asking to save (Run fails on a question that blocks it).
             UiThread.Run(() => form.Close());
 
-            // Opened again (as the contacts view opens it), a field changed and saved.
+            // Opened again (as the contacts view opens it) and closed unchanged: the stored "Speichern unter" stays chosen
+            // and closing asks nothing.
             form = UiThread.Run(() => ContactFormController.ShowForm(stored, (string)null));
             UiThread.NoDialog();
             UiThread.Run(() =>
@@ -121,12 +122,31 @@ namespace Elledex.Tests
                 Assert.Equal(ContactItem.MailingAddressSelection.Home, form.ContactItem.SelectedMailingAddress);
                 // "Speichern unter" and the title show the stored filing name.
                 Assert.Equal(("Muster GmbH (Mustermann, Erika)", "Muster GmbH (Mustermann, Erika)"), (form.FileAsComboxEdit.Text, form.Text));
+                form.Close();
+            });
+            UiThread.NoDialog();
+            Assert.Equal("Muster GmbH\r\nMustermann, Erika", ((RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored)).FileAs);
+
+            // Opened again, the company changed and saved: "Speichern unter" keeps its choice and offers the new name, which
+            // the user picks and saves.
+            form = UiThread.Run(() => ContactFormController.ShowForm(stored, (string)null));
+            UiThread.NoDialog();
+            UiThread.Run(() =>
+            {
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Firma", "Beispiel AG");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
             read = (RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored);
-            Assert.Equal(("Beispiel AG", "0711 123456", "Beispiel AG\r\nMustermann, Erika"), (read.CompanyName, read.BusinessTelephoneNumber, read.FileAs));
+            Assert.Equal(("Beispiel AG", "0711 123456", "Muster GmbH\r\nMustermann, Erika"), (read.CompanyName, read.BusinessTelephoneNumber, read.FileAs));
+            UiThread.Run(() =>
+            {
+                Assert.Contains("Beispiel AG (Mustermann, Erika)", form.FileAsComboxEdit.Properties.Items.Cast<object>());
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Speichern unter", "Beispiel AG (Mustermann, Erika)");
+                UserInput.Click(form, "Speichern");
+            });
+            UiThread.NoDialog();
+            Assert.Equal("Beispiel AG\r\nMustermann, Erika", ((RDOContactItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(stored)).FileAs);
 
             // An entry id that leads to no contact (deleted or moved) opens no window: the user is told.
             ContactForm missing = form;
@@ -382,7 +402,10 @@ namespace Elledex.Tests
             // A Views folder with a dashboard file beside the configuration (the screen lists the view files).
             Directory.CreateDirectory(Path.Combine(_dir, "Views"));
             File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
+            // Index 1 named "Projekt" in the configuration: its table is the ribbon's "Projekt".
+            Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
+            Func<string[]> headers = () => form.MasterDataGridControl.Controls.OfType<DataGridView>().Single().Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).Select(c => c.HeaderText).ToArray();
 
             // The first table shows on opening with its own columns: the users, the user's short sign typed in. Tätigkeiten: a
             // new row, its name and cost typed into its cells, saved.
@@ -396,6 +419,21 @@ namespace Elledex.Tests
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
+            // Each further table shows its own columns, none of the table shown before (nor of an index without a name).
+            UiThread.Run(() =>
+            {
+                UserInput.Click(form, "Betreff");
+                Assert.Contains("Vorlage", headers());
+                Assert.Contains("Projekt (Auswahl)", headers());
+                Assert.DoesNotContain("Kostensatz", headers());
+                Assert.DoesNotContain("Index2.SelectionString", headers());
+                UserInput.Click(form, "Projekt");
+                Assert.Contains("Timer starten", headers());
+                Assert.DoesNotContain("Vorlage", headers());
+                Assert.DoesNotContain("Projekt (Auswahl)", headers());
+                UserInput.Click(form, "Status");
+                Assert.Equal(new[] { "Name", "Beschreibung", "Status Outlook", "ID" }, headers());
+            });
 
             var saved = MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath);
             Assert.Equal(45m, saved.Workings.Single(w => w.Name == "Montage").Cost);
