@@ -234,7 +234,10 @@ public partial class ItemPropList : List<MappingItem>
         // contact's Index.Index1) to the Outlook item.
         var propertyAction = (Action<string>)(propertyName =>
         {
-            var mappingItem = this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName) && !p.OlPropertyIsReadOnly) ?? getItem(item, propertyName);
+            // An activity's contact (a nested ContactItem) writes only its "ContactItem." fields, not the activity's own ones of that name (its Categories).
+            var mappingItem = olItem is RDOTaskItem && item is ContactItem
+                ? this.FirstOrDefault(p => p.Name.EqualsOrdinal("ContactItem." + propertyName) && !p.OlPropertyIsReadOnly)
+                : this.FirstOrDefault(p => p.Name.EqualsOrdinal(propertyName) && !p.OlPropertyIsReadOnly) ?? getItem(item, propertyName);
             if (mappingItem.IsNotNull())
                 SetOLProperties(item, name => name == propertyName ? mappingItem : this.FirstOrDefault(p => p.OlPropertyName == name), olItem, new[] { propertyName });
         });

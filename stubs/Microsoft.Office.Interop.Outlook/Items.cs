@@ -125,9 +125,11 @@ namespace Microsoft.Office.Interop.Outlook
     public class ContactItem : OutlookItem
     {
         internal ContactItem(StoreItem item) : base(item) { }
-        public string FirstName { get => Get("FirstName", ""); set => Set("FirstName", value); }
-        public string LastName { get => Get("LastName", ""); set => Set("LastName", value); }
-        public string FullName => (FirstName + " " + LastName).Trim();
+        public string FirstName { get => Get("FirstName", ""); set { Set("FirstName", value); NameChanged(); } }
+        public string LastName { get => Get("LastName", ""); set { Set("LastName", value); NameChanged(); } }
+        /// <summary>Kept with the names (PR_DISPLAY_NAME), as Outlook stores it when a contact with names is saved.</summary>
+        public string FullName => Get("FullName", (FirstName + " " + LastName).Trim());
+        void NameChanged() => Set("FullName", (FirstName + " " + LastName).Trim());
         public string CompanyName { get => Get("CompanyName", ""); set => Set("CompanyName", value); }
         /// <summary>The company, then the full name, each where set.</summary>
         public string CompanyAndFullName => string.Join(" ", new[] { CompanyName, FullName }.Where(x => x != "").ToArray());
@@ -167,11 +169,11 @@ namespace Microsoft.Office.Interop.Outlook
             {
                 Set("Status", (int)value);
                 Set("Complete", value == OlTaskStatus.olTaskComplete);
-                if (value == OlTaskStatus.olTaskComplete || value == OlTaskStatus.olTaskNotStarted) Set("PercentComplete", value == OlTaskStatus.olTaskComplete ? 100 : 0);
+                if (value == OlTaskStatus.olTaskComplete || value == OlTaskStatus.olTaskNotStarted) Set("PercentComplete", value == OlTaskStatus.olTaskComplete ? 1.0 : 0.0);
             }
         }
         /// <summary>Sets the status: a task made complete is olTaskComplete, one no longer complete is not started.</summary>
-        public bool Complete { get => Get("Complete", false); set => Status = value ? OlTaskStatus.olTaskComplete : Complete ? OlTaskStatus.olTaskNotStarted : Status; }
+        public bool Complete { get => Get("Complete", false); set => Status = value ? OlTaskStatus.olTaskComplete : Status == OlTaskStatus.olTaskComplete ? OlTaskStatus.olTaskNotStarted : Status; }
     }
 
     public partial class AppointmentItem : OutlookItem

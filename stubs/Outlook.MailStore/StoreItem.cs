@@ -5,6 +5,7 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Text;
 using System.Xml.Linq;
 
 namespace MailStore
@@ -79,6 +80,8 @@ namespace MailStore
             var v = this[name];
             if (v == null) return fallback;
             if (v is T t) return t;
+            // A list of strings read as one string (an item's categories) is its members, as Outlook shows them.
+            if (v is string[] list && typeof(T) == typeof(string)) return (T)(object)string.Join(", ", list);
             return (T)Convert.ChangeType(v, Nullable.GetUnderlyingType(typeof(T)) ?? typeof(T), CultureInfo.InvariantCulture);
         }
 
@@ -122,12 +125,14 @@ namespace MailStore
         }
 
         /// <summary>The type under which a value is kept (an item's file, a folder's file).
-        /// A multi-valued binary property (e.g. a contact's certificates) is kept as "BytesList".</summary>
+        /// A multi-valued binary property (e.g. a contact's certificates) is kept as "BytesList", a multi-valued
+        /// string (e.g. the categories, "Keywords") as "StringList", each member in Base64 of its UTF-8.</summary>
         internal static string TypeName(object value) =>
-            value is byte[] ? "Bytes" : value is object[] ? "BytesList" : Type.GetTypeCode(value.GetType()).ToString();
+            value is byte[] ? "Bytes" : value is string[] ? "StringList" : value is object[] ? "BytesList" : Type.GetTypeCode(value.GetType()).ToString();
 
         internal static string Text(object value) =>
             value is byte[] b ? Convert.ToBase64String(b)
+                : value is string[] strings ? string.Join(" ", strings.Select(v => Convert.ToBase64String(Encoding.UTF8.GetBytes(v ?? ""))))
                 : value is object[] list ? string.Join(" ", list.OfType<byte[]>().Select(Convert.ToBase64String))
                 : value is DateTime d ? d.ToString("o", CultureInfo.InvariantCulture)
                 : Convert.ToString(value, CultureInfo.InvariantCulture);
@@ -136,6 +141,7 @@ namespace MailStore
         {
             if (type == "Bytes") return Convert.FromBase64String(text);
             if (type == "BytesList") return text.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).Select(v => (object)Convert.FromBase64String(v)).ToArray();
+            if (type == "StringList") return text.Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).Select(v => Encoding.UTF8.GetString(Convert.FromBase64String(v))).ToArray();
             if (type == "DateTime") return DateTime.Parse(text, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
             var code = (TypeCode)Enum.Parse(typeof(TypeCode), type);
             if (code == TypeCode.Object) return text;

@@ -47,7 +47,12 @@ namespace Redemption
         public object this[object propTag]
         {
             get => PropertyTags.Read(item, propTag);
-            set => PropertyTags.Write(item, propTag, value);
+            set
+            {
+                PropertyTags.Write(item, propTag, value);
+                // "Complete" unset by its tag (as the code saves an activity) leaves the task not complete in its status too.
+                if (this is RDOTaskItem task && Equals(value, false) && PropertyTags.KeyOf(propTag) == "Complete") task.Complete = false;
+            }
         }
         public int GetIDsFromNames(string guid, object id) => PropertyTags.GetIDsFromNames(guid, id);
         public object MAPIOBJECT => this;
@@ -248,12 +253,13 @@ namespace Redemption
             {
                 Set("Status", (int)value);
                 Set("Complete", value == rdoTaskStatus.olTaskComplete);
-                if (value == rdoTaskStatus.olTaskComplete || value == rdoTaskStatus.olTaskNotStarted) Set("PercentComplete", value == rdoTaskStatus.olTaskComplete ? 100 : 0);
+                if (value == rdoTaskStatus.olTaskComplete || value == rdoTaskStatus.olTaskNotStarted) PercentComplete = value == rdoTaskStatus.olTaskComplete ? 100 : 0;
             }
         }
         /// <summary>Sets the status: a task made complete is olTaskComplete, one no longer complete is not started.</summary>
-        public bool Complete { get => Get("Complete", false); set => Status = value ? rdoTaskStatus.olTaskComplete : Complete ? rdoTaskStatus.olTaskNotStarted : Status; }
-        public int PercentComplete { get => Get("PercentComplete", 0); set => Set("PercentComplete", value); }
+        public bool Complete { get => Get("Complete", false); set => Status = value ? rdoTaskStatus.olTaskComplete : Status == rdoTaskStatus.olTaskComplete ? rdoTaskStatus.olTaskNotStarted : Status; }
+        /// <summary>0 to 100, as Outlook counts it; the store keeps MAPI's fraction (PidLidPercentComplete, 0.0 to 1.0).</summary>
+        public int PercentComplete { get => (int)Math.Round(Get("PercentComplete", 0.0) * 100); set => Set("PercentComplete", value / 100.0); }
         public string Owner { get => Get("Owner", ""); set => Set("Owner", value); }
     }
 

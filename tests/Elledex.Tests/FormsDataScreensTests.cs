@@ -307,8 +307,9 @@ namespace Elledex.Tests
             var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
             UiThread.Until(() => form.IsShown ? "" : null);
             // Made in Outlook while the view is open: the index doesn't hold it yet.
-            var made = (RDOContactItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts).Items.Add("IPM.Contact");
+            var made = (Microsoft.Office.Interop.Outlook.ContactItem)new Microsoft.Office.Interop.Outlook.Application().CreateItem(Microsoft.Office.Interop.Outlook.OlItemType.olContactItem);
             made.CompanyName = "Beispiel AG";
+            made.FirstName = "Max";
             made.LastName = "Beispiel";
             made.Save();
 
@@ -316,8 +317,9 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             UiThread.Run(() =>
             {
-                Assert.Equal(new[] { "Beispiel AG", "Muster GmbH" },
-                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName).OrderBy(c => c));
+                // Each with its name in the "Name" column.
+                Assert.Equal(new[] { "Beispiel AG Max Beispiel", "Muster GmbH Erika Mustermann" },
+                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName + " " + form.GridViewMain.GetRowCellValue(i, form.GridViewMain.Columns.Cast<DevExpress.XtraGrid.Columns.GridColumn>().Single(c => c.Caption == "Name"))).OrderBy(c => c));
                 Assert.Equal("Elemente: 2", form.BarStaticItemCount.Caption);
             });
         }

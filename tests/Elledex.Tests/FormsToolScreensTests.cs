@@ -55,8 +55,8 @@ namespace Elledex.Tests
         private static T Private<T>(object screen, string name) =>
             (T)screen.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(screen);
 
-        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject typed and saved.</summary>
-        private static ActivityForm NewSavedActivity(string subject)
+        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject (and categories) typed and saved.</summary>
+        private static ActivityForm NewSavedActivity(string subject, string categories = null)
         {
             FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
             var form = UiThread.Open<ActivityForm>();
@@ -66,6 +66,7 @@ namespace Elledex.Tests
                 Assert.Equal(DateTime.Today, ((DateTime)form.StartDateDateEdit.EditValue).Date);
                 Assert.Equal(DateTime.Today, ((DateTime)form.DueDateDateEdit.EditValue).Date);
                 UserInput.Type(form.LayoutControl1, "Betreff", subject);
+                if (categories != null) UserInput.Type(form.LayoutControl1, "Kategorien", categories);
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
@@ -75,10 +76,11 @@ namespace Elledex.Tests
         [Fact]
         public void NewActivityIsEditedAndSavedToTheMailStore()
         {
-            var form = NewSavedActivity("Angebot Muster GmbH");
+            var form = NewSavedActivity("Angebot Muster GmbH", "Kunde;Angebot");
 
             var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
             Assert.Equal("Angebot Muster GmbH", task.Subject);
+            Assert.Equal("Kunde, Angebot", task.Categories);
             // Saved, the window is titled with its subject.
             Assert.Equal("Angebot Muster GmbH", UiThread.Run(() => form.Text));
 
@@ -95,10 +97,25 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             var saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
             Assert.True(saved.Complete);
-            // Reopened, the activity has the done status.
+            // Reopened, the activity has the done status and its categories.
             FormConnector.GetInstance().ShowActivityForm(task.EntryID, null);
             form = UiThread.Open<ActivityForm>();
             Assert.Equal((int)OutlookTaskStatus.Complete, UiThread.Run(() => form.ActivityItem.Status.OutlookStatus));
+            Assert.Equal("Kunde;Angebot", UiThread.Run(() => form.CategoriesTextEdit.Text));
+            // "Erledigt" cleared and saved: the task is no longer complete, in the store and in the index.
+            UiThread.Run(() =>
+            {
+                UserInput.Tick(form.LayoutControl1, "Erledigt");
+                UserInput.Click(form, "Speichern && Schließen");
+            });
+            UiThread.NoDialog();
+            saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
+            Assert.False(saved.Complete);
+            Assert.NotEqual(rdoTaskStatus.olTaskComplete, saved.Status);
+            Assert.Equal(75, saved.PercentComplete);
+            var indexed = new UnitOfWork().Query<XPOActivity>().Single(a => a.EntryID == task.EntryID);
+            Assert.NotEqual((int)OutlookTaskStatus.Complete, indexed.OIStatus);
+            Assert.Equal("Kunde, Angebot", indexed.Categories);
         }
 
         /// <summary>An appointment in the configured calendar (today, or that many days later).</summary>
