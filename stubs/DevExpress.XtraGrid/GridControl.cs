@@ -69,6 +69,8 @@ namespace DevExpress.XtraGrid
         /// <summary>Binds the rows and shows the view's visible columns (all properties when the view has none).</summary>
         public override void Refresh()
         {
+            // Called on another thread (Mono's message box on a worker enables its form there): rebound on the grid's own thread, never during its paint.
+            if (InvokeRequired) { BeginInvoke(new Action(Refresh)); return; }
             Grid.Columns.Clear();
             var view = mainView as ColumnView;
             // A RealTimeSource's rows are bound as its list of the moment (the form's binding context would keep its first list).

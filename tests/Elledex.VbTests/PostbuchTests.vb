@@ -339,6 +339,45 @@ Public Class PostbuchTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' "1. Indiziere Dokumente" answered Yes in the shown main window: its question comes from the index run's worker
+    ''' (on Mono a message box there disables and enables the window on that thread), the register's grid is built
+    ''' anew on the window's own thread only, and the documents are indexed with the window still up.
+    ''' </summary>
+    <Fact>
+    Public Sub IndexDocumentsAnsweredYesIndexesTheDocumentsWithTheMainWindowUp()
+        Dim docs = Directory.CreateDirectory(Path.Combine(folder, "Dokumente")).FullName
+        For i = 1 To 3
+            File.WriteAllText(Path.Combine(docs, "Brief" & i & ".txt"), "Brief")
+        Next
+        Using form = OpenMainForm()
+            form.configOI.Outlook.Vorgang.DocPath = docs
+            ' Behind the licence check: the window is shown without its Load handler (the check).
+            RemoveHandler form.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), form, GetType(MainForm).GetMethod("MainForm_Load", BindingFlags.Instance Or BindingFlags.NonPublic)), EventHandler)
+            Dim firstStart = AnswerDialogs(form, DialogResult.OK)
+            form.Show()
+            System.Windows.Forms.Application.DoEvents()
+            firstStart.Stop()
+            Dim grid = form.GridControlMain.Controls.OfType(Of DataGridView).Single()
+            Dim threads As New List(Of Integer)
+            AddHandler grid.ColumnAdded, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+            ' The question is answered by its Yes button, on the thread that shows it.
+            AnswerDialogs(form, DialogResult.None, Sub(f) f.BeginInvoke(Sub() f.DialogResult = DialogResult.Yes))
+            Invoke(form, "BarButtonItemIndexDocs_ItemClick")
+            Dim until = Date.Now.AddSeconds(30)
+            Do
+                System.Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop While (form.bwFileIndexer.IsBusy OrElse form.disableindexer) AndAlso Date.Now < until
+            Assert.False(form.IsDisposed)
+            Assert.NotEmpty(threads)
+            Assert.All(threads, Sub(id) Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, id))
+        End Using
+        Using uow As New UnitOfWork
+            Assert.Equal(3, uow.Query(Of FileInfoIndexed).Count())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FileCheckFindsAFileMissingInTheActivitiesAndOneMissingInTheFileSystem()
         Dim onDisk = Path.Combine(folder, "Angebot.pdf")
