@@ -698,7 +698,13 @@ Public NotInheritable Class ElledexApp
                                                                                    ' window handle, counts as the buggy case. Only then
                                                                                    ' is this process's own window restored while
                                                                                    ' contact or activity forms are open.
-                                                                                   Using outlookProcess = Process.GetProcesses().FirstOrDefault(Function(x) x.ProcessName.EquivalentTo("outlook"))
+                                                                                   Using outlookProcess = Process.GetProcesses().FirstOrDefault(Function(x)
+                                                                                                                                                    Try
+                                                                                                                                                        Return x.ProcessName.EquivalentTo("outlook")
+                                                                                                                                                    Catch ex As InvalidOperationException
+                                                                                                                                                        Return False ' ended since the list was taken: passed over
+                                                                                                                                                    End Try
+                                                                                                                                                End Function)
                                                                                        If outlookProcess.IsNull Then
                                                                                            buggyOutlook = True
                                                                                        Else
