@@ -68,7 +68,7 @@ namespace DevExpress.XtraBars
         protected internal virtual void UpdateView(ToolStripItem view)
         {
             view.Text = Caption;
-            view.Enabled = Enabled;
+            view.Enabled = Enabled && links.All(l => l.Owner?.Enabled != false);
             SetAvailable(view, Visibility != BarItemVisibility.Never);
             view.ToolTipText = SuperTip?.ToString() ?? Hint;
         }
@@ -108,7 +108,7 @@ namespace DevExpress.XtraBars
 
         protected internal virtual void OnClick(BarItemLink link)
         {
-            if (!Enabled) return;
+            if (!Enabled || link?.Owner?.Enabled == false) return;
             var e = new ItemClickEventArgs(this, link);
             ItemClick?.Invoke(this, e);
             Manager?.RaiseItemClick(e);
@@ -365,7 +365,7 @@ namespace DevExpress.XtraBars
 
         protected internal override void UpdateView(ToolStripItem view)
         {
-            view.Enabled = Enabled;
+            view.Enabled = Enabled && links.All(l => l.Owner?.Enabled != false);
             SetAvailable(view, Visibility != BarItemVisibility.Never);
             if (view is ToolStripControlHost host && host.Control.Controls.OfType<Label>().FirstOrDefault() is Label label) label.Text = Caption;
         }
@@ -404,6 +404,7 @@ namespace DevExpress.XtraBars
         public string KeyTip { get; set; }
         public object Data { get; set; }
         public BarItemLink Focus() => this;
+        internal BarItemLinkCollection Owner { get; set; }
     }
 
     public class BarButtonItemLink : BarItemLink { public BarButtonItemLink(BarButtonItem item) : base(item) { } }
@@ -412,6 +413,9 @@ namespace DevExpress.XtraBars
     public class BarItemLinkCollection : IEnumerable<BarItemLink>
     {
         readonly List<BarItemLink> links = new List<BarItemLink>();
+        bool enabled = true;
+        /// <summary>False while the group that holds these links is disabled: its items take no clicks.</summary>
+        internal bool Enabled { get => enabled; set { enabled = value; foreach (var l in links) { l.Owner = this; l.Item.Update(); } } }
         public event EventHandler Changed;
         void Change() => Changed?.Invoke(this, EventArgs.Empty);
         public int Count => links.Count;
@@ -434,6 +438,7 @@ namespace DevExpress.XtraBars
         {
             foreach (var l in links.Where(l => l.Visible))
             {
+                l.Owner = this;
                 if (l.BeginGroup && target.Count > 0) target.Add(new ToolStripSeparator());
                 var view = l.Item.CreateView(l, inMenu);
                 if (!inMenu && l.Item.Alignment == BarItemLinkAlignment.Right) view.Alignment = ToolStripItemAlignment.Right;

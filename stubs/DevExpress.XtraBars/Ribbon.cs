@@ -344,7 +344,7 @@ namespace DevExpress.XtraBars.Ribbon
         public string Name { get; set; } = "";
         public string Text { get; set; } = "";
         public bool Visible { get => visible; set { visible = value; Page?.Owner?.Rebuild(); } }
-        public bool Enabled { get; set; } = true;
+        public bool Enabled { get => ItemLinks.Enabled; set => ItemLinks.Enabled = value; }
         public bool AllowTextClipping { get; set; } = true;
         public SuperToolTip SuperTip { get; set; }
         public bool ShowCaptionButton { get; set; } = true;
