@@ -53,6 +53,9 @@ namespace Elledex.Core
         /// </summary>
         private static void SetUserReminder(Core.Items.ActivityItem item, RDOTaskItem task)
         {
+            // A new activity (no EntryID before its first save) has no reminder items yet, and
+            // none written now could name it: only saved activities are matched, as GetReminder does.
+            if (String.IsNullOrEmpty(item.EntryID)) return;
             RDOFolder2 folder = null;
             try
             {

@@ -53,7 +53,7 @@ namespace Microsoft.Office.Interop.Outlook
         public PropertyAccessor PropertyAccessor => new PropertyAccessor(item);
         public string Mileage { get => Get<string>("Mileage"); set => Set("Mileage", value); }
         public object MAPIOBJECT => this;
-        public void Save() { var added = item.EntryID == null; item.Save(); Items.RaiseSaved(item, added); }
+        public virtual void Save() { var added = item.EntryID == null; item.Save(); Items.RaiseSaved(item, added); }
         public void Delete() { item.Delete(); Items.RaiseRemoved(item); }
         public object Move(MAPIFolder destFldr) => Wrap(item.MoveTo(destFldr.folder));
         public object Copy() => Wrap(item.CopyTo(item.Folder));
@@ -134,6 +134,13 @@ namespace Microsoft.Office.Interop.Outlook
         /// <summary>The company, then the full name, each where set.</summary>
         public string CompanyAndFullName => string.Join(" ", new[] { CompanyName, FullName }.Where(x => x != "").ToArray());
         public string FileAs { get => Get("FileAs", FullName); set => Set("FileAs", value); }
+        /// <summary>Saved without a filing name, the contact gets Outlook's default: "Last, First", else the company.</summary>
+        public override void Save()
+        {
+            var names = string.Join(", ", new[] { LastName, FirstName }.Where(x => x != "").ToArray());
+            if (Get("FileAs", "") == "") FileAs = names != "" ? names : CompanyName;
+            base.Save();
+        }
         public string Title { get => Get("Title", ""); set => Set("Title", value); }
 
         /// <summary>A new mail with the contact's card (its text) attached.</summary>

@@ -369,9 +369,11 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             UiThread.Run(() =>
             {
-                // Each with its name in the "Name" column.
+                object Cell(int row, string caption) => form.GridViewMain.GetRowCellValue(row, form.GridViewMain.Columns.Cast<DevExpress.XtraGrid.Columns.GridColumn>().Single(c => c.Caption == caption));
+                // Each with its name in the "Name" column; the one made in Outlook filed under Outlook's default, "Last, First".
                 Assert.Equal(new[] { "Beispiel AG Max Beispiel", "Muster GmbH Erika Mustermann" },
-                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName + " " + form.GridViewMain.GetRowCellValue(i, form.GridViewMain.Columns.Cast<DevExpress.XtraGrid.Columns.GridColumn>().Single(c => c.Caption == "Name"))).OrderBy(c => c));
+                    Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => ((XPOContact)form.GridViewMain.GetRow(i)).CompanyName + " " + Cell(i, "Name")).OrderBy(c => c));
+                Assert.Contains("Beispiel, Max", Enumerable.Range(0, form.GridViewMain.DataRowCount).Select(i => Cell(i, "Speichern unter")));
                 Assert.Equal("Elemente: 2", form.BarStaticItemCount.Caption);
             });
         }

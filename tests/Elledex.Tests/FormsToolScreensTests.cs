@@ -55,8 +55,8 @@ namespace Elledex.Tests
         private static T Private<T>(object screen, string name) =>
             (T)screen.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(screen);
 
-        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject (and categories) typed and saved.</summary>
-        private static ActivityForm NewSavedActivity(string subject, string categories = null)
+        /// <summary>A new activity, opened as 008's "new activity" opens it, its subject (and categories) typed, "Erledigt" ticked when done, and saved.</summary>
+        private static ActivityForm NewSavedActivity(string subject, string categories = null, bool done = false)
         {
             FormConnector.GetInstance().ShowNewActivityForm(Core.Common.OIConfig.Outlook.Vorgang);
             var form = UiThread.Open<ActivityForm>();
@@ -67,6 +67,7 @@ namespace Elledex.Tests
                 Assert.Equal(DateTime.Today, ((DateTime)form.DueDateDateEdit.EditValue).Date);
                 UserInput.Type(form.LayoutControl1, "Betreff", subject);
                 if (categories != null) UserInput.Type(form.LayoutControl1, "Kategorien", categories);
+                if (done) UserInput.Tick(form.LayoutControl1, "Erledigt");
                 UserInput.Click(form, "Speichern");
             });
             UiThread.NoDialog();
@@ -76,30 +77,21 @@ namespace Elledex.Tests
         [Fact]
         public void NewActivityIsEditedAndSavedToTheMailStore()
         {
-            var form = NewSavedActivity("Angebot Muster GmbH", "Kunde;Angebot");
+            // Done already when first saved (no error about its reminder).
+            var form = NewSavedActivity("Angebot Muster GmbH", "Kunde;Angebot", true);
 
             var task = (RDOTaskItem)_session.GetMessageFromID(form.EntryID);
             Assert.Equal("Angebot Muster GmbH", task.Subject);
             Assert.Equal("Kunde, Angebot", task.Categories);
+            Assert.True(task.Complete);
             // Saved, the window is titled with its subject.
             Assert.Equal("Angebot Muster GmbH", UiThread.Run(() => form.Text));
 
-            // Opened again by its entry ID (as 008's command line and the add-in do), edited and saved.
+            // Opened again by its entry ID (as 008's command line and the add-in do): the done status and its categories.
             UiThread.Run(() => form.Dispose());
             FormConnector.GetInstance().ShowActivityForm(task.EntryID, null);
             form = UiThread.Open<ActivityForm>();
-            UiThread.Run(() =>
-            {
-                Assert.Equal("Angebot Muster GmbH", form.SubjectTextEdit.Text);
-                UserInput.Tick(form.LayoutControl1, "Erledigt");
-                UserInput.Click(form, "Speichern && Schließen");
-            });
-            UiThread.NoDialog();
-            var saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
-            Assert.True(saved.Complete);
-            // Reopened, the activity has the done status and its categories.
-            FormConnector.GetInstance().ShowActivityForm(task.EntryID, null);
-            form = UiThread.Open<ActivityForm>();
+            Assert.Equal("Angebot Muster GmbH", UiThread.Run(() => form.SubjectTextEdit.Text));
             Assert.Equal((int)OutlookTaskStatus.Complete, UiThread.Run(() => form.ActivityItem.Status.OutlookStatus));
             Assert.Equal("Kunde;Angebot", UiThread.Run(() => form.CategoriesTextEdit.Text));
             // "Erledigt" cleared and saved: the task is no longer complete, in the store and in the index.
@@ -109,7 +101,7 @@ namespace Elledex.Tests
                 UserInput.Click(form, "Speichern && Schließen");
             });
             UiThread.NoDialog();
-            saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
+            var saved = (RDOTaskItem)RDOExtension.CreateRDOSession(true).GetMessageFromID(task.EntryID);
             Assert.False(saved.Complete);
             Assert.NotEqual(rdoTaskStatus.olTaskComplete, saved.Status);
             Assert.Equal(75, saved.PercentComplete);
