@@ -65,10 +65,13 @@ namespace DevExpress.XtraBars
             foreach (var v in Views) UpdateView(v);
         }
 
+        /// <summary>Enabled, and no group that shows it disabled.</summary>
+        protected bool EnabledInGroups => Enabled && links.All(l => l.Owner?.Enabled != false);
+
         protected internal virtual void UpdateView(ToolStripItem view)
         {
             view.Text = Caption;
-            view.Enabled = Enabled && links.All(l => l.Owner?.Enabled != false);
+            view.Enabled = EnabledInGroups;
             SetAvailable(view, Visibility != BarItemVisibility.Never);
             view.ToolTipText = SuperTip?.ToString() ?? Hint;
         }
@@ -365,7 +368,7 @@ namespace DevExpress.XtraBars
 
         protected internal override void UpdateView(ToolStripItem view)
         {
-            view.Enabled = Enabled && links.All(l => l.Owner?.Enabled != false);
+            view.Enabled = EnabledInGroups;
             SetAvailable(view, Visibility != BarItemVisibility.Never);
             if (view is ToolStripControlHost host && host.Control.Controls.OfType<Label>().FirstOrDefault() is Label label) label.Text = Caption;
         }
