@@ -74,7 +74,7 @@ namespace Elledex.Tests
             UiThread.Post(() => result = licence.Check());
             UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.GetType().Name == "MessageBoxForm"));
             Assert.Equal(new[] { "Outlook Elledex: Der Lizenzcode von Outlook Elledex ist abgelaufen! Outlook Elledex wird beendet." }, UiThread.CloseDialogs());
-            Assert.False(UiThread.Run(() => result.Value));
+            Assert.False((bool)UiThread.Until(() => (object)result)); // Check returns once its message box has closed
             Assert.Equal(DateTime.Today.AddDays(-1), licence.LicenceDate);
         }
 
@@ -150,7 +150,10 @@ namespace Elledex.Tests
             Directory.CreateDirectory(Core.Common.LocalWorkingPath); // as 008's start leaves it
             File.Delete(copy + ".config");
             Core.Common.CheckForUpdates(true);
-            var started = System.Diagnostics.Process.GetProcesses().Where(p => { try { return File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(copy); } catch (IOException) { return false; } }).ToList();
+            // A process just forked shows its parent's command line until it has run its own.
+            var started = new System.Collections.Generic.List<System.Diagnostics.Process>();
+            for (var end = DateTime.Now.AddSeconds(10); started.Count == 0 && DateTime.Now < end; System.Threading.Thread.Sleep(100))
+                started = System.Diagnostics.Process.GetProcesses().Where(p => { try { return File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(copy); } catch (IOException) { return false; } }).ToList();
             started.ForEach(p => p.Kill());
             Assert.NotEmpty(started);
             Assert.Equal(File.ReadAllText(Path.Combine(Path.GetDirectoryName(typeof(Core.Common).Assembly.Location), "Elledex.Updater.exe.config")), File.ReadAllText(copy + ".config"));

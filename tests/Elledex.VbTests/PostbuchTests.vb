@@ -133,6 +133,7 @@ Public Class PostbuchTests
 
     ''' <summary>
     ''' Answers every dialog the jobs open with answer (message boxes, lists), after handle has seen it; wait forms stay.
+    ''' With answer None, handle alone answers (a later None would overwrite its answer).
     ''' </summary>
     Private Function AnswerDialogs(main As Form, answer As DialogResult, Optional handle As Action(Of Form) = Nothing) As Timer
         Dim timer As New Timer With {.Interval = 100}
@@ -141,6 +142,7 @@ Public Class PostbuchTests
                                    For Each f In System.Windows.Forms.Application.OpenForms.OfType(Of Form).Where(Function(x) x.Visible AndAlso x IsNot main AndAlso x.Tag Is Nothing AndAlso TypeOf x IsNot DevExpress.XtraWaitForm.WaitForm).ToList
                                        f.Tag = "answered"
                                        handle?.Invoke(f)
+                                       If answer = DialogResult.None Then Continue For
                                        If f.Modal Then f.DialogResult = answer Else f.Close()
                                    Next
                                End Sub
