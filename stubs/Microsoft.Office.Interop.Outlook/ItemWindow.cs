@@ -54,37 +54,37 @@ namespace Microsoft.Office.Interop.Outlook
             Controls.Add(attachments);
             Controls.Add(fields);
             if (mail != null && !mail.Sent)
-            {
-                var send = new Button { Text = "Senden", Dock = DockStyle.Top };
-                send.Click += (s, e) =>
+                AddButton("Senden", () =>
                 {
-                    // The edited fields are taken as they stand, before the item's changes show again.
-                    item.Changed -= Fill;
                     mail.To = to.Text;
                     mail.CC = cc.Text;
                     mail.Subject = subject.Text;
                     if (text.Text != item.Body && text.Text != mail.HTMLBody) mail.Body = text.Text;
                     mail.Send();
-                    Close();
-                };
-                Controls.Add(send);
-            }
+                });
             if (appointment != null)
-            {
-                var save = new Button { Text = "Speichern && schließen", Dock = DockStyle.Top };
-                save.Click += (s, e) =>
+                AddButton("Speichern && schließen", () =>
                 {
-                    item.Changed -= Fill;
                     appointment.Subject = subject.Text;
                     appointment.Location = location.Text;
                     appointment.Start = start.Value;
                     appointment.End = end.Value;
                     if (text.Text != item.Body) appointment.Body = text.Text;
                     appointment.Save();
-                    Close();
-                };
-                Controls.Add(save);
-            }
+                });
+        }
+
+        /// <summary>A button on top that takes the edited fields as they stand (before the item's changes show again) and closes the window.</summary>
+        void AddButton(string caption, Action take)
+        {
+            var button = new Button { Text = caption, Dock = DockStyle.Top };
+            button.Click += (s, e) =>
+            {
+                item.Changed -= Fill;
+                take();
+                Close();
+            };
+            Controls.Add(button);
         }
 
         /// <summary>Shows the item's fields as they stand (a property set on the item names itself).</summary>
