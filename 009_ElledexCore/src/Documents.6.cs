@@ -45,8 +45,8 @@ public partial class Documents
 				DocPath = Path.Combine(strPath, fileName.Replace(":", "-"));
 			}
 
-			// Besondere Zeichen korrigieren
-			DocPath = DocPath.ReplaceAll(new[] { "/", "#", "//", ";", "\"", "|", "*", "<", ">", "?" }, "-");
+			// Besondere Zeichen korrigieren (not the system's separator: under Mono the folder above is joined by "/")
+			DocPath = DocPath.ReplaceAll(new[] { "/", "#", "//", ";", "\"", "|", "*", "<", ">", "?" }.Where(sign => !sign.Contains(Path.DirectorySeparatorChar)).ToArray(), "-");
 			if (Common.OIConfig.Documents.AllowSpaceInDocPath == false) {
 				DocPath = DocPath.Replace("  ", "_");
 				DocPath = DocPath.Replace(" ", "_");
@@ -84,9 +84,10 @@ public partial class Documents
 				return filePath;
 			}
 
-			// Only backslashes count as separators here; "/" is replaced as an invalid character.
-			if (filePath.Contains(@"\")) {
-				filePath = filePath.Substring(filePath.LastIndexOf(@"\") + 1);
+			// Backslashes and the system's own separator ("/" under Mono) count as separators here; on Windows "/" is
+			// replaced as an invalid character.
+			if (filePath.IndexOfAny(new[] { '\\', Path.DirectorySeparatorChar }) >= 0) {
+				filePath = filePath.Substring(filePath.LastIndexOfAny(new[] { '\\', Path.DirectorySeparatorChar }) + 1);
 			}
 
 			// filename alleine ohne Pfad

@@ -147,7 +147,7 @@ internal static partial class IndexerExtension
         xpoItem.EntryID = rdoItem.EntryID;
         xpoItem.Categories = rdoItem.Categories;
 
-        foreach (var mappingItem in itemPropList.Where(i => i.OlPropertyName.IsNotEmptyOrWhiteSpace()).ToArray())
+        foreach (var mappingItem in itemPropList.Where(i => i.OlPropertyName.IsNotEmptyOrWhiteSpace() && i.OlPropertyName != nameof(xpoItem.Categories)).ToArray())
         {
             try
             {

@@ -113,10 +113,10 @@ namespace Elledex.Forms
             BindItem();
         }
 
-        /// <summary>Adds a document to the activity's entries; a subject given replaces the file name.</summary>
+        /// <summary>Files a document with the activity (moved with fileMove, else copied) and adds it to its entries; a subject given replaces the file name.</summary>
         public void AddDocumentToActivities(string path, bool fileMove, string subject = null, string oiContactID = null)
         {
-            ActivityEntry entry = ActivityItem.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.None, path);
+            ActivityEntry entry = ActivityItem.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.None, ActivityFormController.FileDocument(ActivityItem, path, fileMove, subject));
             if (!string.IsNullOrEmpty(subject)) entry.Subject = subject;
             if (!string.IsNullOrEmpty(oiContactID)) entry.OIContactID = oiContactID;
             BindItem();
@@ -158,7 +158,7 @@ namespace Elledex.Forms
             DueDateDateEdit.DataBindings.Add("EditValue", _ActivityItem, "DueDate", true, DataSourceUpdateMode.OnPropertyChanged);
             CompleteCheckEdit.DataBindings.Add("EditValue", _ActivityItem, "Complete", true, DataSourceUpdateMode.OnPropertyChanged);
             CategoriesTextEdit.DataBindings.Add("EditValue", _ActivityItem, "Categories", true, DataSourceUpdateMode.OnPropertyChanged);
-            ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? "").ToList();
+            ActivityEntriesListBoxControl.DataSource = _ActivityItem.ActivityEntries?.Select(a => a.Subject ?? a.Text ?? System.IO.Path.GetFileName(a.FilePath ?? "")).ToList();
             VerteilerControl1.Activity = _ActivityItem;
             ShowContact();
         }

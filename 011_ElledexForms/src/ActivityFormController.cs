@@ -142,10 +142,23 @@ namespace Elledex.Forms
             if (ControlExtension.ShowMsgBox($"{fileNames.Count} Datei(en) dem Vorgang '{activity.Subject}' hinzufügen?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) != DialogResult.Yes) return false;
             foreach (string fileName in fileNames)
             {
-                activity.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.None, fileName);
+                activity.ActivityEntries.AddNewDocument(ActivityEntry.ActivityEntryDirectionType.None, FileDocument(activity, fileName, fileMove));
             }
             OutlookController.SaveActivityItem(activity);
             return true;
+        }
+
+        /// <summary>
+        /// Files a document in the activity's document folder (Documents.CreateDocumentPath) and gives its path there:
+        /// moved with fileMove, else copied. Without a document path for the activity the document stays where it is.
+        /// </summary>
+        public static string FileDocument(ActivityItem activity, string path, bool fileMove, string subject = null)
+        {
+            if (!System.IO.File.Exists(path)) return path;
+            var target = Documents.CreateDocumentPath(activity, Documents.FileNameOptions.Create(activity, System.DateTime.Now, path, subject));
+            if (target.IsEmpty()) return path;
+            var file = new System.IO.FileInfo(path);
+            return (fileMove ? file.Move(target) : FileExtensions.CopyToAndCompareSize(file, target)).FullName;
         }
     }
 }

@@ -103,15 +103,7 @@ namespace Elledex.Forms
                 if (activity == null || filePath.IsEmpty() || !File.Exists(filePath))
                     return;
                 if (fileMove)
-                {
-                    var target = Documents.CreateDocumentPath(activity, Documents.FileNameOptions.Create(activity, DateTime.Now, filePath));
-                    if (target.IsNotEmpty())
-                    {
-                        File.Copy(filePath, target, true);
-                        File.Delete(filePath);
-                        filePath = target;
-                    }
-                }
+                    filePath = ActivityFormController.FileDocument(activity, filePath, true);
                 var entry = activity.ActivityEntries.AddNewDocument(incoming ? ActivityEntry.ActivityEntryDirectionType.Incoming : ActivityEntry.ActivityEntryDirectionType.Outgoing, filePath);
                 entry.CreationTime = DateTime.Now;
                 entry.User = Common.Benutzer;

@@ -77,6 +77,7 @@ namespace Elledex.Tests
         [Fact]
         public void NewActivityIsEditedAndSavedToTheMailStore()
         {
+            var started = DateTime.Now;
             // Done already when first saved (no error about its reminder).
             var form = NewSavedActivity("Angebot Muster GmbH", "Kunde;Angebot", true);
 
@@ -108,6 +109,10 @@ namespace Elledex.Tests
             var indexed = new UnitOfWork().Query<XPOActivity>().Single(a => a.EntryID == task.EntryID);
             Assert.NotEqual((int)OutlookTaskStatus.Complete, indexed.OIStatus);
             Assert.Equal("Kunde, Angebot", indexed.Categories);
+            // Indexed without an error in the program's log.
+            var log = Core.Common.GetLocalPath("log");
+            if (Directory.Exists(log)) Assert.DoesNotContain(Directory.GetFiles(log, "*.txt", SearchOption.AllDirectories),
+                f => File.GetLastWriteTime(f) >= started && File.ReadAllText(f).Contains("OlPropertyName:Categories"));
         }
 
         /// <summary>An appointment in the configured calendar (today, or that many days later).</summary>
@@ -248,40 +253,52 @@ namespace Elledex.Tests
         public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
         {
             var activity = NewSavedActivity("Wartung");
-            // An appointment of the activity, and the time sheet's layout beside the configuration, where 017 copies
-            // the program's Reports folder.
-            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
-            appointment.Subject = "Wartung Heizung";
-            appointment.Start = DateTime.Today.AddHours(9);
-            appointment.End = DateTime.Today.AddHours(10);
-            appointment.UserProperties.Add("OITaskID", rdoUserPropertyType.olText).Value = activity.ActivityItem.OITaskID;
-            appointment.UserProperties.Add("TerminKm", rdoUserPropertyType.olNumber).Value = 42;
-            appointment.UserProperties.Add("TerminFahrzeitMinutes", rdoUserPropertyType.olInteger).Value = 35;
-            appointment.UserProperties.Add("TerminKostenh", rdoUserPropertyType.olCurrency).Value = 65;
-            appointment.UserProperties.Add("TerminKostenKm", rdoUserPropertyType.olCurrency).Value = 2;
-            appointment.Save();
             Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
             Core.Common.SetPublicPathMembers();
             Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
-            // The shipped layout, each value in its own column of the row.
+            // The shipped layout, each value in its own column of the row, beside the configuration, where 017 copies
+            // the program's Reports folder.
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx"), true);
-            // Behind the licence: its time module, which the time sheet needs; the sheet's number is kept in the documents' root.
+            // The sheet's number is kept in the documents' root; the activities' documents are filed in their folder's.
             Core.Common.OIConfig.Documents.RootPath = _dir;
-            Core.Common.ModulElledexTime = true;
-            try { UiThread.Post(() => FormConnector.GetInstance().CreateHourReport(appointment.EntryID)); }
-            finally { UiThread.Run(() => Core.Common.ModulElledexTime = false); }
-            var designer = UiThread.Open<ReportDesignerForm>();
-            UiThread.Run(() => UserInput.Click(designer, "In Vorgang speichern"));
-            UiThread.NoDialog();
+            Core.Common.OIConfig.Outlook.Vorgang.DocPath = Path.Combine(_dir, "Dokumente");
+            // An appointment of the activity, its time sheet saved into the activity from the report designer.
+            void SaveTimeSheet(string subject)
+            {
+                var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
+                appointment.Subject = subject;
+                appointment.Start = DateTime.Today.AddHours(9);
+                appointment.End = DateTime.Today.AddHours(10);
+                appointment.UserProperties.Add("OITaskID", rdoUserPropertyType.olText).Value = activity.ActivityItem.OITaskID;
+                appointment.UserProperties.Add("TerminKm", rdoUserPropertyType.olNumber).Value = 42;
+                appointment.UserProperties.Add("TerminFahrzeitMinutes", rdoUserPropertyType.olInteger).Value = 35;
+                appointment.UserProperties.Add("TerminKostenh", rdoUserPropertyType.olCurrency).Value = 65;
+                appointment.UserProperties.Add("TerminKostenKm", rdoUserPropertyType.olCurrency).Value = 2;
+                appointment.Save();
+                // Behind the licence: its time module, which the time sheet needs.
+                Core.Common.ModulElledexTime = true;
+                try { UiThread.Post(() => FormConnector.GetInstance().CreateHourReport(appointment.EntryID)); }
+                finally { UiThread.Run(() => Core.Common.ModulElledexTime = false); }
+                var designer = UiThread.Open<ReportDesignerForm>();
+                UiThread.Run(() => UserInput.Click(designer, "In Vorgang speichern"));
+                UiThread.NoDialog();
+                UiThread.Run(() => designer.Dispose());
+            }
+            SaveTimeSheet("Wartung Heizung");
+            SaveTimeSheet("Wartung Lüftung");
 
-            var pdf = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).FirstOrDefault(f => f != null && f.EndsWith(".pdf")));
-            var page = System.Text.Encoding.ASCII.GetString(PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0].Contents.CreateSingleContent().Stream.UnfilteredValue);
-            // The fields the layout binds under their German headers, not every column of the appointment's row (the
-            // page's text lines joined, as the row wraps).
-            var text = page.Replace(") Tj T*\n(", "").Replace("\\(", "(").Replace("\\)", ")");
-            Assert.Contains("Betreff: Wartung Heizung", text);
-            Assert.Contains("Km: 42; Fahrzeit (in min): 35; Kosten je Stunde: 65; Kosten je km: 2", text);
-            Assert.DoesNotContain("EntryID:", text);
+            // Each sheet is kept in its own file, read from its entry (the fields the layout binds under their German
+            // headers, not every column of the appointment's row; the page's text lines joined, as the row wraps).
+            var texts = UiThread.Run(() => activity.ActivityItem.ActivityEntries.Select(a => a.FilePath).Where(f => f != null && f.EndsWith(".pdf")).ToList())
+                .Select(pdf => System.Text.Encoding.ASCII.GetString(PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.ReadOnly).Pages[0].Contents.CreateSingleContent().Stream.UnfilteredValue)
+                    .Replace(") Tj T*\n(", "").Replace("\\(", "(").Replace("\\)", ")")).ToList();
+            Assert.Equal(2, texts.Count);
+            Assert.Contains("Betreff: Wartung Heizung", texts[0]);
+            Assert.Contains("Km: 42; Fahrzeit (in min): 35; Kosten je Stunde: 65; Kosten je km: 2", texts[0]);
+            Assert.DoesNotContain("EntryID:", texts[0]);
+            Assert.Contains("Betreff: Wartung L", texts[1]);
+            // The activity's window lists both sheets among its entries.
+            Assert.Equal(2, UiThread.Run(() => ((System.Collections.Generic.IEnumerable<string>)activity.ActivityEntriesListBoxControl.DataSource).Count(t => t.EndsWith(".pdf"))));
         }
 
         [Fact]
