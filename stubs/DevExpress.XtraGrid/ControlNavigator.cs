@@ -99,17 +99,29 @@ namespace DevExpress.XtraGrid
     public partial class GridControl
     {
         XPInstantFeedbackSource watched;
+        System.Windows.Forms.CurrencyManager watchedManager;
 
-        /// <summary>An instant feedback source that is refreshed shows its rows anew.</summary>
+        /// <summary>An instant feedback source that is refreshed shows its rows anew; a binding source that takes another list
+        /// (its DataMember set) keeps its position within that list.</summary>
         void WatchSource(object source)
         {
             if (watched != null) watched.Refreshed -= OnSourceRefreshed;
             watched = source as XPInstantFeedbackSource;
             if (watched != null) watched.Refreshed += OnSourceRefreshed;
             WatchRealTimeSource(source as DevExpress.Data.RealTimeSource);
+            if (watchedManager != null) watchedManager.MetaDataChanged -= OnSourceListReplaced;
+            watchedManager = (source as System.Windows.Forms.ICurrencyManagerProvider)?.CurrencyManager;
+            if (watchedManager != null) watchedManager.MetaDataChanged += OnSourceListReplaced;
         }
 
         void OnSourceRefreshed(object sender, EventArgs e) => Refresh();
+
+        /// <summary>Mono's currency manager keeps the old list's position when the new list is shorter, and the grid then moves to a
+        /// row past the new rows (ArgumentOutOfRangeException): its refresh brings the position back into the list first.</summary>
+        void OnSourceListReplaced(object sender, EventArgs e)
+        {
+            if (watchedManager.Position >= watchedManager.Count) watchedManager.Refresh();
+        }
 
         System.Windows.Forms.ToolStrip navigatorStrip;
 

@@ -499,9 +499,19 @@ namespace Elledex.Tests
                 Assert.DoesNotContain("Projekt (Auswahl)", headers());
                 UserInput.Click(form, "Status");
                 Assert.Equal(new[] { "Name", "Beschreibung", "Status Outlook", "ID" }, headers());
+                // A row typed on Status, its last one focused, then Benutzer, a table of fewer rows: its own rows, columns and title.
+                UserInput.Click(form, "Neu hinzufügen");
+                UserInput.TypeCell(form.MasterDataGridControl, "Name", "Abgerechnet");
+                UserInput.Click(form, "Benutzer");
+                Assert.Equal("Tabelle Benutzer", form.Text);
+                Assert.Contains("Kurzzeichen", headers());
+                Assert.DoesNotContain("Status Outlook", headers());
+                Assert.Equal(1, form.MasterDataGridControl.Controls.OfType<DataGridView>().Single().Rows.Count);
+                UserInput.Click(form, "Speichern");
             });
 
             var saved = MasterData.LoadMasterData(Core.Common.OIConfig.MasterDataPath);
+            Assert.Contains(saved.States, s => s.Name == "Abgerechnet");
             Assert.Equal(45m, saved.Workings.Single(w => w.Name == "Montage").Cost);
             Assert.Equal("EM", saved.Users.Single().ShortSign);
             Assert.True(saved.Users.Single().ElledexTime);
