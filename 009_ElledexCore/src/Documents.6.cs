@@ -86,9 +86,7 @@ public partial class Documents
 
 			// Backslashes and the system's own separator ("/" under Mono) count as separators here; on Windows "/" is
 			// replaced as an invalid character.
-			if (filePath.IndexOfAny(new[] { '\\', Path.DirectorySeparatorChar }) >= 0) {
-				filePath = filePath.Substring(filePath.LastIndexOfAny(new[] { '\\', Path.DirectorySeparatorChar }) + 1);
-			}
+			filePath = filePath.Substring(filePath.LastIndexOfAny(new[] { '\\', Path.DirectorySeparatorChar }) + 1);
 
 			// filename alleine ohne Pfad
 			if ((filePath != "")) {

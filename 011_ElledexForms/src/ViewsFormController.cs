@@ -64,10 +64,14 @@ namespace Elledex.Forms
             });
         }
 
-        /// <summary>Adds an entry to the activity with this OI task ID, to a new activity, or to the one the user picks.</summary>
+        /// <summary>Adds an entry to the activity with this OI task ID, to a new activity, or to the one the user picks; its document filed with the activity (moved with fileMove, else copied).</summary>
         public static void ShowActivitiesAddEntry(ActivityEntry entry, bool createNewActivity, ContactItem contact = null, bool showActivity = false, string oiTaskID = null, bool fileMove = false, string firmaAP = null)
         {
-            AddToActivity(createNewActivity, contact, oiTaskID, showActivity, activity => activity.ActivityEntries.Add(entry));
+            AddToActivity(createNewActivity, contact, oiTaskID, showActivity, activity =>
+            {
+                entry.FilePath = ActivityFormController.FileDocument(activity, entry.FilePath, fileMove);
+                activity.ActivityEntries.Add(entry);
+            });
         }
 
         public static void SetJournalToActivity(string entryID, string companyName)

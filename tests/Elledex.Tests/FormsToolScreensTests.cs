@@ -302,6 +302,23 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void FileHandedOnToAnActivityIsMovedIntoItsDocumentFolder()
+        {
+            var activity = NewSavedActivity("Wartung");
+            Core.Common.OIConfig.Outlook.Vorgang.DocPath = Path.Combine(_dir, "Dokumente");
+            // A file of the import folder, handed on as 008's file import hands it on: for the activity, moved.
+            var scan = Path.Combine(_dir, "Scan.pdf");
+            File.WriteAllText(scan, "Scan");
+            UiThread.Run(() => FormConnector.GetInstance().AddEntryToActivity(new ActivityEntry { Subject = "Scan", FilePath = scan }, false, false, null, activity.ActivityItem.OITaskID, true));
+            UiThread.NoDialog();
+
+            var entry = Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(activity.EntryID, null, true).ActivityEntries.Single(e => e.Subject == "Scan");
+            Assert.False(File.Exists(scan));
+            Assert.StartsWith(Path.Combine(_dir, "Dokumente"), entry.FilePath);
+            Assert.Equal("Scan", File.ReadAllText(entry.FilePath));
+        }
+
+        [Fact]
         public void SharepointPermissionGrantedForWritingReadsAndEndsAtTheDeadline()
         {
             var deadline = DateTime.Today.AddDays(10);
