@@ -38,6 +38,9 @@ namespace Elledex.Core
                     .ToArray()
                     .SaveToIndex<XPOActivity>();
 
+                    // The batch is in the index now: the views reload as after a run (its saves flag contacts
+                    // only, and the deleted-items check hands what it takes back on after the run's completion).
+                    OnNextIsCompleted();
                 });
 
             baseObserver.AddToCompositeDisposable(dispColl);

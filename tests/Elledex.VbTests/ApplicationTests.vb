@@ -112,7 +112,7 @@ Public Class ApplicationTests
 
     ' Job: a dashboard the administrator puts into the public Views folder (beside the configuration) reaches the
     ' user's local Views at the start, and the main window's viewer shows it with the number of contacts its data
-    ' source reads from the index, and again when the index takes contacts back.
+    ' source reads from the index, and again when the index takes contacts or activities back.
     <Fact>
     Public Sub PublicDashboard_ReachesTheUser_AndShowsTheIndexedContacts_AlsoAfterTheIndexRun()
         WithConfigPath(Sub()
@@ -120,7 +120,8 @@ Public Class ApplicationTests
                            Dim views = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(configPath), "Views")).FullName
                            File.WriteAllText(Path.Combine(views, "Dashboard - Vertrieb.xml"),
                                              "<Dashboard><Title Text=""Vertrieb"" /><DataSources><ObjectDataSource ComponentName=""dsContacts"" />" &
-                                             "</DataSources><Items><Grid ComponentName=""gridKunden"" Name=""Kunden"" DataSource=""dsContacts"" /></Items></Dashboard>")
+                                             "<ObjectDataSource ComponentName=""dsTasks"" /></DataSources><Items><Grid ComponentName=""gridKunden"" Name=""Kunden"" DataSource=""dsContacts"" />" &
+                                             "<Grid ComponentName=""gridVorgaenge"" Name=""Vorgänge"" DataSource=""dsTasks"" /></Items></Dashboard>")
                            File.Delete(Path.Combine(Core.Common.GetLocalPath("Views"), "Dashboard - Vertrieb.xml"))
                            Call New Initializations().Start()
                            DevExpress.Xpo.XpoDefault.DataLayer = New DevExpress.Xpo.SimpleDataLayer(New DevExpress.Xpo.DB.InMemoryDataStore())
@@ -134,7 +135,8 @@ Public Class ApplicationTests
                                Using viewer As New Global.Elledex.Forms.DashboardViewerControl(),
                                      connector As New Global.Elledex.Forms.IndexerConnector With {.DashboardViewer = viewer}
                                    Global.Elledex.Application.DashboardViewerExtensions.LoadDashboardEx(viewer, "Dashboard - Vertrieb.xml")
-                                   Assert.Equal({"Vertrieb", "Kunden (2)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                                   Dim shown = Function() CType(viewer.Controls(0), ListBox).Items.Cast(Of String)().ToArray()
+                                   Assert.Equal({"Vertrieb", "Kunden (2)", "Vorgänge (0)"}, shown())
                                    ' As the main window joins them: a contact the index takes back (as the start's check of
                                    ' deleted items does) shows, unless the user configuration turns the dashboard's refresh off.
                                    connector.Initialize()
@@ -146,10 +148,21 @@ Public Class ApplicationTests
                                                         End Using
                                                     End Sub
                                    indexAgain("Eck KG")
-                                   Assert.Equal({"Vertrieb", "Kunden (3)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                                   Assert.Equal({"Vertrieb", "Kunden (3)", "Vorgänge (0)"}, shown())
+                                   ' An activity of the mail store that the check hands to the indexer's queue after the run's
+                                   ' completion counts once the queue's batch is in the index.
+                                   Dim task = RDOExtension.CreateRDOSession(True).GetDefaultFolder(Redemption.rdoDefaultFolders.olFolderTasks).Items.Add()
+                                   task.Subject = "Angebot Eck KG"
+                                   task.Save()
+                                   Indexer.AddItemToRefresh(task.EntryID)
+                                   For i = 1 To 40
+                                       If shown().Contains("Vorgänge (1)") Then Exit For
+                                       Threading.Thread.Sleep(500)
+                                   Next
+                                   Assert.Equal({"Vertrieb", "Kunden (3)", "Vorgänge (1)"}, shown())
                                    Core.Common.OIConfigUser.DisableDashboardAutoRefresh = True
                                    indexAgain("Falk OHG")
-                                   Assert.Equal({"Vertrieb", "Kunden (3)"}, CType(viewer.Controls(0), ListBox).Items.Cast(Of String)())
+                                   Assert.Equal({"Vertrieb", "Kunden (3)", "Vorgänge (1)"}, shown())
                                End Using
                            Finally
                                Core.Common.OIConfigUser.DisableDashboardAutoRefresh = False
