@@ -78,9 +78,9 @@ namespace Elledex.API.MSGraph
             {
                 if (Name.IsNotEmptyOrWhiteSpace())
                 {
-                    // With no dot, LastIndexOf returns -1, so the whole name is returned as the
-                    // extension.
-                    return Name.Substring(Name.LastIndexOf(".") + 1);
+                    // With no dot, LastIndexOf returns -1, so an empty extension is returned.
+                    int dot = Name.LastIndexOf(".");
+                    return dot < 0 ? string.Empty : Name.Substring(dot + 1);
                 }
                 else
                 {
