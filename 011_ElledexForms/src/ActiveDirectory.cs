@@ -469,15 +469,17 @@ namespace Elledex.Forms
 
                                 try
                                 {
-                                    // The member DN's first RDN, with "CN=" removed, is compared
-                                    // case-sensitively with AccountName or Name. For example,
+                                    // The member DN's first RDN (up to the first comma that no
+                                    // backslash escapes), with "CN=" removed and "\," read as a
+                                    // comma, is compared case-sensitively with AccountName or
+                                    // Name. For example,
                                     // "CN=Max Muster,OU=Staff,DC=corp,DC=local" gives "Max
                                     // Muster". A member value without a comma makes Substring
                                     // throw, and the inner catch skips only that member. Only
                                     // direct "member" values are checked; membership through
                                     // nested groups is not followed.
-                                    if (Operators.CompareString(user.AccountName, member.Substring(0, member.IndexOf(",")).Replace("CN=", ""), false) == 0 ||
-                                        Operators.CompareString(user.Name, member.Substring(0, member.IndexOf(",")).Replace("CN=", ""), false) == 0)
+                                    if (Operators.CompareString(user.AccountName, member.Substring(0, IndexOfUnescapedComma(member)).Replace("CN=", "").Replace("\\,", ","), false) == 0 ||
+                                        Operators.CompareString(user.Name, member.Substring(0, IndexOfUnescapedComma(member)).Replace("CN=", "").Replace("\\,", ","), false) == 0)
                                     {
                                         ADUser user2 = user;
                                         user2.ADGroups = user2.ADGroups + res.Properties[Name][0].ToString() + ";";
@@ -870,6 +872,18 @@ namespace Elledex.Forms
             return escaped.ToString();
         }
 
+        private static int IndexOfUnescapedComma(string dn)
+        {
+            for (int i = 0; i < dn.Length; i++)
+            {
+                if (dn[i] == '\\')
+                    i++;
+                else if (dn[i] == ',')
+                    return i;
+            }
+            return -1;
+        }
+
         /// <summary>
         /// Gives every user with Added set a short sign not yet used by another user handled in
         /// this run. Signs of users not marked Added are not entered in shortSignList. An uncaught
@@ -921,7 +935,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            if (userElements != null && Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(userElements, null, "Count", new object[] { }, null, null, null), 0, false))
+                            if (userElements != null && ((IEnumerable<ADUser>)userElements).Count() > 0)
                             {
                                 errAppeared = true;
                             }
@@ -962,8 +976,8 @@ namespace Elledex.Forms
                                 // "MMu", then "MMus".
                                 if (errAppeared)
                                 {
-                                    if (user.Givenname.Length < increment)
-                                        shortSign = user.Givenname.Substring(0, increment) + user.Surname.Substring(0, 1) + increment;
+                                    if (user.Surname.Length < increment)
+                                        shortSign = user.Givenname.Substring(0, 1) + user.Surname + increment;
                                     else
                                         shortSign = user.Givenname.Substring(0, 1) + user.Surname.Substring(0, increment);
                                 }
@@ -980,7 +994,7 @@ namespace Elledex.Forms
                                         {
                                             if (name.Length < increment)
                                             {
-                                                shortSign = name.Substring(0, increment) + increment;
+                                                shortSign = name + increment;
                                             }
                                             else
                                             {
