@@ -218,7 +218,7 @@ namespace Elledex.Forms
                     DirectoryInfo di = new DirectoryInfo(dir);
                     if (di.Exists)
                     {
-                        var fi = di.GetFiles(pattern, System.IO.SearchOption.TopDirectoryOnly);
+                        var fi = pattern.Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries).SelectMany(p => di.GetFiles(p, System.IO.SearchOption.TopDirectoryOnly)).ToArray();
                         bool DashboardCheck = false;
                         bool TouchCheck = false;
 

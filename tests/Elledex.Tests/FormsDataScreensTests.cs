@@ -467,9 +467,14 @@ namespace Elledex.Tests
             // A Views folder with a dashboard file beside the configuration (the screen lists the view files).
             Directory.CreateDirectory(Path.Combine(_dir, "Views"));
             File.WriteAllText(Path.Combine(_dir, "Views", "Dashboard.xml"), "<Dashboard />");
+            // Two kinds of pictures in the Pictures folder beside it: the users' picture list offers both.
+            Directory.CreateDirectory(Path.Combine(_dir, "Pictures"));
+            File.WriteAllText(Path.Combine(_dir, "Pictures", "Foto.jpg"), "");
+            File.WriteAllText(Path.Combine(_dir, "Pictures", "Logo.png"), "");
             // Index 1 named "Projekt" in the configuration: its table is the ribbon's "Projekt".
             Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
             var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
+            Assert.Equal(new[] { "Foto.jpg", "Logo.png" }, form.RepositoryItemComboBoxPicture.Items.Cast<string>());
             Func<string[]> headers = () => form.MasterDataGridControl.Controls.OfType<DataGridView>().Single().Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).Select(c => c.HeaderText).ToArray();
 
             // The first table shows on opening with its own columns: the users, the user's short sign typed in. Tätigkeiten: a
