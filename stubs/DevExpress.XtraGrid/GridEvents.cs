@@ -58,6 +58,18 @@ namespace DevExpress.XtraGrid
             // A click on a check box ticks it in the row at once (Mono's grid keeps the tick in the cell's editor until the cell is left).
             Grid.CellContentClick += (s, a) => { if (a.RowIndex >= 0 && Grid.Columns[a.ColumnIndex] is DataGridViewCheckBoxColumn) Grid.EndEdit(); };
             Grid.CellPainting += (s, a) => PaintText(a);
+            // A cell whose column edits with a combo box offers the box's items as the user types in it.
+            Grid.EditingControlShowing += (s, a) =>
+            {
+                // The grid hands the same box to each cell: one of another column gets no suggestions.
+                if (!(a.Control is TextBox box)) return;
+                box.AutoCompleteMode = AutoCompleteMode.None;
+                if (!((MainView as ColumnView)?.Columns.FirstOrDefault(c => c.FieldName == Grid.CurrentCell.OwningColumn.DataPropertyName)?.ColumnEdit is DevExpress.XtraEditors.Repository.RepositoryItemComboBox combo)) return;
+                box.AutoCompleteCustomSource = new AutoCompleteStringCollection();
+                box.AutoCompleteCustomSource.AddRange(combo.Items.Cast<object>().Select(Convert.ToString).ToArray());
+                box.AutoCompleteSource = AutoCompleteSource.CustomSource;
+                box.AutoCompleteMode = AutoCompleteMode.Suggest;
+            };
         }
 
         /// <summary>A text cell shows its text as it is ("Haas & Söhne"); Mono's grid draws "&" as a mnemonic prefix.</summary>
