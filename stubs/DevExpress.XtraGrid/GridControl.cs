@@ -71,6 +71,9 @@ namespace DevExpress.XtraGrid
         {
             // Called on another thread (Mono's message box on a worker enables its form there): rebound on the grid's own thread, never during its paint.
             if (InvokeRequired) { BeginInvoke(new Action(Refresh)); return; }
+            // Scrolled back to the first column first: Mono's grid keeps the index of the column it was scrolled to (its own field) and
+            // paints from it, past fewer new columns.
+            typeof(DataGridView).GetField("first_col_index", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.SetValue(Grid, 0);
             Grid.Columns.Clear();
             var view = mainView as ColumnView;
             // A RealTimeSource's rows are bound as its list of the moment (the form's binding context would keep its first list).
