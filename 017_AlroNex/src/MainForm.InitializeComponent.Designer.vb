@@ -1,4 +1,4 @@
-' The designer part of MainForm: creates the controls declared in MainForm.vb and MainForm.2-.6.Designer.vb,
+' The designer part of MainForm: creates the controls declared in MainForm.vb, MainForm.designer.vb and MainForm.*Controls.Designer.vb,
 ' places them on the tabs of TabCtrl and binds the editors to the configuration (ConfigBindingSource), the
 ' Elledex Phone configuration (ElledexPhoneConfigBindingSource) and the Sharepoint configuration.
 Partial Public Class MainForm
