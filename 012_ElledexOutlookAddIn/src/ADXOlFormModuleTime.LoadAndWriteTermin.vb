@@ -52,7 +52,7 @@ Partial Friend Class ADXOlFormModuleTime
             Dim omail As Outlook.AppointmentItem = TryCast(Me.InspectorObj.CurrentItem, Outlook.AppointmentItem)
             ' Applies only when the current item is not an appointment. Any error is swallowed so
             ' showing the panel cannot fail.
-            If omail.IsNull Then Me.RegionState = CType(2, AddinExpress.OL.ADXRegionState)
+            If omail.IsNull Then Me.RegionState = AddinExpress.OL.ADXRegionState.Hidden
         Catch ex As Exception
         End Try
     End Sub
