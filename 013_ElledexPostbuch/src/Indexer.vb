@@ -80,22 +80,22 @@ Public NotInheritable Class Indexer
 
                 OnStartWork(0, StringExtensions.FormatWith("Ordner: {0} wird indiziert", olFolder.Name))
 
-                Dim date1 = CDate(folderInfo.StartDate)
+                Dim modifiedAfter = CDate(folderInfo.StartDate)
                 Try
                   ' One hour of overlap: 2000-01-01 00:00 becomes 1999-12-31 23:00. The Try
                   ' covers dates too close to Date.MinValue to subtract from.
-                  date1 = date1.Subtract(New TimeSpan(0, 1, 0, 0))
+                  modifiedAfter = modifiedAfter.Subtract(New TimeSpan(0, 1, 0, 0))
                 Catch ex As Exception
                 End Try
                 ' Ascending order matters: the Finally block sets StartDate from each item in
                 ' turn, so it ends at the newest modification time reached.
-                Dim filter As String = "Select LastModificationTime from Folder where LastModificationTime > '{0}' ORDER BY LastModificationTime".FormatWith(date1.ToString("yyyy-MM-dd HH:mm:ss"))
+                Dim filter As String = "Select LastModificationTime from Folder where LastModificationTime > '{0}' ORDER BY LastModificationTime".FormatWith(modifiedAfter.ToString("yyyy-MM-dd HH:mm:ss"))
 
                 ' The first OnStartWork call has no total yet; this one sets the total to the
                 ' number of matching items.
                 OnStartWork(olFolder.GetCount(filter), StringExtensions.FormatWith("Ordner: {0} wird indiziert", olFolder.Name))
                 Dim itemsCounter = 0
-                For Each deviceInfo In olFolder.GetItems(Of RDO.RDOMail)(filter)
+                For Each olItem In olFolder.GetItems(Of RDO.RDOMail)(filter)
                   itemsCounter += 1
                   If ct.IsCancellationRequested() Then
                     OnCompleted("Indizierung abgebrochen !")
@@ -103,9 +103,9 @@ Public NotInheritable Class Indexer
                     Return
                   End If
                   Try
-                    Dim oiTaskId As String = deviceInfo.GetOITaskID(unitOfWork)
+                    Dim oiTaskId As String = olItem.GetOITaskID(unitOfWork)
                     Dim activityEntry As Items.ActivityEntry
-                    Dim allOiEntries As ICollection(Of OI.ActivityEntry) = deviceInfo.GetOIActivityEntries()
+                    Dim allOiEntries As ICollection(Of OI.ActivityEntry) = olItem.GetOIActivityEntries()
                     ' The first pass looks only at History entries and updates stored rows that
                     ' are not protected.
                     Dim oiEntries As IEnumerable(Of OI.ActivityEntry) = allOiEntries _
@@ -158,7 +158,7 @@ Public NotInheritable Class Indexer
 
                     ' With nothing to sync, no contact info is created for the message.
                     If Not oiEntries.Any() Then Continue For
-                    Dim contactInfo = deviceInfo.GetOrCreateContactInfo(unitOfWork)
+                    Dim contactInfo = olItem.GetOrCreateContactInfo(unitOfWork)
 
                     For Each oiEntry In oiEntries
                       activityEntry = Nothing
@@ -186,15 +186,15 @@ Public NotInheritable Class Indexer
 
                             activityEntry = oiEntry.AsNewActivityEntry(unitOfWork, config.IndexFileContent)
                             activityEntry.OITaskID = oiTaskId
-                            activityEntry.SubjectTask = deviceInfo.Subject
+                            activityEntry.SubjectTask = olItem.Subject
                             activityEntry.TaskPath = folderInfo.FolderPath
-                            activityEntry.Index1 = OutlookExtension.GetOIIndex1(deviceInfo)
-                            activityEntry.Index2 = OutlookExtension.GetOIIndex2(deviceInfo)
-                            activityEntry.Index3 = OutlookExtension.GetOIIndex3(deviceInfo)
-                            activityEntry.Index4 = OutlookExtension.GetOIIndex4(deviceInfo)
-                            activityEntry.Index5 = OutlookExtension.GetOIIndex5(deviceInfo)
-                            activityEntry.Index6 = OutlookExtension.GetOIIndex6(deviceInfo)
-                            activityEntry.EntryID = deviceInfo.EntryID
+                            activityEntry.Index1 = OutlookExtension.GetOIIndex1(olItem)
+                            activityEntry.Index2 = OutlookExtension.GetOIIndex2(olItem)
+                            activityEntry.Index3 = OutlookExtension.GetOIIndex3(olItem)
+                            activityEntry.Index4 = OutlookExtension.GetOIIndex4(olItem)
+                            activityEntry.Index5 = OutlookExtension.GetOIIndex5(olItem)
+                            activityEntry.Index6 = OutlookExtension.GetOIIndex6(olItem)
+                            activityEntry.EntryID = olItem.EntryID
 
                             ' For new rows the contact comes from OIContactIDs first, then
                             ' OIContactID, then the message's own contact.
@@ -228,14 +228,14 @@ Public NotInheritable Class Indexer
                             If activityEntry.FilePath <> oiEntry.FilePath Then
                               activityEntry.FilePath = oiEntry.FilePath
                             End If
-                            If deviceInfo.Subject <> activityEntry.SubjectTask Then
-                              activityEntry.SubjectTask = deviceInfo.Subject
+                            If olItem.Subject <> activityEntry.SubjectTask Then
+                              activityEntry.SubjectTask = olItem.Subject
                             End If
                             If folderInfo.FolderPath <> activityEntry.TaskPath Then
                               activityEntry.TaskPath = folderInfo.FolderPath
                             End If
-                            If deviceInfo.EntryID <> activityEntry.EntryID Then
-                              activityEntry.EntryID = deviceInfo.EntryID
+                            If olItem.EntryID <> activityEntry.EntryID Then
+                              activityEntry.EntryID = olItem.EntryID
                             End If
                             If activityEntry.Direction <> CInt(oiEntry.Direction) Then
                               activityEntry.Direction = CInt(oiEntry.Direction)
@@ -319,10 +319,10 @@ Public NotInheritable Class Indexer
                     Try
                       Dim InfoTitle As String = ""
                       Try
-                        OutlookExtension.GetOITaskID(deviceInfo)
+                        OutlookExtension.GetOITaskID(olItem)
                       Catch
                       End Try
-                      info = "{0}{2}{1}".FormatWith(InfoTitle, deviceInfo.EntryID.IfEmpty(""), vbNewLine)
+                      info = "{0}{2}{1}".FormatWith(InfoTitle, olItem.EntryID.IfEmpty(""), vbNewLine)
                     Catch exx As Exception
                     End Try
                     ex.Save(info)
@@ -331,7 +331,7 @@ Public NotInheritable Class Indexer
                   Finally
                     ' Runs after failures and cancel returns too, so StartDate moves past every
                     ' item reached. It is persisted with the next commit.
-                    folderInfo.StartDate = deviceInfo.LastModificationTime
+                    folderInfo.StartDate = olItem.LastModificationTime
                     OnWorking("")
                   End Try
                 Next
