@@ -266,8 +266,8 @@ Partial Public Class MainForm
         Try
             For Each pm As ElledexImportSettings.Profile.Mapping In source
                 Dim f As Boolean = False
-                For Each pm1 In dest
-                    If pm1.ItemProperty = pm.ItemProperty Then f = True
+                For Each destMapping In dest
+                    If destMapping.ItemProperty = pm.ItemProperty Then f = True
                 Next
                 If Not f Then
                     Dim m As New Profile.Mapping With {
@@ -284,7 +284,7 @@ Partial Public Class MainForm
         Try
             ' The index is cast to the enum, so the combo order must match eTaskSubjectSettings,
             ' as filled from GetTaskSubjectSettingsToArray.
-            Dim set1 As eTaskSubjectSettings = cboSubjectImport.SelectedIndex
+            Dim subjectSettings As eTaskSubjectSettings = cboSubjectImport.SelectedIndex
 
             With currentProfile
 
@@ -293,7 +293,7 @@ Partial Public Class MainForm
                     .CreateTask = chkCreateTask.Checked
                     .AddFormMailToTask = chkAddFormMailToTask.Checked
                     .CreateTaskSeminar = chkCreateTaskSeminar.Checked
-                    .TaskSubjectSettings = set1
+                    .TaskSubjectSettings = subjectSettings
                     .SubjectSeminar = txtElledexImportSubjectSeminar.Text
                     currentProfile.DeletedItemsFolderPath = txtDeletedItemsFolderPath.Text
                     ' Writes the whole configuration, all profiles, not only the current one.
@@ -396,15 +396,15 @@ Partial Public Class MainForm
                 currentProfile.Fields.Add("")
                 For Each z In arr
                     If z.Contains(sep) Then
-                        Dim arr1 = z.Split(sep)
-                        Dim s1 = Trim(arr1(0))
-                        Dim s2 = Trim(arr1(1))
+                        Dim nameAndValue = z.Split(sep)
+                        Dim fieldName = Trim(nameAndValue(0))
+                        Dim fieldValue = Trim(nameAndValue(1))
                         Dim neu = ""
-                        For Each c As Char In s1
+                        For Each c As Char In fieldName
                             If Char.IsControl(c) = False Then neu &= c
                         Next
-                        s1 = Trim(neu)
-                        If s1 <> "" Then currentProfile.Fields.Add(s1)
+                        fieldName = Trim(neu)
+                        If fieldName <> "" Then currentProfile.Fields.Add(fieldName)
                     End If
                 Next
                 ' These three pseudo-fields are always appended after the fields parsed from the
