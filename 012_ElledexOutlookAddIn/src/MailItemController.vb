@@ -483,10 +483,10 @@ Class MailItemController
 
         ' Word HTML may wrap a flagged word in a SpellE span inside the braces; both tag spellings
         ' are removed.
-        Dim upName2 = openBrace & String.Format("<span class=SpellE>{0}</span>", upName) & closeBrace
-        txt = txt.Replace(upName2, upValue)
-        upName2 = openBrace & String.Format("<SPAN class=SpellE>{0}</SPAN>", upName) & closeBrace
-        txt = txt.Replace(upName2, upValue)
+        Dim spellEPlaceholder = openBrace & String.Format("<span class=SpellE>{0}</span>", upName) & closeBrace
+        txt = txt.Replace(spellEPlaceholder, upValue)
+        spellEPlaceholder = openBrace & String.Format("<SPAN class=SpellE>{0}</SPAN>", upName) & closeBrace
+        txt = txt.Replace(spellEPlaceholder, upValue)
         Return txt
 
     End Function
