@@ -361,9 +361,8 @@ Public Class Config
         Dim t = New List(Of OutlookConfig.OLFolderConfig)()
         t.Add(Outlook.Vorgang)
         For Each folder In Outlook.VorgangArray
-            Dim ff = folder
-            Dim existingFolder = t.Where(Function(x) x.FolderPath.Substring(x.FolderPath.IndexOf("\")).ToLower() = ff.FolderPath.Substring(ff.FolderPath.IndexOf("\")).ToLower())
-            If ff.FolderPath.IsNotEmpty() AndAlso existingFolder.IsNullOrEmpty() Then
+            Dim existingFolder = t.Where(Function(x) x.FolderPath.Substring(x.FolderPath.IndexOf("\")).ToLower() = folder.FolderPath.Substring(folder.FolderPath.IndexOf("\")).ToLower())
+            If folder.FolderPath.IsNotEmpty() AndAlso existingFolder.IsNullOrEmpty() Then
                 t.Add(folder)
             End If
         Next
