@@ -206,15 +206,15 @@ Partial Public Class MainForm
 
         Try
 
-            Dim x = UnitOfWork1.Query(Of FolderInfo)
+            Dim folders = UnitOfWork1.Query(Of FolderInfo)
 
             OIConfigImporter.ImportFolderConfig(False)
 
             ' When several enabled folders have a start date, the last one enumerated sets the
             ' import date.
-            For Each fc In x
-                If fc.StartDate IsNot Nothing AndAlso Not fc.Disabled Then
-                    BarEditItemImportDate.EditValue = fc.StartDateFile
+            For Each folder In folders
+                If folder.StartDate IsNot Nothing AndAlso Not folder.Disabled Then
+                    BarEditItemImportDate.EditValue = folder.StartDateFile
                 End If
             Next
 
