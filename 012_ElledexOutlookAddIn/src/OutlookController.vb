@@ -130,7 +130,7 @@ Friend NotInheritable Class OutlookController
 		Try
 			' This flag limits the error dialog to the first failing category, and the loop
 			' continues with the rest.
-			Dim flg As Boolean = True
+			Dim firstFailure As Boolean = True
 
 			' Newer versions read categories from Outlook itself. The older path goes through
 			' Redemption and sets no ColorID.
@@ -141,9 +141,9 @@ Friend NotInheritable Class OutlookController
 					Try
 						items.Add(New MasterData.Category With {.Name = olCategory.Name, .ColorID = CInt(olCategory.Color)})
 					Catch ex As Exception
-						If flg Then
+						If firstFailure Then
 							ShowError(ex, False)
-							flg = False
+							firstFailure = False
 						End If
 					Finally
 						olCategory.ReleaseComObject
@@ -160,9 +160,9 @@ Friend NotInheritable Class OutlookController
 					Try
 						items.Add(New MasterData.Category With {.Name = olCategory.Name})
 					Catch ex As Exception
-						If flg Then
+						If firstFailure Then
 							ShowError(ex, False)
-							flg = False
+							firstFailure = False
 						End If
 					Finally
 						olCategory.ReleaseComObject
