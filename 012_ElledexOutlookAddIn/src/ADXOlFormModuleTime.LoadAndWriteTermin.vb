@@ -49,10 +49,10 @@ Partial Friend Class ADXOlFormModuleTime
 
     Private Sub ADXOlFormModuleTime_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Try
-            Dim omail As Outlook.AppointmentItem = TryCast(Me.InspectorObj.CurrentItem, Outlook.AppointmentItem)
+            Dim appointment As Outlook.AppointmentItem = TryCast(Me.InspectorObj.CurrentItem, Outlook.AppointmentItem)
             ' Applies only when the current item is not an appointment. Any error is swallowed so
             ' showing the panel cannot fail.
-            If omail.IsNull Then Me.RegionState = AddinExpress.OL.ADXRegionState.Hidden
+            If appointment.IsNull Then Me.RegionState = AddinExpress.OL.ADXRegionState.Hidden
         Catch ex As Exception
         End Try
     End Sub

@@ -501,30 +501,30 @@ Partial Public Class AddinModule
     End Sub
 
     Private Sub JournalZuordnen()
-        Dim axTermin As Outlook.JournalItem
+        Dim journalItem As Outlook.JournalItem
         Try
-            axTermin = OutlookApp.ActiveInspector().CurrentItem
+            journalItem = OutlookApp.ActiveInspector().CurrentItem
 
             Dim atel As String
             Try
                 ' Only the first entry before ";" in Companies is sent as the phone. If
                 ' Companies is empty, atel stays Nothing, which concatenates as "".
-                If axTermin.Companies.IsNotEmptyOrWhiteSpace Then
+                If journalItem.Companies.IsNotEmptyOrWhiteSpace Then
 
-                    atel = axTermin.Companies.Split(";")(0)
+                    atel = journalItem.Companies.Split(";")(0)
                 End If
             Catch ex As Exception
             End Try
 
             Dim aItemID As String
-            aItemID = axTermin.EntryID
+            aItemID = journalItem.EntryID
 
             Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.SetJournalToActivity(aItemID, atel)).IgnoreExceptions()
         Catch ex As Exception
             ShowError(ex, True, "", "")
         Finally
             ' The journal item is released even when the request fails.
-            ReleaseComObject(axTermin)
+            ReleaseComObject(journalItem)
         End Try
     End Sub
 
