@@ -105,12 +105,12 @@ Partial Public Class AddinModule
                 Dim oInspector As Outlook.Inspector = TryCast(inspector, Outlook.Inspector)
 
                 Try
-                    Dim oMailTtem As Outlook.MailItem = TryCast(oInspector.CurrentItem, Outlook.MailItem)
+                    Dim mailItem As Outlook.MailItem = TryCast(oInspector.CurrentItem, Outlook.MailItem)
 
                     ' A mail inspector is handled by the mail events alone. Once connected,
                     ' the item events are not attached. A non-mail item gives Nothing here,
                     ' and any failure just falls through to the item handling.
-                    mailEvents.ConnectTo(oMailTtem, True)
+                    mailEvents.ConnectTo(mailItem, True)
 
                     If mailEvents.IsConnected = True Then
                         Exit Sub
@@ -136,14 +136,14 @@ Partial Public Class AddinModule
                     End If
                 End Using
 
-                Dim appt As Object = oInspector.CurrentItem
+                Dim item As Object = oInspector.CurrentItem
                 ' An empty EntryID means the item has never been saved. It is connected only
                 ' if its folder is configured.
-                If Not appt.EntryID = "" Then
-                    itemEvents.ConnectTo(appt, True)
+                If Not item.EntryID = "" Then
+                    itemEvents.ConnectTo(item, True)
                 Else
                     If CheckFolderInConfig(folderName) Then
-                        itemEvents.ConnectTo(appt, True)
+                        itemEvents.ConnectTo(item, True)
                     End If
                 End If
             End If
