@@ -103,7 +103,7 @@ public static partial class RDOExtension
 
     /// <summary>
     /// Attaches each file as it is enumerated and yields the new attachment; a hidden one is
-    /// marked hidden (as RDOExtension.SenderAndDecrypt.cs does for linked files). Nothing is attached until the
+    /// marked hidden (as ConvertPictureLinksToEmbedded does for linked files). Nothing is attached until the
     /// sequence is read.
     /// </summary>
     public static IEnumerable<RDOAttachment> AddAndGetAttachments(RDOMail mail, IEnumerable<string> paths, bool hidden = false)
