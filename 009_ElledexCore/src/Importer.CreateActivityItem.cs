@@ -92,8 +92,7 @@ public partial class Importer : IDisposable
             // Any other failure is shown to the user and not rethrown, so a failed status mail
             // never stops the import.
             ProjectData.SetProjectError(ex3);
-            Exception ex4 = ex3;
-            Common.ShowError(ex4);
+            Common.ShowError(ex3);
             ProjectData.ClearProjectError();
         }
     }
@@ -150,8 +149,7 @@ public partial class Importer : IDisposable
         catch (Exception ex3)
         {
             ProjectData.SetProjectError(ex3);
-            Exception ex4 = ex3;
-            Common.ShowError(ex4);
+            Common.ShowError(ex3);
             // If formatting fails, fall back to the mail subject so the task still gets a subject.
             text = mailSubject;
             ProjectData.ClearProjectError();

@@ -93,14 +93,12 @@ namespace Elledex.Core
 			catch (ThreadAbortException ex)
 			{
 				ProjectData.SetProjectError(ex);
-				ThreadAbortException exp = ex;
 				ProjectData.ClearProjectError();
 			}
 			catch (Exception ex2)
 			{
 				ProjectData.SetProjectError(ex2);
-				Exception exp2 = ex2;
-				Common.ShowError(exp2, true, "");
+				Common.ShowError(ex2, true, "");
 				ProjectData.ClearProjectError();
 			}
 			return null;
@@ -131,13 +129,11 @@ namespace Elledex.Core
 			catch (ThreadAbortException ex)
 			{
 				ProjectData.SetProjectError(ex);
-				ThreadAbortException exp = ex;
 				ProjectData.ClearProjectError();
 			}
 			catch (Exception ex2)
 			{
 				ProjectData.SetProjectError(ex2);
-				Exception exp2 = ex2;
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -162,7 +158,6 @@ namespace Elledex.Core
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
 				result = false;
 				ProjectData.ClearProjectError();
 			}
@@ -186,13 +181,11 @@ namespace Elledex.Core
 			catch (ThreadAbortException ex)
 			{
 				ProjectData.SetProjectError(ex);
-				ThreadAbortException exp = ex;
 				ProjectData.ClearProjectError();
 			}
 			catch (Exception ex2)
 			{
 				ProjectData.SetProjectError(ex2);
-				Exception exp2 = ex2;
 				ProjectData.ClearProjectError();
 			}
 		}

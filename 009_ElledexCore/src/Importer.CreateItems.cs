@@ -72,7 +72,6 @@ public partial class Importer : IDisposable
                     // A bad match is dropped and parsing goes on with the next one, so one
                     // malformed line never stops the import.
                     ProjectData.SetProjectError(ex);
-                    Exception exception = ex;
                     ProjectData.ClearProjectError();
                 }
             }
@@ -102,13 +101,11 @@ public partial class Importer : IDisposable
         catch (ThreadAbortException ex)
         {
             ProjectData.SetProjectError((Exception) ex);
-            ThreadAbortException abortException = ex;
             ProjectData.ClearProjectError();
         }
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            Exception exception = ex;
             ProjectData.ClearProjectError();
         }
         // On any failure the list gathered so far is returned, never null.
@@ -172,7 +169,6 @@ public partial class Importer : IDisposable
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception exception = ex;
                                 ProjectData.ClearProjectError();
                             }
                             flag = ControlExtension.ShowMsgBox(string.Format("Möchten Sie die zuständige Person über die Änderungen durch den Import im Vorgang '{0}' informieren?", (object) activity.Subject), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
@@ -188,15 +184,13 @@ public partial class Importer : IDisposable
         catch (ThreadAbortException ex)
         {
             ProjectData.SetProjectError((Exception) ex);
-            ThreadAbortException abortException = ex;
             ProjectData.ClearProjectError();
         }
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            Exception exception = ex;
             // Errors other than thread aborts are shown to the user; both paths then return false.
-            Common.ShowError(exception, true, "");
+            Common.ShowError(ex, true, "");
             ProjectData.ClearProjectError();
         }
         return false;

@@ -71,8 +71,7 @@ namespace Elledex.Core
         catch (Exception ex)
         {
           ProjectData.SetProjectError(ex);
-          var exception = ex;
-          exception.SaveIfDebugmodus();
+          ex.SaveIfDebugmodus();
           ProjectData.ClearProjectError();
         }
 
@@ -252,8 +251,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
               ProjectData.SetProjectError(ex);
-              var exception = ex;
-              exception.Save();
+              ex.Save();
               ProjectData.ClearProjectError();
             }
 

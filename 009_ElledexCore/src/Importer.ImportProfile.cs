@@ -88,8 +88,7 @@ namespace Elledex.Core
             catch (Exception eX)
             {
                 ProjectData.SetProjectError(eX);
-                Exception wichtigeException = eX;
-                Common.ShowError((Exception)wichtigeException);
+                Common.ShowError((Exception)eX);
                 ProjectData.ClearProjectError();
             }
         }
@@ -140,8 +139,7 @@ namespace Elledex.Core
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            Exception openException = ex;
-                            openException.Show();
+                            ex.Show();
                             ProjectData.ClearProjectError();
                         }
                         folder = session.GetFolderFromPath(EMailFolderPath);
@@ -194,8 +192,7 @@ namespace Elledex.Core
             catch (Exception eX)
             {
                 ProjectData.SetProjectError(eX);
-                Exception wichtigeException = eX;
-                Common.ShowError((Exception)wichtigeException);
+                Common.ShowError((Exception)eX);
                 ProjectData.ClearProjectError();
             }
             finally

@@ -108,8 +108,7 @@ public partial class Importer : IDisposable
 		catch (Exception ex3)
 		{
 			ProjectData.SetProjectError(ex3);
-			Exception ex4 = ex3;
-			ex4.Show("");
+			ex3.Show("");
 			ProjectData.ClearProjectError();
 		}
 		// Completion is signalled after success, errors and an empty or missing profile list

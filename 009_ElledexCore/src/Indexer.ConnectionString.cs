@@ -24,8 +24,7 @@ public sealed partial class Indexer : IDisposable
 		catch (Exception value)
 		{
 			ProjectData.SetProjectError(value);
-			Exception value2 = value;
-			value2.Save();
+			value.Save();
 			ProjectData.ClearProjectError();
 		}
 	}

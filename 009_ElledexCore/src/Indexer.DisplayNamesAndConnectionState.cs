@@ -89,8 +89,7 @@ namespace Elledex.Core
                 // Any failure, including a config list that is null, is saved and swallowed, so
                 // the caller never sees an exception.
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                ex2.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -109,8 +108,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                ex2.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -129,7 +127,6 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
 
@@ -148,8 +145,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                Common.ShowError(ex2, true);
+                Common.ShowError(ex, true);
                 ProjectData.ClearProjectError();
             }
         }

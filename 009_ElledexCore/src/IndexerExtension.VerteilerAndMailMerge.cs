@@ -61,7 +61,6 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exc = ex;
                 ProjectData.ClearProjectError();
             }
 
@@ -114,8 +113,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exc = ex;
-                MiscellaneousExtension.Save(exc, folderName);
+                MiscellaneousExtension.Save(ex, folderName);
                 ProjectData.ClearProjectError();
             }
         }

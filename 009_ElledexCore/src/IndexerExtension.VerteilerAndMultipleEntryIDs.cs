@@ -47,8 +47,7 @@ namespace Elledex.Core
       }
       catch (Exception errLocal_Exception1)
       {
-        var exc = errLocal_Exception1;
-        exc.Save();
+        errLocal_Exception1.Save();
       }
     }
 
@@ -104,8 +103,7 @@ namespace Elledex.Core
                 }
                 catch (Exception errLocal_Exception2)
                 {
-                  var exc = errLocal_Exception2;
-                  exc.Save();
+                  errLocal_Exception2.Save();
                 }
                 finally
                 {
@@ -133,8 +131,7 @@ namespace Elledex.Core
       }
       catch (Exception errLocal_Exception4)
       {
-        var exc3 = errLocal_Exception4;
-        exc3.Save();
+        errLocal_Exception4.Save();
       }
     }
   }

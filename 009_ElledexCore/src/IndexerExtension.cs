@@ -84,8 +84,7 @@ namespace Elledex.Core
 			catch (Exception ex3)
 			{
 				ProjectData.SetProjectError(ex3);
-				Exception ex4 = ex3;
-				ex4.Save(text);
+				ex3.Save(text);
 				ProjectData.ClearProjectError();
 			}
         }

@@ -113,8 +113,7 @@ public partial class ItemPropList : List<MappingItem>
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            var exception = ex;
-                            exception.Save("PropertyName: {0}".FormatWith(p.OlPropertyName));
+                            ex.Save("PropertyName: {0}".FormatWith(p.OlPropertyName));
                             // If loading fails, the list is flagged as changed so that it is
                             // written back again.
                             if (activityItem.ActivityEntries.IsNotNull()) activityItem.ActivityEntries.ListHasChanged = true;
@@ -176,15 +175,13 @@ public partial class ItemPropList : List<MappingItem>
             {
                 // Errors raised inside property setters are dropped without being saved.
                 ProjectData.SetProjectError(ex);
-                var targetInvocationException = ex;
                 ProjectData.ClearProjectError();
             }
 
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save("PropertyName: {0}".FormatWith(p.OlPropertyName));
+                ex.Save("PropertyName: {0}".FormatWith(p.OlPropertyName));
                 ProjectData.ClearProjectError();
             }
 
@@ -290,8 +287,7 @@ public partial class ItemPropList : List<MappingItem>
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception exception = ex;
-                    exception.Save();
+                    ex.Save();
                     ProjectData.ClearProjectError();
                 }
             // UserProperties

@@ -94,8 +94,7 @@ namespace Elledex.Core
                             catch (Exception ex3)
                             {
                                 ProjectData.SetProjectError(ex3);
-                                Exception ex2 = ex3;
-                                Common.ShowError(ex2);
+                                Common.ShowError(ex3);
                                 ProjectData.ClearProjectError();
                             }
                         }
@@ -106,8 +105,7 @@ namespace Elledex.Core
             catch (Exception ex4)
             {
                 ProjectData.SetProjectError(ex4);
-                Exception ex2 = ex4;
-                Common.ShowError(ex2);
+                Common.ShowError(ex4);
                 ProjectData.ClearProjectError();
             }
             finally
@@ -205,8 +203,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                Common.ShowError(ex2);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
         }

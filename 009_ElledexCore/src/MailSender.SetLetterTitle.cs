@@ -102,7 +102,6 @@ namespace Elledex.Core
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception ex2 = ex;
                                 ProjectData.ClearProjectError();
                             }
 
@@ -128,7 +127,6 @@ namespace Elledex.Core
                         catch (Exception ex3)
                         {
                             ProjectData.SetProjectError(ex3);
-                            Exception ex4 = ex3;
                             ProjectData.ClearProjectError();
                         }
                     }
@@ -305,7 +303,6 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
 

@@ -88,8 +88,7 @@ namespace Elledex.Core
                 // Any failure is shown to the user and the method returns false instead of
                 // throwing.
                 ProjectData.SetProjectError(ex3);
-                Exception result = ex3;
-                result.Show("");
+                ex3.Show("");
                 ProjectData.ClearProjectError();
             }
             finally

@@ -86,8 +86,7 @@ namespace Elledex.Core
                 catch (Exception ex9)
                 {
                     ProjectData.SetProjectError(ex9);
-                    var exception = ex9;
-                    exception.Save("");
+                    ex9.Save("");
                     ProjectData.ClearProjectError();
                 }
 
@@ -172,8 +171,7 @@ namespace Elledex.Core
                         catch (Exception ex10)
                         {
                             ProjectData.SetProjectError(ex10);
-                            var exception = ex10;
-                            exception.Save("Betreff: {0}".FormatWith(mailItem.Subject));
+                            ex10.Save("Betreff: {0}".FormatWith(mailItem.Subject));
                             ProjectData.ClearProjectError();
                         }
                         finally
@@ -185,8 +183,7 @@ namespace Elledex.Core
                 catch (Exception ex12)
                 {
                     ProjectData.SetProjectError(ex12);
-                    Exception ex13 = ex12;
-                    ex13.Save("");
+                    ex12.Save("");
                     ProjectData.ClearProjectError();
                 }
             }

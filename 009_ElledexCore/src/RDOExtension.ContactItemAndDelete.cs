@@ -66,7 +66,6 @@ namespace Elledex.Core
                 // Failures are swallowed and the project error state is cleared straight away, so
                 // a bad or unknown EntryID leaves the caller with no exception and no result.
                 ProjectData.SetProjectError(ex);
-                var _en = ex;
                 ProjectData.ClearProjectError();
             }
             finally
@@ -109,8 +108,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var _en = ex;
-                _en?.Save("");
+                ex?.Save("");
                 ProjectData.ClearProjectError();
             }
             finally

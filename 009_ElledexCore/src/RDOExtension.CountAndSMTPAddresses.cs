@@ -52,8 +52,7 @@ namespace Elledex.Core
                 // Any failure is saved and then swallowed, so callers get 0 and cannot tell an
                 // error apart from an empty folder.
                 ProjectData.SetProjectError(ex);
-                Exception stackException = ex;
-                stackException.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
             finally

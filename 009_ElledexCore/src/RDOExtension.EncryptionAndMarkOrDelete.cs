@@ -28,7 +28,6 @@ public static partial class RDOExtension
         catch (Exception exception)
         {
             ProjectData.SetProjectError(exception);
-            var exception1 = exception;
             ProjectData.ClearProjectError();
         }
 
@@ -51,7 +50,6 @@ public static partial class RDOExtension
         catch (Exception exception)
         {
             ProjectData.SetProjectError(exception);
-            var exception1 = exception;
             ProjectData.ClearProjectError();
         }
 
@@ -82,7 +80,6 @@ public static partial class RDOExtension
                 catch (Exception exception1)
                 {
                     ProjectData.SetProjectError(exception1);
-                    var ex1 = exception1;
                     ProjectData.ClearProjectError();
                 }
 
@@ -97,8 +94,7 @@ public static partial class RDOExtension
                 catch (Exception exception2)
                 {
                     ProjectData.SetProjectError(exception2);
-                    var ex1 = exception2;
-                    ex1.Save(exMessage);
+                    exception2.Save(exMessage);
                     ProjectData.ClearProjectError();
                 }
 
@@ -114,8 +110,7 @@ public static partial class RDOExtension
                     catch (Exception exception3)
                     {
                         ProjectData.SetProjectError(exception3);
-                        var ex1 = exception3;
-                        ex1.Save(exMessage);
+                        exception3.Save(exMessage);
                         ProjectData.ClearProjectError();
                     }
 
@@ -128,8 +123,7 @@ public static partial class RDOExtension
                     catch (Exception exception4)
                     {
                         ProjectData.SetProjectError(exception4);
-                        var ex1 = exception4;
-                        ex1.Save(exMessage);
+                        exception4.Save(exMessage);
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -142,7 +136,6 @@ public static partial class RDOExtension
                 catch (Exception exception5)
                 {
                     ProjectData.SetProjectError(exception5);
-                    var ex1 = exception5;
                     ProjectData.ClearProjectError();
                 }
 
@@ -156,8 +149,7 @@ public static partial class RDOExtension
                 catch (Exception exception6)
                 {
                     ProjectData.SetProjectError(exception6);
-                    var ex1 = exception6;
-                    ex1.Save(exMessage);
+                    exception6.Save(exMessage);
                     ProjectData.ClearProjectError();
                 }
 
@@ -169,8 +161,7 @@ public static partial class RDOExtension
         catch (Exception exception7)
         {
             ProjectData.SetProjectError(exception7);
-            var exception1 = exception7;
-            exception1.Save("");
+            exception7.Save("");
             ProjectData.ClearProjectError();
         }
     }

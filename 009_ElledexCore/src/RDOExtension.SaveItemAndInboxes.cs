@@ -48,8 +48,7 @@ namespace Elledex.Core
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception err = ex;
-                        MiscellaneousExtension.Save(err, "");
+                        MiscellaneousExtension.Save(ex, "");
                         ProjectData.ClearProjectError();
                     }
                     finally
@@ -64,8 +63,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                MiscellaneousExtension.Save(err, "");
+                MiscellaneousExtension.Save(ex, "");
                 ProjectData.ClearProjectError();
             }
 
@@ -117,8 +115,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception err = ex;
-                MiscellaneousExtension.Save(err, "");
+                MiscellaneousExtension.Save(ex, "");
                 ProjectData.ClearProjectError();
                 enumerable = Enumerable.Empty<XPOContact>();
             }

@@ -56,8 +56,7 @@ public static partial class XPOExtension
             // Any failure is saved through the extension and ends in a null result instead of
             // being thrown.
             ProjectData.SetProjectError(ex);
-            var exception = ex;
-            exception.Save();
+            ex.Save();
             ProjectData.ClearProjectError();
         }
 

@@ -142,10 +142,9 @@ namespace Elledex.Core.OutlookHelper
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        var ex1 = ex;
                         // One failing mail is logged and the remaining entry IDs are still
                         // processed.
-                        MiscellaneousExtension.Save(ex1, "");
+                        MiscellaneousExtension.Save(ex, "");
                         ProjectData.ClearProjectError();
                     }
                     finally
@@ -207,12 +206,11 @@ namespace Elledex.Core.OutlookHelper
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        var ex1 = ex;
                         // Only the first failing category shows an error. Later failures are
                         // skipped silently so the user sees one message at most.
                         if (displayError)
                         {
-                            Common.ShowError(ex1, false, "");
+                            Common.ShowError(ex, false, "");
                             displayError = false;
                         }
                         ProjectData.ClearProjectError();
@@ -228,8 +226,7 @@ namespace Elledex.Core.OutlookHelper
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                Common.ShowError(ex1, true, "");
+                Common.ShowError(ex, true, "");
                 ProjectData.ClearProjectError();
             }
             try

@@ -39,7 +39,6 @@ public static partial class OutlookController
         {
             // Errors are discarded, so a failed save leaves no contact and no message to the user.
             ProjectData.SetProjectError(ex);
-            var exception = ex;
             ProjectData.ClearProjectError();
         }
     }
@@ -65,7 +64,6 @@ public static partial class OutlookController
         catch (Exception ex2)
         {
             ProjectData.SetProjectError(ex2);
-            var exception = ex2;
             ProjectData.ClearProjectError();
         }
         finally
@@ -121,8 +119,7 @@ public static partial class OutlookController
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            var exception = ex;
-            Common.ShowError(exception, true, "");
+            Common.ShowError(ex, true, "");
             ProjectData.ClearProjectError();
         }
         finally
