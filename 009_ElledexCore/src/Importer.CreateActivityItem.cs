@@ -87,12 +87,12 @@ public partial class Importer : IDisposable
             ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
-        catch (Exception ex3)
+        catch (Exception ex)
         {
             // Any other failure is shown to the user and not rethrown, so a failed status mail
             // never stops the import.
-            ProjectData.SetProjectError(ex3);
-            Common.ShowError(ex3);
+            ProjectData.SetProjectError(ex);
+            Common.ShowError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -146,10 +146,10 @@ public partial class Importer : IDisposable
             ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
-        catch (Exception ex3)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex3);
-            Common.ShowError(ex3);
+            ProjectData.SetProjectError(ex);
+            Common.ShowError(ex);
             // If formatting fails, fall back to the mail subject so the task still gets a subject.
             text = mailSubject;
             ProjectData.ClearProjectError();

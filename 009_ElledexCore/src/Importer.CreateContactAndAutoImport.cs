@@ -95,10 +95,10 @@ namespace Elledex.Core
 				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
-			catch (Exception ex2)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex2);
-				Common.ShowError(ex2, true, "");
+				ProjectData.SetProjectError(ex);
+				Common.ShowError(ex, true, "");
 				ProjectData.ClearProjectError();
 			}
 			return null;
@@ -131,9 +131,9 @@ namespace Elledex.Core
 				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
-			catch (Exception ex2)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex2);
+				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -183,9 +183,9 @@ namespace Elledex.Core
 				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
-			catch (Exception ex2)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex2);
+				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
 		}

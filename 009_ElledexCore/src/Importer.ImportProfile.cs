@@ -79,16 +79,16 @@ namespace Elledex.Core
                     NewStatusEvent?.Invoke(StringExtensions.FormatWith("Profil {0}: {1} importierte E-Mails", profile.ProfileName, count));
                 }
             }
-            catch (ThreadAbortException eX)
+            catch (ThreadAbortException ex)
             {
-                ProjectData.SetProjectError(eX);
+                ProjectData.SetProjectError(ex);
                 //NOP
                 ProjectData.ClearProjectError();
             }
-            catch (Exception eX)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(eX);
-                Common.ShowError((Exception)eX);
+                ProjectData.SetProjectError(ex);
+                Common.ShowError((Exception)ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -183,16 +183,16 @@ namespace Elledex.Core
                 }
 
             }
-            catch (ThreadAbortException eX)
+            catch (ThreadAbortException ex)
             {
-                ProjectData.SetProjectError((Exception)eX);
+                ProjectData.SetProjectError((Exception)ex);
                 //NOP
                 ProjectData.ClearProjectError();
             }
-            catch (Exception eX)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(eX);
-                Common.ShowError((Exception)eX);
+                ProjectData.SetProjectError(ex);
+                Common.ShowError((Exception)ex);
                 ProjectData.ClearProjectError();
             }
             finally

@@ -105,10 +105,10 @@ public partial class Importer : IDisposable
 			ProjectData.SetProjectError(ex);
 			ProjectData.ClearProjectError();
 		}
-		catch (Exception ex3)
+		catch (Exception ex)
 		{
-			ProjectData.SetProjectError(ex3);
-			ex3.Show("");
+			ProjectData.SetProjectError(ex);
+			ex.Show("");
 			ProjectData.ClearProjectError();
 		}
 		// Completion is signalled after success, errors and an empty or missing profile list

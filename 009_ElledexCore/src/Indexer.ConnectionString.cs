@@ -21,10 +21,10 @@ public sealed partial class Indexer : IDisposable
 		{
 			_store = new DummyDataStore();
 		}
-		catch (Exception value)
+		catch (Exception ex)
 		{
-			ProjectData.SetProjectError(value);
-			value.Save();
+			ProjectData.SetProjectError(ex);
+			ex.Save();
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -74,9 +74,9 @@ public sealed partial class Indexer : IDisposable
 				}
 			}
 		}
-		catch (Exception value)
+		catch (Exception ex)
 		{
-			ProjectData.SetProjectError(value);
+			ProjectData.SetProjectError(ex);
 			ProjectData.ClearProjectError();
 		}
 		// Empty means no usable LocalDB; errors are swallowed.
@@ -101,9 +101,9 @@ public sealed partial class Indexer : IDisposable
 				{
 					sqlCommand.ExecuteNonQuery();
 				}
-				catch (Exception value)
+				catch (Exception ex)
 				{
-					ProjectData.SetProjectError(value);
+					ProjectData.SetProjectError(ex);
 					// A failed detach rebuilds the instance, using "MSSQLLocalDB" when
 					// instanceName is empty or whitespace.
 					RecreateLocalDBInstance(StringExtensions.IfEmptyOrWhiteSpace(instanceName, "MSSQLLocalDB"));

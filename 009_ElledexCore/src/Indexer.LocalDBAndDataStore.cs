@@ -180,11 +180,11 @@ namespace Elledex.Core
                 }
 
             }
-            catch (Exception ex1)
+            catch (Exception ex)
             {
                 // Any failure stops the remaining inserts. It is logged rather than rethrown, so
                 // startup carries on.
-                ex1.Save("");
+                ex.Save("");
             }
         }
 

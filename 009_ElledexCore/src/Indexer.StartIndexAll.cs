@@ -60,16 +60,16 @@ public sealed partial class Indexer : IDisposable
                 MiscellaneousExtension.Save(ex, "");
                 ProjectData.ClearProjectError();
             }
-            catch (AggregateException ex2)
+            catch (AggregateException ex)
             {
-                ProjectData.SetProjectError(ex2);
-                MiscellaneousExtension.Save(ex2, "");
+                ProjectData.SetProjectError(ex);
+                MiscellaneousExtension.Save(ex, "");
                 ProjectData.ClearProjectError();
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex3);
-                MiscellaneousExtension.Save(ex3, "");
+                ProjectData.SetProjectError(ex);
+                MiscellaneousExtension.Save(ex, "");
                 ProjectData.ClearProjectError();
             }
         }
@@ -110,17 +110,17 @@ public sealed partial class Indexer : IDisposable
             ProjectData.ClearProjectError();
             return indexerTask;
         }
-        catch (AggregateException ex2)
+        catch (AggregateException ex)
         {
-            ProjectData.SetProjectError(ex2);
-            MiscellaneousExtension.Save(ex2, "");
+            ProjectData.SetProjectError(ex);
+            MiscellaneousExtension.Save(ex, "");
             ProjectData.ClearProjectError();
             return indexerTask;
         }
-        catch (Exception ex3)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex3);
-            MiscellaneousExtension.Save(ex3, "");
+            ProjectData.SetProjectError(ex);
+            MiscellaneousExtension.Save(ex, "");
             ProjectData.ClearProjectError();
             return indexerTask;
         }

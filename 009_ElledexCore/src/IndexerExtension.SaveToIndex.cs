@@ -73,9 +73,9 @@ internal static partial class IndexerExtension
                             .Skip(1)
                             .ForEach(c => session.Delete(c));
                     }
-                    catch (Exception ex2)
+                    catch (Exception ex)
                     {
-                        ex2.Save();
+                        ex.Save();
                     }
             }
 
@@ -84,7 +84,7 @@ internal static partial class IndexerExtension
 
             ConvertRdoItemToXPObject(rdoItem, xpoItem);
         }
-        catch (InvalidOperationException ex1)
+        catch (InvalidOperationException ex)
         {
         }
         catch (Exception ex)

@@ -92,10 +92,10 @@ namespace Elledex.Core
                                     // logged and skipped without losing the ones saved before it.
                                     unit.CommitChanges();
                                 }
-                                catch (Exception ex2)
+                                catch (Exception ex)
                                 {
-                                    ProjectData.SetProjectError(ex2);
-                                    MiscellaneousExtension.Save(ex2, $"OITaskID: {xpoActivity?.OITaskID}");
+                                    ProjectData.SetProjectError(ex);
+                                    MiscellaneousExtension.Save(ex, $"OITaskID: {xpoActivity?.OITaskID}");
                                     ProjectData.ClearProjectError();
                                 }
                             }

@@ -45,9 +45,9 @@ namespace Elledex.Core
           }
         }
       }
-      catch (Exception errLocal_Exception1)
+      catch (Exception ex)
       {
-        errLocal_Exception1.Save();
+        ex.Save();
       }
     }
 
@@ -101,9 +101,9 @@ namespace Elledex.Core
                     }
                   }
                 }
-                catch (Exception errLocal_Exception2)
+                catch (Exception ex)
                 {
-                  errLocal_Exception2.Save();
+                  ex.Save();
                 }
                 finally
                 {
@@ -129,9 +129,9 @@ namespace Elledex.Core
           }
         }
       }
-      catch (Exception errLocal_Exception4)
+      catch (Exception ex)
       {
-        errLocal_Exception4.Save();
+        ex.Save();
       }
     }
   }

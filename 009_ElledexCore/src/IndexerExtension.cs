@@ -81,10 +81,10 @@ namespace Elledex.Core
 					}
 				}
 			}
-			catch (Exception ex3)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex3);
-				ex3.Save(text);
+				ProjectData.SetProjectError(ex);
+				ex.Save(text);
 				ProjectData.ClearProjectError();
 			}
         }

@@ -109,9 +109,9 @@ public partial class Initializations
           CopyFile(source, dest, copyFileZähler + 1);
         }
       }
-      catch (Exception exception5)
+      catch (Exception ex)
       {
-        exception5.SaveIfDebugmodus("");
+        ex.SaveIfDebugmodus("");
       }
     }
   }
@@ -160,7 +160,7 @@ public partial class Initializations
         return;
       }
     }
-    catch (InvalidOperationException exception4)
+    catch (InvalidOperationException ex)
     {
       // Up to 21 retries, 300 ms apart, before the error is shown.
       int num = mdbZähler;
@@ -171,12 +171,12 @@ public partial class Initializations
       }
       else
       {
-        Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith("\r\n", exception4.Message), exception4);
+        Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith("\r\n", ex.Message), ex);
       }
     }
-    catch (Exception exception6)
+    catch (Exception ex)
     {
-      Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith((object) "\r\n", (object) exception6.Message), exception6);
+      Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith((object) "\r\n", (object) ex.Message), ex);
     }
 
     // Reached on every path except the two early returns, which leave bmu as it was.

@@ -60,17 +60,17 @@ namespace Elledex.Core
                                             if (!String.IsNullOrWhiteSpace(trimmed))
                                                 mailingTypes.Add(trimmed);
                                         }
-                                        catch (Exception ex1)
+                                        catch (Exception ex)
                                         {
                                         }
                                     }
                                 }
-                                catch (Exception ex2)
+                                catch (Exception ex)
                                 {
                                 }
                             }
                         }
-                        catch (Exception ex3)
+                        catch (Exception ex)
                         {
                         }
 
@@ -88,17 +88,17 @@ namespace Elledex.Core
                                             if (!String.IsNullOrWhiteSpace(trimmed))
                                                 specialFeature.Add(trimmed);
                                         }
-                                        catch (Exception ex1)
+                                        catch (Exception ex)
                                         {
                                         }
                                     }
                                 }
-                                catch (Exception ex2)
+                                catch (Exception ex)
                                 {
                                 }
                             }
                         }
-                        catch (Exception ex3)
+                        catch (Exception ex)
                         {
                         }
                         // A caption is assigned only when its value exists, so otherwise Common
@@ -111,7 +111,7 @@ namespace Elledex.Core
                                     MyReg.GetValue("SpecialFeaturesCaption").ToString();
                             }
                         }
-                        catch (Exception ex4)
+                        catch (Exception ex)
                         {
                         }
                         try

@@ -91,10 +91,10 @@ namespace Elledex.Core
                                     }
                                 }
                             }
-                            catch (Exception ex3)
+                            catch (Exception ex)
                             {
-                                ProjectData.SetProjectError(ex3);
-                                Common.ShowError(ex3);
+                                ProjectData.SetProjectError(ex);
+                                Common.ShowError(ex);
                                 ProjectData.ClearProjectError();
                             }
                         }
@@ -102,10 +102,10 @@ namespace Elledex.Core
                 }
                 return strAddresses;
             }
-            catch (Exception ex4)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex4);
-                Common.ShowError(ex4);
+                ProjectData.SetProjectError(ex);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
             finally

@@ -356,9 +356,9 @@ namespace Elledex.Core
                         if(button!=null)
                             button.btnAddNewMail.Enabled = true;
                     }
-                    catch (Exception ex1)
+                    catch (Exception ex)
                     {
-                        ex1.Save();
+                        ex.Save();
                     }
 
                 });

@@ -124,9 +124,9 @@ namespace Elledex.Core
                                 }
                             }
                         }
-                        catch (Exception ex3)
+                        catch (Exception ex)
                         {
-                            ProjectData.SetProjectError(ex3);
+                            ProjectData.SetProjectError(ex);
                             ProjectData.ClearProjectError();
                         }
                     }

@@ -219,9 +219,9 @@ namespace Elledex.Core
 					}
 				}
 			}
-			catch (Exception ex2)
+			catch (Exception ex)
 			{
-				ex2.Save("");
+				ex.Save("");
 			}
 		}
 	}

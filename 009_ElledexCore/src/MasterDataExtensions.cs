@@ -83,12 +83,12 @@ namespace Elledex.Core
                 temp.CopyTo(OIConfig.MasterDataPath, overwrite: true);
                 return true;
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
                 // Any failure is shown to the user and the method returns false instead of
                 // throwing.
-                ProjectData.SetProjectError(ex3);
-                ex3.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             finally

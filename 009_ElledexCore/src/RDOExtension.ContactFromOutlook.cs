@@ -40,11 +40,11 @@ namespace Elledex.Core
                         if (rdomail.IsNotNull())
                             return GetContactItem(rdomail);
                     }
-                    catch (Exception ex6)
+                    catch (Exception ex)
                     {
                         // A failed message lookup is expected for address book IDs, so it is
                         // cleared silently and the address book path is tried next.
-                        ProjectData.SetProjectError(ex6);
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                     finally
@@ -83,10 +83,10 @@ namespace Elledex.Core
                         return GetContactItem(rdomail);
                     }
                 }
-                catch (Exception ex9)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex9);
-                    ex9.Save("");
+                    ProjectData.SetProjectError(ex);
+                    ex.Save("");
                     ProjectData.ClearProjectError();
                 }
 
@@ -130,9 +130,9 @@ namespace Elledex.Core
                 result = rdomail;
                 return result;
             }
-            catch (Exception ex7)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex7);
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
             finally
@@ -168,10 +168,10 @@ namespace Elledex.Core
                             rDOMail = rdoSessionCloseWithOutlook.GetMessageFromID(mailItem.EntryID, Missing.Value, Missing.Value);
                             MarkOrDelete(rDOMail, Common.OIConfig.DeleteMail, Common.OIConfig.DisableSetFlagStatusMail, true);
                         }
-                        catch (Exception ex10)
+                        catch (Exception ex)
                         {
-                            ProjectData.SetProjectError(ex10);
-                            ex10.Save("Betreff: {0}".FormatWith(mailItem.Subject));
+                            ProjectData.SetProjectError(ex);
+                            ex.Save("Betreff: {0}".FormatWith(mailItem.Subject));
                             ProjectData.ClearProjectError();
                         }
                         finally
@@ -180,10 +180,10 @@ namespace Elledex.Core
                         }
                     }
                 }
-                catch (Exception ex12)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex12);
-                    ex12.Save("");
+                    ProjectData.SetProjectError(ex);
+                    ex.Save("");
                     ProjectData.ClearProjectError();
                 }
             }

@@ -77,9 +77,9 @@ public static partial class RDOExtension
                     // before being marked read.
                     if (mail.ReadReceiptRequested) Common.SetOutlookApplicationFocus();
                 }
-                catch (Exception exception1)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(exception1);
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
@@ -91,10 +91,10 @@ public static partial class RDOExtension
                 {
                     if (!disableSetFlagStatus) mail.FlagStatus = 1;
                 }
-                catch (Exception exception2)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(exception2);
-                    exception2.Save(exMessage);
+                    ProjectData.SetProjectError(ex);
+                    ex.Save(exMessage);
                     ProjectData.ClearProjectError();
                 }
 
@@ -107,10 +107,10 @@ public static partial class RDOExtension
                         mail.UserProperties.Add("ElledexMail", rdoUserPropertyType.olYesNo, Type.Missing, Type.Missing)
                             .Value = true;
                     }
-                    catch (Exception exception3)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(exception3);
-                        exception3.Save(exMessage);
+                        ProjectData.SetProjectError(ex);
+                        ex.Save(exMessage);
                         ProjectData.ClearProjectError();
                     }
 
@@ -120,10 +120,10 @@ public static partial class RDOExtension
                         mail.UserProperties.Add("OI", rdoUserPropertyType.olYesNo, Type.Missing, Type.Missing)
                             .Value = true;
                     }
-                    catch (Exception exception4)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(exception4);
-                        exception4.Save(exMessage);
+                        ProjectData.SetProjectError(ex);
+                        ex.Save(exMessage);
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -133,9 +133,9 @@ public static partial class RDOExtension
                 {
                     mail.UnRead = false;
                 }
-                catch (Exception exception5)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(exception5);
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
@@ -146,10 +146,10 @@ public static partial class RDOExtension
                     // changes are stored before the mail is moved.
                     mail.Save();
                 }
-                catch (Exception exception6)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(exception6);
-                    exception6.Save(exMessage);
+                    ProjectData.SetProjectError(ex);
+                    ex.Save(exMessage);
                     ProjectData.ClearProjectError();
                 }
 
@@ -158,10 +158,10 @@ public static partial class RDOExtension
                 if (deleteMail) mail.Delete(redDeleteFlags.dfMoveToDeletedItems);
             }
         }
-        catch (Exception exception7)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(exception7);
-            exception7.Save("");
+            ProjectData.SetProjectError(ex);
+            ex.Save("");
             ProjectData.ClearProjectError();
         }
     }

@@ -68,16 +68,16 @@ namespace Elledex.Core
                         return false;
                     }
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
                 }
 
                 // A mail with no ReceivedByEntryID counts as sent.
                 return mail.ReceivedByEntryID.IsEmptyOrWhiteSpace();
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ex3.Save("");
+                ex.Save("");
             }
             finally
             {

@@ -61,9 +61,9 @@ public static partial class OutlookController
             // cleared.
             oMapiUtils.HrSetOneProp(mail, 0x0E29001E, null, true);
         }
-        catch (Exception ex2)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex2);
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
         finally
