@@ -100,7 +100,7 @@ public partial class Importer : IDisposable
         }
         catch (ThreadAbortException ex)
         {
-            ProjectData.SetProjectError((Exception) ex);
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
         catch (Exception ex)
@@ -123,7 +123,7 @@ public partial class Importer : IDisposable
             if (profile.CreateConatct)
             {
                 OLFolderConfig folderByFolderPath = Common.OIConfig.Outlook.GetFolderByFolderPath(profile.ContactFolderPath, true);
-                ObjectExtensions.ExceptionIfNullOrEmpty((object) folderByFolderPath, "Der Ordnerpfad des Kontakteordner '{0}' konnte nicht aufgelöst werden!".FormatWith((object) profile.ContactFolderPath), nameof (profile.ContactFolderPath));
+                ObjectExtensions.ExceptionIfNullOrEmpty((object) folderByFolderPath, "Der Ordnerpfad des Kontakteordner '{0}' konnte nicht aufgelöst werden!".FormatWith(profile.ContactFolderPath), nameof (profile.ContactFolderPath));
                 // The resolved path replaces the configured one on the profile, so later steps use
                 // the normalised folder path.
                 profile.ContactFolderPath = folderByFolderPath.FolderPath;
@@ -139,7 +139,7 @@ public partial class Importer : IDisposable
             if (profile.CreateTask)
             {
                 OLFolderConfig folderByFolderPath = Common.OIConfig.Outlook.GetFolderByFolderPath(profile.TaskFolderPath, true);
-                ObjectExtensions.ExceptionIfNullOrEmpty((object) folderByFolderPath, "Der Ordnerpfad des Vorgangsordner '{0}' konnte nicht aufgelöst werden!".FormatWith((object) profile.TaskFolderPath), nameof (profile.TaskFolderPath));
+                ObjectExtensions.ExceptionIfNullOrEmpty((object) folderByFolderPath, "Der Ordnerpfad des Vorgangsordner '{0}' konnte nicht aufgelöst werden!".FormatWith(profile.TaskFolderPath), nameof (profile.TaskFolderPath));
                 profile.TaskFolderPath = folderByFolderPath.FolderPath;
                 (ActivityItem Item1, bool Item2) tuple = this.CreateTask(profile, mailImportPropValues, contactitem1, mailitem);
                 ActivityItem activity = tuple.Item1;
@@ -171,7 +171,7 @@ public partial class Importer : IDisposable
                                 ProjectData.SetProjectError(ex);
                                 ProjectData.ClearProjectError();
                             }
-                            flag = ControlExtension.ShowMsgBox(string.Format("Möchten Sie die zuständige Person über die Änderungen durch den Import im Vorgang '{0}' informieren?", (object) activity.Subject), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
+                            flag = ControlExtension.ShowMsgBox(string.Format("Möchten Sie die zuständige Person über die Änderungen durch den Import im Vorgang '{0}' informieren?", activity.Subject), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes;
                         }
                     }
                 }
@@ -183,7 +183,7 @@ public partial class Importer : IDisposable
         }
         catch (ThreadAbortException ex)
         {
-            ProjectData.SetProjectError((Exception) ex);
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
         catch (Exception ex)

@@ -88,7 +88,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Common.ShowError((Exception)ex);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -185,14 +185,14 @@ namespace Elledex.Core
             }
             catch (ThreadAbortException ex)
             {
-                ProjectData.SetProjectError((Exception)ex);
+                ProjectData.SetProjectError(ex);
                 //NOP
                 ProjectData.ClearProjectError();
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Common.ShowError((Exception)ex);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
             finally

@@ -176,7 +176,7 @@ public partial class Initializations
     }
     catch (Exception ex)
     {
-      Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith((object) "\r\n", (object) ex.Message), ex);
+      Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith("\r\n", ex.Message), ex);
     }
 
     // Reached on every path except the two early returns, which leave bmu as it was.

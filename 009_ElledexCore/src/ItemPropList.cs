@@ -57,7 +57,7 @@ public partial class ItemPropList : List<MappingItem>
         string olGuid = item.OlGUID;
         if (olGuid == "{00020329-0000-0000-C000-000000000046}")
         {
-            item.DASL = "http://schemas.microsoft.com/mapi/string/{0}/{1}/0x{2}".FormatWith((object) item.OlGUID, (object) item.OlTagName, (object) str);
+            item.DASL = "http://schemas.microsoft.com/mapi/string/{0}/{1}/0x{2}".FormatWith(item.OlGUID, item.OlTagName, str);
         }
         else if (olGuid == "{00062002-0000-0000-C000-000000000046}"
              || olGuid == "{00062003-0000-0000-C000-000000000046}" 
@@ -67,7 +67,7 @@ public partial class ItemPropList : List<MappingItem>
         {
             // The id form is OlTagName in hex followed by the last four hex digits of the type;
             // for example, a tag of 32901 gives 8085 before the type digits.
-            item.DASL = "http://schemas.microsoft.com/mapi/id/{0}/{1}{2}".FormatWith((object) item.OlGUID, (object) Conversion.Hex((object) item.OlTagName), (object) str.Right(4));
+            item.DASL = "http://schemas.microsoft.com/mapi/id/{0}/{1}{2}".FormatWith(item.OlGUID, Conversion.Hex((object) item.OlTagName), str.Right(4));
         }
     }
     
