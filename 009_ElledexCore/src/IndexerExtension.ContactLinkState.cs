@@ -7,14 +7,14 @@ namespace Elledex.Core
         /// <summary>The activity whose mail-merge contacts SetMailMergeContacts fills, and the step that links one contact id.</summary>
         private sealed class ContactLinkState
         {
-            public XPOActivity bhx;
+            public XPOActivity Activity;
 
             /// <summary>Links the indexed contact with this id to the activity, once.</summary>
-            public void bhy(string contactID)
+            public void LinkContact(string contactID)
             {
-                XPOContact contact = bhx.Session.GetContactByContactID(contactID);
-                if (contact != null && !bhx.MailMergeContacts.Contains(contact))
-                    bhx.MailMergeContacts.Add(contact);
+                XPOContact contact = Activity.Session.GetContactByContactID(contactID);
+                if (contact != null && !Activity.MailMergeContacts.Contains(contact))
+                    Activity.MailMergeContacts.Add(contact);
             }
         }
     }

@@ -132,7 +132,7 @@ namespace Elledex.Core
         public static void SetMailMergeContacts(XPOActivity item, string contactIDs)
         {
             ContactLinkState state = new ContactLinkState();
-            state.bhx = item;
+            state.Activity = item;
             try
             {
                 if (contactIDs.IsEmpty())
@@ -141,13 +141,13 @@ namespace Elledex.Core
                 }
                 // IDs are separated by semicolons; empty segments such as in "a;;b;" are dropped
                 // before each ID is handled.
-                contactIDs.Split(";".ToCharArray(), StringSplitOptions.RemoveEmptyEntries).ForEach(new Action<string>(state.bhy));
+                contactIDs.Split(";".ToCharArray(), StringSplitOptions.RemoveEmptyEntries).ForEach(new Action<string>(state.LinkContact));
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
                 string format = "OITaskID: {0}";
-                XPOActivity current = state.bhx;
+                XPOActivity current = state.Activity;
                 ex.Save(string.Format(format, (current != null) ? current.OITaskID : null));
                 ProjectData.ClearProjectError();
             }
