@@ -123,12 +123,12 @@ public partial class Initializations
     {
       // The single & evaluates both sides; a fresh call returns at once while a load is running,
       // but a retry (mdbZähler > 0) still goes through.
-      if (bmu & mdbZähler == 0)
+      if (isReadingMDB & mdbZähler == 0)
       {
         return;
       }
 
-      bmu = true;
+      isReadingMDB = true;
 
       // The conversion runs only when no master-data path is configured.
       if (!Common.OIConfig.MasterDataPath.IsEmpty() || ConvertMasterData(Common.OIConfig))
@@ -179,7 +179,7 @@ public partial class Initializations
       Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith("\r\n", ex.Message), ex);
     }
 
-    // Reached on every path except the two early returns, which leave bmu as it was.
-    bmu = false;
+    // Reached on every path except the two early returns, which leave isReadingMDB as it was.
+    isReadingMDB = false;
   }
 }

@@ -30,7 +30,7 @@ namespace Elledex.Core
         /// <summary>A configuration change is being handled; later change events of the same burst wait for it.</summary>
         private static bool isChanging;
         /// <summary>The master data is being converted or loaded.</summary>
-        private static bool bmu;
+        private static bool isReadingMDB;
 
         private void OnInitializiationAborted() => InitializiationAbortedEvent?.Invoke(this, EventArgs.Empty);
 
