@@ -26,44 +26,44 @@ public partial class Importer : IDisposable
             // pattern, e.g. ":" becomes "\:". A field must end in a word character or dot and may
             // not contain the separator or a newline; the value runs to the next newline or end of
             // text and may not contain the separator.
-            foreach (Match match in Regex.Matches(mail.Body, "(?'Field'[^{0}\\n]+(\\w|\\.))\\s*{0}\\s*(?'Value'[^{0}]+(\\n|$))".FormatWith((object)("\\" + seperator))))
+            foreach (Match match in Regex.Matches(mail.Body, "(?'Field'[^{0}\\n]+(\\w|\\.))\\s*{0}\\s*(?'Value'[^{0}]+(\\n|$))".FormatWith("\\" + seperator)))
             {
                 try
                 {
-                    string str1 = match.Groups["Field"].Value;
-                    string str2 = match.Groups["Value"].Value;
-                    string empty1 = string.Empty;
-                    foreach (char c in str1)
+                    string rawField = match.Groups["Field"].Value;
+                    string rawValue = match.Groups["Value"].Value;
+                    string fieldText = string.Empty;
+                    foreach (char c in rawField)
                     {
                         if (!char.IsControl(c))
-                            empty1 += Conversions.ToString(c);
+                            fieldText += Conversions.ToString(c);
                     }
-                    string str3 = Strings.Trim(empty1);
+                    string fieldName = Strings.Trim(fieldText);
                     // Fields that are empty after removing control characters and trimming are
                     // skipped without a mapping.
-                    if (str3.IsEmpty())
+                    if (fieldName.IsEmpty())
                         continue;
-                    string empty2 = string.Empty;
+                    string valueText = string.Empty;
                     // Line breaks are stripped as control characters, then a single "\r\n" is
                     // appended after each piece, so multi-line values keep one break per line.
-                    foreach (string str4 in str2.Split("\r\n"))
+                    foreach (string valueLine in rawValue.Split("\r\n"))
                     {
-                        foreach (char c in str4)
+                        foreach (char c in valueLine)
                         {
                             if (!char.IsControl(c))
-                                empty2 += Conversions.ToString(c);
+                                valueText += Conversions.ToString(c);
                         }
-                        if (!empty2.EndsWith("\r\n"))
-                            empty2 += "\r\n";
+                        if (!valueText.EndsWith("\r\n"))
+                            valueText += "\r\n";
                     }
                     // Trimming removes the trailing break added above; a value that is only
                     // whitespace or control characters yields no mapping.
-                    string str5 = empty2.Trim();
-                    if (str5.IsNotEmpty())
+                    string value = valueText.Trim();
+                    if (value.IsNotEmpty())
                     {
                         ElledexImportSettings.Profile.Mapping mapping = new ElledexImportSettings.Profile.Mapping();
-                        mapping.FieldName = str3;
-                        mapping.StandardValue = str5;
+                        mapping.FieldName = fieldName;
+                        mapping.StandardValue = value;
                         importProps.Add(mapping);
                     }
                 }
@@ -77,26 +77,22 @@ public partial class Importer : IDisposable
             }
             // The four sender and mail entries are always appended after the parsed fields, so a
             // mail line using one of these names is followed by the mail's own value in the list.
-            List<ElledexImportSettings.Profile.Mapping> mappingList1 = importProps;
             ElledexImportSettings.Profile.Mapping mapping1 = new ElledexImportSettings.Profile.Mapping();
             mapping1.FieldName = "Absender-Email-Adresse";
             mapping1.StandardValue = mail.SenderAddress;
-            mappingList1.Add(mapping1);
-            List<ElledexImportSettings.Profile.Mapping> mappingList2 = importProps;
+            importProps.Add(mapping1);
             ElledexImportSettings.Profile.Mapping mapping2 = new ElledexImportSettings.Profile.Mapping();
             mapping2.FieldName = "Absender-Email-EntryID";
             mapping2.StandardValue = mail.EntryID;
-            mappingList2.Add(mapping2);
-            List<ElledexImportSettings.Profile.Mapping> mappingList3 = importProps;
+            importProps.Add(mapping2);
             ElledexImportSettings.Profile.Mapping mapping3 = new ElledexImportSettings.Profile.Mapping();
             mapping3.FieldName = "Absender-Email-Body";
             mapping3.StandardValue = mail.Body;
-            mappingList3.Add(mapping3);
-            List<ElledexImportSettings.Profile.Mapping> mappingList4 = importProps;
+            importProps.Add(mapping3);
             ElledexImportSettings.Profile.Mapping mapping4 = new ElledexImportSettings.Profile.Mapping();
             mapping4.FieldName = "Absender-Email-Subject";
             mapping4.StandardValue = mail.Subject;
-            mappingList4.Add(mapping4);
+            importProps.Add(mapping4);
         }
         catch (ThreadAbortException ex)
         {
