@@ -24,7 +24,7 @@ namespace Elledex.Core
         /// </summary>
         private void SetLetterTitle()
         {
-            string text = null;
+            string contactAddress = null;
             IEnumerator enumerator = null;
             IEnumerator enumerator2 = null;
             if (mailWorkerItem.SetLetterTitle && !OIConfig.DisableAutoMailTitle)
@@ -34,12 +34,12 @@ namespace Elledex.Core
                 if (mailWorkerItem.DraftMailPath.IsEmpty() && !mailWorkerItem.MailType.ToString().ToLower().Contains("status"))
                 {
                     mailWorkerItem.Activity.ContactItem.SetLetterProperties(false);
-                    string text2 = "Sehr geehrte Damen und Herren";
+                    string letterTitle = "Sehr geehrte Damen und Herren";
                     // For an "Anfrage" mail type the formal default is kept, even when a contact
                     // is attached.
                     if (activity.ContactItem.IsNotNull() && !mailWorkerItem.MailType.ToString().Contains(MailItem.MailType.Anfrage.ToString()))
                     {
-                        text2 = mailWorkerItem.Activity.ContactItem.LetterTitle;
+                        letterTitle = mailWorkerItem.Activity.ContactItem.LetterTitle;
                     }
 
                     Outlook.Recipients recipients;
@@ -47,16 +47,16 @@ namespace Elledex.Core
                     // still get a personal greeting.
                     if (mailWorkerItem.ReplyOption == MailReplyOption.Reply || (mailWorkerItem.ReplyOption == MailReplyOption.ReplyAll && ((recipients = olMail.Recipients) != null && recipients.Count == 1)))
                     {
-                        string text3;
+                        string recipientAddresses;
                         try
                         {
-                            text3 = olMail.To;
+                            recipientAddresses = olMail.To;
                             // With no "@" in To, the field holds display names. The real addresses
                             // are collected from the recipients and joined with "; ", the same
                             // separator that GetLetterTitleFromMailAddress splits on.
-                            if (!text3.Contains("@"))
+                            if (!recipientAddresses.Contains("@"))
                             {
-                                text3 = "";
+                                recipientAddresses = "";
                                 try
                                 {
                                     enumerator = olMail.Recipients.GetEnumerator();
@@ -65,13 +65,13 @@ namespace Elledex.Core
                                         Outlook.Recipient recipient = (Outlook.Recipient)enumerator.Current;
                                         if (recipient.IsNotNull() && recipient.Address.IsNotEmptyOrWhiteSpace())
                                         {
-                                            if (text3.IsEmptyOrWhiteSpace())
+                                            if (recipientAddresses.IsEmptyOrWhiteSpace())
                                             {
-                                                text3 = recipient.Address;
+                                                recipientAddresses = recipient.Address;
                                             }
                                             else
                                             {
-                                                text3 = text3 + "; " + recipient.Address;
+                                                recipientAddresses = recipientAddresses + "; " + recipient.Address;
                                             }
                                         }
                                     }
@@ -87,16 +87,16 @@ namespace Elledex.Core
 
                             // Both sides are lower-cased, so the comparison below ignores only
                             // case. Any difference in order or spacing still counts as a mismatch.
-                            text3 = text3.ToLower();
+                            recipientAddresses = recipientAddresses.ToLower();
                             try
                             {
                                 if (OIConfig.SendMailEmail1 && (activity.ContactItem?.Email1Address).IsNotEmpty())
                                 {
-                                    text = activity.ContactItem.Email1Address.ToLower();
+                                    contactAddress = activity.ContactItem.Email1Address.ToLower();
                                 }
                                 else if (!OIConfig.SendMailEmail1 && (activity.ContactItem?.GetMailToString()).IsNotEmptyOrWhiteSpace())
                                 {
-                                    text = activity.ContactItem.GetMailToString().ToLower();
+                                    contactAddress = activity.ContactItem.GetMailToString().ToLower();
                                 }
                             }
                             catch (Exception ex)
@@ -110,17 +110,17 @@ namespace Elledex.Core
                             // order: recipient addresses, then the contact's addresses, then the
                             // signature in the body. Each step runs only while the result is still
                             // the default.
-                            if (Operators.CompareString(text3, text, TextCompare: false) != 0)
+                            if (Operators.CompareString(recipientAddresses, contactAddress, TextCompare: false) != 0)
                             {
-                                text2 = GetLetterTitleFromMailAddress(text3);
-                                if (Operators.CompareString(text2, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
+                                letterTitle = GetLetterTitleFromMailAddress(recipientAddresses);
+                                if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
                                 {
-                                    text2 = GetLetterTitleFromMailAddress(activity.ContactItem.GetMailToString());
+                                    letterTitle = GetLetterTitleFromMailAddress(activity.ContactItem.GetMailToString());
                                 }
 
-                                if (Operators.CompareString(text2, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
+                                if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
                                 {
-                                    text2 = GetLetterTitleFromMailBody(olMail.Body);
+                                    letterTitle = GetLetterTitleFromMailBody(olMail.Body);
                                 }
                             }
                         }
@@ -132,7 +132,7 @@ namespace Elledex.Core
                     }
                     else if (mailWorkerItem.ReplyOption == MailReplyOption.ReplyAll)
                     {
-                        text2 = "Sehr geehrte Damen und Herren";
+                        letterTitle = "Sehr geehrte Damen und Herren";
                     }
                     else if (mailWorkerItem.ReplyOption == MailReplyOption.Forward)
                     {
@@ -148,14 +148,14 @@ namespace Elledex.Core
                             olMail.To = "";
                         }
 
-                        text2 = "Sehr geehrte Damen und Herren";
+                        letterTitle = "Sehr geehrte Damen und Herren";
                     }
 
                     // Runs for a single recipient, or when To holds no ";". It also runs when To
                     // is null, because IsNotTrue treats the null result as not true.
                     if (olMail.Recipients.Count == 1 || (olMail.To?.Contains(";")).IsNotTrue())
                     {
-                        if (Operators.CompareString(text2, "Sehr geehrte Damen und Herren", TextCompare: false) == 0 && (olMail.Recipients.Count == 1 || olMail.To != null))
+                        if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0 && (olMail.Recipients.Count == 1 || olMail.To != null))
                         {
                             string adr = olMail.To;
                             // To may hold a display name. The address of the first recipient whose
@@ -184,17 +184,17 @@ namespace Elledex.Core
                                 }
                             }
 
-                            text2 = GetLetterTitleFromMailAddress(adr);
-                            if (Operators.CompareString(text2, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
+                            letterTitle = GetLetterTitleFromMailAddress(adr);
+                            if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
                             {
                                 // If the database gives nothing, this falls back to the activity
                                 // contact's greeting, which may be a personal one.
-                                text2 = mailWorkerItem.Activity.ContactItem.LetterTitle;
+                                letterTitle = mailWorkerItem.Activity.ContactItem.LetterTitle;
                             }
                         }
                     }
 
-                    olMail.SetLetterTitleMail(text2);
+                    olMail.SetLetterTitleMail(letterTitle);
                 }
             }
         }
@@ -212,15 +212,15 @@ namespace Elledex.Core
                 UnitOfWork xPOSession = UnitOfWorkExtensions.CreateUnitOfWork();
                 try
                 {
-                    string[] array = email.Split(";");
+                    string[] addresses = email.Split(";");
                     checked
                     {
-                        for (int i = 0; i < array.Length; i++)
+                        for (int i = 0; i < addresses.Length; i++)
                         {
                             // Exchange (X.400) style addresses are turned into SMTP form before
                             // the database lookup.
-                            string text = OutlookController.ConvertX400ToSMTPAddressFromEmailAddress(array[i]);
-                            ICollection<XPOContact> contactsByEmailAddress = XPOExtension.GetContactsByEmailAddress(xPOSession, text);
+                            string smtpAddress = OutlookController.ConvertX400ToSMTPAddressFromEmailAddress(addresses[i]);
+                            ICollection<XPOContact> contactsByEmailAddress = XPOExtension.GetContactsByEmailAddress(xPOSession, smtpAddress);
                             if (contactsByEmailAddress.Count != 1)
                             {
                                 continue;
@@ -278,7 +278,7 @@ namespace Elledex.Core
                 // rewritten.
                 if (body.ToLower().ContainsAny("grus", "gruß", "grüß"))
                 {
-                    string text = body.Replace("grus", "gruß").Replace("grüß", "gruß").Replace("Grus", "gruß")
+                    string normalizedBody = body.Replace("grus", "gruß").Replace("grüß", "gruß").Replace("Grus", "gruß")
                         .Replace("Grüß", "gruß");
                     // Finds the second "gruß" and starts 18 characters before it, so the closing
                     // line is kept. For example, with a second "gruß" at index 200, the cut starts
@@ -286,16 +286,16 @@ namespace Elledex.Core
                     // becomes -19, which throws. The index is found in the rewritten text but
                     // applied to the original body, and each "grus" to "gruß" rewrite adds one
                     // character, so the two can drift apart.
-                    int num = checked(text.IndexOf("gruß", text.IndexOf("gruß", 0) + 1) - 18);
-                    string text2 = body.Substring(num);
+                    int signatureStart = checked(normalizedBody.IndexOf("gruß", normalizedBody.IndexOf("gruß", 0) + 1) - 18);
+                    string signature = body.Substring(signatureStart);
                     // Leftovers of 15 characters or fewer are too short to hold a signature and
                     // are ignored.
-                    if (text2.Length > 15)
+                    if (signature.Length > 15)
                     {
                         ContactItem contactItem = new ContactItem();
                         // Parses the signature text as if it were contact data pasted from the
                         // clipboard, which gives the contact a greeting.
-                        contactItem.SetOrRefreshContactDataFormClipboard(null, false, false, false, text2.Trim());
+                        contactItem.SetOrRefreshContactDataFormClipboard(null, false, false, false, signature.Trim());
                         result = contactItem.LetterTitle;
                     }
                 }
