@@ -18,7 +18,7 @@ namespace Elledex.Core
 		/// </summary>
 		private string SetAttachments(IEnumerable<PermissionSharepoint> sharepointpermissions = null)
 		{
-			string text = default(string);
+			string linkText = default(string);
 			IEnumerable<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>> enumerable = mailWorkerItem.Attachments?.IgnoreNulls();
 			foreach (ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> attachment in enumerable)
 			{
@@ -35,7 +35,7 @@ namespace Elledex.Core
 				}
 				if ((current2.Item1.StartsWith("http") && current2.Item2 == Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint) || File.Exists(current2.Item1) || (ApiType == ApiKind.MSGraph && !File.Exists(current2.Item1) && current2.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF)))
 				{
-					string text2 = "";
+					string pdfPath = "";
 					// Under MSGraph, Original and PDF entries may name a file that isn't local
 					// yet, so it is downloaded here before conversion.
 					if (ApiType == ApiKind.MSGraph && !File.Exists(current2.Item1) && current2.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF))
@@ -57,12 +57,12 @@ namespace Elledex.Core
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.Original:
 						break;
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.PDF:
-						// If conversion fails the original file is attached instead; text2 stays
+						// If conversion fails the original file is attached instead; pdfPath stays
 						// empty, so nothing is deleted below.
-						text2 = Documents.ConvertFilesToPdf(current2.Item1, false, true);
-						if (!text2.IsEmpty())
+						pdfPath = Documents.ConvertFilesToPdf(current2.Item1, false, true);
+						if (!pdfPath.IsEmpty())
 						{
-							current2.Item1 = text2;
+							current2.Item1 = pdfPath;
 						}
 						else
 						{
@@ -72,8 +72,8 @@ namespace Elledex.Core
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint:
 						if (sharepointpermissions.Any())
 						{
-							bool flag3 = false;
-							// One link is created per distinct user. If any of them fails, flag3
+							bool linkFailed = false;
+							// One link is created per distinct user. If any of them fails, linkFailed
 							// keeps the path so the file is still attached.
 							foreach (string current in sharepointpermissions.Select((PermissionSharepoint i) => i.EMail, true))
 							{
@@ -83,18 +83,18 @@ namespace Elledex.Core
 								// With no deadline, DateTime.MaxValue is passed to
 								// CreateSharepointLink.
 								DateTime? nullable = mailWorkerItem.Activity.Deadline.DefaultIfNull(DateTime.MaxValue);
-								string key2 = CreateSharepointLink(filepath, user, dontwait, nullable.Value);
-								if (key2.IsNotEmptyOrWhiteSpace())
+								string link = CreateSharepointLink(filepath, user, dontwait, nullable.Value);
+								if (link.IsNotEmptyOrWhiteSpace())
 								{
-									text += $"Freigabe an '{current}'{"\r\n"}Datei: '{Path.GetFileName(current2.Item1).Replace("_", " ")}'{"\r\n"}Sharepoint-Link: {key2}{"\r\n".Repeat(2)}";
+									linkText += $"Freigabe an '{current}'{"\r\n"}Datei: '{Path.GetFileName(current2.Item1).Replace("_", " ")}'{"\r\n"}Sharepoint-Link: {link}{"\r\n".Repeat(2)}";
 								}
 								else
 								{
 									ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der Sharepoint-Link-Erstellung!{"\r\n".Repeat(2)}Die Datei '{current2.Item1}' wird im ursprünglichem Format hinzugefügt.");
-									flag3 = true;
+									linkFailed = true;
 								}
 							}
-							if (!flag3)
+							if (!linkFailed)
 							{
 								current2.Item1 = null;
 							}
@@ -116,9 +116,9 @@ namespace Elledex.Core
 					// is attached itself and stays), and a failed delete is ignored.
 					try
 					{
-						if (text2.IsNotEmpty() && !string.Equals(text2, attachment.Item1, StringComparison.OrdinalIgnoreCase))
+						if (pdfPath.IsNotEmpty() && !string.Equals(pdfPath, attachment.Item1, StringComparison.OrdinalIgnoreCase))
 						{
-							File.Delete(text2);
+							File.Delete(pdfPath);
 						}
 					}
 					catch (Exception)
@@ -128,7 +128,7 @@ namespace Elledex.Core
 				}
 				ControlExtension.ShowMsgBox($"Die Datei '{current2.Item1}' konnte nicht gefunden werden und wird nicht hinzugefügt.");
 			}
-			return text.IfEmpty("");
+			return linkText.IfEmpty("");
 		}
 		/// <summary>
 		/// Tags the mail with the record's first index, adding "Reply" when replying from a stored
@@ -194,16 +194,15 @@ namespace Elledex.Core
 				}
 				if (email.IsNotEmptyOrWhiteSpace())
 				{
-					bool flag2 = false;
-					string index2 = email;
-					int num = olMail.Session.Accounts.Count;
-					for (int i = 1; i <= num; i++)
+					bool accountFound = false;
+					int accountCount = olMail.Session.Accounts.Count;
+					for (int i = 1; i <= accountCount; i++)
 					{
 						Outlook.Account account = olMail.Session.Accounts[i];
-						if (index2.Equals(account.SmtpAddress, StringComparison.CurrentCultureIgnoreCase))
+						if (email.Equals(account.SmtpAddress, StringComparison.CurrentCultureIgnoreCase))
 						{
 							olMail.SendUsingAccount = account;
-							flag2 = true;
+							accountFound = true;
 							break;
 						}
 						// Accounts that don't match are released here; the matching one stays in
@@ -212,9 +211,9 @@ namespace Elledex.Core
 					}
 					// If no own account has this address, the mail is sent on its behalf through
 					// the first account.
-					if (!flag2)
+					if (!accountFound)
 					{
-						olMail.SentOnBehalfOfName = index2;
+						olMail.SentOnBehalfOfName = email;
 						olMail.SendUsingAccount = olMail.Session.Accounts[1];
 					}
 				}
