@@ -27,37 +27,32 @@ public partial class Initializations
   [Log]
   private static void CopyFile(string source, string dest, int copyFileZähler = 0)
   {
-    // Copies taken so the anonymous delegates below capture these locals rather than the
-    // parameters.
-    string sourceClosure = source;
-    string destClosure = dest;
-
     // Copying a file onto itself is skipped; null paths compare as empty strings.
-    if (string.CompareOrdinal(sourceClosure ?? "", destClosure ?? "") != 0)
+    if (string.CompareOrdinal(source ?? "", dest ?? "") != 0)
     {
       try
       {
-        if (File.Exists(sourceClosure))
+        if (File.Exists(source))
         {
-          int num2;
+          int attempt;
 
           Action dateTimeIdentical = delegate()
           {
-            Common.SetCreationFileTime(destClosure, File.GetCreationTime(sourceClosure));
+            Common.SetCreationFileTime(dest, File.GetCreationTime(source));
           };
 
           Action dateTimeDifferent = delegate
             {
-              FileStream stream1 = File.Open(sourceClosure, FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
-              FileStream stream2 = File.Open(destClosure, FileMode.Create, FileAccess.Write, FileShare.None);
+              FileStream stream1 = File.Open(source, FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
+              FileStream stream2 = File.Open(dest, FileMode.Create, FileAccess.Write, FileShare.None);
 
               stream1.CopyTo(stream2);
               stream1.Close();
               stream2.Close();
-              File.SetCreationTime(destClosure, File.GetCreationTime(sourceClosure));
+              File.SetCreationTime(dest, File.GetCreationTime(source));
             };
 
-          if (File.Exists(destClosure))
+          if (File.Exists(dest))
           {
             // The destination's creation time is synced on every call, even when its content is
             // left alone.
@@ -66,8 +61,8 @@ public partial class Initializations
             // Outside FormSettings any difference in write time triggers a copy; inside
             // FormSettings only a newer source does, so local form settings are not replaced by an
             // older shared copy.
-            if ((!Path.GetDirectoryName(sourceClosure).EndsWith(@"\FormSettings") && DateTime.Compare(File.GetLastWriteTime(sourceClosure), File.GetLastWriteTime(destClosure)) != 0) ||
-                 DateTime.Compare(File.GetLastWriteTime(sourceClosure), File.GetLastWriteTime(destClosure)) > 0)
+            if ((!Path.GetDirectoryName(source).EndsWith(@"\FormSettings") && DateTime.Compare(File.GetLastWriteTime(source), File.GetLastWriteTime(dest)) != 0) ||
+                 DateTime.Compare(File.GetLastWriteTime(source), File.GetLastWriteTime(dest)) > 0)
             {
               dateTimeDifferent();
             }
@@ -77,18 +72,18 @@ public partial class Initializations
             dateTimeDifferent();
           }
 
-          num2 = 0;
+          attempt = 0;
 
           // An empty destination counts as a failed copy and is retried, up to 21 levels deep.
-          if (new FileInfo(destClosure).Length == 0L)
+          if (new FileInfo(dest).Length == 0L)
           {
-            // num2 is reset to 0 just above, so the num2 < 100 test always passes; copyFileZähler
+            // attempt is reset to 0 just above, so the attempt < 100 test always passes; copyFileZähler
             // alone limits the retries.
-            num2++;
+            attempt++;
 
-            if (num2 < 100 && copyFileZähler < 21)
+            if (attempt < 100 && copyFileZähler < 21)
             {
-              CopyFile(sourceClosure, destClosure, copyFileZähler + 1);
+              CopyFile(source, dest, copyFileZähler + 1);
             }
           }
         }
