@@ -58,7 +58,7 @@ namespace Elledex.Core
         public static XPOBaseItem SetValues(this DataTableReader reader, XPOBaseItem item, IEnumerable<string> columnNames)
         {
             // Use the column order so not dealing with changing case
-            int tt = 0;
+            int columnIndex = 0;
 
             foreach (var name in columnNames)
             {
@@ -71,7 +71,7 @@ namespace Elledex.Core
 
                     // The null check goes by position; the typed reads below look the column up by
                     // member name instead.
-                    if (reader.IsDBNull(tt))
+                    if (reader.IsDBNull(columnIndex))
                     {
                         item.SetMemberValue(f.Name, null);
                         continue;
@@ -120,17 +120,17 @@ namespace Elledex.Core
                     {
                         // Conversions.ToInteger turns the cell into an int before the cast, so a
                         // cell that is not already an int can still map to the enum.
-                        item.SelectedMailingAddress = (SelectedMailingAddress)Conversions.ToInteger(reader[tt]);
+                        item.SelectedMailingAddress = (SelectedMailingAddress)Conversions.ToInteger(reader[columnIndex]);
                         continue;
                     }
 
                     if (f.MemberType.Equals(typeof(MailMergeType?)))
                     {
-                        item.SetMemberValue(f.Name, (MailMergeType)reader[tt]);
+                        item.SetMemberValue(f.Name, (MailMergeType)reader[columnIndex]);
                         continue;
                     }
 
-                    item.SetMemberValue(f.Name, reader[tt]);
+                    item.SetMemberValue(f.Name, reader[columnIndex]);
                 }
                 catch (Exception ex)
                 {
@@ -142,7 +142,7 @@ namespace Elledex.Core
                 {
                     // Runs even after continue or an exception, so the index stays aligned with
                     // columnNames; columnNames must list the reader's columns in order.
-                    tt++;
+                    columnIndex++;
                 }
             }
 

@@ -60,9 +60,9 @@ public partial class Config
 
                     // This is negative when more than 8 named entries remain. The loop then adds
                     // nothing and the list stays longer than 8.
-                    var num = checked(8 - list.Count);
-                    var num2 = 1;
-                    while (num2 <= num)
+                    var missingSlots = checked(8 - list.Count);
+                    var slot = 1;
+                    while (slot <= missingSlots)
                     {
                         list.Add(new AdrFeldConfig());
                         // Index is 1-based and set after Add. Example: 10 entries with 6 named
@@ -70,7 +70,7 @@ public partial class Config
                         list[checked(list.Count - 1)].Index = list.Count;
                         checked
                         {
-                            num2++;
+                            slot++;
                         }
                     }
 
@@ -105,15 +105,15 @@ public partial class Config
                         }
                     }
 
-                    var num = checked(4 - list.Count);
-                    var num2 = 1;
-                    while (num2 <= num)
+                    var missingSlots = checked(4 - list.Count);
+                    var slot = 1;
+                    while (slot <= missingSlots)
                     {
                         list.Add(new AdrFeldConfig());
                         list[checked(list.Count - 1)].Index = list.Count;
                         checked
                         {
-                            num2++;
+                            slot++;
                         }
                     }
 
