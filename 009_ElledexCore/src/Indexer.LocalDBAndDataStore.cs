@@ -18,23 +18,23 @@ namespace Elledex.Core
             {
 
                 {
-                    var withBlock = new Process();
+                    var process = new Process();
                     // Blank or whitespace names fall back to the default instance. The instance is
                     // stopped before it is deleted, and each command waits up to 15 seconds
                     // without checking its exit code.
-                    withBlock.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb stop {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
-                    withBlock.StartInfo.CreateNoWindow = true;
-                    withBlock.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
-                    withBlock.Start();
-                    withBlock.WaitForExit(15000);
+                    process.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb stop {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
+                    process.StartInfo.CreateNoWindow = true;
+                    process.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
+                    process.Start();
+                    process.WaitForExit(15000);
                 }
                 {
-                    var withBlock = new Process();
-                    withBlock.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb delete {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
-                    withBlock.StartInfo.CreateNoWindow = true;
-                    withBlock.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
-                    withBlock.Start();
-                    withBlock.WaitForExit(15000);
+                    var process = new Process();
+                    process.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb delete {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
+                    process.StartInfo.CreateNoWindow = true;
+                    process.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
+                    process.Start();
+                    process.WaitForExit(15000);
                 }
             }
             catch (Exception ex)
@@ -69,20 +69,20 @@ namespace Elledex.Core
             try
             {
                 {
-                    var withBlock = new Process();
-                    withBlock.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb create {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
-                    withBlock.StartInfo.CreateNoWindow = true;
-                    withBlock.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
-                    withBlock.Start();
-                    withBlock.WaitForExit(15000);
+                    var process = new Process();
+                    process.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb create {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
+                    process.StartInfo.CreateNoWindow = true;
+                    process.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
+                    process.Start();
+                    process.WaitForExit(15000);
                 }
                 {
-                    var withBlock = new Process();
-                    withBlock.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb start {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
-                    withBlock.StartInfo.CreateNoWindow = true;
-                    withBlock.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
-                    withBlock.Start();
-                    withBlock.WaitForExit(15000);
+                    var process = new Process();
+                    process.StartInfo = new ProcessStartInfo("cmd.exe", "/c sqllocaldb start {0}".FormatWith(QuoteForCommandLine(instanceName.IfEmptyOrWhiteSpace("MSSQLLocalDB"))));
+                    process.StartInfo.CreateNoWindow = true;
+                    process.StartInfo.WindowStyle = ProcessWindowStyle.Hidden;
+                    process.Start();
+                    process.WaitForExit(15000);
                 }
             }
             catch (Exception ex)
@@ -101,11 +101,11 @@ namespace Elledex.Core
         private static void InitFolder()
         {
             {
-                var withBlock = Common.OIConfig.Outlook.GetContactFolders().Concat(Common.OIConfig.Outlook.GetTaskFolders());
+                var folderConfigs = Common.OIConfig.Outlook.GetContactFolders().Concat(Common.OIConfig.Outlook.GetTaskFolders());
                 using (var Uow = Items.UnitOfWorkExtensions.CreateUnitOfWork())
                 {
                     // One folder config object is created and synced per contact and task folder.
-                    withBlock.ForEach(FolderConfig => Uow.CreateObject<Folder>().SyncXPO(FolderConfig));
+                    folderConfigs.ForEach(FolderConfig => Uow.CreateObject<Folder>().SyncXPO(FolderConfig));
                     Uow.CommitChanges();
                 }
             }
@@ -139,17 +139,16 @@ namespace Elledex.Core
                             foreach (var UP in UPTable)
                             {
                                 {
-                                    var withBlock = UP;
                                     {
                                         // The lookup only sees objects in the store (the false
                                         // argument), so a property counts as missing only if the
                                         // store has none with that name.
-                                        var withBlock1 = DevExpress.Xpo.XpoDefault.Session.FindObject<Items.UserProperty>(DevExpress.Data.Filtering.CriteriaOperator.Parse("PropertyName = ?", withBlock.PropertyName), false);
-                                        if (withBlock1 == null)
+                                        var existing = DevExpress.Xpo.XpoDefault.Session.FindObject<Items.UserProperty>(DevExpress.Data.Filtering.CriteriaOperator.Parse("PropertyName = ?", UP.PropertyName), false);
+                                        if (existing == null)
                                         {
                                             {
-                                                var withBlock2 = DevExpress.Xpo.XpoDefault.Session;
-                                                var Conn = withBlock2.Connection;
+                                                var session = DevExpress.Xpo.XpoDefault.Session;
+                                                var Conn = session.Connection;
                                                 var myCommand = Conn.CreateCommand();
                                                 // The row is written with raw SQL through the
                                                 // session's connection, bypassing XPO object
@@ -158,11 +157,11 @@ namespace Elledex.Core
                                                 myCommand.CommandText = $"INSERT INTO {classInfo.TableName} (Oid, PropertyName, PropertyValueType, ValueString,OptimisticLockField,GCRecord, ObjectType) values  (@ID, @PropertyName, @PropertyValueType, @ValueString,@OptimisticLockField,@GCRecord, @ObjectType)";
 
                                                 AddParameter(myCommand, "@ID", DevExpress.Xpo.XpoDefault.GetNewGuid());
-                                                AddParameter(myCommand, "@PropertyName", withBlock.PropertyName);
+                                                AddParameter(myCommand, "@PropertyName", UP.PropertyName);
                                                 AddParameter(myCommand, "@PropertyValueType", 0);
                                                 // A null value in the source table is stored as an
                                                 // empty string.
-                                                AddParameter(myCommand, "@ValueString", withBlock.IsValueNull() ? "" : withBlock.ValueString);
+                                                AddParameter(myCommand, "@ValueString", UP.IsValueNull() ? "" : UP.ValueString);
                                                 AddParameter(myCommand, "@OptimisticLockField", 0);
                                                 // A null GCRecord marks the row as not deleted, and
                                                 // a zero OptimisticLockField starts it at the

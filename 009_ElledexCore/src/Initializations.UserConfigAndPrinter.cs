@@ -23,11 +23,11 @@ namespace Elledex.Core
                 // The watcher is assigned to the field only after it is fully set up, so the field
                 // is never left holding a half-configured watcher; if the path is missing, the
                 // field stays unchanged.
-                var withBlock = new FileSystemWatcher();
-                withBlock.Path = Common.LocalWorkingPath;
-                withBlock.Filter = Resources.UserConfigXml;
-                withBlock.EnableRaisingEvents = true;
-                fswConfigUser = withBlock;
+                var watcher = new FileSystemWatcher();
+                watcher.Path = Common.LocalWorkingPath;
+                watcher.Filter = Resources.UserConfigXml;
+                watcher.EnableRaisingEvents = true;
+                fswConfigUser = watcher;
             }
             catch (Exception ex)
             {

@@ -22,7 +22,6 @@ namespace Elledex.Core.OutlookHelper
             // Stays null if lookup or creation throws; the finally block still releases it.
             RDOContactItem olItem = default;
             {
-                var withBlock = item;
                 // A null session means the shared application session; only that session uses the
                 // cached GetRDOItem lookup.
                 if (session.IsNull())
@@ -32,36 +31,36 @@ namespace Elledex.Core.OutlookHelper
 
                 try
                 {
-                    if (withBlock.EntryID.IsNotEmpty())
+                    if (item.EntryID.IsNotEmpty())
                     {
                         if (session == Common.RDOSession)
                         {
-                            olItem = (RDOContactItem)GetRDOItem(withBlock.EntryID, false);
+                            olItem = (RDOContactItem)GetRDOItem(item.EntryID, false);
                         }
                         else
                         {
-                            olItem = (RDOContactItem)session.GetMessageFromID(withBlock.EntryID);
+                            olItem = (RDOContactItem)session.GetMessageFromID(item.EntryID);
                         }
 
                         // An EntryID that no longer resolves to an item produces a new contact in
                         // the item's folder instead.
                         if (olItem.IsNull())
                         {
-                            olItem = session.CreateContactItem(withBlock.FolderPath);
+                            olItem = session.CreateContactItem(item.FolderPath);
                         }
                     }
                     else
                     {
                         // New contacts get creation time, creator, letter fields, main address and
                         // a contact ID before any field is written.
-                        olItem = session.CreateContactItem(withBlock.FolderPath);
-                        withBlock.BeginEdit();
-                        withBlock.OICreationTime = DateAndTime.Now;
-                        withBlock.OICreator = Common.Benutzer;
-                        withBlock.SetLetterProperties();
-                        withBlock.SetMailingAddress(withBlock.SelectedMailingAddress);
-                        withBlock.OIContactID = ElledexIDs.GetOIContactID(withBlock);
-                        withBlock.EndEdit();
+                        olItem = session.CreateContactItem(item.FolderPath);
+                        item.BeginEdit();
+                        item.OICreationTime = DateAndTime.Now;
+                        item.OICreator = Common.Benutzer;
+                        item.SetLetterProperties();
+                        item.SetMailingAddress(item.SelectedMailingAddress);
+                        item.OIContactID = ElledexIDs.GetOIContactID(item);
+                        item.EndEdit();
                     }
 
                     // Erlaubt nur Outlook-Standard-Kontakt, kein Form
@@ -82,50 +81,50 @@ namespace Elledex.Core.OutlookHelper
                             olItem = (RDOContactItem)rNew;
                             // The item was just saved, so an empty EntryID here would also be
                             // empty on the incoming item; the re-read uses the incoming EntryID.
-                            olItem = (RDOContactItem)GetRDOItem(withBlock.EntryID, false);
+                            olItem = (RDOContactItem)GetRDOItem(item.EntryID, false);
                         }
                     }
 
-                    withBlock.CheckMailingAddressAndAddressPostalCodeCity();
+                    item.CheckMailingAddressAndAddressPostalCodeCity();
 
                     // Hauptadresse kann durch eine independente Adresse geändert werden
-                    if (withBlock.GetOriginalValues().ContainsKey("SelectedMailingAddress"))
+                    if (item.GetOriginalValues().ContainsKey("SelectedMailingAddress"))
                     {
-                        withBlock.BeginEdit();
-                        withBlock.SetMailingAddress(withBlock.SelectedMailingAddress);
-                        withBlock.EndEdit();
+                        item.BeginEdit();
+                        item.SetMailingAddress(item.SelectedMailingAddress);
+                        item.EndEdit();
                     }
 
                     // muss am Anfang gesetzt werden. (Vor Propagierung)
-                    if (withBlock.GetOriginalValues().ContainsKey("RTFBody"))
+                    if (item.GetOriginalValues().ContainsKey("RTFBody"))
                     {
-                        olItem.RTFBody = withBlock.RTFBody;
+                        olItem.RTFBody = item.RTFBody;
                     }
 
-                    if (withBlock.GetOriginalValues().ContainsKey("Picture"))
+                    if (item.GetOriginalValues().ContainsKey("Picture"))
                     {
-                        RDOExtension.AddPicture(olItem, (Bitmap)withBlock.Picture);
+                        RDOExtension.AddPicture(olItem, (Bitmap)item.Picture);
                     }
 
-                    withBlock.SetHistoryText(Common.Benutzer);
+                    item.SetHistoryText(Common.Benutzer);
 
                     // A radio number holding RTF markup is cleared before the fields are written,
                     // so the markup is not saved as a phone number.
-                    if (withBlock.ContactTelephonePhoneNumbers.RadioTelephoneNumber.IsNotEmpty() && withBlock.ContactTelephonePhoneNumbers.RadioTelephoneNumber.StartsWith("{\\rtf"))
+                    if (item.ContactTelephonePhoneNumbers.RadioTelephoneNumber.IsNotEmpty() && item.ContactTelephonePhoneNumbers.RadioTelephoneNumber.StartsWith("{\\rtf"))
                     {
-                        withBlock.BeginEdit();
-                        withBlock.ContactTelephonePhoneNumbers.RadioTelephoneNumber = null;
-                        withBlock.EndEdit();
+                        item.BeginEdit();
+                        item.ContactTelephonePhoneNumbers.RadioTelephoneNumber = null;
+                        item.EndEdit();
                     }
 
                     // Writes the item's fields to the store item; with writeAll false, only fields
                     // whose original values were recorded are expected to be written.
-                    olItem.GetItemPropList().SetPropsToOlItem(withBlock, (RDOMail)olItem, writeAll);
+                    olItem.GetItemPropList().SetPropsToOlItem(item, (RDOMail)olItem, writeAll);
                     // Plain body is copied only when the store item has neither plain nor RTF
                     // text, so an RTF body set above is not overwritten.
-                    if (withBlock.Body.IsNotEmptyOrWhiteSpace() && olItem.Body.IsEmptyOrWhiteSpace() && olItem.RTFBody.IsEmptyOrWhiteSpace())
+                    if (item.Body.IsNotEmptyOrWhiteSpace() && olItem.Body.IsEmptyOrWhiteSpace() && olItem.RTFBody.IsEmptyOrWhiteSpace())
                     {
-                        olItem.Body = withBlock.Body;
+                        olItem.Body = item.Body;
                     }
 
                     olItem.SelectedMailingAddress = olItem.SelectedMailingAddress;
@@ -136,7 +135,7 @@ namespace Elledex.Core.OutlookHelper
                     // Rebuilds the conversation topic for new items and for items whose topic is
                     // only the first name, so it becomes "First Last"; with an empty last name,
                     // Trim drops the trailing space.
-                    if (withBlock.EntryID.IsEmpty() | Operators.CompareString(olItem.ConversationTopic, olItem.FirstName, false) == 0)
+                    if (item.EntryID.IsEmpty() | Operators.CompareString(olItem.ConversationTopic, olItem.FirstName, false) == 0)
                     {
                         olItem[MAPITags.PR_CONVERSATION_TOPIC] = $"{olItem.FirstName} {olItem.LastName}".Trim();
                         olItem.CompanyName = olItem.CompanyName;
@@ -144,7 +143,7 @@ namespace Elledex.Core.OutlookHelper
 
                     if (olItem.Subject.IsEmpty())
                     {
-                        olItem.Subject = withBlock.GetFirstLastName().IfEmptyOrWhiteSpace(withBlock.CompanyName);
+                        olItem.Subject = item.GetFirstLastName().IfEmptyOrWhiteSpace(item.CompanyName);
                     }
 
                     olItem.DeleteFormDescription(false);
@@ -155,29 +154,29 @@ namespace Elledex.Core.OutlookHelper
 
                     // Hack, I dont know why Outlook is so crazy to get an error when SetOiChangedProperties
                     olItem.SetOIChangedProperties(Common.Benutzer);
-                    CheckAdrFeld4(olItem, withBlock);
+                    CheckAdrFeld4(olItem, item);
                     olItem.Save();
 
                     // Correct FileAs
                     if (olItem.FileAs.IsEmptyOrWhiteSpace())
                     {
-                        olItem.FileAs = withBlock.FileAs;
+                        olItem.FileAs = item.FileAs;
                         olItem.Save();
                     }
 
                     // Direct assignments outside an edit would be recorded as changes; inside
                     // BeginEdit/EndEdit and followed by AcceptChanges they leave the item
                     // unchanged.
-                    withBlock.BeginEdit();// wichtig wegen der If Abfragen - sonst wird alles gesetzt!
-                    withBlock.ConversationTopic = olItem.ConversationTopic;
-                    withBlock.EntryID = olItem.EntryID;
-                    withBlock.CompanyAndFullName = olItem.CompanyAndFullName;
-                    withBlock.LastModificationTime = olItem.LastModificationTime;
-                    withBlock.FullName = olItem.FullName;
-                    withBlock.HasSaved = true;
-                    withBlock.EndEdit();
-                    withBlock.AcceptChanges();
-                    withBlock.SetItemSaved();
+                    item.BeginEdit();// wichtig wegen der If Abfragen - sonst wird alles gesetzt!
+                    item.ConversationTopic = olItem.ConversationTopic;
+                    item.EntryID = olItem.EntryID;
+                    item.CompanyAndFullName = olItem.CompanyAndFullName;
+                    item.LastModificationTime = olItem.LastModificationTime;
+                    item.FullName = olItem.FullName;
+                    item.HasSaved = true;
+                    item.EndEdit();
+                    item.AcceptChanges();
+                    item.SetItemSaved();
 
                     // Refresh der Indexdateien
                     if (Common.OIConfigUser.DisableInstantRefreshItems)
@@ -189,7 +188,7 @@ namespace Elledex.Core.OutlookHelper
                         olItem.SaveToIndex();
                     }
 
-                    withBlock.StoreID = olItem.GetStoreID();
+                    item.StoreID = olItem.GetStoreID();
                 }
                 catch (ThreadAbortException ex)
                 {
@@ -198,7 +197,7 @@ namespace Elledex.Core.OutlookHelper
                 {
                     // On failure the item is marked unchanged and the error is shown;
                     // ThreadAbortException is caught without a message.
-                    withBlock.SetState(Thinktecture.DataObjectModel.DataObjectStateType.Unchanged);
+                    item.SetState(Thinktecture.DataObjectModel.DataObjectStateType.Unchanged);
                     Common.ShowError($"Der Kontakt konnte nicht gespeichert werden!{Constants.vbCrLf}{Constants.vbCrLf}{ex.Message}", ex);
                 }
                 finally
@@ -221,23 +220,22 @@ namespace Elledex.Core.OutlookHelper
         {
             RDOContactItem olItem = default;
             {
-                var withBlock = item;
                 try
                 {
-                    withBlock.BeginEdit();
-                    ElledexIDs.GetOIContactID(withBlock);
-                    withBlock.EndEdit();
+                    item.BeginEdit();
+                    ElledexIDs.GetOIContactID(item);
+                    item.EndEdit();
                     // Needs an existing EntryID; with none, the lookup fails and the method
                     // returns false.
-                    olItem = (RDOContactItem)GetRDOItem(withBlock.EntryID, false);
-                    olItem.GetItemPropList().SetPropsToOlItem(withBlock, (RDOMail)olItem, false);
+                    olItem = (RDOContactItem)GetRDOItem(item.EntryID, false);
+                    olItem.GetItemPropList().SetPropsToOlItem(item, (RDOMail)olItem, false);
                     olItem.Save();
 
                     // muss erst nach dem olkitem.save sein.
                     item.HasSaved = true;
-                    withBlock.EndEdit(); // wichtig wegen der If Abfragen - sonst wird alles gesetzt!
-                    withBlock.AcceptChanges();
-                    withBlock.SetItemSaved();
+                    item.EndEdit(); // wichtig wegen der If Abfragen - sonst wird alles gesetzt!
+                    item.AcceptChanges();
+                    item.SetItemSaved();
                     olItem.SaveToIndex();
                     return true;
                 }
