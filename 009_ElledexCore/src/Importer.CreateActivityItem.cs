@@ -99,44 +99,44 @@ public partial class Importer : IDisposable
 
     private static string GetTaskSubject(ElledexImportSettings.Profile profile, string mailSubject, string importSubject)
     {
-        string text = "";
+        string subject = "";
         try
         {
             // An empty import field means the mail subject is used as it is, whatever the profile
             // says. For example, mailSubject "Anfrage" gives "Anfrage".
             if (Operators.CompareString(importSubject, "", TextCompare: false) == 0)
             {
-                text = mailSubject;
+                subject = mailSubject;
             }
             else
             {
                 switch (profile.TaskSubjectSettings)
                 {
                     case ElledexImportSettings.eTaskSubjectSettings.ImportField:
-                        text = importSubject;
+                        subject = importSubject;
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.Importfield_DP_SubjectFormMail:
                         // For example, importSubject "4711" and mailSubject "Anfrage" give "4711:
                         // Anfrage"; the other cases differ only in separator and order.
-                        text = string.Format("{0}: {1}", importSubject, mailSubject);
+                        subject = string.Format("{0}: {1}", importSubject, mailSubject);
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.Importfield_M_SubjectFormMail:
-                        text = string.Format("{0} - {1}", importSubject, mailSubject);
+                        subject = string.Format("{0} - {1}", importSubject, mailSubject);
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.Importfield_SubjectFormMail:
-                        text = string.Format("{0} {1}", importSubject, mailSubject);
+                        subject = string.Format("{0} {1}", importSubject, mailSubject);
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.SubjectFormMail_DP_Importfield:
-                        text = string.Format("{0}: {1}", mailSubject, importSubject);
+                        subject = string.Format("{0}: {1}", mailSubject, importSubject);
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.SubjectFormMail_Importfield:
-                        text = string.Format("{0} {1}", mailSubject, importSubject);
+                        subject = string.Format("{0} {1}", mailSubject, importSubject);
                         break;
                     case ElledexImportSettings.eTaskSubjectSettings.SubjectFormMail_M_Importfield:
-                        text = string.Format("{0} - {1}", mailSubject, importSubject);
+                        subject = string.Format("{0} - {1}", mailSubject, importSubject);
                         break;
                     default:
-                        text = importSubject;
+                        subject = importSubject;
                         break;
                 }
             }
@@ -151,11 +151,11 @@ public partial class Importer : IDisposable
             ProjectData.SetProjectError(ex);
             Common.ShowError(ex);
             // If formatting fails, fall back to the mail subject so the task still gets a subject.
-            text = mailSubject;
+            subject = mailSubject;
             ProjectData.ClearProjectError();
         }
         // Trimming removes the stray space left by the space-joined formats when one part ends or
         // starts blank.
-        return Strings.Trim(text);
+        return Strings.Trim(subject);
     }
 }

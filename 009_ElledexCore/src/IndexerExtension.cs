@@ -23,10 +23,10 @@ namespace Elledex.Core
         {
             // The path is read up front only to label a saved error; if reading it throws, the run
             // continues and errors are saved with a null label.
-            string? text = null;
+            string? folderPath = null;
             try
             {
-                text = folder.FolderPath;
+                folderPath = folder.FolderPath;
             }
             catch (Exception ex)
             {
@@ -62,14 +62,14 @@ namespace Elledex.Core
                         // Progress is announced only when something matches; an empty folder
                         // reports nothing.
                         Indexer.OnNextCurrentFolderItemsCount(count);
-                        int num = 0;
+                        int step = 0;
                         foreach (RDOMail current in RDOExtension.GetItems<RDOFolder2, RDOMail>(folder, filter, true))
                         {
                             SetExtendedPropsToIndex(current, uow);
                             // Checked, so a counter overflow throws and ends the whole folder run
                             // through the outer handler.
-                            num = checked(num + 1);
-                            Indexer.OnNextCurrentStep(num);
+                            step = checked(step + 1);
+                            Indexer.OnNextCurrentStep(step);
                         }
                     }
 				}
@@ -84,7 +84,7 @@ namespace Elledex.Core
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				ex.Save(text);
+				ex.Save(folderPath);
 				ProjectData.ClearProjectError();
 			}
         }
