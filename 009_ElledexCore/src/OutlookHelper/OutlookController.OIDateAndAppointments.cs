@@ -114,8 +114,8 @@ public static partial class OutlookController
                 Redemption.RDOMail mail = session.GetMessageFromID(eid, Missing.Value, Missing.Value);
                 foreach (DataColumn column in tblAppointments.Columns)
                 {
-                    string text = column.ColumnName;
-                    string columnName = text;
+                    string propertyName = column.ColumnName;
+                    string columnName = propertyName;
                     // The minute columns and Categories are left untouched here.
                     if (Operators.CompareString(columnName, Common.TblAppointments.DurationMinutesColumn.ColumnName, TextCompare: false) == 0 || Operators.CompareString(columnName, Common.TblAppointments.TerminDifferenzMinutesColumn.ColumnName, TextCompare: false) == 0 || Operators.CompareString(columnName, Common.TblAppointments.TerminFahrzeitMinutesColumn.ColumnName, TextCompare: false) == 0)
                     {
@@ -134,9 +134,9 @@ public static partial class OutlookController
                     // FirstName is looked up as AdrFirstName.
                     if (Operators.CompareString(columnName, "FirstName", TextCompare: false) == 0 || Operators.CompareString(columnName, "LastName", TextCompare: false) == 0 || Operators.CompareString(columnName, "FullName", TextCompare: false) == 0 || Operators.CompareString(columnName, "CompanyName", TextCompare: false) == 0)
                     {
-                        text = "Adr" + text;
+                        propertyName = "Adr" + propertyName;
                     }
-                    Redemption.RDOUserProperty userProperty = mail.UserProperties.Find(text, Missing.Value);
+                    Redemption.RDOUserProperty userProperty = mail.UserProperties.Find(propertyName, Missing.Value);
                     // A failure on one column is shown and the loop moves on, so the other columns
                     // still load.
                     try
@@ -146,7 +146,7 @@ public static partial class OutlookController
                         {
                             try
                             {
-                                userProperty = mail.UserProperties.Find(text, false);
+                                userProperty = mail.UserProperties.Find(propertyName, false);
                                 if (userProperty != null)
                                 {
                                     obj = userProperty.Value;
