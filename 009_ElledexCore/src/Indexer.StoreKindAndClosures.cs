@@ -60,7 +60,7 @@ namespace Elledex.Core
                         }
 
                         // Währung
-                        if (!up.IsTypeNull() && up.Type == 14)
+                        if (!up.IsTypeNull() && up.Type == (int)Microsoft.Office.Interop.Outlook.OlUserPropertyType.olCurrency)
                         {
                             // "c2" uses the current culture's currency symbol with two decimals,
                             // e.g. 12.5 shows as 12.50 with the symbol.

@@ -31,7 +31,7 @@ namespace Elledex.Core
       try
       {
         // Only the first folder's type decides this; an empty list deletes nothing.
-        if (Enumerable.FirstOrDefault<Configuration.Config.OutlookConfig.OLFolderConfig>(folders)?.FolderType == 2)
+        if (Enumerable.FirstOrDefault<Configuration.Config.OutlookConfig.OLFolderConfig>(folders)?.FolderType == XPOBaseFolder.FolderTypes.Kontakte)
         {
           checked
           {
