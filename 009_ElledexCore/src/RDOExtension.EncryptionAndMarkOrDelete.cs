@@ -19,9 +19,9 @@ public static partial class RDOExtension
 
         try
         {
-            // With ignoreIsSigned, a message whose EncryptionKind is 0 counts as not encrypted.
+            // With ignoreIsSigned, a message whose EncryptionKind is ecUnknown (0) counts as not encrypted.
             if (ignoreIsSigned && mail is RDOEncryptedMessage rdoEncryptedMessage)
-                return rdoEncryptedMessage.EncryptionKind != 0;
+                return rdoEncryptedMessage.EncryptionKind != rdoEncryptionKind.ecUnknown;
 
             return mail is RDOEncryptedMessage;
         }
