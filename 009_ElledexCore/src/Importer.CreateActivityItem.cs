@@ -31,19 +31,19 @@ public partial class Importer : IDisposable
 
     public static ActivityItem CreateActivityItem(string olFolderPath)
     {
-        ActivityItem activityItem2 = new ActivityItem(Common.Benutzer);
-        ((DataObject)activityItem2).BeginEdit();
-        activityItem2.SetCreationProperties(Common.Benutzer);
-        ElledexIDs.GetOITaskID(activityItem2);
+        ActivityItem activityItem = new ActivityItem(Common.Benutzer);
+        ((DataObject)activityItem).BeginEdit();
+        activityItem.SetCreationProperties(Common.Benutzer);
+        ElledexIDs.GetOITaskID(activityItem);
         // An empty path falls back to the configured default folder for items.
         if (olFolderPath.IsEmpty())
         {
             olFolderPath = Common.OIConfig.Outlook.Vorgang.FolderPath;
         }
-        activityItem2.FolderPath = olFolderPath;
-        activityItem2.Status = Common.MDB.GetOutlookTaskStatus(OutlookTaskStatus.NotStarted);
-        activityItem2.EndEdit();
-        return activityItem2;
+        activityItem.FolderPath = olFolderPath;
+        activityItem.Status = Common.MDB.GetOutlookTaskStatus(OutlookTaskStatus.NotStarted);
+        activityItem.EndEdit();
+        return activityItem;
     }
 
     private void CreateStatusMail(ActivityItem task)

@@ -68,10 +68,9 @@ namespace Elledex.Core
 					{
 						flag = true;
 					}
-					ContactItem contactItem2 = contactItem;
-					dsUserProperties.UserPropertyDataTable userPropertyDataTable = contactItem2.UserProperties;
+					dsUserProperties.UserPropertyDataTable userPropertyDataTable = contactItem.UserProperties;
 					SetUserProperties(ref userPropertyDataTable, mailImportPropValues);
-					contactItem2.UserProperties = userPropertyDataTable;
+					contactItem.UserProperties = userPropertyDataTable;
 					if (contactItem.SelectedMailingAddress == ContactItem.MailingAddressSelection.None)
 					{
 						contactItem.SelectedMailingAddress = ContactItem.MailingAddressSelection.Business;

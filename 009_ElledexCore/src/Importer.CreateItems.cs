@@ -115,7 +115,7 @@ public partial class Importer : IDisposable
     {
         try
         {
-            ContactItem contactitem1 = (ContactItem) null;
+            ContactItem contact = null;
             if (profile.CreateConatct)
             {
                 OLFolderConfig folderByFolderPath = Common.OIConfig.Outlook.GetFolderByFolderPath(profile.ContactFolderPath, true);
@@ -123,10 +123,10 @@ public partial class Importer : IDisposable
                 // The resolved path replaces the configured one on the profile, so later steps use
                 // the normalised folder path.
                 profile.ContactFolderPath = folderByFolderPath.FolderPath;
-                contactitem1 = this.CreateContact(profile, mailImportPropValues);
+                contact = this.CreateContact(profile, mailImportPropValues);
                 // Stops when the contact could not be created or is marked not to refresh from
                 // import, unless a task is still to be created.
-                if ((contactitem1.IsNotNull() ? (contactitem1.DoNotRefreshFromImport ? 1 : 0) : 0) != 0 | contactitem1.IsNull())
+                if ((contact.IsNotNull() ? (contact.DoNotRefreshFromImport ? 1 : 0) : 0) != 0 | contact.IsNull())
                 {
                     if (!profile.CreateTask)
                         return false;
@@ -137,7 +137,7 @@ public partial class Importer : IDisposable
                 OLFolderConfig folderByFolderPath = Common.OIConfig.Outlook.GetFolderByFolderPath(profile.TaskFolderPath, true);
                 ObjectExtensions.ExceptionIfNullOrEmpty((object) folderByFolderPath, "Der Ordnerpfad des Vorgangsordner '{0}' konnte nicht aufgelöst werden!".FormatWith(profile.TaskFolderPath), nameof (profile.TaskFolderPath));
                 profile.TaskFolderPath = folderByFolderPath.FolderPath;
-                (ActivityItem Item1, bool Item2) tuple = this.CreateTask(profile, mailImportPropValues, contactitem1, mailitem);
+                (ActivityItem Item1, bool Item2) tuple = this.CreateTask(profile, mailImportPropValues, contact, mailitem);
                 ActivityItem activity = tuple.Item1;
                 if (activity.IsNull())
                     return false;

@@ -44,9 +44,9 @@ public sealed partial class Indexer : IDisposable
 			MSSqlConnectionProvider mSSqlConnectionProvider;
 			string connectionString = ((mSSqlConnectionProvider = GetMSSqlConnectionProvider()) == null) ? null : ((ConnectionProviderSql)mSSqlConnectionProvider).ConnectionString;
 			MSSqlCEConnectionProvider mSSqlCEConnectionProvider;
-			string connectionString2 = ((mSSqlCEConnectionProvider = _store as MSSqlCEConnectionProvider) == null) ? null : ((ConnectionProviderSql)mSSqlCEConnectionProvider).ConnectionString;
+			string ceConnectionString = ((mSSqlCEConnectionProvider = _store as MSSqlCEConnectionProvider) == null) ? null : ((ConnectionProviderSql)mSSqlCEConnectionProvider).ConnectionString;
 			// The CE string is used only when the SQL Server one is empty.
-			return StringExtensions.IfEmpty(connectionString, connectionString2);
+			return StringExtensions.IfEmpty(connectionString, ceConnectionString);
 		}
 	}
 
