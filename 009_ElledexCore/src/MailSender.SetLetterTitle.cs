@@ -167,10 +167,10 @@ namespace Elledex.Core
                                     enumerator2 = olMail.Recipients.GetEnumerator();
                                     while (enumerator2.MoveNext())
                                     {
-                                        Outlook.Recipient recipient2 = (Outlook.Recipient)enumerator2.Current;
-                                        if (recipient2.IsNotNull() && recipient2.Address.IsNotEmptyOrWhiteSpace() && Operators.CompareString(recipient2.Name, adr, TextCompare: false) == 0)
+                                        Outlook.Recipient recipient = (Outlook.Recipient)enumerator2.Current;
+                                        if (recipient.IsNotNull() && recipient.Address.IsNotEmptyOrWhiteSpace() && Operators.CompareString(recipient.Name, adr, TextCompare: false) == 0)
                                         {
-                                            adr = recipient2.Address;
+                                            adr = recipient.Address;
                                             break;
                                         }
                                     }

@@ -109,17 +109,17 @@ namespace Elledex.Core
             if (rdomail.IsNull() || !(rdomail.MessageClass == "IPM.Contact.SMIME"))
                 return rdomail;
             Redemption.RDOMail result;
-            Redemption.RDOMail rdomail1 = null;
+            Redemption.RDOMail decrypted = null;
             try
             {
                 // Entry and store IDs are read before the message class changes, so the item can
                 // be reopened from the store once it has been saved.
                 string entryID = rdomail.EntryID;
                 string storeID = GetStoreID(rdomail);
-                rdomail1 = Decrypt(rdomail);
+                decrypted = Decrypt(rdomail);
                 // The body is copied out of the decrypted copy before the original is changed,
                 // because that copy is released in the finally block.
-                var htmlBody = rdomail1.HTMLBody;
+                var htmlBody = decrypted.HTMLBody;
                 rdomail.MessageClass = "IPM.Contact";
                 rdomail.Save();
                 // The item is reopened after the class change so the body is written to a fresh
@@ -137,9 +137,9 @@ namespace Elledex.Core
             }
             finally
             {
-                object comObject = rdomail1;
+                object comObject = decrypted;
                 OutlookExtension.ReleaseComObject(ref comObject);
-                rdomail1 = (RDOMail)comObject;
+                decrypted = (RDOMail)comObject;
             }
 
             // On failure the caller gets back whatever rdomail holds at that point. This is the

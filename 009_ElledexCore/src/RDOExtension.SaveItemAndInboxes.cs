@@ -26,24 +26,24 @@ namespace Elledex.Core
             // Collects the readable default inboxes of all stores; skips BCM, public-folder and
             // unknown store kinds. A failure never propagates: the list built so far is returned,
             // possibly empty.
-            List<RDOFolder2> objectValue = new List<RDOFolder2>();
+            List<RDOFolder2> inboxes = new List<RDOFolder2>();
             try
             {
                 RDOStores iRDOStores = session.Stores;
-                int index1 = iRDOStores.Count;
-                int index2 = 1;
-                RDOStore2 store = (RDOStore2)null;
+                int storeCount = iRDOStores.Count;
+                int storeIndex = 1;
+                RDOStore2 store = null;
                 // Redemption collections are 1-based, so the index runs from 1 through Count
                 // inclusive.
-                while (index2 <= index1)
+                while (storeIndex <= storeCount)
                 {
                     // A store that throws, for example an unavailable one, is logged and skipped
                     // so the remaining stores are still checked.
                     try
                     {
-                        store = (RDOStore2)iRDOStores.Item((object)index2, RuntimeHelpers.GetObjectValue(Missing.Value));
+                        store = (RDOStore2)iRDOStores.Item((object)storeIndex, RuntimeHelpers.GetObjectValue(Missing.Value));
                         if (!ObjectExtensions.EqualsAny<TxStoreKind>(store.StoreKind, TxStoreKind.skBCM, TxStoreKind.skPublicFolders, TxStoreKind.skUnknown) && OutlookExtension.CanRead(store.GetDefaultFolder(rdoDefaultFolders.olFolderInbox)))
-                            objectValue.Add((RDOFolder2)store.GetDefaultFolder(rdoDefaultFolders.olFolderInbox));
+                            inboxes.Add((RDOFolder2)store.GetDefaultFolder(rdoDefaultFolders.olFolderInbox));
                     }
                     catch (Exception ex)
                     {
@@ -57,7 +57,7 @@ namespace Elledex.Core
                         // reused for the next index.
                         OutlookExtension.ReleaseCom<RDOStore2>(ref store);
                     }
-                    checked { ++index2; }
+                    checked { ++storeIndex; }
                 }
             }
             catch (Exception ex)
@@ -67,7 +67,7 @@ namespace Elledex.Core
                 ProjectData.ClearProjectError();
             }
 
-            return (IEnumerable<RDOFolder2>)objectValue;
+            return inboxes;
         }
 
         [Log]
