@@ -73,8 +73,8 @@ namespace Elledex.Core
                         file.IsReadOnly = false;
                         if (File.Exists(Path.ChangeExtension(OIConfig.MasterDataPath, "bak")))
                         {
-                            var file3 = new FileInfo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"));
-                            file3.IsReadOnly = false;
+                            var backup = new FileInfo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"));
+                            backup.IsReadOnly = false;
                         }
                         file.CopyTo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"), overwrite: true);
                     }

@@ -162,9 +162,9 @@ namespace Elledex.Core.OutlookHelper
                         }
                     }
 
-                    object lConflicts1 = lConflicts;
-                    OutlookExtension.ReleaseComObject(ref lConflicts1);
-                    lConflicts = (Redemption.RDOConflicts) lConflicts1;
+                    object conflictsObject = lConflicts;
+                    OutlookExtension.ReleaseComObject(ref conflictsObject);
+                    lConflicts = (Redemption.RDOConflicts) conflictsObject;
 
                     if (lAreRelevantConflicts == false)
                         return false;
@@ -221,12 +221,12 @@ namespace Elledex.Core.OutlookHelper
                     {
                         // Both COM objects are released even when opening the view fails. Errors
                         // in opening the view are ignored, so the method still returns true.
-                        object view1 = lView;
-                        OutlookExtension.ReleaseComObject(ref view1);
-                        lView = (View) view1;
-                        object views1 = lViews;
-                        OutlookExtension.ReleaseComObject(ref views1);
-                        lViews = (Views) views1;
+                        object viewObject = lView;
+                        OutlookExtension.ReleaseComObject(ref viewObject);
+                        lView = (View) viewObject;
+                        object viewsObject = lViews;
+                        OutlookExtension.ReleaseComObject(ref viewsObject);
+                        lViews = (Views) viewsObject;
                     }
 
                     return true;

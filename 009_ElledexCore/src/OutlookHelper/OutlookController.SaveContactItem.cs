@@ -203,9 +203,9 @@ namespace Elledex.Core.OutlookHelper
                 finally
                 {
                     {
-                        object rNew1 = olItem;
-                        OutlookExtension.ReleaseComObject(ref rNew1);
-                        olItem = (RDOContactItem)rNew1;
+                        object comObject = olItem;
+                        OutlookExtension.ReleaseComObject(ref comObject);
+                        olItem = (RDOContactItem)comObject;
                         Common.GCCollect();
                     }
                 }
