@@ -73,8 +73,8 @@ namespace Elledex.Core
                 // nw = kommende n Wochen
                 // nm = kommende n Monate
                 // ny = kommende n Jahre
-                var regex2 = new System.Text.RegularExpressions.Regex(@"\d+[dwmy]", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
-                if (regex2.IsMatch(value.ToString()))
+                var durationPattern = new System.Text.RegularExpressions.Regex(@"\d+[dwmy]", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+                if (durationPattern.IsMatch(value.ToString()))
                 {
                     string number = "";
                     string dur = "";

@@ -128,10 +128,10 @@ public partial class ItemPropList : List<MappingItem>
 
                 else if (p.Name.Contains("Status"))
                 {
-                    var p1 = this.FirstOrDefault(m => m.OlPropertyName == "OIStatus" && m.Value != null);
-                    if (p1.IsNotNull() && p1.Value != null)
+                    var statusItem = this.FirstOrDefault(m => m.OlPropertyName == "OIStatus" && m.Value != null);
+                    if (statusItem.IsNotNull() && statusItem.Value != null)
                     {
-                        value = NewLateBinding.LateGet(Common.MDB, null, "GetStatus", new[] { p1.Value }, null, null, null);
+                        value = NewLateBinding.LateGet(Common.MDB, null, "GetStatus", new[] { statusItem.Value }, null, null, null);
                     }
 
                     else if (attribute == "Status")

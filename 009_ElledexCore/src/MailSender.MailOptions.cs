@@ -58,9 +58,9 @@ public partial class MailSender
                     // Save templates are addressed to the user themself, with the distribution
                     // list hidden in BCC.
                     olMail.To = Common.BenutzerAbs.EMail;
-                    var m2 = olMail.BCC;
-                    SetMailAddressesString(ref m2, categoriesEmailList);
-                    olMail.BCC = m2;
+                    var bcc = olMail.BCC;
+                    SetMailAddressesString(ref bcc, categoriesEmailList);
+                    olMail.BCC = bcc;
                     break;
             }
             // External distribution is only added for mail types that go to a single contact;
@@ -71,9 +71,9 @@ public partial class MailSender
                 {
                     if (mailWorkerItem.SendVerteilerAnonym)
                     {
-                        var m2 = olMail.BCC;
-                        SetMailAddressesString(ref m2, categoriesEmailList);
-                        olMail.BCC = m2;
+                        var bcc = olMail.BCC;
+                        SetMailAddressesString(ref bcc, categoriesEmailList);
+                        olMail.BCC = bcc;
                     }
                     else
                     {

@@ -376,8 +376,8 @@ namespace Elledex.Core.Configuration
                     {
                         col = gridView.Columns.AddField("Deadline");
 
-                        var col2 = gridView.Columns.ColumnByFieldName("DueDate");
-                        var phase = col2?.VisibleIndex;
+                        var dueDateColumn = gridView.Columns.ColumnByFieldName("DueDate");
+                        var phase = dueDateColumn?.VisibleIndex;
 
                         // A hidden DueDate column has VisibleIndex -1, so Deadline then goes to
                         // position 4. Otherwise it sits right behind DueDate: DueDate at 2 puts
