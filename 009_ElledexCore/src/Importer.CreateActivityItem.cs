@@ -57,28 +57,26 @@ public partial class Importer : IDisposable
                 User userFromName = Common.MDB.GetUserFromName(task.VorgangZustaendig);
                 if (!userFromName.Inactiv && userFromName.EMail.IsNotEmpty())
                 {
-                    ConcurrentDictionary<string, StatusMail> concurrentDictionary = statusMails;
-                    string text = "GetOrAdd";
-                    object[] obj = new object[2]
+                    object[] getOrAddArgs = new object[2]
                     {
                         userFromName.EMail,
                         StatusMail.CreateNew(userFromName.EMail)
                     };
-                    bool[] array = new bool[2] { true, false };
+                    bool[] getOrAddCopyBack = new bool[2] { true, false };
                     // GetOrAdd is reached through late binding, so an unknown member name fails
                     // only at run time and lands in the general catch below. The StatusMail is
                     // always created first, even when the address already has one, and is then
                     // discarded.
-                    object obj2 = NewLateBinding.LateGet(concurrentDictionary, null, text, obj, null, null, array);
+                    object statusMail = NewLateBinding.LateGet(statusMails, null, "GetOrAdd", getOrAddArgs, null, null, getOrAddCopyBack);
                     // The late-bound call may write back by-ref arguments; the key is copied back
                     // only when the binder marks it as written.
-                    if (array[0])
-                        userFromName.EMail = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(obj[0]), typeof(string));
-                    object[] array2 = new object[1] { task };
-                    bool[] array3 = new bool[1] { true };
-                    NewLateBinding.LateCall(obj2, null, "AddTaskInfo", array2, null, null, array3, true);
-                    if (array3[0])
-                        task = (ActivityItem)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(array2[0]), typeof(ActivityItem));
+                    if (getOrAddCopyBack[0])
+                        userFromName.EMail = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(getOrAddArgs[0]), typeof(string));
+                    object[] addTaskArgs = new object[1] { task };
+                    bool[] addTaskCopyBack = new bool[1] { true };
+                    NewLateBinding.LateCall(statusMail, null, "AddTaskInfo", addTaskArgs, null, null, addTaskCopyBack, true);
+                    if (addTaskCopyBack[0])
+                        task = (ActivityItem)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(addTaskArgs[0]), typeof(ActivityItem));
                 }
             }
         }
