@@ -23,10 +23,10 @@ namespace Elledex.Core
         {
             // The path is read up front only to label a saved error; if reading it throws, the run
             // continues and errors are saved with a null label.
-            string? text = null;
+            string? folderPath = null;
             try
             {
-                text = folder.FolderPath;
+                folderPath = folder.FolderPath;
             }
             catch (Exception ex)
             {
@@ -62,14 +62,14 @@ namespace Elledex.Core
                         // Progress is announced only when something matches; an empty folder
                         // reports nothing.
                         Indexer.OnNextCurrentFolderItemsCount(count);
-                        int num = 0;
+                        int step = 0;
                         foreach (RDOMail current in RDOExtension.GetItems<RDOFolder2, RDOMail>(folder, filter, true))
                         {
                             SetExtendedPropsToIndex(current, uow);
                             // Checked, so a counter overflow throws and ends the whole folder run
                             // through the outer handler.
-                            num = checked(num + 1);
-                            Indexer.OnNextCurrentStep(num);
+                            step = checked(step + 1);
+                            Indexer.OnNextCurrentStep(step);
                         }
                     }
 				}
@@ -81,11 +81,10 @@ namespace Elledex.Core
 					}
 				}
 			}
-			catch (Exception ex3)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex3);
-				Exception ex4 = ex3;
-				ex4.Save(text);
+				ProjectData.SetProjectError(ex);
+				ex.Save(folderPath);
 				ProjectData.ClearProjectError();
 			}
         }
@@ -133,7 +132,7 @@ namespace Elledex.Core
         public static void SetMailMergeContacts(XPOActivity item, string contactIDs)
         {
             ContactLinkState state = new ContactLinkState();
-            state.bhx = item;
+            state.Activity = item;
             try
             {
                 if (contactIDs.IsEmpty())
@@ -142,13 +141,13 @@ namespace Elledex.Core
                 }
                 // IDs are separated by semicolons; empty segments such as in "a;;b;" are dropped
                 // before each ID is handled.
-                contactIDs.Split(";".ToCharArray(), StringSplitOptions.RemoveEmptyEntries).ForEach(new Action<string>(state.bhy));
+                contactIDs.Split(";".ToCharArray(), StringSplitOptions.RemoveEmptyEntries).ForEach(new Action<string>(state.LinkContact));
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
                 string format = "OITaskID: {0}";
-                XPOActivity current = state.bhx;
+                XPOActivity current = state.Activity;
                 ex.Save(string.Format(format, (current != null) ? current.OITaskID : null));
                 ProjectData.ClearProjectError();
             }

@@ -73,8 +73,8 @@ namespace Elledex.Core
                         file.IsReadOnly = false;
                         if (File.Exists(Path.ChangeExtension(OIConfig.MasterDataPath, "bak")))
                         {
-                            var file3 = new FileInfo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"));
-                            file3.IsReadOnly = false;
+                            var backup = new FileInfo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"));
+                            backup.IsReadOnly = false;
                         }
                         file.CopyTo(Path.ChangeExtension(OIConfig.MasterDataPath, "bak"), overwrite: true);
                     }
@@ -83,13 +83,12 @@ namespace Elledex.Core
                 temp.CopyTo(OIConfig.MasterDataPath, overwrite: true);
                 return true;
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
                 // Any failure is shown to the user and the method returns false instead of
                 // throwing.
-                ProjectData.SetProjectError(ex3);
-                Exception result = ex3;
-                result.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             finally
