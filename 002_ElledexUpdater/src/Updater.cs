@@ -208,7 +208,7 @@ namespace Elledex.Updater
                 {
                     using (var RK = MyProject.Computer.Registry.CurrentUser.OpenSubKey(OIRegPath))
                     {
-                        if (Conversions.ToBoolean(RK != null && Conversions.ToBoolean(RK.GetValue("NoVersionsCheck"))))
+                        if (RK != null && Conversions.ToBoolean(RK.GetValue("NoVersionsCheck")))
                         {
                             return true;
                         }
@@ -248,7 +248,7 @@ namespace Elledex.Updater
             {
                 using (var RK = MyProject.Computer.Registry.CurrentUser.OpenSubKey(OIRegPath))
                 {
-                    if (Conversions.ToBoolean(RK != null && Conversions.ToBoolean(RK.GetValue("AutoUpdateIntern"))))
+                    if (RK != null && Conversions.ToBoolean(RK.GetValue("AutoUpdateIntern")))
                     {
                         URLUpdateSetup = URLUpdateSetupInt;
                         URLUpdateTXT = URLUpdateTXTInt;

@@ -46,7 +46,7 @@ namespace Elledex.Updater.My
                         Microsoft.Win32.RegistryView.Registry64).OpenSubKey(
                         @"Software\Pelnenix Software\Outlook Elledex");
                     if (RegKey != null)
-                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), (object)true, false))
+                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), true, false))
                         {
                             return;
                         }
@@ -58,7 +58,7 @@ namespace Elledex.Updater.My
                         Microsoft.Win32.RegistryView.Registry32).OpenSubKey(
                         @"Software\Pelnenix Software\Outlook Elledex");
                     if (RegKey != null)
-                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), (object)true, false))
+                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), true, false))
                         {
                             return;
                         }
@@ -67,7 +67,6 @@ namespace Elledex.Updater.My
             catch (global::System.Exception ex)
             {
                 global::Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-                var ex2 = ex;
                 global::Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
             using (var RegKey = global::Elledex.Updater.My.MyProject.Computer.Registry.CurrentUser.OpenSubKey(
@@ -76,7 +75,7 @@ namespace Elledex.Updater.My
                 try
                 {
                     if (RegKey != null)
-                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), (object)true, false))
+                        if (global::Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(RegKey.GetValue("OIDeactivate"), true, false))
                         {
                             return;
                         }
@@ -84,7 +83,6 @@ namespace Elledex.Updater.My
                 catch (global::System.Exception ex)
                 {
                     global::Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-                    var ex2 = ex;
                     global::Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
                 }
             }
