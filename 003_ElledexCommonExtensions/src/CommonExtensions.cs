@@ -88,7 +88,7 @@ namespace Elledex.Common.Extensions
 
         public CommonExtensions(string apiName, elledexProdukt elledexProdukt = elledexProdukt.OutlookElledex, string assemblyVersion = "")
         {
-            if (((string)apiName).IsNotEmptyOrWhiteSpace())
+            if (apiName.IsNotEmptyOrWhiteSpace())
                 CommonExtensions.ApiName = apiName;
 
             if (elledexProdukt == elledexProdukt.ElledexPhone)
@@ -227,7 +227,7 @@ namespace Elledex.Common.Extensions
                         // This is a plain text match, so it must be lower-case "true" with no
                         // whitespace inside the tag. An attribute or any other formatting is not
                         // recognised.
-                        if (((string)inhaltUserConfig).IfEmpty("").Contains("<DebugLogging>true<"))
+                        if (inhaltUserConfig.IfEmpty("").Contains("<DebugLogging>true<"))
                         {
                             CommonExtensions.DebugModus = true;
                             this.AddLog("DebugModus gesetzt " + CommonExtensions.DebugModus);
