@@ -310,7 +310,7 @@ namespace Elledex.API.MSGraph
         /// </summary>
         public static string ReplaceToOneForwardSlash(string input)
         {
-            var x = input;
+            var originalInput = input;
             try
             {
                 input = input.Replace(@"\", "/");
@@ -325,7 +325,7 @@ namespace Elledex.API.MSGraph
             }
             catch (Exception )
             {
-                return x;
+                return originalInput;
             }
 
             return input;

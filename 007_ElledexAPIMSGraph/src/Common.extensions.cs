@@ -168,16 +168,15 @@ namespace Elledex.API.MSGraph
         /// <param name="file"></param>
         public void ControlDebugFileLength(string file)
         {
-            var lines = new List<string>();
             var maxLines = 1000;
             if (File.Exists(file))
             {
-                string[] lines2 = File.ReadAllLines(file);
+                string[] lines = File.ReadAllLines(file);
                 // Keeps the last 1000 lines: a 1200-line file drops its first 200. A file of
                 // exactly 1000 lines is left untouched.
-                if (lines2.Count() > maxLines)
+                if (lines.Count() > maxLines)
                 {
-                    string[] newLines = (lines2.Skip(lines2.Count() - maxLines).Take(maxLines)).ToArray();
+                    string[] newLines = (lines.Skip(lines.Count() - maxLines).Take(maxLines)).ToArray();
                     File.WriteAllLines(file, newLines);
                 }
             }
@@ -216,7 +215,7 @@ namespace Elledex.API.MSGraph
                 // Trimming happens after every append, so each write reads the whole file again.
                 ControlDebugFileLength(file);
             }
-            catch (Exception exc2)
+            catch (Exception ex)
             {
                 try
                 {
@@ -224,7 +223,7 @@ namespace Elledex.API.MSGraph
                     // normal-log write is not retried, so the recursion cannot loop.
                     if (isErrorLog)
                     {
-                        WriteLog(false, "Fehler beim LogFile schreiben", exc2);
+                        WriteLog(false, "Fehler beim LogFile schreiben", ex);
                     }
                 }
                 catch (Exception)

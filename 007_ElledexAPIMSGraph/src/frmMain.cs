@@ -617,7 +617,7 @@ namespace Elledex.API.MSGraph
                     catch (Exception ex)
                     {
                         var countstring = "";
-                        try { countstring = GraphWorker.srFilesListAll.Count.ToString(); } catch (Exception ex2) { }
+                        try { countstring = GraphWorker.srFilesListAll.Count.ToString(); } catch (Exception) { }
                         Common.AddErrorLog("Files processed: " + countstring + ex);
                         formattedresponse = FormatExceptionResponse(ex);
                     }
@@ -1071,7 +1071,7 @@ namespace Elledex.API.MSGraph
             finally
             {
                 block = false;
-                try { Common.AddLog("Unblock " + filePathTransFile); } catch (Exception ex1) { }
+                try { Common.AddLog("Unblock " + filePathTransFile); } catch (Exception) { }
             }
         }
 
