@@ -246,14 +246,14 @@ namespace PrinoNia
                             Thread.Sleep(1000);
                             RaiseEventCheckComplete(null, true);
                         }
-                        catch (Exception ex1)
+                        catch (Exception)
                         {
                             try
                             {
                                 Thread.Sleep(5000);
                                 RaiseEventCheckComplete(null, true);
                             }
-                            catch (Exception ex2)
+                            catch (Exception)
                             {
                                 PrinoNia.WriteDebugLog("Interner Fehler beim Aufruf von EventCheckComplete.", false);
                             }
@@ -274,14 +274,14 @@ namespace PrinoNia
                             Thread.Sleep(1000);
                             RaiseEventCheckComplete(null, false);
                         }
-                        catch (Exception ex1)
+                        catch (Exception)
                         {
                             try
                             {
                                 Thread.Sleep(5000);
                                 RaiseEventCheckComplete(null, false);
                             }
-                            catch (Exception ex2)
+                            catch (Exception)
                             {
                                 PrinoNia.WriteDebugLog("Interner Fehler beim Aufruf von EventCheckComplete.", false);
                             }
@@ -481,7 +481,7 @@ namespace PrinoNia
             try
             {
                 if (EventAvgLevelIn != null)
-                    EventAvgLevelIn((object)null, avgPegelIn);
+                    EventAvgLevelIn(null, avgPegelIn);
                 return true;
             }
             catch (Exception ex)
@@ -495,7 +495,7 @@ namespace PrinoNia
             try
             {
                 if (EventAvgLevelOut != null)
-                    EventAvgLevelOut((object)null, avgPegelOut);
+                    EventAvgLevelOut(null, avgPegelOut);
                 return true;
             }
             catch (Exception ex)
@@ -512,7 +512,7 @@ namespace PrinoNia
             try
             {
                 if (EventAvgLevelIn != null)
-                    EventAvgLevelIn((object)null, avgPegelIn);
+                    EventAvgLevelIn(null, avgPegelIn);
                 return true;
             }
             catch (Exception ex)
@@ -545,21 +545,21 @@ namespace PrinoNia
             // Names use the short time only, so runs in the same minute share the same files. ':'
             // is replaced because it is invalid in file names.
             string date = DateTime.Now.ToShortTimeString().Replace(":", ".");
-            string format1 = ".wav";
-            string format2 = ".mp3";
+            string wavExtension = ".wav";
+            string mp3Extension = ".mp3";
 
-            string name1 = "In-" + date + format1;
-            fileInput = Path.Combine(TempDir, name1);
-            name1 = "Out-" + date + format1;
-            fileOutput = Path.Combine(TempDir, name1);
-            name1 = "InResampled-" + date + format1;
-            fileInputResampled = Path.Combine(TempDir, name1);
-            name1 = "OutResampled-" + date + format1;
-            fileOutputResampled = Path.Combine(TempDir, name1);
-            name1 = "MergedWav-" + date + format1;
-            fileMergedWav = Path.Combine(TempDir, name1);
-            name1 = "MergedMp3-" + date + format2;
-            fileMergedMp3 = Path.Combine(TempDir, name1);
+            string fileName = "In-" + date + wavExtension;
+            fileInput = Path.Combine(TempDir, fileName);
+            fileName = "Out-" + date + wavExtension;
+            fileOutput = Path.Combine(TempDir, fileName);
+            fileName = "InResampled-" + date + wavExtension;
+            fileInputResampled = Path.Combine(TempDir, fileName);
+            fileName = "OutResampled-" + date + wavExtension;
+            fileOutputResampled = Path.Combine(TempDir, fileName);
+            fileName = "MergedWav-" + date + wavExtension;
+            fileMergedWav = Path.Combine(TempDir, fileName);
+            fileName = "MergedMp3-" + date + mp3Extension;
+            fileMergedMp3 = Path.Combine(TempDir, fileName);
 
             tempFileNamesSet = true;
         }
