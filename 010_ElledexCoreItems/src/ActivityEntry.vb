@@ -464,13 +464,13 @@ Imports System.Xml.Serialization
         If mergeItem.IsNull OrElse Me Is mergeItem Then
             Return False
         End If
-        Dim flag As Boolean = False
+        Dim merged As Boolean = False
 
         ' A path is adopted only when this entry has none. Two different non-empty paths stop the
         ' merge before the text is touched.
         If mergeItem.FilePath.IsNotEmpty AndAlso Me.FilePath.IsEmpty Then
             Me.FilePath = mergeItem.FilePath
-            flag = True
+            merged = True
         ElseIf mergeItem.FilePath.IsNotEmpty AndAlso Me.FilePath.IsNotEmpty Then
             If Not mergeItem.FilePath.EquivalentTo(Me.FilePath) Then
                 Return False
@@ -482,7 +482,7 @@ Imports System.Xml.Serialization
         If mergeItem.Text <> Me.Text Then
             If Me.Text.IsEmpty Then
                 Me.Text = mergeItem.Text
-                flag = True
+                merged = True
             Else
                 ' Assigning non-RTF to Rtf throws, so plain text falls back to the Text property.
                 Dim CreateRTB = Function(txt As String) As Windows.Forms.RichTextBox
@@ -511,14 +511,14 @@ Imports System.Xml.Serialization
                             ' Stored through the Text setter, which normalizes it again and raises
                             ' PropertyChanged.
                             Me.Text = textBox.Rtf
-                            flag = True
+                            merged = True
                         End If
                     End Using
                 End Using
             End If
         End If
         ' True when a path or text was taken over.
-        Return flag
+        Return merged
     End Function
 
 End Class

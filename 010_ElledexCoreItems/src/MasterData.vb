@@ -139,16 +139,16 @@ Public Class MasterData
         Return status
     End Function
     Public Function ContainsTimeUser() As Boolean
-        Dim flag As Boolean = False
+        Dim found As Boolean = False
         ' This is True when at least one user has ElledexTime, inactive users included.
         For Each tmpUser In Users
             If tmpUser.ElledexTime Then
-                flag = True
+                found = True
             Else
                 Continue For
             End If
         Next
-        Return flag
+        Return found
     End Function
 
     Public Sub Save(path As String)

@@ -90,12 +90,12 @@ Public Module MasterDataExtensions
             Dim listOfMatches As MatchCollection = Regex.Matches(exp, "\{(?'valName'[\w|]+)\}")
             For Each m As Match In listOfMatches
                 If m.Success Then
-                    Dim tmp As String = m.Groups("valName").Value
+                    Dim propertyName As String = m.Groups("valName").Value
                     Dim tmpValue As String
                     Try
                         ' If the property lookup fails, tmpValue stays Nothing and Replace
                         ' then removes the placeholder from the text.
-                        tmpValue = CType(obj.GetPropertyValue(tmp), String)
+                        tmpValue = CType(obj.GetPropertyValue(propertyName), String)
                     Catch ex As Exception
                     End Try
                     exp = exp.Replace(m.Value, tmpValue)

@@ -220,7 +220,7 @@ Public Class ContactAddress
         ' names or codes; for other countries a typed Address is kept. Example: "Hauptstr. 1",
         ' "12345", "Berlin" and "DE" give the CRLF-joined lines "Hauptstr. 1", "12345 Berlin" and
         ' "DE". Blank parts drop out.
-        If Not String.Format("{0}{1}{2}{3}", AddressCity, AddressStreet, AddressCountry, AddressPostalCode).IsEmptyOrWhiteSpace AndAlso Not CStr(AddressCountry.IfEmpty("")).EqualsNone("", "DE", "Deutschland", "Österreich", "AUT", "AT", "Schweiz", "CH") Then
+        If Not String.Format("{0}{1}{2}{3}", AddressCity, AddressStreet, AddressCountry, AddressPostalCode).IsEmptyOrWhiteSpace AndAlso Not AddressCountry.IfEmpty("").EqualsNone("", "DE", "Deutschland", "Österreich", "AUT", "AT", "Schweiz", "CH") Then
             ' No EndEdit follows, so the caller commits or cancels the edit. The same holds in
             ' SetMailingAddress and Clear.
             Me.BeginEdit()
@@ -290,7 +290,7 @@ Public Class ContactAddress
     Public Sub CheckAddressPostalCodeCity()
         ' Acts only for blank or German-speaking countries, and only when both postal code and
         ' city are set.
-        If (Not CStr(AddressCountry.IfEmpty("")).EqualsNone("", "DE", "Deutschland", "Österreich", "AUT", "AT", "Schweiz", "CH") AndAlso Not AddressPostalCode.IsEmptyOrWhiteSpace) AndAlso Not Me.AddressCity.IsEmptyOrWhiteSpace Then
+        If (Not AddressCountry.IfEmpty("").EqualsNone("", "DE", "Deutschland", "Österreich", "AUT", "AT", "Schweiz", "CH") AndAlso Not AddressPostalCode.IsEmptyOrWhiteSpace) AndAlso Not Me.AddressCity.IsEmptyOrWhiteSpace Then
             Dim tmpModified As Boolean
             If Not Me.Address.IsEmpty Then
                 Dim tmp As String() = Me.Address.Split(vbCrLf)
