@@ -296,13 +296,13 @@ Public Class ConferenceInfo
     ''' read.
     ''' </summary>
     Private Function GetSeminarTime(time As Date) As Date
-        Dim date1 As Date = Today
+        Dim seminarDay As Date = Today
         If SeminarDatum.Year > 1900 AndAlso SeminarDatum.Year < 3000 Then
-            date1 = SeminarDatum
+            seminarDay = SeminarDatum
         End If
 
         ' Only Hour and Minute of the input are used. Its date part and seconds are ignored.
-        Return (date1).SetTime(time.Hour, time.Minute)
+        Return seminarDay.SetTime(time.Hour, time.Minute)
     End Function
 #End Region
 
