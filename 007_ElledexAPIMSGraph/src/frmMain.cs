@@ -95,9 +95,8 @@ namespace Elledex.API.MSGraph
                 timerOIrunning.Tick += OnTimerEvent;
                 timerOIrunning.Start();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                var msg = ex.Message;
             }
         }
 
@@ -108,7 +107,7 @@ namespace Elledex.API.MSGraph
         {
             try
             {
-                if (Environment.MachineName.ToString() == "DEV-PC1" || Environment.MachineName.ToString() == "DEV-PC2") { return; }
+                if (Environment.MachineName == "DEV-PC1" || Environment.MachineName == "DEV-PC2") { return; }
                 using (Process prc = Process.GetProcessesByName("Elledex.Application").Where(p => p.SessionId == Process.GetCurrentProcess().SessionId).FirstOrDefault())
                 {
                     if (prc == null)
@@ -442,7 +441,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIGetPermissions")) // GetPermissions
                 {
@@ -469,7 +468,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIDropLinkTEMPID")) // Drop Link with PermissionId
                 {
@@ -498,7 +497,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIDropLink")) // Drop Link
                 {
@@ -527,7 +526,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APISearch"))           // Search
                 {
@@ -592,7 +591,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(filePath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIListFiles"))        // List all files
                 {
@@ -624,7 +623,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(filePath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIFileExist"))           // File exists
                 {
@@ -890,7 +889,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(filePath2, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APICheckInOut"))      //Check in /Check out
                 {
@@ -1053,7 +1052,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(oitrans.OptionResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIShutdown")) // Shutdown
                 {
