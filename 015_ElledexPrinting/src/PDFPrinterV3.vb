@@ -155,10 +155,10 @@ Public Class PDFPrinterV3
                     Dim printer As String = "ElledexPrinter"
                     Dim p As Process = Nothing
                     If isPrintable Then
-                        Dim p2 As New ProcessStartInfo
-                        p2.Arguments = $"/PrintFile=""{file}"" /PrinterName=""{printer}"""
-                        p2.FileName = Path.Combine(InstallFolder, "pdfcreator.exe")
-                        p = Process.Start(p2)
+                        Dim printStartInfo As New ProcessStartInfo
+                        printStartInfo.Arguments = $"/PrintFile=""{file}"" /PrinterName=""{printer}"""
+                        printStartInfo.FileName = Path.Combine(InstallFolder, "pdfcreator.exe")
+                        p = Process.Start(printStartInfo)
                     End If
 
                     ' A file goes to the subfolder when it has no print verb or no job arrived in
