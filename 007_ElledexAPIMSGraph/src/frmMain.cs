@@ -730,7 +730,7 @@ namespace Elledex.API.MSGraph
                     var filelines = File.ReadAllLines(filePathTransFile);
                     var ResponseFolderPath = filelines[0];
                     var filePath = filelines[1];
-                    var filePath2 = filelines[2].Substring("ResponseFilePath:".Length);
+                    var responseFilePath = filelines[2].Substring("ResponseFilePath:".Length);
                     bool downloadIToneDriveDir = true;
                     try { downloadIToneDriveDir = Convert.ToBoolean(filelines[3]); } catch (Exception ex) { }
 
@@ -759,7 +759,7 @@ namespace Elledex.API.MSGraph
 
                     
 
-                    File.WriteAllLines(filePath2, formattedresponse);
+                    File.WriteAllLines(responseFilePath, formattedresponse);
                 }
                 else if (transFile.Name.StartsWith("APICreateFolder"))    //create folder
                 {
@@ -858,7 +858,7 @@ namespace Elledex.API.MSGraph
                     var filelines = File.ReadAllLines(filePathTransFile);
                     var ResponseFolderPath = filelines[0];
                     var filePath = filelines[1];
-                    var filePath2 = filelines[2].Substring("ResponseFilePath:".Length);
+                    var responseFilePath = filelines[2].Substring("ResponseFilePath:".Length);
 
                     List<string> formattedresponse = new List<string>();
                     string fileNamefilePath = string.Empty;
@@ -887,7 +887,7 @@ namespace Elledex.API.MSGraph
                         formattedresponse = FormatExceptionResponse(ex, ResponseFolderPath, filePath);
                     }
 
-                    File.WriteAllLines(filePath2, formattedresponse);
+                    File.WriteAllLines(responseFilePath, formattedresponse);
 
                     try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
