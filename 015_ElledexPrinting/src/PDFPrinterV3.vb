@@ -283,8 +283,8 @@ Public Class PDFPrinterV3
             Dim len As Integer = 211 - dir.Length - ext.Length - 5
             Dim result As String = ""
             Do
-                Dim filepath2 = Path.Combine(dir, file.Substring(0, len))
-                result = CheckFileExists(Path.ChangeExtension(filepath2, ext))
+                Dim shortenedPath = Path.Combine(dir, file.Substring(0, len))
+                result = CheckFileExists(Path.ChangeExtension(shortenedPath, ext))
                 len -= 1
             Loop Until result.Length < 211
             Return result
