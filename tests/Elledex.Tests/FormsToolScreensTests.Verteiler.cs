@@ -19,7 +19,7 @@ namespace Elledex.Tests
         {
             // A contact in Outlook and in the index, and an address-book entry, as the activity stores its recipients.
             var folder = _session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts);
-            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = 2 };
+            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = XPOBaseFolder.FolderTypes.Kontakte };
             var olContact = (RDOContactItem)folder.Items.Add("IPM.Contact");
             olContact.FirstName = "Erika";
             olContact.LastName = "Mustermann";

@@ -39,7 +39,7 @@ namespace Elledex.Tests
             Core.Common.OIConfigUser = UserConfig.Load(Path.Combine(_dir, "UserConfig.xml"));
             _session = RDOExtension.CreateRDOSession(true);
             var tasks = _session.GetDefaultFolder(rdoDefaultFolders.olFolderTasks);
-            Core.Common.OIConfig.Outlook.Vorgang = new OLFolderConfig { FolderPath = tasks.FolderPath, EntryID = tasks.EntryID, StoreID = tasks.StoreID, FolderType = 3 };
+            Core.Common.OIConfig.Outlook.Vorgang = new OLFolderConfig { FolderPath = tasks.FolderPath, EntryID = tasks.EntryID, StoreID = tasks.StoreID, FolderType = XPOBaseFolder.FolderTypes.Vorgaenge };
         }
 
         public void Dispose()
@@ -119,7 +119,7 @@ namespace Elledex.Tests
         private RDOAppointmentItem CalendarAppointment(int days = 0)
         {
             var calendar = _session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar);
-            Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = 1 };
+            Core.Common.OIConfig.Outlook.Termin = new OLFolderConfig { FolderPath = calendar.FolderPath, EntryID = calendar.EntryID, StoreID = calendar.StoreID, FolderType = XPOBaseFolder.FolderTypes.Termine };
             var appointment = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
             appointment.Subject = "Montage Muster GmbH";
             appointment.Start = DateTime.Today.AddDays(days).AddHours(9);
@@ -401,7 +401,7 @@ namespace Elledex.Tests
         public void ContactChangeIsCarriedOverToTheCompanysOtherContacts()
         {
             var folder = _session.GetDefaultFolder(rdoDefaultFolders.olFolderContacts);
-            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = 2 };
+            Core.Common.OIConfig.Outlook.Adresse = new OLFolderConfig { FolderPath = folder.FolderPath, EntryID = folder.EntryID, StoreID = folder.StoreID, FolderType = XPOBaseFolder.FolderTypes.Kontakte };
             ContactItem Indexed(string id, string first)
             {
                 var olContact = (RDOContactItem)folder.Items.Add("IPM.Contact");
