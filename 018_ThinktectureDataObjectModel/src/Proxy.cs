@@ -40,9 +40,9 @@ namespace Thinktecture.DataObjectModel
       var attrBuilder = new CustomAttributeBuilder(attr, new object[] { false });
       prop.SetCustomAttribute(attrBuilder);
 
-      var propBuilder = MethodAttributes.Public;
+      var accessorAttributes = MethodAttributes.Public;
       var getPropMethod = _typeBuilder.DefineMethod("get_" + name,
-        propBuilder,
+        accessorAttributes,
         propertyType,
         Type.EmptyTypes);
       var il = getPropMethod.GetILGenerator();
@@ -57,7 +57,7 @@ namespace Thinktecture.DataObjectModel
         return;
 
       var setPropMethod = _typeBuilder.DefineMethod("set_" + name,
-        propBuilder,
+        accessorAttributes,
         null,
         new Type[] { propertyType });
       il = setPropMethod.GetILGenerator();
@@ -112,9 +112,9 @@ namespace Thinktecture.DataObjectModel
             }
           }
 
-          var propBuilder = MethodAttributes.Public;
+          var accessorAttributes = MethodAttributes.Public;
 
-          var getPropMethod = _typeBuilder.DefineMethod("get_" + sourceProperty.Name, propBuilder, sourceProperty.PropertyType, Type.EmptyTypes);
+          var getPropMethod = _typeBuilder.DefineMethod("get_" + sourceProperty.Name, accessorAttributes, sourceProperty.PropertyType, Type.EmptyTypes);
           var il = getPropMethod.GetILGenerator();
           var retLabel = il.DefineLabel();
 
@@ -132,7 +132,7 @@ namespace Thinktecture.DataObjectModel
 
           prop.SetGetMethod(getPropMethod);
 
-          var setPropMethod = _typeBuilder.DefineMethod("set_" + sourceProperty.Name, propBuilder, null, new Type[] { sourceProperty.PropertyType });
+          var setPropMethod = _typeBuilder.DefineMethod("set_" + sourceProperty.Name, accessorAttributes, null, new Type[] { sourceProperty.PropertyType });
           // The setter raises OnPropertyChanging with the property name, forwards the value to the
           // data object, then raises OnPropertyChanged. Both methods must exist on the base type
           // as non-public instance methods taking the name, or GetMethod returns null.
@@ -164,9 +164,9 @@ namespace Thinktecture.DataObjectModel
       var attrBuilder = new CustomAttributeBuilder(attr, new object[] { false });
       getErrorProp.SetCustomAttribute(attrBuilder);
 
-      var propBuilder = MethodAttributes.Public;
+      var accessorAttributes = MethodAttributes.Public;
 
-      var getPropMethod = _typeBuilder.DefineMethod("get_Error", propBuilder, typeof(String), Type.EmptyTypes);
+      var getPropMethod = _typeBuilder.DefineMethod("get_Error", accessorAttributes, typeof(String), Type.EmptyTypes);
       var il = getPropMethod.GetILGenerator();
       var retLabel = il.DefineLabel();
 
@@ -192,12 +192,12 @@ namespace Thinktecture.DataObjectModel
       var itemAttrBuilder = new CustomAttributeBuilder(itemAttr, new object[] { false });
       getItemProp.SetCustomAttribute(itemAttrBuilder);
 
-      var propBuilder2 = MethodAttributes.Public
+      var itemAccessorAttributes = MethodAttributes.Public
                          | MethodAttributes.SpecialName
                          | MethodAttributes.HideBySig
                          | MethodAttributes.Virtual;
 
-      var getItemMethod = _typeBuilder.DefineMethod("get_Item", propBuilder2, typeof(String), new Type[] { typeof(string) });
+      var getItemMethod = _typeBuilder.DefineMethod("get_Item", itemAccessorAttributes, typeof(String), new Type[] { typeof(string) });
       il = getItemMethod.GetILGenerator();
 
       il.Emit(OpCodes.Ldarg_0);
