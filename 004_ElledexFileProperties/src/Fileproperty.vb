@@ -411,8 +411,6 @@ Public Class Fileproperty
                 oPS = PropSetStg.Create(eOleStorage.PropertySetStorage.FMTID_UserProperties)
             End Try
 
-            Dim col As ReadOnlyCollection(Of StatPropStg) = oPS.Elements
-
             Dim prop As eOleStorage.StatPropStg
 
             For Each prop In oPS.Elements
