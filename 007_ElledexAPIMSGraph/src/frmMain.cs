@@ -95,9 +95,8 @@ namespace Elledex.API.MSGraph
                 timerOIrunning.Tick += OnTimerEvent;
                 timerOIrunning.Start();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
-                var msg = ex.Message;
             }
         }
 
@@ -108,7 +107,7 @@ namespace Elledex.API.MSGraph
         {
             try
             {
-                if (Environment.MachineName.ToString() == "DEV-PC1" || Environment.MachineName.ToString() == "DEV-PC2") { return; }
+                if (Environment.MachineName == "DEV-PC1" || Environment.MachineName == "DEV-PC2") { return; }
                 using (Process prc = Process.GetProcessesByName("Elledex.Application").Where(p => p.SessionId == Process.GetCurrentProcess().SessionId).FirstOrDefault())
                 {
                     if (prc == null)
@@ -442,7 +441,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIGetPermissions")) // GetPermissions
                 {
@@ -469,7 +468,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIDropLinkTEMPID")) // Drop Link with PermissionId
                 {
@@ -498,7 +497,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIDropLink")) // Drop Link
                 {
@@ -527,7 +526,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(ResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APISearch"))           // Search
                 {
@@ -592,7 +591,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(filePath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIListFiles"))        // List all files
                 {
@@ -617,14 +616,14 @@ namespace Elledex.API.MSGraph
                     catch (Exception ex)
                     {
                         var countstring = "";
-                        try { countstring = GraphWorker.srFilesListAll.Count.ToString(); } catch (Exception ex2) { }
+                        try { countstring = GraphWorker.srFilesListAll.Count.ToString(); } catch (Exception) { }
                         Common.AddErrorLog("Files processed: " + countstring + ex);
                         formattedresponse = FormatExceptionResponse(ex);
                     }
 
                     File.WriteAllLines(filePath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIFileExist"))           // File exists
                 {
@@ -731,7 +730,7 @@ namespace Elledex.API.MSGraph
                     var filelines = File.ReadAllLines(filePathTransFile);
                     var ResponseFolderPath = filelines[0];
                     var filePath = filelines[1];
-                    var filePath2 = filelines[2].Substring("ResponseFilePath:".Length);
+                    var responseFilePath = filelines[2].Substring("ResponseFilePath:".Length);
                     bool downloadIToneDriveDir = true;
                     try { downloadIToneDriveDir = Convert.ToBoolean(filelines[3]); } catch (Exception ex) { }
 
@@ -760,7 +759,7 @@ namespace Elledex.API.MSGraph
 
                     
 
-                    File.WriteAllLines(filePath2, formattedresponse);
+                    File.WriteAllLines(responseFilePath, formattedresponse);
                 }
                 else if (transFile.Name.StartsWith("APICreateFolder"))    //create folder
                 {
@@ -859,7 +858,7 @@ namespace Elledex.API.MSGraph
                     var filelines = File.ReadAllLines(filePathTransFile);
                     var ResponseFolderPath = filelines[0];
                     var filePath = filelines[1];
-                    var filePath2 = filelines[2].Substring("ResponseFilePath:".Length);
+                    var responseFilePath = filelines[2].Substring("ResponseFilePath:".Length);
 
                     List<string> formattedresponse = new List<string>();
                     string fileNamefilePath = string.Empty;
@@ -888,9 +887,9 @@ namespace Elledex.API.MSGraph
                         formattedresponse = FormatExceptionResponse(ex, ResponseFolderPath, filePath);
                     }
 
-                    File.WriteAllLines(filePath2, formattedresponse);
+                    File.WriteAllLines(responseFilePath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APICheckInOut"))      //Check in /Check out
                 {
@@ -1053,7 +1052,7 @@ namespace Elledex.API.MSGraph
 
                     File.WriteAllLines(oitrans.OptionResponseFolderPath, formattedresponse);
 
-                    try { if (Environment.MachineName.ToString() == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
+                    try { if (Environment.MachineName == "DEV-PC1") { File.WriteAllLines("D:\\Dokumente\\testfiles\\graph api test files\\resp.txt", formattedresponse); } } catch (Exception ex) { }
                 }
                 else if (transFile.Name.StartsWith("APIShutdown")) // Shutdown
                 {
@@ -1071,7 +1070,7 @@ namespace Elledex.API.MSGraph
             finally
             {
                 block = false;
-                try { Common.AddLog("Unblock " + filePathTransFile); } catch (Exception ex1) { }
+                try { Common.AddLog("Unblock " + filePathTransFile); } catch (Exception) { }
             }
         }
 
