@@ -39,8 +39,7 @@ public partial class ElledexRecorderForm : RibbonForm
         }
         catch (Exception ex)
         {
-            Exception ex1 = ex;
-            Common.ShowError(ex1, true, "");
+            Common.ShowError(ex, true, "");
         }
     }
 

@@ -126,8 +126,7 @@ namespace Elledex.Forms
                 // Setup errors are shown to the user and not rethrown, so the form still opens
                 // after a partial setup.
                 global::Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-                var error = ex;
-                global::Elledex.Core.Common.ShowError(error, true, "");
+                global::Elledex.Core.Common.ShowError(ex, true, "");
                 global::Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
             finally

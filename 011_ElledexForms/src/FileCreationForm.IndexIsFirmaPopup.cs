@@ -55,8 +55,7 @@ public partial class FileCreationForm : XtraForm
         }
         catch (Exception ex)
         {
-            var argex = ex;
-            argex.Show("");
+            ex.Show("");
         }
     }
 }

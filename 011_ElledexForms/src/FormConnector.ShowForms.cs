@@ -153,8 +153,7 @@ namespace Elledex.Forms
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
-                ex4.Show("");
+                ex3.Show("");
                 ProjectData.ClearProjectError();
             }
         }

@@ -92,10 +92,9 @@ namespace Elledex.Forms
 								catch (Exception e)
 								{
 									Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-									Exception ex = e;
 									// Errors here are saved, not shown, so no dialog pops up
 									// during the item loop.
-									ex.Save("");
+									e.Save("");
 									Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 								}
 							}
@@ -153,8 +152,7 @@ namespace Elledex.Forms
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex2 = ex;
-					ex2.Show("");
+					ex.Show("");
 					ProjectData.ClearProjectError();
 				}
 			}
@@ -172,8 +170,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -187,8 +184,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -202,8 +198,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -222,8 +217,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -239,8 +233,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -255,8 +248,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -293,8 +285,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -309,8 +300,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -325,8 +315,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -346,8 +335,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -361,8 +349,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -376,8 +363,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -396,8 +382,7 @@ namespace Elledex.Forms
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception ex2 = ex;
-					ex2.SaveIfDebugmodus("");
+					ex.SaveIfDebugmodus("");
 					ProjectData.ClearProjectError();
 				}
 				// The offline message appears only when all three hold: the master-data file is
@@ -417,8 +402,7 @@ namespace Elledex.Forms
 			catch (Exception ex3)
 			{
 				ProjectData.SetProjectError(ex3);
-				Exception ex4 = ex3;
-				ex4.Show("");
+				ex3.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -436,8 +420,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -455,8 +438,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -472,8 +454,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Show("");
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}

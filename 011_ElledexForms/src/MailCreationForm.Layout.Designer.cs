@@ -53,8 +53,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -87,8 +86,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -116,8 +114,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }

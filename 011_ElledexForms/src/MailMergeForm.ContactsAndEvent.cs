@@ -117,8 +117,7 @@ namespace Elledex.Forms
             {
                 // Any failure is shown to the user instead of being thrown, so callers cannot tell
                 // whether eventItem was set.
-                var ex = ee;
-                ex.Show("");
+                ee.Show("");
             }
         }
 

@@ -54,9 +54,8 @@ namespace Elledex.Forms
 			}
 			catch (Exception ex)
 			{
-				var ex2 = ex;
-				WriteLog(ex2.Message);
-				ex2.Show("");
+				WriteLog(ex.Message);
+				ex.Show("");
 			}
 		}
 

@@ -36,8 +36,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                ex2.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -51,8 +50,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                ex2.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }

@@ -123,8 +123,7 @@ public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception e2 = ex;
-			e2.Save("");
+			ex.Save("");
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -163,8 +162,7 @@ public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
 				catch (Exception ex)
 				{
 					ProjectData.SetProjectError(ex);
-					Exception e2 = ex;
-					e2.Save("");
+					ex.Save("");
 					ProjectData.ClearProjectError();
 				}
 			}
@@ -203,8 +201,7 @@ public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception e2 = ex;
-			e2.Show("");
+			ex.Show("");
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -219,8 +216,7 @@ public partial class MailMergeForm : DevExpress.XtraBars.Ribbon.RibbonForm
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception e2 = ex;
-			e2.Save("");
+			ex.Save("");
 			ProjectData.ClearProjectError();
 		}
 		// Called outside the try, so it runs even when showing the columns failed.

@@ -66,8 +66,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
-                ex2.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }

@@ -24,8 +24,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                ex2.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }

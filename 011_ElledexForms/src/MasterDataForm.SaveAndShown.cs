@@ -81,8 +81,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exp = ex;
-                Common.ShowError(exp);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
             finally
@@ -97,7 +96,6 @@ namespace Elledex.Forms
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var exp_ = ex;
                     ProjectData.ClearProjectError();
                 }
             }
@@ -151,8 +149,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exp = ex;
-                exp.Show();
+                ex.Show();
                 Close();
                 ProjectData.ClearProjectError();
             }
