@@ -150,10 +150,10 @@ namespace Elledex.Forms
                 ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex3);
-                ex3.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }

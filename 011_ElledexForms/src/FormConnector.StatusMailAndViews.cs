@@ -28,24 +28,21 @@ namespace Elledex.Forms
 		{
 			try
 			{
-				bool flag = !entryIDAppointment.IsEmptyOrWhiteSpace();
-				if (flag)
+				if (!entryIDAppointment.IsEmptyOrWhiteSpace())
 				{
-					bool flag2 = oiTaskId.IsEmptyOrWhiteSpace();
-					if (flag2)
+					if (oiTaskId.IsEmptyOrWhiteSpace())
 					{
 						try
 						{
 							// Single quotes are doubled so the ID stays one literal in the
 							// DataTable filter, e.g. ab'c becomes [EntryID] = 'ab''c'.
-							DataRow[] array = Common.TblAppointments.Select(string.Format("[EntryID] = '{0}'", entryIDAppointment.Replace("'", "''")));
+							DataRow[] rows = Common.TblAppointments.Select(string.Format("[EntryID] = '{0}'", entryIDAppointment.Replace("'", "''")));
 							// The task ID is taken only when exactly one row matches. With no
 							// match or several, oiTaskId stays empty and the check below ends the
 							// call.
-							bool flag3 = array.Count<DataRow>() == 1;
-							if (flag3)
+							if (rows.Count<DataRow>() == 1)
 							{
-								oiTaskId = ((dsTermin.TerminRow)array[0]).OITaskID;
+								oiTaskId = ((dsTermin.TerminRow)rows[0]).OITaskID;
 							}
 						}
 						catch (Exception ex)
@@ -53,36 +50,32 @@ namespace Elledex.Forms
 							// A failed lookup is dropped, so oiTaskId stays as it was and the call
 							// carries on.
 							ProjectData.SetProjectError(ex);
-							Exception ex2 = ex;
 							ProjectData.ClearProjectError();
 						}
 					}
-					bool flag4 = !oiTaskId.IsEmptyOrWhiteSpace();
-					if (flag4)
+					if (!oiTaskId.IsEmptyOrWhiteSpace())
 					{
 						// The Outlook item search and the status update run on the interface
 						// thread. The table lookup above runs on the caller's thread.
 						this.RunInUIThread(delegate()
 						{
-							IList<Outlook.AppointmentItem> list = null;
-							IList<Redemption.RDOAppointmentItem> list2 = null;
+							IList<Outlook.AppointmentItem> appointments = null;
+							IList<Redemption.RDOAppointmentItem> rdoAppointments = null;
 							// The first call passes no appointment list and reads AppointmentItem
 							// objects only.
-							OutlookHelper.GetCalendarItems(ref list, ref list2, true);
-							bool flag5 = list != null;
-							if (flag5)
+							OutlookHelper.GetCalendarItems(ref appointments, ref rdoAppointments, true);
+							if (appointments != null)
 							{
 								try
 								{
-									using (IEnumerator<Outlook.AppointmentItem> enumerator = list.GetEnumerator())
+									using (IEnumerator<Outlook.AppointmentItem> enumerator = appointments.GetEnumerator())
 									{
 										while (enumerator.MoveNext())
 										{
 											Outlook.AppointmentItem appointment = enumerator.Current;
 											// The loop does not stop at the first match. Every
 											// item with this EntryID gets the status.
-											bool flag6 = appointment.EntryID != entryIDAppointment;
-											if (!flag6)
+											if (appointment.EntryID == entryIDAppointment)
 											{
 												Common.MailHelper.SetAppointmentStatus(oiTaskId, appointment);
 											}
@@ -101,20 +94,18 @@ namespace Elledex.Forms
 							else
 							{
 								// If no AppointmentItem list came back, the helper is called again
-								// with list reset and an empty Appointment list, and that list is
+								// with appointments reset and an empty Appointment list, and that list is
 								// searched instead.
-								list = null;
-								list2 = new List<Redemption.RDOAppointmentItem>();
-								OutlookHelper.GetCalendarItems(ref list, ref list2, true);
-								bool flag7 = list2 != null;
-								if (flag7)
+								appointments = null;
+								rdoAppointments = new List<Redemption.RDOAppointmentItem>();
+								OutlookHelper.GetCalendarItems(ref appointments, ref rdoAppointments, true);
+								if (rdoAppointments != null)
 								{
-									foreach (Redemption.RDOAppointmentItem appointment2 in list2)
+									foreach (Redemption.RDOAppointmentItem rdoAppointment in rdoAppointments)
 									{
-										bool flag8 = appointment2.EntryID != entryIDAppointment;
-										if (!flag8)
+										if (rdoAppointment.EntryID == entryIDAppointment)
 										{
-											Common.MailHelper.SetAppointmentStatus(oiTaskId, appointment2, false);
+											Common.MailHelper.SetAppointmentStatus(oiTaskId, rdoAppointment, false);
 										}
 									}
 								}
@@ -140,8 +131,7 @@ namespace Elledex.Forms
 		private void ShowActivityAddEntry(object entry, bool createNewActivity, bool showActivity = false, object tmpContact = null, string oiTaskID = null, bool fileMove = false, string firmaAP = null)
 		{
 			ActivityEntry activityEntry = entry as ActivityEntry;
-			bool flag = activityEntry != null;
-			if (flag)
+			if (activityEntry != null)
 			{
 				try
 				{
@@ -264,16 +254,14 @@ namespace Elledex.Forms
 			{
 				// An empty ID opens nothing. An ID with no matching contact also opens nothing,
 				// without any message.
-				bool flag = oiContactID.IsNotEmpty();
-				if (flag)
+				if (oiContactID.IsNotEmpty())
 				{
 					// The unit of work is disposed after ShowForm returns. Only the entry ID and
 					// store ID are passed to the form.
 					using (UnitOfWork unitOfWork = new UnitOfWork())
 					{
 						XPOContact contactByContactID = unitOfWork.GetContactByContactID(oiContactID);
-						bool flag2 = contactByContactID.IsNotNull<XPOContact>();
-						if (flag2)
+						if (contactByContactID.IsNotNull<XPOContact>())
 						{
 							// The form opens on the interface thread, also for a call over IPC.
 							string entryID = contactByContactID.EntryID, storeID = contactByContactID.GetStoreID();
@@ -372,12 +360,12 @@ namespace Elledex.Forms
 		{
 			try
 			{
-				bool flag = false;
+				bool masterDataExists = false;
 				try
 				{
-					// If the existence check fails, flag stays false and the error is saved only
+					// If the existence check fails, masterDataExists stays false and the error is saved only
 					// in debug mode.
-					flag = File.Exists(Common.OIConfig.MasterDataPath);
+					masterDataExists = File.Exists(Common.OIConfig.MasterDataPath);
 				}
 				catch (Exception ex)
 				{
@@ -388,8 +376,7 @@ namespace Elledex.Forms
 				// The offline message appears only when all three hold: the master-data file is
 				// missing, the document folder is offline, and SharePoint Online mode is off. An
 				// existing local file lets the form open even when offline.
-				bool flag2 = !flag && Common.IsDocFolderOffline && !APIOI.IsSharepointOnlineModus;
-				if (flag2)
+				if (!masterDataExists && Common.IsDocFolderOffline && !APIOI.IsSharepointOnlineModus)
 				{
 					"Diese Funktion steht im Offlinemodus nicht zur Verfügung.{0}{0}Bitte wechseln Sie in den Onlinemodus um diese Operation auszuführen!".FormatWith(new object[] { "\r\n" }).ShowMsgBox();
 				}
@@ -399,10 +386,10 @@ namespace Elledex.Forms
 					ShowMDBForm();
 				}
 			}
-			catch (Exception ex3)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex3);
-				ex3.Show("");
+				ProjectData.SetProjectError(ex);
+				ex.Show("");
 				ProjectData.ClearProjectError();
 			}
 		}

@@ -166,14 +166,14 @@ namespace Elledex.Forms
                             {
                                 row.Index1 = Conversions.ToString(appointment.UserProperties["Index1"].Value);
                             }
-                            catch (Exception ex15)
+                            catch (Exception)
                             {
                             }
                             try
                             {
                                 row.Index2 = Conversions.ToString(appointment.UserProperties["Index2"].Value);
                             }
-                            catch (Exception ex16)
+                            catch (Exception)
                             {
                             }
 
@@ -181,7 +181,7 @@ namespace Elledex.Forms
                             {
                                 row.Index3 = Conversions.ToString(appointment.UserProperties["Index3"].Value);
                             }
-                            catch (Exception ex17)
+                            catch (Exception)
                             {
                             }
 
@@ -189,7 +189,7 @@ namespace Elledex.Forms
                             {
                                 row.Index4 = Conversions.ToString(appointment.UserProperties["Index4"].Value);
                             }
-                            catch (Exception ex18)
+                            catch (Exception)
                             {
                             }
 
@@ -197,7 +197,7 @@ namespace Elledex.Forms
                             {
                                 row.Index5 = Conversions.ToString(appointment.UserProperties["Index5"].Value);
                             }
-                            catch (Exception ex19)
+                            catch (Exception)
                             {
                             }
 
@@ -205,7 +205,7 @@ namespace Elledex.Forms
                             {
                                 row.Index6 = Conversions.ToString(appointment.UserProperties["Index6"].Value);
                             }
-                            catch (Exception ex20)
+                            catch (Exception)
                             {
                             }
 
@@ -214,7 +214,7 @@ namespace Elledex.Forms
                             {
                                 row.OIAppointmentID = Conversions.ToString(appointment.UserProperties["OIAppointmentID"].Value);
                             }
-                            catch (Exception ex22)
+                            catch (Exception)
                             {
                             }
 
@@ -222,7 +222,7 @@ namespace Elledex.Forms
                             {
                                 row.OITaskID = Conversions.ToString(appointment.UserProperties["OITaskID"].Value);
                             }
-                            catch (Exception ex23)
+                            catch (Exception)
                             {
                             }
 
@@ -230,7 +230,7 @@ namespace Elledex.Forms
                             {
                                 row.Spesen = Conversions.ToDecimal(appointment.UserProperties["Spesen"].Value);
                             }
-                            catch (Exception ex24)
+                            catch (Exception)
                             {
                             }
 
@@ -238,7 +238,7 @@ namespace Elledex.Forms
                             {
                                 row.SpesenTextKurz = Conversions.ToString(appointment.UserProperties["SpesenTextKurz"].Value);
                             }
-                            catch (Exception ex25)
+                            catch (Exception)
                             {
                             }
 
@@ -248,7 +248,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminAbrechnungsStatus = Conversions.ToString(appointment.UserProperties["TerminAbrechnungsStatus"].Value);
                             }
-                            catch (Exception ex26)
+                            catch (Exception)
                             {
                             }
 
@@ -269,7 +269,7 @@ namespace Elledex.Forms
                                     withBlock.TerminDifferenz = TerminDifferenz;
                                 }
                             }
-                            catch (Exception ex27)
+                            catch (Exception)
                             {
                             }
 
@@ -277,7 +277,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminDifferenzMinutes = Conversions.ToInteger(appointment.UserProperties["TerminDifferenzMinutes"].Value);
                             }
-                            catch (Exception ex28)
+                            catch (Exception)
                             {
                             }
 
@@ -297,7 +297,7 @@ namespace Elledex.Forms
                                     withBlock1.TerminFahrzeit = TerminFahrzeit;
                                 }
                             }
-                            catch (Exception ex29)
+                            catch (Exception)
                             {
                             }
 
@@ -305,7 +305,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminFahrzeitMinutes = Conversions.ToInteger(appointment.UserProperties["TerminFahrzeitMinutes"].Value);
                             }
-                            catch (Exception ex30)
+                            catch (Exception)
                             {
                             }
 
@@ -313,7 +313,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminIntern = Conversions.ToBoolean(appointment.UserProperties["TerminIntern"].Value);
                             }
-                            catch (Exception ex31)
+                            catch (Exception)
                             {
                             }
 
@@ -321,7 +321,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKm = Conversions.ToDecimal(appointment.UserProperties["TerminKm"].Value);
                             }
-                            catch (Exception ex32)
+                            catch (Exception)
                             {
                             }
 
@@ -329,7 +329,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKostenh = Conversions.ToDecimal(appointment.UserProperties["TerminKostenh"].Value);
                             }
-                            catch (Exception ex33)
+                            catch (Exception)
                             {
                             }
 
@@ -337,7 +337,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKostenKm = Conversions.ToDecimal(appointment.UserProperties["TerminKostenKm"].Value);
                             }
-                            catch (Exception ex34)
+                            catch (Exception)
                             {
                             }
 
@@ -345,7 +345,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKostensatz = Conversions.ToDecimal(appointment.UserProperties["TerminKostensatz"].Value);
                             }
-                            catch (Exception ex35)
+                            catch (Exception)
                             {
                             }
 
@@ -353,7 +353,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKostensatzIntern = Conversions.ToDecimal(appointment.UserProperties["TerminKostensatzIntern"].Value);
                             }
-                            catch (Exception ex36)
+                            catch (Exception)
                             {
                             }
 
@@ -361,7 +361,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminKostensatzMA = Conversions.ToDecimal(appointment.UserProperties["TerminKostensatzMA"].Value);
                             }
-                            catch (Exception ex37)
+                            catch (Exception)
                             {
                             }
 
@@ -369,7 +369,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminRabatt = Conversions.ToDouble(appointment.UserProperties["TerminRabatt"].Value);
                             }
-                            catch (Exception ex38)
+                            catch (Exception)
                             {
                             }
 
@@ -377,7 +377,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminTaetigkeit = Conversions.ToString(appointment.UserProperties["TerminTaetigkeit"].Value);
                             }
-                            catch (Exception ex39)
+                            catch (Exception)
                             {
                             }
 
@@ -385,7 +385,7 @@ namespace Elledex.Forms
                             {
                                 row.TerminText = Conversions.ToString(appointment.UserProperties["TerminText"].Value);
                             }
-                            catch (Exception ex40)
+                            catch (Exception)
                             {
                             }
 
@@ -393,7 +393,7 @@ namespace Elledex.Forms
                             {
                                 row.VorgangBetreff = Conversions.ToString(appointment.UserProperties["VorgangBetreff"].Value);
                             }
-                            catch (Exception ex41)
+                            catch (Exception)
                             {
                             }
 
@@ -401,7 +401,7 @@ namespace Elledex.Forms
                             {
                                 row.VorgangZustaendig = Conversions.ToString(appointment.UserProperties["VorgangZustaendig"].Value);
                             }
-                            catch (Exception ex42)
+                            catch (Exception)
                             {
                             }
 

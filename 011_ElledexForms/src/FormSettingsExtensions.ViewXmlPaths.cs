@@ -33,74 +33,74 @@ public static partial class FormSettingsExtensions
     /// </summary>
     public static string GetCurrentViewXMLPath(bool isContact, bool usePublicFolder = false)
     {
-        string value;
+        string defaultFileName;
         if (isContact)
         {
-            value = Elledex.Forms.My.Resources.Resources.ContactDefaultFormDesignXml;
+            defaultFileName = Elledex.Forms.My.Resources.Resources.ContactDefaultFormDesignXml;
         }
         else
         {
-            value = Elledex.Forms.My.Resources.Resources.TaskDefaultFormDesignXml;
+            defaultFileName = Elledex.Forms.My.Resources.Resources.TaskDefaultFormDesignXml;
         }
 
-        string text;
+        string folder;
         // When offline the public folder is skipped and the local folder is used even if the
         // caller asked for public.
         if (usePublicFolder && !Common.IsOffline)
         {
             if (isContact)
             {
-                text = Common.PublicFormDesignContactPath;
+                folder = Common.PublicFormDesignContactPath;
             }
             else
             {
-                text = Common.PublicFormDesignTaskPath;
+                folder = Common.PublicFormDesignTaskPath;
             }
         }
         else if (isContact)
         {
-            text = Common.LocalFormDesignContactPath;
+            folder = Common.LocalFormDesignContactPath;
         }
         else
         {
-            text = Common.LocalFormDesignTaskPath;
+            folder = Common.LocalFormDesignTaskPath;
         }
 
-        string text2 = "";
+        string touchPrefix = "";
         if (DevExpress.XtraEditors.WindowsFormsSettings.TouchUIMode == DevExpress.LookAndFeel.TouchUIMode.True)
         {
-            text2 = "Touch";
+            touchPrefix = "Touch";
         }
 
         // In touch mode the file name gets a "Touch" prefix, so "Contact.xml" becomes
         // "TouchContact.xml".
-        string text3 = System.IO.Path.Combine(text, text2 + value);
+        string layoutPath = System.IO.Path.Combine(folder, touchPrefix + defaultFileName);
 
         try
         {
-            User fromName = Common.MDB.GetUserFromName(Common.Benutzer);
-            if (!fromName.IsNotInMDB)
+            User user = Common.MDB.GetUserFromName(Common.Benutzer);
+            if (!user.IsNotInMDB)
             {
-                string relativePath = (isContact ? fromName.ContactViewXMLFileName : fromName.TaskViewXMLFileName);
+                string relativePath = (isContact ? user.ContactViewXMLFileName : user.TaskViewXMLFileName);
                 // A user file name is used only if it is not blank and ends in ".xml" in any
                 // letter case.
                 if (relativePath.IsNotEmptyOrWhiteSpace() && relativePath.EndsWith(".xml", StringComparison.InvariantCultureIgnoreCase))
                 {
-                    string text4 = System.IO.Path.Combine(text, text2 + relativePath);
-                    if (System.IO.File.Exists(text4))
+                    string userLayoutPath = System.IO.Path.Combine(folder, touchPrefix + relativePath);
+                    if (System.IO.File.Exists(userLayoutPath))
                     {
-                        text3 = text4;
+                        layoutPath = userLayoutPath;
                     }
                 }
             }
         }
-        catch (Exception ex2)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex2);
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
 
-        return text3;
+        return layoutPath;
     }
 
     public static string? GetLayoutPath(this DevExpress.XtraBars.Docking.DockManager? dockManager, bool globalPath = false)
