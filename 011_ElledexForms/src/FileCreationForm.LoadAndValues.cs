@@ -65,24 +65,24 @@ public partial class FileCreationForm : XtraForm
 
     private void SetFileName()
     {
-        string text;
+        string fileName;
         // The file name is filled only when the name field is visible: with IgnoreConfig the
         // HideFileNameAndSubject flag decides, otherwise ShowDocSubjectOnly does.
         if (IgnoreConfig && !HideFileNameAndSubject || !IgnoreConfig && !ShowDocSubjectOnly)
         {
             if (FileNameOptions.UseExistingFileName)
             {
-                text = FileNameOptions.FileName;
+                fileName = FileNameOptions.FileName;
             }
             else
             {
-                text = FileNameOptions.CreateFileName();
+                fileName = FileNameOptions.CreateFileName();
             }
             // The extension is kept apart so the user edits only the base name, e.g. "Report.docx"
             // shows "Report" and keeps ".docx".
-            extension = System.IO.Path.GetExtension(text);
-            TextEditFileName.Text = System.IO.Path.GetFileNameWithoutExtension(text);
-            FileNameOptions.FileName = text;
+            extension = System.IO.Path.GetExtension(fileName);
+            TextEditFileName.Text = System.IO.Path.GetFileNameWithoutExtension(fileName);
+            FileNameOptions.FileName = fileName;
         }
     }
 

@@ -102,15 +102,15 @@ namespace Elledex.Forms
             string path;
             try
             {
-                string text = "";
+                string touchPrefix = "";
                 // Touch mode keeps its own layout file, e.g. "TouchMainFormToolbar.xml", so touch
                 // and normal layouts never overwrite each other.
                 if (WindowsFormsSettings.TouchUIMode == DevExpress.LookAndFeel.TouchUIMode.True)
                 {
-                    text = "Touch";
+                    touchPrefix = "Touch";
                 }
                 path = Path.Combine(GetFormSettingsFolderPath(globalPath),
-                                   "{0}{1}Toolbar.xml".FormatWith(text, toolbar.Ribbon.Parent.Name));
+                                   "{0}{1}Toolbar.xml".FormatWith(touchPrefix, toolbar.Ribbon.Parent.Name));
             }
             catch (Exception ex)
             {

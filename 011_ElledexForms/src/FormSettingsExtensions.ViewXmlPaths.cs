@@ -108,15 +108,15 @@ public static partial class FormSettingsExtensions
         string result;
         try
         {
-            string text = "";
+            string touchPrefix = "";
             if (DevExpress.XtraEditors.WindowsFormsSettings.TouchUIMode == DevExpress.LookAndFeel.TouchUIMode.True)
             {
-                text = "Touch";
+                touchPrefix = "Touch";
             }
 
             // The name is the touch prefix, the form's name, then "DockManager.xml", so a form
             // named Main gives "MainDockManager.xml".
-            result = System.IO.Path.Combine(GetFormSettingsFolderPath(globalPath), string.Format("{0}{1}DockManager.xml", text, dockManager!.Form.Name));
+            result = System.IO.Path.Combine(GetFormSettingsFolderPath(globalPath), string.Format("{0}{1}DockManager.xml", touchPrefix, dockManager!.Form.Name));
         }
         catch (Exception ex)
         {

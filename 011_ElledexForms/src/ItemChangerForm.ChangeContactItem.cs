@@ -91,19 +91,19 @@ namespace Elledex.Forms
                 item.AcceptChanges();
                 item.BeginEdit();
 
-                int num = 1;
+                int adrFieldNumber = 1;
                 do
                 {
                     // Fields AdrField1..AdrField8 map to adrFields[0..7]. Blank input keeps the
                     // stored value, and a value is written only when it differs, so equal values
                     // don't mark the item modified.
-                    if (adrFields[num - 1].Text.IsNotEmptyOrWhiteSpace() && !Conversions.ToBoolean(Operators.CompareObjectEqual(item.AdrFields.GetValue("AdrField{0}".FormatWith(num)), adrFields[num - 1].Text, false)))
+                    if (adrFields[adrFieldNumber - 1].Text.IsNotEmptyOrWhiteSpace() && !Conversions.ToBoolean(Operators.CompareObjectEqual(item.AdrFields.GetValue("AdrField{0}".FormatWith(adrFieldNumber)), adrFields[adrFieldNumber - 1].Text, false)))
                     {
-                        item.AdrFields.SetValue("AdrField{0}".FormatWith(num), adrFields[num - 1].Text);
+                        item.AdrFields.SetValue("AdrField{0}".FormatWith(adrFieldNumber), adrFields[adrFieldNumber - 1].Text);
                     }
-                    num = checked(num + 1);
+                    adrFieldNumber = checked(adrFieldNumber + 1);
                 }
-                while (num <= 8);
+                while (adrFieldNumber <= 8);
                 // A blank selection keeps the current responsible person.
                 if (GridLookUpEditPreActZuständig.EditValue?.ToString().IsNotEmptyOrWhiteSpace() == true)
                 {

@@ -21,14 +21,14 @@ namespace Elledex.Forms
             ValidateChildren();
             var x = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).Where(o => o.SendAsAttachment).Select(o => (o.FilePath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
             var y = ((Elledex.Core.Items.ActivityEntry[])GridControlAttachments.DataSource).SelectMany(o => o.Versions).OfType<Elledex.Core.Items.ActivityEntry>().Where(o => o.SendAsAttachment).Select(o => (o.FilePath, Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment), true).ToList();
-            List<(string filename, Elledex.Core.Items.ActivityEntry.AttachmentType type)> list = x.Merge(y);
-            if ((list).Any(o => o.type == Elledex.Core.Items.ActivityEntry.AttachmentType.Folder))
+            List<(string filename, Elledex.Core.Items.ActivityEntry.AttachmentType type)> attachments = x.Merge(y);
+            if (attachments.Any(o => o.type == Elledex.Core.Items.ActivityEntry.AttachmentType.Folder))
             {
                 this.ShowMsgBox("Ausgewählte Ordner werden übersprungen!");
             }
 
-            list.RemoveAll(o => o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment && o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Email);
-            return list;
+            attachments.RemoveAll(o => o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Attachment && o.type != Elledex.Core.Items.ActivityEntry.AttachmentType.Email);
+            return attachments;
         }
 
         private void LoadSetLetterTitle()

@@ -32,12 +32,12 @@ namespace Elledex.Forms
                 {
                     using (StreamReader rdr = file.OpenText())
                     {
-                        string text = rdr.ReadToEnd();
+                        string xml = rdr.ReadToEnd();
                         // Maps the older element names to the current Category type so the
                         // serializer accepts them; without this, loading fails on the old root and
                         // item tags.
-                        text = text.Replace("ArrayOfOlCategory", "ArrayOfCategory").Replace("OlCategory>", "Category>");
-                        SerializationExtension.LoadFromString(ref categories, text);
+                        xml = xml.Replace("ArrayOfOlCategory", "ArrayOfCategory").Replace("OlCategory>", "Category>");
+                        SerializationExtension.LoadFromString(ref categories, xml);
                     }
 
                     // Renamed only after a successful read, so the import runs once; a failed
