@@ -13,33 +13,33 @@ public partial class ElledexRecorder
 			[Log]
 			add
 			{
-				DeviceButtonPressedEventHandler deviceButtonPressedEventHandler = DeviceButtonPressedEvent;
-				DeviceButtonPressedEventHandler deviceButtonPressedEventHandler2;
+				DeviceButtonPressedEventHandler current = DeviceButtonPressedEvent;
+				DeviceButtonPressedEventHandler previous;
 				do
 				{
-					deviceButtonPressedEventHandler2 = deviceButtonPressedEventHandler;
-					DeviceButtonPressedEventHandler value2 = (DeviceButtonPressedEventHandler)Delegate.Combine(deviceButtonPressedEventHandler2, value);
+					previous = current;
+					DeviceButtonPressedEventHandler changed = (DeviceButtonPressedEventHandler)Delegate.Combine(previous, value);
 					// CompareExchange installs the combined delegate only if the field still holds
 					// the snapshot; otherwise another thread changed it, and the loop retries with
 					// the fresh value so neither subscription is lost.
-					deviceButtonPressedEventHandler = global::System.Threading.Interlocked.CompareExchange(ref DeviceButtonPressedEvent, value2, deviceButtonPressedEventHandler2);
+					current = global::System.Threading.Interlocked.CompareExchange(ref DeviceButtonPressedEvent, changed, previous);
 				}
-				while (deviceButtonPressedEventHandler != deviceButtonPressedEventHandler2);
+				while (current != previous);
 			}
 			[Log]
 			remove
 			{
-				DeviceButtonPressedEventHandler deviceButtonPressedEventHandler = DeviceButtonPressedEvent;
-				DeviceButtonPressedEventHandler deviceButtonPressedEventHandler2;
+				DeviceButtonPressedEventHandler current = DeviceButtonPressedEvent;
+				DeviceButtonPressedEventHandler previous;
 				do
 				{
-					deviceButtonPressedEventHandler2 = deviceButtonPressedEventHandler;
+					previous = current;
 					// Removing a handler that is not subscribed leaves the delegate unchanged, so
 					// the loop still ends after one pass.
-					DeviceButtonPressedEventHandler value2 = (DeviceButtonPressedEventHandler)Delegate.Remove(deviceButtonPressedEventHandler2, value);
-					deviceButtonPressedEventHandler = global::System.Threading.Interlocked.CompareExchange(ref DeviceButtonPressedEvent, value2, deviceButtonPressedEventHandler2);
+					DeviceButtonPressedEventHandler changed = (DeviceButtonPressedEventHandler)Delegate.Remove(previous, value);
+					current = global::System.Threading.Interlocked.CompareExchange(ref DeviceButtonPressedEvent, changed, previous);
 				}
-				while (deviceButtonPressedEventHandler != deviceButtonPressedEventHandler2);
+				while (current != previous);
 			}
 		}
 

@@ -13,36 +13,36 @@ public partial class ElledexRecorder
         // not lost.
         add
         {
-            NewStateEventHandler nEWState;
-            NewStateEventHandler nEWState2;
-            NewStateEventHandler value2;
+            NewStateEventHandler current;
+            NewStateEventHandler previous;
+            NewStateEventHandler changed;
             do
             {
-                nEWState = NewStateEvent;
-                nEWState2 = nEWState;
-                value2 = (NewStateEventHandler)Delegate.Combine(nEWState2, value);
+                current = NewStateEvent;
+                previous = current;
+                changed = (NewStateEventHandler)Delegate.Combine(previous, value);
                 // CompareExchange returns the value actually found; if it differs from the
                 // snapshot another thread changed the field first and the loop rebuilds from the
                 // newer list.
-                nEWState = System.Threading.Interlocked.CompareExchange(ref NewStateEvent, value2, nEWState2);
+                current = System.Threading.Interlocked.CompareExchange(ref NewStateEvent, changed, previous);
             }
-            while ((object)nEWState != nEWState2);
+            while ((object)current != previous);
         }
         remove
         {
-            NewStateEventHandler nEWState;
-            NewStateEventHandler nEWState2;
-            NewStateEventHandler value2;
+            NewStateEventHandler current;
+            NewStateEventHandler previous;
+            NewStateEventHandler changed;
             do
             {
-                nEWState = NewStateEvent;
-                nEWState2 = nEWState;
+                current = NewStateEvent;
+                previous = current;
                 // Removing a handler that is not subscribed leaves the list unchanged; removing
                 // the last one yields null, which later adds combine with normally.
-                value2 = (NewStateEventHandler)Delegate.Remove(nEWState2, value);
-                nEWState = System.Threading.Interlocked.CompareExchange(ref NewStateEvent, value2, nEWState2);
+                changed = (NewStateEventHandler)Delegate.Remove(previous, value);
+                current = System.Threading.Interlocked.CompareExchange(ref NewStateEvent, changed, previous);
             }
-            while ((object)nEWState != nEWState2);
+            while ((object)current != previous);
         }
     }
 
@@ -54,31 +54,31 @@ public partial class ElledexRecorder
     {
         add
         {
-            PlayModusStateChangedEventHandler playModusStateChanged;
-            PlayModusStateChangedEventHandler playModusStateChanged2;
-            PlayModusStateChangedEventHandler value2;
+            PlayModusStateChangedEventHandler current;
+            PlayModusStateChangedEventHandler previous;
+            PlayModusStateChangedEventHandler changed;
             do
             {
-                playModusStateChanged = PlayModusStateChangedEvent;
-                playModusStateChanged2 = playModusStateChanged;
-                value2 = (PlayModusStateChangedEventHandler)Delegate.Combine(playModusStateChanged2, value);
-                playModusStateChanged = System.Threading.Interlocked.CompareExchange(ref PlayModusStateChangedEvent, value2, playModusStateChanged2);
+                current = PlayModusStateChangedEvent;
+                previous = current;
+                changed = (PlayModusStateChangedEventHandler)Delegate.Combine(previous, value);
+                current = System.Threading.Interlocked.CompareExchange(ref PlayModusStateChangedEvent, changed, previous);
             }
-            while ((object)playModusStateChanged != playModusStateChanged2);
+            while ((object)current != previous);
         }
         remove
         {
-            PlayModusStateChangedEventHandler playModusStateChanged;
-            PlayModusStateChangedEventHandler playModusStateChanged2;
-            PlayModusStateChangedEventHandler value2;
+            PlayModusStateChangedEventHandler current;
+            PlayModusStateChangedEventHandler previous;
+            PlayModusStateChangedEventHandler changed;
             do
             {
-                playModusStateChanged = PlayModusStateChangedEvent;
-                playModusStateChanged2 = playModusStateChanged;
-                value2 = (PlayModusStateChangedEventHandler)Delegate.Remove(playModusStateChanged2, value);
-                playModusStateChanged = System.Threading.Interlocked.CompareExchange(ref PlayModusStateChangedEvent, value2, playModusStateChanged2);
+                current = PlayModusStateChangedEvent;
+                previous = current;
+                changed = (PlayModusStateChangedEventHandler)Delegate.Remove(previous, value);
+                current = System.Threading.Interlocked.CompareExchange(ref PlayModusStateChangedEvent, changed, previous);
             }
-            while ((object)playModusStateChanged != playModusStateChanged2);
+            while ((object)current != previous);
         }
     }
 }

@@ -44,7 +44,7 @@ namespace Elledex.Forms
 
                 if (RecFileReady == true)
                 {
-                    string tmpFile = System.IO.Path.Combine(Microsoft.VisualBasic.CompilerServices.Conversions.ToString(TmpDir), "Aufnahme.wav");
+                    string tmpFile = System.IO.Path.Combine(TmpDir, "Aufnahme.wav");
                     try
                     {
                         System.IO.File.Copy(CurrentRecFile, tmpFile, true);
@@ -53,7 +53,7 @@ namespace Elledex.Forms
                     {
                         // Falls back to a second name when Aufnahme.wav cannot be overwritten; if
                         // this copy also fails, the exception propagates.
-                        tmpFile = System.IO.Path.Combine(Microsoft.VisualBasic.CompilerServices.Conversions.ToString(TmpDir), "Aufnahme1.wav");
+                        tmpFile = System.IO.Path.Combine(TmpDir, "Aufnahme1.wav");
                         System.IO.File.Copy(CurrentRecFile, tmpFile, true);
                     }
 
