@@ -45,7 +45,6 @@ namespace Elledex.Forms
 
         private void SnapControl1_EmptyDocumentCreated(object sender, DevExpress.Snap.DocumentImportedEventArgs e)
         {
-            // begin #283053 - default font.
             // Set Anfangsschriftsatz
             try
             {
@@ -57,7 +56,6 @@ namespace Elledex.Forms
             {
                 ex.Save();
             }
-            // end #283053
         }
 
     }
