@@ -37,19 +37,13 @@ namespace Elledex.Forms
         public void LoadCbosActivity()
         {
             var lciLightweight_AdrField_List = new List<LayoutControlItem>();
-            {
-                var withBlock = lciLightweight_AdrField_List;
-                withBlock.Add(LayoutControlItemIndex1);
-                withBlock.Add(LayoutControlItemIndex2);
-                withBlock.Add(LayoutControlItemIndex3);
-                withBlock.Add(LayoutControlItemIndex4);
-                withBlock.Add(LayoutControlItemIndex5);
-                withBlock.Add(LayoutControlItemIndex6);
-            }
-            {
-                var withBlock1 = StatesBindingSource;
-                withBlock1.DataSource = masterData.States;
-            }
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex1);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex2);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex3);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex4);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex5);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex6);
+            StatesBindingSource.DataSource = masterData.States;
 
             // Rows with OutlookStatus 2 are filtered out of this lookup grid.
             GridView5.ActiveFilterString = "OutlookStatus <> 2";
@@ -74,37 +68,19 @@ namespace Elledex.Forms
                 }
             }
 
-            {
-                // All six index lookups bind to the whole masterData object, not one of its lists,
-                // so each lookup chooses its own member of it.
-                var withBlock = Index1BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            // All six index lookups bind to the whole masterData object, not one of its lists,
+            // so each lookup chooses its own member of it.
+            Index1BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index2BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index2BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index3BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index3BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index4BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index4BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index5BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index5BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index6BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index6BindingSource.DataSource = masterData;
 
             // Items are refreshed once after all visibility and text changes, so the layout
             // reflects the configured labels.
@@ -117,19 +93,13 @@ namespace Elledex.Forms
         public void LoadCbosContact()
         {
             var lciLightweight_AdrField_List = new List<LayoutControlItem>();
-            {
-                var withBlock = lciLightweight_AdrField_List;
-                withBlock.Add(LayoutControlItemIndex1VorbContact);
-                withBlock.Add(LayoutControlItemIndex2VorbContact);
-                withBlock.Add(LayoutControlItemIndex3VorbContact);
-                withBlock.Add(LayoutControlItemIndex4VorbContact);
-                withBlock.Add(LayoutControlItemIndex5VorbContact);
-                withBlock.Add(LayoutControlItemIndex6VorbContact);
-            }
-            {
-                var withBlock1 = ZustaendigBindingSource;
-                withBlock1.DataSource = masterData.Users;
-            }
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex1VorbContact);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex2VorbContact);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex3VorbContact);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex4VorbContact);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex5VorbContact);
+            lciLightweight_AdrField_List.Add(LayoutControlItemIndex6VorbContact);
+            ZustaendigBindingSource.DataSource = masterData.Users;
 
             foreach (var index in OIConfig.Documents.Index)
             {
@@ -146,35 +116,17 @@ namespace Elledex.Forms
                 }
             }
 
-            {
-                var withBlock = Index1BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index1BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index2BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index2BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index3BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index3BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index4BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index4BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index5BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index5BindingSource.DataSource = masterData;
 
-            {
-                var withBlock = Index6BindingSource;
-                withBlock.DataSource = masterData;
-            }
+            Index6BindingSource.DataSource = masterData;
 
             lciLightweight_AdrField_List.ForEach(li => li.Update());
         }

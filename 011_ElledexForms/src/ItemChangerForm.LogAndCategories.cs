@@ -20,8 +20,7 @@ namespace Elledex.Forms
         {
             try
             {
-                var withBlock = MemoEditLog;
-                withBlock.Text = withBlock.Text + $"{txt}{Constants.vbCrLf}";
+                MemoEditLog.Text = MemoEditLog.Text + $"{txt}{Constants.vbCrLf}";
                 // On an empty memo this would be -1; the append above always adds vbCrLf first, so
                 // the length is at least 2 here.
                 MemoEditLog.SelectionStart = MemoEditLog.Text.Length - 1;

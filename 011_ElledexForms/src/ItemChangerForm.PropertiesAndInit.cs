@@ -275,20 +275,16 @@ namespace Elledex.Forms
 		private void ItemChangerForm_Load(object sender, EventArgs e)
 		{
 
+			try
 			{
-				var withBlock = this;
-				try
-				{
-					InitForm();
-					Utils.LoadGridLookUpEditView(withBlock.LayoutControl1);
-				}
-				catch (Exception ex)
-				{
-					// Any failure in setup is shown to the user and the form still opens, possibly
-					// only partly initialised.
-					ex.Show("");
-				}
-
+				InitForm();
+				Utils.LoadGridLookUpEditView(LayoutControl1);
+			}
+			catch (Exception ex)
+			{
+				// Any failure in setup is shown to the user and the form still opens, possibly
+				// only partly initialised.
+				ex.Show("");
 			}
 		}
 

@@ -42,13 +42,10 @@ namespace Elledex.Forms
                 }
                 else
                 {
-                    {
-                        var withBlock = BarCheckItemMailSendOptionsSetLetterTitle;
-                        var argvalue = withBlock.Checked;
-                        Elledex.Core.SerializationExtension.LoadFromFile(ref argvalue, path);
+                    var argvalue = BarCheckItemMailSendOptionsSetLetterTitle.Checked;
+                    Elledex.Core.SerializationExtension.LoadFromFile(ref argvalue, path);
 
-                        withBlock.Checked = argvalue;
-                    }
+                    BarCheckItemMailSendOptionsSetLetterTitle.Checked = argvalue;
                 }
             }
             catch (Exception ex)

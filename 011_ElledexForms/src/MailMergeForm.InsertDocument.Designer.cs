@@ -63,12 +63,9 @@ namespace Elledex.Forms
                 InitialDirectory = System.IO.Path.Combine(OIConfig.Documents.TemplatePath, "Serienmail"),
                 Multiselect = false
             };
+            if (loadDialogFileDialog.ShowDialog() == DialogResult.OK)
             {
-                var withBlock = loadDialogFileDialog;
-                if (withBlock.ShowDialog() == DialogResult.OK)
-                {
-                    InsertDocument(withBlock.FileName);
-                }
+                InsertDocument(loadDialogFileDialog.FileName);
             }
         }
 

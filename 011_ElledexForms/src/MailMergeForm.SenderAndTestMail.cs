@@ -121,11 +121,8 @@ namespace Elledex.Forms
         {
             try
             {
-                {
-                    var withBlock = MemoEdit1;
-                    withBlock.Text += txt;
-                    MemoEdit1.ScrollToCaret();
-                }
+                MemoEdit1.Text += txt;
+                MemoEdit1.ScrollToCaret();
             }
             catch (Exception ex)
             {
