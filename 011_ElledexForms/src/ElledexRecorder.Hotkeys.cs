@@ -193,7 +193,7 @@ namespace Elledex.Forms
 
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -212,7 +212,7 @@ namespace Elledex.Forms
                 CheckPressedKey((Keys)e.nKeyCode);
 
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -278,7 +278,7 @@ namespace Elledex.Forms
 
                 return playStateString;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -299,7 +299,7 @@ namespace Elledex.Forms
                 // The recording times are checked on every timer tick.
                 CheckTimes();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }

@@ -30,7 +30,7 @@ namespace Elledex.Forms
                 NewRecButtonStateEvent?.Invoke(RecState.Fortsetzen);
 
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -49,7 +49,7 @@ namespace Elledex.Forms
                     {
                         System.IO.File.Copy(CurrentRecFile, tmpFile, true);
                     }
-                    catch (Exception ex)
+                    catch (Exception)
                     {
                         // Falls back to a second name when Aufnahme.wav cannot be overwritten; if
                         // this copy also fails, the exception propagates.
@@ -78,7 +78,7 @@ namespace Elledex.Forms
                 }
                 Reset();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -95,7 +95,7 @@ namespace Elledex.Forms
                 mciSendStringInt("open new Type waveaudio Alias recsound", "", 0, 0);
                 mciSendStringInt("record recsound", "", 0, 0);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }
@@ -168,7 +168,7 @@ namespace Elledex.Forms
                             }
                         }
                     }
-                    catch (Exception ex)
+                    catch (Exception)
                     {
                         mergeError = true;
                     }
@@ -190,7 +190,7 @@ namespace Elledex.Forms
                 }
                 return true;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 throw;
             }

@@ -26,7 +26,7 @@ namespace Elledex.Forms
                 {
                     lenghstrafterkomma = lenghstrafterkomma.Substring(0, 2);
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
                 }
             }
@@ -65,7 +65,7 @@ namespace Elledex.Forms
                 {
                     Core.Common.ShowError(ivex, false, "");
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
                 }
             }

@@ -69,7 +69,7 @@ namespace Elledex.Forms
                     System.IO.File.Copy(pcvisitpath, temppath, true);
                     pcvisitpath = temppath;
                 }
-                catch (Exception ex) // handle all exceptions!
+                catch (Exception) // handle all exceptions!
                 {
                 }
 

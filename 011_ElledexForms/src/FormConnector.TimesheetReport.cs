@@ -146,7 +146,7 @@ namespace Elledex.Forms
                                         row.FirstName = contactItem.FirstName;
                                     }
                                 }
-                                catch (Exception ex)
+                                catch (Exception)
                                 {
                                 }
                             }

@@ -37,7 +37,7 @@ namespace Elledex.Forms {
                         panelControls.ForEach(x => x.Parent = null);
                         dockManager.RestoreLayoutFromXml(file.FullName);
                     }
-                } catch (Exception ex) {
+                } catch (Exception) {
                     dockManager.RestoreLayoutFromStream(stream);
                 } finally {
                     panelControls.ForEach(x => x.Parent = x.Tag as Control);

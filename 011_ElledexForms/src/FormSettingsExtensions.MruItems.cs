@@ -34,7 +34,7 @@ namespace Elledex.Forms
                                 "{0}{1}Items.xml".FormatWith(mru.FindForm().Name, mru.Name));
 
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 // An empty path tells callers to skip saving or loading rather than fail.
                 return "";
@@ -112,7 +112,7 @@ namespace Elledex.Forms
                 path = Path.Combine(GetFormSettingsFolderPath(globalPath),
                                    "{0}{1}Toolbar.xml".FormatWith(touchPrefix, toolbar.Ribbon.Parent.Name));
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 // Any failure, such as a toolbar with no ribbon parent, yields "".
                 path = "";

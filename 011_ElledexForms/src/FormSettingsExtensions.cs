@@ -86,7 +86,7 @@ namespace Elledex.Forms
 				}
 
 			}
-			catch (Exception ex)
+			catch (Exception)
 			{
 
 			}
@@ -117,7 +117,7 @@ namespace Elledex.Forms
 
 				}
 			}
-			catch (Exception ex)
+			catch (Exception)
 			{
 
 			}

@@ -65,7 +65,7 @@ namespace Elledex.Forms
                 SaveSetLetterTitle();
                 dispColl.Dispose();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }
@@ -93,7 +93,7 @@ namespace Elledex.Forms
                     dii.Concat([di]).ForEach(signatures.AddFolders);
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }
@@ -111,7 +111,7 @@ namespace Elledex.Forms
                     BarButtonItemAddAttachmentSelectionSharepoint.GetEventAsObservable("ItemClick").Subscribe(_ => AddSelectionAsSharepointLinks()).AddToCompositeDisposable(dispColl);
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }

@@ -75,7 +75,7 @@ namespace Elledex.Forms
      
                 return fileName;
             }
-            catch (Exception ex)
+            catch (Exception)
             {
 
                 throw;

@@ -90,7 +90,7 @@ namespace Elledex.Forms
                     this.ShowMsgBox("Bei Standard-Stati (ID < 5) sollte der Name nicht verändert werden." + "\r\n\r\n" + "Legen Sie einen neuen Status an um eine eigene Zuordnung vornehmen zu können.");
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }

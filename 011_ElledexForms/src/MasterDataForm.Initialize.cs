@@ -168,7 +168,7 @@ namespace Elledex.Forms
                         // "Thema".
                         if (s.IsNotEmpty() && !s.Contains("Betreff")) this.btnSubject.Caption = s.Replace(":", "");
                     }
-                    catch (Exception ex)
+                    catch (Exception)
                     {
                     }
 
@@ -183,7 +183,7 @@ namespace Elledex.Forms
                     return false;
                 }
             }
-            catch (UnauthorizedAccessException ex)
+            catch (UnauthorizedAccessException)
             {
                 Hide();
                 this.ShowMsgBox($"Sie haben keine Schreib-Berechtigung auf die MasterData.xml{Microsoft.VisualBasic.Constants.vbCrLf}oder die Stammdaten werden gerade von einem Benutzer bearbeitet.");
@@ -282,7 +282,7 @@ namespace Elledex.Forms
                 GridViewMain.ValidateEditor();
                 GridViewMain.CloseEditor();
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }
