@@ -93,7 +93,7 @@ namespace Elledex.Forms
 
         public void SetAppointmentToActivity(string entryID, string companyName)
         {
-            SetAppointmentToActivity2(entryID, companyName);
+            SetAppointmentToActivityOrShowError(entryID, companyName);
         }
 
         public void AddMailsToActivity(System.Collections.Generic.ICollection<string> emailEntryIDs, bool createNewActivity, bool showActivity = true)

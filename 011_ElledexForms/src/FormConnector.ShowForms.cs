@@ -65,7 +65,7 @@ namespace Elledex.Forms
 
         public void ShowImportForm(string folderPath)
         {
-            ShowImportForm2(folderPath);
+            ShowElledexImportForm(folderPath);
         }
 
         public void ShowInfo()

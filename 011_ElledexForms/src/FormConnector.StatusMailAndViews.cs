@@ -165,7 +165,7 @@ namespace Elledex.Forms
 			}
 		}
 
-		private void SetAppointmentToActivity2(string entryID, string companyName)
+		private void SetAppointmentToActivityOrShowError(string entryID, string companyName)
 		{
 			try
 			{
@@ -293,7 +293,7 @@ namespace Elledex.Forms
 			}
 		}
 
-		private void ShowImportForm2(string folderPath)
+		private void ShowElledexImportForm(string folderPath)
 		{
 			try
 			{

@@ -36,13 +36,13 @@ namespace Elledex.Forms
         /// </summary>
         public void LoadCbosActivity()
         {
-            var lciLightweight_AdrField_List = new List<LayoutControlItem>();
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex1);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex2);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex3);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex4);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex5);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex6);
+            var indexLayoutItems = new List<LayoutControlItem>();
+            indexLayoutItems.Add(LayoutControlItemIndex1);
+            indexLayoutItems.Add(LayoutControlItemIndex2);
+            indexLayoutItems.Add(LayoutControlItemIndex3);
+            indexLayoutItems.Add(LayoutControlItemIndex4);
+            indexLayoutItems.Add(LayoutControlItemIndex5);
+            indexLayoutItems.Add(LayoutControlItemIndex6);
             StatesBindingSource.DataSource = masterData.States;
 
             // Rows with OutlookStatus 2 are filtered out of this lookup grid.
@@ -53,7 +53,7 @@ namespace Elledex.Forms
                 // Index.Index is 1-based and picks the matching layout item; a value outside 1..6
                 // throws ArgumentOutOfRangeException, so the config must never hold more than six
                 // index slots.
-                var li = lciLightweight_AdrField_List[index.Index - 1];
+                var li = indexLayoutItems[index.Index - 1];
                 // An index with no name, or the one flagged as the company field, stays hidden
                 // from users but remains reachable in layout customization.
                 if (index.Name.IsEmptyOrWhiteSpace() || OIConfig.Documents.IndexIsFirma == index.Index)
@@ -84,7 +84,7 @@ namespace Elledex.Forms
 
             // Items are refreshed once after all visibility and text changes, so the layout
             // reflects the configured labels.
-            lciLightweight_AdrField_List.ForEach(li => li.Update());
+            indexLayoutItems.ForEach(li => li.Update());
         }
 
         /// <summary>
@@ -92,20 +92,20 @@ namespace Elledex.Forms
         /// </summary>
         public void LoadCbosContact()
         {
-            var lciLightweight_AdrField_List = new List<LayoutControlItem>();
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex1VorbContact);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex2VorbContact);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex3VorbContact);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex4VorbContact);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex5VorbContact);
-            lciLightweight_AdrField_List.Add(LayoutControlItemIndex6VorbContact);
+            var indexLayoutItems = new List<LayoutControlItem>();
+            indexLayoutItems.Add(LayoutControlItemIndex1VorbContact);
+            indexLayoutItems.Add(LayoutControlItemIndex2VorbContact);
+            indexLayoutItems.Add(LayoutControlItemIndex3VorbContact);
+            indexLayoutItems.Add(LayoutControlItemIndex4VorbContact);
+            indexLayoutItems.Add(LayoutControlItemIndex5VorbContact);
+            indexLayoutItems.Add(LayoutControlItemIndex6VorbContact);
             ZustaendigBindingSource.DataSource = masterData.Users;
 
             foreach (var index in OIConfig.Documents.Index)
             {
                 // Same 1-based mapping as in LoadCbosActivity, here onto the contact-side layout
                 // items.
-                var li = lciLightweight_AdrField_List[index.Index - 1];
+                var li = indexLayoutItems[index.Index - 1];
                 if (index.Name.IsEmptyOrWhiteSpace() || OIConfig.Documents.IndexIsFirma == index.Index)
                 {
                     li.Visibility = LayoutVisibility.OnlyInCustomization;
@@ -128,7 +128,7 @@ namespace Elledex.Forms
 
             Index6BindingSource.DataSource = masterData;
 
-            lciLightweight_AdrField_List.ForEach(li => li.Update());
+            indexLayoutItems.ForEach(li => li.Update());
         }
 
         private void AdrFieldGridLookUpEdit_Validated(object sender, EventArgs e)

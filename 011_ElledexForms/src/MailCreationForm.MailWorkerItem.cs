@@ -42,10 +42,10 @@ namespace Elledex.Forms
                 }
                 else
                 {
-                    var argvalue = BarCheckItemMailSendOptionsSetLetterTitle.Checked;
-                    Elledex.Core.SerializationExtension.LoadFromFile(ref argvalue, path);
+                    var setLetterTitle = BarCheckItemMailSendOptionsSetLetterTitle.Checked;
+                    Elledex.Core.SerializationExtension.LoadFromFile(ref setLetterTitle, path);
 
-                    BarCheckItemMailSendOptionsSetLetterTitle.Checked = argvalue;
+                    BarCheckItemMailSendOptionsSetLetterTitle.Checked = setLetterTitle;
                 }
             }
             catch (Exception ex)
