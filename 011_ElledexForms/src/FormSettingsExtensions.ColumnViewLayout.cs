@@ -42,32 +42,32 @@ public static partial class FormSettingsExtensions
             }
             if (form.WindowState != FormWindowState.Minimized && form.WindowState != FormWindowState.Maximized)
             {
-                var rect1 = Screen.FromPoint(form.Location).WorkingArea;
-                var rect2 = form.DesktopBounds;
+                var workingArea = Screen.FromPoint(form.Location).WorkingArea;
+                var formBounds = form.DesktopBounds;
                 var topMargin = 300;
                 // The bottom limit is the larger of the area's height and its Bottom, plus 300 px.
                 // Example: a 1040 px high area at Y 0 gives an allowed range of -300 to 1340.
-                var bootomMargin = rect1.Height;
-                if (rect1.Bottom > bootomMargin)
-                    bootomMargin = rect1.Bottom;
-                bootomMargin += topMargin;
-                var leftMargin = rect1.Left - topMargin;
-                var rightMargin = rect1.Right + topMargin;
+                var bottomMargin = workingArea.Height;
+                if (workingArea.Bottom > bottomMargin)
+                    bottomMargin = workingArea.Bottom;
+                bottomMargin += topMargin;
+                var leftMargin = workingArea.Left - topMargin;
+                var rightMargin = workingArea.Right + topMargin;
                 // Each edge may lie up to 300 px outside the area. If any edge is outside that
                 // range, the form moves to 10,10 inside the working area that contains it.
-                if (!rect2.Bottom.IsBetween(-topMargin, bootomMargin) || !rect2.Left.IsBetween(leftMargin, rightMargin) || !rect2.Right.IsBetween(leftMargin, rightMargin) || !rect2.Top.IsBetween(-topMargin, bootomMargin))
+                if (!formBounds.Bottom.IsBetween(-topMargin, bottomMargin) || !formBounds.Left.IsBetween(leftMargin, rightMargin) || !formBounds.Right.IsBetween(leftMargin, rightMargin) || !formBounds.Top.IsBetween(-topMargin, bottomMargin))
                 {
-                    var rect3 = Screen.GetWorkingArea(form.Bounds);
-                    form.SetDesktopLocation(rect3.X + 10, rect3.Y + 10);
+                    var targetArea = Screen.GetWorkingArea(form.Bounds);
+                    form.SetDesktopLocation(targetArea.X + 10, targetArea.Y + 10);
                 }
 
                 // The check uses the bounds taken before the move, so a form shorter than 501 or
                 // narrower than 701 px is resized. It then fills the area minus 20 px, for example
                 // 1900x1020 on a 1920x1040 area.
-                if (!rect2.Height.IsBetween(501, bootomMargin) || !rect2.Width.IsBetween(701, rect1.Width))
+                if (!formBounds.Height.IsBetween(501, bottomMargin) || !formBounds.Width.IsBetween(701, workingArea.Width))
                 {
-                    var rect4 = Screen.GetWorkingArea(form.Bounds);
-                    form.SetDesktopBounds(form.Location.X, form.Location.Y, rect4.Width - 20, rect4.Height - 20);
+                    var currentArea = Screen.GetWorkingArea(form.Bounds);
+                    form.SetDesktopBounds(form.Location.X, form.Location.Y, currentArea.Width - 20, currentArea.Height - 20);
                 }
             }
         }
@@ -83,13 +83,13 @@ public static partial class FormSettingsExtensions
     /// </summary>
     public static string GetLayoutPath(this ColumnView view, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool globalPath)
     {
-        string Result;
+        string result;
 
         try
         {
             if (view.GridControl.FindForm().IsNull())
             {
-                Result = "";
+                result = "";
             }
             else
             {
@@ -99,7 +99,7 @@ public static partial class FormSettingsExtensions
                 }
                 string touchChar;
                 string fullSaveChar;
-                Result = "";
+                result = "";
                 touchChar = "";
                 fullSaveChar = "";
                 if (WindowsFormsSettings.TouchUIMode == TouchUIMode.True)
@@ -112,24 +112,24 @@ public static partial class FormSettingsExtensions
                     fullSaveChar = "FullRestore";
                 }
 
-                Result = Path.Combine(GetFormSettingsFolderPath(globalPath), "{0}{1}{2}{3}.xml".FormatWith(fullSaveChar, touchChar, formName, view.Name));
+                result = Path.Combine(GetFormSettingsFolderPath(globalPath), "{0}{1}{2}{3}.xml".FormatWith(fullSaveChar, touchChar, formName, view.Name));
             }
         }
         catch (System.Exception)
         {
-            Result = "";
+            result = "";
         }
 
-        return Result;
+        return result;
     }
 
     public static void SaveLayoutToXml(this ColumnView view, [Optional, DefaultParameterValue(true)] bool clearFilter, [Optional, DefaultParameterValue("")] string formName, [Optional, DefaultParameterValue(false)] bool fullSave, [Optional, DefaultParameterValue(false)] bool saveAlsoPublic)
     {
-        Action<string> notify = (Path) =>
+        Action<string> notify = (layoutPath) =>
         {
             try
             {
-                _ = view.GridControl.FindForm().LuzNotification("Layout grid byl uložen do: {0}".FormatWith(Path.ToAdvancedPath().MakeTitle()), GetNotificationImage(), "", 6000);
+                _ = view.GridControl.FindForm().LuzNotification("Layout grid byl uložen do: {0}".FormatWith(layoutPath.ToAdvancedPath().MakeTitle()), GetNotificationImage(), "", 6000);
             }
             catch (System.Exception ex)
             {
