@@ -19,14 +19,14 @@ public static partial class FormSettingsExtensions
     {
         try
         {
-            var settingsPath = "";
+            var touchPrefix = "";
             if (WindowsFormsSettings.TouchUIMode == TouchUIMode.True)
             {
-                settingsPath = "Touch";
+                touchPrefix = "Touch";
             }
 
             return Path.Combine(GetFormSettingsFolderPath(globalPath),
-                "{0}{1}ToolbarLocation.xml".FormatWith(settingsPath, toolbar.Ribbon.Parent.Name));
+                "{0}{1}ToolbarLocation.xml".FormatWith(touchPrefix, toolbar.Ribbon.Parent.Name));
         }
         catch
         {

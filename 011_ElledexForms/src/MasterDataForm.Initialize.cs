@@ -210,7 +210,7 @@ namespace Elledex.Forms
                 // Names containing "~", "~$" or ".db" are left out of every list. This covers
                 // temporary and thumbnail files.
                 var filter = new string[] { "~", "~$", ".db" };
-                var filllCbo = new Action<string, RepositoryItemComboBox, string, string>((dir, cbo, pattern, regexfilter) =>
+                var fillCbo = new Action<string, RepositoryItemComboBox, string, string>((dir, cbo, pattern, regexfilter) =>
                 {
                     // The list is cleared first, so repeated calls do not duplicate entries, and a
                     // missing folder leaves it empty.
@@ -239,21 +239,21 @@ namespace Elledex.Forms
                     }
                 });
 
-                filllCbo(PublicFormDesignContactPath, this.RepositoryItemComboBoxContactViewXMLFileNames, "*.xml", "Dashboard;Touch");
-                filllCbo(PublicFormDesignTaskPath, this.RepositoryItemComboBoxTaskViewXMLFileNames, "*.xml", "Dashboard;Touch");
+                fillCbo(PublicFormDesignContactPath, this.RepositoryItemComboBoxContactViewXMLFileNames, "*.xml", "Dashboard;Touch");
+                fillCbo(PublicFormDesignTaskPath, this.RepositoryItemComboBoxTaskViewXMLFileNames, "*.xml", "Dashboard;Touch");
 
                 string fileExtensions = "";
                 Common.ExtensionsPictures.ForEach(f => fileExtensions += f + ";");
-                filllCbo(PublicSignaturePath, this.RepositoryItemComboBoxSignature, fileExtensions, "");
-                filllCbo(PublicPicturesPath, this.RepositoryItemComboBoxPicture, fileExtensions, "");
+                fillCbo(PublicSignaturePath, this.RepositoryItemComboBoxSignature, fileExtensions, "");
+                fillCbo(PublicPicturesPath, this.RepositoryItemComboBoxPicture, fileExtensions, "");
 
-                var di2 = new DirectoryInfo(PublicViewsPath);
-                if (di2.Exists)
+                var viewsFolder = new DirectoryInfo(PublicViewsPath);
+                if (viewsFolder.Exists)
                 {
                      // Each view file gets its own button in its own "XMLFilter" group on the
                      // settings page, where the ribbon has one (this form's has none). Calling
                      // this again would add them again.
-                     di2.GetFiles("*.xml", SearchOption.TopDirectoryOnly).Where(f => !filter.Any(f.Name.Contains)).OrderBy(f => f.Name).ForEach(f =>
+                     viewsFolder.GetFiles("*.xml", SearchOption.TopDirectoryOnly).Where(f => !filter.Any(f.Name.Contains)).OrderBy(f => f.Name).ForEach(f =>
                      {
                             var btn = new DevExpress.XtraBars.BarButtonItem();
                             btn.Caption = f.Name;
