@@ -21,9 +21,9 @@ namespace Elledex.Forms
         private FileReadyEventHandler FileReadyEvent;
         private CloseFormEventHandler CloseFormEvent;
 
-        public delegate void NewLenghtEventHandler(string lenghtstring);
+        public delegate void NewLengthEventHandler(string lengthString);
         /// <summary>The length recorded (while recording) or the position played, as text.</summary>
-        public event NewLenghtEventHandler NewLenght;
+        public event NewLengthEventHandler NewLength;
 
         private readonly System.Timers.Timer RecTimer = new System.Timers.Timer(100);
         private readonly Stopwatch recStopWatch = new Stopwatch();
@@ -135,9 +135,9 @@ namespace Elledex.Forms
         private void CheckTimes()
         {
             if (CurrentRecState == RecState.Pause)
-                NewLenght?.Invoke(ElledexRecorderForm.GetLenghtString(RecLength.TotalSeconds + recStopWatch.Elapsed.TotalSeconds));
+                NewLength?.Invoke(ElledexRecorderForm.GetLengthString(RecLength.TotalSeconds + recStopWatch.Elapsed.TotalSeconds));
             else if (WmpInstanz != null)
-                NewLenght?.Invoke(ElledexRecorderForm.GetLenghtString(WmpInstanz.Ctlcontrols.currentPosition));
+                NewLength?.Invoke(ElledexRecorderForm.GetLengthString(WmpInstanz.Ctlcontrols.currentPosition));
         }
 
         private TimeSpan GetMediaLength(string file) => File.Exists(file) ? GetRecordFileLength(file) : TimeSpan.Zero;

@@ -7,31 +7,30 @@ namespace Elledex.Forms
 {
     public partial class ElledexRecorderForm : global::DevExpress.XtraBars.Ribbon.RibbonForm
     {
-        public static string GetLenghtString(double lenght)
+        public static string GetLengthString(double length)
         {
-            string lenghtstr = "00";
-            string lenghstrafterkomma = "00";
+            string wholePart = "00";
+            string fractionPart = "00";
             // The split is on a comma only, so the fraction survives only when the current culture
             // formats decimals with a comma. Otherwise the part after the colon stays "00". For
             // example, 12,5 gives "12:50", 3,456 gives "3:45" and 7 gives "7:00".
-            lenghtstr = Convert.ToString(lenght).Split(',') [0];
+            wholePart = Convert.ToString(length).Split(',') [0];
 
-            if (Convert.ToString(lenght).Split(',').Length == 2)
+            if (Convert.ToString(length).Split(',').Length == 2)
             {
-                lenghstrafterkomma = Convert.ToString(lenght).Split(',') [1];
+                fractionPart = Convert.ToString(length).Split(',') [1];
                 // A single fraction digit is padded as tenths, so ",5" reads as 50 and not 05.
-                if (lenghstrafterkomma.Length == 1)
-                    lenghstrafterkomma = "0" + lenghstrafterkomma;
+                if (fractionPart.Length == 1)
+                    fractionPart = "0" + fractionPart;
                 try
                 {
-                    lenghstrafterkomma = lenghstrafterkomma.Substring(0, 2);
+                    fractionPart = fractionPart.Substring(0, 2);
                 }
                 catch (Exception)
                 {
                 }
             }
-            string lenghtstring = string.Format("{0}:{1}", lenghtstr, lenghstrafterkomma);
-            return lenghtstring;
+            return string.Format("{0}:{1}", wholePart, fractionPart);
         }
 
         public static void SetConfigPhilips()
@@ -42,14 +41,14 @@ namespace Elledex.Forms
                 System.IO.File.WriteAllBytes(System.IO.Path.Combine(global::Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "ElledexRecorder - Philips Hotkey Configfile.pacc"), Elledex.Forms.My.Resources.Resources.ElledexRecorder___Philips_Hotkey_Configfile);
                 Core.ControlExtension.ShowMsgBox("Profildatei liegt in Ihrem Dokumentenverzeichnis{0}{0}Bitte importieren Sie das Profil im Philips Studio und überschreiben Ihre aktuellen Einstellungen für einen reibungslosen Betrieb mit OutlookElledex".FormatWith("\r\n"));
             }
-            catch (Exception exc)
+            catch (Exception ex)
             {
-                PGK.Extensions.MiscellaneousExtension.Show(exc, "");
+                PGK.Extensions.MiscellaneousExtension.Show(ex, "");
             }
         }
 
 
-        private void wmp_NewLenght(string lenghtstring)
+        private void wmp_NewLength(string lengthString)
         {
             {
                 try
@@ -58,7 +57,7 @@ namespace Elledex.Forms
                     // outside the form's UI thread.
                     Core.SynchronizationContextExtension.RunInUIThread(this, () => 
                     {
-                        BarStaticItemPlayState.Caption = lenghtstring;
+                        BarStaticItemPlayState.Caption = lengthString;
                     });
                 }
                 catch (InvalidOperationException ivex)

@@ -35,7 +35,7 @@ namespace Elledex.Forms
                 // The handlers are detached from the old recorder before the new one is attached,
                 // so a replaced recorder no longer updates this form.
                 global::Elledex.Forms.ElledexRecorder.CloseFormEventHandler CloseFormEventHandler = CloseForm;
-                global::Elledex.Forms.ElledexRecorder.NewLenghtEventHandler NewLenghtEventHandler = wmp_NewLenght;
+                global::Elledex.Forms.ElledexRecorder.NewLengthEventHandler NewLengthEventHandler = wmp_NewLength;
                 global::Elledex.Forms.ElledexRecorder.NewStateEventHandler NewStateEventHandler = ElledexRecorder_NewState;
                 global::Elledex.Forms.ElledexRecorder.NewRecModeEventHandler NewRecModeEventHandler = ElledexRecorder_NewRecMode;
                 global::Elledex.Forms.ElledexRecorder.NewRecButtonStateEventHandler NewRecButtonStateEventHandler = wmp_NewRecButtonState;
@@ -44,7 +44,7 @@ namespace Elledex.Forms
                 if (_ElledexRecorder != null)
                 {
                     _ElledexRecorder.CloseForm -= CloseFormEventHandler;
-                    _ElledexRecorder.NewLenght -= NewLenghtEventHandler;
+                    _ElledexRecorder.NewLength -= NewLengthEventHandler;
                     _ElledexRecorder.NewState -= NewStateEventHandler;
                     _ElledexRecorder.NewRecMode -= NewRecModeEventHandler;
                     _ElledexRecorder.NewRecButtonState -= NewRecButtonStateEventHandler;
@@ -56,7 +56,7 @@ namespace Elledex.Forms
                 if (_ElledexRecorder != null)
                 {
                     _ElledexRecorder.CloseForm += CloseFormEventHandler;
-                    _ElledexRecorder.NewLenght += NewLenghtEventHandler;
+                    _ElledexRecorder.NewLength += NewLengthEventHandler;
                     _ElledexRecorder.NewState += NewStateEventHandler;
                     _ElledexRecorder.NewRecMode += NewRecModeEventHandler;
                     _ElledexRecorder.NewRecButtonState += NewRecButtonStateEventHandler;

@@ -37,10 +37,10 @@ namespace Elledex.Forms
 
                 item.AcceptChanges();
                 item.BeginEdit();
-                for (int num = 1; num <= Math.Min(8, adrFields.Count); num++)
+                for (int adrFieldNumber = 1; adrFieldNumber <= Math.Min(8, adrFields.Count); adrFieldNumber++)
                 {
-                    if (adrFields[num - 1].Text.IsNotEmptyOrWhiteSpace() && !Equals(item.AdrFields.GetValue("AdrField" + num), adrFields[num - 1].Text))
-                        item.AdrFields.SetValue("AdrField" + num, adrFields[num - 1].Text);
+                    if (adrFields[adrFieldNumber - 1].Text.IsNotEmptyOrWhiteSpace() && !Equals(item.AdrFields.GetValue("AdrField" + adrFieldNumber), adrFields[adrFieldNumber - 1].Text))
+                        item.AdrFields.SetValue("AdrField" + adrFieldNumber, adrFields[adrFieldNumber - 1].Text);
                 }
 
                 if (changeCats && CatsToAdd.IsNotEmptyOrWhiteSpace())

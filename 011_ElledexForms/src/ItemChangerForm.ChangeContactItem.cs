@@ -32,11 +32,11 @@ namespace Elledex.Forms
 
                 if (item.IsNotNull())
                 {
-                    // isActive is true when the user is neither a master-data user nor the
+                    // notPermitted is true when the user is neither a master-data user nor the
                     // contact's responsible person, and such contacts are left untouched. The name
                     // comparison is case-sensitive.
-                    var isActive = BenutzerAbs.MasterDataUser == false && Operators.CompareString(item.AdrZustaendig, BenutzerAbs.Name, false) != 0;
-                    if (isActive == false)
+                    var notPermitted = BenutzerAbs.MasterDataUser == false && Operators.CompareString(item.AdrZustaendig, BenutzerAbs.Name, false) != 0;
+                    if (notPermitted == false)
                     {
                         // This resets the change state first, so the Modified check below reflects
                         // only the edits made in this pass.
@@ -48,7 +48,7 @@ namespace Elledex.Forms
 
                     // Only a permitted contact that actually changed is saved. An unchanged or
                     // forbidden contact is logged as skipped and sets errorDuringOperation.
-                    if (item.State == DataObjectStateType.Modified && isActive == false)
+                    if (item.State == DataObjectStateType.Modified && notPermitted == false)
                     {
                         OutlookController.SaveContactItem(item);
                         WriteLog("Kontakt verarbeitet: {0}".FormatWith(fileAs));

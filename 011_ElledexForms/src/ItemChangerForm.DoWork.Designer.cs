@@ -31,7 +31,6 @@ namespace Elledex.Forms
 
 				using (var unitOfWork = UnitOfWorkExtensions.CreateUnitOfWork())
 				{
-					var w = this;
 					var contactList = unitOfWork.GetObjectsByKey(unitOfWork.GetClassInfo<XPOContact>(), ContactIDs, true);
 
 					string msg = "Sind Sie sicher, dass sie {0} Kontakte und alle dazu gehörigen Vorgänge bearbeiten möchten?{1}{1}Je nach Einstellung werden ggf. nur die Kategorien in den Vorgängen gesetzt.{1}{1}Es werden keine Statusmails versendet!";
@@ -41,7 +40,7 @@ namespace Elledex.Forms
 						msg = "Sind Sie sicher, dass sie {0} Kontakte OHNE alle dazu gehörigen Vorgänge bearbeiten möchten?{1}";
 					}
 
-					var ds = w.ShowMsgBox(msg.FormatWith(contactList.Count, Constants.vbCrLf), MessageBoxButtons.YesNo, MessageBoxIcon.Question);
+					var ds = this.ShowMsgBox(msg.FormatWith(contactList.Count, Constants.vbCrLf), MessageBoxButtons.YesNo, MessageBoxIcon.Question);
 
 					if (ds == DialogResult.No)
 					{
@@ -49,7 +48,7 @@ namespace Elledex.Forms
 					}
 
 					bool cancel = false;
-					int selectedProgess = 0;
+					int selectedProgress = 0;
 					DevExpress.XtraSplashScreen.SplashScreenManager.ShowForm(this, typeof(ProgressWaitForm), false, true, false);
 					DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.ResetProgressBar, null);
 
@@ -57,10 +56,10 @@ namespace Elledex.Forms
 					{
 						foreach (XPOContact item in contactList)
 						{
-							selectedProgess += 1;
+							selectedProgress += 1;
 							DevExpress.XtraSplashScreen.SplashScreenManager.ShowForm(this, typeof(ProgressWaitForm), false, true, false);
 							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarMaxValue, contactList.Count);
-							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarValue, selectedProgess);
+							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarValue, selectedProgress);
 							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetCancelAction, new Action(delegate()
 						   {
 							   errorDuringOperation = true;
@@ -146,15 +145,14 @@ namespace Elledex.Forms
 
 				using (var unitOfWork = UnitOfWorkExtensions.CreateUnitOfWork())
 				{
-					var w = this;
-					if (w.ShowMsgBox("Sind Sie sicher, dass sie {0} Vorgänge bearbeiten möchten?{1}{1}Es werden keine Statusmails versendet!".FormatWith(OITaskIDs.Count, Constants.vbCrLf), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.No)
+					if (this.ShowMsgBox("Sind Sie sicher, dass sie {0} Vorgänge bearbeiten möchten?{1}{1}Es werden keine Statusmails versendet!".FormatWith(OITaskIDs.Count, Constants.vbCrLf), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.No)
 					{
 						return;
 					}
 
 					bool cancel = false;
 
-					int selectedProgess = 0;
+					int selectedProgress = 0;
 
 					var contactToChange = XPOExtension.TryGetContactItemByContactID(Conversions.ToString(SearchLookUpEditContactSelection.EditValue));
 
@@ -181,10 +179,10 @@ namespace Elledex.Forms
 					{
 						foreach (var item in OITaskIDs)
 						{
-							selectedProgess += 1;
+							selectedProgress += 1;
 							DevExpress.XtraSplashScreen.SplashScreenManager.ShowForm(this, typeof(ProgressWaitForm), false, true, false);
 							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarMaxValue, OITaskIDs.Count);
-							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarValue, selectedProgess);
+							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarValue, selectedProgress);
 							DevExpress.XtraSplashScreen.SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetCancelAction, new Action(delegate()
 						   {
 							   errorDuringOperation = true;

@@ -113,11 +113,11 @@ namespace Elledex.Forms
                 // becomes null.
                 this.eventItem = this.eventUnitOfWork.GetObjectByKey<Event>(ev.Oid);
             }
-            catch (Exception ee)
+            catch (Exception ex)
             {
                 // Any failure is shown to the user instead of being thrown, so callers cannot tell
                 // whether eventItem was set.
-                ee.Show("");
+                ex.Show("");
             }
         }
 
