@@ -57,34 +57,34 @@ namespace Elledex.Forms
 
         public static Point GetNewPosition(Point oldPoint, Size formSize)
         {
-            Rectangle screenHeight;
+            Rectangle workingArea;
             Point newPoint;
 
             // Working area of the screen containing the old point, which leaves out the taskbar.
-            screenHeight = Screen.GetWorkingArea(oldPoint);
+            workingArea = Screen.GetWorkingArea(oldPoint);
             newPoint = oldPoint;
 
             // Right and bottom are clamped before left and top, so a form larger than the working
             // area ends up aligned to the left or top edge. Example: area 0 to 1920, width 400, X
             // 1700 gives X 1520.
-            if (oldPoint.X + formSize.Width > screenHeight.Right)
+            if (oldPoint.X + formSize.Width > workingArea.Right)
             {
-                newPoint = new Point(screenHeight.Right - formSize.Width, newPoint.Y);
+                newPoint = new Point(workingArea.Right - formSize.Width, newPoint.Y);
             }
 
-            if (oldPoint.Y + formSize.Height > screenHeight.Bottom)
+            if (oldPoint.Y + formSize.Height > workingArea.Bottom)
             {
-                newPoint = new Point(newPoint.X, screenHeight.Bottom - formSize.Height);
+                newPoint = new Point(newPoint.X, workingArea.Bottom - formSize.Height);
             }
 
-            if (oldPoint.X < screenHeight.Left)
+            if (oldPoint.X < workingArea.Left)
             {
-                newPoint = new Point(screenHeight.X, newPoint.Y);
+                newPoint = new Point(workingArea.X, newPoint.Y);
             }
 
-            if (oldPoint.Y < screenHeight.Top)
+            if (oldPoint.Y < workingArea.Top)
             {
-                newPoint = new Point(newPoint.X, screenHeight.Y);
+                newPoint = new Point(newPoint.X, workingArea.Y);
             }
 
             return newPoint;

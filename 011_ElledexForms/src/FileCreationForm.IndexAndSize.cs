@@ -29,9 +29,9 @@ namespace Elledex.Forms
                 if ((string.IsNullOrEmpty(indexedConfig.Name) || !indexedConfig.IsDocPath) && !(APIOI.FileModeIsActive && APIOI.APITyp == APIOI.Typ.FileSystem && indexedConfig.Index == 6 && indexedConfig.Name.IsNotEmptyOrWhiteSpace()))
                 {
                     myLayoutItem.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
-                    // Every hidden row adds its height to hight, and the window is shrunk by that
+                    // Every hidden row adds its height to hiddenHeight, and the window is shrunk by that
                     // total in LoadFormSize.
-                    hight += myLayoutItem.Height;
+                    hiddenHeight += myLayoutItem.Height;
                 }
                 else
                 {
@@ -76,7 +76,7 @@ namespace Elledex.Forms
                 else
                 {
                     IndexLayoutControlGroup.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
-                    hight += IndexLayoutControlGroup.Height;
+                    hiddenHeight += IndexLayoutControlGroup.Height;
                 }
 
                 // With IgnoreConfig and the file name and subject not hidden, the remaining rows
@@ -93,26 +93,26 @@ namespace Elledex.Forms
                     // hidden, and the next block does the reverse; each button appears to depend
                     // on the other field.
                     TextEditSubject.Properties.Buttons[0].Enabled = false;
-                    hight += FileNameLayoutControlItem.Height;
+                    hiddenHeight += FileNameLayoutControlItem.Height;
                 }
 
                 if (IgnoreConfig || !ShowDocSubjectOnly && (!OIConfig.Documents.DocSubjectShowDialog || HideFileNameAndSubject))
                 {
                     SubjectLayoutControlItem.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
                     TextEditFileName.Properties.Buttons[0].Enabled = false;
-                    hight += SubjectLayoutControlItem.Height;
+                    hiddenHeight += SubjectLayoutControlItem.Height;
                 }
 
                 if (!AskUseforAllFiles)
                 {
                     LayoutControlItemUseForAll.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
-                    hight += LayoutControlItemUseForAll.Height;
+                    hiddenHeight += LayoutControlItemUseForAll.Height;
                 }
 
                 if (!AskIndexToActivity)
                 {
                     LayoutControlItemIndexToActivity.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
-                    hight += LayoutControlItemIndexToActivity.Height;
+                    hiddenHeight += LayoutControlItemIndexToActivity.Height;
                 }
             }
             finally
@@ -120,8 +120,8 @@ namespace Elledex.Forms
                 // Adds the bottom bar's 30 px, scaled by the vertical DPI factor, to the collected
                 // hidden-row heights; e.g. 2 hidden rows of 24 at factor 1.5 give 48 + 45 = 93.
                 // Because this runs in finally, the resize also happens after the early return.
-                hight = (int)Math.Round((double)(hight + 30f * ScaleDPI.ScaleFactorVert)); // dieser bottom-balken ist immer 30 hoch
-                this.Size = new Size(this.Size.Width, this.Size.Height - hight);
+                hiddenHeight = (int)Math.Round((double)(hiddenHeight + 30f * ScaleDPI.ScaleFactorVert)); // dieser bottom-balken ist immer 30 hoch
+                this.Size = new Size(this.Size.Width, this.Size.Height - hiddenHeight);
             }
         }
         private void IndexIsFirmaPopupContainerEdit_ButtonClick(object sender, DevExpress.XtraEditors.Controls.ButtonPressedEventArgs e)

@@ -106,7 +106,7 @@ namespace Elledex.Forms
         /// <summary>Set when the user chose to write the index to the activity too.</summary>
         public bool IndexToActivity { get => _IndexToActivity; set => _IndexToActivity = value; }
 
-        private int hight = 0;
+        private int hiddenHeight = 0;
 
         private bool flagCancelPopupClose;
 

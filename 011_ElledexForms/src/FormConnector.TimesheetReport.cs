@@ -255,18 +255,15 @@ namespace Elledex.Forms
                             try
                             {
                                 {
-                                    // The ref local is only an alias for row, so the assignment
-                                    // writes to the row itself. A null value becomes
-                                    // TimeSpan.Zero. A value that is not a TimeSpan throws, and
+                                    // A null value becomes TimeSpan.Zero. A value that is not a TimeSpan throws, and
                                     // the catch swallows it.
-                                    ref dsTermin.TerminRow withBlock = ref row;
                                     object value = appointment.UserProperties["TerminDifferenz"].Value;
                                     TimeSpan TerminDifferenz;
                                     if (value is null)
                                         TerminDifferenz = default;
                                     else
                                         TerminDifferenz = (TimeSpan)value;
-                                    withBlock.TerminDifferenz = TerminDifferenz;
+                                    row.TerminDifferenz = TerminDifferenz;
                                 }
                             }
                             catch (Exception)
@@ -287,14 +284,13 @@ namespace Elledex.Forms
                                     // Same pattern as TerminDifferenz: null becomes a zero
                                     // TimeSpan, and any other non-TimeSpan value leaves the column
                                     // unset.
-                                    ref dsTermin.TerminRow withBlock1 = ref row;
                                     object value = appointment.UserProperties["TerminFahrzeit"].Value;
                                     TimeSpan TerminFahrzeit;
                                     if (value is null)
                                         TerminFahrzeit = default;
                                     else
                                         TerminFahrzeit = (TimeSpan)value;
-                                    withBlock1.TerminFahrzeit = TerminFahrzeit;
+                                    row.TerminFahrzeit = TerminFahrzeit;
                                 }
                             }
                             catch (Exception)
