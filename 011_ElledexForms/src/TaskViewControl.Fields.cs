@@ -6,7 +6,7 @@ using DevExpress.XtraGrid.Views.Grid;
 
 namespace Elledex.Forms
 {
-    // The fields behind the control's properties (TaskViewControl.2.Designer.cs, TaskViewControl.2.cs), which no piece declared.
+    // The fields behind the control's properties (TaskViewControl.GridAndContactColumns.Designer.cs, TaskViewControl.TaskColumnsAndComponents.cs), which no piece declared.
     public partial class TaskViewControl
     {
         private System.ComponentModel.IContainer components;
