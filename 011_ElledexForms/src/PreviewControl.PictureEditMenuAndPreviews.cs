@@ -52,12 +52,11 @@ public partial class PreviewControl : XtraUserControl
             }
             HeaderButton.Visible = true;
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
             // Any failure is recorded and then cleared, so the handler returns normally and the
             // menu still opens.
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -75,10 +74,9 @@ public partial class PreviewControl : XtraUserControl
                 e.Image.Save(FilePath);
             }
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -107,12 +105,11 @@ public partial class PreviewControl : XtraUserControl
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
             // Failures are recorded and cleared, so the method returns normally even if only some
             // viewers were switched.
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -134,10 +131,9 @@ public partial class PreviewControl : XtraUserControl
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -159,10 +155,9 @@ public partial class PreviewControl : XtraUserControl
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -187,10 +182,9 @@ public partial class PreviewControl : XtraUserControl
             ((Control)SpreadsheetControl1).Visible = false;
             ((Control)LayoutControlAppointment).Visible = false;
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -212,10 +206,9 @@ public partial class PreviewControl : XtraUserControl
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }

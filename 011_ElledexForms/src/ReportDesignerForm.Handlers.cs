@@ -65,10 +65,9 @@ namespace Elledex.Forms
                     this.XrDesignMdiController1.ActiveDesignPanel.ReportState = DevExpress.XtraReports.UserDesigner.ReportState.Saved;
                 }
             }
-            catch (Exception exception12)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception12);
-                Exception exception2 = exception12;
+                ProjectData.SetProjectError(ex);
                 // On failure the timer is stopped so later ticks do not keep retrying.
                 this.tmptimer.Stop();
                 ProjectData.ClearProjectError();
@@ -98,10 +97,9 @@ namespace Elledex.Forms
                         // directory does not exist yet, is ignored.
                         Directory.Delete(Conversions.ToString(this.tmpDirPath), true);
                     }
-                    catch (Exception exception12)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(exception12);
-                        Exception exception2 = exception12;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                     Directory.CreateDirectory(Conversions.ToString(this.tmpDirPath));
@@ -141,11 +139,10 @@ namespace Elledex.Forms
                     }
                 }
             }
-            catch (Exception exception9)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception9);
-                Exception exception3 = exception9;
-                exception3.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             // Reached after errors too. The exported PDF stays in tmpDirPath, so FormClosed must
@@ -163,10 +160,9 @@ namespace Elledex.Forms
                     Directory.Delete(Conversions.ToString(this.tmpDirPath), true);
                 }
             }
-            catch (Exception exception7)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception7);
-                Exception exception2 = exception7;
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }

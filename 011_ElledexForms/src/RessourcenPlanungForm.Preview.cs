@@ -64,8 +64,7 @@ public partial class RessourcenPlanungForm : RibbonForm
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            var ex2 = ex;
-            ex2.Save("");
+            ex.Save("");
             ProjectData.ClearProjectError();
         }
     }

@@ -35,8 +35,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -68,8 +67,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }

@@ -46,10 +46,9 @@ namespace Elledex.Forms
                         ValidateAndCloseEditor();
                     }
                 }
-                catch (Exception e2)
+                catch (Exception ex)
                 {
-                    Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e2);
-                    Exception ex = e2;
+                    Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
                     PGK.Extensions.MiscellaneousExtension.Save(ex, "");
                     Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
                 }

@@ -59,8 +59,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var emptyException = ex;
-                emptyException.SaveIfDebugmodus();
+                ex.SaveIfDebugmodus();
                 ProjectData.ClearProjectError();
             }
 
@@ -187,8 +186,7 @@ namespace Elledex.Forms
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var emptyException = ex;
-                    emptyException.Save();
+                    ex.Save();
                     ProjectData.ClearProjectError();
                 }
                 finally

@@ -37,8 +37,7 @@ namespace Elledex.Forms
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var ex1 = ex;
-                    PGK.Extensions.MiscellaneousExtension.Show(ex1, string.Format(
+                    PGK.Extensions.MiscellaneousExtension.Show(ex, string.Format(
                         "Es gab ein Problem beim Setzen der \"Terminkostensätze\"{0}Bitte öffnen Sie den Termin und wechseln und speichern die \"Termintätigkeit\" erneut.", StringExtensions.Repeat("\r\n", 2)));
                     ProjectData.ClearProjectError();
                 }
@@ -151,15 +150,13 @@ namespace Elledex.Forms
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var ex1 = ex;
                     ProjectData.ClearProjectError();
                 }
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                Common.ShowError(ex1, false, "");
+                Common.ShowError(ex, false, "");
                 ProjectData.ClearProjectError();
             }
         }

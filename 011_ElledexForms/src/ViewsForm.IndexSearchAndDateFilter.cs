@@ -93,8 +93,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -149,8 +148,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -196,8 +194,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -218,8 +215,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }

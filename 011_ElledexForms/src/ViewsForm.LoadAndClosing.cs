@@ -152,8 +152,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception ex1 = ex;
-                ex1.Show();
+                ex.Show();
             }
             finally
             {
@@ -173,8 +172,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception ex1 = ex;
-                ex1.ShowError(true);
+                ex.ShowError(true);
             }
         }
 

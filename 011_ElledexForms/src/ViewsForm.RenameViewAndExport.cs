@@ -44,8 +44,7 @@ namespace Elledex.Forms
             {
                 // Keeps the Visual Basic project error state in step while the error is shown.
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                Common.ShowError(ex2, true, "");
+                Common.ShowError(ex, true, "");
                 ProjectData.ClearProjectError();
             }
         }
@@ -93,11 +92,10 @@ namespace Elledex.Forms
                     }
                 }
             }
-            catch (Exception ex9)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex9);
-                var ex2 = ex9;
-                MiscellaneousExtension.Show(ex2, "");
+                ProjectData.SetProjectError(ex);
+                MiscellaneousExtension.Show(ex, "");
                 ProjectData.ClearProjectError();
             }
             finally
@@ -147,10 +145,9 @@ namespace Elledex.Forms
                     }
                 }
             }
-            catch (Exception ex8)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex8);
-                var ex = ex8;
+                ProjectData.SetProjectError(ex);
                 MiscellaneousExtension.Show(ex, "");
                 ProjectData.ClearProjectError();
             }

@@ -63,8 +63,7 @@ private void CheckContactIDsEmpty()
             // The project-error calls mirror Visual Basic error state around logging;
             // ClearProjectError resets it after the exception is saved.
             ProjectData.SetProjectError(ex);
-            var err = ex;
-            err.Save();
+            ex.Save();
             ProjectData.ClearProjectError();
         }
 }
