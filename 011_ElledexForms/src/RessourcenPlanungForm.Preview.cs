@@ -46,9 +46,9 @@ public partial class RessourcenPlanungForm : RibbonForm
                     LoadPreviewFromActivityEntries();
                 else UnloadPreviewControl();
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex2);
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         });

@@ -65,9 +65,9 @@ namespace Elledex.Forms
                         }
                     }
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    ex2.Save();
+                    ex.Save();
                 }
             }
             finally

@@ -47,10 +47,10 @@ namespace Elledex.Forms
                     ProjectData.ClearProjectError();
                 }
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex2);
-                ex2.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -71,10 +71,10 @@ namespace Elledex.Forms
                     ProjectData.ClearProjectError();
                 }
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex2);
-                ex2.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -95,10 +95,10 @@ namespace Elledex.Forms
                     ProjectData.ClearProjectError();
                 }
             }
-            catch (Exception ex2)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex2);
-                ex2.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }

@@ -77,7 +77,7 @@ namespace Elledex.Forms
                     var navViewItem = NavBarControl1.Items["Standard"];
                     NavBarControl1.SelectedLink = navViewItem.Links[0];
                 }
-                catch (Exception ex1)
+                catch (Exception)
                 {
                 }
             }
