@@ -96,22 +96,20 @@ namespace Elledex.Forms
             var startWorkTimeTimeSpan = new TimeSpan(08, 00, 00);
             var endWorkTimeTimeSpan = new TimeSpan(17, 00, 00);
 
-            var localSchedulerControl1 = SchedulerControl1;
+            SchedulerControl1.WorkWeekView.WorkTime.Start = startWorkTimeTimeSpan;
+            SchedulerControl1.WorkWeekView.WorkTime.End = endWorkTimeTimeSpan;
 
-            localSchedulerControl1.WorkWeekView.WorkTime.Start = startWorkTimeTimeSpan;
-            localSchedulerControl1.WorkWeekView.WorkTime.End = endWorkTimeTimeSpan;
+            SchedulerControl1.TimelineView.WorkTime.Start = startWorkTimeTimeSpan;
+            SchedulerControl1.TimelineView.WorkTime.End = endWorkTimeTimeSpan;
 
-            localSchedulerControl1.TimelineView.WorkTime.Start = startWorkTimeTimeSpan;
-            localSchedulerControl1.TimelineView.WorkTime.End = endWorkTimeTimeSpan;
+            SchedulerControl1.GanttView.WorkTime.Start = startWorkTimeTimeSpan;
+            SchedulerControl1.GanttView.WorkTime.End = endWorkTimeTimeSpan;
 
-            localSchedulerControl1.GanttView.WorkTime.Start = startWorkTimeTimeSpan;
-            localSchedulerControl1.GanttView.WorkTime.End = endWorkTimeTimeSpan;
+            SchedulerControl1.FullWeekView.WorkTime.Start = startWorkTimeTimeSpan;
+            SchedulerControl1.FullWeekView.WorkTime.End = endWorkTimeTimeSpan;
 
-            localSchedulerControl1.FullWeekView.WorkTime.Start = startWorkTimeTimeSpan;
-            localSchedulerControl1.FullWeekView.WorkTime.End = endWorkTimeTimeSpan;
-
-            localSchedulerControl1.DayView.WorkTime.Start = startWorkTimeTimeSpan;
-            localSchedulerControl1.DayView.WorkTime.End = endWorkTimeTimeSpan;
+            SchedulerControl1.DayView.WorkTime.Start = startWorkTimeTimeSpan;
+            SchedulerControl1.DayView.WorkTime.End = endWorkTimeTimeSpan;
 
 
             LoadSettings();

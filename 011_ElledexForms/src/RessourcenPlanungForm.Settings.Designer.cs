@@ -24,10 +24,10 @@ namespace Elledex.Forms
                     currentView.ActiveViewSelectedIntervalInMin = Conversions.ToInteger(Math.Round(timeScale.TotalMinutes));
                     currentView.ShowWorkTimeOnly = view.ShowWorkTimeOnly;
                 }
-                var view2 = SchedulerControl1.ActiveView as global::DevExpress.XtraScheduler.TimelineView;
-                if (view2.IsNotNull())
+                var timelineView = SchedulerControl1.ActiveView as global::DevExpress.XtraScheduler.TimelineView;
+                if (timelineView.IsNotNull())
                 {
-                    currentView.ActiveViewSelectedIntervalsTimeLine = view2.Scales.Where(a => a.Enabled).Select(a => a.TimeSpan.Ticks.ToString()).ConcatWith(";");
+                    currentView.ActiveViewSelectedIntervalsTimeLine = timelineView.Scales.Where(a => a.Enabled).Select(a => a.TimeSpan.Ticks.ToString()).ConcatWith(";");
                 }
                 currentView.ActiveViewType = Conversions.ToInteger(SchedulerControl1.ActiveViewType);
                 currentView.SnapToCellsMode = Conversions.ToInteger(SchedulerControl1.ActiveView.AppointmentDisplayOptions.SnapToCellsMode);
@@ -58,10 +58,10 @@ namespace Elledex.Forms
                         view.TimeScale = new TimeSpan(0, currentView.ActiveViewSelectedIntervalInMin, 0);
                         view.ShowWorkTimeOnly = currentView.ShowWorkTimeOnly;
                     }
-                    var view2 = SchedulerControl1.ActiveView as global::DevExpress.XtraScheduler.TimelineView;
-                    if (view2.IsNotNull())
+                    var timelineView = SchedulerControl1.ActiveView as global::DevExpress.XtraScheduler.TimelineView;
+                    if (timelineView.IsNotNull())
                     {
-                        view2.Scales.ForEach(a => a.Enabled = false);
+                        timelineView.Scales.ForEach(a => a.Enabled = false);
                     }
                 }
             }

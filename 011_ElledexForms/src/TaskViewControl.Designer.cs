@@ -314,12 +314,12 @@ public partial class TaskViewControl : DevExpress.XtraEditors.XtraUserControl
             this.TaskGridView.OptionsFilter.UseNewCustomFilterDialog = true;
             this.TaskGridView.OptionsFind.ShowFindButton = false;
             {
-                var withBlock2 = @TaskGridView.OptionsView;
-                withBlock2.BestFitMaxRowCount = 10;
-                withBlock2.ColumnAutoWidth = false;
-                withBlock2.EnableAppearanceEvenRow = true;
-                withBlock2.ShowAutoFilterRow = true;
-                withBlock2.ShowGroupPanel = false;
+                var optionsView = @TaskGridView.OptionsView;
+                optionsView.BestFitMaxRowCount = 10;
+                optionsView.ColumnAutoWidth = false;
+                optionsView.EnableAppearanceEvenRow = true;
+                optionsView.ShowAutoFilterRow = true;
+                optionsView.ShowGroupPanel = false;
             }
             this.TaskGridView.SortInfo.AddRange(new DevExpress.XtraGrid.Columns.GridColumnSortInfo[] { new DevExpress.XtraGrid.Columns.GridColumnSortInfo(this.colDueDate, DevExpress.Data.ColumnSortOrder.Descending) });
         }

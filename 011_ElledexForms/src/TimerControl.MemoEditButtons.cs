@@ -43,13 +43,7 @@ namespace Elledex.Forms
                 if (activityItem == null)
                     activityItem = (Parent?.Parent?.Parent as ActivityForm)?.ActivityItem;
                 if (activityItem == null)
-                {
-                    var parent = Parent;
-                    var parent2 = parent != null ? parent.Parent : null;
-                    var parent3 = parent2 != null ? parent2.Parent : null;
-                    var parent4 = parent3 != null ? parent3.Parent : null;
-                    activityItem = (parent4 as ActivityForm)?.ActivityItem;
-                }
+                    activityItem = (Parent?.Parent?.Parent?.Parent as ActivityForm)?.ActivityItem;
 
                 // With no activity found, the current user is passed, so placeholders are filled
                 // from the user instead. With an activity, an empty string is passed in its place.

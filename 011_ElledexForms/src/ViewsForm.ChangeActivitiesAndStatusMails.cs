@@ -21,25 +21,25 @@ namespace Elledex.Forms
 		{
 			try
 			{
-				var withBlock = new ViewsForm.ActivityIdCollector();
-				withBlock.Form = this;
+				var idCollector = new ViewsForm.ActivityIdCollector();
+				idCollector.Form = this;
 				PopupMenuActivities.HidePopup();
-				withBlock.Ids = new List<string>();
+				idCollector.Ids = new List<string>();
 				// Snapshot before clearing so Collect can run while entryIDsToChange is already
 				// empty.
 				string[] entryIDsToChangeArray = entryIDsToChange.ToArray();
 				entryIDsToChange.Clear();
-				EnumerableExtensions.ForEach(entryIDsToChangeArray, new Action<string>(withBlock.Collect));
-				string[] array = withBlock.Ids.ToArray();
+				EnumerableExtensions.ForEach(entryIDsToChangeArray, new Action<string>(idCollector.Collect));
+				string[] taskIds = idCollector.Ids.ToArray();
 				// If Collect yields no IDs, no editor opens.
-				if (array.Any())
+				if (taskIds.Any())
 				{
 					ItemChangerForm itemChangerForm = new ItemChangerForm();
 					try
 					{
-						itemChangerForm.OITaskIDs.AddRange(array);
+						itemChangerForm.OITaskIDs.AddRange(taskIds);
 						itemChangerForm.BarStaticItemFilter.Caption = "{0} Vorgänge".FormatWith(new object[] {
-							array.Count().ToString()
+							taskIds.Count().ToString()
 						});
 						itemChangerForm.ShowDialog();
 					}
@@ -67,32 +67,32 @@ namespace Elledex.Forms
 		{
 			try
 			{
-				var withBlock_2 = new ViewsForm.StatusMailContext();
-				withBlock_2.Form = this;
+				var statusMailContext = new ViewsForm.StatusMailContext();
+				statusMailContext.Form = this;
 				PopupMenuActivities.HidePopup();
-				string[] array = entryIDsToChange.ToArray();
+				string[] entryIds = entryIDsToChange.ToArray();
 				entryIDsToChange.Clear();
 				if (selection?.SelectedCount > 0)
 				{
-					var withBlock_7 = new ViewsForm.SelectedIdsCollector();
-					withBlock_7.Context = withBlock_2;
+					var selectedIdsCollector = new ViewsForm.SelectedIdsCollector();
+					selectedIdsCollector.Context = statusMailContext;
 					object[] selectedRowHandlers = selection.Selection.ToArray();
-					withBlock_7.Ids = new List<string>();
-					EnumerableExtensions.ForEach(selectedRowHandlers, new Action<object>(withBlock_7.Collect));
-					array = withBlock_7.Ids.ToArray();
+					selectedIdsCollector.Ids = new List<string>();
+					EnumerableExtensions.ForEach(selectedRowHandlers, new Action<object>(selectedIdsCollector.Collect));
+					entryIds = selectedIdsCollector.Ids.ToArray();
 				}
 				// The current user's e-mail is the prefilled default. A blank or whitespace answer
 				// cancels without any mail or progress form.
-				withBlock_2.Recipients = Elledex.Core.Inputbox.Prompt("Bitte geben Sie eine E-Mail-Adresse (mehrere mit Semikolon getrennt) ein, an die die Statusmails automatische versandt werden soll(en).", "Statusmail(s) senden", Elledex.Core.Common.BenutzerAbs.EMail, this, false);
-				if (!withBlock_2.Recipients.IsEmptyOrWhiteSpace())
+				statusMailContext.Recipients = Elledex.Core.Inputbox.Prompt("Bitte geben Sie eine E-Mail-Adresse (mehrere mit Semikolon getrennt) ein, an die die Statusmails automatische versandt werden soll(en).", "Statusmail(s) senden", Elledex.Core.Common.BenutzerAbs.EMail, this, false);
+				if (!statusMailContext.Recipients.IsEmptyOrWhiteSpace())
 				{
 					SplashScreenManager.ShowForm(this, typeof(ProgressWaitForm), false, true, false);
 					SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.ResetProgressBar, null);
 					// The progress maximum equals the number of IDs, e.g. 12 entries give a bar
 					// running to 12.
-					SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarMaxValue, array.Count());
+					SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.SetProgressBarMaxValue, entryIds.Count());
 					SplashScreenManager.Default?.SetWaitFormCaption("Statusmails werden vorbereitet...");
-					EnumerableExtensions.ForEach(array, new Action<string>(withBlock_2.SendStatusMail));
+					EnumerableExtensions.ForEach(entryIds, new Action<string>(statusMailContext.SendStatusMail));
 					MailItemController.SendAllStatusMails();
 				}
 			}

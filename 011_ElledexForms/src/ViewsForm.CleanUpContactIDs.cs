@@ -16,21 +16,21 @@ public partial class ViewsForm : RibbonForm
     {
         // The user's filter is saved here so the finally block can restore it whatever happens
         // below, including a declined confirmation or an exception.
-        string text = GridViewMain.ActiveFilterString;
+        string userFilter = GridViewMain.ActiveFilterString;
         try
         {
-            string text2 = "Not (IsNullOrEmpty([OIContactID]))";
-            if (text.IsNotEmpty())
+            string contactIdFilter = "Not (IsNullOrEmpty([OIContactID]))";
+            if (userFilter.IsNotEmpty())
             {
                 // The user's filter is kept in parentheses so its own Or terms cannot escape the
                 // added condition, e.g. "A Or B" becomes "(A Or B) And Not (...)".
-                text2 = @"({0}) And {1}".FormatWith(text, text2);
+                contactIdFilter = @"({0}) And {1}".FormatWith(userFilter, contactIdFilter);
             }
 
             GridViewMain.GetSelectedRows();
             // The filter is swapped temporarily so only contacts that have a contact ID are
             // collected.
-            GridViewMain.ActiveFilterString = text2;
+            GridViewMain.ActiveFilterString = contactIdFilter;
             IEnumerable<string> selectedOrFilteredOIContactIDs = GridViewMain.GetSelectedOrFilteredOIContactIDs<XPOContact>(UnitOfWork1);
             if (ControlExtension.ShowMsgBox(this, @"{0}{1}{1}Dies ist eine BETA-Funktion und sollte nur genutzt werden wenn Sie eine Sicherung Ihrer Daten haben!{1}{1}Bitte beachten Sie, dass nur die Kontakte aktualisiert werden können, in denen Sie volle Änderungsrechte haben!{1}{1}Auch sollte sichergestellt sein, dass alle Vorgangsordner im Zugriff sind!{1}{1}".FormatWith(base.Text, "\r\n") + "Dieser Vorgang kann längere Zeit in Anspruch nehmen!" + "\r\n".Repeat(2) + @"Möchten Sie jetzt {0} Kontakt(e) bearbeiten?".FormatWith(selectedOrFilteredOIContactIDs.Count()), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) == DialogResult.Yes)
             {
@@ -48,7 +48,7 @@ public partial class ViewsForm : RibbonForm
         finally
         {
             // Restores the grid to the exact filter the user had before the click.
-            GridViewMain.ActiveFilterString = text;
+            GridViewMain.ActiveFilterString = userFilter;
         }
     }
 

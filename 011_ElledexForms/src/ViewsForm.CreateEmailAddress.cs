@@ -98,19 +98,11 @@ namespace Elledex.Forms
                         DialogResult = DialogResult.OK;
                         _ElledexViewEventArgsValue = ElledexViewEventArgs;
                         this.Close();
-                        var withEventsTemp = ElledexNewMailEvent;
-                        if (withEventsTemp is not null)
-                        {
-                            withEventsTemp(this, ElledexViewEventArgs);
-                        }
+                        ElledexNewMailEvent?.Invoke(this, ElledexViewEventArgs);
                     }
                     else
                     {
-                        var withEventsTemp1 = ElledexNewMailEvent;
-                        if (withEventsTemp1 is not null)
-                        {
-                            withEventsTemp1(this, ElledexViewEventArgs);
-                        }
+                        ElledexNewMailEvent?.Invoke(this, ElledexViewEventArgs);
                     }
                 }
             }

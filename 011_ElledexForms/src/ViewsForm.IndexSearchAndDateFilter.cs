@@ -166,11 +166,11 @@ namespace Elledex.Forms
                 isGridViewUpdating = true;
                 if (!isUserWV)
                 {
-                    var v1 = new Core.Configuration.Views();
-                    viewsUser.ViewList.ForEach(w => { if (w.Dashboard) v1.ViewList.Add(w); });
+                    var dashboardViews = new Core.Configuration.Views();
+                    viewsUser.ViewList.ForEach(w => { if (w.Dashboard) dashboardViews.ViewList.Add(w); });
 
-                    if (v1.ViewList.Count == 1)
-                        SetView(v1.ViewList[0].Name);
+                    if (dashboardViews.ViewList.Count == 1)
+                        SetView(dashboardViews.ViewList[0].Name);
                     else
                         SetView("Standard");
                 }

@@ -224,11 +224,11 @@ namespace Elledex.Forms
                 // reference to this closed form.
                 UserLookAndFeel.Default.StyleChanged -= ViewsForm_StyleChanged;
             }
-            catch (Exception e1)
+            catch (Exception ex)
             {
                 // Any closing error is swallowed, so the form always closes even if saving the
                 // settings fails.
-                ProjectData.SetProjectError(e1);
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }
