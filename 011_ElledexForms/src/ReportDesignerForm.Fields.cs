@@ -44,7 +44,7 @@ namespace Elledex.Forms
         private DevExpress.XtraEditors.CheckEdit _CheckEditWorkOK;
         private DevExpress.XtraEditors.PictureEdit _PictureEditSignature;
         private DevExpress.XtraEditors.SimpleButton _SimpleButtonSignatureOK;
-        private System.Windows.Forms.Timer _tmptimer;
+        private System.Windows.Forms.Timer _previewStateTimer;
         private System.ComponentModel.IContainer components;
         internal Point lastPoint;
         /// <summary>The report last opened; the signature and preview-only mode check it.</summary>

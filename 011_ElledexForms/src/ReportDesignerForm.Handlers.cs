@@ -28,25 +28,25 @@ namespace Elledex.Forms
             }
         }
 
-        private System.Windows.Forms.Timer tmptimer
+        private System.Windows.Forms.Timer previewStateTimer
         {
             get
             {
-                return this._tmptimer;
+                return this._previewStateTimer;
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
                 // Unhooks the old timer before hooking the new one so only the current timer
-                // drives OnTmptimerTick and a replaced timer never fires it.
-                EventHandler handler = new EventHandler(this.OnTmptimerTick);
-                System.Windows.Forms.Timer component = this._tmptimer;
+                // drives OnPreviewStateTimerTick and a replaced timer never fires it.
+                EventHandler handler = new EventHandler(this.OnPreviewStateTimerTick);
+                System.Windows.Forms.Timer component = this._previewStateTimer;
                 if (component != null)
                 {
                     component.Tick -= handler;
                 }
-                this._tmptimer = value;
-                component = this._tmptimer;
+                this._previewStateTimer = value;
+                component = this._previewStateTimer;
                 if (component != null)
                 {
                     component.Tick += handler;
@@ -69,7 +69,7 @@ namespace Elledex.Forms
             {
                 ProjectData.SetProjectError(ex);
                 // On failure the timer is stopped so later ticks do not keep retrying.
-                this.tmptimer.Stop();
+                this.previewStateTimer.Stop();
                 ProjectData.ClearProjectError();
             }
         }
@@ -168,19 +168,19 @@ namespace Elledex.Forms
         }
 
         [SpecialName]
-        private void OnStartRequested(object a0, EventArgs a1)
+        private void OnStartRequested(object sender, EventArgs e)
         {
             this.Start();
         }
 
         [SpecialName]
-        private void OnStartRequestedSecond(object a0, EventArgs a1)
+        private void OnStartRequestedSecond(object sender, EventArgs e)
         {
             this.Start();
         }
 
         [SpecialName]
-        private void OnTmptimerTick(object a0, EventArgs a1)
+        private void OnPreviewStateTimerTick(object sender, EventArgs e)
         {
             this.ApplyPreviewState();
         }

@@ -132,7 +132,7 @@ namespace Elledex.Forms
             {
                 PanelControlSignature.Visible = true;
                 SimpleButtonSignatureOK.Visible = true;
-                tmptimer.Start();
+                previewStateTimer.Start();
             }
         }
     }

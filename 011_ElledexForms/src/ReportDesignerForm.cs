@@ -48,7 +48,7 @@ public partial class ReportDesignerForm
 
         tmpDirPath = Path.Combine(System.IO.Path.GetTempPath(), "ElledexStundenNachweisImport");
 
-        tmptimer = new Timer { Interval = 500 };
+        previewStateTimer = new Timer { Interval = 500 };
 
         InitializeComponent();
 
@@ -76,7 +76,7 @@ public partial class ReportDesignerForm
 
         tmpDirPath = Path.Combine(System.IO.Path.GetTempPath(), "ElledexStundenNachweisImport");
 
-        tmptimer = new Timer { Interval = 500 };
+        previewStateTimer = new Timer { Interval = 500 };
 
         InitializeComponent();
 

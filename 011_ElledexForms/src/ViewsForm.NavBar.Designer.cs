@@ -51,7 +51,7 @@ namespace Elledex.Forms
             {
                 NavBarControl1.BeginUpdate();
                 var groupPrefix = "";
-                if ((object)views == (object)viewsUser)
+                if (views == viewsUser)
                 {
                     groupPrefix = "User";
                 }
