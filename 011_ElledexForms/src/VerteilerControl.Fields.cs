@@ -12,7 +12,7 @@ using Elledex.Core.Items;
 namespace Elledex.Forms
 {
     // The properties behind the designer's fields (VerteilerControl.cs), which no piece declared; the grid
-    // view's setter wires the handlers that VerteilerControl.CaptionsAndEvents.cs and Verteiler.Controller.cs hold.
+    // view's setter wires the handlers that VerteilerControl.CaptionsAndEvents.cs and VerteilerControl.EditContactAndPopupMenu.cs hold.
     public partial class VerteilerControl
     {
         internal RealTimeSource RealTimeSource1 { get => _RealTimeSource1; set => _RealTimeSource1 = value; }
