@@ -53,7 +53,6 @@ namespace Elledex.Forms
 		private void LoadSettings()
 		{
 			IEnumerator controlEnumerator = default;
-			System.Exception ex, ex1;
 			try 
 			{
 				GridControlMain.ForceInitialize();
@@ -78,10 +77,9 @@ namespace Elledex.Forms
 					DockManager1.SetVisibilityToHiddenDockPanels(DockVisibility.AutoHide);
 
 				BarButtonItemSetOIContactIDsAndLetterPropertiesOverwrite.SetVisibility(Common.BenutzerAbs.AdminModus);
-				var argItem2 = BarButtonItemShowConfig;
 				// The configuration button also shows when no admin user exists yet, so a fresh
 				// install can still be set up.
-				argItem2.SetVisibility(Common.BenutzerAbs.AdminModus || Common.MDB.GetAdminUserCount() < 1);
+				BarButtonItemShowConfig.SetVisibility(Common.BenutzerAbs.AdminModus || Common.MDB.GetAdminUserCount() < 1);
 				BarButtonItemShowMasterData.SetVisibility(Common.BenutzerAbs.MasterDataUser);
 				BarButtonItemCheckUpdate.SetVisibility(!Common.OIConfig.DisableUpdateButtons);
 				BarButtonItemOpenRessourcePlaning.SetVisibility(Common.ModulResources);
@@ -122,12 +120,11 @@ namespace Elledex.Forms
 						}
 					}
 				}
-				catch (System.Exception ex_1)
+				catch (System.Exception ex)
 				{
 					// A failure here is saved but does not stop the rest of the settings from
 					// loading.
-					ProjectData.SetProjectError(ex_1);
-					ex = ex_1;
+					ProjectData.SetProjectError(ex);
 					ex.Save("");
 					ProjectData.ClearProjectError();
 				}
@@ -141,19 +138,17 @@ namespace Elledex.Forms
 						ActivityEntriesGridView.Appearance.Row.Font = new Drawing.Font("Tahoma", Common.OIConfigUser.FontSize, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point, 0);
 					}
 				}
-				catch (System.Exception ex_2)
+				catch (System.Exception ex)
 				{
 					// A bad font size is ignored and the grid keeps its default font.
-					ProjectData.SetProjectError(ex_2);
-					ex1 = ex_2;
+					ProjectData.SetProjectError(ex);
 					ProjectData.ClearProjectError();
 				}
 
 			}
-			catch (System.Exception ex_3)
+			catch (System.Exception ex)
 			{
-				ProjectData.SetProjectError(ex_3);
-				ex = ex_3;
+				ProjectData.SetProjectError(ex);
 				ex.Save("");
 				ProjectData.ClearProjectError();
 			}
@@ -163,7 +158,6 @@ namespace Elledex.Forms
 		{
 			IEnumerator itemEnumerator = default;
 			IEnumerator<Status> stateEnumerator = default;
-			System.Exception e = default;
 			try 
 			{
 				// Assumes the designer already holds at least four direction items in this fixed
@@ -177,11 +171,11 @@ namespace Elledex.Forms
 					itemEnumerator = RepositoryItemImageComboBoxType.Items.GetEnumerator();
 					while (itemEnumerator.MoveNext())
 					{
-						var ite = (ImageComboBoxItem)itemEnumerator.Current;
+						var item = (ImageComboBoxItem)itemEnumerator.Current;
 						// Each designer item value holds an enum member name as text and is
 						// swapped for the parsed enum value. An unknown name throws, which aborts
 						// the loading of the status list too.
-						ite.Value = RuntimeHelpers.GetObjectValue(System.Enum.Parse(typeof(ActivityEntry.ActivityEntryType), Conversions.ToString(ite.Value)));
+						item.Value = RuntimeHelpers.GetObjectValue(System.Enum.Parse(typeof(ActivityEntry.ActivityEntryType), Conversions.ToString(item.Value)));
 					}
 				}
 				finally
@@ -213,7 +207,6 @@ namespace Elledex.Forms
 			catch (System.Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				e = ex;
 				ProjectData.ClearProjectError();
 			}
 		}
