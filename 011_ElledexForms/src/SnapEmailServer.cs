@@ -376,8 +376,7 @@ namespace Elledex.Forms
                 // logged by the outer catch for this contact only.
                 if (itemRDO.Categories.IsEmptyOrWhiteSpace())
                 {
-                    var benRDO = itemRDO;
-                    benRDO.Categories = benRDO.Categories + mailMergeSendOptions.ContactCategory;
+                    itemRDO.Categories = itemRDO.Categories + mailMergeSendOptions.ContactCategory;
                 }
                 else
                 {
@@ -386,8 +385,7 @@ namespace Elledex.Forms
                     // containing "C".
                     if (!itemRDO.Categories.Split(";").Contains(mailMergeSendOptions.ContactCategory))
                     {
-                        var benRDO = itemRDO;
-                        benRDO.Categories = benRDO.Categories + $";{mailMergeSendOptions.ContactCategory}";
+                        itemRDO.Categories = itemRDO.Categories + $";{mailMergeSendOptions.ContactCategory}";
                     }
                 }
 

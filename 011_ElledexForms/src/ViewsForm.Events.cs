@@ -12,34 +12,34 @@ namespace Elledex.Forms
         {
             add
             {
-                ElledexOpenContactEventHandler ElledexOpenContactEvent = default;
-                ElledexOpenContactEventHandler temp1 = this.ElledexOpenContactEvent;
+                ElledexOpenContactEventHandler snapshot = default;
+                ElledexOpenContactEventHandler current = this.ElledexOpenContactEvent;
                 do
                 {
-                    ElledexOpenContactEvent = temp1;
-                    ElledexOpenContactEventHandler temp2 = (ElledexOpenContactEventHandler)Delegate.Combine(ElledexOpenContactEvent, value);
+                    snapshot = current;
+                    ElledexOpenContactEventHandler updated = (ElledexOpenContactEventHandler)Delegate.Combine(snapshot, value);
                     // CompareExchange returns the field's value before the swap; if that differs
                     // from the snapshot, another thread won the race and the loop retries with the
                     // newer list.
-                    temp1 = System.Threading.Interlocked.CompareExchange(ref this.ElledexOpenContactEvent, temp2, ElledexOpenContactEvent);
+                    current = System.Threading.Interlocked.CompareExchange(ref this.ElledexOpenContactEvent, updated, snapshot);
                 }
-                while (temp1 != ElledexOpenContactEvent);
+                while (current != snapshot);
             }
 
             remove
             {
-                ElledexOpenContactEventHandler ElledexOpenContactEvent = default;
-                ElledexOpenContactEventHandler temp1 = this.ElledexOpenContactEvent;
+                ElledexOpenContactEventHandler snapshot = default;
+                ElledexOpenContactEventHandler current = this.ElledexOpenContactEvent;
                 do
                 {
-                    ElledexOpenContactEvent = temp1;
+                    snapshot = current;
                     // Delegate.Remove drops only the last matching entry, so a handler added twice
                     // needs two removals; removing one never added leaves the list unchanged, and
                     // removing the last leaves null.
-                    ElledexOpenContactEventHandler temp2 = (ElledexOpenContactEventHandler)Delegate.Remove(ElledexOpenContactEvent, value);
-                    temp1 = System.Threading.Interlocked.CompareExchange(ref this.ElledexOpenContactEvent, temp2, ElledexOpenContactEvent);
+                    ElledexOpenContactEventHandler updated = (ElledexOpenContactEventHandler)Delegate.Remove(snapshot, value);
+                    current = System.Threading.Interlocked.CompareExchange(ref this.ElledexOpenContactEvent, updated, snapshot);
                 }
-                while (temp1 != ElledexOpenContactEvent);
+                while (current != snapshot);
             }
         }
 
@@ -51,28 +51,28 @@ namespace Elledex.Forms
         {
             add
             {
-                ElledexNewCallEventHandler ElledexNewCallEvent = default;
-                ElledexNewCallEventHandler temp1 = this.ElledexNewCallEvent;
+                ElledexNewCallEventHandler snapshot = default;
+                ElledexNewCallEventHandler current = this.ElledexNewCallEvent;
                 do
                 {
-                    ElledexNewCallEvent = temp1;
-                    ElledexNewCallEventHandler temp2 = (ElledexNewCallEventHandler)Delegate.Combine(ElledexNewCallEvent, value);
-                    temp1 = System.Threading.Interlocked.CompareExchange(ref this.ElledexNewCallEvent, temp2, ElledexNewCallEvent);
+                    snapshot = current;
+                    ElledexNewCallEventHandler updated = (ElledexNewCallEventHandler)Delegate.Combine(snapshot, value);
+                    current = System.Threading.Interlocked.CompareExchange(ref this.ElledexNewCallEvent, updated, snapshot);
                 }
-                while (temp1 != ElledexNewCallEvent);
+                while (current != snapshot);
             }
 
             remove
             {
-                ElledexNewCallEventHandler ElledexNewCallEvent = default;
-                ElledexNewCallEventHandler temp1 = this.ElledexNewCallEvent;
+                ElledexNewCallEventHandler snapshot = default;
+                ElledexNewCallEventHandler current = this.ElledexNewCallEvent;
                 do
                 {
-                    ElledexNewCallEvent = temp1;
-                    ElledexNewCallEventHandler temp2 = (ElledexNewCallEventHandler)Delegate.Remove(ElledexNewCallEvent, value);
-                    temp1 = System.Threading.Interlocked.CompareExchange(ref this.ElledexNewCallEvent, temp2, ElledexNewCallEvent);
+                    snapshot = current;
+                    ElledexNewCallEventHandler updated = (ElledexNewCallEventHandler)Delegate.Remove(snapshot, value);
+                    current = System.Threading.Interlocked.CompareExchange(ref this.ElledexNewCallEvent, updated, snapshot);
                 }
-                while (temp1 != ElledexNewCallEvent);
+                while (current != snapshot);
             }
         }
     }

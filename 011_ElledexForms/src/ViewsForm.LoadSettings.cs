@@ -28,7 +28,6 @@ namespace Elledex.Forms
 		/// </summary>
 		private void LadeAdressbuchAnsicht()
 		{
-			System.Exception e = default;
 			try 
 			{
 				RibbonPageSeminar.Visible = false;
@@ -44,8 +43,7 @@ namespace Elledex.Forms
 			catch (System.Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				e = ex;
-				Common.ShowError(e, true, "");
+				Common.ShowError(ex, true, "");
 				ProjectData.ClearProjectError();
 			}
 		}

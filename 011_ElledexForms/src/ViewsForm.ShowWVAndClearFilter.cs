@@ -59,9 +59,8 @@ public partial class ViewsForm : DevExpress.XtraBars.Ribbon.RibbonForm
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            var exception = ex;
             // The error is saved and not rethrown, so the click handler never propagates it.
-            exception.Save();
+            ex.Save();
             ProjectData.ClearProjectError();
         }
         finally
