@@ -57,7 +57,7 @@ public partial class RessourcenPlanungForm : RibbonForm
             }
             // The result is not used. The table is saved after each appointment, even when this
             // returns false.
-            var ret = ModifyAppointment(apt, null);
+            ModifyAppointment(apt, null);
             Common.TblAppointments.AcceptChanges();
         }
     }

@@ -17,14 +17,14 @@ namespace Elledex.Forms;
 
 public partial class RessourcenPlanungForm : RibbonForm
 {
-    private void throttlePreview_Result(Action obj)
+    private void throttlePreview_Result(Action action)
     {
         try
         {
             // Checked again because the throttled result arrives later, possibly after the form
             // closed.
             if (!IsDisposed)
-                this.RunInUIThread(() => { obj.Invoke(); });
+                this.RunInUIThread(() => { action.Invoke(); });
         }
         catch (Exception ex)
         {
@@ -76,12 +76,12 @@ public partial class RessourcenPlanungForm : RibbonForm
             // forceLoad skips only the visibility test; a disposed form never loads.
             if (!IsDisposed && (DockPanelPreview.Visibility == DockVisibility.Visible || forceLoad))
             {
-                var obj = RuntimeHelpers.GetObjectValue(SchedulerControl1.SelectedAppointments.FirstOrDefault()?.CustomFields?[STR_EntryID]);
+                var entryID = RuntimeHelpers.GetObjectValue(SchedulerControl1.SelectedAppointments.FirstOrDefault()?.CustomFields?[STR_EntryID]);
                 // Length is read late-bound and must exceed 20, so 21 characters or more loads the
                 // preview. A shorter or missing id clears it, and a value without Length throws
                 // into the catch below.
-                if (obj != null && Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(obj, null, "Length", new object[0], null, null, null), 20, false))
-                    PreviewControl1.LoadFromAppointment(Conversions.ToString(obj));
+                if (entryID != null && Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(entryID, null, "Length", new object[0], null, null, null), 20, false))
+                    PreviewControl1.LoadFromAppointment(Conversions.ToString(entryID));
                 else UnloadPreviewControl();
             }
             else

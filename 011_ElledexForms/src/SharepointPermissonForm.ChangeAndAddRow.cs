@@ -21,26 +21,24 @@ namespace Elledex.Forms
             {
                 try
                 {
-                    var obj = (Core.APIOI.PermissionSharepoint)GridViewMain.GetRow(e.RowHandle);
-                    obj.Changed = true;
-                    // Double negation: this is true when the edited column is colCanRead or
-                    // colCanWrite.
-                    if (!ReferenceEquals(e.Column, colCanRead) == false || !ReferenceEquals(e.Column, colCanWrite) == false)
+                    var permission = (Core.APIOI.PermissionSharepoint)GridViewMain.GetRow(e.RowHandle);
+                    permission.Changed = true;
+                    if (ReferenceEquals(e.Column, colCanRead) || ReferenceEquals(e.Column, colCanWrite))
                     {
                         // Write access implies read access, so a write edit also sets CanRead.
                         if (ReferenceEquals(e.Column, colCanWrite))
                         {
-                            obj.CanRead = true;
+                            permission.CanRead = true;
                         }
 
                         // Without a deadline, the expiry is four weeks from now.
                         if (!Deadline.IsNotNull())
                         {
-                            obj.ExperiationDate = Microsoft.VisualBasic.DateAndTime.Now.AddWeeks(4);
+                            permission.ExperiationDate = Microsoft.VisualBasic.DateAndTime.Now.AddWeeks(4);
                         }
                         else
                         {
-                            obj.ExperiationDate = Deadline;
+                            permission.ExperiationDate = Deadline;
                         }
 
                         ValidateAndCloseEditor();
