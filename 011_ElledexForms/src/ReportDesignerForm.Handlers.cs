@@ -108,10 +108,10 @@ namespace Elledex.Forms
                     path = Path.Combine(Conversions.ToString(this.tmpDirPath), string.Format("{0}{1}.pdf", Elledex.Core.ReportGenerator.SpecialAppointmentTyp.Stundennachweis.ToString(), DateAndTime.Now.ToShortTimeString().Replace(":", "_")));
                     if (this.OITaskID.IsNotEmptyOrWhiteSpace())
                     {
-                        DevExpress.XtraReports.Design.ReportTabControl service = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
-                        if (service != null)
+                        DevExpress.XtraReports.Design.ReportTabControl reportTabControl = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
+                        if (reportTabControl != null)
                         {
-                            service.PrintingSystem.ExportToPdf(path);
+                            reportTabControl.PrintingSystem.ExportToPdf(path);
                         }
                         ActivityForm form = Elledex.Core.ActivityExtension.FindActivityForm(this.OITaskID) as ActivityForm;
                         // If no activity form is open, one is opened with the PDF; otherwise the
@@ -128,10 +128,10 @@ namespace Elledex.Forms
                     else if (this.ShowMsgBox(StringExtensions.FormatWith("Es ist keine VorgangsID hinterlegt.{0}{0}Möchten Sie die Datei im Fileimport-Ordner zur Zuordnung speichern?", new object[] { "\r\n" }), MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) == DialogResult.Yes)
                     {
                         string importPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "ElledexFileImport", StringExtensions.FormatWith("Stundennachweis{0}.pdf", new object[] { DateAndTime.Now.ToShortTimeString().Replace(":", "_") }));
-                        DevExpress.XtraReports.Design.ReportTabControl control2 = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
-                        if (control2 != null)
+                        DevExpress.XtraReports.Design.ReportTabControl reportTabControl = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
+                        if (reportTabControl != null)
                         {
-                            control2.PrintingSystem.ExportToPdf(path);
+                            reportTabControl.PrintingSystem.ExportToPdf(path);
                         }
                         // File.Move throws if the target already exists. The catch below shows
                         // that error.
@@ -167,19 +167,16 @@ namespace Elledex.Forms
             }
         }
 
-        [SpecialName]
         private void OnStartRequested(object sender, EventArgs e)
         {
             this.Start();
         }
 
-        [SpecialName]
         private void OnStartRequestedSecond(object sender, EventArgs e)
         {
             this.Start();
         }
 
-        [SpecialName]
         private void OnPreviewStateTimerTick(object sender, EventArgs e)
         {
             this.ApplyPreviewState();

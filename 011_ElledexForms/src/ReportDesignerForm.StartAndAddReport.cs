@@ -120,8 +120,8 @@ namespace Elledex.Forms
 
         private void CommandBarItem32_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {
-            var export = XrDesignMdiController1.ActiveDesignPanel;
-            export.AddCommandHandler(new SaveCommandHandler(export));
+            var designPanel = XrDesignMdiController1.ActiveDesignPanel;
+            designPanel.AddCommandHandler(new SaveCommandHandler(designPanel));
         }
 
         public void GetSignature()
