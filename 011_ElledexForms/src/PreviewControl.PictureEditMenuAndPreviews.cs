@@ -98,7 +98,7 @@ public partial class PreviewControl : XtraUserControl
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             // PdfViewer1 can be null, so it is hidden only when it exists.
             PdfViewer1.IfNotNull(delegate
             {
@@ -125,7 +125,7 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
@@ -149,7 +149,7 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
@@ -180,7 +180,7 @@ public partial class PreviewControl : XtraUserControl
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
         }
         catch (Exception ex)
         {
@@ -200,7 +200,7 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;

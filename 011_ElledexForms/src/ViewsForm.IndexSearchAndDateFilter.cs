@@ -160,7 +160,7 @@ namespace Elledex.Forms
         {
             try
             {
-                ((DevExpress.XtraGrid.Views.Base.ColumnView)GridViewMain).BeginDataUpdate();
+                GridViewMain.BeginDataUpdate();
                 // The flag records that BeginDataUpdate is in effect, so that EndDataUpdate is
                 // called exactly once further down.
                 isGridViewUpdating = true;
