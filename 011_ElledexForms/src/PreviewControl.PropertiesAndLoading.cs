@@ -350,7 +350,7 @@ public partial class PreviewControl : XtraUserControl
     {
         try
         {
-            webViewCore.Navigate(uri.ToString());
+            webViewCore.Navigate(uri);
             WebView21.Visible = true;
         }
         catch (Exception ex)

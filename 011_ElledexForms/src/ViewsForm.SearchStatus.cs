@@ -75,7 +75,7 @@ namespace Elledex.Forms
                         {
                             // Items are matched ignoring case, so a configured path checks the
                             // list item however it is written.
-                            if (eItem.Value.ToString().ToLower() == sPath.ToString().ToLower())
+                            if (eItem.Value.ToString().ToLower() == sPath.ToLower())
                                 eItem.CheckState = CheckState.Checked;
                         }
                     }
