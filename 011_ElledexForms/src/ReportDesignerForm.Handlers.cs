@@ -28,25 +28,25 @@ namespace Elledex.Forms
             }
         }
 
-        private System.Windows.Forms.Timer tmptimer
+        private System.Windows.Forms.Timer previewStateTimer
         {
             get
             {
-                return this._tmptimer;
+                return this._previewStateTimer;
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
                 // Unhooks the old timer before hooking the new one so only the current timer
-                // drives OnTmptimerTick and a replaced timer never fires it.
-                EventHandler handler = new EventHandler(this.OnTmptimerTick);
-                System.Windows.Forms.Timer component = this._tmptimer;
+                // drives OnPreviewStateTimerTick and a replaced timer never fires it.
+                EventHandler handler = new EventHandler(this.OnPreviewStateTimerTick);
+                System.Windows.Forms.Timer component = this._previewStateTimer;
                 if (component != null)
                 {
                     component.Tick -= handler;
                 }
-                this._tmptimer = value;
-                component = this._tmptimer;
+                this._previewStateTimer = value;
+                component = this._previewStateTimer;
                 if (component != null)
                 {
                     component.Tick += handler;
@@ -65,12 +65,11 @@ namespace Elledex.Forms
                     this.XrDesignMdiController1.ActiveDesignPanel.ReportState = DevExpress.XtraReports.UserDesigner.ReportState.Saved;
                 }
             }
-            catch (Exception exception12)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception12);
-                Exception exception2 = exception12;
+                ProjectData.SetProjectError(ex);
                 // On failure the timer is stopped so later ticks do not keep retrying.
-                this.tmptimer.Stop();
+                this.previewStateTimer.Stop();
                 ProjectData.ClearProjectError();
             }
         }
@@ -98,10 +97,9 @@ namespace Elledex.Forms
                         // directory does not exist yet, is ignored.
                         Directory.Delete(Conversions.ToString(this.tmpDirPath), true);
                     }
-                    catch (Exception exception12)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(exception12);
-                        Exception exception2 = exception12;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                     Directory.CreateDirectory(Conversions.ToString(this.tmpDirPath));
@@ -110,10 +108,10 @@ namespace Elledex.Forms
                     path = Path.Combine(Conversions.ToString(this.tmpDirPath), string.Format("{0}{1}.pdf", Elledex.Core.ReportGenerator.SpecialAppointmentTyp.Stundennachweis.ToString(), DateAndTime.Now.ToShortTimeString().Replace(":", "_")));
                     if (this.OITaskID.IsNotEmptyOrWhiteSpace())
                     {
-                        DevExpress.XtraReports.Design.ReportTabControl service = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
-                        if (service != null)
+                        DevExpress.XtraReports.Design.ReportTabControl reportTabControl = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
+                        if (reportTabControl != null)
                         {
-                            service.PrintingSystem.ExportToPdf(path);
+                            reportTabControl.PrintingSystem.ExportToPdf(path);
                         }
                         ActivityForm form = Elledex.Core.ActivityExtension.FindActivityForm(this.OITaskID) as ActivityForm;
                         // If no activity form is open, one is opened with the PDF; otherwise the
@@ -130,10 +128,10 @@ namespace Elledex.Forms
                     else if (this.ShowMsgBox(StringExtensions.FormatWith("Es ist keine VorgangsID hinterlegt.{0}{0}Möchten Sie die Datei im Fileimport-Ordner zur Zuordnung speichern?", new object[] { "\r\n" }), MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) == DialogResult.Yes)
                     {
                         string importPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "ElledexFileImport", StringExtensions.FormatWith("Stundennachweis{0}.pdf", new object[] { DateAndTime.Now.ToShortTimeString().Replace(":", "_") }));
-                        DevExpress.XtraReports.Design.ReportTabControl control2 = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
-                        if (control2 != null)
+                        DevExpress.XtraReports.Design.ReportTabControl reportTabControl = (DevExpress.XtraReports.Design.ReportTabControl) this.XrDesignMdiController1.ActiveDesignPanel.GetService(typeof(DevExpress.XtraReports.Design.ReportTabControl));
+                        if (reportTabControl != null)
                         {
-                            control2.PrintingSystem.ExportToPdf(path);
+                            reportTabControl.PrintingSystem.ExportToPdf(path);
                         }
                         // File.Move throws if the target already exists. The catch below shows
                         // that error.
@@ -141,11 +139,10 @@ namespace Elledex.Forms
                     }
                 }
             }
-            catch (Exception exception9)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception9);
-                Exception exception3 = exception9;
-                exception3.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             // Reached after errors too. The exported PDF stays in tmpDirPath, so FormClosed must
@@ -163,28 +160,24 @@ namespace Elledex.Forms
                     Directory.Delete(Conversions.ToString(this.tmpDirPath), true);
                 }
             }
-            catch (Exception exception7)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(exception7);
-                Exception exception2 = exception7;
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }
 
-        [SpecialName]
-        private void OnStartRequested(object a0, EventArgs a1)
+        private void OnStartRequested(object sender, EventArgs e)
         {
             this.Start();
         }
 
-        [SpecialName]
-        private void OnStartRequestedSecond(object a0, EventArgs a1)
+        private void OnStartRequestedSecond(object sender, EventArgs e)
         {
             this.Start();
         }
 
-        [SpecialName]
-        private void OnTmptimerTick(object a0, EventArgs a1)
+        private void OnPreviewStateTimerTick(object sender, EventArgs e)
         {
             this.ApplyPreviewState();
         }

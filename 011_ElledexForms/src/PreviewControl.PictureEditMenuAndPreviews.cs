@@ -52,12 +52,11 @@ public partial class PreviewControl : XtraUserControl
             }
             HeaderButton.Visible = true;
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
             // Any failure is recorded and then cleared, so the handler returns normally and the
             // menu still opens.
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -75,10 +74,9 @@ public partial class PreviewControl : XtraUserControl
                 e.Image.Save(FilePath);
             }
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -100,19 +98,18 @@ public partial class PreviewControl : XtraUserControl
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             // PdfViewer1 can be null, so it is hidden only when it exists.
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
             // Failures are recorded and cleared, so the method returns normally even if only some
             // viewers were switched.
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -128,16 +125,15 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -153,16 +149,15 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -185,12 +180,11 @@ public partial class PreviewControl : XtraUserControl
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
             ((Control)SpreadsheetControl1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -206,16 +200,15 @@ public partial class PreviewControl : XtraUserControl
             PreviewHandlerHostControl1.UnloadPreview();
             ((Control)PreviewHandlerHostControl1).Visible = false;
             ((Control)PictureEdit1).Visible = false;
-            ((Control)LayoutControlAppointment).Visible = false;
+            LayoutControlAppointment.Visible = false;
             PdfViewer1.IfNotNull(delegate
             {
                 ((Control)PdfViewer1).Visible = false;
             });
         }
-        catch (Exception projectError)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(projectError);
-            Exception ex = projectError;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }

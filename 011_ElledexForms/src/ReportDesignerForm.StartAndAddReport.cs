@@ -120,8 +120,8 @@ namespace Elledex.Forms
 
         private void CommandBarItem32_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {
-            var export = XrDesignMdiController1.ActiveDesignPanel;
-            export.AddCommandHandler(new SaveCommandHandler(export));
+            var designPanel = XrDesignMdiController1.ActiveDesignPanel;
+            designPanel.AddCommandHandler(new SaveCommandHandler(designPanel));
         }
 
         public void GetSignature()
@@ -132,7 +132,7 @@ namespace Elledex.Forms
             {
                 PanelControlSignature.Visible = true;
                 SimpleButtonSignatureOK.Visible = true;
-                tmptimer.Start();
+                previewStateTimer.Start();
             }
         }
     }

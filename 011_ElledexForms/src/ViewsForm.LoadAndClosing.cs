@@ -152,8 +152,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception ex1 = ex;
-                ex1.Show();
+                ex.Show();
             }
             finally
             {
@@ -173,8 +172,7 @@ namespace Elledex.Forms
             }
             catch (Exception ex)
             {
-                Exception ex1 = ex;
-                ex1.ShowError(true);
+                ex.ShowError(true);
             }
         }
 
@@ -226,11 +224,11 @@ namespace Elledex.Forms
                 // reference to this closed form.
                 UserLookAndFeel.Default.StyleChanged -= ViewsForm_StyleChanged;
             }
-            catch (Exception e1)
+            catch (Exception ex)
             {
                 // Any closing error is swallowed, so the form always closes even if saving the
                 // settings fails.
-                ProjectData.SetProjectError(e1);
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }

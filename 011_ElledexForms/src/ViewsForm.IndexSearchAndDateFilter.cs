@@ -93,8 +93,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -149,8 +148,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -162,17 +160,17 @@ namespace Elledex.Forms
         {
             try
             {
-                ((DevExpress.XtraGrid.Views.Base.ColumnView)GridViewMain).BeginDataUpdate();
+                GridViewMain.BeginDataUpdate();
                 // The flag records that BeginDataUpdate is in effect, so that EndDataUpdate is
                 // called exactly once further down.
                 isGridViewUpdating = true;
                 if (!isUserWV)
                 {
-                    var v1 = new Core.Configuration.Views();
-                    viewsUser.ViewList.ForEach(w => { if (w.Dashboard) v1.ViewList.Add(w); });
+                    var dashboardViews = new Core.Configuration.Views();
+                    viewsUser.ViewList.ForEach(w => { if (w.Dashboard) dashboardViews.ViewList.Add(w); });
 
-                    if (v1.ViewList.Count == 1)
-                        SetView(v1.ViewList[0].Name);
+                    if (dashboardViews.ViewList.Count == 1)
+                        SetView(dashboardViews.ViewList[0].Name);
                     else
                         SetView("Standard");
                 }
@@ -196,8 +194,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
@@ -218,8 +215,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var exception = ex;
-                exception.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
