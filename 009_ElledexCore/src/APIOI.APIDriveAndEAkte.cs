@@ -49,8 +49,7 @@ namespace Elledex.Core
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception e = ex;
-                        e.SaveIfDebugmodus();
+                        ex.SaveIfDebugmodus();
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -61,10 +60,10 @@ namespace Elledex.Core
                 CheckIfAPIIsRunning();
 
                 string now = DateTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                string responseFile = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), (string)$"APICheckIfAPIDrive-{now}");
+                string responseFile = Path.Combine(TransFolderPathAPIResponse, $"APICheckIfAPIDrive-{now}");
                 try
                 {
-                    File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), $"APICheckIfAPIDrive-{now}"), new[] { path, string.Format("CheckIfinRootFolder:{0}", checkIfinRootFolder.ToString()), "ResponseFilePath:" + responseFile });
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, $"APICheckIfAPIDrive-{now}"), new[] { path, string.Format("CheckIfinRootFolder:{0}", checkIfinRootFolder.ToString()), "ResponseFilePath:" + responseFile });
 
 
                     int interval;
@@ -82,14 +81,13 @@ namespace Elledex.Core
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception e = ex;
                     if (Common.DebugModus)
                     {
-                        e.Show();
+                        ex.Show();
                     }
                     else
                     {
-                        e.Save();
+                        ex.Save();
                     }
 
                     ProjectData.ClearProjectError();
@@ -120,7 +118,6 @@ namespace Elledex.Core
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception e = ex;
                     ProjectData.ClearProjectError();
                 }
             }
@@ -135,10 +132,10 @@ namespace Elledex.Core
             CheckIfAPIIsRunning();
 
             string now = DateTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-            string responseFile = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), (string)$"APIGetPdf-{now}");
+            string responseFile = Path.Combine(TransFolderPathAPIResponse, $"APIGetPdf-{now}");
             try
             {
-                File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), $"APIGetPdf-{now}"), new[] { filepath, "ResponseFilePath:" + responseFile, tempFilePath });
+                File.WriteAllLines(Path.Combine(TransFolderPathAPI, $"APIGetPdf-{now}"), new[] { filepath, "ResponseFilePath:" + responseFile, tempFilePath });
 
                 var interval = RuntimeHelpers.GetObjectValue(Interaction.IIf(Common.DebugModus, 120, 60));
 
@@ -150,8 +147,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception e = ex;
-                e.Show();
+                ex.Show();
                 ProjectData.ClearProjectError();
             }
         }
@@ -201,14 +197,13 @@ namespace Elledex.Core
 
                             try
                             {
-                                int lastindex = filepath.LastIndexOfAny(new[] { '/', '\\' });
-                                int lastindex2 = filepath.LastIndexOf(".");
-                                name = filepath.Substring(lastindex + 1, checked(lastindex2 - lastindex - 1));
+                                int separatorIndex = filepath.LastIndexOfAny(new[] { '/', '\\' });
+                                int extensionIndex = filepath.LastIndexOf(".");
+                                name = filepath.Substring(separatorIndex + 1, checked(extensionIndex - separatorIndex - 1));
                             }
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception ex1 = ex;
                                 ProjectData.ClearProjectError();
                             }
 
@@ -244,7 +239,6 @@ namespace Elledex.Core
                                 catch (Exception ex)
                                 {
                                     ProjectData.SetProjectError(ex);
-                                    Exception ex1 = ex;
                                     ProjectData.ClearProjectError();
                                 }
                             }
@@ -256,7 +250,6 @@ namespace Elledex.Core
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception ex1 = ex;
                                 ProjectData.ClearProjectError();
                             }
 
@@ -274,7 +267,6 @@ namespace Elledex.Core
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception ex1 = ex;
 
                                 if (user.IsNotEmptyOrWhiteSpace() && pass.IsNotEmptyOrWhiteSpace())
                                 {
@@ -297,8 +289,7 @@ namespace Elledex.Core
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            Exception e = ex;
-                            e.Show();
+                            ex.Show();
                             ProjectData.ClearProjectError();
                         }
                     }

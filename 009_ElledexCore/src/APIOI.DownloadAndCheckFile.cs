@@ -24,7 +24,7 @@ public static partial class APIOI
                 // The millisecond timestamp names both the request and the response file, so two
                 // calls in the same millisecond would write to the same request file.
                 var nowStr = DateTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                var filePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), $"APIDownload-{nowStr}");
+                var filePath = Path.Combine(TransFolderPathAPIResponse, $"APIDownload-{nowStr}");
                 try
                 {
                     var strings = new[]
@@ -36,7 +36,7 @@ public static partial class APIOI
                     };
                     // The request goes into the transfer folder, and the service is told where to
                     // put its answer through the "ResponseFilePath:" line.
-                    File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), $"APIDownload-{nowStr}"),
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, $"APIDownload-{nowStr}"),
                         strings);
 
                     // Inside the MSGraph branch ApiType is never eAkte, so this always yields 60
@@ -88,11 +88,11 @@ public static partial class APIOI
 
                 CheckIfAPIIsRunning();
                 var nowStr = DateTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                var filePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), $"APIDownload-{nowStr}");
+                var filePath = Path.Combine(TransFolderPathAPIResponse, $"APIDownload-{nowStr}");
                 try
                 {
                     var strings = new[] {path, tmpFolderPath, $"ResponseFilePath:{filePath}"};
-                    File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), $"APIDownload-{nowStr}"),
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, $"APIDownload-{nowStr}"),
                         strings);
                     
                     // Inside the MSGraph branch ApiType is never eAkte, so this always yields 60,
@@ -147,11 +147,11 @@ public static partial class APIOI
             case ApiKind.MSGraph:
                 CheckIfAPIIsRunning();
                 var nowStr = DateTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                var filePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), $"APIFileExist-{nowStr}");
+                var filePath = Path.Combine(TransFolderPathAPIResponse, $"APIFileExist-{nowStr}");
                 try
                 {
                     var strings = new[] { path, $"ResponseFilePath:{filePath}" };
-                    File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), $"APIFileExist-{nowStr}"),
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, $"APIFileExist-{nowStr}"),
                         strings);
                     
                      // Inside the MSGraph branch the eAkte values are never chosen, so the limit

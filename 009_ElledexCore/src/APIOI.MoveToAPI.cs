@@ -35,17 +35,17 @@ namespace Elledex.Core
                    currTransData = new TransDataTask
                     {
                         OptionFilePath =
-                            Path.Combine((string)TransFolderPathAPI, 
+                            Path.Combine(TransFolderPathAPI, 
 
                                 String.Format("{0}-{1}.xml", tp, filenname)),
-                        OptionResponseFolderPath = Path.Combine((string)TransFolderPathAPIResponse, String.Format("{0}-{1}", tp, filenname))
+                        OptionResponseFolderPath = Path.Combine(TransFolderPathAPIResponse, String.Format("{0}-{1}", tp, filenname))
                     };
                     if (createvars)
                     {
                         // With createvars every call writes the same fixed file API.xml instead of
                         // a timestamped one, so each such call overwrites the last. The response
                         // folder keeps its timestamped name.
-                        currTransData.OptionFilePath = Path.Combine((string)TransFolderPathAPI, "API.xml");
+                        currTransData.OptionFilePath = Path.Combine(TransFolderPathAPI, "API.xml");
                     }
 
                     #region Add properties
@@ -187,16 +187,16 @@ namespace Elledex.Core
                                         currTransData.TaskEntryText = entry.SimpleText;
                                     else if (pi.Name == "Mail")
                                     {
-                                        var ps2 = entry.Mail.GetType().GetProperties();
-                                        for (int j = 0, loopTo3 = ps2.Length - 1; j <= loopTo3; j++)
+                                        var mailProperties = entry.Mail.GetType().GetProperties();
+                                        for (int j = 0, loopTo3 = mailProperties.Length - 1; j <= loopTo3; j++)
                                         {
-                                            var pi2 = ps2[j];
+                                            var mailProperty = mailProperties[j];
                                             // This check runs outside the per-property try of the
                                             // inner loop, so a failure here skips the remaining
                                             // mail properties.
-                                            if (!IgnoreProperty(pi2.Name) && !pi2.Name.ContainsAny(new[] { "Mail", "Body", "Index1", "LetterTitle", "OITaskID", "Path", "Subject" }
+                                            if (!IgnoreProperty(mailProperty.Name) && !mailProperty.Name.ContainsAny(new[] { "Mail", "Body", "Index1", "LetterTitle", "OITaskID", "Path", "Subject" }
                                                 ))
-                                                currTransData.ItemProprties.Add(String.Format("ActivityEntryMail.{0}", pi2.Name), entry.Mail.GetPropertyValue(pi2.Name));
+                                                currTransData.ItemProprties.Add(String.Format("ActivityEntryMail.{0}", mailProperty.Name), entry.Mail.GetPropertyValue(mailProperty.Name));
                                         }
                                     }
                                     else if (!IgnoreProperty(pi.Name) && !pi.Name.ContainsAny(new[] { "Text", "OIContactID" }
@@ -359,11 +359,11 @@ namespace Elledex.Core
                     {
                         try
                         {
-                            string decode = default;
+                            string index6Name = default;
 
                             try
                             {
-                                decode = options?.Index6;
+                                index6Name = options?.Index6;
                             }
                             catch (Exception ex)
                             {
@@ -371,8 +371,8 @@ namespace Elledex.Core
 
                             try
                             {
-                                if (decode.IsEmptyOrWhiteSpace())
-                                    decode = activityitem?.Index.Index6;
+                                if (index6Name.IsEmptyOrWhiteSpace())
+                                    index6Name = activityitem?.Index.Index6;
                             }
                             catch (Exception ex)
                             {
@@ -381,19 +381,19 @@ namespace Elledex.Core
                             // If no Index6 entry matches, FirstOrDefault returns null and the
                             // exception is swallowed by the surrounding catch, so neither type is
                             // added.
-                            string description3 = Common.MDB.Index6.Where(x => x.Indexname == decode).FirstOrDefault().Description;
+                            string index6Description = Common.MDB.Index6.Where(x => x.Indexname == index6Name).FirstOrDefault().Description;
                             var regex = new Regex("DocumentTyp:(?'DocTyp'[^\\n]+)");
-                            var m = regex.Match(description3);
+                            var m = regex.Match(index6Description);
                             if (m.Success)
                             {
                                 currTransData.ItemProprties.Add("DocumentTyp", m.Groups["DocTyp"].Value);
                             }
 
-                            var regex2 = new Regex(@"FolderTyp:(?'FolderTyp'[^\n]+)");
-                            var m2 = regex2.Match(description3);
-                            if (m2.Success)
+                            var folderTypRegex = new Regex(@"FolderTyp:(?'FolderTyp'[^\n]+)");
+                            var folderTypMatch = folderTypRegex.Match(index6Description);
+                            if (folderTypMatch.Success)
                             {
-                                currTransData.ItemProprties.Add("FolderTyp", m2.Groups["FolderTyp"].Value);
+                                currTransData.ItemProprties.Add("FolderTyp", folderTypMatch.Groups["FolderTyp"].Value);
                             }
 
 

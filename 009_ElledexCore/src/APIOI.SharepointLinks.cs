@@ -27,36 +27,35 @@ namespace Elledex.Core
                 // The millisecond timestamp is shared by the request and response file names, so
                 // each call pairs its own request with its own answer.
                 string dat = DateAndTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                string responsePath = Path.Combine((string)TransFolderPathAPIResponse, "APICreateLink-{0}".FormatWith(dat));
+                string responsePath = Path.Combine(TransFolderPathAPIResponse, "APICreateLink-{0}".FormatWith(dat));
                 try
                 {
                     // The request file holds one value per line: path, e-mail, writeable flag,
                     // expiry date, and finally the response path prefixed with
                     // "ResponseFilePath:".
-                    File.WriteAllLines(Path.Combine((string)TransFolderPathAPI, "APICreateLink-{0}".FormatWith(dat)), new[] { path, eMail, writeable.ToString(), experiationDate.ToString(), "ResponseFilePath:" + responsePath });
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, "APICreateLink-{0}".FormatWith(dat)), new[] { path, eMail, writeable.ToString(), experiationDate.ToString(), "ResponseFilePath:" + responsePath });
                     // Here ApiType is always MSGraph, so this yields 60, or 120 in debug mode.
                     int milliseconds = !Common.DebugModus ? ApiType == ApiKind.eAkte ? 240 : 60 : ApiType == ApiKind.eAkte ? 480 : 120;
-                    (bool Item1, string[] array) = CheckResponseAPI(responsePath, milliseconds, path);
-                    if (Item1)
+                    (bool success, string[] responseLines) = CheckResponseAPI(responsePath, milliseconds, path);
+                    if (success)
                     {
                         // The link is read from the second line of the response.
-                        return array[1];
+                        return responseLines[1];
                     }
                 }
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     // Only a timeout is saved and answered with the administrator message; every
                     // other error is shown directly.
-                    if (ex2.Message == Timeoutmsg)
+                    if (ex.Message == Timeoutmsg)
                     {
-                        ex2.Save();
+                        ex.Save();
                         @"Die Freigabe konnte nicht erstellt werden!{0}Bitte wenden Sie sich an Ihren Administrator.".FormatWith("\r\n".Repeat(2)).ShowMsgBox();
                     }
                     else
                     {
-                        ex2.Show();
+                        ex.Show();
                     }
                     ProjectData.ClearProjectError();
                 }
@@ -73,43 +72,42 @@ namespace Elledex.Core
         /// </summary>
         public static bool DropSharepointLink(string path, string eMail, string webURL)
         {
-            bool flag = false;
+            bool dropped = false;
             if (ApiType != ApiKind.MSGraph)
             {
-                flag = false;
+                dropped = false;
             }
             else
             {
                 CheckIfAPIIsRunning();
                 string dat = DateAndTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                string responsePath = Path.Combine((string)TransFolderPathAPIResponse, "APIDropLink-{0}".FormatWith(dat));
+                string responsePath = Path.Combine(TransFolderPathAPIResponse, "APIDropLink-{0}".FormatWith(dat));
                 try
                 {
                     // Lines are path, e-mail, link URL and the response path prefix, in that
                     // order.
-                    File.WriteAllLines(Path.Combine((string)TransFolderPathAPI, "APIDropLink-{0}".FormatWith(dat)), new[] { path, eMail, webURL, "ResponseFilePath:" + responsePath });
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, "APIDropLink-{0}".FormatWith(dat)), new[] { path, eMail, webURL, "ResponseFilePath:" + responsePath });
                     int milliseconds = !Common.DebugModus ? ApiType == ApiKind.eAkte ? 240 : 60 : ApiType == ApiKind.eAkte ? 480 : 120;
-                    flag = CheckResponseAPI(responsePath, milliseconds, path).Item1;
+                    dropped = CheckResponseAPI(responsePath, milliseconds, path).Item1;
                 }
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
-                    if (ex2.Message == Timeoutmsg)
+                    if (ex.Message == Timeoutmsg)
                     {
-                        ex2.Save();
+                        ex.Save();
                         @"Die Freigabe konnte nicht aufgehoben werden!{0}Bitte wenden Sie sich an Ihren Administrator.".FormatWith("\r\n").ShowMsgBox();
                     }
                     else
                     {
-                        ex2.Show();
+                        ex.Show();
                     }
                     ProjectData.ClearProjectError();
                 }
 
             }
 
-            return flag;
+            return dropped;
         }
 
         /// <summary>
@@ -133,46 +131,44 @@ namespace Elledex.Core
             {
                 CheckIfAPIIsRunning();
                 string dat = DateAndTime.Now.ToString("dd.MM.yyyy H_mm_ss_fff");
-                string responsePath = Path.Combine((string)TransFolderPathAPIResponse, string.Format("APIGetPermissions-{0}", dat));
+                string responsePath = Path.Combine(TransFolderPathAPIResponse, string.Format("APIGetPermissions-{0}", dat));
                 try
                 {
                     // The request carries only the path and the response path.
-                    File.WriteAllLines(Path.Combine((string)TransFolderPathAPI, string.Format("APIGetPermissions-{0}", dat)), new[] { path, "ResponseFilePath:" + responsePath });
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, string.Format("APIGetPermissions-{0}", dat)), new[] { path, "ResponseFilePath:" + responsePath });
                     int milliseconds = !Common.DebugModus ? ApiType == ApiKind.eAkte ? 240 : 60 : ApiType == ApiKind.eAkte ? 480 : 120;
-                    (bool Item1, string[] array) = CheckResponseAPI(responsePath, milliseconds, path);
-                    if (Item1)
+                    (bool success, string[] responseLines) = CheckResponseAPI(responsePath, milliseconds, path);
+                    if (success)
                     {
                         var permissions = new List<PermissionSharepoint>();
                         // The first response line is skipped; with an empty response this is -1
                         // and the loop does not run.
-                        int num = checked(Enumerable.Count(array) - 1);
-                        for (int i = 1; i <= num; i = checked(i + 1))
+                        int lastIndex = checked(Enumerable.Count(responseLines) - 1);
+                        for (int i = 1; i <= lastIndex; i = checked(i + 1))
                         {
                             // Reset per row, so an unreadable flag means read-only rather than the
                             // previous row's value.
                             bool writeable = false;
-                            string eMail = array[i].Split(';')[0];
+                            string eMail = responseLines[i].Split(';')[0];
                             try
                             {
                                 // A missing or non-boolean second field is ignored and the row
                                 // still counts.
-                                writeable = Conversions.ToBoolean(array[i].Split(';')[1]);
+                                writeable = Conversions.ToBoolean(responseLines[i].Split(';')[1]);
                             }
                             catch (Exception ex)
                             {
                                 ProjectData.SetProjectError(ex);
-                                Exception ex2 = ex;
                                 ProjectData.ClearProjectError();
                             }
 
                             try
                             {
-                                webUrl = array[i].Split(';')[2];
+                                webUrl = responseLines[i].Split(';')[2];
                             }
-                            catch (Exception ex3)
+                            catch (Exception ex)
                             {
-                                ProjectData.SetProjectError(ex3);
-                                Exception ex2 = ex3;
+                                ProjectData.SetProjectError(ex);
                                 ProjectData.ClearProjectError();
                             }
 
@@ -180,23 +176,21 @@ namespace Elledex.Core
                             {
                                 // DateTime.Parse uses the current culture, so the expiry text must
                                 // match it or the earlier value stays.
-                                expirationDate = DateTime.Parse(array[i].Split(';')[3]);
+                                expirationDate = DateTime.Parse(responseLines[i].Split(';')[3]);
                             }
-                            catch (Exception ex4)
+                            catch (Exception ex)
                             {
-                                ProjectData.SetProjectError(ex4);
-                                Exception ex2 = ex4;
+                                ProjectData.SetProjectError(ex);
                                 ProjectData.ClearProjectError();
                             }
 
                             try
                             {
-                                permissionId = array[i].Split(';')[4];
+                                permissionId = responseLines[i].Split(';')[4];
                             }
-                            catch (Exception ex5)
+                            catch (Exception ex)
                             {
-                                ProjectData.SetProjectError(ex5);
-                                Exception ex2 = ex5;
+                                ProjectData.SetProjectError(ex);
                                 ProjectData.ClearProjectError();
                             }
 
@@ -221,18 +215,17 @@ namespace Elledex.Core
                         enumerable = Enumerable.Empty<PermissionSharepoint>();
                     }
                 }
-                catch (Exception ex6)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex6);
-                    Exception ex2 = ex6;
-                    if (ex2.Message == Timeoutmsg)
+                    ProjectData.SetProjectError(ex);
+                    if (ex.Message == Timeoutmsg)
                     {
-                        ex2.Save();
+                        ex.Save();
                         @"Die Sharepointberechtigungen konnten nicht ausgelesen werden!{0}Bitte wenden Sie sich an Ihren Administrator.".FormatWith("\r\n".Repeat(2)).ShowMsgBox();
                     }
                     else
                     {
-                        ex2.Show();
+                        ex.Show();
                     }
                     ProjectData.ClearProjectError();
                     enumerable = Enumerable.Empty<PermissionSharepoint>();
