@@ -117,8 +117,8 @@ namespace Elledex.Core
 							}
 							else
 							{
-								string text = "Die Datei / Eintrag '{1}' konnte nicht hochgeladen werden (Fehler seitens {3}).{0}{0}Bereits hochgeladene Einträge werden gespeichert.{0}{0}Die Operation für diesen Vorgang '{2}' wird abgebrochen und der Vorgang reaktiviert!{0}{0}{4}";
-								throw new FileNotFoundException(StringExtensions.FormatWith(text,
+								string uploadFailedText = "Die Datei / Eintrag '{1}' konnte nicht hochgeladen werden (Fehler seitens {3}).{0}{0}Bereits hochgeladene Einträge werden gespeichert.{0}{0}Die Operation für diesen Vorgang '{2}' wird abgebrochen und der Vorgang reaktiviert!{0}{0}{4}";
+								throw new FileNotFoundException(StringExtensions.FormatWith(uploadFailedText,
 									"\r\n",
 									StringExtensions.IfEmptyOrWhiteSpace(aE.FilePath, aE.EntryDate.ToString()),
 									StringExtensions.IfEmpty(obj.Subject, "-Kein Betreff-"),
@@ -128,24 +128,24 @@ namespace Elledex.Core
 						}
 						else
 						{
-							string text2 = "Die Datei / Eintrag '{1}' konnte nicht gefunden werden.{0}{0}Bereits hochgeladene Einträge werden gespeichert.{0}{0}Die Operation für diesen Vorgang '{2}' wird abgebrochen und der Vorgang reaktiviert!";
-							throw new FileNotFoundException(StringExtensions.FormatWith(text2,
+							string notFoundText = "Die Datei / Eintrag '{1}' konnte nicht gefunden werden.{0}{0}Bereits hochgeladene Einträge werden gespeichert.{0}{0}Die Operation für diesen Vorgang '{2}' wird abgebrochen und der Vorgang reaktiviert!";
+							throw new FileNotFoundException(StringExtensions.FormatWith(notFoundText,
 								"\r\n",
 								StringExtensions.IfEmptyOrWhiteSpace(aE.FilePath, aE.EntryDate.ToString()),
 								StringExtensions.IfEmpty(obj.Subject, "-Kein Betreff-")));
 						}
 					}
 				}
-				catch (Exception ex3)
+				catch (Exception ex)
 				{
 					// Any failure reopens the activity so it is not saved as closed while some
 					// entries remain un-uploaded.
 					obj.Status = Common.MDB.GetOutlookTaskStatus(OutlookTaskStatus.Active);
 					if (bulk)
 					{
-						throw ex3;
+						throw ex;
 					}
-					ex3.Show("");
+					ex.Show("");
 					return false;
 				}
 				finally

@@ -141,7 +141,7 @@ namespace Elledex.Core
                                 {
                                     Console.WriteLine(@"Mehrere Kontakte mit der selben Mandanten Nummer gefunden (siehe Elledex). MandantenNr: " + mnr);
                                     Console.WriteLine("Selectierter Kontakt\r\nID: " + dbContact.Oid + @" FileAs: " + dbContact.FileAs + @" OICKontaktID: " + dbContact.OIContactID);
-                                    Console.WriteLine(Conversions.ToString("(Duplikat) Kontakt\r\nID: " + db.Oid + @" FileAs: " + db.FileAs + @" OICKontaktID: " + db.OIContactID));
+                                    Console.WriteLine("(Duplikat) Kontakt\r\nID: " + db.Oid + @" FileAs: " + db.FileAs + @" OICKontaktID: " + db.OIContactID);
                                 });
                                 return;
                             }

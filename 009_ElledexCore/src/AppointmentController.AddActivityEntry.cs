@@ -84,8 +84,7 @@ namespace Elledex.Core
                                     }
                                     else
                                     {
-                                        var temp_ref = ActivityEntry;
-                                        ActivityEntry.Text = temp_ref.Text + "{0}{0}{1}".FormatWith("\r\n", TempTerminText);
+                                        ActivityEntry.Text = ActivityEntry.Text + "{0}{0}{1}".FormatWith("\r\n", TempTerminText);
                                     }
                                 }
 
@@ -107,8 +106,7 @@ namespace Elledex.Core
                                     }
                                     else
                                     {
-                                        var temp_ref = ActivityEntry;
-                                        ActivityEntry.Text = temp_ref.Text + "{0}{0}{1}".FormatWith("\r\n", TempTerminText);
+                                        ActivityEntry.Text = ActivityEntry.Text + "{0}{0}{1}".FormatWith("\r\n", TempTerminText);
                                     }
                                 }
 
@@ -132,8 +130,7 @@ namespace Elledex.Core
                     // binary, so it is case-sensitive.
                     if (olAppointmentItem.Location.IsNotEmpty() && Operators.CompareString(olAppointmentItem.Location, " , ", false) != 0)
                     {
-                        var temp_ref = ActivityEntry;
-                        ActivityEntry.Text = temp_ref.Text + "{0}{0}Ort: {1}".FormatWith("\r\n", olAppointmentItem.Location);
+                        ActivityEntry.Text = ActivityEntry.Text + "{0}{0}Ort: {1}".FormatWith("\r\n", olAppointmentItem.Location);
                     }
 
                     // Trim removes the leading blank lines left when Text was empty before the

@@ -83,7 +83,6 @@ namespace Elledex.Core {
 				}
 				catch (Exception ex) {
 					ProjectData.SetProjectError(ex);
-					var e = ex;
 					ProjectData.ClearProjectError();
 				}
 
@@ -97,7 +96,6 @@ namespace Elledex.Core {
 				}
 				catch (Exception ex) {
 					ProjectData.SetProjectError(ex);
-					var e = ex;
 					ProjectData.ClearProjectError();
 				}
 
@@ -248,7 +246,6 @@ namespace Elledex.Core {
 							}
 							catch (Exception ex) {
 								ProjectData.SetProjectError(ex);
-								var e = ex;
 								ProjectData.ClearProjectError();
 							}
 
@@ -351,7 +348,6 @@ namespace Elledex.Core {
 					}
 					catch (Exception ex) {
 						ProjectData.SetProjectError(ex);
-						var e = ex;
 						ProjectData.ClearProjectError();
 					}
 				}
@@ -367,10 +363,9 @@ namespace Elledex.Core {
 			}
 			catch (Exception ex) {
 				ProjectData.SetProjectError(ex);
-				var e = ex;
 				// All steps share this one handler, so properties written before the failure stay
 				// on the appointment; the message asks the user to check it.
-				e.Show($"Der Termin konnte nicht ordnungsgemäß aktualisiert / angelegt werden!{"\r\n"}{"\r\n"}Bitte kontrollieren Sie den aktualisierten / angelegten Termin.");
+				ex.Show($"Der Termin konnte nicht ordnungsgemäß aktualisiert / angelegt werden!{"\r\n"}{"\r\n"}Bitte kontrollieren Sie den aktualisierten / angelegten Termin.");
 				ProjectData.ClearProjectError();
 			}
 		}

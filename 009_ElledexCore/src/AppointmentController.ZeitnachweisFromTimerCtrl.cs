@@ -184,17 +184,17 @@ namespace Elledex.Core
 								}
 							}
 						}
-						catch (Exception value2)
+						catch (Exception ex)
 						{
 							// The item is already saved here; this failure only leaves the cache
 							// stale.
-							value2.Show("Der Termin-Index konnte nicht ordnungsgemäß aktualisert werden!{0}{0}Bitte aktualiseren Sie Ihre Termine durch neueinlesen in der Terminübersicht.".FormatWith("\r\n"));
+							ex.Show("Der Termin-Index konnte nicht ordnungsgemäß aktualisert werden!{0}{0}Bitte aktualiseren Sie Ihre Termine durch neueinlesen in der Terminübersicht.".FormatWith("\r\n"));
 						}
 					}
 				}
-				catch (Exception value3)
+				catch (Exception ex)
 				{
-					value3.Show("Der Termin konnte nicht ordnungsgemäß aktualisert werden!{0}{0}Bitte kontrollieren Sie den Termin.".FormatWith("\r\n"));
+					ex.Show("Der Termin konnte nicht ordnungsgemäß aktualisert werden!{0}{0}Bitte kontrollieren Sie den Termin.".FormatWith("\r\n"));
 				}
 			}
 			finally
