@@ -128,9 +128,9 @@ namespace Elledex.Core
                     // caller is never interrupted.
                     throw new InvalidOperationException("Dieser Code muss im Haupt-GUI-Thread ausgeführt werden!");
                 }
-                catch (Exception ex1)
+                catch (Exception ex)
                 {
-                    MiscellaneousExtension.SaveIfDebugmodus(ex1, "");
+                    MiscellaneousExtension.SaveIfDebugmodus(ex, "");
                 }
             }
         }

@@ -56,7 +56,6 @@ namespace Elledex.Core
 			catch (Exception ex2)
 			{
 				ProjectData.SetProjectError(ex2);
-				Exception ex3 = ex2;
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -96,21 +95,20 @@ namespace Elledex.Core
 								// seven days ago. Folders without a Log.txt are kept.
 								if (File.Exists(dir + "\\Log.txt") == true && File.GetCreationTime(dir + "\\Log.txt").Date < DateTime.Now.AddDays(-7.0))
 								{
-									bool flag = false;
+									bool deleted = false;
 									// Retries until the delete succeeds and shows the text after
 									// every failed attempt.
-									while (!flag)
+									while (!deleted)
 									{
 										try
 										{
 											Directory.Delete(dir, true);
-											flag = true;
+											deleted = true;
 										}
 										catch (Exception ex)
 										{
 											ProjectData.SetProjectError(ex);
-											Exception ex2 = ex;
-											flag = false;
+											deleted = false;
 
 											// UI-Aufruf muss im UI-Thread passieren
 											if (Application.OpenForms.Count > 0 && Application.OpenForms[0].IsHandleCreated)
@@ -128,9 +126,9 @@ namespace Elledex.Core
 								}
 							}
 
-							// num = 1 means pending. Success sets it to 0 and each failure
-							// increments it, so there are at most 9 attempts (num 1 through 9).
-							int num = 1;
+							// attempt = 1 means pending. Success sets it to 0 and each failure
+							// increments it, so there are at most 9 attempts (attempt 1 through 9).
+							int attempt = 1;
 							do
 							{
 								try
@@ -149,51 +147,46 @@ namespace Elledex.Core
 									}
 									// A separate timestamped file per error, with millisecond
 									// precision so entries within a second stay distinct.
-									string str = Path.GetFileNameWithoutExtension(logFile) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
+									string errorFileName = Path.GetFileNameWithoutExtension(logFile) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
 
-									using (FileStream fileStream2 = File.Create(path + "\\" + str))
+									using (FileStream fileStream2 = File.Create(path + "\\" + errorFileName))
 									{
 										byte[] bytes = System.Text.Encoding.UTF8.GetBytes(txtForTask);
 										fileStream2.Write(bytes, 0, bytes.Length);
 										fileStream2.Flush();
 									}
-									num = 0;
+									attempt = 0;
 								}
-								catch (Exception ex3)
+								catch (Exception ex)
 								{
-									ProjectData.SetProjectError(ex3);
-									Exception ex4 = ex3;
-									num++;
+									ProjectData.SetProjectError(ex);
+									attempt++;
 									ProjectData.ClearProjectError();
 								}
 							}
-							while (num > 0 && num < 10);
+							while (attempt > 0 && attempt < 10);
 						}
-						catch (Exception ex5)
+						catch (Exception ex)
 						{
-							ProjectData.SetProjectError(ex5);
-							Exception ex6 = ex5;
+							ProjectData.SetProjectError(ex);
 							ProjectData.ClearProjectError();
 						}
 					}).IgnoreExceptions();
 				}
-				catch (AggregateException ex7)
+				catch (AggregateException ex)
 				{
-					ProjectData.SetProjectError(ex7);
-					AggregateException ex8 = ex7;
+					ProjectData.SetProjectError(ex);
 					ProjectData.ClearProjectError();
 				}
-				catch (Exception ex9)
+				catch (Exception ex)
 				{
-					ProjectData.SetProjectError(ex9);
-					Exception ex10 = ex9;
+					ProjectData.SetProjectError(ex);
 					ProjectData.ClearProjectError();
 				}
 			}
-			catch (Exception ex11)
+			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex11);
-				Exception ex12 = ex11;
+				ProjectData.SetProjectError(ex);
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -219,15 +212,14 @@ namespace Elledex.Core
 		/// </summary>
 		public static int GetImportanceValue(string importanceStr)
 		{
-			string text = importanceStr;
 			int result;
-			if (Operators.CompareString(text, "Niedrig", false) != 0)
+			if (Operators.CompareString(importanceStr, "Niedrig", false) != 0)
 			{
-				if (Operators.CompareString(text, "Hoch", false) == 0)
+				if (Operators.CompareString(importanceStr, "Hoch", false) == 0)
 				{
 					result = 2;
 				}
-				else if (Operators.CompareString(text, "Normal", false) == 0)
+				else if (Operators.CompareString(importanceStr, "Normal", false) == 0)
 				{
 					result = 1;
 				}

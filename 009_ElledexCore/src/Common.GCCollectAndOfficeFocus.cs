@@ -21,7 +21,6 @@ namespace Elledex.Core
             }
             catch (Exception ex)
             {
-                var localEx = ex;
             }
         }
 
@@ -61,7 +60,7 @@ namespace Elledex.Core
             try
             {
                 // get word process
-                using var process = System.Diagnostics.Process.GetProcessesByName("WinWord").Where(s => s.MainWindowHandle != (IntPtr)0).FirstOrDefault();
+                using var process = System.Diagnostics.Process.GetProcessesByName("WinWord").Where(s => s.MainWindowHandle != IntPtr.Zero).FirstOrDefault();
                 // Only the first instance with a main window is used; a process with no visible
                 // window has a zero handle and is skipped.
                 if (process.IsNotNull())
@@ -76,14 +75,12 @@ namespace Elledex.Core
             catch (ArgumentException ex)
             {
                 // ignore error "process does not exist"
-                var localEx = ex;
             }
             catch (Exception ex)
             {
                 // custom error handling
-                var localEx = ex;
                 // Errors other than the process having gone away are shown to the user.
-                ShowError(localEx, false, "");
+                ShowError(ex, false, "");
             }
         }
 
@@ -93,7 +90,7 @@ namespace Elledex.Core
             try
             {
                 // get excel process
-                using var process = System.Diagnostics.Process.GetProcessesByName("Excel").Where(s => s.MainWindowHandle != (IntPtr)0).FirstOrDefault();
+                using var process = System.Diagnostics.Process.GetProcessesByName("Excel").Where(s => s.MainWindowHandle != IntPtr.Zero).FirstOrDefault();
                 if (process.IsNotNull())
                 {
                     // restore if iconized
@@ -106,13 +103,11 @@ namespace Elledex.Core
             catch (ArgumentException ex)
             {
                 // ignore error "process does not exist"
-                var localEx = ex;
             }
             catch (Exception ex)
             {
                 // custom error handling
-                var localEx = ex;
-                ShowError(localEx, false, "");
+                ShowError(ex, false, "");
             }
         }
     }

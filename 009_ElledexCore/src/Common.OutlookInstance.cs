@@ -91,7 +91,7 @@ namespace Elledex.Core
                     // type is not caught here.
                     oApp = Activator.CreateInstance(type);
                 }
-                catch (ArgumentNullException ex1)
+                catch (ArgumentNullException ex)
                 {
                     if (retry)
                     {
@@ -102,7 +102,7 @@ namespace Elledex.Core
                     }
                     // Without retry, the message is shown and oApp stays null, so null is
                     // returned.
-                    ex1.Show($"Bitte starten Sie Ihr Outlook neu, da der aktuelle Systemzustand zu unerwarteten Ergebnissen führen kann.{"\r\n".Repeat(2)}Sollte der Fehler häufiger Auftreten führen Sie bitte eine Online-Outlookreparatur durch.");
+                    ex.Show($"Bitte starten Sie Ihr Outlook neu, da der aktuelle Systemzustand zu unerwarteten Ergebnissen führen kann.{"\r\n".Repeat(2)}Sollte der Fehler häufiger Auftreten führen Sie bitte eine Online-Outlookreparatur durch.");
                 }
             }
 

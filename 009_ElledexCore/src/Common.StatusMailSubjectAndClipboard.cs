@@ -12,7 +12,7 @@ public static partial class Common
 	/// </summary>
 	public static bool CheckIfStartsWithStatusMailPräfix(string subject)
 	{
-		var flag = (from prefix in new[]
+		var isStatusMail = (from prefix in new[]
 		{
 			StatusMailPräfixUpdate,
 			StatusMailPräfixDone,
@@ -21,7 +21,7 @@ public static partial class Common
 			StatusMailPräfixInfo
 		}
 		select prefix).Any((string prefix) => subject.StartsWith(prefix));
-		return flag;
+		return isStatusMail;
 	}
 
 	public static void AddlinkToClipboard(string address, string title = "")
