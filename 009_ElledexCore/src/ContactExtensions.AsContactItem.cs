@@ -23,8 +23,8 @@ public static partial class ContactExtensions
     /// </summary>
     public static ContactItem AsContactItem(this XPOContact xpo)
     {
-        IEnumerator mailEnumerator = null;
-        object objectValue2;
+        IEnumerator propertyEnumerator = null;
+        object persistentProperty;
         
         ContactItem contact = new();
         try
@@ -32,33 +32,32 @@ public static partial class ContactExtensions
             contact.BeginEdit();
             try
             {
-                mailEnumerator = xpo.ClassInfo.PersistentProperties.GetEnumerator();
-                while (mailEnumerator.MoveNext())
+                propertyEnumerator = xpo.ClassInfo.PersistentProperties.GetEnumerator();
+                while (propertyEnumerator.MoveNext())
                 {
-                    objectValue2 = RuntimeHelpers.GetObjectValue(mailEnumerator.Current);
+                    persistentProperty = RuntimeHelpers.GetObjectValue(propertyEnumerator.Current);
                     // Each property is copied in its own try block. A property that fails to read
                     // or set is silently dropped, and the remaining properties are still copied.
                     try
                     {
-                        object text = NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null);
+                        object propertyName = NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null);
                         // Key, folder, lock, deletion-marker and type-discriminator columns are
                         // never copied, so the new item carries no persistence identity of the
                         // stored record.
-                        if (!(Conversions.ToBoolean(Operators.CompareObjectEqual(text, "Oid", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "_FolderName", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "OIContactIDs", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "VorgangZustaendig", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "OptimisticLockField", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "GCRecord", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(text, "ObjectType", false))))
+                        if (!(Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "Oid", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "_FolderName", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "OIContactIDs", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "VorgangZustaendig", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "OptimisticLockField", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "GCRecord", false)) | Conversions.ToBoolean(Operators.CompareObjectEqual(propertyName, "ObjectType", false))))
                         {
                             // The order of these tests decides where a property lands. A name
                             // containing "Telephone" or "Fax" goes to the phone numbers even if it
                             // also contains "Mailing", "AdrFeld" or "Index".
-                            if (Conversions.ToBoolean(Operators.OrObject(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Contains", ["Telephone"], null, null, null), NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Contains", ["Fax"], null, null, null))))
+                            if (Conversions.ToBoolean(Operators.OrObject(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Telephone"], null, null, null), NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Fax"], null, null, null))))
                             {
                                 contact.ContactTelephonePhoneNumbers.BeginEdit();
                                 var contactTelephonePhoneNumbers = contact.ContactTelephonePhoneNumbers;
-                                string name = Conversions.ToString(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null));
-                                objectValue2 = objectValue2;
+                                string name = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
                                 string name2 = "GetValue";
                                 object[] args = { xpo };
                                 bool[] copyBack = { true };
-                                object obj = NewLateBinding.LateGet(objectValue2, null, name2, args, null, null, copyBack);
+                                object obj = NewLateBinding.LateGet(persistentProperty, null, name2, args, null, null, copyBack);
                                 // The late-bound GetValue call may write back its argument, so xpo
                                 // is reassigned from the copied-back slot to keep later iterations
                                 // reading the same object.
@@ -67,19 +66,18 @@ public static partial class ContactExtensions
 
                                 contactTelephonePhoneNumbers.SetValue(name, RuntimeHelpers.GetObjectValue(obj));
                             }
-                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Contains", ["Mailing"], null, null, null)))
+                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Mailing"], null, null, null)))
                             {
                                 contact.BusinessAddress.BeginEdit();
                                 var businessAddress = contact.BusinessAddress;
                                 // The "Mailing" prefix is stripped so the field matches the
                                 // address section's own names, e.g. "MailingCity" is set as "City"
                                 // on BusinessAddress.
-                                string name3 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Replace", ["Mailing", ""], null, null, null));
-                                objectValue2 = objectValue2;
+                                string name3 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["Mailing", ""], null, null, null));
                                 string name4 = "GetValue";
                                 object[] args2 = { xpo };
                                 bool[] copyBack2 = { true };
-                                object obj2 = NewLateBinding.LateGet(objectValue2, null, name4, args2, null, null, copyBack2);
+                                object obj2 = NewLateBinding.LateGet(persistentProperty, null, name4, args2, null, null, copyBack2);
                                 if (copyBack2[0])
                                 {
                                     xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args2[0]), typeof(XPOContact));
@@ -87,18 +85,17 @@ public static partial class ContactExtensions
 
                                 businessAddress.SetValue(name3, RuntimeHelpers.GetObjectValue(obj2));
                             }
-                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Contains", ["AdrFeld"], null, null, null)))
+                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["AdrFeld"], null, null, null)))
                             {
                                 contact.AdrFields.BeginEdit();
                                 var adrFields = contact.AdrFields;
                                 // Stored names use "AdrFeld" while the item section uses
                                 // "AdrField", e.g. "AdrFeld3" is set as "AdrField3".
-                                string name5 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Replace", ["AdrFeld", "AdrField"], null, null, null));
-                                var obj3 = objectValue2;
+                                string name5 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["AdrFeld", "AdrField"], null, null, null));
                                 string name6 = "GetValue";
                                 object[] args3 = { xpo };
                                 bool[] copyBack3 = { true };
-                                object obj4 = NewLateBinding.LateGet(obj3, null, name6, args3, null, null, copyBack3);
+                                object obj4 = NewLateBinding.LateGet(persistentProperty, null, name6, args3, null, null, copyBack3);
                                 if (copyBack3[0])
                                 {
                                     xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args3[0]), typeof(XPOContact));
@@ -106,16 +103,15 @@ public static partial class ContactExtensions
 
                                 adrFields.SetValue(name5, RuntimeHelpers.GetObjectValue(obj4));
                             }
-                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "Contains", ["Index"], null, null, null)))
+                            else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Index"], null, null, null)))
                             {
                                 contact.Index.BeginEdit();
                                 var index = contact.Index;
-                                string name7 = Conversions.ToString(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null));
-                                objectValue2 = objectValue2;
+                                string name7 = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
                                 string name8 = "GetValue";
                                 object[] args4 = { xpo };
                                 bool[] copyBack4 = { true };
-                                object obj5 = NewLateBinding.LateGet(objectValue2, null, name8, args4, null, null, copyBack4);
+                                object obj5 = NewLateBinding.LateGet(persistentProperty, null, name8, args4, null, null, copyBack4);
                                 if (copyBack4[0])
                                 {
                                     xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args4[0]), typeof(XPOContact));
@@ -123,37 +119,34 @@ public static partial class ContactExtensions
 
                                 index.SetValue(name7, RuntimeHelpers.GetObjectValue(obj5));
                             }
-                            else if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null), null, "StartsWith", ["UP"], null, null, null))))
+                            else if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "StartsWith", ["UP"], null, null, null))))
                             {
-                                var contactItem = contact;
-                                string name9 = Conversions.ToString(NewLateBinding.LateGet(objectValue2, null, "Name", [], null, null, null));
-                                objectValue2 = objectValue2;
+                                string name9 = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
                                 string name10 = "GetValue";
                                 object[] args5 = { xpo };
                                 bool[] copyBack5 = { true };
-                                object obj6 = NewLateBinding.LateGet(objectValue2, null, name10, args5, null, null, copyBack5);
+                                object obj6 = NewLateBinding.LateGet(persistentProperty, null, name10, args5, null, null, copyBack5);
                                 if (copyBack5[0])
                                 {
                                     xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args5[0]), typeof(XPOContact));
                                 }
 
-                                contactItem.SetValue(name9, RuntimeHelpers.GetObjectValue(obj6));
+                                contact.SetValue(name9, RuntimeHelpers.GetObjectValue(obj6));
                             }
                         }
                     }
-                    catch (Exception projectError)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(projectError);
-                        var ex = projectError;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                 }
             }
             finally
             {
-                if (mailEnumerator is IDisposable)
+                if (propertyEnumerator is IDisposable)
                 {
-                    (mailEnumerator as IDisposable).Dispose();
+                    (propertyEnumerator as IDisposable).Dispose();
                 }
             }
             // This runs only after all fields are copied, because it builds the address from the
@@ -164,18 +157,15 @@ public static partial class ContactExtensions
             contact.SelectedMailingAddress = MailingAddressSelection.Mailing;
             contact.SetMailingAddress(MailingAddressSelection.Mailing);
         }
-        catch (Exception projectError2)
+        catch (Exception ex)
         {
             // Failures outside the per-property blocks are saved, not rethrown. The caller still
             // gets the contact, possibly only partly filled.
-            ProjectData.SetProjectError(projectError2);
-            var ex2 = projectError2;
-            ex2.Save("");
+            ProjectData.SetProjectError(ex);
+            ex.Save("");
             ProjectData.ClearProjectError();
         }
-        ContactItem result = contact;
-        
-        return result;
+        return contact;
     }
 
     /// <summary>

@@ -35,8 +35,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception fehler = ex;
-                fehler.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             finally

@@ -37,8 +37,7 @@ namespace Elledex.Core
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				var ex2 = ex;
-				ex2.Save();
+				ex.Save();
 				ProjectData.ClearProjectError();
 			}
 
@@ -78,7 +77,6 @@ namespace Elledex.Core
 			{
 				// Errors are swallowed, and value keeps whatever replacements already ran.
 				ProjectData.SetProjectError(ex);
-				var ex2 = ex;
 				ProjectData.ClearProjectError();
 			}
 		}

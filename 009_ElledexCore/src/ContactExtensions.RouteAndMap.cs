@@ -95,8 +95,7 @@ namespace Elledex.Core
             catch (System.Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex3 = ex;
-                ex3.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }
