@@ -112,7 +112,6 @@ namespace Elledex.Core
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        var exDummy = ex;
                         ProjectData.ClearProjectError();
                         return (false, "", null);
                     }
@@ -137,7 +136,6 @@ namespace Elledex.Core
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        var exDummy = ex;
                         ProjectData.ClearProjectError();
                         return (false, "", null);
                     }
@@ -163,7 +161,6 @@ namespace Elledex.Core
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        var exDummy = ex;
                         ProjectData.ClearProjectError();
                         return (false, "", null);
                     }
@@ -203,12 +200,11 @@ namespace Elledex.Core
                     {
                         // Same subject handling as in actionCopy, repeated here because the local
                         // branch below moves the file without actionCopy.
-                        var withBlock3 = options;
-                        if (withBlock3.EntryToCopy is object)
+                        if (options.EntryToCopy is object)
                         {
-                            if (withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || withBlock3.EntryToCopy.Type == ActivityEntry.ActivityEntryType.Mail)
+                            if (options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.OUTLOOK_MAIL || options.EntryToCopy.Type == ActivityEntry.ActivityEntryType.Mail)
                             {
-                                if (!string.IsNullOrWhiteSpace(withBlock3.DocumentSubject)) ChangeOfficeDocumentProperty(tmpPath, "Subject", withBlock3.DocumentSubject);
+                                if (!string.IsNullOrWhiteSpace(options.DocumentSubject)) ChangeOfficeDocumentProperty(tmpPath, "Subject", options.DocumentSubject);
                             }
                         }
                     }
@@ -246,15 +242,13 @@ namespace Elledex.Core
                 catch (OperationCanceledException ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var e = ex;
                     ProjectData.ClearProjectError();
                     return (false, "", null);
                 }
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var exDummy = ex;
-                    MiscellaneousExtension.Show(exDummy, string.Format("DocPath: {0}{2}tmpPath: {1}", docPath, tmpPath, "\r\n"));
+                    MiscellaneousExtension.Show(ex, string.Format("DocPath: {0}{2}tmpPath: {1}", docPath, tmpPath, "\r\n"));
                     ProjectData.ClearProjectError();
                     return (false, "", null);
                 }
@@ -306,9 +300,8 @@ namespace Elledex.Core
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var e = ex;
                     // Errors are shown to the user and not rethrown.
-                    MiscellaneousExtension.Show(e, templatePath);
+                    MiscellaneousExtension.Show(ex, templatePath);
                     ProjectData.ClearProjectError();
                 }
             }

@@ -38,8 +38,8 @@ namespace Elledex.Core
                 // When the contact ID position equals the subject position, the contact ID moves
                 // to the next position so both keys stay distinct in the dictionary. Example: both
                 // set to 2 puts the subject at 2 and the contact ID at 3.
-                var temp = ((object)(Common.OIConfig.Documents.OIContactIDIsPath == Common.OIConfig.Documents.SubjectIsPath ? Common.OIConfig.Documents.OIContactIDIsPath + 1 : Common.OIConfig.Documents.OIContactIDIsPath));
-                subdirectories.Add(Convert.ToInt32(temp), activity.ContactItem?.OIContactID);
+                var contactIDPosition = Common.OIConfig.Documents.OIContactIDIsPath == Common.OIConfig.Documents.SubjectIsPath ? Common.OIConfig.Documents.OIContactIDIsPath + 1 : Common.OIConfig.Documents.OIContactIDIsPath;
+                subdirectories.Add(contactIDPosition, activity.ContactItem?.OIContactID);
             }
 
             if (Common.OIConfig.Documents.OITaskIDIsPath > 0)

@@ -118,8 +118,8 @@ namespace Elledex.Core {
             Excel.Workbook workbook = default;
             try {
                 {
-                    var withBlock1 = workbook = OfficeExtension.GetExcelWorkbook(templatePath);
-                    app = withBlock1.Application;
+                    workbook = OfficeExtension.GetExcelWorkbook(templatePath);
+                    app = workbook.Application;
                     OfficeExtension.SetCustomDocumentProperties(workbook, props);
                     OfficeExtension.SetBuiltinDocumentPropertyKeywords(workbook, props);
                     app.Visible = true;

@@ -33,8 +33,7 @@ namespace Elledex.Core
 			catch (System.Exception ex)
 			{
 				Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-				System.Exception ex2 = ex;
-				MiscellaneousExtension.Save(ex2, "");
+				MiscellaneousExtension.Save(ex, "");
 				// Any load or export failure is logged and the conversion is retried by
 				// ConvertExcelToPDFA, whose result is returned instead.
 				string result = ConvertExcelToPDFA(docpath, tmpPath, showError);
@@ -69,7 +68,6 @@ namespace Elledex.Core
 					catch (System.Exception ex)
 					{
 						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-						System.Exception ex2 = ex;
 						application = (Microsoft.Office.Interop.PowerPoint.Application)System.Activator.CreateInstance(System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(new System.Guid("91493441-5A91-11CF-8700-00AA0060263B")));
 						Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 					}
@@ -78,10 +76,9 @@ namespace Elledex.Core
 						presentations = application.Presentations;
 						presentation = presentations.Open(docPath, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoFalse);
 					}
-					catch (System.Exception ex3)
+					catch (System.Exception ex)
 					{
-						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex3);
-						System.Exception ex4 = ex3;
+						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
 						// Retry opening without a window and untitled, after the read-only open
 						// failed; presentations must already be set or this throws too.
 						presentation = presentations.Open(docPath, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue);
@@ -94,32 +91,31 @@ namespace Elledex.Core
 						Microsoft.Win32.RegistryKey registryKey = My.MyProject.Computer.Registry.CurrentUser.OpenSubKey($"SOFTWARE\\Microsoft\\Office\\{Common.GetOutlookVersion()}.0\\Common\\FixedFormat", writable: true);
 						try
 						{
-							int num = 0;
+							int previousValue = 0;
 							try
 							{
-								// A missing or non-numeric value leaves num at 0, so the later
+								// A missing or non-numeric value leaves previousValue at 0, so the later
 								// restore writes 0 rather than skipping.
-								num = Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(registryKey.GetValue("LastISO19005-1", 0));
+								previousValue = Microsoft.VisualBasic.CompilerServices.Conversions.ToInteger(registryKey.GetValue("LastISO19005-1", 0));
 							}
-							catch (System.Exception ex5)
+							catch (System.Exception ex)
 							{
-								Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex5);
-								System.Exception ex6 = ex5;
+								Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
 								Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 							}
 							// The PDF/A choice is read from this per-user registry value during
 							// SaveCopyAs, so it is forced to 1 just for this save and put back
 							// afterwards.
-							if (num != 1)
+							if (previousValue != 1)
 							{
 								registryKey.SetValue("LastISO19005-1", 1, Microsoft.Win32.RegistryValueKind.DWord);
 							}
 							presentation.SaveCopyAs(tmpPath, Microsoft.Office.Interop.PowerPoint.PpSaveAsFileType.ppSaveAsPDF, Microsoft.Office.Core.MsoTriState.msoTriStateMixed);
 							// Restore only when it was changed, so a user who already had 1 keeps
 							// it untouched.
-							if (num != 1)
+							if (previousValue != 1)
 							{
-								registryKey.SetValue("LastISO19005-1", num, Microsoft.Win32.RegistryValueKind.DWord);
+								registryKey.SetValue("LastISO19005-1", previousValue, Microsoft.Win32.RegistryValueKind.DWord);
 							}
 						}
 						finally
@@ -136,20 +132,18 @@ namespace Elledex.Core
 					{
 						presentation.Close();
 					}
-					catch (System.Exception ex7)
+					catch (System.Exception ex)
 					{
-						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex7);
-						System.Exception ex8 = ex7;
+						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
 						Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 					}
 				}
-				catch (System.Exception ex9)
+				catch (System.Exception ex)
 				{
-					Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex9);
-					System.Exception ex10 = ex9;
+					Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
 					if (showError)
 					{
-						MiscellaneousExtension.Show(ex10, "");
+						MiscellaneousExtension.Show(ex, "");
 					}
 					// An empty string signals failure to callers; the error is shown only when
 					// showError is true.
@@ -173,10 +167,9 @@ namespace Elledex.Core
 							application.Quit();
 						}
 					}
-					catch (System.Exception ex11)
+					catch (System.Exception ex)
 					{
-						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex11);
-						System.Exception ex12 = ex11;
+						Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
 						Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 					}
 					comObject = application;
@@ -205,10 +198,9 @@ namespace Elledex.Core
 			catch (System.Exception ex)
 			{
 				Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex);
-				System.Exception ex2 = ex;
 				if (showError)
 				{
-					MiscellaneousExtension.Show(ex2, "");
+					MiscellaneousExtension.Show(ex, "");
 				}
 				tmpPath = "";
 				Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();

@@ -20,11 +20,11 @@ public static partial class FileExtensions
         {
             // Keys hold only the immediate folder name, so same-named files in same-named folders
             // at different depths count as matching.
-            IEnumerable<string> second = EnumerateDirectoriesSave(source, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
+            IEnumerable<string> sourceFileKeys = EnumerateDirectoriesSave(source, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
                 select ("\\" + di.Name + "\\" + fi.Name).ToLower());
             // Except also drops duplicate keys, so each path is tried once.
             IEnumerable<string> filesToDelete = EnumerateDirectoriesSave(filesToDeleteDirectory, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
-                    select ("\\" + di.Name + "\\" + fi.Name).ToLower()).Except(second)
+                    select ("\\" + di.Name + "\\" + fi.Name).ToLower()).Except(sourceFileKeys)
                 .Select(fi => filesToDeleteDirectory + fi, true);
             filesToDelete.ForEach(delegate(string path)
             {
@@ -35,10 +35,10 @@ public static partial class FileExtensions
                 {
                     fi.Delete();
                 }
-                catch (Exception ex5)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex5);
-                    MiscellaneousExtension.Save(ex5, $"FileExtensions::DeleteFile [{fi.FullName}]");
+                    ProjectData.SetProjectError(ex);
+                    MiscellaneousExtension.Save(ex, $"FileExtensions::DeleteFile [{fi.FullName}]");
                     ProjectData.ClearProjectError();
                 }
             });
@@ -54,18 +54,18 @@ public static partial class FileExtensions
 
     public static string DecodeText(byte[] bytes)
     {
-        string source = MiscellaneousExtension.DefaultIfNull(new EncodingDetector().Detect(bytes), Encoding.Default).GetString(bytes);
+        string detectedDecoded = MiscellaneousExtension.DefaultIfNull(new EncodingDetector().Detect(bytes), Encoding.Default).GetString(bytes);
         string result;
         // The detected decoding wins when it shows an umlaut; otherwise Encoding.Default is tried,
         // and the detected text is kept if neither shows one.
-        if (source.ToLower().ContainsAny("ä", "ö", "ü"))
+        if (detectedDecoded.ToLower().ContainsAny("ä", "ö", "ü"))
         {
-            result = source;
+            result = detectedDecoded;
         }
         else
         {
-            string source2 = Encoding.Default.GetString(bytes);
-            result = (source2.ToLower().ContainsAny("ä", "ö", "ü") ? source2 : source);
+            string defaultDecoded = Encoding.Default.GetString(bytes);
+            result = (defaultDecoded.ToLower().ContainsAny("ä", "ö", "ü") ? defaultDecoded : detectedDecoded);
         }
         return result;
     }

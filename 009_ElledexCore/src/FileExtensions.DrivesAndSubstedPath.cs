@@ -32,15 +32,15 @@ namespace Elledex.Core
             return destinationDrive[1].ToString() == ":" && drive.Equals(destinationDrive, StringComparison.CurrentCultureIgnoreCase);
         }
 
+        /// <summary>The target of an MS-DOS device name such as "X:".</summary>
+        [System.Runtime.InteropServices.DllImport("kernel32.dll", CharSet = System.Runtime.InteropServices.CharSet.Unicode)]
+        private static extern uint QueryDosDevice(string lpDeviceName, StringBuilder lpTargetPath, int ucchMax);
+
         /// <summary>
         /// Converts a path from a substeded drive to a real path
         /// </summary>
         /// <param name="path">The path to convt</param>
         /// <returns>The converted path</returns>
-        /// <summary>The target of an MS-DOS device name such as "X:" (QueryDosDevice).</summary>
-        [System.Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint = "QueryDosDevice", CharSet = System.Runtime.InteropServices.CharSet.Unicode)]
-        private static extern uint auf(string lpDeviceName, StringBuilder lpTargetPath, int ucchMax);
-
         public static string GetRealPathFromSubstedPath(string path)
         {
             var result = path;
@@ -49,7 +49,7 @@ namespace Elledex.Core
             // buffer capacity and the passed size are both 250.
             try
             {
-                auf(Path.GetPathRoot(result).Replace("\\", ""), tempStringBuilder, 250);
+                QueryDosDevice(Path.GetPathRoot(result).Replace("\\", ""), tempStringBuilder, 250);
             }
             catch (EntryPointNotFoundException)
             {
