@@ -35,7 +35,7 @@ namespace Elledex.Core
 		/// </summary>
 		public static bool CheckAPIAutoUploadEAkte(this ActivityItem obj, Form parentform, bool bulk = false)
 		{
-			if (APIOI.ApiType == APIOI.ApiKind.eAkte && obj.Status.OutlookStatus == 2)
+			if (APIOI.ApiType == APIOI.ApiKind.eAkte && obj.Status.OutlookStatus == (int)Microsoft.Office.Interop.Outlook.OlTaskStatus.olTaskComplete)
 			{
 				try
 				{

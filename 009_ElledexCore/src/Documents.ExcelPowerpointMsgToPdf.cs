@@ -51,7 +51,7 @@ namespace Elledex.Core
 			string result;
 			// Versions below 2010 return an empty string without touching the presentation
 			// program.
-			if ((int)Common.OutlookVersion < 2010)
+			if (Common.OutlookVersion < Common.OutlookVersions.Outlook2010)
 			{
 				result = "";
 			}
@@ -84,7 +84,7 @@ namespace Elledex.Core
 						presentation = presentations.Open(docPath, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue);
 						Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
 					}
-					if (ObjectExtensions.IsNotNull(presentation) && (int)Common.OutlookVersion >= 2007)
+					if (ObjectExtensions.IsNotNull(presentation) && Common.OutlookVersion >= Common.OutlookVersions.Outlook2007)
 					{
 						// OpenSubKey returns null when the key does not exist; the calls below
 						// then throw into the outer catch, which blanks the result.

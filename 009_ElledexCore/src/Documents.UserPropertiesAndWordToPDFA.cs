@@ -114,7 +114,7 @@ namespace Elledex.Core
         }
         // Export runs only when a document was opened and the reported version is at least 2007.
         // UseISO19005_1 makes the output PDF/A-1 rather than plain PDF.
-        if (document.IsNotNull() && (int)Elledex.Core.Common.OutlookVersion >= 2007)
+        if (document.IsNotNull() && Elledex.Core.Common.OutlookVersion >= Elledex.Core.Common.OutlookVersions.Outlook2007)
         {
           document.ExportAsFixedFormat(
               OutputFileName: tmpPath,
