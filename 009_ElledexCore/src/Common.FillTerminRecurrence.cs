@@ -40,10 +40,10 @@ namespace Elledex.Core
                     Indexer.OnNextCurrentFolderItemsCount(t.Count());
 
                     // das Datum generieren, ab dem die Termine instanziert werden sollen
-                    var d1 = DateAndTime.Now.Date.AddMonths((OIConfig.AppointmentMonthsToIndex) * -1);
+                    var fromDate = DateAndTime.Now.Date.AddMonths((OIConfig.AppointmentMonthsToIndex) * -1);
 
                     // das Datum generieren, bis zu dem die Termine instanziert werden sollen
-                    var d2 = DateAndTime.Now.Date.AddYears(3);
+                    var untilDate = DateAndTime.Now.Date.AddYears(3);
 
                     // Terminordner abrufen
                     var apFolders = OIConfig.Outlook.GetAppointmentFolders();
@@ -73,7 +73,7 @@ namespace Elledex.Core
                             a = Common.TblAppointments.Where(r => r.EntryID.Equals(masterItemEntryID)).FirstOrDefault();
 
                             // Merker Master vorhanden
-                            var b = false;
+                            var searchOtherFolders = false;
 
                             // Looks for the folder in the store the index row was read from. If
                             // none matches, localstoreId is null and all folders are searched.
@@ -95,26 +95,26 @@ namespace Elledex.Core
                                 catch (Exception ex)
                                 {
                                     // Lokales Konto nicht auffindbar (Konto gelöscht, umbenannt) - Weiteres Konto versuchen
-                                    b = true;
+                                    searchOtherFolders = true;
                                 }
                             }
                             else
                             {
                                 // kein lokales Konto - weitere Konten durchsuchen
-                                b = true;
+                                searchOtherFolders = true;
                             }
 
                             // Im Debugger keine weiteren Konten durchsuchen
                             if (Debugger.IsAttached)
                             {
                                 // nichts tun, da für die Ausführung in der IDE der Exceptionhandler nicht wirken kann
-                                b = false;
+                                searchOtherFolders = false;
                             }
 
                             // Each folder is tried in list order. A failure in one store is
                             // ignored so the next store can be tried. The first non-null item
                             // wins.
-                            if (b)
+                            if (searchOtherFolders)
                             {
                                 // direkt in Offlinekonto abrufen
                                 foreach (var apFolder in apFolders)
@@ -166,18 +166,18 @@ namespace Elledex.Core
                                         if (oTmp.IsNotNull())
                                         {
                                             // Überprüfen, dass das Terminende nicht vor dem Iterationsstartdatum liegt
-                                            if (DateTime.Compare(oTmp.End.Date, d1.Date) >= 0)
+                                            if (DateTime.Compare(oTmp.End.Date, fromDate.Date) >= 0)
                                             {
                                                 // Überprüfen, dass der Terminstart nicht nach dem Iterationsenddatum liegt
-                                                if (DateTime.Compare(oTmp.Start.Date, d2.Date) <= 0)
+                                                if (DateTime.Compare(oTmp.Start.Date, untilDate.Date) <= 0)
                                                 {
                                                     // Überprüfen, dass der Terminstart nicht nach dem Serienende liegt oder die Serie kein Ende hat
                                                     if (DateTime.Compare(oTmp.Start.Date, oPatternMaster.EndTime.Date) <= 0 || oPatternMaster.NoEndDate)
                                                     {
-                                                        // Only occurrences that end on or after d1, start on
-                                                        // or before d2, and start no later than the series
+                                                        // Only occurrences that end on or after fromDate, start on
+                                                        // or before untilDate, and start no later than the series
                                                         // end (or belong to a series without end date) reach
-                                                        // this point; every other occurrence skips to the d2
+                                                        // this point; every other occurrence skips to the untilDate
                                                         // check below.
                                                         var Termin = tblTerminEntriesRecurrenceMaster.NewTerminRow();
 
@@ -212,21 +212,21 @@ namespace Elledex.Core
 
                                                         // Termin speichern
                                                         tblTerminEntriesRecurrenceMaster.AddTerminRow(Termin);
-                                                        // Skips the d2 check below. This is safe because a
+                                                        // Skips the untilDate check below. This is safe because a
                                                         // row is only added when its start date is on or
-                                                        // before d2.
+                                                        // before untilDate.
                                                         continue;
                                                     }
                                                 }
                                             }
 
                                             // The loop stops at the first occurrence whose start
-                                            // date is on or after d2. An occurrence starting
-                                            // exactly on d2 is still added above, and then ends
+                                            // date is on or after untilDate. An occurrence starting
+                                            // exactly on untilDate is still added above, and then ends
                                             // the loop. Occurrences that GetOccurrence returns as
                                             // null never stop the loop, so a series with gaps runs
                                             // until j passes 1000.
-                                            if (DateTime.Compare(oTmp.Start.Date, d2.Date) >= 0)
+                                            if (DateTime.Compare(oTmp.Start.Date, untilDate.Date) >= 0)
                                                 PatternLoopFin = true;
                                         }
                                     }

@@ -108,7 +108,7 @@ Der Vorgang wird nun abgebrochen!")
             try
             {
                 bool firstDoc = true;
-                Func<string, string> fix = path => path.Replace("\\", "/");
+                Func<string, string> toForwardSlashes = path => path.Replace("\\", "/");
 
                 using (PdfDocumentProcessor processor = new PdfDocumentProcessor())
                 {
@@ -143,7 +143,7 @@ Der Vorgang wird nun abgebrochen!")
                                     // Backslashes become forward slashes before copying. File.Copy
                                     // throws if the file already exists, and the outer catch ends
                                     // the merge in that case.
-                                    File.Copy(item, fix(Path.Combine(di.FullName, Path.GetFileName(item))));
+                                    File.Copy(item, toForwardSlashes(Path.Combine(di.FullName, Path.GetFileName(item))));
                                 }
                             }
                         }
