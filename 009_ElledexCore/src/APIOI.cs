@@ -261,10 +261,9 @@ namespace Elledex.Core {
                         Process.Start(cfp);
                     }
                 }
-                catch (Exception ex8)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex8);
-                    var ex = ex8;
+                    ProjectData.SetProjectError(ex);
                     MiscellaneousExtension.Show(ex);
                     ProjectData.ClearProjectError();
                 }
@@ -286,9 +285,8 @@ namespace Elledex.Core {
                     // LastIndexOf returns -1 when the name has no dot, and Substring then throws;
                     // that error ends up in the catch below.
                     var processesByName = System.Diagnostics.Process.GetProcessesByName(fileInfo.Name.Substring(0, fileInfo.Name.LastIndexOf(".")));
-                    int num = 0;
                     bool isAlreadyrunning = false;
-                    for (int i = num; i < processesByName.Length; i = checked(i + 1))
+                    for (int i = 0; i < processesByName.Length; i = checked(i + 1))
                     {
                         if (processesByName[i].SessionId == System.Diagnostics.Process.GetCurrentProcess().SessionId)
                         {
@@ -298,14 +296,12 @@ namespace Elledex.Core {
                     }
                     if (!isAlreadyrunning)
                     {
-                        var ScureAPIIpc = startupPathAPI;
-                        System.Diagnostics.Process.Start(ScureAPIIpc);
+                        System.Diagnostics.Process.Start(startupPathAPI);
                     }
                 }
-                catch (Exception ex10)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex10);
-                    var ex = ex10;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
             }

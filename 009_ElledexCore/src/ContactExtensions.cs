@@ -138,8 +138,7 @@ namespace Elledex.Core
             {
                 // Errors are logged and end in null, so callers never see an exception.
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                ex1.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
             return (NominatimSearchResults.placeRow)null;
@@ -182,8 +181,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                ex1.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
             return (Coordinates)null;
@@ -209,8 +207,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                ex1.SaveIfDebugmodus();
+                ex.SaveIfDebugmodus();
                 ProjectData.ClearProjectError();
             }
             // Empty string means an exception or no usable column, while null means no matching
