@@ -39,8 +39,7 @@ public partial class AppointmentViewsForm : RibbonForm
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
-			MiscellaneousExtension.Show(ex2);
+			MiscellaneousExtension.Show(ex);
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -62,19 +61,18 @@ public partial class AppointmentViewsForm : RibbonForm
 			{
 				// First() throws if the row has no IDActivity or ContactID entry, so the menu is
 				// not shown and the error reaches the user.
-				string text = Conversions.ToString(realTimeProxyForObject.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "IDActivity").First().Value);
-				string text2 = Conversions.ToString(realTimeProxyForObject.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "ContactID").First().Value);
+				string activityId = Conversions.ToString(realTimeProxyForObject.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "IDActivity").First().Value);
+				string contactId = Conversions.ToString(realTimeProxyForObject.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "ContactID").First().Value);
 				// Each open item appears only when its link holds non-blank text, so a row with
 				// just a contact shows only the contact item.
-				BarButtonItemOpenContact.SetVisibility(text2.IsNotEmptyOrWhiteSpace());
-				BarButtonItemOpenActivity.SetVisibility(text.IsNotEmptyOrWhiteSpace());
+				BarButtonItemOpenContact.SetVisibility(contactId.IsNotEmptyOrWhiteSpace());
+				BarButtonItemOpenActivity.SetVisibility(activityId.IsNotEmptyOrWhiteSpace());
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
-			MiscellaneousExtension.Show(ex2);
+			MiscellaneousExtension.Show(ex);
 			ProjectData.ClearProjectError();
 		}
 	}
@@ -83,18 +81,17 @@ public partial class AppointmentViewsForm : RibbonForm
 	{
 		try
 		{
-			// A null focused row makes text null, and nothing opens.
-			string text = Conversions.ToString(((RealTimeProxyForObject)GridViewTermine.GetFocusedRow())?.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "IDActivity").First().Value);
-			if (text.IsNotEmptyOrWhiteSpace())
+			// A null focused row makes activityId null, and nothing opens.
+			string activityId = Conversions.ToString(((RealTimeProxyForObject)GridViewTermine.GetFocusedRow())?.Content.Where((KeyValuePair<RealTimePropertyDescriptor, object> e) => e.Key.Name == "IDActivity").First().Value);
+			if (activityId.IsNotEmptyOrWhiteSpace())
 			{
-				ActivityFormController.ShowActivityFromOITaskID(text);
+				ActivityFormController.ShowActivityFromOITaskID(activityId);
 			}
 		}
 		catch (Exception ex)
 		{
 			ProjectData.SetProjectError(ex);
-			Exception ex2 = ex;
-			MiscellaneousExtension.Show(ex2);
+			MiscellaneousExtension.Show(ex);
 			ProjectData.ClearProjectError();
 		}
 	}

@@ -28,8 +28,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Common.ShowError(ex2, false, "");
+				Common.ShowError(ex, false, "");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -54,8 +53,7 @@ namespace Elledex.Forms
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Common.ShowError(ex2, false, "");
+				Common.ShowError(ex, false, "");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -65,47 +63,46 @@ namespace Elledex.Forms
 			ClearDateFilter();
 			try
 			{
-				double num = (double)DateTime.Now.Month / 3.0;
-				int num2 = 0;
+				double quarterFraction = DateTime.Now.Month / 3.0;
+				int startMonth = 0;
 				try
 				{
 					// The integer part is read from the text before a comma, plus one, which
 					// equals the ceiling when the current culture writes decimals with a comma and
 					// the month is not a multiple of three. For months 3, 6, 9 and 12, or with
 					// another decimal separator, IndexOf returns -1 and Substring throws.
-					num2 = Conversions.ToInteger(num.ToString().Substring(0, num.ToString().IndexOf(",")));
-					num2 = checked(num2 + 1);
+					startMonth = Conversions.ToInteger(quarterFraction.ToString().Substring(0, quarterFraction.ToString().IndexOf(",")));
+					startMonth = checked(startMonth + 1);
 				}
-				catch (Exception ex4)
+				catch (Exception ex)
 				{
-					ProjectData.SetProjectError(ex4);
+					ProjectData.SetProjectError(ex);
 					// This fallback gives the same quarter number, 1 to 4. For example, month 5
 					// gives 1.67, which rounds up to 2.
-					num2 = checked((int)Math.Ceiling(num));
+					startMonth = checked((int)Math.Ceiling(quarterFraction));
 					ProjectData.ClearProjectError();
 				}
 				// This is the first month of the quarter: quarter 2 gives 2*3-2 = 4, which is
 				// April. Since the quarter is at least 1, the result is at least 1.
-				num2 = checked(num2 * 3 - 2);
-				if (num2.ToString().StartsWith("-"))
+				startMonth = checked(startMonth * 3 - 2);
+				if (startMonth.ToString().StartsWith("-"))
 				{
-					num2 = checked(num2 + 12);
+					startMonth = checked(startMonth + 12);
 					// The end date uses the month two after the start and that month's own day
 					// count.
-					BarEditItemEnd.EditValue = new DateTime(checked(DateTime.Now.Year - 1), checked(num2 + 2), checked(DateTime.DaysInMonth(checked(DateTime.Now.Year - 1), checked(num2 + 2))));
-					BarEditItemStart.EditValue = new DateTime(checked(DateTime.Now.Year - 1), num2, 1);
+					BarEditItemEnd.EditValue = new DateTime(checked(DateTime.Now.Year - 1), checked(startMonth + 2), checked(DateTime.DaysInMonth(checked(DateTime.Now.Year - 1), checked(startMonth + 2))));
+					BarEditItemStart.EditValue = new DateTime(checked(DateTime.Now.Year - 1), startMonth, 1);
 				}
 				else
 				{
-					BarEditItemEnd.EditValue = new DateTime(DateTime.Now.Year, checked(num2 + 2), DateTime.DaysInMonth(DateTime.Now.Year, checked(num2 + 2)));
-					BarEditItemStart.EditValue = new DateTime(DateTime.Now.Year, num2, 1);
+					BarEditItemEnd.EditValue = new DateTime(DateTime.Now.Year, checked(startMonth + 2), DateTime.DaysInMonth(DateTime.Now.Year, checked(startMonth + 2)));
+					BarEditItemStart.EditValue = new DateTime(DateTime.Now.Year, startMonth, 1);
 				}
 			}
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				MiscellaneousExtension.Save(ex2, "");
+				MiscellaneousExtension.Save(ex, "");
 				ProjectData.ClearProjectError();
 			}
 		}
@@ -115,39 +112,38 @@ namespace Elledex.Forms
 			ClearDateFilter();
 			try
 			{
-				double num = (double)DateTime.Now.Month / 3.0;
-				int num2 = 0;
+				double quarterFraction = DateTime.Now.Month / 3.0;
+				int startMonth = 0;
 				try
 				{
-					num2 = Conversions.ToInteger(num.ToString().Substring(0, num.ToString().IndexOf(",")));
-					num2 = checked(num2 + 1);
+					startMonth = Conversions.ToInteger(quarterFraction.ToString().Substring(0, quarterFraction.ToString().IndexOf(",")));
+					startMonth = checked(startMonth + 1);
 				}
-				catch (Exception ex4)
+				catch (Exception ex)
 				{
-					ProjectData.SetProjectError(ex4);
-					num2 = checked((int)Math.Ceiling(num));
+					ProjectData.SetProjectError(ex);
+					startMonth = checked((int)Math.Ceiling(quarterFraction));
 					ProjectData.ClearProjectError();
 				}
 				// This is the first month of the previous quarter. In quarter 1 it gives 1*3-5 =
 				// -2, which rolls back to 10, so the range is October to December of last year.
-				num2 = checked(num2 * 3 - 5);
-				if (num2.ToString().StartsWith("-"))
+				startMonth = checked(startMonth * 3 - 5);
+				if (startMonth.ToString().StartsWith("-"))
 				{
-					num2 = checked(num2 + 12);
-					BarEditItemEnd.EditValue = new DateTime(checked(DateTime.Now.Year - 1), checked(num2 + 2), checked(DateTime.DaysInMonth(checked(DateTime.Now.Year - 1), checked(num2 + 2))));
-					BarEditItemStart.EditValue = new DateTime(checked(DateTime.Now.Year - 1), num2, 1);
+					startMonth = checked(startMonth + 12);
+					BarEditItemEnd.EditValue = new DateTime(checked(DateTime.Now.Year - 1), checked(startMonth + 2), checked(DateTime.DaysInMonth(checked(DateTime.Now.Year - 1), checked(startMonth + 2))));
+					BarEditItemStart.EditValue = new DateTime(checked(DateTime.Now.Year - 1), startMonth, 1);
 				}
 				else
 				{
-					BarEditItemEnd.EditValue = new DateTime(DateTime.Now.Year, checked(num2 + 2), DateTime.DaysInMonth(DateTime.Now.Year, checked(num2 + 2)));
-					BarEditItemStart.EditValue = new DateTime(DateTime.Now.Year, num2, 1);
+					BarEditItemEnd.EditValue = new DateTime(DateTime.Now.Year, checked(startMonth + 2), DateTime.DaysInMonth(DateTime.Now.Year, checked(startMonth + 2)));
+					BarEditItemStart.EditValue = new DateTime(DateTime.Now.Year, startMonth, 1);
 				}
 			}
 			catch (Exception ex)
 			{
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				MiscellaneousExtension.Save(ex2, "");
+				MiscellaneousExtension.Save(ex, "");
 				ProjectData.ClearProjectError();
 			}
 		}

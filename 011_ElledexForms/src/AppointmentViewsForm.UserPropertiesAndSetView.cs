@@ -54,11 +54,11 @@ namespace Elledex.Forms
                     }
                 }
             }
-            catch (Exception ex1)
+            catch (Exception ex)
             {
                 // Failures are recorded and cleared at once, so the panel silently stays as it
                 // was.
-                ProjectData.SetProjectError(ex1);
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -109,10 +109,9 @@ namespace Elledex.Forms
                 viewsAllUsers = Views.LoadAppointmentViews();
                 viewsUser = Views.LoadAppointmentViewsUser();
             }
-            catch (Exception ex1)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex1);
-                Exception ex = ex1;
+                ProjectData.SetProjectError(ex);
                 // Unlike the other methods, a load failure is shown to the user.
                 ex.Show("");
                 ProjectData.ClearProjectError();
