@@ -16,9 +16,8 @@ public partial class ContactChangerForm : DevExpress.XtraEditors.XtraForm
         try
         {
             changer.GetPropertiesToChange();
-            foreach (var obj1 in VGridControl1.Rows)
+            foreach (CategoryRow category in VGridControl1.Rows)
             {
-                var category = (CategoryRow)obj1;
                 var contactItem = category.Tag as Elledex.Core.Items.ContactItem;
 
                 contactItem.BeginEdit();
@@ -27,9 +26,8 @@ public partial class ContactChangerForm : DevExpress.XtraEditors.XtraForm
                     contactItem.UserProperties = UserPropertiesExtension.GetUserPropertiesTable();
                 }
 
-                foreach (var obj2 in category.ChildRows)
+                foreach (MultiEditorRow xpMultiEditorRow in category.ChildRows)
                 {
-                    var xpMultiEditorRow = (MultiEditorRow)obj2;
                     if (Operators.ConditionalCompareObjectEqual(xpMultiEditorRow.PropertiesCollection[1].Value, true, false))
                     {
                         var objectPropertyName = Conversions.ToString(xpMultiEditorRow.Tag);
@@ -50,11 +48,10 @@ public partial class ContactChangerForm : DevExpress.XtraEditors.XtraForm
                 contactItem.EndEdit();
             }
         }
-        catch (Exception ex_61)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex_61);
-            var _ex = ex_61;
-            Common.ShowError(_ex, true, "");
+            ProjectData.SetProjectError(ex);
+            Common.ShowError(ex, true, "");
             ProjectData.ClearProjectError();
         }
     }
@@ -109,11 +106,10 @@ public partial class ContactChangerForm : DevExpress.XtraEditors.XtraForm
                 SetStausText("{0} Vorgänge wurden insgesamt aktualisiert{1}".FormatWith(taskCount, Constants.vbCrLf));
             }
         }
-        catch (Exception ex_122)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(ex_122);
-            var _ex = ex_122;
-            Common.ShowError(_ex, true, "");
+            ProjectData.SetProjectError(ex);
+            Common.ShowError(ex, true, "");
             ProjectData.ClearProjectError();
         }
     }

@@ -25,17 +25,17 @@ namespace Elledex.Forms
                 {
                     using (DevExpress.Xpo.UnitOfWork uw = new DevExpress.Xpo.UnitOfWork())
                     {
-                        var xpConats = new DevExpress.Xpo.XPQuery<Elledex.Core.Items.XPOActivity>(uw);
+                        var xpActivities = new DevExpress.Xpo.XPQuery<Elledex.Core.Items.XPOActivity>(uw);
                         IQueryable<string> xpTasksEntryId;
-                        if ((CheckEditTasksActive.Checked ? 1 : 0) != 0)
-                            xpTasksEntryId = (from task in xpConats
+                        if (CheckEditTasksActive.Checked)
+                            xpTasksEntryId = (from task in xpActivities
                                         where task.Status !=
                                             (int)Elledex.Core.Items.OutlookTaskStatus.Complete
                                             // Prüfen ContactId oder wir Namen
                                             where (Operators.CompareString(task.OIContactID, contact.OIContactID, false) == 0) || ((Operators.CompareString(task.CompanyName, "", false) != 0) && ((Operators.CompareString(task.CompanyName, contact.CompanyName, false) == 0) && ((Operators.CompareString(task.LastName, contact.LastName, false) == 0) && (Operators.CompareString(task.FirstName, contact.FirstName, false) == 0))))
                                         select task.EntryID);
                         else
-                            xpTasksEntryId = (from task in xpConats
+                            xpTasksEntryId = (from task in xpActivities
                                               where ((Operators.CompareString(task.OIContactID, contact.OIContactID, false) == 0) ||
                                                   ((Operators.CompareString(task.CompanyName, "", false) != 0) && ((Operators.CompareString(task.CompanyName, contact.CompanyName, false) == 0) &&
                                                   ((Operators.CompareString(task.LastName, contact.LastName, false) == 0) &&
@@ -97,10 +97,9 @@ namespace Elledex.Forms
                 }
             }
 
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
+                ProjectData.SetProjectError(ex);
                 Elledex.Core.Common.ShowError(ex, true, "");
                 ProjectData.ClearProjectError();
             }
