@@ -19,8 +19,7 @@ namespace Elledex.Forms
             }
             catch (System.Exception ex)
             {
-                System.Exception exception = ex;
-                Elledex.Core.Common.ShowError(exception, true, "");
+                Elledex.Core.Common.ShowError(ex, true, "");
             }
         }
 
@@ -67,8 +66,7 @@ namespace Elledex.Forms
             }
             catch (System.Exception ex)
             {
-                System.Exception exception = ex;
-                Elledex.Core.Common.ShowError(exception, false, "");
+                Elledex.Core.Common.ShowError(ex, false, "");
             }
         }
 

@@ -45,9 +45,8 @@ public partial class ContactForm: DevExpress.XtraBars.Ribbon.RibbonForm, IValida
         catch (Exception ex)
         {
             ProjectData.SetProjectError(ex);
-            var ex1 = ex;
 
-            Core.Common.ShowError(ex1, true);
+            Core.Common.ShowError(ex, true);
 
             ProjectData.ClearProjectError();
         }

@@ -26,8 +26,7 @@ public partial class ContactForm
     [Log]
     public bool ValidateChildrenEx()
     {
-        bool functionReturnValue = ValidateChildren();
-        return functionReturnValue;
+        return ValidateChildren();
     }
 
     private void AddLetterTitle(string value)

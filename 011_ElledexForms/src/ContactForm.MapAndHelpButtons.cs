@@ -40,8 +40,7 @@ namespace Elledex.Forms
 				// Any failure while building the map is logged and swallowed, so the contact
 				// window still opens without a map.
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Save("");
+				ex.Save("");
 				ProjectData.ClearProjectError();
 			}
 		}

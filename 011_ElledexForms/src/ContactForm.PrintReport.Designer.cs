@@ -25,7 +25,6 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
         }
@@ -39,7 +38,6 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex2 = ex;
                 ProjectData.ClearProjectError();
             }
             return Path.Combine(Elledex.Core.Common.PublicReportsPathContact, "Kontakt.repx");
@@ -48,8 +46,7 @@ namespace Elledex.Forms
         private XtraReport GetReport()
         {
             var xtraReport = Elledex.Core.ReportExtension.GetReportFromFile(this.GetReportFilePath());
-            bool flag = ObjectExtensions.IsNotNull(xtraReport);
-            if (flag)
+            if (ObjectExtensions.IsNotNull(xtraReport))
             {
                 xtraReport.DataSource = this.ContactItemBindingSource;
                 ReportExtension.AddGlobalParametersAndSettings(xtraReport, "");
@@ -69,8 +66,7 @@ namespace Elledex.Forms
             {
                 using (var xtraReport = this.GetReport())
                 {
-                    bool flag = ObjectExtensions.IsNotNull(xtraReport);
-                    if (flag)
+                    if (ObjectExtensions.IsNotNull(xtraReport))
                     {
                         new ReportPrintTool(xtraReport, false).PrintDialog();
                     }
@@ -79,8 +75,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                ex2.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -94,8 +89,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
-                ex2.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }

@@ -35,8 +35,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var xcpt = ex;
-                xcpt.Save("Fehler beim aufruf Formular LoadEvents()");
+                ex.Save("Fehler beim aufruf Formular LoadEvents()");
                 ProjectData.ClearProjectError();
             }
         }
@@ -225,8 +224,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var xcpt = ex;
-                xcpt.Save();
+                ex.Save();
                 ProjectData.ClearProjectError();
             }
         }
