@@ -41,8 +41,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var E = ex;
-                E.Show();
+                ex.Show();
                 ProjectData.ClearProjectError();
             }
         }
@@ -89,14 +88,14 @@ namespace Elledex.Forms
                             {
                                 try
                                 {
-                                    var s0 = withBlock.Subject.Split(" ");
+                                    var subjectWords = withBlock.Subject.Split(" ");
                                     // A leading ":" token is skipped, so ": abc def" gives "abc",
                                     // and "abc def" also gives "abc".
-                                    if ((s0[0] ?? "") == ":")
+                                    if ((subjectWords[0] ?? "") == ":")
                                     {
                                         withBlock = new
                                         {
-                                            Subject = s0[1],
+                                            Subject = subjectWords[1],
                                             withBlock.Creator
                                         };
                                     }
@@ -104,14 +103,14 @@ namespace Elledex.Forms
                                     {
                                         withBlock = new
                                         {
-                                            Subject = s0[0],
+                                            Subject = subjectWords[0],
                                             withBlock.Creator
                                         };
                                     }
                                 }
                                 catch (Exception ex)
                                 {
-                                    // Indexing s0[1] can fail when only ":" remains; the error is
+                                    // Indexing subjectWords[1] can fail when only ":" remains; the error is
                                     // dropped and the subject trimmed after "]" is kept.
                                     ProjectData.SetProjectError(ex);
                                     ProjectData.ClearProjectError();
@@ -141,8 +140,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var E = ex;
-                E.Show();
+                ex.Show();
                 ProjectData.ClearProjectError();
             }
         }

@@ -88,7 +88,7 @@ namespace Elledex.Forms
             }
         }
         
-        private void _elledexConatctItem_PropertyChanged(object sender, System.ComponentModel.PropertyChangedEventArgs e)
+        private void _ContactItem_PropertyChanged(object sender, System.ComponentModel.PropertyChangedEventArgs e)
         {
             switch (e.PropertyName)
             {

@@ -53,8 +53,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var e = ex;
-                e.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -77,8 +76,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var e = ex;
-                e.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }
@@ -140,7 +138,6 @@ namespace Elledex.Forms
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception e = ex;
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -150,8 +147,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception e = ex;
-                e.Show("");
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
 
@@ -170,8 +166,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var e = ex;
-                e.Save("");
+                ex.Save("");
                 ProjectData.ClearProjectError();
             }
         }

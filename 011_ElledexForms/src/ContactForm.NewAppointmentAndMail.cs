@@ -53,8 +53,7 @@ namespace Elledex.Forms
                 // The VB project error is set around the message and cleared afterwards, so Err
                 // stays empty after the handler.
                 ProjectData.SetProjectError(ex);
-                var err = ex;
-                Common.ShowError(err);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -71,8 +70,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var err = ex;
-                Common.ShowError(err);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -88,8 +86,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var err = ex;
-                Common.ShowError(err);
+                Common.ShowError(ex);
                 ProjectData.ClearProjectError();
             }
         }

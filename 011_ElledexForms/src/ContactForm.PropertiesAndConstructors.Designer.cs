@@ -66,7 +66,7 @@ namespace Elledex.Forms
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                var handler = new System.ComponentModel.PropertyChangedEventHandler(_elledexConatctItem_PropertyChanged);
+                var handler = new System.ComponentModel.PropertyChangedEventHandler(_ContactItem_PropertyChanged);
                 var handler1 = new global::System.EventHandler<global::Thinktecture.DataObjectModel.DataObjectUndoListChangedEventArgs>(_ContactItem_UndoListChanged);
                 var obj = __ContactItem;
                 if (((object)obj != null))
