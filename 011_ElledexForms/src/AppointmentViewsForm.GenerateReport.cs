@@ -58,7 +58,7 @@ namespace Elledex.Forms
                     if (repGen.ReportObjectList.Any())
                     {
                         {
-                            var withBlock = GridViewTermine;
+                            var gridView = GridViewTermine;
                             var rgDisplayFilter = new List<string>();
 
                             // HINWEIS: Bei Filtern die nur auf unbound Spalten angewendet werden,
@@ -67,12 +67,12 @@ namespace Elledex.Forms
                             // Lt. DX Support: This filter is calculated in code layer after loading data.
                             // That's why you can't see result in UnBound column editor. 
                             // I'll write an official feature request to make the report editor aware of it.
-                            for (int rgj = 0, loopTo = withBlock.ActiveFilter.Count - 1; rgj <= loopTo; rgj++)
+                            for (int rgj = 0, loopTo = gridView.ActiveFilter.Count - 1; rgj <= loopTo; rgj++)
                             {
                                 // Only filters on unbound columns are collected. The report is
                                 // built from the filter string against the table, so expressions
                                 // computed in the grid layer have no effect there.
-                                var rgCol = withBlock.ActiveFilter[rgj].Column;
+                                var rgCol = gridView.ActiveFilter[rgj].Column;
 
                                 if (rgCol.UnboundExpression.IsNotEmptyOrWhiteSpace())
                                 {
@@ -138,18 +138,17 @@ namespace Elledex.Forms
                             {
                                 using var frm = new ReportPreForm(currentChartView);
                                 {
-                                    var withBlock1 = frm;
-                                    withBlock1.txtContactPerson.Text = Common.Benutzer;
-                                    withBlock1.txtHeadline.Text = lReportName;
+                                    frm.txtContactPerson.Text = Common.Benutzer;
+                                    frm.txtHeadline.Text = lReportName;
                                     // The next invoice number is only proposed here, with false as
                                     // the second argument. It is written only after the report
                                     // dialog returns OK.
-                                    withBlock1.txtInvoiceNr.Text = AppointmentController.GetNextInvoiceID(currentChartView, false);
+                                    frm.txtInvoiceNr.Text = AppointmentController.GetNextInvoiceID(currentChartView, false);
                                     // The contact popup is limited to the contacts present in the
                                     // filtered rows. IDs 5 and 9 give "[OIContactID] in (5,9)".
                                     // With no contacts the filter string stays empty, so the popup
                                     // is not filtered.
-                                    var currContactIDs = ((DataController)withBlock.DataController).GetUniqueColumnValues("OIContactID").IgnoreNulls().Select(o => string.Concat(o)).ConcatWith(",");
+                                    var currContactIDs = ((DataController)gridView.DataController).GetUniqueColumnValues("OIContactID").IgnoreNulls().Select(o => string.Concat(o)).ConcatWith(",");
 
                                     if (currContactIDs.IsNotEmpty())
                                     {
@@ -158,43 +157,43 @@ namespace Elledex.Forms
 
                                     // The filter is set inside Begin/EndDataUpdate so the popup
                                     // grid refreshes once instead of once per change.
-                                    withBlock1.PopupGridViewContacts.BeginDataUpdate();
-                                    withBlock1.PopupGridViewContacts.ActiveFilterString = currContactIDs;
-                                    withBlock1.PopupGridViewContacts.ApplyColumnsFilter();
-                                    withBlock1.PopupGridViewContacts.EndDataUpdate();
+                                    frm.PopupGridViewContacts.BeginDataUpdate();
+                                    frm.PopupGridViewContacts.ActiveFilterString = currContactIDs;
+                                    frm.PopupGridViewContacts.ApplyColumnsFilter();
+                                    frm.PopupGridViewContacts.EndDataUpdate();
 
-                                    if (withBlock1.ShowDialog() == DialogResult.OK)
+                                    if (frm.ShowDialog() == DialogResult.OK)
                                     {
-                                        if (withBlock1.CheckEditSaveRENr.Checked)
+                                        if (frm.CheckEditSaveRENr.Checked)
                                         {
                                             // This throws if the invoice-number text is not an
                                             // integer. The outer catch then shows the error, and
                                             // nothing is saved.
-                                            rgInvoiceID = Conversions.ToInteger(withBlock1.txtInvoiceNr.Text);
+                                            rgInvoiceID = Conversions.ToInteger(frm.txtInvoiceNr.Text);
                                             rgInvoiceNow = true;
                                         }
 
                                         // The invoice number alone is skipped when empty, so a
                                         // report can carry no number. All the other parameters are
                                         // added even when they are blank.
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.InvoiceNr.ToString(), Value = withBlock1.txtInvoiceNr.Text, AddIfNotInReport = true, DoNotAddIfValueIsEmpty = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.ContactPerson.ToString(), Value = withBlock1.txtContactPerson.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline.ToString(), Value = withBlock1.txtHeadline.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline2nd.ToString(), Value = withBlock1.txt2ndHeadline.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PaymentTerms.ToString(), Value = withBlock1.cboPaymentTerms.Text, AddIfNotInReport = true });
-                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Sender.ToString(), Value = withBlock1.txtSender.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.InvoiceNr.ToString(), Value = frm.txtInvoiceNr.Text, AddIfNotInReport = true, DoNotAddIfValueIsEmpty = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.ContactPerson.ToString(), Value = frm.txtContactPerson.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline.ToString(), Value = frm.txtHeadline.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Headline2nd.ToString(), Value = frm.txt2ndHeadline.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.PaymentTerms.ToString(), Value = frm.cboPaymentTerms.Text, AddIfNotInReport = true });
+                                        CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Sender.ToString(), Value = frm.txtSender.Text, AddIfNotInReport = true });
 
                                         // Customer address and contact ID are passed only for the plain
                                         // creation type (None, no grouping), and only when a contact was
                                         // picked.
-                                        if (withBlock1.Contact.IsNotNull() && withBlock1.ReportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.None)
+                                        if (frm.Contact.IsNotNull() && frm.ReportCreationTyp == Elledex.Core.ReportGenerator.ReportCreationTyp.None)
                                         {
-                                            string lCustomerInfo = $"{withBlock1.Contact.CompanyNameTotal}{"\r\n"}{withBlock1.Contact.MailingAddressStreet}{"\r\n"}{withBlock1.Contact.MailingAddressPostalCode} {withBlock1.Contact.MailingAddressCity}";
+                                            string lCustomerInfo = $"{frm.Contact.CompanyNameTotal}{"\r\n"}{frm.Contact.MailingAddressStreet}{"\r\n"}{frm.Contact.MailingAddressPostalCode} {frm.Contact.MailingAddressCity}";
                                             CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = Elledex.Core.ReportGenerator.AppointmentParameter.Address.ToString(), Value = lCustomerInfo, AddIfNotInReport = true });
-                                            CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = "OIContactID", Value = withBlock1.Contact.OIContactID, AddIfNotInReport = true });
+                                            CustomParameter.Add(new Elledex.Core.ReportGenerator.Parameter { Name = "OIContactID", Value = frm.Contact.OIContactID, AddIfNotInReport = true });
                                         }
 
-                                        reportCreationTyp = withBlock1.ReportCreationTyp;
+                                        reportCreationTyp = frm.ReportCreationTyp;
                                     }
                                     else
                                     {

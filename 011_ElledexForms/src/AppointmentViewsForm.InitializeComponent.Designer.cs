@@ -519,11 +519,11 @@ namespace Elledex.Forms
             BarButtonItemReloadAppointments.Caption = "Termine neu einlesen";
             BarButtonItemReloadAppointments.Id = 94;
             BarButtonItemReloadAppointments.Name = "BarButtonItemReloadAppointments";
-            var withBlock = new DevExpress.Utils.SuperToolTip();
-            var withBlock1 = new DevExpress.Utils.ToolTipItem();
-            withBlock1.Text = "Termine neu einlesen mit Berücksichtigung des voreingestellten Zeitraumes (Standard)";
-            withBlock.Items.Add(withBlock1);
-            BarButtonItemReloadAppointments.SuperTip = withBlock;
+            var superToolTip = new DevExpress.Utils.SuperToolTip();
+            var toolTipItem = new DevExpress.Utils.ToolTipItem();
+            toolTipItem.Text = "Termine neu einlesen mit Berücksichtigung des voreingestellten Zeitraumes (Standard)";
+            superToolTip.Items.Add(toolTipItem);
+            BarButtonItemReloadAppointments.SuperTip = superToolTip;
             // 
             // BarButtonItemReloadAllAppointments
             // 
@@ -770,11 +770,11 @@ namespace Elledex.Forms
             BarButtonItemProcessStartActivity.ImageOptions.ImageUri.Uri = "Export";
             BarButtonItemProcessStartActivity.Name = "BarButtonItemProcessStartActivity";
             BarButtonItemProcessStartActivity.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.SmallWithText;
-            withBlock = new DevExpress.Utils.SuperToolTip();
-            withBlock1 = new DevExpress.Utils.ToolTipItem();
-            withBlock1.Text = "Startet diese Operation, als wenn Sie den Vorgang öffnen würden und auf selbigen Knopf drücken";
-            withBlock.Items.Add(withBlock1);
-            BarButtonItemProcessStartActivity.SuperTip = withBlock;
+            superToolTip = new DevExpress.Utils.SuperToolTip();
+            toolTipItem = new DevExpress.Utils.ToolTipItem();
+            toolTipItem.Text = "Startet diese Operation, als wenn Sie den Vorgang öffnen würden und auf selbigen Knopf drücken";
+            superToolTip.Items.Add(toolTipItem);
+            BarButtonItemProcessStartActivity.SuperTip = superToolTip;
             BarButtonItemProcessStartActivity.Visibility = DevExpress.XtraBars.BarItemVisibility.Never;
             // 
             // BarButtonItemProcessStartContact
@@ -784,11 +784,11 @@ namespace Elledex.Forms
             BarButtonItemProcessStartContact.ImageOptions.ImageUri.Uri = "Export";
             BarButtonItemProcessStartContact.Name = "BarButtonItemProcessStartContact";
             BarButtonItemProcessStartContact.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.SmallWithText;
-            withBlock = new DevExpress.Utils.SuperToolTip();
-            withBlock1 = new DevExpress.Utils.ToolTipItem();
-            withBlock1.Text = "Startet diese Operation, als wenn Sie den Kontakt öffnen würden und auf selbigen Knopf drücken";
-            withBlock.Items.Add(withBlock1);
-            BarButtonItemProcessStartContact.SuperTip = withBlock;
+            superToolTip = new DevExpress.Utils.SuperToolTip();
+            toolTipItem = new DevExpress.Utils.ToolTipItem();
+            toolTipItem.Text = "Startet diese Operation, als wenn Sie den Kontakt öffnen würden und auf selbigen Knopf drücken";
+            superToolTip.Items.Add(toolTipItem);
+            BarButtonItemProcessStartContact.SuperTip = superToolTip;
             BarButtonItemProcessStartContact.Visibility = DevExpress.XtraBars.BarItemVisibility.Never;
             // 
             // BarButtonItemAddToTask
@@ -804,15 +804,15 @@ namespace Elledex.Forms
             BarButtonItemShowMyAppointments.Caption = "Eigene Termine anzeigen";
             BarButtonItemShowMyAppointments.Id = 104;
             BarButtonItemShowMyAppointments.Name = "BarButtonItemShowMyAppointments";
-            withBlock = new DevExpress.Utils.SuperToolTip();
-            var withBlock2 = new DevExpress.Utils.ToolTipTitleItem();
-            withBlock2.Text = "Eigene Termine anzeigen";
-            withBlock1 = new DevExpress.Utils.ToolTipItem();
-            withBlock1.LeftIndent = 6;
-            withBlock1.Text = "Zeigt eigene Termine an, bei denne der Wert \"Mitarbeiter\" gefüllt ist";
-            withBlock.Items.Add(withBlock2);
-            withBlock.Items.Add(withBlock1);
-            BarButtonItemShowMyAppointments.SuperTip = withBlock;
+            superToolTip = new DevExpress.Utils.SuperToolTip();
+            var toolTipTitleItem = new DevExpress.Utils.ToolTipTitleItem();
+            toolTipTitleItem.Text = "Eigene Termine anzeigen";
+            toolTipItem = new DevExpress.Utils.ToolTipItem();
+            toolTipItem.LeftIndent = 6;
+            toolTipItem.Text = "Zeigt eigene Termine an, bei denne der Wert \"Mitarbeiter\" gefüllt ist";
+            superToolTip.Items.Add(toolTipTitleItem);
+            superToolTip.Items.Add(toolTipItem);
+            BarButtonItemShowMyAppointments.SuperTip = superToolTip;
             // 
             // BarButtonItemHelpTimeMassenauswertung
             // 

@@ -58,17 +58,17 @@ public partial class AppointmentViewsForm : RibbonForm
             }
 
             {
-                var withBlock = GridViewTermine;
-                withBlock.OptionsView.WaitAnimationOptions = DevExpress.XtraEditors.WaitAnimationOptions.Default;
-                withBlock.OptionsView.ShowGroupedColumns = true;
-                withBlock.OptionsDetail.AllowExpandEmptyDetails = false;
-                withBlock.OptionsDetail.EnableMasterViewMode = false;
-                withBlock.SetTouchUI();
-                withBlock.OptionsBehavior.ReadOnly = true;
-                withBlock.OptionsBehavior.AutoExpandAllGroups = OIConfigUser.AutoExpandGroupsViewsForm;
-                withBlock.OptionsFilter.FilterEditorAggregateEditing = DevExpress.XtraEditors.FilterControlAllowAggregateEditing.Aggregate;
-                withBlock.OptionsFilter.FilterEditorUseMenuForOperandsAndOperators = false;
-                withBlock.Columns.ForEach(x =>
+                var gridView = GridViewTermine;
+                gridView.OptionsView.WaitAnimationOptions = DevExpress.XtraEditors.WaitAnimationOptions.Default;
+                gridView.OptionsView.ShowGroupedColumns = true;
+                gridView.OptionsDetail.AllowExpandEmptyDetails = false;
+                gridView.OptionsDetail.EnableMasterViewMode = false;
+                gridView.SetTouchUI();
+                gridView.OptionsBehavior.ReadOnly = true;
+                gridView.OptionsBehavior.AutoExpandAllGroups = OIConfigUser.AutoExpandGroupsViewsForm;
+                gridView.OptionsFilter.FilterEditorAggregateEditing = DevExpress.XtraEditors.FilterControlAllowAggregateEditing.Aggregate;
+                gridView.OptionsFilter.FilterEditorUseMenuForOperandsAndOperators = false;
+                gridView.Columns.ForEach(x =>
                     {
                         switch (x.ColumnType)
                         {
@@ -87,13 +87,13 @@ public partial class AppointmentViewsForm : RibbonForm
                     });
                 // A layout that turns odd-row colouring on has both odd and even row colouring
                 // switched off.
-                if (withBlock.OptionsView.EnableAppearanceOddRow)
+                if (gridView.OptionsView.EnableAppearanceOddRow)
                 {
-                    withBlock.OptionsView.EnableAppearanceEvenRow = false;
-                    withBlock.OptionsView.EnableAppearanceOddRow = false;
+                    gridView.OptionsView.EnableAppearanceEvenRow = false;
+                    gridView.OptionsView.EnableAppearanceOddRow = false;
                 }
 
-                withBlock.SetUseAdvancedCustomizationForm();
+                gridView.SetUseAdvancedCustomizationForm();
             }
         }
         catch (Exception ex)
@@ -121,10 +121,10 @@ public partial class AppointmentViewsForm : RibbonForm
             string userPrefix = "";
             NavBarGroup parentGroup1;
             {
-                var withBlock = NavBarControl1;
+                var navBar = NavBarControl1;
                 // Rename, delete and save act on the group of the selected link. A new view
                 // chooses its own group below.
-                parentGroup1 = (withBlock is null ? null : withBlock.SelectedLink?.Group);
+                parentGroup1 = (navBar is null ? null : navBar.SelectedLink?.Group);
             }
 
             if (sender == cmdNeueAnsicht)
@@ -150,21 +150,21 @@ public partial class AppointmentViewsForm : RibbonForm
             }
             // Wenn Ablage in dir Users abgelegt werden soll, aber eine globale Ansicht bearbeitet werden soll, ist das nicht erlaubt
             {
-                var withBlock2 = (parentGroup1 == NavBarGroupAnsichten ? viewsAllUsers : viewsUser);
+                var views = (parentGroup1 == NavBarGroupAnsichten ? viewsAllUsers : viewsUser);
                 // Wenn, dann nur für den aktuellen Benutzer anzeigen
                 if (parentGroup1 == NavBarGroupAnsichten)
                 {
-                    withBlock2 = viewsAllUsers;
+                    views = viewsAllUsers;
                 }
                 else
                 {
-                    withBlock2 = viewsUser;
+                    views = viewsUser;
                     parentGroup1 = NavBarGroupAnsichtenUser;
                     userPrefix = "User";
                 }
 
                 // This is only a warning. The change is still saved to the local path.
-                if (withBlock2.ViewPath.Contains(Common.LocalWorkingPath))
+                if (views.ViewPath.Contains(Common.LocalWorkingPath))
                     this.ShowMsgBox("Bitte beachten Sie, dass Sie offline arbeiten. Alle Änderungen,\r\ndie Sie jetzt vornehmen, werden lokal gespeichert und bei der nächsten\r\nOnline-Verbindung zum Netzlaufwerk überschrieben.");
                 switch (((Control)sender).Name ?? "")
                 {
@@ -172,7 +172,7 @@ public partial class AppointmentViewsForm : RibbonForm
                         {
                             // The duplicate check uses a case-sensitive compare. A match returns
                             // before Add and Save, so the list stays unchanged.
-                            foreach (var view in withBlock2.ViewList)
+                            foreach (var view in views.ViewList)
                             {
                                 if (Operators.CompareString(view.Name, viewName, false) == 0)
                                 {
@@ -182,7 +182,7 @@ public partial class AppointmentViewsForm : RibbonForm
                             }
 
                             // Neue Ansicht wird angelegt
-                            currentView = withBlock2.Add(viewName, xml);
+                            currentView = views.Add(viewName, xml);
                             var newNavBarItem = parentGroup1.AddItem();
                             // The suffix keeps a personal nav item's name apart from a central
                             // item with the same caption.
@@ -198,7 +198,7 @@ public partial class AppointmentViewsForm : RibbonForm
                             // and save below, which write the unchanged list again.
                             if (this.ShowMsgBox(StringExtensions.FormatWith("Möchten Sie diese Ansicht {0} wirklich löschen?", new object[] { currentView.Name }), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) == DialogResult.Yes)
                             {
-                                withBlock2.ViewList.Remove(currentView);
+                                views.ViewList.Remove(currentView);
                                 NavBarControl1.Items.Remove(NavBarControl1.SelectedLink.Item);
                                 SetView("Standard");
                             }
@@ -211,10 +211,10 @@ public partial class AppointmentViewsForm : RibbonForm
                             // "Save current" always writes into the entry named "Standard" and
                             // creates it if it is missing, whichever view is selected. The
                             // selected item is then tagged with the current view.
-                            var viewItem = withBlock2.ViewList.Where(p => Operators.CompareString(((Views.View)p).Name, "Standard", false) == 0).FirstOrDefault();
+                            var viewItem = views.ViewList.Where(p => Operators.CompareString(((Views.View)p).Name, "Standard", false) == 0).FirstOrDefault();
                             if (viewItem.IsNull())
                             {
-                                currentView = withBlock2.Add("Standard", xml);
+                                currentView = views.Add("Standard", xml);
                                 viewItem = currentView;
                             }
 
@@ -228,7 +228,7 @@ public partial class AppointmentViewsForm : RibbonForm
                         {
                             // The entry is looked up by the current name before either name is
                             // changed, so that the list entry and currentView are both renamed.
-                            var viewItem = withBlock2.ViewList.Where(e => ((Views.View)e).Name == currentView.Name).FirstOrDefault();
+                            var viewItem = views.ViewList.Where(e => ((Views.View)e).Name == currentView.Name).FirstOrDefault();
                             viewItem.Name = viewName;
                             currentView.Name = viewName;
                             NavBarControl1.SelectedLink.Item.Name = StringExtensions.FormatWith("{0}{1}", new object[] { currentView.Name, userPrefix });
@@ -240,7 +240,7 @@ public partial class AppointmentViewsForm : RibbonForm
                 // Every branch that gets this far ends here: the captions are sorted and the whole
                 // list is saved once.
                 parentGroup1.ItemLinks.SortByCaption();
-                withBlock2.Save();
+                views.Save();
             }
         }
         catch (UnauthorizedAccessException unauthEx)
