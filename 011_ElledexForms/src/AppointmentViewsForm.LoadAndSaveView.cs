@@ -72,13 +72,13 @@ public partial class AppointmentViewsForm : RibbonForm
                     {
                         switch (x.ColumnType)
                         {
-                            case var @case when @case == typeof(DateTime):
+                            case var columnType when columnType == typeof(DateTime):
                                 {
                                     x.DisplayFormat.SetFormatter(DevExpress.XtraGrid.FormatFormatter.DateTime);
                                     break;
                                 }
 
-                            case var case1 when case1 == typeof(decimal) || case1 == typeof(double) || case1 == typeof(short) || case1 == typeof(int) || case1 == typeof(long):
+                            case var columnType when columnType == typeof(decimal) || columnType == typeof(double) || columnType == typeof(short) || columnType == typeof(int) || columnType == typeof(long):
                                 {
                                     x.AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far;
                                     break;
@@ -168,7 +168,7 @@ public partial class AppointmentViewsForm : RibbonForm
                     this.ShowMsgBox("Bitte beachten Sie, dass Sie offline arbeiten. Alle Änderungen,\r\ndie Sie jetzt vornehmen, werden lokal gespeichert und bei der nächsten\r\nOnline-Verbindung zum Netzlaufwerk überschrieben.");
                 switch (((Control)sender).Name ?? "")
                 {
-                    case var @case when @case == ((Control)cmdNeueAnsicht).Name:
+                    case var senderName when senderName == cmdNeueAnsicht.Name:
                         {
                             // The duplicate check uses a case-sensitive compare. A match returns
                             // before Add and Save, so the list stays unchanged.
@@ -192,7 +192,7 @@ public partial class AppointmentViewsForm : RibbonForm
                             break;
                         }
 
-                    case var case1 when case1 == ((Control)cmdAnsichtLoeschen).Name:
+                    case var senderName when senderName == cmdAnsichtLoeschen.Name:
                         {
                             // Only "Yes" deletes. "No" or "Cancel" still fall through to the sort
                             // and save below, which write the unchanged list again.
@@ -206,7 +206,7 @@ public partial class AppointmentViewsForm : RibbonForm
                             break;
                         }
 
-                    case var case2 when case2 == ((Control)cmdAktuelleAnsichSpeichern).Name:
+                    case var senderName when senderName == cmdAktuelleAnsichSpeichern.Name:
                         {
                             // "Save current" always writes into the entry named "Standard" and
                             // creates it if it is missing, whichever view is selected. The
@@ -224,7 +224,7 @@ public partial class AppointmentViewsForm : RibbonForm
                             break;
                         }
 
-                    case var case3 when case3 == ((Control)cmdAnsichtUmbennen).Name:
+                    case var senderName when senderName == cmdAnsichtUmbennen.Name:
                         {
                             // The entry is looked up by the current name before either name is
                             // changed, so that the list entry and currentView are both renamed.

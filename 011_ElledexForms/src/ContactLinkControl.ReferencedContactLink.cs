@@ -126,7 +126,7 @@ namespace Elledex.Forms
         }
 
 
-        private void HandleFormClosing(System.Reactive.EventPattern<global::System.Windows.Forms.FormClosingEventArgs> P_0)
+        private void HandleFormClosing(System.Reactive.EventPattern<global::System.Windows.Forms.FormClosingEventArgs> eventPattern)
         {
             SaveLayout();
         }
