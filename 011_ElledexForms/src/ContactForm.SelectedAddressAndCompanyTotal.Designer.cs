@@ -66,20 +66,20 @@ namespace Elledex.Forms
 
         private void btnRefreshCompanyNameTotal_Click(object sender, EventArgs e)
         {
-            var newLateBinding = NewLateBinding.LateGet(sender, null, "Name", new object[] { }, null, null, null);
+            var buttonName = NewLateBinding.LateGet(sender, null, "Name", new object[] { }, null, null, null);
 
-            if (Operators.ConditionalCompareObjectEqual(newLateBinding, "btnRefreshCompanyNameTotal", false))
+            if (Operators.ConditionalCompareObjectEqual(buttonName, "btnRefreshCompanyNameTotal", false))
             {
                 ContactItem.SetLetterProperties(true);
                 CompanyNameTotalMemoEdit.Enabled = true;
                 LetterTitleComboBoxEdit.Enabled = true;
                 LetterCloseComboBoxEdit.Enabled = true;
             }
-            else if (Operators.ConditionalCompareObjectEqual(newLateBinding, "btnRefreshCompanyNameTotal2", false))
+            else if (Operators.ConditionalCompareObjectEqual(buttonName, "btnRefreshCompanyNameTotal2", false))
             {
                 ContactItem.SetCompanyNameTotal(2);
             }
-            else if (Operators.ConditionalCompareObjectEqual(newLateBinding, "btnRefreshCompanyNameTotal3", false))
+            else if (Operators.ConditionalCompareObjectEqual(buttonName, "btnRefreshCompanyNameTotal3", false))
             {
                 ContactItem.SetCompanyNameTotal(3);
             }
@@ -96,18 +96,18 @@ namespace Elledex.Forms
         {
             try
             {
-                var btE = sender as DevExpress.XtraEditors.ButtonEdit;
+                var buttonEdit = sender as DevExpress.XtraEditors.ButtonEdit;
                 if (flagShown)
                 {
                     changingAdressTXT = true;
                     string s = Clipboard.GetText();
-                    if (btE.Text.IsNotEmptyOrWhiteSpace()
-                        && s.StartsWith(btE.Text.Trim())
+                    if (buttonEdit.Text.IsNotEmptyOrWhiteSpace()
+                        && s.StartsWith(buttonEdit.Text.Trim())
                         && s.Contains("\r\n")
-                        && Conversions.ToBoolean(Operators.NotObject(Operators.CompareObjectEqual(((Control)btE).Tag, Clipboard.GetText().Replace("\r\n", ","), false))))
+                        && Conversions.ToBoolean(Operators.NotObject(Operators.CompareObjectEqual(((Control)buttonEdit).Tag, Clipboard.GetText().Replace("\r\n", ","), false))))
                     {
-                        ((Control)btE).Tag = Clipboard.GetText().Replace("\r\n", ",");
-                        btE.DoValidate();
+                        ((Control)buttonEdit).Tag = Clipboard.GetText().Replace("\r\n", ",");
+                        buttonEdit.DoValidate();
                     }
 
                     changingAdressTXT = false;
