@@ -121,13 +121,13 @@ namespace Elledex.Forms
                                 adrFieldControl.Text = Form.IndexValue;
                                 return;
                             }
-                            var nfa = @List.AddNew();
-                            nfa.Name = Form.IndexValue;
+                            var newEntry = @List.AddNew();
+                            newEntry.Name = Form.IndexValue;
                             Elledex.Core.MasterDataExtensions.SavePublic(Common.MDB);
 
                             var grid = ((GridView)(adrFieldControl.Properties.View));
-                            var sss = (BindingSource)(adrFieldControl.Properties.DataSource);
-                            sss.Add(nfa);
+                            var bindingSource = (BindingSource)(adrFieldControl.Properties.DataSource);
+                            bindingSource.Add(newEntry);
                             grid.RefreshData();
                             if (grid.ActiveFilterEnabled)
                             {

@@ -77,10 +77,9 @@ public partial class ContactForm
                         }
                     }
                 }
-                catch (Exception moExc)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(moExc);
-                    var ex = moExc;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
@@ -192,10 +191,9 @@ public partial class ContactForm
 
             SplashScreenManager.CloseForm(false);
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.Show();
             ProjectData.ClearProjectError();
         }
@@ -232,10 +230,9 @@ public partial class ContactForm
                 if (flagShown && (!RichEditControlBody?.IsDisposed ?? false))
                     RichEditControlBody.SpellChecker = Elledex.Core.SpellChecker.SpellcheckerGlobal;
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.SaveIfDebugmodus();
             ProjectData.ClearProjectError();
         }
@@ -248,10 +245,9 @@ public partial class ContactForm
             DockPanelTasksCompany.Visibility = DockVisibility.Hidden;
             DockPanelTasksAp.Visibility = DockVisibility.Hidden;
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -276,10 +272,9 @@ public partial class ContactForm
             if (isOpendPopupMenuSaveAndNewActivity)
                 Close();
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.Show();
             ProjectData.ClearProjectError();
         }
@@ -304,10 +299,9 @@ public partial class ContactForm
                 TaskViewAp.SetFilter(XPOExtension.GetTaskStatusFilter(), applyFilter: false);
             }
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
