@@ -46,22 +46,22 @@ namespace Elledex.Forms
                         // Nach outlook Tasks zu filtern
                         foreach (var taskOLId in xpTasksEntryId)
                         {
-                            var ola = Elledex.Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(taskOLId, null, true, null);
-                            if (ola.IsNotNull())
+                            var activity = Elledex.Core.OutlookHelper.OutlookController.GetActivityItemFromOlTask(taskOLId, null, true, null);
+                            if (activity.IsNotNull())
                             {
-                                ola.BeginEdit();
-                                ola.ContactItem = contact;
+                                activity.BeginEdit();
+                                activity.ContactItem = contact;
                                 if ((upRefreshOption == Elledex.Core.Configuration.Config.UserPageOptions.RefreshOptions.Always) && contact.UserProperties.IsNotNull())
                                 {
                                     if (Operators.CompareString(Elledex.Core.Common.OIConfig.LizenzName, "Beispielhandel Nord GmbH", false) == 0)
                                     {
                                         foreach (Elledex.Core.Items.dsUserProperties.UserPropertyRow up in contact.UserProperties)
                                         {
-                                            var dra = ola.UserProperties.Select("Name = '{0}'".FormatWith((up.Name ?? string.Empty).Replace("'", "''")));
-                                            if (dra.Length > 0)
+                                            var matchingRows = activity.UserProperties.Select("Name = '{0}'".FormatWith((up.Name ?? string.Empty).Replace("'", "''")));
+                                            if (matchingRows.Length > 0)
                                             {
                                                 if ((!up.Name.ToLower().Contains("beleg")))
-                                                    dra[0]["Value"] = up.Value;
+                                                    matchingRows[0]["Value"] = up.Value;
                                             }
                                         }
                                     }
@@ -69,24 +69,24 @@ namespace Elledex.Forms
                                     {
                                         foreach (Elledex.Core.Items.dsUserProperties.UserPropertyRow up in contact.UserProperties)
                                         {
-                                            var dra = ola.UserProperties.Select("Name = '{0}'".FormatWith((up.Name ?? string.Empty).Replace("'", "''")));
-                                            if (dra.Length > 0)
+                                            var matchingRows = activity.UserProperties.Select("Name = '{0}'".FormatWith((up.Name ?? string.Empty).Replace("'", "''")));
+                                            if (matchingRows.Length > 0)
                                             {
-                                                if (Operators.CompareString(dra[0]["Value"]?.ToString(), up.Value?.ToString(), false) != 0)
-                                                    dra[0]["Value"] = up.Value;
+                                                if (Operators.CompareString(matchingRows[0]["Value"]?.ToString(), up.Value?.ToString(), false) != 0)
+                                                    matchingRows[0]["Value"] = up.Value;
                                             }
                                         }
                                     }
                                 }
-                                Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(ola, true, null, true);
-                                if (ola.State == Thinktecture.DataObjectModel.DataObjectStateType.Unchanged)
+                                Elledex.Core.OutlookHelper.OutlookController.SaveActivityItem(activity, true, null, true);
+                                if (activity.State == Thinktecture.DataObjectModel.DataObjectStateType.Unchanged)
                                 {
-                                    SetStausText(" Vorgang: {0} - {1} wurde aktualisiert{2}".FormatWith(contact.LastNameAndFirstName, ola.Subject, Constants.vbCrLf));
+                                    SetStausText(" Vorgang: {0} - {1} wurde aktualisiert{2}".FormatWith(contact.LastNameAndFirstName, activity.Subject, Constants.vbCrLf));
                                     ProgressBarControl1.PerformStep();
                                 }
                                 else
                                 {
-                                    SetStausText("Vorgang: {0} - {1} konte nicht gespeichert{2}".FormatWith(contact.LastNameAndFirstName, ola.Subject, Constants.vbCrLf));
+                                    SetStausText("Vorgang: {0} - {1} konte nicht gespeichert{2}".FormatWith(contact.LastNameAndFirstName, activity.Subject, Constants.vbCrLf));
                                 }
                             }
                         }
