@@ -26,8 +26,7 @@ public partial class ContactForm
     [Log]
     public bool ValidateChildrenEx()
     {
-        bool functionReturnValue = ValidateChildren();
-        return functionReturnValue;
+        return ValidateChildren();
     }
 
     private void AddLetterTitle(string value)
@@ -78,10 +77,9 @@ public partial class ContactForm
                         }
                     }
                 }
-                catch (Exception moExc)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(moExc);
-                    var ex = moExc;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
@@ -193,10 +191,9 @@ public partial class ContactForm
 
             SplashScreenManager.CloseForm(false);
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.Show();
             ProjectData.ClearProjectError();
         }
@@ -233,10 +230,9 @@ public partial class ContactForm
                 if (flagShown && (!RichEditControlBody?.IsDisposed ?? false))
                     RichEditControlBody.SpellChecker = Elledex.Core.SpellChecker.SpellcheckerGlobal;
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.SaveIfDebugmodus();
             ProjectData.ClearProjectError();
         }
@@ -249,10 +245,9 @@ public partial class ContactForm
             DockPanelTasksCompany.Visibility = DockVisibility.Hidden;
             DockPanelTasksAp.Visibility = DockVisibility.Hidden;
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
@@ -277,10 +272,9 @@ public partial class ContactForm
             if (isOpendPopupMenuSaveAndNewActivity)
                 Close();
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ex.Show();
             ProjectData.ClearProjectError();
         }
@@ -305,10 +299,9 @@ public partial class ContactForm
                 TaskViewAp.SetFilter(XPOExtension.GetTaskStatusFilter(), applyFilter: false);
             }
         }
-        catch (Exception moExc)
+        catch (Exception ex)
         {
-            ProjectData.SetProjectError(moExc);
-            var ex = moExc;
+            ProjectData.SetProjectError(ex);
             ProjectData.ClearProjectError();
         }
     }
