@@ -64,7 +64,7 @@ namespace DevExpress.XtraGrid
                 // The grid hands the same box to each cell: one of another column gets no suggestions.
                 if (!(a.Control is TextBox box)) return;
                 box.AutoCompleteMode = AutoCompleteMode.None;
-                if (!((MainView as ColumnView)?.Columns.FirstOrDefault(c => c.FieldName == Grid.CurrentCell.OwningColumn.DataPropertyName)?.ColumnEdit is DevExpress.XtraEditors.Repository.RepositoryItemComboBox combo)) return;
+                if (!((MainView as ColumnView)?.GridColumnOf(Grid.CurrentCell.OwningColumn)?.ColumnEdit is DevExpress.XtraEditors.Repository.RepositoryItemComboBox combo)) return;
                 box.AutoCompleteCustomSource = new AutoCompleteStringCollection();
                 box.AutoCompleteCustomSource.AddRange(combo.Items.Cast<object>().Select(Convert.ToString).ToArray());
                 box.AutoCompleteSource = AutoCompleteSource.CustomSource;
@@ -308,11 +308,15 @@ namespace DevExpress.XtraGrid.Views.Base
         internal void RaiseDataSourceChanged() => DataSourceChanged?.Invoke(this, EventArgs.Empty);
         internal void RaiseTopRowChanged() => TopRowChanged?.Invoke(this, EventArgs.Empty);
 
+        /// <summary>The view's column that a column of the Windows Forms grid shows (by its name, else, for a column without one, by its field).</summary>
+        internal GridColumn GridColumnOf(DataGridViewColumn gridColumn) =>
+            (gridColumn.Name != "" ? Columns.ColumnByName(gridColumn.Name) : null) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
+
         /// <summary>A cell takes the colours of the format conditions it meets; an unbound column's cell gets its value from its expression, else from CustomUnboundColumnData.</summary>
         internal void FormatCell(DataGridViewColumn gridColumn, DataGridViewCellFormattingEventArgs e)
         {
             if (e.RowIndex < 0) return;
-            var column = Columns.ColumnByName(gridColumn.Name) ?? Columns.ColumnByFieldName(gridColumn.DataPropertyName);
+            var column = GridColumnOf(gridColumn);
             // The format conditions colour the rows they fit, or only their column's cells.
             foreach (var f in FormatConditions.Where(f => (f.ApplyToRow || (f.Column != null && f.Column == column)) && f.Fits(this, e.RowIndex)))
             {
