@@ -82,6 +82,7 @@ namespace PrinoNia
                 maxlenght = outarr.Length;
                 toAdd = outarr.Length - inarr.Length;
                 addInput = outarr.Length - inarr.Length;
+                inHigher = false;
             }
             using (WaveFileWriter writer = new WaveFileWriter(output, reader1.WaveFormat))
             {
