@@ -127,8 +127,16 @@ namespace PrinoNia
             {
                 _writer.Write(e.Buffer, 0, e.BytesRecorded);
 
-                // Reads bytes as 16-bit little-endian PCM; loopback formats are often 32-bit
-                // float, and then these level values do not match the audio.
+                // Reads 32-bit float samples when the capture format is float, otherwise
+                // 16-bit little-endian PCM.
+                WaveFormat format = _writer.WaveFormat;
+                if (format.Encoding == WaveFormatEncoding.IeeeFloat ||
+                    (format.Encoding == WaveFormatEncoding.Extensible && format.BitsPerSample == 32))
+                {
+                    for (int i = 0; i + 3 < e.BytesRecorded; i += 4)
+                        sampleAggregatorLR.Add(BitConverter.ToSingle(e.Buffer, i));
+                }
+                else
                 for (int i = 0; i < e.BytesRecorded; i += 2)
                 {
                     short sample = (short)((e.Buffer[i + 1] << 8) | e.Buffer[i + 0]);
