@@ -134,12 +134,17 @@ namespace PrinoNia
 
         /// <summary>
         /// Subscribes before stopping so the ready event fired by the background conversion is not
-        /// missed. Each call adds the handler again, and lib must already exist.
+        /// missed. The handler is added once; without a started recording nothing happens.
         /// </summary>
         public static void StopRecordEventRecordReady()
         {
+            if (lib == null)
+                return;
             if (EventRecordReady != null)
+            {
+                lib.EventRecordReady -= EventRecordReady;
                 lib.EventRecordReady += EventRecordReady;
+            }
             lib.StopRecord();
             IsRecording = false;
         }
@@ -190,9 +195,10 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     // On a failed open, false is reported synchronously and the method ends
-                    // without measuring. The disposed instance stays in DeviceInWaveInInst.
+                    // without measuring. The disposed instance is cleared from DeviceInWaveInInst.
                     RaiseEventCheckComplete(null, false);
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                     return;
                 }
             }
@@ -209,6 +215,7 @@ namespace PrinoNia
                 {
                     RaiseEventCheckComplete(null, false);
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                     return;
                 }
             }
