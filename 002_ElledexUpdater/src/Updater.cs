@@ -112,7 +112,7 @@ namespace Elledex.Updater
             {
                 if (!string.IsNullOrWhiteSpace(UpdateTXT))
                 {
-                    var reMatches = Regex.Matches(UpdateTXT, string.Format("Version\\s+(?'version'{0}[\\d\\.]+).+Stand:*\\s*(?'stand'[\\d\\.]+)", minorVersion));
+                    var reMatches = Regex.Matches(UpdateTXT, string.Format("Version\\s+(?'version'{0}\\.[\\d\\.]+).+Stand:*\\s*(?'stand'[\\d\\.]+)", minorVersion));
                     foreach (object Match in reMatches)
                     {
                         var curVersion = NewLateBinding.LateGet(NewLateBinding.LateGet(Match, null, "Groups", new object[] { "version" }, null, null, null), null, "Value", new object[] { }, null, null, null);
@@ -142,7 +142,7 @@ namespace Elledex.Updater
                             break;
                         }
                     }
-                    var Mach = Regex.Match(UpdateTXT, string.Format("Version\\s+(?'version'{0}[\\d\\.]+).+Stand:*\\s*(?'stand'[\\d\\.]+)", minorVersion));
+                    var Mach = Regex.Match(UpdateTXT, string.Format("Version\\s+(?'version'{0}\\.[\\d\\.]+).+Stand:*\\s*(?'stand'[\\d\\.]+)", minorVersion));
                     var Version = Mach.Groups["version"].Value;
                     var Stand = Mach.Groups["stand"].Value;
                     if (withDate)
