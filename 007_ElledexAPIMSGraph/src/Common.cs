@@ -286,9 +286,12 @@ namespace Elledex.API.MSGraph
                     }
                     else
                     {
-                        // Throws if a non-personal URL has no "/Forms/", because IndexOf returns
-                        // -1 and Substring rejects it.
-                        s.WebUrl = System.Net.WebUtility.UrlDecode(rootOI.Substring(0, rootOI.IndexOf("/Forms/")) + "/" + teamspart).EnsureEndsWith("/");
+                        // A non-personal URL without "/Forms/" already points at the folder, so it
+                        // is used as it is.
+                        var formsIndex = rootOI.IndexOf("/Forms/");
+                        s.WebUrl = formsIndex < 0
+                            ? System.Net.WebUtility.UrlDecode(rootOI).EnsureEndsWith("/")
+                            : System.Net.WebUtility.UrlDecode(rootOI.Substring(0, formsIndex) + "/" + teamspart).EnsureEndsWith("/");
                     }
 
                     var sharepointSufffix = node.SelectSingleNode("SharepointSufffix").InnerXml;
