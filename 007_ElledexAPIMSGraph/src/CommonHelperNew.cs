@@ -84,7 +84,18 @@ namespace Elledex.API.MSGraph
                 {
                     // ignored
                 } 
-                if (drive.IsNull())
+                if (drive.IsNotNull())
+                {
+                    try
+                    {
+                        await graphServiceClient.Drives[drive.Id].Root.ItemWithPath(oiconfigxmlAsItemWithPath).Request().GetAsync(ct);
+                        driveID = drive.Id;
+                    }
+                    catch (ServiceException)
+                    {
+                    }
+                }
+                if (driveID.IsEmptyOrWhiteSpace())
                 {
                     try
                     {
