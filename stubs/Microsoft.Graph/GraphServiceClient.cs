@@ -151,7 +151,13 @@ namespace Microsoft.Graph
                     }
                     if (text.Length == 0 || typeof(TResult) == typeof(object)) return default(TResult);
                     if (Pages.TryGetValue(typeof(TResult), out var pageType))
-                        return (TResult)JObject.Parse(text)["value"].ToObject(pageType, JsonSerializer.Create(Json));
+                    {
+                        var json = JObject.Parse(text);
+                        var page = json["value"].ToObject(pageType, JsonSerializer.Create(Json));
+                        if (page is DriveItemChildrenCollectionPage children && json["@odata.nextLink"] != null)
+                            children.NextPageRequest = new GraphRequest<IDriveItemChildrenCollectionPage>(client, (string)json["@odata.nextLink"], null);
+                        return (TResult)page;
+                    }
                     return JsonConvert.DeserializeObject<TResult>(text, Json);
                 }
             }

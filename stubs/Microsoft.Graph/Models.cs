@@ -105,12 +105,19 @@ namespace Microsoft.Graph
     }
 
     public interface ISiteDrivesCollectionPage : IList<Drive> { }
-    public interface IDriveItemChildrenCollectionPage : IList<DriveItem> { }
+    public interface IDriveItemChildrenCollectionPage : IList<DriveItem>
+    {
+        /// <summary>The request for the next page ("@odata.nextLink"), or null on the last page.</summary>
+        GraphRequest<IDriveItemChildrenCollectionPage> NextPageRequest { get; }
+    }
     public interface IDriveItemSearchCollectionPage : IList<DriveItem> { }
     public interface IDriveItemPermissionsCollectionPage : IList<Permission> { }
 
     class SiteDrivesCollectionPage : List<Drive>, ISiteDrivesCollectionPage { }
-    class DriveItemChildrenCollectionPage : List<DriveItem>, IDriveItemChildrenCollectionPage { }
+    class DriveItemChildrenCollectionPage : List<DriveItem>, IDriveItemChildrenCollectionPage
+    {
+        public GraphRequest<IDriveItemChildrenCollectionPage> NextPageRequest { get; internal set; }
+    }
     class DriveItemSearchCollectionPage : List<DriveItem>, IDriveItemSearchCollectionPage { }
     class DriveItemPermissionsCollectionPage : List<Permission>, IDriveItemPermissionsCollectionPage { }
 }

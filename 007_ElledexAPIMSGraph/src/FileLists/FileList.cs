@@ -90,9 +90,8 @@ namespace Elledex.API.MSGraph.FileLists
         {
             DriveItem drItem = await Common.graphServiceClient.Drives[Common.sharepointDriveId].Items[sharepointFileId].Request().GetAsync(ct);
 
-            // A path without an extension is taken as a folder and given a trailing backslash; a
-            // folder whose name has a dot is not.
-            if (!Path.HasExtension(path))
+            // A folder, or a path without an extension, is given a trailing backslash.
+            if (drItem.Folder != null || !Path.HasExtension(path))
             {
                 path = path.EnsureEndsWith(@"\");
             }
@@ -114,9 +113,15 @@ namespace Elledex.API.MSGraph.FileLists
                 // inclFolders) but not opened.
                 if (recursive || upperLevel)
                 {
-                    // Only the first page of children returned by the request is processed.
+                    // All pages of children returned by the request are processed.
                     var driveItemChildren = await Common.graphServiceClient.Drives[Common.sharepointDriveId].Items[sharepointFileId].Children.Request().GetAsync(ct);
-                    foreach (var drItemC in driveItemChildren)
+                    var allChildren = new List<DriveItem>(driveItemChildren);
+                    while (driveItemChildren.NextPageRequest != null)
+                    {
+                        driveItemChildren = await driveItemChildren.NextPageRequest.GetAsync(ct);
+                        allChildren.AddRange(driveItemChildren);
+                    }
+                    foreach (var drItemC in allChildren)
                     {
                         string childPath = path;
                         if (drItemC.Folder != null)
@@ -159,15 +164,14 @@ namespace Elledex.API.MSGraph.FileLists
 
             try
             {
-                // A missing CreatedBy or LastModifiedBy user throws and leaves the later fields
-                // unset, so the dates keep DateTime.MinValue.
-                _createdByUser = drItem.CreatedBy.User.DisplayName;
-                _lastModifiedByUser = drItem.LastModifiedBy.User.DisplayName;
+                // A missing CreatedBy or LastModifiedBy user leaves the matching name empty.
+                _createdByUser = drItem.CreatedBy?.User?.DisplayName;
+                _lastModifiedByUser = drItem.LastModifiedBy?.User?.DisplayName;
                 if (drItem.CreatedDateTime != null)
                 {
                     _createdDateTime = drItem.CreatedDateTime.Value.DateTime;
                 }
-                _lastModifiedByUser = drItem.LastModifiedBy.User.DisplayName;
+                _lastModifiedByUser = drItem.LastModifiedBy?.User?.DisplayName;
                 if (drItem.LastModifiedDateTime != null)
                 {
                     _lastModifiedDateTime = drItem.LastModifiedDateTime.Value.DateTime;
