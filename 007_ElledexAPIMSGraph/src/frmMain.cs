@@ -24,6 +24,7 @@ namespace Elledex.API.MSGraph
         public const string SourceFilename = "SourceFilename";
 
         static System.Windows.Forms.Timer timerOIrunning;
+        private FileSystemWatcher fileSystemWatcher;
         #endregion
 
         // Constructor
@@ -58,7 +59,7 @@ namespace Elledex.API.MSGraph
                     if (!Common.InitializeCommon())
                     {
                         Application.Exit();
-                        Thread.CurrentThread.Abort();
+                        Environment.Exit(Environment.ExitCode);
                         return;
                     }
                 }
@@ -72,7 +73,7 @@ namespace Elledex.API.MSGraph
                     {
                     }
                     Application.Exit();
-                    Thread.CurrentThread.Abort();
+                    Environment.Exit(Environment.ExitCode);
                     return;
                 }
 
@@ -84,7 +85,7 @@ namespace Elledex.API.MSGraph
                 {
                     Common.AddErrorLog(ex);
                     Application.Exit();
-                    Thread.CurrentThread.Abort();
+                    Environment.Exit(Environment.ExitCode);
                     return;
                 }
 
@@ -166,7 +167,7 @@ namespace Elledex.API.MSGraph
             Directory.CreateDirectory(Common.TransFolderExtension);
 
             // Initialize
-            FileSystemWatcher fileSystemWatcher = new FileSystemWatcher();
+            fileSystemWatcher = new FileSystemWatcher();
             fileSystemWatcher.Path = Common.TransFolderExtension;
             fileSystemWatcher.EnableRaisingEvents = true;
             fileSystemWatcher.IncludeSubdirectories = false;
