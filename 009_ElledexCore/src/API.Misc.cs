@@ -47,6 +47,7 @@ namespace Elledex.Core
                             if (doNotShowAndLogErrors)
                             {
                                 ex.SaveIfDebugmodus();
+                                return;
                             }
 
                             // A timeout is recognised only by an exact, case-sensitive match with
@@ -149,6 +150,7 @@ namespace Elledex.Core
                             if (doNotShowAndLogErrors)
                             {
                                 ex.SaveIfDebugmodus();
+                                return default(List<APIOI.FileListResult>);
                             }
 
                             if (Operators.CompareString(ex.Message, APIOI.Timeoutmsg, TextCompare: false) == 0)
