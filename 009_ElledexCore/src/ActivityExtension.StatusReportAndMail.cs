@@ -63,6 +63,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 MiscellaneousExtension.Show(ex);
+                htmlPath = null;
             }
 
             // Exceptions are caught here, so callers must check for null instead of catching.
@@ -96,6 +97,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 MiscellaneousExtension.Save(ex);
+                rtfPath = null;
             }
          
             return rtfPath;
