@@ -25,7 +25,7 @@ namespace Elledex.Core
             {
                 // Only cases with a contact ID, Index1, Index2 and Index3 set to one of the three
                 // file kinds get a number; everything else is left unchanged.
-                if (obj.ContactItem?.OIContactID.IsNullOrEmpty() == true || obj.Index.Index1.IsEmpty() || obj.Index.Index2.IsEmpty() || obj.Index.Index3.EqualsNone("Jahresakte", "Dauerakte", "Dauerakte Lohn")) { }
+                if (obj.ContactItem?.OIContactID.IsNullOrEmpty() != false || obj.Index.Index1.IsEmpty() || obj.Index.Index2.IsEmpty() || obj.Index.Index3.EqualsNone("Jahresakte", "Dauerakte", "Dauerakte Lohn")) { }
                 else
                 {
                     string vpn = null;
