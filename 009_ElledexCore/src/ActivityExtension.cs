@@ -103,7 +103,8 @@ namespace Elledex.Core
             {
                 try
                 {
-                    CreateDocumentSafely(report);
+                    report.StopPageBuilding();
+                    report.CreateDocument();
                 }
                 catch (Exception ex1)
                 {
@@ -157,7 +158,6 @@ namespace Elledex.Core
                     // Closes the block opened above and swallows any script error, so a failing
                     // colour lookup leaves the row white instead of stopping the print.
                     ret +=
-                        $"end if{"\r\n"}" +
                         $"catch ex as Exception{"\r\n"}" +
                         $"end try{"\r\n"}";
 
