@@ -93,21 +93,27 @@ namespace Elledex.Core
                             value = checked(value + 1);
                             // Keeps the text before the number and replaces as many trailing
                             // characters as the new number has digits. For example, "RE-0041"
-                            // becomes 42 and then "RE-0042". This path returns without writing the
-                            // file, whatever saveInvoceNr is.
-                            return $"{rsText.Substring(0, rsText.Length - value.ToString().Length)}{value}";
+                            // becomes 42 and then "RE-0042". This path writes the file only when
+                            // saveInvoceNr is set.
+                            string nextId = $"{rsText.Substring(0, rsText.Length - value.ToString().Length)}{value}";
+                            if (saveInvoceNr)
+                            {
+                                SetInvoiceID(nextId, typ);
+                            }
+                            return nextId;
                         }
 
                         try
                         {
-                            // If the text is neither a prefixed nor a plain number, value stays 0
-                            // and the result is "1".
+                            // If the text is neither a prefixed nor a plain number, value becomes -1,
+                            // nothing is saved and the result is "0".
                             value = Conversions.ToInteger(rsText);
                         }
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
                             Exception suppressEx = ex;
+                            value = -1;
                             ProjectData.ClearProjectError();
                         }
                     }
@@ -126,6 +132,7 @@ namespace Elledex.Core
                 {
                     ProjectData.SetProjectError(ex2);
                     Exception exception = ex2;
+                    value = -1;
                     ProjectData.ClearProjectError();
                 }
 
