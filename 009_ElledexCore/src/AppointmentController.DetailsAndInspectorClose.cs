@@ -83,7 +83,7 @@ namespace Elledex.Core
         {
             // Only adds a result when the activity has none yet. The entry is written in the
             // background, so Inspector_Close does not wait for it to finish.
-            if (activity.Result is null)
+            if (activity != null && activity.Result is null)
             {
                 Task.Run(async () => await activity.AddResult(Common.OIConfig.Eintragstyp.erzEintrag, Enumerations.ElledexEnums.ActivityState.Finished, Description: "Sendung via Outlook"));
             }
