@@ -143,10 +143,12 @@ namespace Elledex.Core {
 						tkey = contact.AppointmentInfo.TerminTaetigkeit;
 						// The activity subject takes precedence over the contact's default
 						// activity; the assignment just above is replaced whenever that lookup
-						// returns a non-empty value. This dereferences activity, which can be null
-						// here.
-						tkey = Common.GetTätigkeitFromActivitySubject(activity.Subject)
-							.DefaultIfNullOrEmpty(contact.AppointmentInfo.TerminTaetigkeit);
+						// returns a non-empty value. The lookup is only made when an activity is
+						// set.
+						if (activity.IsNotNull()) {
+							tkey = Common.GetTätigkeitFromActivitySubject(activity.Subject)
+								.DefaultIfNullOrEmpty(contact.AppointmentInfo.TerminTaetigkeit);
+						}
 					}
 
 					if (rabatt.IsEmpty()) {
@@ -178,15 +180,15 @@ namespace Elledex.Core {
 						const string patternStat  = @"((f|F)reig[^-#]*|(s|S)torn[^-#]*|(o|O)ffen|(a|A)bgerechnet|(b|B)ezahlt)";
 
 						var match = new Regex(pattern).Match(olAppointmentItem.Subject);
-						var intmt = Regex.Match(olAppointmentItem.Subject, patternInt);
+						var intmt = Regex.Match(match.Groups["Rest"].Value, patternInt);
 
-						var durat = Regex.Match(olAppointmentItem.Subject, patternDurat);
-						var statu = Regex.Match(olAppointmentItem.Subject, patternStat);
+						var durat = Regex.Match(match.Groups["Rest"].Value, patternDurat);
+						var statu = Regex.Match(match.Groups["Rest"].Value, patternStat);
 
 						if ((match.Success) && (!string.IsNullOrWhiteSpace(match.Value))) {
 							// The tag block is cut out first so that only the plain name remains
 							// for the later steps; the status, intern and duration matches were
-							// taken from the full subject above, before this change.
+							// taken from the tag block above, before this change.
 							olAppointmentItem.Subject = olAppointmentItem.Subject.Replace(match.Groups["Rest"].Value, "");
 
 							// Default billing status for imported appointments; a recognised
@@ -352,9 +354,9 @@ namespace Elledex.Core {
 					}
 				}
 
-				// With no data row a zero discount falls back to the contact's rate; this
-				// dereferences contact, which may be null here.
-				if ((rabatt.IsEmpty()) && (zn.IsNull())) {
+				// With no data row a zero discount falls back to the contact's rate when a
+				// contact is given.
+				if ((rabatt.IsEmpty()) && (zn.IsNull()) && (contact.IsNotNull())) {
 					rabatt = contact.AppointmentInfo.TerminRabatt;
 				}
 
