@@ -109,10 +109,9 @@ namespace Elledex.Core
 										if (obj != null)
 										{
 											TimeSpan duration = (TimeSpan)obj;
-											// Goes through the string form, so a fractional minute
-											// count such as 90.5 throws here and is reported for
-											// this column only; the loop continues.
-											obj = int.Parse(duration.TotalMinutes.ToString());
+											// A fractional minute count such as 90.5 is rounded to
+											// whole minutes.
+											obj = (int)Math.Round(duration.TotalMinutes);
 										}
 									}
 									else if (column.DataType == typeof(decimal))
