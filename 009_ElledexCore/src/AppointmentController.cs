@@ -152,12 +152,12 @@ namespace Elledex.Core
                             // stays, since the meeting then goes to several people.
                             if (contact.IsNotNull())
                             {
-                                // The activity is dereferenced here, so a contact without an
-                                // activity reaches the catch below when AddVerteilerIntern is on.
-                                if (!Common.OIConfig.Termin.AddVerteilerIntern ||
+                                // A contact without an activity has no distribution list, so it
+                                // keeps the personal salutation.
+                                if (!Common.OIConfig.Termin.AddVerteilerIntern || activity.IsNull() ||
                                     !activity.VerteilerInternString.IsNotEmptyOrWhiteSpace())
                                 {
-                                    if (!Common.OIConfig.Termin.AddVerteilerExtern ||
+                                    if (!Common.OIConfig.Termin.AddVerteilerExtern || activity.IsNull() ||
                                         !activity.GetVerteilerEmailAddresses(Common.OIConfig.SendMailEmail1)
                                             .IsNotEmptyOrWhiteSpace())
                                     {
