@@ -112,9 +112,9 @@ namespace Elledex.Core
                     mySignaturRTF = mySignatur;
                 }
 
-                // On Outlook 2007 no signature template is built, so header and footer go into one
+                // From Outlook 2007 on no signature template is built, so header and footer go into one
                 // fixed MsoNormal paragraph instead.
-                if (OutlookVersion == OLVersion.OL2007)
+                if (OutlookVersion >= OLVersion.OL2007)
                 {
                     myStatictextHeader = string.Format("<p class=MsoNormal>{0}<br><br>{1}<o:p></o:p></p><br><br>", myStatictextHeader, myStatictextFooter);
                 }
