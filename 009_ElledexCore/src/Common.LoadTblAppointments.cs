@@ -10,6 +10,12 @@ public static partial class Common
 
     public static void LoadTblAppointmentsReloadAll()
     {
+        // A fill in progress is not cleared under: the full reload follows once it has ended.
+        if (flagAppointmentsTableIsFilling)
+        {
+            Task.Run(() => { while (flagAppointmentsTableIsFilling) System.Threading.Thread.Sleep(100); LoadTblAppointmentsReloadAll(); });
+            return;
+        }
         // Clearing the last-refresh marker makes the next refresh treat the table as never loaded.
         TblAppointmentsLastRefresh = null;
         TblAppointments.Clear();

@@ -81,10 +81,22 @@ namespace DevExpress.Data
             var names = string.IsNullOrEmpty(DisplayableProperties) ? null : new HashSet<string>(DisplayableProperties.Split(';').Select(n => n.Trim()));
             var properties = ListBindingHelper.GetListItemProperties(dataSource).Cast<PropertyDescriptor>()
                 .Where(p => names == null || names.Contains(p.Name)).Select(p => (p, new RealTimePropertyDescriptor(p))).ToList();
-            var list = new RealTimeRows(new PropertyDescriptorCollection(properties.Select(x => (PropertyDescriptor)x.Item2).ToArray()));
-            foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
-                list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
-            return list;
+            // The source may be changed by another thread meanwhile (a table filled in the background):
+            // a snapshot that meets a row changing under it is taken again.
+            for (int attempt = 0; ; attempt++)
+            {
+                try
+                {
+                    var list = new RealTimeRows(new PropertyDescriptorCollection(properties.Select(x => (PropertyDescriptor)x.Item2).ToArray()));
+                    foreach (var row in (ListBindingHelper.GetList(dataSource) as IEnumerable) ?? new object[0])
+                        list.Add(new RealTimeProxyForObject(properties.ToDictionary(x => x.Item2, x => x.p.GetValue(row))));
+                    return list;
+                }
+                catch (Exception) when (attempt < 50)
+                {
+                    System.Threading.Thread.Sleep(20);
+                }
+            }
         }
     }
 }
