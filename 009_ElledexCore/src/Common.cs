@@ -48,9 +48,8 @@ namespace Elledex.Core
                 foreach (var rootPath in rootPaths)
                 {
                     
-                    // A null rootPath makes StartsWith throw, and the catch then returns an empty
-                    // string.
-                    if (filePath != null && filePath.ToLower().StartsWith(rootPath?.ToLower()))
+                    // A null rootPath is skipped and the next root is tried.
+                    if (filePath != null && rootPath != null && filePath.ToLower().StartsWith(rootPath.ToLower()))
                     {
                         filePath = filePath.Substring(rootPath.Length);
                         // Up to six folder levels after the root are captured as I1..I6; each
