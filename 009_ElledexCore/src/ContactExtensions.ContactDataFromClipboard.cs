@@ -94,7 +94,7 @@ namespace Elledex.Core
                     }
 
                     // Detektiere Tel-Typ
-                    if (type.ContainsAny(new string[] { "f:", "fax", "f " }))
+                    if ((type + " ").ContainsAny(new string[] { "f:", "fax", "f " }))
                     {
                         // Handelt es sich um eine Fax-Nummer
                         if (contact.ContactTelephonePhoneNumbers.BusinessFaxNumber.IsEmptyOrWhiteSpace())
@@ -105,7 +105,7 @@ namespace Elledex.Core
                             input = input.Replace(item.Value, "");
                         }
                     }
-                    else if (type.ContainsAny(new string[] { "m:", "mob", "m " }))
+                    else if ((type + " ").ContainsAny(new string[] { "m:", "mob", "m " }))
                     {
                         // Handelt es sich um eine Handy-Nummer?
                         if (contact.ContactTelephonePhoneNumbers.MobileTelephoneNumber.IsEmptyOrWhiteSpace())
@@ -256,7 +256,7 @@ namespace Elledex.Core
                     // 4–5 digit postal code and city, e.g. "Hauptstr. 5, D-12345 Stadt". The
                     // country code is mapped to a country name below; an empty code is passed
                     // through as well.
-                    var address = Regex.Match(inputIfEmptyFromClipboard, @"(\A|\n)\s*(?'str'\w[\w -\.\d]+(\w|\d))\s*[-,|\n]+\s*((?'countryCode'[A-Z]{1,2})*)*( |-)*(?'plz'\d{4,5})\s+(?'ort'\w[\w -\.\d]+(\w|\d))");
+                    var address = Regex.Match(inputIfEmptyFromClipboard, @"(\A|\n)\s*(?'str'\w[\w \-\.\d]+(\w|\d))\s*[-,|\n]+\s*((?'countryCode'[A-Z]{1,2})*)*( |-)*(?'plz'\d{4,5})\s+(?'ort'\w[\w -\.\d]+(\w|\d))");
 
                     if (address.Success)
                     {
