@@ -174,7 +174,7 @@ namespace Elledex.Core
                     object upLastName = obj.GetUserpropertyValueByName("UPLastName");
                     // When UPTitle is not set, only the main title fills the template, so an "
                     // und" joining it to a second title is dropped.
-                    if (info.Contains(obj.Title) && upTitle == null)
+                    if (obj.Title.IsNotEmpty() && info.Contains(obj.Title) && upTitle == null)
                     {
                         info = info.Replace(obj.Title + " und", obj.Title);
                     }
