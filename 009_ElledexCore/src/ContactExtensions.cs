@@ -1,6 +1,7 @@
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
+using System.Globalization;
 using System.Net;
 using System.Text.RegularExpressions;
 using System.Threading;
@@ -58,6 +59,8 @@ namespace Elledex.Core
                     try
                     {
                         proxyServer1 = Conversions.ToString(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\\Software\\Microsoft\\Windows\\CurrentVersion\\Internet Settings", "ProxyServer", (object)string.Empty));
+                        if (Conversions.ToInteger(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\\Software\\Microsoft\\Windows\\CurrentVersion\\Internet Settings", "ProxyEnable", (object)0)) == 0)
+                            proxyServer1 = "";
                     }
                     catch (Exception ex)
                     {
@@ -120,7 +123,7 @@ namespace Elledex.Core
                                 // street is empty or starts with the returned road. Any exception
                                 // here, such as a null plz or road, skips this place and the next
                                 // one is tried.
-                                if (Operators.CompareString(Regex.Match(plz, "[\\d]+").Value, selectedRecord.postcode, false) == 0 || Operators.CompareString(city.ToLower(), selectedRecord.city.ToLower(), false) == 0 && (street.IsEmptyOrWhiteSpace() || street.ToLower().Trim().StartsWith(selectedRecord.road.ToLower())))
+                                if (Operators.CompareString(Regex.Match(plz ?? string.Empty, "[\\d]+").Value, selectedRecord.postcode, false) == 0 || Operators.CompareString(city.ToLower(), selectedRecord.city.ToLower(), false) == 0 && (street.IsEmptyOrWhiteSpace() || street.ToLower().Trim().StartsWith(selectedRecord.road.ToLower())))
                                     return place;
                             }
                             catch (Exception ex4)
@@ -157,11 +160,10 @@ namespace Elledex.Core
                     return (Coordinates)null;
                 double result1 = 0.0;
                 double result2 = 0.0;
-                // The dot is replaced by a comma so parsing works under a German number format,
-                // e.g. "52.52" becomes "52,52" = 52.52. Under a culture that uses a dot as decimal
-                // separator this yields a different value.
-                double.TryParse(nominatimSentence.lat.Replace(".", ","), out result1);
-                double.TryParse(nominatimSentence.lon.Replace(".", ","), out result2);
+                // The values are parsed with the invariant culture, so the dot is read as decimal
+                // separator under any culture, e.g. "52.52" = 52.52.
+                double.TryParse(nominatimSentence.lat, NumberStyles.Float, CultureInfo.InvariantCulture, out result1);
+                double.TryParse(nominatimSentence.lon, NumberStyles.Float, CultureInfo.InvariantCulture, out result2);
                 // 0/0 is treated as a failed parse, not as a real location.
                 if (result1 == 0.0 && result2 == 0.0)
                     return (Coordinates)null;
@@ -172,7 +174,7 @@ namespace Elledex.Core
                     _plz = "?->{0}".FormatWith(nominatimSentence.postcode);
                 // Display text is road, a line break, then postal code and city, e.g.
                 // "Hauptstr.\r\n10115 Berlin".
-                string str = "{0}{1}{2} {3}".FormatWith(nominatimSentence.road.IfNull("").Trim(), "\r\n", _plz.IfNull("").Trim(), nominatimSentence.city.IfNull("").Trim())?.Trim();
+                string str = "{0}{1}{2} {3}".FormatWith((nominatimSentence.IsroadNull() ? "" : nominatimSentence.road).Trim(), "\r\n", _plz.IfNull("").Trim(), nominatimSentence.city.IfNull("").Trim())?.Trim();
                 var coordinates = new Coordinates();
                 coordinates.GeoData = new DevExpress.XtraMap.GeoPoint(result1, result2);
                 coordinates.DisplayText = str;
