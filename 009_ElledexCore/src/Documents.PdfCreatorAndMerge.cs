@@ -122,7 +122,7 @@ Der Vorgang wird nun abgebrochen!")
                         // The PDFCreator fallback is tried only in show-error mode. In copy mode,
                         // unconvertible files go straight to the side folder.
                         if (pdfFile.IsEmptyOrWhiteSpace() && doNotCopyFilesToDestDirAndShowError)
-                            pdfFile = ConvertFileToPDFAViaPdfCreator(item, pdfFile, true);
+                            pdfFile = ConvertFileToPDFAViaPdfCreator(item, GetTempFileName(".pdf"), true);
 
                         if (pdfFile.IsEmptyOrWhiteSpace())
                         {
@@ -215,15 +215,15 @@ Der Vorgang wird nun abgebrochen!")
                     processor.CloseDocument();
                 }
 
-                // The path is returned after a successful save. The catch below also returns it,
-                // so a returned path alone does not prove the file was written.
+                // The path is returned after a successful save. If anything fails, null is
+                // returned instead.
                 return docPathMergedPDF;
             }
             catch (Exception)
             {
             }
 
-            return docPathMergedPDF;
+            return null;
         }
         
         /// <summary>
