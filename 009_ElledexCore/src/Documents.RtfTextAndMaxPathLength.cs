@@ -63,7 +63,8 @@ namespace Elledex.Core
                         wApp.Visible = false;
                         Microsoft.Office.Interop.Word.Find fr = wApp.Selection.Find;
                         fr.Text = replacementTxt;
-                        fr.Execute();
+                        fr.Replacement.Text = "";
+                        fr.Execute(Replace: WdReplace.wdReplaceOne);
                         if (fr.Found)
                         {
                             fr.Replacement.Text = replacementTxt;
