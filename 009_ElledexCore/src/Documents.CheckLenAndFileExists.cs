@@ -81,7 +81,7 @@ namespace Elledex.Core
                             // The name is made unique before the length test, so any "(n)" counter
                             // it gets counts toward the limit.
                             newFN = CheckFileExists(strPath, StripSigns(Path.ChangeExtension(newFilename, strExt)));
-                        } while (!(Strings.Len(newFN) < maxLenth & newFilename.IsNotEmpty()) || Path.ChangeExtension(newFilename, strExt).Length <= 15);
+                        } while (!(Strings.Len(newFN) < maxLenth & newFilename.IsNotEmpty()));
 
                         return newFN;
                     }
