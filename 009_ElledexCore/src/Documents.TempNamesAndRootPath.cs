@@ -76,7 +76,7 @@ namespace Elledex.Core
                                     // contains a backslash, so s[1] after reversing is the parent
                                     // segment; an exception from an unexpected split falls back to
                                     // the default path.
-                                    var s = olFolderPath.Split("\\\\");
+                                    var s = olFolderPath.Split('\\');
                                     Array.Reverse(s);
                                     var path = $@"{s[1]}\{s[0]}";
                                     // When the path already is just "parent\child", the lookup
