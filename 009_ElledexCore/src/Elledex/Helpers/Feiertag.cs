@@ -70,8 +70,8 @@ namespace Elledex.Helpers
             else
             {
                 // testDatum must be in day.month form so that adding the year gives a full date.
-                // DateTime.Parse reads it with the current culture and throws if it cannot.
-                _datum = System.DateTime.Parse(((testDatum + ".") + Microsoft.VisualBasic.CompilerServices.Conversions.ToString(osterSonntag.Year)));
+                // DateTime.Parse reads it with the German culture and throws if it cannot.
+                _datum = System.DateTime.Parse(((testDatum + ".") + Microsoft.VisualBasic.CompilerServices.Conversions.ToString(osterSonntag.Year)), System.Globalization.CultureInfo.GetCultureInfo("de-DE"));
             }
 
             // Datum keeps the result of the latest call. The returned value has no time part.
