@@ -149,9 +149,9 @@ namespace Elledex.Helpers
                     .GroupBy(x => x.PLZCity)
                     .OrderByDescending(x => x.Count());
 
-                // PLZCity must hold a postal code, a space, then the city. Without a space the
-                // index throws, and the catch ends the whole pass.
-                Func<User, Bundesland> bundeslandResolver = user => GetBundeslandFromString(ContactExtensions.GetBundesland(user.PLZCity.Split(" ")[0], user.PLZCity.Split(" ")[1], ""));
+                // PLZCity should hold a postal code, a space, then the city. Without a space the
+                // city is passed as empty.
+                Func<User, Bundesland> bundeslandResolver = user => GetBundeslandFromString(ContactExtensions.GetBundesland(user.PLZCity.Split(" ")[0], user.PLZCity.Split(" ").ElementAtOrDefault(1) ?? "", ""));
 
                 // If the largest group sets the default, it is skipped. Otherwise every group is
                 // checked against the default given.
