@@ -57,7 +57,7 @@ namespace Elledex.Core
                 int ind = 0;
                 // Segments are assigned to the active index slots in order. When
                 // GetNextActiveIndex returns -1, no case matches and the segment is dropped.
-                foreach (string s in removeduplFileName.Split(@"\"))
+                foreach (string s in removeduplFileName.Split('\\'))
                 {
                     int next = GetNextActiveIndex(ind);
                     switch (next)
@@ -112,7 +112,7 @@ namespace Elledex.Core
                      i <= 6;
                      ++i)
                 {
-                    if (Common.OIConfig.Documents.Index[currIndex].IsDocPath)
+                    if (Common.OIConfig.Documents.Index[i - 1].IsDocPath)
                     {
                         return i;
                     }
