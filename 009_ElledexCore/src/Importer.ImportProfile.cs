@@ -214,12 +214,11 @@ namespace Elledex.Core
         {
             var mailInfo = new MailInfo();
             mailInfo.Body = item.Body;
-            // Line breaks are normalised to CRLF for the parser. A body that already contains CRLF
-            // ends up with doubled breaks, because "\r\n" first becomes "\r\n\n" and then
-            // "\r\n\r\n".
+            // Line breaks are normalised to CRLF for the parser. CRLF, lone CR and lone LF each
+            // become a single CRLF.
             if (mailInfo.Body.IsNotEmpty())
             {
-                mailInfo.Body = mailInfo.Body.Replace("\r", "\r\n").Replace("\n", "\r\n");
+                mailInfo.Body = mailInfo.Body.Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", "\r\n");
             }
             mailInfo.EntryID = item.EntryID;
             mailInfo.Subject = item.Subject;
