@@ -24,7 +24,7 @@ namespace Elledex.Core
             // The state carries the current property name so the match delegates and the error
             // message can both see it.
             ImportItemState<T> state = default;
-            bool isSingleLine = default;
+            bool isSingleLine = true;
 
             state = new ImportItemState<T>(state);
             state.PropertyName = "";
@@ -140,7 +140,7 @@ namespace Elledex.Core
                             }
 
                             // Example: "Line one\r\nLine two" becomes "Line one".
-                            if (!isSingleLine)
+                            if (isSingleLine)
                             {
                                 value = value.ToString().Substring(0, value.ToString().IndexOfAny(new char[] { '\r', '\r', '\n' }));
                             }
