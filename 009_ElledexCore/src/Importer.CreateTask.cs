@@ -168,6 +168,7 @@ namespace Elledex.Core
               {
                 ProjectData.SetProjectError(ex);
                 Thread.Sleep(1000);
+                retry++;
                 ProjectData.ClearProjectError();
               }
             }
