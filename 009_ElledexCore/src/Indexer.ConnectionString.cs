@@ -87,10 +87,10 @@ public sealed partial class Indexer : IDisposable
 	{
 		if (!conn.IsEmpty())
 		{
-			// Keeps only the first segment, e.g. "data source=(localdb)\MSSQLLocalDB", dropping
-			// the catalog and AttachDbFilename so the connection does not itself hold the elledex
-			// database it detaches.
-			conn = conn.Split(";").First();
+			// Keeps only the first segment, e.g. "data source=(localdb)\MSSQLLocalDB", plus
+			// integrated security, dropping the catalog and AttachDbFilename so the connection
+			// does not itself hold the elledex database it detaches.
+			conn = conn.Split(";").First() + ";integrated security=True";
 			using (System.Data.SqlClient.SqlConnection sqlConnection = new System.Data.SqlClient.SqlConnection(conn))
 			{
 				sqlConnection.Open();
