@@ -105,7 +105,10 @@ namespace Elledex.Core
 
                     if (!ObjectExtensions.IsNull<Task>(indexerTask))
                     {
-                        indexerTask.Dispose();
+                        if (indexerTask.IsCompleted)
+                        {
+                            indexerTask.Dispose();
+                        }
                         indexerTask = null;
                     }
 
