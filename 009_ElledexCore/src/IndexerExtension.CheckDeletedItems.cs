@@ -82,7 +82,7 @@ namespace Elledex.Core
                                 criteriaString = "FolderIndex='" + j.Replace("'", "''") + "'";
                         });
 
-                        // Index entries stored under any FolderIndex of the given folders are
+                        // Index entries not stored under any FolderIndex of the given folders are
                         // deleted before the stale check runs. Without at least one such folder
                         // the criteria stays empty and this block is skipped, since an empty
                         // criteria would match every item.
@@ -90,7 +90,7 @@ namespace Elledex.Core
                         {
                             using (XPCollection<T> itemsToDelete = new XPCollection<T>(uow, true))
                             {
-                                itemsToDelete.CriteriaString = criteriaString;
+                                itemsToDelete.CriteriaString = "NOT (" + criteriaString + ")";
                                 itemsToDelete.Load();
                                 itemsToDelete.DeleteObjectOnRemove = true;
                                 while (itemsToDelete?.Count > 0)
