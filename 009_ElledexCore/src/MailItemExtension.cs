@@ -222,6 +222,7 @@ internal static class MailItemExtension
                 if (olMailItem.BodyFormat != OlBodyFormat.olFormatHTML && Common.CheckIfStartsWithStatusMailPräfix(olMailItem.Subject))
                 {
                     olMailItem.BodyFormat = OlBodyFormat.olFormatHTML;
+                    bodyFormat = OlBodyFormat.olFormatHTML;
                 }
                 else if (bodyFormat == OlBodyFormat.olFormatRichText)
                 {
