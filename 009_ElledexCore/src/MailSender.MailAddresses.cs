@@ -60,10 +60,10 @@ namespace Elledex.Core
                                             // compared exactly after trimming.
                                             if (Strings.Trim(iCategory) == strCategory)
                                             {
-                                                // The Contains check is a plain case-sensitive
-                                                // substring test on the list built so far; an
-                                                // address contained in one already added is skipped.
-                                                if (contact.Email1Address.IsNotEmpty() && !strAddresses.Contains(contact.Email1Address))
+                                                // The check compares whole entries of the list
+                                                // built so far, case-sensitively; an address is
+                                                // skipped only if it equals one already added.
+                                                if (contact.Email1Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email1Address) < 0)
                                                 {
                                                     SetMailAddressesString(ref strAddresses, contact.Email1Address);
                                                 }
@@ -72,11 +72,11 @@ namespace Elledex.Core
                                                 // each contact is used.
                                                 if (!Common.OIConfig.SendMailEmail1)
                                                 {
-                                                    if (contact.Email2Address.IsNotEmpty() && !strAddresses.Contains(contact.Email2Address))
+                                                    if (contact.Email2Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email2Address) < 0)
                                                     {
                                                         SetMailAddressesString(ref strAddresses, contact.Email2Address);
                                                     }
-                                                    if (contact.Email3Address.IsNotEmpty() && !strAddresses.Contains(contact.Email3Address))
+                                                    if (contact.Email3Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email3Address) < 0)
                                                     {
                                                         SetMailAddressesString(ref strAddresses, contact.Email3Address);
                                                     }
@@ -179,11 +179,12 @@ namespace Elledex.Core
             }
             foreach (var address in addresses.Split(";"))
             {
-                var newAddress = address;
+                var newAddress = address.Trim();
                 // Only an address at the very start, after a newline or after a semicolon
-                // (allowing spaces) counts as present, case-insensitively, so an address that
-                // merely ends another one is still appended.
-                if (newAddress.IsNotEmptyOrWhiteSpace() && !System.Text.RegularExpressions.Regex.IsMatch(field, @"(\A|\n|;)\s*{0}".FormatWith(System.Text.RegularExpressions.Regex.Escape(newAddress)), System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+                // (allowing spaces) and followed by a semicolon, line break or the end counts as
+                // present, case-insensitively, so an address that merely ends or begins another
+                // one is still appended.
+                if (newAddress.IsNotEmptyOrWhiteSpace() && !System.Text.RegularExpressions.Regex.IsMatch(field, @"(\A|\n|;)\s*{0}\s*(;|\r|\n|\z)".FormatWith(System.Text.RegularExpressions.Regex.Escape(newAddress)), System.Text.RegularExpressions.RegexOptions.IgnoreCase))
                 {
                     field += ";" + newAddress;
                 }
