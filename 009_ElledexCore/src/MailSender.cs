@@ -19,7 +19,7 @@ namespace Elledex.Core
 		private string SetAttachments(IEnumerable<PermissionSharepoint> sharepointpermissions = null)
 		{
 			string linkText = default(string);
-			IEnumerable<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>> enumerable = mailWorkerItem.Attachments?.IgnoreNulls();
+			IEnumerable<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>> enumerable = mailWorkerItem.Attachments?.IgnoreNulls() ?? Enumerable.Empty<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>>();
 			foreach (ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> attachment in enumerable)
 			{
 				ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> current2 = attachment;
@@ -70,7 +70,7 @@ namespace Elledex.Core
 						}
 						break;
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint:
-						if (sharepointpermissions.Any())
+						if (sharepointpermissions != null && sharepointpermissions.Any())
 						{
 							bool linkFailed = false;
 							// One link is created per distinct user. If any of them fails, linkFailed
