@@ -35,6 +35,7 @@ namespace Elledex.Core
                 while (temp.Length < 600 & fsize < 10)
                 {
                     masterData.Save(temp.FullName);
+                    temp.Refresh();
                     fsize += 1;
                 }
                 if (fsize == 10)
