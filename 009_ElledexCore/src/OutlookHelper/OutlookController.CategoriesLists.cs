@@ -52,7 +52,7 @@ namespace Elledex.Core.OutlookHelper
 
                                ).ToArray().Distinct();
 
-                    var indexCatList = (from x in category
+                    var indexCatList = (from x in category.SelectMany(c => c.Split(',')).Select(v => v.Trim()).Where(v => v.Length > 0)
                                         .Select(x => {
                                             // Nehme den Wert aus der Klammer, wenn er existiert, ansonsten den ganzen Ausdruck
                                             var match = System.Text.RegularExpressions.Regex.Match(x, @"\((.*?)\)");
