@@ -22,9 +22,9 @@ namespace Elledex.Core.OutlookHelper
         /// <returns>Ergebnis der ausgelesenen SMTP-Adresse</returns>
         public static string ConvertX400ToSMTPAddressFromEmailAddress(string email, IRDOSession session = null)
         {
-            // The finally block releases the session only while this flag is set, and nothing here
-            // sets it, so a session created on line 33 is never released here and a session passed
-            // in by the caller is never released either.
+            // The finally block releases the session only while this flag is set; it is set only
+            // when the session is created here, so a session passed in by the caller is never
+            // released here.
             bool disposeRedemptionDisposeRedemption = false;
             try
             {
@@ -35,7 +35,11 @@ namespace Elledex.Core.OutlookHelper
 
                 // A caller can pass a shared session to avoid opening a new Redemption session per
                 // address; a null argument makes one here.
-                session ??= RDOExtension.CreateRDOSession(true);
+                if (session == null)
+                {
+                    session = RDOExtension.CreateRDOSession(true);
+                    disposeRedemptionDisposeRedemption = true;
+                }
                 // Resolving against the address book needs a live Exchange connection, so offline,
                 // cached-disconnected or non-Exchange modes return the input unchanged instead of
                 // waiting for a failing lookup.
