@@ -103,10 +103,11 @@ namespace Elledex.Core.OutlookHelper
                     taskOlItem.Save();
                     // The released reference comes back through ref and is replaced by the
                     // reloaded item on the next line.
+                    var savedEntryID = taskOlItem.EntryID;
                     object reference = taskOlItem;
                     ReleaseComObject(ref reference);
                     taskOlItem = (RDOTaskItem)reference;
-                    taskOlItem = (RDOTaskItem)GetRDOItem(item.EntryID);
+                    taskOlItem = (RDOTaskItem)GetRDOItem(savedEntryID);
                 }
                 else if (item.EntryID.IsNotEmpty())
                 {
@@ -137,6 +138,7 @@ namespace Elledex.Core.OutlookHelper
                         // The recursive call repeats the whole save, including the reopen and
                         // merge, on the same session.
                         SaveActivityItem(item, writeAll, session, false);
+                        return;
                     }
                     else
                     {
