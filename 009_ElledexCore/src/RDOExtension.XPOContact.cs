@@ -64,6 +64,7 @@ public static partial class RDOExtension
 								}
 								catch (Exception)
 								{
+										throw;
 								}
 								finally
 								{
