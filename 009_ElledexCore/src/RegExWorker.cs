@@ -153,7 +153,7 @@ namespace Elledex.Core
 
 			// Backslash is escaped first so the backslashes added by later replacements are not
 			// doubled. Dot, hyphen and whitespace are left unescaped.
-			c = input.Replace("\\", "\\\\").Replace("/", "\\/").Replace("$", "\\$").Replace("^", "\\^").Replace("{", "\\{").Replace("[", "\\[").Replace("(", "\\(").Replace("|", "\\|").Replace(")", "\\)").Replace("*", "\\*").Replace("+", "\\+").Replace("?", "\\?").Replace("$", "\\$").Replace("}", "\\}").Replace("]", "\\]");
+			c = input.Replace("\\", "\\\\").Replace("/", "\\/").Replace("$", "\\$").Replace("^", "\\^").Replace("{", "\\{").Replace("[", "\\[").Replace("(", "\\(").Replace("|", "\\|").Replace(")", "\\)").Replace("*", "\\*").Replace("+", "\\+").Replace("?", "\\?").Replace("}", "\\}").Replace("]", "\\]");
 			return c;
 		}
 
@@ -242,10 +242,9 @@ namespace Elledex.Core
 					if (DI.DriveType == DriveType.Network)
 					{
 						string driveUnc = GetUncPathFromNetworkdevice(DI.Name.Substring(0, 2));
-						// An empty driveUnc from a failed lookup matches every path, so the first
-						// such network drive takes it and the + 1 skips the path's first
-						// character.
-						if (uncPath.ToLower().StartsWith(driveUnc.ToLower()))
+						// An empty driveUnc from a failed lookup is skipped; the + 1 skips the
+						// backslash after the share name.
+						if (driveUnc.Length > 0 && uncPath.ToLower().StartsWith(driveUnc.ToLower()))
 						{
 							// we got a match
 							return DI.Name + uncPath.Substring(driveUnc.Length + 1);
