@@ -488,7 +488,7 @@ namespace Elledex.Core
                                 // An invoice number is only stored here, after a successful send.
                                 // firstInvoiceNr, by contrast, is taken from the first number
                                 // generated, whether or not that send succeeds.
-                                AppointmentController.SetInvoiceID(invoiceNrString, SpecialAppointmentTyp.Rechnung);
+                                AppointmentController.SetInvoiceID(invoiceNrString, typ);
                                 lastInvoiceNr = invoiceNrString;
                             }
                         }
