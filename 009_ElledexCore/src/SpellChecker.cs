@@ -82,20 +82,21 @@ namespace Elledex.Core
                             if (File.Exists(dictionaryfile))
                             {
 
-                                spellCheckerCustomDictionary1.AlphabetPath = "";
-                                spellCheckerCustomDictionary1.CacheKey = null;
-                                spellCheckerCustomDictionary1.Culture = new CultureInfo("de-DE");
-                                spellCheckerCustomDictionary1.DictionaryPath = dictionaryfile;
+                                SpellCheckerCustomDictionary customDictionary = SpellCheckerCustomDictionaries.Contains(spellCheckerCustomDictionary1) ? new SpellCheckerCustomDictionary() : spellCheckerCustomDictionary1;
+                                customDictionary.AlphabetPath = "";
+                                customDictionary.CacheKey = null;
+                                customDictionary.Culture = new CultureInfo("de-DE");
+                                customDictionary.DictionaryPath = dictionaryfile;
                                 // Custom lists are read as Windows-1252, unlike the UTF-16
                                 // Hunspell files, so a list saved in another encoding would load
                                 // umlauts wrongly.
-                                spellCheckerCustomDictionary1.Encoding = Encoding.GetEncoding(1252);
+                                customDictionary.Encoding = Encoding.GetEncoding(1252);
                                 // With case sensitivity on, "haus" and "Haus" are separate
                                 // entries.
-                                spellCheckerCustomDictionary1.CaseSensitive = true;
-                                spellCheckerCustomDictionary1.Load();
+                                customDictionary.CaseSensitive = true;
+                                customDictionary.Load();
 
-                                SpellCheckerCustomDictionaries.Add(spellCheckerCustomDictionary1);
+                                SpellCheckerCustomDictionaries.Add(customDictionary);
                             }
                         }
 
@@ -133,6 +134,9 @@ namespace Elledex.Core
                                     SpellingFormType = SpellingFormType.Word,
                                     OptionsSpelling = { IgnoreMixedCaseWords = DevExpress.Utils.DefaultBoolean.False }
                                 };
+                                _spellChecker1.PrepareSuggestions += _spellChecker1_PrepareSuggestions;
+                                _spellChecker1.CheckCompleteFormShowing += _spellChecker_CheckCompleteFormShowing;
+                                _spellChecker1.SpellingFormShowing += _spellChecker_SpellingFormShowing;
 
                                 #region "Add Dictionaries 
 
@@ -159,7 +163,7 @@ namespace Elledex.Core
                         {
                             try
                             {
-                                FileInfo customerFileinfo = new FileInfo(Path.Combine(Common.GetLocalPath(DirName), "Custom.dic"));
+                                FileInfo customerFileinfo = new FileInfo(Path.Combine(Common.GetLocalPath(DirName), "Costum.dic"));
                                 if (customerFileinfo.Exists && customerFileinfo.Length > 0)
                                     customerFileinfo.CopyTo(Path.Combine(Common.GetPublicPath(""), DirName, Common.Benutzer + DateTime.Now.ToShortDateString() + ".dic"), true);
                             }
