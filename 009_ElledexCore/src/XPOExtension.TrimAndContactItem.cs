@@ -33,7 +33,10 @@ namespace Elledex.Core
 
                 foreach (var prop in props)
                 {
-                    string oldValue = prop.GetValue(item).ToString();
+                    object value = prop.GetValue(item);
+                    if (value == null)
+                        continue;
+                    string oldValue = value.ToString();
                     int maxLength = prop.MappingFieldSize;
                     // Indexed string columns are capped at 449 characters so the key stays under
                     // the index byte limit quoted in the message, even when the mapped column size
