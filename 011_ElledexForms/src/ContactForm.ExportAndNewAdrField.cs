@@ -158,7 +158,7 @@ namespace Elledex.Forms
             finally
             {
                 // Runs on every path, including the early returns and errors.
-                adrFieldControl.DoValidate();
+                adrFieldControl?.DoValidate();
                 this.ValidateChildren();
                 adrFieldControl = null;
             }
