@@ -20,11 +20,11 @@ namespace Elledex.Forms
 
         private void ContactForm_Activated(object sender, EventArgs e)
         {
-            // Validation is delayed by 100 ms and started off the calling thread through
-            // StartNewDelayed, so it runs after activation has finished.
+            // Validation is delayed by 100 ms through StartNewDelayed and then marshalled back
+            // to the UI thread, so it runs after activation has finished.
             Task.Factory.StartNewDelayed(100, () =>
             {
-                ValidateChildren();
+                BeginInvoke(new MethodInvoker(() => { ValidateChildren(); }));
             });
         }
 
@@ -197,11 +197,12 @@ namespace Elledex.Forms
             {
                 InitForm();
                 // TopMost is set only after InitForm succeeds. If it throws, the exception is
-                // swallowed and the form stays at normal z-order.
+                // shown and the form stays at normal z-order.
                 TopMost = true;
             }
             catch (Exception ex)
             {
+                ex.Show();
             }
         }
         #endregion
