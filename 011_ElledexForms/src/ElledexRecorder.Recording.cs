@@ -158,10 +158,9 @@ namespace Elledex.Forms
                                 {
                                     // hinteren Cut holen
                                     string tmpFilePart2 = GetNewTempFileName();
-                                    // Fetches the tail of the old recording for insert mode. This
-                                    // assigns mergeError again, so a failure of the first cut is
-                                    // only reported if this cut also fails.
-                                    mergeError = !wp.cut(CurrentRecFile, WmpInstanz.currentMedia.duration - PauseTime.TotalSeconds, WmpInstanz.currentMedia.duration, tmpFilePart2, true);
+                                    // Fetches the tail of the old recording for insert mode. A
+                                    // failure of either cut is reported.
+                                    mergeError |= !wp.cut(CurrentRecFile, WmpInstanz.currentMedia.duration - PauseTime.TotalSeconds, WmpInstanz.currentMedia.duration, tmpFilePart2, true);
                                     // Result order is head, new take, tail.
                                     mergedFile = MergeTwoWavFiles(mergedFile.ToString(), tmpFilePart2);
                                 }
