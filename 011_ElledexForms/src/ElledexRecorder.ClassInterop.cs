@@ -73,7 +73,7 @@ public partial class ElledexRecorder
 			{
 				if (currentkey == Keys.F10)
 				{
-					My.MyProject.Computer.Keyboard.SendKeys("Alt");
+					My.MyProject.Computer.Keyboard.SendKeys("%");
 					return HotkeyButton.Play;
 				}
 				if (currentkey == Keys.F11)
@@ -82,12 +82,12 @@ public partial class ElledexRecorder
 				}
 				if (currentkey == Keys.Left)
 				{
-					My.MyProject.Computer.Keyboard.SendKeys("Right");
+					My.MyProject.Computer.Keyboard.SendKeys("{RIGHT}");
 					return HotkeyButton.Rewind;
 				}
 				if (currentkey == Keys.Right)
 				{
-					My.MyProject.Computer.Keyboard.SendKeys("Left");
+					My.MyProject.Computer.Keyboard.SendKeys("{LEFT}");
 					return HotkeyButton.Forward;
 				}
 			}
