@@ -25,7 +25,10 @@ namespace Elledex.Forms
 
         private void XpInstantFeedbackSourceContact_DismissSession(object sender, DevExpress.Xpo.ResolveSessionEventArgs e)
         {
-            e.Session.Dispose();
+            if (!ReferenceEquals(e.Session, UnitOfWork1))
+            {
+                e.Session.Dispose();
+            }
         }
 
         private void XpInstantFeedbackSourceContact_ResolveSession(object sender, DevExpress.Xpo.ResolveSessionEventArgs e)
