@@ -29,9 +29,9 @@ namespace Elledex.Forms {
                     FileInfo file = new FileInfo(GetLayoutPath(dockManager, false));
                     // Files of 1400 bytes or less are ignored and the current layout is kept.
                     if (file.Exists && file.Length > 1400) {
-                        // The query is lazy, so it is evaluated again in finally; controls stay
-                        // listed only while their panel still has a parent.
-                        panelControls = dockManager.Panels.Select(x => x as Control).Where(x => x.Parent != null).SelectMany(x => x.Controls.OfType<Control>());
+                        // The list is taken once so the same controls are re-attached in finally;
+                        // only controls of panels that have a parent are listed.
+                        panelControls = dockManager.Panels.Select(x => x as Control).Where(x => x.Parent != null).SelectMany(x => x.Controls.OfType<Control>()).ToList();
                         // Hosted controls are detached before loading and re-attached afterwards
                         // to the control held in their Tag.
                         panelControls.ForEach(x => x.Parent = null);
