@@ -119,9 +119,10 @@ namespace Elledex.Forms
                 {
                     CatsToRemove.Split(";").ForEach(k =>
                     {
-                        // A category is removed only where it is followed by ";". For example,
-                        // removing "A" from "A;B;" gives "B;".
-                        item.Categories = item.Categories.Replace(k + ";", "").Trim();
+                        // A category is removed only where it stands whole, followed by ";". For
+                        // example, removing "A" from "A;B;" gives "B;".
+                        if (k.Length > 0)
+                            item.Categories = (";" + item.Categories).Replace(";" + k + ";", ";").Substring(1).Trim();
                     });
                 }
                 // Each index, like the responsible person, changes only when a non-blank value is
