@@ -127,13 +127,12 @@ namespace Elledex.Forms
             // when either check fails, button visibility is left as it was.
             if (eventItem.IsNotNull() & isInvites)
             {
-                // .Value on a nullable flag throws when MailMergeLetter has no value.
-                BarButtonItemStartMailMerge.SetVisibility(eventItem.MailMergeLetter.Value);
-                BarButtonItemStartMailMergeDocument.SetVisibility(eventItem.MailMergeLetter.Value);
-                // Lettershop and LettershopCard are combined with a lifted OR before .Value, so
-                // the export button shows when either is true; this throws if the combined result
-                // is null.
-                BarButtonItemExportList.SetVisibility((eventItem.MailMergeLettershop | eventItem.MailMergeLettershopCard).Value);
+                // A MailMergeLetter flag without a value is treated as false.
+                BarButtonItemStartMailMerge.SetVisibility(eventItem.MailMergeLetter.GetValueOrDefault());
+                BarButtonItemStartMailMergeDocument.SetVisibility(eventItem.MailMergeLetter.GetValueOrDefault());
+                // Lettershop and LettershopCard are combined with a lifted OR, so the export
+                // button shows when either is true; a null combined result is treated as false.
+                BarButtonItemExportList.SetVisibility((eventItem.MailMergeLettershop | eventItem.MailMergeLettershopCard).GetValueOrDefault());
             }
         }
     }
