@@ -114,8 +114,9 @@ namespace Elledex.Forms
                     },
                     error: x =>
                     {
-                        // Only logs; the cursor is reset by the finally block below.
+                        // Logs and closes the progress form; the cursor is reset by the finally block below.
                         x.Save();
+                        SplashScreenManager.CloseForm(true);
                     },
                     cancelled: () =>
                     {
@@ -203,6 +204,7 @@ namespace Elledex.Forms
                     error: x =>
                     {
                         x.Save();
+                        SplashScreenManager.CloseForm(true);
                     },
                     cancelled: () =>
                     {
