@@ -35,6 +35,7 @@ namespace Elledex.Forms
 		}
 		private void btnIndex4_ItemClick(object sender, ItemClickEventArgs e)
 		{
+			ValidateAndCloseEditor();
 			this.MasterDataBindingSource.DataMember = "Index4";
 
 			LoadLayout(ButtonSender.Index4);
