@@ -91,7 +91,7 @@ namespace Elledex.Forms
                 if ( CheckResult( mciSendCommand( mDevice, MCI_STATUS, MCI_WAIT | MCI_TRACK | MCI_STATUS_ITEM, ref status_parms ) ) )
                 {
                     // dwReturn is taken as milliseconds, so 2500 gives 2.5 seconds.
-                    length = TimeSpan.FromMilliseconds( status_parms.dwReturn );
+                    length = TimeSpan.FromMilliseconds( status_parms.dwReturn.ToUInt64() );
                 }
                 return length;
             }
@@ -159,7 +159,7 @@ namespace Elledex.Forms
         private struct MCI_STATUS_PARMS
         {
             public UIntPtr dwCallback;
-            public uint dwReturn;
+            public UIntPtr dwReturn;
             public uint dwItem;
             public uint dwTrack;
         }
