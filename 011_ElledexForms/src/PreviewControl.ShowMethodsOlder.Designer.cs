@@ -45,13 +45,35 @@ namespace Elledex.Forms
         {
             Task.Run(() =>
             {
-                using (WebClient myClient = new WebClient())
-                using (System.IO.MemoryStream xlsxMemoryStream =
-                    new System.IO.MemoryStream(myClient.DownloadData(url)))
+                try
                 {
-                    if (SpreadsheetControl1.LoadDocument(xlsxMemoryStream.ToArray()))
-                        this.RunInUIThread(ShowSpreadsheet);
-                    xlsxMemoryStream.Close();
+                    byte[] xlsxData;
+                    using (WebClient myClient = new WebClient())
+                    using (System.IO.MemoryStream xlsxMemoryStream =
+                        new System.IO.MemoryStream(myClient.DownloadData(url)))
+                    {
+                        xlsxData = xlsxMemoryStream.ToArray();
+                        xlsxMemoryStream.Close();
+                    }
+                    this.RunInUIThread(() =>
+                    {
+                        try
+                        {
+                            if (SpreadsheetControl1.LoadDocument(xlsxData))
+                                ShowSpreadsheet();
+                        }
+                        catch (Exception ex)
+                        {
+                            DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message);
+                        }
+                    });
+                }
+                catch (Exception ex)
+                {
+                    this.RunInUIThread(() =>
+                    {
+                        DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message);
+                    });
                 }
             });
         }
