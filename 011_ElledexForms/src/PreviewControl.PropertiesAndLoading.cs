@@ -145,7 +145,7 @@ public partial class PreviewControl : XtraUserControl
                 // FilePath keeps the new path.
                 switch (filePath.GetFileExt())
                 {
-                    case ".bmp" or ".jpg" or ".jpeg" or ".gif" or ".tif" or ".png" or ".eps" or ".dxf" or ".cdr" or ".ttif":
+                    case ".bmp" or ".jpg" or ".jpeg" or ".gif" or ".tif" or ".png" or ".eps" or ".dxf" or ".cdr" or ".tiff":
                         {
                             LoadImageFile(filePath);
                             break;
