@@ -57,9 +57,11 @@ namespace Elledex.Forms
                 try
                 {
                     var format = DocumentFormat.OpenXml;
-                    // Loads off the UI thread; the await resumes on the UI context before
-                    // ShowRichEdit.
-                    await Task.Run(() => RichEditControl1.LoadDocument(filePath, format));
+                    // Reads the file off the UI thread; the await resumes on the UI context
+                    // before the control loads it.
+                    var bytes = await Task.Run(() => File.ReadAllBytes(filePath));
+                    using (var stream = new MemoryStream(bytes))
+                        RichEditControl1.LoadDocument(stream, format);
                     ShowRichEdit();
                     return;
                 }

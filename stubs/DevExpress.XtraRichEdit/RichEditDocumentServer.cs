@@ -38,6 +38,12 @@ namespace DevExpress.XtraRichEdit
             }
         }
 
+        public void LoadDocument(Stream stream, DocumentFormat format)
+        {
+            if (format != DocumentFormat.OpenXml) throw new NotSupportedException("The rich-text stand-in reads a stream as DOCX only.");
+            using (var zip = new ZipArchive(stream, ZipArchiveMode.Read, true)) Text = TextOfDocx(zip);
+        }
+
         public void SaveDocument(string path, DocumentFormat format)
         {
             string content = format == DocumentFormat.Rtf ? RtfText : format == DocumentFormat.Html || format == DocumentFormat.Mht ? HtmlText : Text;
@@ -79,7 +85,11 @@ namespace DevExpress.XtraRichEdit
 
         static string TextOfDocx(string path)
         {
-            using (var zip = ZipFile.OpenRead(path))
+            using (var zip = ZipFile.OpenRead(path)) return TextOfDocx(zip);
+        }
+
+        static string TextOfDocx(ZipArchive zip)
+        {
             using (var stream = zip.GetEntry("word/document.xml").Open())
             {
                 XNamespace w = "http://schemas.openxmlformats.org/wordprocessingml/2006/main";
@@ -115,6 +125,13 @@ namespace DevExpress.XtraRichEdit
         {
             if (format == DocumentFormat.Undefined) server.LoadDocument(path);
             else server.LoadDocument(path, format);
+            base.Text = server.Text;
+            DocumentLoaded?.Invoke(this, EventArgs.Empty);
+        }
+
+        public void LoadDocument(Stream stream, DocumentFormat format)
+        {
+            server.LoadDocument(stream, format);
             base.Text = server.Text;
             DocumentLoaded?.Invoke(this, EventArgs.Empty);
         }
