@@ -19,7 +19,7 @@ namespace Elledex.Forms
 
         private void SchedulerControl1_AllowAppointmentDelete(object sender, DevExpress.XtraScheduler.AppointmentOperationEventArgs e)
         {
-            e.Allow = e.Appointment != activityAppointment && e.Appointment .CustomFields [STR_EntryID].ToString ().IsNotEmptyOrWhiteSpace ();
+            e.Allow = e.Appointment != activityAppointment && System.Convert.ToString (e.Appointment .CustomFields [STR_EntryID]).IsNotEmptyOrWhiteSpace ();
         }
     }
 }
