@@ -134,7 +134,9 @@ namespace Elledex.Forms
                         return;
 
                     // Remove the data sources named "Kontakte"
-                    server.Document.DataSources.RemoveWhere(x => x.DataSourceName == "Kontakte");
+                    // unless they are the only data sources in the template.
+                    if (server.Document.DataSources.Any(x => x.DataSourceName != "Kontakte"))
+                        server.Document.DataSources.RemoveWhere(x => x.DataSourceName == "Kontakte");
 
                     // Assign the contacts to the first remaining data source
                     server.Document.DataSources.First().DataSource = dataSource;
