@@ -30,7 +30,7 @@ namespace Elledex.Forms
         {
             try
             {
-                if (TimerInfos.IsNotNull() && StartDateEdit.EditValue is DateTime)
+                if (TimerInfos.IsNotNull() && StartDateEdit.EditValue is DateTime && StartTimeEdit.EditValue is DateTime)
                 {
                     TimerInfos._End = ((DateTime)StartTimeEdit.EditValue).Add(TimerInfos.Duration);
                 }
