@@ -119,8 +119,7 @@ namespace Elledex.Forms
                     DXSubMenuItem subItem1 = null;
                     // The submenu exists only for more than two buttons. The unplaced list puts
                     // its first item in the main menu and the rest in subItem1. With two or fewer
-                    // buttons subItem1 stays null, and a second unplaced item throws, which ends
-                    // up in the catch below.
+                    // buttons subItem1 stays null, and the rest go directly in the main menu.
                     if (TimerButtonConfig.Count > 2)
                     {
                         subItem1 = new DXSubMenuItem();
@@ -150,7 +149,10 @@ namespace Elledex.Forms
                                 DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
                                 submSubmItem.Tag = t;
                                 submSubmItem.Click += MenuItemClicked;
-                                subItem1.Items.Add(submSubmItem);
+                                if (subItem1 != null)
+                                    subItem1.Items.Add(submSubmItem);
+                                else
+                                    e.Menu.Items.Add(submSubmItem);
                             }
                         });
 
