@@ -38,7 +38,7 @@ public partial class TimerControl : XtraUserControl
   {
     try
     {
-      if (spellcheckerCTS?.Token.IsCancellationRequested == true &&
+      if (spellcheckerCTS?.Token.IsCancellationRequested == false &&
           SpellChecker.SpellcheckerGlobal is { } scArgs)
       {
         scArgs.SetShowSpellCheckMenu(VorgangBetreffTextEdit, true);
