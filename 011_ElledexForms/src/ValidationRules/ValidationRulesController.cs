@@ -190,10 +190,10 @@ namespace Elledex.Forms.ValidationRules
                         // nothing
                     }
 
-                    // With IgnoreNull false, a value of 0 passes whatever Value1 is. That includes
-                    // input that could not be converted. With the factory default of true, 0 must
+                    // With IgnoreNull true, a value of 0 passes whatever Value1 is. That includes
+                    // input that could not be converted. With IgnoreNull false, 0 must
                     // still reach Value1.
-                    if ((IgnoreNull == false && d == 0d) || d >= Value1)
+                    if ((IgnoreNull && d == 0d) || d >= Value1)
                     {
                         Validate = true;
                     }
