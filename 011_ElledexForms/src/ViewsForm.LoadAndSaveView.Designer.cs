@@ -229,7 +229,9 @@ namespace Elledex.Forms
 					}
 					else if (name == cmdAnsichtUmbennen.Name)
 					{
-						viewLst.ViewList.Where(f => f.Name != currentView.Name && f.Name.ToLower() == viewName.ToLower()).FirstOrDefault().Name = viewName;
+						View renamedView = viewLst.ViewList.FirstOrDefault(f => f.Name == currentView.Name && f.ID == currentView.ID);
+						if (renamedView != null)
+							renamedView.Name = viewName;
 						currentView.Name = viewName;
 						NavBarControl1.SelectedLink.Item.Name = "{0}{1}".FormatWith(currentView.Name, prefix);
 						NavBarControl1.SelectedLink.Item.Caption = viewName;
