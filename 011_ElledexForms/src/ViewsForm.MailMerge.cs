@@ -93,6 +93,7 @@ public partial class ViewsForm
         }
         catch (Exception ex)
         {
+            DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(false);
             ex.Show();
         }
     }
