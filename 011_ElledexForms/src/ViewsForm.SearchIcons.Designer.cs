@@ -41,6 +41,7 @@ namespace Elledex.Forms
 
         private void SetIcons()
         {
+            bool updateStarted = false;
             try
             {
                 // --------------------------------------------------------------------
@@ -48,6 +49,7 @@ namespace Elledex.Forms
                 if (gvSearchResults.RowCount > 0)
                 {
                     GridControlSearch.BeginUpdate();
+                    updateStarted = true;
                     // ### Vorbereitung:
 
                     // --------------------------------------------------------------------
@@ -124,7 +126,10 @@ namespace Elledex.Forms
             }
             finally
             {
-                GridControlSearch.EndUpdate();
+                if (updateStarted)
+                {
+                    GridControlSearch.EndUpdate();
+                }
             }
         }
 
