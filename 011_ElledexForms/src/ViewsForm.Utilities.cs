@@ -202,11 +202,11 @@ namespace Elledex.Forms
                     };
 
                     GridViewMain.OptionsFind.FindFilterColumns = columnList;
-                    tryEnableDisableColumn(colCompanyName, false);
-                    tryEnableDisableColumn(colFirstName, false);
-                    tryEnableDisableColumn(colLastName, false);
-                    tryEnableDisableColumn(colFileAs, false);
-                    tryEnableDisableColumn(colCustomerID, false);
+                    tryEnableDisableColumn(colCompanyName, true);
+                    tryEnableDisableColumn(colFirstName, true);
+                    tryEnableDisableColumn(colLastName, true);
+                    tryEnableDisableColumn(colFileAs, true);
+                    tryEnableDisableColumn(colCustomerID, true);
 
                     var type = FormViewType; // Add distribution columns
                     // Distribution columns become searchable only for view types whose name
