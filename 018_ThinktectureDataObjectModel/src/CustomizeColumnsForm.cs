@@ -213,7 +213,7 @@ namespace Thinktecture.DataObjectModel
                     
                     foreach (ListViewItem colItem in visibleColumnsListView.Items)
                     {                                                
-                        if ( colItem.Text.Equals(displayHint.PropertyName) )
+                        if ( ((PropertyDescriptor)colItem.Tag).Name.Equals(displayHint.PropertyName, StringComparison.InvariantCultureIgnoreCase) )
                         {                                                        
                             itemsToRemove.Add(colItem);                                
                         }                        
