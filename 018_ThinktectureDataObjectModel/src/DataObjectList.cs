@@ -605,13 +605,20 @@ namespace Thinktecture.DataObjectModel
 
     private bool UndoToPoint(string undoPointName)
     {
+      UndoListOperation<T> top = UndoStack.Count > 0 ? UndoStack.Peek() : UndoListOperation<T>.Empty;
+
       Undo();
+
+      if (!top.IsEmpty && top.Name != null && top.Name.Equals(undoPointName))
+      {
+        return true;
+      }
 
       UndoListOperation<T> peek = UndoStack.Count > 0 ? UndoStack.Peek() : UndoListOperation<T>.Empty;
 
       if (!peek.IsEmpty)
       {
-        if (peek.Name.Equals(undoPointName))
+        if (peek.Name != null && peek.Name.Equals(undoPointName))
         {
           Undo();
 
@@ -859,8 +866,6 @@ namespace Thinktecture.DataObjectModel
         {
           item.State = DataObjectStateType.Insert;
 
-          AddToUndoList(item, DataObjectStateType.Insert, e.NewIndex, true);
-
           if (Transaction.Current != null && Transaction.Current.TransactionInformation.Status == TransactionStatus.Active)
           {
             if (_isEnlisted == false)
@@ -869,6 +874,8 @@ namespace Thinktecture.DataObjectModel
               SetUndoPoint(_transactionId);
             }
           }
+
+          AddToUndoList(item, DataObjectStateType.Insert, e.NewIndex, true);
         }
 
         OnDataObjectListChanged(item);
@@ -924,9 +931,10 @@ namespace Thinktecture.DataObjectModel
 
         DeletedItems.Add(item);
 
-        if (Transaction.Current != null)
+        if (Transaction.Current != null && _isEnlisted == false)
         {
           EnlistTransaction(Transaction.Current);
+          SetUndoPoint(_transactionId);
         }
       }
 
@@ -1863,7 +1871,7 @@ namespace Thinktecture.DataObjectModel
         foreach (T item in this)
         {
           object o = info.GetValue(item, null);
-          if (o.Equals(value))
+          if (Object.Equals(o, value))
           {
             return item;
           }
