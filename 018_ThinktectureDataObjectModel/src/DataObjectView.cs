@@ -316,6 +316,15 @@ namespace Thinktecture.DataObjectModel
                         this.Add(t);
                     }
                 }
+
+                if (_sortDefinitions.IsSortSpecified)
+                {
+                    List<T> sortItems = this.ToList();
+                    this.Clear();
+
+                    sortItems.Sort(new DataObjectsComparer<T>(_sortDefinitions));
+                    sortItems.ForEach(delegate(T item) { base.Add(item); });
+                }
             }
             finally
             {
@@ -699,6 +708,11 @@ namespace Thinktecture.DataObjectModel
                         object xValue = ReflectionHelper.GetPropertyValue(x, _sortDefinition.SortingExpression);
                         object yValue = ReflectionHelper.GetPropertyValue(y, _sortDefinition.SortingExpression);
 
+                        if (xValue == null || yValue == null)
+                        {
+                            return (xValue == null ? (yValue == null ? 0 : -1) : 1) * direction;
+                        }
+
                         if (xValue != null)
                         {
                             object ret = propertyType.InvokeMember("CompareTo", BindingFlags.Instance | BindingFlags.Public | BindingFlags.InvokeMethod, null, xValue, new object[] { yValue }, null, null, null);
@@ -915,10 +929,18 @@ namespace Thinktecture.DataObjectModel
 
                 if (this.IsSortedCore)
                 {
-                    this.Clear();
-                    foreach (T obj in this.List)
+                    _sortDefinitions = new SortDefinitionList("");
+                    if (!string.IsNullOrEmpty(_filter))
                     {
-                        base.Add(obj);
+                        this.FilterItems();
+                    }
+                    else
+                    {
+                        this.Clear();
+                        foreach (T obj in this.List)
+                        {
+                            base.Add(obj);
+                        }
                     }
                 }
             }
