@@ -13,11 +13,11 @@ namespace Thinktecture.DataObjectModel
 		/// </summary>
 		public DisplayAttributeInfo()
 		{
-			// ReadOnly is not assigned here and keeps the bool default of false.
+			// ReadOnly is assigned false here, the same as the bool default.
 			PropertyName = String.Empty;
 			DisplayName  = string.Empty;
 			Browsable    = true;
-			Browsable    = false;
+			ReadOnly     = false;
 			Description  = String.Empty;
 			Ordinal      = 0;
 		}
