@@ -49,7 +49,7 @@ namespace Thinktecture.DataObjectModel
         {
             get
             {
-                return string.IsNullOrEmpty(this.Name);
+                return string.IsNullOrEmpty(this.Name) && string.IsNullOrEmpty(this.PropertyName);
             }
         }
         #endregion
