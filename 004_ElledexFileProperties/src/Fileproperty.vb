@@ -333,10 +333,22 @@ Public Class Fileproperty
             Catch
                 oPS = PropSetStg.Create(eOleStorage.PropertySetStorage.FMTID_SummaryInformation) 'kein Summaryinfo vorhanden > neu anlegen
             End Try
+            _title = Nothing
+            _subject = Nothing
+            _author = Nothing
+            _keywords = Nothing
+            _comments = Nothing
+            _template = Nothing
+            _openWithApplication = Nothing
+            _lastSavedBy = Nothing
+            _revision = Nothing
+            _manager = Nothing
+            _company = Nothing
+            _category = Nothing
             Try
                 ' Fields are set directly rather than through the properties, so reading never
-                ' triggers ApplyChanges. Each read has its own Try, so a missing ID keeps that
-                ' field's previous value and the later reads still run.
+                ' triggers ApplyChanges. Each read has its own Try, so a missing ID leaves that
+                ' field empty and the later reads still run.
                 _title = oPS.Item(2).ToString
             Catch
             End Try
@@ -385,10 +397,16 @@ Public Class Fileproperty
                 oPS = PropSetStg.Create(eOleStorage.PropertySetStorage.FMTID_DocSummaryInformation) 'keine DocSummaryInfo vorhanden > neu anlegen
             End Try
             Try
-                ' These three reads share one Try, so if ID 14 is missing, company and category
-                ' are not read either.
+                ' Each of these three reads has its own Try, so a missing ID does not stop the
+                ' others.
                 _manager = oPS.Item(14).ToString
+            Catch
+            End Try
+            Try
                 _company = oPS.Item(15).ToString
+            Catch
+            End Try
+            Try
                 _category = oPS.Item(2).ToString
             Catch
             End Try
@@ -413,8 +431,9 @@ Public Class Fileproperty
 
             Dim prop As eOleStorage.StatPropStg
 
+            _userProperties.Clear()
             For Each prop In oPS.Elements
-                ' Entries are appended to _userProperties; nothing here clears the list first.
+                ' Entries are appended to _userProperties after the list has been cleared above.
                 _userProperties.Add(New UserProperty(oPS.Item(prop), prop.Name, prop.Type))
             Next
 
@@ -487,8 +506,8 @@ Public Class Fileproperty
 
     Private Sub LoadDataPDF()
         Try
-            ' Waits at most 1000 ms. If loading takes longer, this returns and the task may still
-            ' assign the fields after PropertiesLoaded has been raised.
+            ' Waits until loading has finished, so the fields are assigned before
+            ' PropertiesLoaded is raised.
             Task.Run(
             Sub()
                 Try
@@ -505,7 +524,7 @@ Public Class Fileproperty
                     End Using
                 Catch ex As Exception
                 End Try
-            End Sub).Wait(1000)
+            End Sub).Wait()
         Catch ex As Exception
         End Try
     End Sub
@@ -517,7 +536,7 @@ Public Class Fileproperty
 
             ' Of the core properties only keywords is read and written for Office Open XML files;
             ' the other fields stay as they are.
-            Me.Keywords = Me.GetOffice07CoreProperty(xmlDoc, "cp:keywords")
+            _keywords = Me.GetOffice07CoreProperty(xmlDoc, "cp:keywords")
 
         Catch ex As Exception
 
@@ -531,7 +550,13 @@ Public Class Fileproperty
     'Haben die Dateiendungen Excel und Word .docx and .xlsx gemeinsam kann gleiches Vorgehen genommen werden.
     Private Function GetOffice07CorePropertyPart(docName As String) As XmlDocument
         ' Open the package and find the core props part.
-        wdPackage = Package.Open(docName, FileMode.Open, FileAccess.ReadWrite)
+        Try
+            wdPackage = Package.Open(docName, FileMode.Open, FileAccess.ReadWrite)
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            ' A file that cannot be opened for writing is opened read-only, so its properties
+            ' can still be read.
+            wdPackage = Package.Open(docName, FileMode.Open, FileAccess.Read)
+        End Try
         ' Only the first core-properties relationship is used. If there is none,
         ' corePropertiesPart is not set by this call and the GetStream below fails.
         For Each relationship As PackageRelationship In wdPackage.GetRelationshipsByType(corePropertiesRelationshipType)
@@ -663,20 +688,23 @@ Public Class Fileproperty
             For Each up As UserProperty In Me.UserPropertyList
                 'Auf die Aufzählung NOT wird verzichtet. Es sollten alle Feld keine Aufzählungsfelder sein.
                 'Bei Datum und bool ist das relevant.
-                Select Case up.Type
-                    Case Runtime.InteropServices.VarEnum.VT_LPSTR
-                        prop.Item(up.Name) = up.Value
-                    Case Runtime.InteropServices.VarEnum.VT_BOOL
-                        prop.Item(up.Name) = CBool(up.Value)
-                    ' CBool, CDate and CInt throw on a value that does not convert. The catch
-                    ' below then skips the remaining properties and the Flush call.
-                    Case Runtime.InteropServices.VarEnum.VT_FILETIME
-                        prop.Item(up.Name) = CDate(up.Value)
-                    Case Runtime.InteropServices.VarEnum.VT_I4
-                        prop.Item(up.Name) = CInt(up.Value)
-                    Case Else
-                        prop.Item(up.Name) = up.Value
-                End Select
+                Try
+                    Select Case up.Type
+                        Case Runtime.InteropServices.VarEnum.VT_LPSTR
+                            prop.Item(up.Name) = up.Value
+                        Case Runtime.InteropServices.VarEnum.VT_BOOL
+                            prop.Item(up.Name) = CBool(up.Value)
+                        ' CBool, CDate and CInt throw on a value that does not convert. The catch
+                        ' below then skips only this property; the others and the Flush call still run.
+                        Case Runtime.InteropServices.VarEnum.VT_FILETIME
+                            prop.Item(up.Name) = CDate(up.Value)
+                        Case Runtime.InteropServices.VarEnum.VT_I4
+                            prop.Item(up.Name) = CInt(up.Value)
+                        Case Else
+                            prop.Item(up.Name) = up.Value
+                    End Select
+                Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                End Try
             Next
 
             prop.Flush()
