@@ -29,8 +29,8 @@ Public Class IpcDataProvider(Of T)
         If Me.Properties Is Nothing Then
             Me.Properties = New Generic.Dictionary(Of String, String)
         End If
-        Me.Properties.Add("portName", channelName)
-        Me.Properties.Add("exclusiveAddressUse", "False") 'always a cross process channel
+        Me.Properties("portName") = channelName
+        Me.Properties("exclusiveAddressUse") = "False" 'always a cross process channel
 
         Return Me.Initialize()
     End Function
@@ -38,6 +38,7 @@ Public Class IpcDataProvider(Of T)
     Public Sub Disconnect()
         If Me._channel IsNot Nothing Then
             System.Runtime.Remoting.Channels.ChannelServices.UnregisterChannel(Me._channel)
+            Me._channel = Nothing
         End If
     End Sub
 End Class
