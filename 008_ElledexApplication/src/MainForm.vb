@@ -613,8 +613,9 @@ Public Class MainForm
     End Sub
 
     Private Sub BarButtonItemInfoDokument_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemMultiDokument.ItemClick
-        Dim FormMultiDoc As New MultiDocForm
-        FormMultiDoc.ShowDialog()
+        Using FormMultiDoc As New MultiDocForm
+            FormMultiDoc.ShowDialog()
+        End Using
     End Sub
 
     Private Sub BarButtonItemTest1_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemTest1.ItemClick
