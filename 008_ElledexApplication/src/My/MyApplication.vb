@@ -19,6 +19,9 @@ Partial Friend Class MyApplication
 
     Private ReadOnly lockObj As Object = New Object()
 
+    <ThreadStatic>
+    Private Shared fceLogActive As Boolean
+
     <DllImport("kernel32", EntryPoint:="LoadLibrary", CharSet:=CharSet.Unicode, SetLastError:=True)>
     Public Shared Function LoadLibrary(lpFileName As String) As IntPtr
     End Function
@@ -57,7 +60,8 @@ Partial Friend Class MyApplication
         If e.CommandLine.Any(Function(x) x.EquivalentTo("/fce")) Then
 
             AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(appSender, eArgs)
-
+                                                                         If fceLogActive Then Return
+                                                                         fceLogActive = True
                                                                          Try
                                                                              Dim ex = eArgs.Exception
                                                                              ' These two cases are skipped as routine noise.
@@ -83,6 +87,8 @@ Partial Friend Class MyApplication
                                                                              End SyncLock
                                                                          Catch ex As Exception
                                                                              ex.ToString()
+                                                                         Finally
+                                                                             fceLogActive = False
                                                                          End Try
             End Sub
         End If
