@@ -144,7 +144,7 @@ Public Module SpeechController
                     Case "OI Speichern und Schließen"
                         Thread.Sleep(200)
                         SendKeys.SendWait("^{s}")
-                        SendKeys.SendWait("^{s}")
+                        SendKeys.SendWait("%{F4}")
                     Case "OI Anruf starten"
                         Thread.Sleep(200)
                         SendKeys.SendWait("^{t}")
