@@ -482,7 +482,7 @@ Partial Class Stundennachweis
         Me.tableCell26.StylePriority.UsePadding = False
         Me.tableCell26.StylePriority.UseTextAlignment = False
         XrSummary4.IgnoreNullValues = True
-        XrSummary4.Running = DevExpress.XtraReports.UI.SummaryRunning.Page
+        XrSummary4.Running = DevExpress.XtraReports.UI.SummaryRunning.Report
         Me.tableCell26.Summary = XrSummary4
         Me.tableCell26.Text = "tableCell26"
         Me.tableCell26.TextAlignment = DevExpress.XtraPrinting.TextAlignment.TopLeft
