@@ -292,13 +292,12 @@ Imports System.Xml.Serialization
     <Browsable(False)>
     Public ReadOnly Property IsVersioningAllowed As Boolean
         Get
-            ' Tests for these strings anywhere in the path, not just the extension. This is looser
-            ' than SetTypeFromPath.
-            Return FilePath.IsNotEmpty() AndAlso FilePath.ContainsAny(StringComparison.CurrentCultureIgnoreCase,
-                                                                      "doc", "docx", "docm", "dot", "dotx", "dotm",
-                                                                      "xltx", "xlsx", "xltm", "xlsm", "xlt", "xls",
-                                                                      "ppt", "pptx", "pptm",
-                                                                      "pdf")
+            ' Tests the file extension against these strings, ignoring case.
+            Return FilePath.IsNotEmpty() AndAlso {"doc", "docx", "docm", "dot", "dotx", "dotm",
+                                                  "xltx", "xlsx", "xltm", "xlsm", "xlt", "xls",
+                                                  "ppt", "pptx", "pptm",
+                                                  "pdf"}.Contains(IO.Path.GetExtension(FilePath).TrimStart("."c),
+                                                                  StringComparer.CurrentCultureIgnoreCase)
         End Get
     End Property
 
@@ -453,10 +452,8 @@ Imports System.Xml.Serialization
     End Operator
 
     Public Shared Operator <>(first As ActivityEntry, second As ActivityEntry) As Boolean
-        ' For two non-null entries only CreationTime is compared.
-        Return (first.IsNull AndAlso second.IsNotNull) OrElse
-            (first.IsNotNull AndAlso second.IsNull) OrElse
-                (first.IsNotNull AndAlso second.IsNotNull AndAlso first.CreationTime <> second.CreationTime)
+        ' The exact negation of the = operator.
+        Return Not (first = second)
     End Operator
 
     Public Function MergeEntry(mergeItem As ActivityEntry) As Boolean
