@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.ComponentModel.DataAnnotations
+Imports System.Data
 Imports System.Drawing
 Imports System.Text.RegularExpressions
 Imports Elledex.Core.Items.Properties
@@ -918,8 +919,9 @@ Public Class ContactItem
           ' Pictures larger than 200 pixels in either dimension are scaled down to fit 200×200
           ' with the aspect ratio kept. If scaling throws, the original image is kept.
           If value.Width > 200 OrElse value.Height > 200 Then
-            Dim bmpPicture = New Bitmap(value)
-            _Picture = bmpPicture.ScaleToSizeProportional(200, 200)
+            Using bmpPicture = New Bitmap(value)
+              _Picture = bmpPicture.ScaleToSizeProportional(200, 200)
+            End Using
           Else
             _Picture = value
           End If
@@ -1173,6 +1175,7 @@ Public Class ContactItem
   Private Sub CheckMailingAddress()
     If MailingAddress.IsNull OrElse MailingAddress.Address.IsEmpty Then
       If BusinessAddress?.Address.IsNotEmpty = True OrElse HomeAddress?.Address.IsNotEmpty = True OrElse OtherAddress?.Address.IsNotEmpty = True Then
+        If MailingAddress.IsNull Then MailingAddress = New ContactAddress(ContactAddress.AddressTypeSelection.Mailing)
         SetMailingAddress(SelectedMailingAddress)
       End If
     End If
@@ -1469,9 +1472,13 @@ Public Class ContactItem
           Dim originalProp = Nothing
           For Each prop In userprops
             updatedProp = prop.Value
-            prop.RejectChanges()
-            originalProp = prop.Value
-            prop.Value = updatedProp
+            If prop.RowState = DataRowState.Added Then
+              originalProp = Nothing
+            Else
+              prop.RejectChanges()
+              originalProp = prop.Value
+              prop.Value = updatedProp
+            End If
             If Not Equals(originalProp, updatedProp) Then
               historyText &= "   {0}: {1} -> {2}{3}".FormatWith(prop.Name, originalProp, updatedProp, vbCrLf)
             End If
@@ -1538,9 +1545,13 @@ Public Class ContactItem
           Dim originalProp = Nothing
           For Each prop In userprops
             updatedProp = prop.Value
-            prop.RejectChanges()
-            originalProp = prop.Value
-            prop.Value = updatedProp
+            If prop.RowState = DataRowState.Added Then
+              originalProp = Nothing
+            Else
+              prop.RejectChanges()
+              originalProp = prop.Value
+              prop.Value = updatedProp
+            End If
             If Not Equals(originalProp, updatedProp) Then
               Dim addvalue As New Dictionary(Of String, Object)
               ' Unlike the other entries, this stores the current value of the user property,
@@ -1668,7 +1679,7 @@ Public Class ContactItem
         ' closeTag is 20 characters long, and the extra 1 takes in its ">", so text after the
         ' closing tag is cut off.
         endTag = endTag + (closeTag.Length + 1)
-        text = ContactLinksObject.Substring(startTagOpen, endTag)
+        text = ContactLinksObject.Substring(startTagOpen, endTag - startTagOpen)
       End If
       contactlinks.LoadFromString(text)
     End If
