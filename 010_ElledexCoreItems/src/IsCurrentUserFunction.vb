@@ -101,7 +101,8 @@ Public Class IsCurrentUserFunction
         Dim value = TryCast(operands(0), String)
         If value.IsNullOrEmpty Then Return False
 
-        Return value.ContainsAny(StringComparison.CurrentCultureIgnoreCase, userNames)
+        Return Not userNames.IsNull AndAlso
+            userNames.Any(Function(x) String.Equals(x, value, StringComparison.CurrentCultureIgnoreCase))
     End Function
 
     Public Function Format(ByVal providerType As Type, ByVal ParamArray operands() As String) As String Implements DevExpress.Data.Filtering.ICustomFunctionOperatorFormattable.Format
