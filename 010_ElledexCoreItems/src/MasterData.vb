@@ -74,10 +74,9 @@ Public Class MasterData
 
         For Each work As MasterData.Work In Workings
             If work.Name.IsNotEmptyOrWhiteSpace Then
-                ' Dictionary.Add throws ArgumentException on a duplicate key, so two Workings
-                ' with the same name make this method and GetWorkFromName fail. Blank names
+                ' When two Workings share a name, the first one is kept. Blank names
                 ' are left out.
-                workDictionary.Add(work.Name, work)
+                If Not workDictionary.ContainsKey(work.Name) Then workDictionary.Add(work.Name, work)
             End If
         Next
 
@@ -290,8 +289,8 @@ Public Class MasterData
                     End Try
 
 
-                    ' Names are not checked for duplicates here, and a duplicate later makes
-                    ' GetWorkingsAsDictionary throw.
+                    ' Names are not checked for duplicates here; GetWorkingsAsDictionary keeps
+                    ' the first Work of each name.
                     Me.Workings.Add(tmpWork)
 
                 Catch ex As Exception
@@ -683,7 +682,8 @@ Public Class MasterData
             Return Me
         End If
         'Ersten two Backslash entfernen, Postfach Namen ausschließen
-        outlookFolderPath = outlookFolderPath.Replace("\\", "").Replace(outlookFolderPath.GetBefore("\"), "")
+        outlookFolderPath = outlookFolderPath.Replace("\\", "")
+        outlookFolderPath = outlookFolderPath.Replace(outlookFolderPath.GetBefore("\"), "")
         ' All removals below act on the clone, so the lists of this instance stay unchanged.
         Dim filteredMasterData As MasterData = Me.Clone
         ' An entry is removed only when its filter is non-blank and the path contains none of
