@@ -91,7 +91,7 @@ Public Module MasterDataExtensions
             For Each m As Match In listOfMatches
                 If m.Success Then
                     Dim propertyName As String = m.Groups("valName").Value
-                    Dim tmpValue As String
+                    Dim tmpValue As String = Nothing
                     Try
                         ' If the property lookup fails, tmpValue stays Nothing and Replace
                         ' then removes the placeholder from the text.
