@@ -160,7 +160,7 @@ Public Class ContactAddress
 
 
                 ' Fallback step: current field values are removed from the text. If anything else
-                ' is left, the whole input, not the remainder, is appended to AddressStreet.
+                ' is left, that remainder is appended to AddressStreet on a new line.
                 checkedString = address
                 Try
                     If Not String.IsNullOrWhiteSpace(Me.AddressCity) Then
@@ -189,7 +189,7 @@ Public Class ContactAddress
                 End Try
 
                 If Not String.IsNullOrWhiteSpace(checkedString) Then
-                    AddressStreet += address
+                    AddressStreet += vbCrLf & checkedString.Trim
                 End If
             End If
         Else
@@ -204,12 +204,11 @@ Public Class ContactAddress
         '''' Immer noch zu viel Whitespaces?
         Try
             ' String.Trim also removes CR and LF left in the regex captures, which the setters'
-            ' Trim keeps. If one field is Nothing, the exception skips the lines after it, so
-            ' those fields stay untrimmed.
-            AddressStreet = AddressStreet.Trim
-            AddressCountry = AddressCountry.Trim
-            AddressPostalCode = AddressPostalCode.Trim
-            AddressCity = AddressCity.Trim
+            ' Trim keeps. A field that is Nothing is treated as empty.
+            AddressStreet = If(AddressStreet, "").Trim
+            AddressCountry = If(AddressCountry, "").Trim
+            AddressPostalCode = If(AddressPostalCode, "").Trim
+            AddressCity = If(AddressCity, "").Trim
         Catch ex As Exception
 
         End Try
@@ -255,7 +254,7 @@ Public Class ContactAddress
                 If tmpLines.Length() > 1 Then
                     tmpSTr = tmpLines(tmpLines.GetLength(0) - 1)
                 Else
-                    tmpSTr = Me.AddressStreet
+                    tmpSTr = If(Me.AddressStreet, "")
                 End If
             Catch ex As Exception
                 tmpSTr = Me.AddressStreet
