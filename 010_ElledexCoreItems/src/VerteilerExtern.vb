@@ -79,7 +79,7 @@ Public Class VerteilerExtern
         Dim contactIds = verteilerOAB.Where(Function(x) x.OIContactID.IsNotEmptyOrWhiteSpace).Select(Function(x As XPOContact) x.OIContactID, True).Distinct()
         If contactIds.Any Then
             'ganz raus damit, sonst schmeißt XPO beim saven der Activity eine Exception raus
-            Activity.VerteilerContactIDs = contactIds.ToArray.JoinNotNullOrEmpty(";")
+            Activity.VerteilerContactIDs = StringExtensions.IfEmpty(Activity.VerteilerContactIDs, "").Split(";").Where(Function(x As String) x.IsNotEmptyOrWhiteSpace).Concat(contactIds).Distinct().ToArray.JoinNotNullOrEmpty(";")
             verteilerOAB.RemoveWhere(Function(x) x.OIContactID.IsNotEmptyOrWhiteSpace)
             'den Rest wieder eintragen
             Activity.VerteilerExternObject = verteilerOAB.SaveToString
@@ -114,7 +114,7 @@ Public Class VerteilerExtern
                 End If
             Else
                 endIndex += ziel.Length + 1
-                v = s.Substring(startIndex, endIndex)
+                v = s.Substring(startIndex, endIndex - startIndex)
             End If
 
 
