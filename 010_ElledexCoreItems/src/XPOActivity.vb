@@ -78,7 +78,7 @@ Public Class XPOActivity : Inherits XPOBaseItem
                 UpdateContactLastContactTime(GetContactOid, {GetLastContactTime(OIContactID), OIChangedTime}.Max)
             End If
             If oldCompanyName.IsNotEmpty AndAlso oldCompanyName <> CompanyName Then
-                If UpdateCompanyNameLastContactTime(CompanyName, GetLastContactTimeByCompanyName(oldCompanyName)) = 0 Then
+                If UpdateCompanyNameLastContactTime(oldCompanyName, GetLastContactTimeByCompanyName(oldCompanyName)) = 0 Then
                     UpdateContactLastContactTime(GetOldContactOid, GetLastContactTime(oldOIContactID))
                 End If
             ElseIf oldOIContactID.IsNotEmpty AndAlso OIContactID <> oldOIContactID Then
