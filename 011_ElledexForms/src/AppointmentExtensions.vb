@@ -79,7 +79,7 @@ Module AppointmentExtensions
 
                 ' The item is moved only if the user confirms the shown folder path. Otherwise it
                 ' is saved where it is.
-                If item.IsNotNull AndAlso item.EntryID <> obj.Parent.EntryID AndAlso item.StoreID <> obj.Parent.StoreID AndAlso ShowMsgBox(String.Format("Folgender Ordner korrekt?{0}{1}", vbNewLine.Repeat(2), item.FolderPath), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
+                If item.IsNotNull AndAlso (item.EntryID <> obj.Parent.EntryID OrElse item.StoreID <> obj.Parent.StoreID) AndAlso ShowMsgBox(String.Format("Folgender Ordner korrekt?{0}{1}", vbNewLine.Repeat(2), item.FolderPath), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
 
                     Call UpdateSubjectShortSign(obj, resourceID)
 
