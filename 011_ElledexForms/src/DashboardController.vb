@@ -85,6 +85,7 @@ Namespace Elledex.Forms
                 SetDataSource("dsContacts", dsContacts)
                 SetDataSource("dsTasks", dsActivity)
             Catch ex As Exception
+                ex.Save("")
             Finally
                 ' When the caller keeps the splash screen open, closing it becomes the caller's
                 ' job.
@@ -111,6 +112,7 @@ Namespace Elledex.Forms
                 Dim tasksSource = GetDataSourceByComponentName("dsTasks")
                 If tasksSource.IsNotNull Then tasksSource.Data = dsTasks
             Catch ex As Exception
+                ex.Save("")
             Finally
                 If Not donotCloseSplashScreen Then SplashScreenManager.CloseForm(False)
             End Try
