@@ -56,6 +56,8 @@ Public Class ConditionsItemControl
     End Sub
 
     Private Sub CreateValues(ByVal type As Type)
+        lbVal1.Visible = True
+        lbVal2.Visible = True
         If type.Equals(GetType(Boolean)) Then
             be1 = New CheckEdit()
             be2 = New CheckEdit()
@@ -102,10 +104,12 @@ Public Class ConditionsItemControl
         If b = False Then
             If be1 IsNot Nothing Then
                 Controls.Remove(be1)
+                be1.Dispose()
                 be1 = Nothing
             End If
             If be2 IsNot Nothing Then
                 Controls.Remove(be2)
+                be2.Dispose()
                 be2 = Nothing
             End If
             ' The old binding must be cleared first, because binding Text a second time throws.
@@ -126,6 +130,7 @@ Public Class ConditionsItemControl
         ' A null item disables editing and clears the appearance grid.
         icbCondition.Enabled = Not b
         ceRow.Enabled = icbCondition.Enabled
+        ButtonEditExpression.Enabled = icbCondition.Enabled
         If b Then propertyGrid1.SelectedObject = Nothing
         init = False
     End Sub
@@ -194,7 +199,11 @@ Public Class ConditionsItemControl
                 ButtonEditExpression.EditValue = Form.Expression
                 ' If the condition was not already Expression, this raises SelectedIndexChanged,
                 ' which stores the condition, rebuilds the editors and notifies listeners.
-                icbCondition.EditValue = FormatConditionEnum.Expression
+                If item.Condition = FormatConditionEnum.Expression Then
+                    RaiseRefreshValues()
+                Else
+                    icbCondition.EditValue = FormatConditionEnum.Expression
+                End If
             End If
         End Using
     End Sub
