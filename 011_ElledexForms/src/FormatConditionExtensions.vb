@@ -51,12 +51,15 @@ Public Module FormatConditionExtensions
                     ' Begin/EndUpdate keeps the grid from refreshing between the clear and the
                     ' restore.
                     .FormatConditions.BeginUpdate()
-                    .FormatConditions.Clear()
-                    .RestoreLayoutFromXml(fcPath)
-                    .FormatConditions.EndUpdate()
-                    ' Resets the options so later save or restore calls are not limited to this
-                    ' narrowed set.
-                    .OptionsLayout.Reset()
+                    Try
+                        .FormatConditions.Clear()
+                        .RestoreLayoutFromXml(fcPath)
+                    Finally
+                        .FormatConditions.EndUpdate()
+                        ' Resets the options so later save or restore calls are not limited to this
+                        ' narrowed set.
+                        .OptionsLayout.Reset()
+                    End Try
                 End With
 
                 ' Puts back the local values saved before the restore.
@@ -66,6 +69,7 @@ Public Module FormatConditionExtensions
                 End If
             End If
         Catch ex As Exception
+            ex.Save("")
         End Try
     End Sub
 
