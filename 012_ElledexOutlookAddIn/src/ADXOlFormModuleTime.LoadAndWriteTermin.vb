@@ -151,45 +151,46 @@ Partial Friend Class ADXOlFormModuleTime
         ' Commits editor input before it is compared with the row.
         Me.ValidateChildren()
         Try
-            ' Fields are copied only when they differ from the row. Any exception here, such as
-            ' reading a null typed column, stops the remaining copies silently. The property write
-            ' below still runs.
+            ' Fields are copied only when they differ from the row or the row column is null. Any
+            ' exception here stops the remaining copies silently. The property write below still
+            ' runs.
             If Not tblTermin Is Nothing AndAlso tblTermin.Rows.Count > 0 Then
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangBetreff <> VorgangBetreffTextEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangBetreff = VorgangBetreffTextEdit.Text
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminType <> TerminTypeComboBoxEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminType = TerminTypeComboBoxEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("VorgangBetreff")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangBetreff <> VorgangBetreffTextEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangBetreff = VorgangBetreffTextEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("TerminType")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminType <> TerminTypeComboBoxEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminType = TerminTypeComboBoxEdit.Text
                 ' The IsNull check comes first because reading a null typed column throws.
                 If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).IsTerminInternNull And TerminInternCheckEdit.Checked OrElse Not DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).IsTerminInternNull AndAlso DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminIntern <> TerminInternCheckEdit.Checked Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminIntern = TerminInternCheckEdit.Checked
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminAbrechnungsStatus <> TerminAbrechnungsStatusComboBoxEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminAbrechnungsStatus = TerminAbrechnungsStatusComboBoxEdit.Text
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminTaetigkeit <> TerminTaetigkeitLookUpEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminTaetigkeit = TerminTaetigkeitLookUpEdit.Text
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangZustaendig <> VorgangZustaendigLookUpEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangZustaendig = VorgangZustaendigLookUpEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("TerminAbrechnungsStatus")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminAbrechnungsStatus <> TerminAbrechnungsStatusComboBoxEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminAbrechnungsStatus = TerminAbrechnungsStatusComboBoxEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("TerminTaetigkeit")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminTaetigkeit <> TerminTaetigkeitLookUpEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminTaetigkeit = TerminTaetigkeitLookUpEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("VorgangZustaendig")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangZustaendig <> VorgangZustaendigLookUpEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).VorgangZustaendig = VorgangZustaendigLookUpEdit.Text
                 ' The discount is stored as a fraction, for example "15%" becomes 0.15.
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminRabatt <> CDbl(TerminRabattTextEdit.Text.Replace("%", "")) / 100 Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminRabatt = CDbl(TerminRabattTextEdit.Text.Replace("%", "")) / 100
+                If IsDBNull(tblTermin.Rows(0)("TerminRabatt")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminRabatt <> CDbl(TerminRabattTextEdit.Text.Replace("%", "")) / 100 Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminRabatt = CDbl(TerminRabattTextEdit.Text.Replace("%", "")) / 100
 
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminDifferenz.ToString <> TerminDifferenzTextEdit.EditValue.ToString Then
+                If IsDBNull(tblTermin.Rows(0)("TerminDifferenz")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminDifferenz.ToString <> TerminDifferenzTextEdit.EditValue.ToString Then
                     ' The editor value is expected as "hours:minutes". For example, "1:30" gives
-                    ' TimeSpan(1, 30, 0), and any seconds are dropped.
+                    ' TimeSpan(1, 30, 0), and any seconds are dropped. A value without a colon is
+                    ' read as whole hours.
                     Dim oArr() As String = TerminDifferenzTextEdit.EditValue.ToString.Split(":")
 
-                    Dim tspDifferenz As New TimeSpan(oArr(0), oArr(1), 0)
+                    Dim tspDifferenz As New TimeSpan(oArr(0), If(oArr.Length > 1, oArr(1), "0"), 0)
 
                     DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminDifferenz = tspDifferenz
                 End If
 
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).Spesen <> SpesenTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).Spesen = CDec(SpesenTextEdit.EditValue)
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).SpesenTextKurz <> SpesenTextKurzMemoEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).SpesenTextKurz = SpesenTextKurzMemoEdit.Text
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminText <> TerminTextMemoEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminText = TerminTextMemoEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("Spesen")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).Spesen <> SpesenTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).Spesen = CDec(SpesenTextEdit.EditValue)
+                If IsDBNull(tblTermin.Rows(0)("SpesenTextKurz")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).SpesenTextKurz <> SpesenTextKurzMemoEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).SpesenTextKurz = SpesenTextKurzMemoEdit.Text
+                If IsDBNull(tblTermin.Rows(0)("TerminText")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminText <> TerminTextMemoEdit.Text Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminText = TerminTextMemoEdit.Text
 
 
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminFahrzeit.ToString <> TerminFahrzeitTextEdit.EditValue.ToString Then
+                If IsDBNull(tblTermin.Rows(0)("TerminFahrzeit")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminFahrzeit.ToString <> TerminFahrzeitTextEdit.EditValue.ToString Then
                     Dim oArr() As String = TerminFahrzeitTextEdit.EditValue.ToString.Split(":")
 
-                    Dim tspFahrzeit As New TimeSpan(oArr(0), oArr(1), 0)
+                    Dim tspFahrzeit As New TimeSpan(oArr(0), If(oArr.Length > 1, oArr(1), "0"), 0)
 
                     DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminFahrzeit = tspFahrzeit
                 End If
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKm <> TerminKmTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKm = CDbl(TerminKmTextEdit.EditValue)
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenh <> TerminKostenhTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenh = CDec(TerminKostenhTextEdit.EditValue)
-                If DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenKm <> TerminKostenKmTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenKm = CDec(TerminKostenKmTextEdit.EditValue)
+                If IsDBNull(tblTermin.Rows(0)("TerminKm")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKm <> TerminKmTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKm = CDbl(TerminKmTextEdit.EditValue)
+                If IsDBNull(tblTermin.Rows(0)("TerminKostenh")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenh <> TerminKostenhTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenh = CDec(TerminKostenhTextEdit.EditValue)
+                If IsDBNull(tblTermin.Rows(0)("TerminKostenKm")) OrElse DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenKm <> TerminKostenKmTextEdit.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminKostenKm = CDec(TerminKostenKmTextEdit.EditValue)
                 ' The null check guards the typed column in the same way as TerminIntern above.
                 If (DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).IsTerminCreateReportNull And CheckEditTerminCreateReport.EditValue) OrElse Not DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).IsTerminCreateReportNull AndAlso DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminCreateReport <> CheckEditTerminCreateReport.EditValue Then DirectCast(tblTermin.Rows(0), dsTermin.TerminRow).TerminCreateReport = CheckEditTerminCreateReport.EditValue
 
@@ -288,6 +289,7 @@ Partial Friend Class ADXOlFormModuleTime
                                     ex.Show(Name)
                                 Finally
                                     ReleaseCom(oProp)
+                                    ReleaseCom(olItem)
                                 End Try
 
                             End With
