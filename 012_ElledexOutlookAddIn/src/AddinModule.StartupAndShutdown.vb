@@ -223,7 +223,9 @@ Partial Public Class AddinModule
 
                 Dim doNotAddFolderWhenNoEntryIdInfoFoundOnProfile As Boolean = False
                 Try
-                    doNotAddFolderWhenNoEntryIdInfoFoundOnProfile = CBool(My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex").GetValue("AddinSkipFolderCheck", False))
+                    Using regKeySkipFolderCheck As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex")
+                        doNotAddFolderWhenNoEntryIdInfoFoundOnProfile = CBool(regKeySkipFolderCheck.GetValue("AddinSkipFolderCheck", False))
+                    End Using
                 Catch ex As System.Exception
                 End Try
                 ' OrElse skips OutlookFolderInitializer entirely when AddinSkipFolderCheck is
@@ -333,7 +335,7 @@ Partial Public Class AddinModule
 
             Dim RTFTemplates As ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(mailTemplatePath, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.rtf")
 
-            For Each RTFTemplate In RTFTemplates.Where(Function(x) Not x.StartsWith("~"))
+            For Each RTFTemplate In RTFTemplates.Where(Function(x) Not IO.Path.GetFileName(x).StartsWith("~"))
                 ' The caption is the file name without its extension, so "Standard.rtf"
                 ' becomes "Standard".
                 Dim MailTemplateCaptionText = IO.Path.GetFileNameWithoutExtension(RTFTemplate)
