@@ -13,6 +13,7 @@ Public NotInheritable Class AppConnector
 	Private ReadOnly _forms As FormConnector
 	Private ReadOnly _outlookConnector As OutlookConnector
 	Private Shared _disableIPC As Boolean?
+	Private Shared ReadOnly _appSync As New Object
 
 	Private Sub New()
 		_forms = New FormConnector
@@ -38,13 +39,14 @@ Public NotInheritable Class AppConnector
 
 	Shared Function GetElledexApplication(Optional focus As Boolean = True) As IApplication
 		Try
+			SyncLock _appSync
 			Try
 				' The registry flag is read once and cached. A missing key means IPC stays
 				' enabled. If the read throws, the flag stays unset and is read again on the next
 				' call.
 				If Not _disableIPC.HasValue Then
 					Using k As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex")
-						_disableIPC = k.IsNotNull AndAlso k.GetValue("DisableIPC", False) = True
+						_disableIPC = k.IsNotNull AndAlso CBool(k.GetValue("DisableIPC", False))
 					End Using
 				End If
 			Catch ex As Exception
@@ -132,6 +134,7 @@ Public NotInheritable Class AppConnector
 			Else
 				Return app
 			End If
+			End SyncLock
 		Catch ex As System.ComponentModel.Win32Exception
 			Common.ShowError(ex, False, "", "")
 			Return Nothing
