@@ -211,25 +211,37 @@ Class MailItemController
             Catch ex As Exception
             End Try
 
-            ' Marker names are collected once from the whole text, before any replacement.
+            ' Spaced markers such as "{ AbsTel }" are first rewritten without the spaces, so the
+            ' trimmed names below find them.
+            Dim spacedRegex As String = If(replaceTyp = ReplaceBraceTyp.Eckig, "\[\s+[^\]\s]+\s*\]|\[[^\]\s]+\s+\]", "\{\s+[^}\s]+\s*}|\{[^}\s]+\s+}")
+            For Each spaced As Match In Regex.Matches(content.Text, spacedRegex)
+                Try
+                    objSearch.ClearFormatting()
+                    objSearch.Text = spaced.Value
+                    objSearch.Replacement.ClearFormatting()
+                    objSearch.Replacement.Text = Regex.Replace(spaced.Value, "\s", "")
+                    objSearch.Execute2007(Replace:=Microsoft.Office.Interop.Word.WdReplace.wdReplaceAll, Forward:=True)
+                Catch
+                End Try
+            Next
+
+            ' Marker names are collected once from the whole text, before any value is filled in.
             Dim fileNames = GetMailTemplateProps(content.Text, replaceTyp)
             Dim ReplaceInBodyWord = Sub(oldValue As String, newValue As String)
                                         Try
                                             objSearch.Text = If(replaceTyp = ReplaceBraceTyp.Eckig, "[{0}]".FormatWith(oldValue), "{{{0}}}".FormatWith(oldValue))
                                             objSearch.ClearFormatting()
-                                            Dim startPos As Integer, searchStr As String
-                                            ' Find only tells whether a marker is still present;
-                                            ' the position comes from IndexOf on the document text
-                                            ' and is replaced through the selection. Each pass
-                                            ' removes the first occurrence, so the loop ends when
+                                            Dim startPos As Integer
+                                            ' Find locates each marker; the range it found gives
+                                            ' the position, which is replaced through the
+                                            ' selection. Each pass removes the next occurrence,
+                                            ' so the loop ends when
                                             ' none is left.
                                             While objSearch.Execute2007(Forward:=True)
-                                                searchStr = "{" & oldValue & "}"
-                                                If replaceTyp = ReplaceBraceTyp.Eckig Then searchStr = "[" & oldValue & "]"
-                                                startPos = doc.Content.Text.IndexOf(searchStr)
+                                                startPos = content.Start
 
                                                 doc.Application.Selection.Start = startPos
-                                                doc.Application.Selection.End = startPos + searchStr.Length
+                                                doc.Application.Selection.End = content.End
                                                 doc.Application.Selection.Text = newValue
                                             End While
                                         Catch
@@ -480,6 +492,7 @@ Class MailItemController
         txt = txt.Replace(openBrace & upName & closeBrace, upValue)
         txt = txt.Replace(openBrace & upName & closeBrace, upValue)
         txt = txt.Replace(openBrace & upName & closeBrace, upValue)
+        txt = Regex.Replace(txt, Regex.Escape(openBrace) & "\s*" & Regex.Escape(upName) & "\s*" & Regex.Escape(closeBrace), Function(m As Match) upValue)
 
         ' Word HTML may wrap a flagged word in a SpellE span inside the braces; both tag spellings
         ' are removed.
@@ -502,7 +515,7 @@ Class MailItemController
                 Dim txt As String = mail.HTMLBody
                 If mail.BodyFormat = Outlook.OlBodyFormat.olFormatPlain Then txt = mail.Body
 
-                For Each mats As Match In Regex.Matches(txt, "(\A|\n|\>)(S|s)achbearbeiter\:[^\n\<]*(\Z|\n|\<)")
+                For Each mats As Match In Regex.Matches(txt, "(?<=\A|\n|\>)(S|s)achbearbeiter\:[^\n\<]*(\n|(?=\<)|\Z)")
                     If mail.BodyFormat = Outlook.OlBodyFormat.olFormatPlain Then
                         mail.Body = mail.Body.Replace(mats.Value, "")
                     Else
