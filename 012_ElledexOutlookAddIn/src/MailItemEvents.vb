@@ -133,6 +133,7 @@ Public Class MailItemEvents
                 End Using
             End If
         Catch ex As Exception
+            ex.Save()
         Finally
             ' This runs on every path, including exceptions, so the handler detaches from the
             ' item after one open event.
