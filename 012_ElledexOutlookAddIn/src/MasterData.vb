@@ -28,12 +28,24 @@ Public Class MasterData
     Public Class User
         Private _name As String
 
+        <Browsable(False)>
+        <XmlElement("Name")>
+        Public Property StoredName() As String
+            Get
+                Return _name
+            End Get
+            Set(value As String)
+                _name = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Wenn <see cref="UserNameExpression"/> nicht leer ist, 
         ''' wird dieser Ausdruck ausgewertet und zurückgegeben
         ''' Ansonsten wird <see cref="_name"/> zurückgegeben
         ''' </summary>
         ''' <returns></returns>
+        <XmlIgnore>
         Public Property Name() As String
             Get
                 If UserNameExpression.IsEmptyOrWhiteSpace Then
@@ -269,9 +281,13 @@ Public Class MasterData
 
     End Function
     Public Function GetWorkingsAsDictionary() As Dictionary(Of String, Work)
-        ' The dictionary is rebuilt on every call. ToDictionary throws on two activities with the
-        ' same name or on a Nothing name.
-        Return Workings.ToDictionary(Function(u) u.Name)
+        ' The dictionary is rebuilt on every call. With two activities of the same name, the first
+        ' one wins. A Nothing name throws.
+        Dim dic As New Dictionary(Of String, Work)
+        For Each w As Work In Workings
+            If Not dic.ContainsKey(w.Name) Then dic.Add(w.Name, w)
+        Next
+        Return dic
     End Function
     Public Function GetWorkFromName(name As String) As Work
         Dim dic = GetWorkingsAsDictionary()
@@ -305,8 +321,8 @@ Public Class MasterData
     End Function
 
     ''' <summary>
-    ''' The whole object graph is saved, including all lists. User names are saved through the Name
-    ''' getter.
+    ''' The whole object graph is saved, including all lists. User names are saved as the stored
+    ''' name, not the derived one.
     ''' </summary>
     Public Sub Save(path As String)
         Serialization(Of MasterData).SaveToFile(path, Me)
