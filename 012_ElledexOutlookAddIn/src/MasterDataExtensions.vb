@@ -8,7 +8,7 @@ Public Module MasterDataExtensions
             For Each matchItem As System.Text.RegularExpressions.Match In matches
                 If matchItem.Success Then
                     Dim valName = matchItem.Groups("valName").Value
-                    Dim val As String
+                    Dim val As String = Nothing
                     Try
                         val = obj.GetPropertyValue(valName)
                     Catch ex As Exception
