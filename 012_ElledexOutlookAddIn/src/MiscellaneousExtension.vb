@@ -66,7 +66,7 @@ Public Module MiscellaneousExtension
 
         If obj.IsNull Then Return ""
 
-        If obj.DocPath.Last = "\" Then
+        If obj.DocPath.EndsWith("\") Then
             Return obj.DocPath.RemoveRight(1)
         End If
 
@@ -107,10 +107,11 @@ Public Module MiscellaneousExtension
                     Dim dfltValue As String = regKey.GetValue("", "")
                     If dfltValue.IsNotEmpty AndAlso IO.File.Exists(dfltValue) Then
 
-                        Dim appIcon As Icon = Icon.ExtractAssociatedIcon(dfltValue)
-                        If appIcon.IsNotNull Then
-                            Return appIcon.ToBitmap
-                        End If
+                        Using appIcon As Icon = Icon.ExtractAssociatedIcon(dfltValue)
+                            If appIcon.IsNotNull Then
+                                Return appIcon.ToBitmap
+                            End If
+                        End Using
                     End If
 
                 End If
@@ -286,7 +287,7 @@ Public Module MiscellaneousExtension
                             Return ""
                         End Function
 
-        If obj.IsNull OrElse obj.Count = 0 Then
+        If obj.IsNull OrElse (obj.Count = 0 AndAlso templateTxt.IsEmptyOrWhiteSpace()) Then
             Return ""
         End If
 
