@@ -70,6 +70,10 @@ namespace Elledex.Core
         public static void ReleaseComObject(this Redemption.RDOSession obj) => Release(obj);
         public static void ReleaseComObject(this Redemption.RDOCategories obj) => Release(obj);
         public static void ReleaseComObject(this Redemption.RDOCategory obj) => Release(obj);
+        public static void ReleaseComObject(this Redemption.RDOAddressBook obj) => Release(obj);
+        public static void ReleaseComObject(this Redemption.RDORecipients obj) => Release(obj);
+        public static void ReleaseComObject(this Redemption.RDORecipient obj) => Release(obj);
+        public static void ReleaseComObject(this Redemption.RDOContactItem obj) => Release(obj);
         public static void ReleaseCom(this Redemption.RDOSession obj) => Release(obj);
         static void Release(object obj) => OutlookExtension.ReleaseComObject(ref obj);
     }

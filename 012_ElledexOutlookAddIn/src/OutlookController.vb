@@ -6,6 +6,8 @@ Friend NotInheritable Class OutlookController
 
 	Private Const STR_ElledexCategoriesXml As String = "Elledex Categories.xml"
 
+	Private Shared _categoriesReadFailed As Boolean
+
 #Region "Custom properties"
 
 	Public Shared Function GetTagTypeFromOlUserPropertyType(olUPType As OlUserPropertyType) As TagTypes
@@ -126,6 +128,7 @@ Friend NotInheritable Class OutlookController
 
 	Public Shared Function GetOlCategoriesMasterList() As List(Of MasterData.Category)
 		Dim items As New List(Of MasterData.Category)
+		_categoriesReadFailed = False
 
 		Try
 			' This flag limits the error dialog to the first failing category, and the loop
@@ -174,6 +177,7 @@ Friend NotInheritable Class OutlookController
 				rdoSession.ReleaseComObject()
 			End If
 		Catch ex As Exception
+			_categoriesReadFailed = True
 			ShowError(ex)
 		End Try
 
@@ -214,7 +218,9 @@ Friend NotInheritable Class OutlookController
 	Public Shared Sub ReadCategoriesAndWriteToFile()
 		Try
 			Try
-				Serialization(Of List(Of MasterData.Category)).SaveToFile(GetCategoriesPath(), GetOlCategoriesMasterList())
+				Dim categories = GetOlCategoriesMasterList()
+				If _categoriesReadFailed Then Return
+				Serialization(Of List(Of MasterData.Category)).SaveToFile(GetCategoriesPath(), categories)
 				MsgBoxOI("Die Kategorien wurden erfolgreich zentralisiert!", MessageBoxIcon.Information)
 			Catch ex As Exception
 				ShowError(ex)
@@ -315,16 +321,26 @@ Friend NotInheritable Class OutlookController
 		Dim rdoSession = GetRDOSession()
 		Dim rdoAddressBook As RDOAddressBook = rdoSession.AddressBook
 
-		Dim recips As RDORecipients = rdoAddressBook.ShowAddressBook(Type.Missing, "Auswahl Benutzer", Type.Missing, Type.Missing, 1, "Hinzufügen", Type.Missing, Type.Missing, Type.Missing)
-		For Each rdoRecip As RDORecipient In recips
-			Try
-				If Not rdoRecip.AddressEntry.IsNull Then
-					Dim rdoContact As RDOContactItem = rdoRecip.AddressEntry.GetContact
-				End If
-			Catch ex As Exception
-				ShowError(ex, False)
-			End Try
-		Next
+		Dim recips As RDORecipients = Nothing
+		Try
+			recips = rdoAddressBook.ShowAddressBook(Type.Missing, "Auswahl Benutzer", Type.Missing, Type.Missing, 1, "Hinzufügen", Type.Missing, Type.Missing, Type.Missing)
+			For Each rdoRecip As RDORecipient In recips
+				Try
+					If Not rdoRecip.AddressEntry.IsNull Then
+						Dim rdoContact As RDOContactItem = rdoRecip.AddressEntry.GetContact
+						rdoContact.ReleaseComObject()
+					End If
+				Catch ex As Exception
+					ShowError(ex, False)
+				Finally
+					rdoRecip.ReleaseComObject()
+				End Try
+			Next
+		Finally
+			recips.ReleaseComObject()
+			rdoAddressBook.ReleaseComObject()
+			rdoSession.ReleaseComObject()
+		End Try
 		Return Nothing
 	End Function
 
