@@ -86,6 +86,7 @@ Public Class Documents
         Finally
             Try
                 ' The text file is temporary; the result exists only in the returned string.
+                txtFile.Refresh()
                 If txtFile.Exists Then txtFile.Delete()
             Catch
             End Try
@@ -271,6 +272,7 @@ Public Class Documents
             Try
                 ' This stamp is what lets the cache check above recognise an up-to-date
                 ' output.
+                htmlFile.Refresh()
                 If htmlFile.Exists Then htmlFile.LastWriteTime = wordFile.LastWriteTime
             Catch
             End Try
