@@ -77,6 +77,7 @@ Public Class EntryForm
                     Me.RichEditText.Text = rtb.Text
                 End If
             End If
+            rtb.Dispose()
 
             ' Datum
             Me.DateEditDate.EditValue = .EntryDate
