@@ -47,7 +47,7 @@ Module ExtensionsFileCheck
                                       If TypeOf x Is ShellFileSystemFolder Then
                                           ' A folder is itself a sequence of its children, so it
                                           ' is passed straight back in.
-                                          Return GetAllShellObjects(CType(x, ShellFileSystemFolder))
+                                          Return GetAllShellObjects(CType(x, ShellFileSystemFolder)).ToList()
                                       End If
                                       Return Enumerable.Empty(Of ShellObject)()
                                   Catch ex As Exception
@@ -77,7 +77,11 @@ Module ExtensionsFileCheck
                 result = {CType(obj, ShellObject)}
             ElseIf TypeOf obj Is ShellFileSystemFolder Then
                 For Each o As ShellObject In obj
-                    result = result.Concat(GetAllShellObjects({o}))
+                    If TypeOf o Is ShellFileSystemFolder Then
+                        result = result.Concat(GetAllShellObjectsNew(CType(o, ShellFileSystemFolder), skippedFolders))
+                    Else
+                        result = result.Concat(GetAllShellObjects({o}))
+                    End If
                 Next
             End If
         Catch ex As Exception
