@@ -66,8 +66,8 @@ Public Class FileForm
     Private Sub BarButtonItemRepair_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemRepair.ItemClick
         Try
 
-            ' If the indexer is busy, the click does nothing and shows no message.
-            If Not MainForm.indexer.IsWorking Then
+            ' If the indexer is busy or a repair run is still in progress, the click does nothing and shows no message.
+            If Not MainForm.indexer.IsWorking AndAlso (bwFileWorker Is Nothing OrElse Not bwFileWorker.IsBusy) Then
 
                 ' The indexer and the file-check group stay disabled until RunWorkerCompleted
                 ' re-enables them.
@@ -108,7 +108,11 @@ Public Class FileForm
     End Sub
 
     Private Sub bwFileWorking_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles bwFileWorker.RunWorkerCompleted
-        ShowMsgBox("Wiederherrstellung abgeschlossen!{0}{0}Bitte führen Sie einen erneuten Abgleich durch (ggf. eine Indizierung){0}{0}Ein Log liegt auf Ihrem Desktop (Elledex Postbuch Recover Entries....log)".FormatWith(vbNewLine))
+        If e.Error IsNot Nothing Then
+            e.Error.Show
+        Else
+            ShowMsgBox("Wiederherrstellung abgeschlossen!{0}{0}Bitte führen Sie einen erneuten Abgleich durch (ggf. eine Indizierung){0}{0}Ein Log liegt auf Ihrem Desktop (Elledex Postbuch Recover Entries....log)".FormatWith(vbNewLine))
+        End If
         ' The reset is queued on MainForm's message loop after the message box closes.
         MainForm.BeginInvoke(Sub()
                                  MainForm.BarEditItemProgressCount.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
@@ -224,9 +228,8 @@ Public Class FileForm
 
             End If
 
+            Finally
                 entryTyp = -1
-            Catch ex As Exception
-
             End Try
 
         End If
@@ -234,7 +237,11 @@ Public Class FileForm
     End Sub
 
     Private Sub bwFileWorking2_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles bwFileWorker2.RunWorkerCompleted
-        ShowMsgBox("Änderung abgeschlossen!{0}{0}Bitte führen Sie einen erneuten Abgleich durch (ggf. eine Indizierung)".FormatWith(vbNewLine))
+        If e.Error IsNot Nothing Then
+            e.Error.Show
+        Else
+            ShowMsgBox("Änderung abgeschlossen!{0}{0}Bitte führen Sie einen erneuten Abgleich durch (ggf. eine Indizierung)".FormatWith(vbNewLine))
+        End If
         MainForm.BeginInvoke(Sub()
                                  MainForm.BarEditItemProgressCount.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
                                  MainForm.disableindexer = False
@@ -245,7 +252,7 @@ Public Class FileForm
     End Sub
 
     Private Sub BarButtonItemExport_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemExport.ItemClick
-        If ShowMsgBox("Die aktuell angezeigten Daten werden auf den Desktop in Excel exportiert und anschließend geöffnet.{0}{0}Fortfahren?", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.No Then Return
+        If ShowMsgBox("Die aktuell angezeigten Daten werden auf den Desktop in Excel exportiert und anschließend geöffnet.{0}{0}Fortfahren?".FormatWith(vbNewLine), MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.No Then Return
 
         ' Colons are replaced because Windows file names cannot contain them. For example, title
         ' "FileForm" at 14:05 gives "Export-FileForm-14_05.xlsx". A second export in the same
