@@ -51,6 +51,9 @@ Partial Public Class MainForm
 
         XpCollectionEntryType.Load()
 
+        ImageCollectionEntryTypes.Images.Clear()
+        RepositoryItemImageComboBoxEntryType.Items.Clear()
+
         For Each at As Items.ActivityEntryType In XpCollectionEntryType
             ImageCollectionEntryTypes.AddImage(at.Icon)
 
@@ -64,6 +67,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub InitcboPreSelectionMailingTyp()
+
+        RepositoryItemComboBox1.Items.Clear()
 
         For Each mailtyp In UnitOfWork1.Query(Of Items.MailingType)
             RepositoryItemComboBox1.Items.Add(mailtyp.Name)
