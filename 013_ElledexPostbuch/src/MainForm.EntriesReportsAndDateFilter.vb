@@ -37,7 +37,7 @@ Partial Public Class MainForm
                     ShowMsgBox("Zeile geschützt!" & vbNewLine & vbNewLine & "(Gechützte Zeilen können nicht bearbeitet werden)")
                     uow.DropChanges()
                 Else
-                    Dim frm As New EntryForm(uow) With {.ActivityEntry = entry}
+                    Using frm As New EntryForm(uow) With {.ActivityEntry = entry}
                     If configOI.Indexes1.IsNotNull AndAlso Not String.IsNullOrWhiteSpace(configOI.Index1) Then
                         frm.cboIndex1.Properties.DataSource = configOI.Indexes1
                         If entry.EntryType.Name = "Post" Then
@@ -185,6 +185,9 @@ Partial Public Class MainForm
                                 rdomail.Save()
                             Catch ex As Exception
                                 ex.Show()
+                                disableindexer = oldDisableIndexerValue
+                                RibbonPageGroupImport.Enabled = oldultConsoleEnabled
+                                Exit Sub
                             Finally
                                 Try
                                     SplashScreenManager.Default?.CloseWaitForm()
@@ -210,6 +213,7 @@ Partial Public Class MainForm
                     Else
                         uow.DropChanges()
                     End If
+                    End Using
                 End If
 
                 disableindexer = oldDisableIndexerValue
