@@ -15,14 +15,13 @@ Partial Public Class MainForm
 			Dim tempDouble As Double = (DateTime.Now.Month / 3)
 			Dim thisQuarter As Integer = 0
 			Try
-				' Month / 3 is a Double; the integer part is cut at the comma, so this expects a
-				' comma as the decimal separator. Month 5 gives "1,666…", so the quarter is 1 + 1
+				' Integer division of the zero-based month by 3 gives the zero-based quarter,
+				' independent of the decimal separator. Month 5 gives 4 \ 3 = 1, so the quarter is 1 + 1
 				' = 2.
-				thisQuarter = tempDouble.ToString.Substring(0, tempDouble.ToString.IndexOf(",")) ' eine Stelle vor dem Komma
+				thisQuarter = (DateTime.Now.Month - 1) \ 3
 				thisQuarter += 1
 			Catch ex As Exception
-				' Months 3, 6, 9 and 12 divide evenly and have no comma. IndexOf returns -1 and
-				' Substring throws, so the whole quotient is already the quarter, e.g. 6 / 3 = 2.
+				' Fallback: the whole quotient is used as the quarter, e.g. 6 / 3 = 2.
 				thisQuarter = tempDouble
 			End Try
 			' This holds the first month of the previous quarter. Quarter 2 gives 2 * 3 - 5 = 1,
@@ -120,7 +119,7 @@ Partial Public Class MainForm
 				' Removing a row in the dialog deletes the stored object on commit, not just the
 				' list entry.
 				mailTypeCollection.DeleteObjectOnRemove = True
-				Dim editForm = New TableForm With {
+				Using editForm = New TableForm With {
 					.Text = colMailingType.Caption,
 					.collection = mailTypeCollection,
 					.ShowAddAndDelete = True
@@ -133,6 +132,7 @@ Partial Public Class MainForm
 				Else
 					UnitOfWork1.DropChanges()
 				End If
+				End Using
 			End Using
 		Catch ex As Exception
 			ex.Show
@@ -143,13 +143,14 @@ Partial Public Class MainForm
 			Using mailSpecial = New XPCollection(Of SpecialFeature)(UnitOfWork1)
 				mailSpecial.LoadingEnabled = True
 				mailSpecial.DeleteObjectOnRemove = True
-				Dim editForm = New TableForm With {.Text = colSpecialFeature.Caption, .collection = mailSpecial, .ShowAddAndDelete = True}
+				Using editForm = New TableForm With {.Text = colSpecialFeature.Caption, .collection = mailSpecial, .ShowAddAndDelete = True}
 				If editForm.ShowDialog() = DialogResult.OK Then
 					UnitOfWork1.CommitChanges()
 					Common.SetRegOIPreSelectionAndCaption(UnitOfWork1)
 				Else
 					UnitOfWork1.DropChanges()
 				End If
+				End Using
 			End Using
 		Catch ex As Exception
 			ex.Show
@@ -167,12 +168,13 @@ Partial Public Class MainForm
 				mail.LoadingEnabled = True
 				' No ShowAddAndDelete here, so existing types can only be edited, not added or
 				' removed.
-				Dim editForm = New TableForm With {.Text = "Typen-Auswahl (Zu importierende Typen auswählen - Häckchen entfernen)", .collection = mail}
+				Using editForm = New TableForm With {.Text = "Typen-Auswahl (Zu importierende Typen auswählen - Häckchen entfernen)", .collection = mail}
 				If editForm.ShowDialog = DialogResult.OK Then
 					UnitOfWork1.CommitChanges()
 				Else
 					UnitOfWork1.DropChanges()
 				End If
+				End Using
 			End Using
 		Catch ex As Exception
 			ex.Show
@@ -185,7 +187,7 @@ Partial Public Class MainForm
 
 		Try
 			Using direct = New XPCollection(Of Items.Configuration)(UnitOfWork1)
-				Dim editForm = New TableForm With {.Text = "Richtungs-Auswahl (Zu importierende Richtungen auswählen)", .collection = direct}
+				Using editForm = New TableForm With {.Text = "Richtungs-Auswahl (Zu importierende Richtungen auswählen)", .collection = direct}
 				' Binding the data source before showing fills the view's columns, so they can be
 				' pruned below.
 				editForm.GridControl1.DataSource = editForm.collection
@@ -210,6 +212,7 @@ Partial Public Class MainForm
 				Else
 					UnitOfWork1.DropChanges()
 				End If
+				End Using
 			End Using
 		Catch ex As Exception
 			ex.Show
@@ -220,7 +223,7 @@ Partial Public Class MainForm
 	Private Sub BarButtonItemNames_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemNames.ItemClick
 		Try
 			Using direct = New XPCollection(Of Items.Configuration)(UnitOfWork1)
-				Dim editForm = New TableForm With {.Text = "Namen neu vergeben", .collection = direct, .RestartRequiered = True}
+				Using editForm = New TableForm With {.Text = "Namen neu vergeben", .collection = direct, .RestartRequiered = True}
 				editForm.GridControl1.DataSource = editForm.collection
 				' nicht benötigte Spalten entfernen
 				' und gleich hier die ansicht etwas limtieren
@@ -244,6 +247,7 @@ Partial Public Class MainForm
 				Else
 					UnitOfWork1.DropChanges()
 				End If
+				End Using
 			End Using
 		Catch ex As Exception
 			ex.Show
