@@ -41,11 +41,13 @@ Partial Public Class MainForm
 
         Try
 
-            BarEditItemProgressCount.EditValue = 0
-            BarEditItemProgressCount.Visibility = BarItemVisibility.Always
-            ' The bar's maximum is the number of activity entries with a non-empty file path, e.g.
-            ' 250 such entries give a 0–250 bar.
-            RepositoryItemProgressBar1.Maximum = UnitOfWork1.Query(Of Elledex.Postbuch.Items.ActivityEntry).Where(Function(x) (Not String.IsNullOrEmpty(x.FilePath))).Count
+            Me.Invoke(New System.Action(Sub()
+                                     BarEditItemProgressCount.EditValue = 0
+                                     BarEditItemProgressCount.Visibility = BarItemVisibility.Always
+                                     ' The bar's maximum is the number of activity entries with a non-empty file path, e.g.
+                                     ' 250 such entries give a 0–250 bar.
+                                     RepositoryItemProgressBar1.Maximum = UnitOfWork1.Query(Of Elledex.Postbuch.Items.ActivityEntry).Where(Function(x) (Not String.IsNullOrEmpty(x.FilePath))).Count
+                                 End Sub))
             fileWorker1 = New FileCheck()
             fileWorker1.CheckFilesStark()
         Catch ex As Exception
