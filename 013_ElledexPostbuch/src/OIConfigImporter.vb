@@ -84,7 +84,7 @@ Public Class OIConfigImporter
                                 uow.CommitChanges()
 
                             Catch ex As Exception
-
+                                uow.DropChanges()
                             End Try
                         Next
 
