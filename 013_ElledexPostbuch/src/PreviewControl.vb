@@ -229,7 +229,7 @@ Public Class PreviewControl
 
                 End Using
             Catch ex As Exception
-
+                ex.Show()
             End Try
 
         Catch ex As Exception
