@@ -425,9 +425,9 @@ Public Class PDFPrinterV173
                             ' If there is one no-printable file, create that folder else not
                             If Not diNoPrintFiles.Exists Then diNoPrintFiles.Create()
                             ' Paths shorter than 211 characters keep their name. If the target
-                            ' already exists, Copy throws and the file is skipped. An empty
-                            ' result from CheckFilePathLen also throws here.
-                            File.Copy(sourceFile, CheckFilePathLen(Path.Combine(diNoPrintFiles.FullName, Path.GetFileName(sourceFile))))
+                            ' already exists, a "(n)" index is added to the name. An empty
+                            ' result from CheckFilePathLen throws here.
+                            File.Copy(sourceFile, CheckFilePathLen(CheckFileExists(Path.Combine(diNoPrintFiles.FullName, Path.GetFileName(sourceFile)))))
                         End If
                     Catch ex As Exception
                     End Try
