@@ -151,6 +151,7 @@ Public Class PDFPrinterV3
                     For Each v In psi.ShellVerbs
                         If v?.ToLower = "print" Then isPrintable = True
                     Next
+                    If Not isPrintable AndAlso Not copyNoPrintableFilesToSubFolder Then cntInProgress = cntInProgress - 1
 
                     Dim printer As String = "ElledexPrinter"
                     Dim p As Process = Nothing
@@ -167,8 +168,8 @@ Public Class PDFPrinterV3
                     If (Not isPrintable OrElse Not .WaitForJob(10)) AndAlso copyNoPrintableFilesToSubFolder Then
                         Try
                             p.CloseMainWindow()
-                            p.Close()
                             p.Kill()
+                            p.Close()
                         Catch ex As Exception
 
                         End Try
@@ -182,6 +183,7 @@ Public Class PDFPrinterV3
 
                         End Try
                     End If
+                    p?.Dispose()
                     If abortprinting Then Exit For
                 Next
 
@@ -270,7 +272,7 @@ Public Class PDFPrinterV3
     End Function
     Private Shared Function CheckFilePathLen(ByVal filePath As String) As String
         If Strings.Len(filePath) < 211 Then
-            Return filePath
+            Return CheckFileExists(filePath)
         End If
 
         Try
@@ -346,7 +348,7 @@ Public Class PDFPrinterV3
                 Catch ex As Exception
 
                 End Try
-
+                p.Dispose()
             Next
 
         Catch ex As Exception
