@@ -445,7 +445,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Function AskSaveProfile() As Boolean
         If currentProfile.IsNull Then Return False
-        Select Case MsgBox($"Möchten Sie das aktuelle Profil '{currentProfile.ProfileName}' speichern?", vbYesNo + vbQuestion, "ElledexImort")
+        Select Case MsgBox($"Möchten Sie das aktuelle Profil '{currentProfile.ProfileName}' speichern?", vbYesNoCancel + vbQuestion, "ElledexImort")
             Case MsgBoxResult.Cancel
                 LoadProfiles()
                 Return True
