@@ -158,7 +158,7 @@ Partial Public Class MainForm
             ' cancelled picker leaves the text unchanged.
             If Not fld Is Nothing Then txtDeletedItemsFolderPath.Text = fld.GetFolderPath().Replace("\\", "")
         Catch ex As Exception
-
+            Common.ShowError(ex, True, "")
         End Try
     End Sub
 
