@@ -42,6 +42,7 @@ Partial Public Class MainForm
                 ' Blocks until GetLocalConfigFolder finishes, so spoLocalConfigFolder is set
                 ' before settings.Load and the import path use it.
                 Task.Run(AddressOf GetLocalConfigFolder).Wait()
+                configPath = spoLocalConfigFolder & configPath.Substring(configPath.Replace("/", "\").LastIndexOf("\"))
                 FormulareEntwerfenToolStripMenuItem.Text = FormulareEntwerfenToolStripMenuItem.Text & " - Keine Unterstützung im Onlinemodus"
                 FormulareEntwerfenToolStripMenuItem.Enabled = False
             End If
@@ -241,7 +242,7 @@ Partial Public Class MainForm
             Catch ex As Exception
                 ex.Show()
             End Try
-            FileLock.Unlock(FileLock.LockTyp.Config)
+            If Not e.Cancel Then FileLock.Unlock(FileLock.LockTyp.Config)
 
         End If
 
