@@ -117,6 +117,7 @@ Partial Public Class MainForm
             frmOlFolders.HideArchiveColumns()
         End If
         frmOlFolders.ShowDialog()
+        frmOlFolders.Dispose()
     End Sub
 
     Private Sub frmOlFolders_AddOlFolderEvent(ByVal sender As Object, ByVal e As frmOlFolderView.AddOlFolderEventArgs) Handles frmOlFolders.AddOlFolderEvent
@@ -611,6 +612,7 @@ Partial Public Class MainForm
             mdbForm?.Activate()
 
         Catch ex As Exception
+            ShowError(ex, True, "")
 
         End Try
 
