@@ -43,7 +43,7 @@ Partial Public Class MainForm
                     ' Delete in Finally to succeed.
                     IO.File.SetAttributes(tmpMDBcopy, IO.FileAttributes.Normal)
 
-                    Common.MDB = Core.Items.MasterData.LoadMasterData(MDBtoLoad)
+                    Common.MDB = Core.Items.MasterData.LoadMasterData(tmpMDBcopy)
                     cboElledexTimeStandard.DataSource = Common.MDB.Workings
                     cboElledexTimeStandard.DisplayMember = "Name"
                     cboElledexTimeStandard.ValueMember = "Name"
