@@ -244,6 +244,7 @@ Public Class Settings
             End With
         Catch ex As Exception
             Common.ShowError(ex, True, "")
+            Return False
         End Try
 
         Dim userPropertiesXPath As String = Nothing
