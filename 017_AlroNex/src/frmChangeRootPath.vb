@@ -99,6 +99,7 @@ Public Class frmChangeRootPath
         Catch ex As Exception
             ex.Show
         Finally
+            explorer.ReleaseCom
             [nameSpace].ReleaseCom
             oLApp.ReleaseCom
         End Try
@@ -135,6 +136,7 @@ Public Class frmChangeRootPath
             ex.Show
         Finally
             selection.ReleaseCom
+            explorer.ReleaseCom
             [nameSpace].ReleaseCom
             application.ReleaseCom
         End Try
@@ -292,6 +294,8 @@ Public Class frmChangeRootPath
                         Await Me.filePathChanger.StartAsync(oFolder, CheckPath(oldRoot.Trim), CheckPath(Me.txtNewRoot.Text))
                     Next
 
+                Else
+                    Return
                 End If
             Else
                 filePathChanger = New FilePathChanger
