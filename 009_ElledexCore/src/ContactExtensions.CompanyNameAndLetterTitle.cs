@@ -179,7 +179,7 @@ namespace Elledex.Core
                         info = info.Replace(obj.Title + " und", obj.Title);
                     }
 
-                    if (info.Contains(obj.LastName) && upLastName == null)
+                    if (obj.LastName.IsNotEmpty() && info.Contains(obj.LastName) && upLastName == null)
                     {
                         info = info.Replace(obj.LastName + " und", obj.LastName);
                     }
