@@ -160,6 +160,15 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactDataFromASignatureTakesAddressAndFax()
+        {
+            // As MailSender reads a mail's signature: street, country code and postal code on one line, a fax after a plain "F".
+            var contact = new ContactItem();
+            contact.SetOrRefreshContactDataFormClipboard(null, false, false, false, "Muster GmbH\r\nHauptstr. 5, D-12345 Stadt\r\nF 0711 1234567");
+            Assert.Equal(("Hauptstr. 5", "12345", "Stadt", "0711 1234567"), (contact.BusinessAddress.AddressStreet, contact.BusinessAddress.AddressPostalCode, contact.BusinessAddress.AddressCity, contact.ContactTelephonePhoneNumbers.BusinessFaxNumber));
+        }
+
+        [Fact]
         public void FeiertageOf2025()
         {
             // The fixed dates are read as German dates, as on the program's machines.
