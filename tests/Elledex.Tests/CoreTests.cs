@@ -171,6 +171,9 @@ namespace Elledex.Tests
         [Fact]
         public void FeiertageOf2025()
         {
+            // A machine with month-first dates reads the fixed dates as German dates too.
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("en-US");
+            Assert.Equal("Tag der dt. Einheit", Feiertage.GetFeiertag(new DateTime(2025, 10, 3), Bundesland.Berlin).Name);
             // The fixed dates are read as German dates, as on the program's machines.
             System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
             Assert.Equal("Ostermontag", Feiertage.GetFeiertag(new DateTime(2025, 4, 21), Bundesland.Berlin).Name);
