@@ -673,6 +673,18 @@ namespace Elledex.Tests
                 .Invoke(form, new object[] { Elledex.Enums.TerminAbrechnungsStatus.Freigegeben, true }));
             UiThread.Until(() => Status("Workshop code grün") == "CODE_GRAU" ? "" : null);
             Assert.Equal("Freigegeben", Status("Beratung Muster GmbH"));
+
+            // "Import Termine" while a fill runs also reads the appointments older than the indexed months, once that fill has ended.
+            Core.Common.OIConfig.AppointmentMonthsToIndex = 12;
+            var old = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
+            old.Subject = "Altes Angebot";
+            old.Start = DateTime.Today.AddYears(-3).AddHours(10);
+            old.End = old.Start.AddHours(1);
+            old.Save();
+            Core.Common.LoadTblAppointments();
+            UiThread.Run(() => form.BarButtonItemImportAppointments.PerformClick());
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count < 3); i++) System.Threading.Thread.Sleep(100);
+            lock (Core.Common.TblAppointments) Assert.Contains(Core.Common.TblAppointments, r => r.Subject == "Altes Angebot");
             UiThread.NoDialog();
         }
 
