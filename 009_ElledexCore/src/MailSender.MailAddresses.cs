@@ -50,7 +50,7 @@ namespace Elledex.Core
                                 ICollection<XPOContact> colCon = uow.GetContacts("[Categories] LIKE '%{0}%'".FormatWith(strCategory.Replace("'", "''")));
                                 foreach (var contact in colCon)
                                 {
-                                    string[] strConCategories = contact.Categories.Split(";");
+                                    string[] strConCategories = contact.Categories.Split(',', ';');
                                     foreach (var iCategory in strConCategories)
                                     {
                                         try
