@@ -47,16 +47,21 @@ namespace Elledex.Tests
         public void DeletedItemsCheckTakesTheContactFoldersItemsBackAsContacts()
         {
             var contact = AddContact("Erika", "Mustermann", "Muster GmbH");
+            var kept = Indexed<XPOContact>(AddContact("Hans", "Beispiel", "Beispiel AG").EntryID);
             var before = Indexed<XPOContact>(contact.EntryID);
             Assert.Equal(Core.Common.OIConfig.Outlook.Adresse.FolderIndex, before.FolderIndex);
+            // The contact's entry is gone from the index, the other's stays.
+            using (var uow = new UnitOfWork())
+            {
+                uow.Delete(uow.Query<XPOContact>().Single(c => c.Oid == before.Oid));
+                uow.CommitChanges();
+            }
 
             Indexer.CheckDeletedItems = true;
             Indexer.GetInstance().StartIndexAll(0).Wait();
-            // The check drops the folders' entries and has the items refreshed: the contact comes back as one.
-            XPOContact after = null;
-            for (int i = 0; i < 60 && (after == null || after.Oid == before.Oid); i++, System.Threading.Thread.Sleep(500))
-                after = Indexed<XPOContact>(contact.EntryID);
-            Assert.NotEqual(before.Oid, after.Oid);
+            // The check keeps the folder's live entries and has the missing item refreshed: the contact comes back as one.
+            Assert.NotNull(Indexed<XPOContact>(contact.EntryID));
+            Assert.Equal(kept.Oid, Indexed<XPOContact>(kept.EntryID).Oid);
             using (var uow = new UnitOfWork()) Assert.DoesNotContain(uow.Query<XPOActivity>(), a => a.EntryID == contact.EntryID);
         }
 
