@@ -190,5 +190,14 @@ namespace Elledex.Tests
             Assert.Equal(new DateTime(2049, 4, 18), Feiertage.GetOsterSonntag(2049));
             Assert.Equal(new DateTime(2076, 4, 19), Feiertage.GetOsterSonntag(2076));
         }
+
+        [Fact]
+        public void MailRecipientsTakeANewAddressThatBeginsOneAlreadyListed()
+        {
+            // As the mail's options add the categories' and the distribution list's addresses to its recipients.
+            var to = "erika@muster.dev";
+            MailSender.SetMailAddressesString(ref to, "Erika@Muster.dev;erika@muster.de");
+            Assert.Equal("erika@muster.dev;erika@muster.de", to);
+        }
     }
 }
