@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
+using DevExpress.Xpo;
 using DevExpress.XtraTreeList.Nodes;
 using Elledex.Core;
 using Elledex.Core.Items;
@@ -51,8 +52,16 @@ namespace Elledex.Tests
             try
             {
                 var activity = NewSavedActivity("Angebot Muster GmbH");
+                // The activity's distribution category and two contacts of it in the index.
+                using (var uow = new UnitOfWork())
+                {
+                    new XPOContact(uow) { LastName = "Vertrieb", Email1Address = "vertrieb-info@muster.de", Categories = "Kunde" };
+                    new XPOContact(uow) { LastName = "Info", Email1Address = "info@muster.de", Categories = "Lieferant, Kunde" };
+                    uow.CommitChanges();
+                }
                 UiThread.Run(() =>
                 {
+                    activity.ActivityItem.VerteilerCategories = "Kunde";
                     activity.AddDocumentToActivities(offer, false, "Angebot");
                     activity.AddDocumentToActivities(note, false, "Notiz");
                     activity.AddDocumentToActivities(Path.Combine(_dir, "fehlt.docx"), false, "Entwurf");
@@ -70,6 +79,7 @@ namespace Elledex.Tests
                 {
                     SignatureNode(dialog, templates[0]).Checked = true;
                     dialog.BarCheckItemMailSendOptionsReadReceiptRequested.Checked = true;
+                    dialog.BarCheckItemMailSendOptionsVerteilerExtern.Checked = true;
                     dialog.BarButtonItemAddAttachmentSelectionNormal.PerformClick();
                     var worker = dialog.GetMailWorkerItem();
                     // A double click on a template (the list's caption: it makes the mail at once) adds it last.
@@ -78,7 +88,7 @@ namespace Elledex.Tests
                     return worker;
                 });
                 // The mail, shown for the user to write (the window the Outlook stand-in lists): the attachments,
-                // both templates in their order, the read receipt.
+                // both templates in their order, the read receipt, each contact of the category in copy.
                 var mail = UiThread.Until(() => new Outlook.Application().Inspectors.Cast<Outlook.Inspector>().Select(i => i.CurrentItem as Outlook.MailItem)
                     .LastOrDefault(m => m != null && m.HTMLBody.Contains("Erste.htm")));
                 UiThread.NoDialog();
@@ -87,6 +97,7 @@ namespace Elledex.Tests
                 Assert.True(mail.HTMLBody.IndexOf("Erste.htm") < mail.HTMLBody.IndexOf("Zweite.htm"), mail.HTMLBody);
                 Assert.DoesNotContain("Dritte.htm", mail.HTMLBody);
                 Assert.True(mail.ReadReceiptRequested);
+                Assert.Equal("vertrieb-info@muster.de;info@muster.de", mail.CC);
                 Assert.Same(activity.ActivityItem, item.Activity);
             }
             finally
