@@ -142,13 +142,13 @@ Public Class MailItemEvents
     End Sub
 
     ''' <summary>
-    ''' Returns True only when OpenMailNotTask under HKCU\Software\Outlook Elledex equals True.
-    ''' A missing key or value, or any read error, gives False.
+    ''' Returns True only when OpenMailNotTask under HKCU\Software\Outlook Elledex is True or a
+    ''' non-zero DWORD. A missing key or value, or any read error, gives False.
     ''' </summary>
     Private Shared Function IgnoreProcessOpenCancel() As Boolean
         Try
             Using subkey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Outlook Elledex")
-                If subkey.IsNotNull AndAlso subkey.GetValue("OpenMailNotTask", False) = True Then
+                If subkey.IsNotNull AndAlso CBool(subkey.GetValue("OpenMailNotTask", False)) Then
                     Return True
                 End If
             End Using
