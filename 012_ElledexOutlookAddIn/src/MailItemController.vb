@@ -260,16 +260,14 @@ Class MailItemController
                                               Task.Factory.StartNewDelayed(2000, New Action(Sub()
                                                                                                 objSearch.Text = If(replaceTyp = ReplaceBraceTyp.Eckig, "[{0}]".FormatWith(oldValue), "{{{0}}}".FormatWith(oldValue))
                                                                                                 objSearch.ClearFormatting()
-                                                                                                Dim startPos As Integer, searchStr As String
+                                                                                                Dim startPos As Integer
                                                                                                 While objSearch.Execute2007(Forward:=True)
-                                                                                                    searchStr = "{{{0}}}".FormatWith(oldValue)
-                                                                                                    If replaceTyp = ReplaceBraceTyp.Eckig Then searchStr = "[{0}]".FormatWith(oldValue)
-                                                                                                    startPos = doc.Content.Text.IndexOf(searchStr)
+                                                                                                    startPos = content.Start
 
                                                                                                     Dim start = doc.Application.Selection.Start
                                                                                                     Dim [end] = doc.Application.Selection.End
                                                                                                     doc.Application.Selection.Start = startPos
-                                                                                                    doc.Application.Selection.End = startPos + searchStr.Length
+                                                                                                    doc.Application.Selection.End = content.End
                                                                                                     doc.Application.Selection.Text = ""
                                                                                                     doc.Application.Selection.InlineShapes.AddPicture(newValue)
 
