@@ -91,6 +91,19 @@ Public Class CoreItemsTests
     End Sub
 
     <Fact>
+    Public Sub MasterData_WorkFoundByName_AndFilteredForAMailboxFolder()
+        Dim md As New MasterData
+        ' The old database imported twice: the same activity name stands twice, the first one counts.
+        md.Workings.Add(New MasterData.Work With {.Name = "Beratung", .Cost = 90D})
+        md.Workings.Add(New MasterData.Work With {.Name = "Beratung", .Cost = 80D})
+        Assert.Equal(90D, md.GetWorkFromName("Beratung").Cost)
+        md.Subjects.Add(New MasterData.Subject With {.Name = "Angebot", .OutlookFolderPathFilter = "Projekte"})
+        md.Subjects.Add(New MasterData.Subject With {.Name = "Mahnung", .OutlookFolderPathFilter = "Buchhaltung"})
+        Dim filtered = md.GetFilteredMDB("\\Postfach - Anna\Posteingang\Projekte")
+        Assert.Equal({"Angebot"}, filtered.Subjects.Select(Function(x) x.Name).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Verteiler_AddressBookEntryAndIndexedContact_StoredAndLoadedBack()
         XpoDefault.DataLayer = New SimpleDataLayer(New InMemoryDataStore())
         XpoDefault.Session = Nothing
