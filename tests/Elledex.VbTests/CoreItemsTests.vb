@@ -120,6 +120,10 @@ Public Class CoreItemsTests
         Dim loaded = New VerteilerExtern(activity).Load()
         Assert.Equal(VerteilerType.OAB, loaded.Single(Function(x) x.Email1Address = "extern@firma.de").VerteilerType)
         Assert.Equal(VerteilerType.Contact, loaded.Single(Function(x) x.OIContactID = "C7").VerteilerType)
+        ' An address-book entry that carries a contact ID joins the stored IDs; C7 stays.
+        list.AddContact(New XPOContact With {.OIContactID = "C8", .Email1Address = "b@firma.de"})
+        Call New VerteilerExtern(activity).Load()
+        Assert.Equal("C7;C8", activity.VerteilerContactIDs)
         ' A category brings in every indexed contact that carries it.
         activity.VerteilerContactIDs = Nothing
         activity.VerteilerCategories = "Kunde"
