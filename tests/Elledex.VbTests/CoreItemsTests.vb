@@ -136,6 +136,8 @@ Public Class CoreItemsTests
         Using uow As New UnitOfWork(New SimpleDataLayer(New InMemoryDataStore()))
             Dim mine As New XPOActivity(uow) With {.VorgangZustaendig = "anna"}
             Dim other As New XPOActivity(uow) With {.VorgangZustaendig = "Bernd"}
+            ' A longer name that only contains a user's name is another user, as in the SQL below.
+            Dim longer As New XPOActivity(uow) With {.VorgangZustaendig = "Annabelle"}
             uow.CommitChanges()
             Dim found = New XPCollection(Of XPOActivity)(uow, CriteriaOperator.Parse("IsCurrentUser([VorgangZustaendig])"))
             Assert.Equal({mine}, found.ToArray())
