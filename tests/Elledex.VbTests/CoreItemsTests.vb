@@ -173,6 +173,19 @@ Public Class CoreItemsTests
         fresh.SetHistoryText("Anna")
         Assert.Empty(fresh.ActivityEntries)
     End Sub
+    <Fact>
+    Public Sub ContactItem_UserPropertyChangesBecomeHistory_AlsoForANewField()
+        Dim contact As New ContactItem With {.EntryID = "K1", .UserProperties = New dsUserProperties.UserPropertyDataTable}
+        contact.UserProperties.Rows.Add("UPKunde", Nothing, Nothing, Nothing, Nothing, Nothing, "alt")
+        contact.AcceptChanges()
+        contact.UserProperties.AcceptChanges()
+        contact.SetUserpropertyValueByName("UPKunde", "neu")
+        ' A field the contact did not carry before.
+        contact.UserProperties.Rows.Add("UPBranche", Nothing, Nothing, Nothing, Nothing, Nothing, "Handel")
+        contact.SetHistoryText("Anna")
+        Assert.Contains("UPKunde: alt -> neu", contact.AdrHistorie)
+        Assert.Contains("UPBranche:  -> Handel", contact.AdrHistorie)
+    End Sub
     ' A folder as 009 makes it: its own class on XPOBaseFolder.
     Public Class TestFolder
         Inherits XPOBaseFolder
