@@ -179,6 +179,7 @@ Public Class Documents
                 If closeApp Then excelApp.ReleaseComObject
             End Try
             Try
+                txtFile.Refresh()
                 If txtFile.Exists Then txtFile.Delete()
             Catch
             End Try
@@ -353,6 +354,7 @@ Public Class Documents
                 excelApp.ReleaseComObject
             End Try
             Try
+                htmlFile.Refresh()
                 If htmlFile.Exists Then htmlFile.LastWriteTime = excelFile.LastWriteTime
             Catch
             End Try
