@@ -132,7 +132,7 @@ Public Class OIConfigImporter
                         End If
 
 
-                        Dim tableForm = New TableForm()
+                        Using tableForm = New TableForm()
                         tableForm.Text = "Ordner-Auswahl"
                         tableForm.RibbonPageGroupStatus.Visible = True
                         tableForm.BarStaticItemStatus.Caption = "!!! Die hier aktivierten Ordner / Einträge sind für ALLE Nutzer mit dieser Postbuch-Datenbank einsehbar !!!"
@@ -146,6 +146,7 @@ Public Class OIConfigImporter
                         Else
                             uow.DropChanges()
                         End If
+                        End Using
                     End If
                 End Using
             End Using
