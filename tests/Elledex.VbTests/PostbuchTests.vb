@@ -287,7 +287,13 @@ Public Class PostbuchTests
         Using form = OpenMainForm()
             Dim timer = AnswerDialogs(form, DialogResult.OK)
             Invoke(form, "LoadDataFromDB")
+            Invoke(form, "LoadDataFromDB") ' the refresh button
             timer.Stop()
+            ' A refresh lists each entry type and mailing type once.
+            Using uow As New UnitOfWork
+                Assert.Equal(uow.Query(Of ActivityEntryType).Count, form.RepositoryItemImageComboBoxEntryType.Items.Count)
+                Assert.Equal(uow.Query(Of MailingType).Count, form.RepositoryItemComboBox1.Items.Count)
+            End Using
             Dim refresh = DirectCast(GetType(MainForm).GetField("_timerRefresh", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), Timer)
             form.BarEditItemRefreshInterval.EditValue = 10
             Assert.True(refresh.Enabled)
