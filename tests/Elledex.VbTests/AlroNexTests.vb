@@ -77,14 +77,20 @@ Public Class AlroNexTests
                     frm.txtEMailSupport.Text = "support@example.org"
                     FillEmptyBoxes(frm.Controls, Path.GetDirectoryName(configPath))
                     Dim asked As String = Nothing
+                    Dim reply = "Cancel"
                     Using answer As New System.Windows.Forms.Timer With {.Interval = 200}
                         AddHandler answer.Tick, Sub()
                                                     For Each box In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(f) f IsNot frm).ToList()
                                                         asked = box.Text
-                                                        box.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                        box.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text.Replace("&", "") = reply).PerformClick()
                                                     Next
                                                 End Sub
                         answer.Start()
+                        ' "Cancel" keeps the window open and the configuration locked.
+                        frm.Close()
+                        Assert.True(frm.Visible)
+                        Assert.NotNull(FileLock.GetLock(FileLock.LockTyp.Config))
+                        reply = "Yes"
                         frm.Close()
                     End Using
                     Assert.NotNull(asked)
