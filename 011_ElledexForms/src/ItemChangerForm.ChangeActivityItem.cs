@@ -46,7 +46,7 @@ namespace Elledex.Forms
                 if (changeCats && CatsToAdd.IsNotEmptyOrWhiteSpace())
                     item.Categories = Common.MergeCategories(item.Categories, CatsToAdd);
                 if (changeCats && CatsToRemove.IsNotEmptyOrWhiteSpace())
-                    CatsToRemove.Split(';').Where(k => k != "").ToList().ForEach(k => item.Categories = (item.Categories ?? "").Replace(k + ";", "").Trim());
+                    CatsToRemove.Split(';').Where(k => k != "").ToList().ForEach(k => item.Categories = (";" + item.Categories).Replace(";" + k + ";", ";").Substring(1).Trim());
 
                 if (!fromContact)
                 {
