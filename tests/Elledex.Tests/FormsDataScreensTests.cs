@@ -66,11 +66,12 @@ namespace Elledex.Tests
             for (int i = 0; i < 300 && (Indexer.IsRunning || Core.Common.flagAppointmentsTableIsFilling); i++) System.Threading.Thread.Sleep(100);
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             Core.Common.MDB = null;
+            Core.Common.ModulCategories = false;
             try { Directory.Delete(_dir, true); } catch (IOException) { }
         }
 
         // A contact saved as the program saves one: into the mail store's contacts folder and the index.
-        private ContactItem AddContact(string first, string last, string company, string email = null)
+        private ContactItem AddContact(string first, string last, string company, string email = null, string categories = null)
         {
             var contact = new ContactItem { FolderPath = Core.Common.OIConfig.Outlook.Adresse.FolderPath };
             contact.BeginEdit();
@@ -78,6 +79,7 @@ namespace Elledex.Tests
             contact.LastName = last;
             contact.CompanyName = company;
             contact.Email1Address = email;
+            contact.Categories = categories;
             Elledex.Core.OutlookHelper.OutlookController.SaveContactItem(contact);
             return contact;
         }
@@ -533,7 +535,10 @@ namespace Elledex.Tests
             // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
             Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
             Core.Common.MDB.Index1.Add(new MasterData.Index { Name = "Projekt A" });
-            AddContact("Erika", "Mustermann", "Muster GmbH");
+            Core.Common.MDB.Categories.Add(new MasterData.Category { Name = "Kunde" });
+            // The categories module as the start finds it in the trial's licence.
+            Core.Common.ModulCategories = Core.Common.LicInfo.ModulCategories;
+            AddContact("Erika", "Mustermann", "Muster GmbH", categories: "Kunde;Lieferant;Partner");
             AddContact("Hans", "Beispiel", "Beispiel AG");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
             var closed = false;
@@ -547,17 +552,29 @@ namespace Elledex.Tests
             // In the change dialog: "Projekt A" picked for the index, start (its question is answered).
             var changer = UiThread.Open<ItemChangerForm>();
             UiThread.Run(() => UserInput.Type(changer.LayoutControl1, "Projekt:", "Projekt A"));
+            // "Kunde" picked in the categories dialog to be removed: the contact's other categories stay as they were.
+            UiThread.Post(() => UserInput.Click(changer, "Kategorien entfernen"));
+            var categories = UiThread.Open<CategoriesForm>();
+            UiThread.Run(() =>
+            {
+                CheckedListBox list = categories.Controls.OfType<DevExpress.XtraEditors.CheckedListBoxControl>().Single();
+                list.SetItemChecked(list.Items.Cast<object>().ToList().FindIndex(i => i.ToString() == "Kunde"), true);
+                categories.AcceptButton.PerformClick();
+            });
+            // The changes start once the dialog has handed its categories over.
+            UiThread.Until(() => categories.Visible ? null : "");
             UiThread.Post(() => UserInput.Click(changer, "Änderungen ausführen"));
             UiThread.Answer(DialogResult.Yes);
             UiThread.Until(() => closed ? "" : null);
 
-            string Index1(string filter) => UiThread.Run(() =>
+            ContactItem Contact(string filter) => UiThread.Run(() =>
             {
                 views.GridViewMain.ApplyFindFilter(filter);
-                return Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1;
+                return Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null);
             });
-            Assert.Equal("Projekt A", Index1("Muster"));
-            Assert.Null(Index1("Beispiel"));
+            Assert.Equal("Projekt A", Contact("Muster").Index.Index1);
+            Assert.Equal("Lieferant;Partner", Contact("Muster").Categories);
+            Assert.Null(Contact("Beispiel").Index.Index1);
         }
 
         // The mail merge of two contacts with e-mail addresses, opened from the contacts view and started.
