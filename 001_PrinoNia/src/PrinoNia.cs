@@ -343,6 +343,7 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                 }
             }
             else if (DeviceInWaveInInst.DeviceNumber != q)
@@ -357,6 +358,7 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                 }
             }
 
@@ -365,8 +367,8 @@ namespace PrinoNia
             {
                 for (int i = 0; i < durationInSeconds * 10; i++)
                 {
-                    // Input sampling is skipped only while the reference is null. A disposed
-                    // instance is still non-null.
+                    // Input sampling is skipped while the reference is null, as after a failed
+                    // open.
                     if (DeviceInWaveInInst != null)
                     {
                         int devInPeak = GetMasterPeakValue(devIn, "in");
