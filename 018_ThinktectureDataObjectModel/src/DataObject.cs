@@ -307,10 +307,15 @@ namespace Thinktecture.DataObjectModel
 		/// <returns>true</returns>
 		private bool UndoToPoint(string undoPointName)
 		{
-			// Undoes at least one entry before checking any name, then checks the entry below.
-			// With the stack C, B("p"), A, Undo("p") undoes C and B and leaves A. If no entry
-			// carries the name, the search continues until the stack is empty.
+			// Undoes at least one entry, and stops there when it carries the name; else checks
+			// the entry below. With the stack C, B("p"), A, Undo("p") undoes C and B and leaves
+			// A. If no entry carries the name, the search continues until the stack is empty.
+			bool isPoint = UndoStack.Count > 0 && undoPointName.Equals(UndoStack.Peek().Name);
 			Undo();
+			if (isPoint)
+			{
+				return true;
+			}
 			if (UndoStack.Count > 0)
 			{
 				if (UndoStack.Peek().Name.Equals(undoPointName))
