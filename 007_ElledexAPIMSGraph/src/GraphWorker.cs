@@ -187,9 +187,22 @@ namespace Elledex.API.MSGraph
             return result;
         }
 
+        /// <summary>All children of the folder, from every page of the answer.</summary>
+        internal static async Task<List<DriveItem>> ChildrenAsync(DriveItemRequestBuilder folder, CancellationToken ct)
+        {
+            var page = await folder.Children.Request().GetAsync(ct);
+            var children = new List<DriveItem>(page);
+            while (page.NextPageRequest != null)
+            {
+                page = await page.NextPageRequest.GetAsync(ct);
+                children.AddRange(page);
+            }
+            return children;
+        }
+
         static async Task CollectFilesAsync(DriveItemRequestBuilder folder, List<DriveItem> files, CancellationToken ct)
         {
-            foreach (var child in await folder.Children.Request().GetAsync(ct))
+            foreach (var child in await ChildrenAsync(folder, ct))
             {
                 if (child.Folder != null)
                     await CollectFilesAsync(Client.Drives[Common.sharepointDriveId].Items[child.Id], files, ct);
@@ -269,7 +282,7 @@ namespace Elledex.API.MSGraph
         static async Task DownloadFolderAsync(DriveItemRequestBuilder folder, string localFolder, CancellationToken ct)
         {
             System.IO.Directory.CreateDirectory(localFolder);
-            foreach (var child in await folder.Children.Request().GetAsync(ct))
+            foreach (var child in await ChildrenAsync(folder, ct))
             {
                 var childItem = Client.Drives[Common.sharepointDriveId].Items[child.Id];
                 if (child.Folder != null)

@@ -55,7 +55,7 @@ namespace Elledex.API.MSGraph
         static async Task DownloadFolderAsync(string driveId, DriveItemRequestBuilder folder, string localFolder)
         {
             System.IO.Directory.CreateDirectory(localFolder);
-            foreach (var child in await folder.Children.Request().GetAsync())
+            foreach (var child in await GraphWorker.ChildrenAsync(folder, CancellationToken.None))
             {
                 var childItem = Common.graphServiceClient.Drives[driveId].Items[child.Id];
                 if (child.Folder != null)
