@@ -48,6 +48,11 @@ namespace Elledex.Tests
         {
             ServeUpdateText("Version 4.2.0.0 (Stand: 02.06.2025)\n- Dashboards\n");
             Assert.False(UpdateCheck.CheckForUpdates(true));
+
+            // 40.0.0.0 is of another major, not of the installed 4.
+            UpdateCheck.UpdateTXT = null;
+            ServeUpdateText("Version 40.0.0.0 (Stand: 01.12.2025)\n\nVersion 4.2.0.0 (Stand: 02.06.2025)\n");
+            Assert.False(UpdateCheck.CheckForUpdates(true));
         }
 
         [Fact]
