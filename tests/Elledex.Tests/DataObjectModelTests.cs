@@ -74,6 +74,30 @@ namespace Elledex.Tests
 
             Assert.Equal("Before", person.Name);
             Assert.Equal(5, person.Age);
+
+            // One change inside: the change before the transaction stays.
+            using (new TransactionScope())
+            {
+                person.Name = "Once";
+            }
+            Assert.Equal("Before", person.Name);
+
+            // Inserts and deletes of a list: only those inside are undone.
+            var list = People();
+            list.BeginEdit();
+            list.RemoveAt(3);
+            using (new TransactionScope())
+            {
+                list.Add(new Person { Name = "A" });
+                list.Add(new Person { Name = "B" });
+            }
+            Assert.Equal(new[] { 1, 2, 3 }, list.Select(p => p.Id));
+            using (new TransactionScope())
+            {
+                list.RemoveAt(2);
+                list.RemoveAt(1);
+            }
+            Assert.Equal(new[] { 1, 2, 3 }, list.Select(p => p.Id));
         }
 
         [Fact]
