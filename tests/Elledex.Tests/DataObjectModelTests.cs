@@ -178,6 +178,8 @@ namespace Elledex.Tests
             view.Filter = "Name = 'Bob' OR Age > 6";
             view.Sort = "Age DESC";
             Assert.Equal(new[] { 2, 1, 3 }, view.Select(p => p.Id));
+            view.Filter = "Age > 3";
+            Assert.Equal(new[] { 2, 1, 4 }, view.Select(p => p.Id));
 
             view.Filter = "";
             view.Sort = "Name, Age";
