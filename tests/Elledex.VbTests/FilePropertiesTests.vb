@@ -35,6 +35,15 @@ Public Class FilePropertiesTests
         Using root = OpenMcdf.RootStorage.OpenRead(file, OpenMcdf.StorageModeFlags.None), s = root.OpenStream("WordDocument")
             Assert.Equal(4L, s.Length)
         End Using
+
+        ' Another document without these entries shows none of the first one's.
+        Dim other = Path.Combine(folder, "Leer.doc")
+        Using root = OpenMcdf.RootStorage.Create(other, OpenMcdf.Version.V3, OpenMcdf.StorageModeFlags.None)
+            root.CreateStream("WordDocument").Dispose()
+        End Using
+        loaded.FilePath = other
+        Assert.Null(loaded.Title)
+        Assert.Empty(loaded.UserPropertyList)
     End Sub
 
     <Fact>
