@@ -44,14 +44,20 @@ namespace Elledex.Tests
         public void RecordAndStopWritesMixedMp3OfTheRecordedLength()
         {
             Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", "Mikrofon=" + Tone("mic", 44100, 1, 0.5));
-            Environment.SetEnvironmentVariable("NAUDIO_RENDER_DEVICES", "Lautsprecher=" + Tone("speaker", 48000, 2, 0.5));
+            // The loopback of an output delivers its mix format, 32-bit float.
+            string speaker = Path.Combine(dir, "speaker.wav");
+            WaveFileWriter.CreateWaveFile(speaker, new SignalGenerator(48000, 2) { Frequency = 440, Gain = 0.1 }.Take(TimeSpan.FromSeconds(2)).ToWaveProvider());
+            Environment.SetEnvironmentVariable("NAUDIO_RENDER_DEVICES", "Lautsprecher=" + speaker);
             string mp3 = Path.Combine(dir, "out", "record.mp3");
             File.Delete(mp3);
             var ready = new ManualResetEventSlim();
             Exception error = null;
             EventHandler<bool> onReady = (s, ok) => ready.Set();
             EventHandler<Exception> onError = (s, ex) => { error = ex; ready.Set(); };
+            float outputLevel = 0;
+            EventHandler<PrinoNia.CurrOutputLevelEventArgs> onOutputLevel = (s, e) => outputLevel = Math.Max(outputLevel, e.CurrentOutput);
             Recorder.EventRecordReady += onReady;
+            Recorder.EventMaximumCalculatedOutAR += onOutputLevel;
             Recorder.EventError += onError;
             try
             {
@@ -64,8 +70,11 @@ namespace Elledex.Tests
             {
                 Recorder.EventRecordReady -= onReady;
                 Recorder.EventError -= onError;
+                Recorder.EventMaximumCalculatedOutAR -= onOutputLevel;
             }
             Assert.Null(error);
+            // The tone's peak, 0.1, in percent.
+            Assert.InRange(outputLevel, 8, 12);
 
             // Resampled to 16 kHz mono; the MP3's frames hold about the two seconds recorded.
             double seconds = 0;
