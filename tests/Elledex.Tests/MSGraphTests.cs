@@ -149,6 +149,7 @@ namespace Elledex.Tests
             var other = world.Ask("APICheckIfAPIDrive", @"T:\Daten\x.docx", "CheckIfinRootFolder:False", Response);
             Assert.Equal(@"Keine Konfiguration für den Pfad T:\Daten\x.docx gefunden.", other[0]);
             Assert.Contains("   - S:/Projekte/", other);
+            Assert.Contains("   - A:/Archiv/", other);
         }
     }
 

@@ -42,12 +42,16 @@ namespace Elledex.Tests
             string configFolder = online ? Path.Combine(Library, "Config") : Path.Combine(Dir, "config");
             Directory.CreateDirectory(Path.Combine(configFolder, "API", "MSGraph"));
             Directory.CreateDirectory(Path.Combine(Library, "Projekte"));
+            Directory.CreateDirectory(Path.Combine(Library, "Archiv"));
             Directory.CreateDirectory(Path.Combine(Dir, "responses"));
             File.WriteAllText(Path.Combine(configFolder, "MasterData.xml"), "<MasterData />");
             File.WriteAllText(Path.Combine(configFolder, "Outlook Elledex Config.xml"),
                 $"<Config><MasterDataPath>{Path.Combine(configFolder, "MasterData.xml")}</MasterDataPath><SharePointConfigs><SharePointConfig>" +
                 "<SharepointRoot>https://contoso.example/sites/Elledex/Shared%20Documents/Forms/AllItems.aspx?id=/sites/Elledex/Shared%20Documents/Projekte</SharepointRoot>" +
-                @"<Root>S:\Projekte\</Root><SharepointSufffix></SharepointSufffix></SharePointConfig></SharePointConfigs></Config>");
+                @"<Root>S:\Projekte\</Root><SharepointSufffix></SharepointSufffix></SharePointConfig>" +
+                // A root URL may name the library's folder itself, without a view page.
+                "<SharePointConfig><SharepointRoot>https://contoso.example/sites/Elledex/Shared%20Documents/Archiv</SharepointRoot>" +
+                @"<Root>A:\Archiv\</Root><SharepointSufffix></SharepointSufffix></SharePointConfig></SharePointConfigs></Config>");
             File.WriteAllText(Path.Combine(configFolder, "API", "MSGraph", "MSGraph.xml"),
                 $"<ConfigMSGraph><ClientId>{ClientId}</ClientId><GraphBaseUrl>{baseUrl}</GraphBaseUrl></ConfigMSGraph>");
             SetRegistry(@"software\outlook elledex", "OIConfigPath", online
