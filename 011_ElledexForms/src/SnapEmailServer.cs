@@ -180,7 +180,8 @@ namespace Elledex.Forms
                 _logger.OnNext("Datenquelle wird geladen...\r\n");
                 dataSource = new XPCollection<XPOContact>(uow) { LoadingEnabled = false };
                 dataSource.AddRange(uow.GetObjectsByKey(uow.GetClassInfo<XPOContact>(), (ICollection)options.ContactOids, false).Cast<XPOContact>());
-                server.Document.DataSources.RemoveWhere(x => x.DataSourceName == "Kontakte");
+                if (server.Document.DataSources.Any(x => x.DataSourceName != "Kontakte"))
+                    server.Document.DataSources.RemoveWhere(x => x.DataSourceName == "Kontakte");
                 server.Document.DataSources.First().DataSource = dataSource;
                 server.Document.DataSources.First().DataSourceName = "Kontakte";
                 using (var file = File.Create(fileName))
