@@ -103,9 +103,9 @@ public partial class RessourcenPlanungForm : RibbonForm
                 ((dynamic)rdoMail).Start = appointment.Start;
                 ((dynamic)rdoMail).End = appointment.End;
                 rdoMail.Subject = appointment.Subject;
-                // Moves only when a destination is given and both its entry ID and store ID differ
+                // Moves only when a destination is given and its entry ID or store ID differs
                 // from the current parent folder.
-                if (destFolder.IsNotNull() && destFolder.EntryID != parentEntryID && destFolder.StoreID != parentStoreId)
+                if (destFolder.IsNotNull() && (destFolder.EntryID != parentEntryID || destFolder.StoreID != parentStoreId))
                 {
                     AppointmentController.UpdateSubjectShortSign(rdoMail, Conversions.ToString(vorgangZustaendig));
                     rdoMail.SetOutlookUserProperty("VorgangZustaendig", vorgangZustaendig, rdoUserPropertyType.olText);
