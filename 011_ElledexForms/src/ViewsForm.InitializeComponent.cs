@@ -967,6 +967,8 @@ namespace Elledex.Forms
             NavBarControl1.Groups.Add(NavBarGroupAnsichten);
             NavBarControl1.Groups.Add(NavBarGroupAnsichtenUser);
             NavBarControl1.Groups.Add(NavBarGroupActions);
+            // A click selects the view's link: the view commands act on NavBarControl1.SelectedLink.
+            NavBarControl1.LinkSelectionMode = DevExpress.XtraNavBar.LinkSelectionModeType.OneInGroup;
             NavBarGroupAnsichten.Caption = "Ansichten";
             NavBarGroupAnsichten.Expanded = true;
             NavBarGroupAnsichtenUser.Caption = "Meine Ansichten";
@@ -982,6 +984,11 @@ namespace Elledex.Forms
             cmdAktuelleAnsichSpeichern.Text = "Ansicht speichern";
             cmdAnsichtUmbennen.Text = "Ansicht umbenennen";
             cmdAnsichtLoeschen.Text = "Ansicht löschen";
+            // SpeicherAnsicht tells the four buttons apart by their names.
+            cmdNeueAnsicht.Name = "cmdNeueAnsicht";
+            cmdAktuelleAnsichSpeichern.Name = "cmdAktuelleAnsichSpeichern";
+            cmdAnsichtUmbennen.Name = "cmdAnsichtUmbennen";
+            cmdAnsichtLoeschen.Name = "cmdAnsichtLoeschen";
             foreach (var button in new[] { cmdAnsichtLoeschen, cmdAnsichtUmbennen, cmdAktuelleAnsichSpeichern, cmdNeueAnsicht })
             {
                 button.Dock = System.Windows.Forms.DockStyle.Top;
