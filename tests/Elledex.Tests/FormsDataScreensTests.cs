@@ -395,6 +395,42 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactsViewSavedAsANewViewAndRenamedIsKeptUnderItsNewName()
+        {
+            // The configuration's views folder; a user without master-data rights: his views go to his own list there.
+            Directory.CreateDirectory(Core.Common.PublicViewsPath);
+            Core.Common.MDB.GetUserFromName(Core.Common.Benutzer).MasterDataUser = false;
+            // The list remembers its last view for the next opening: that of the other tests.
+            var lastView = Forms.My.MySettingsProperty.Settings.Views_CurrentViewNameContacts;
+            try
+            {
+                var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+                // The name typed into the program's input box and confirmed.
+                void Type(Action click, string title, string name)
+                {
+                    UiThread.Post(click);
+                    var box = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == title && f.Visible));
+                    UiThread.Run(() =>
+                    {
+                        box.Controls.OfType<TextBox>().Single().Text = name;
+                        box.Controls.OfType<Button>().Single(b => b.Text == "OK").PerformClick();
+                    });
+                    UiThread.Until(() => box.Visible ? null : "");
+                    UiThread.NoDialog();
+                }
+                Type(() => form.cmdNeueAnsicht.PerformClick(), "Ansichten", "Kunden");
+                // The user clicks the new view in his list.
+                UiThread.Run(() => form.NavBarGroupAnsichtenUser.ItemLinks.Single(l => l.Caption == "Kunden").PerformClick());
+                Type(() => form.cmdAnsichtUmbennen.PerformClick(), "Ansicht Kunden umbenennen", "Stammkunden");
+                Assert.Equal("Stammkunden", UiThread.Run(() => form.NavBarControl1.SelectedLink.Item.Caption));
+                var names = Views.LoadContactViewsUser().ViewList.Select(v => v.Name).ToList();
+                Assert.Contains("Stammkunden", names);
+                Assert.DoesNotContain("Kunden", names);
+            }
+            finally { Forms.My.MySettingsProperty.Settings.Views_CurrentViewNameContacts = lastView; }
+        }
+
+        [Fact]
         public void ResourcePlanningOpensFromTheContactsView()
         {
             // The user has the resource module, as the start finds it.
