@@ -172,6 +172,22 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void PreviewShowsATiffPicture()
+        {
+            var picture = Path.Combine(_dir, "Plan.tiff");
+            using (var bitmap = new System.Drawing.Bitmap(40, 30)) bitmap.Save(picture, System.Drawing.Imaging.ImageFormat.Tiff);
+            // As the views and dialogs show a document in their preview.
+            var preview = UiThread.Run(() =>
+            {
+                var control = new PreviewControl { Dock = DockStyle.Fill };
+                new Form { Controls = { control } }.Show();
+                control.LoadFromFile(picture);
+                return control;
+            });
+            UiThread.Run(() => Assert.True(preview.PictureEdit1.Visible && preview.PictureEdit1.Image?.Width == 40));
+        }
+
+        [Fact]
         public void ResourcePlanningsTimePaneSavesOneAppointmentAfterTheOther()
         {
             // Two coming appointments, as the planning lists them.
