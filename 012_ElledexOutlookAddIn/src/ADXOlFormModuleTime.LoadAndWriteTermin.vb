@@ -272,8 +272,8 @@ Partial Friend Class ADXOlFormModuleTime
                                         ElseIf oCol.DataType Is GetType(TimeSpan) Then
                                             If val IsNot Nothing Then
                                                 ' Durations are stored as whole minutes, for example
-                                                ' 1:30:00 becomes 90.
-                                                val = Integer.Parse(CType(val, TimeSpan).TotalMinutes)
+                                                ' 1:30:00 becomes 90; a fractional minute is rounded.
+                                                val = CInt(CType(val, TimeSpan).TotalMinutes)
                                             End If
                                         ElseIf oCol.DataType Is GetType(Decimal) Then
                                             ' Number properties take a Double, not a Decimal.
