@@ -69,6 +69,11 @@ namespace Elledex.Forms
 					{
 						if (userProperty.Name.ContainsAny("FirstName", "LastName", "Title"))
 						{
+							// An added property has no old value to compare; it is a change.
+							if (userProperty.RowState == System.Data.DataRowState.Added)
+							{
+								return true;
+							}
 							object objNewVal = userProperty.Value;
 							userProperty.RejectChanges();
 							object objOldVal = userProperty.Value;
