@@ -126,6 +126,7 @@ namespace Elledex.Core.OutlookHelper
                     {
                         var contact = rDOAddressEntry.GetContact();
                         contact.IsNull();
+                        contact.ReleaseComObject();
                     }
                 }
                 catch (Exception ex)
@@ -133,6 +134,9 @@ namespace Elledex.Core.OutlookHelper
                     Common.ShowError(ex, false);
                 }
             }
+            rDORecipients.ReleaseComObject();
+            addressBook.ReleaseComObject();
+            rDOSession.ReleaseComObject();
 
             // Picked entries are not collected, so callers always receive null.
             return null;
