@@ -134,12 +134,17 @@ namespace PrinoNia
 
         /// <summary>
         /// Subscribes before stopping so the ready event fired by the background conversion is not
-        /// missed. Each call adds the handler again, and lib must already exist.
+        /// missed. The handler is added once; without a started recording nothing happens.
         /// </summary>
         public static void StopRecordEventRecordReady()
         {
+            if (lib == null)
+                return;
             if (EventRecordReady != null)
+            {
+                lib.EventRecordReady -= EventRecordReady;
                 lib.EventRecordReady += EventRecordReady;
+            }
             lib.StopRecord();
             IsRecording = false;
         }
@@ -190,9 +195,10 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     // On a failed open, false is reported synchronously and the method ends
-                    // without measuring. The disposed instance stays in DeviceInWaveInInst.
+                    // without measuring. The disposed instance is cleared from DeviceInWaveInInst.
                     RaiseEventCheckComplete(null, false);
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                     return;
                 }
             }
@@ -209,6 +215,7 @@ namespace PrinoNia
                 {
                     RaiseEventCheckComplete(null, false);
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                     return;
                 }
             }
@@ -336,6 +343,7 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                 }
             }
             else if (DeviceInWaveInInst.DeviceNumber != q)
@@ -350,6 +358,7 @@ namespace PrinoNia
                 catch (Exception ex)
                 {
                     DeviceInWaveInInst.Dispose();
+                    DeviceInWaveInInst = null;
                 }
             }
 
@@ -358,8 +367,8 @@ namespace PrinoNia
             {
                 for (int i = 0; i < durationInSeconds * 10; i++)
                 {
-                    // Input sampling is skipped only while the reference is null. A disposed
-                    // instance is still non-null.
+                    // Input sampling is skipped while the reference is null, as after a failed
+                    // open.
                     if (DeviceInWaveInInst != null)
                     {
                         int devInPeak = GetMasterPeakValue(devIn, "in");

@@ -86,6 +86,7 @@ Public Class Documents
         Finally
             Try
                 ' The text file is temporary; the result exists only in the returned string.
+                txtFile.Refresh()
                 If txtFile.Exists Then txtFile.Delete()
             Catch
             End Try
@@ -178,6 +179,7 @@ Public Class Documents
                 If closeApp Then excelApp.ReleaseComObject
             End Try
             Try
+                txtFile.Refresh()
                 If txtFile.Exists Then txtFile.Delete()
             Catch
             End Try
@@ -271,6 +273,7 @@ Public Class Documents
             Try
                 ' This stamp is what lets the cache check above recognise an up-to-date
                 ' output.
+                htmlFile.Refresh()
                 If htmlFile.Exists Then htmlFile.LastWriteTime = wordFile.LastWriteTime
             Catch
             End Try
@@ -351,6 +354,7 @@ Public Class Documents
                 excelApp.ReleaseComObject
             End Try
             Try
+                htmlFile.Refresh()
                 If htmlFile.Exists Then htmlFile.LastWriteTime = excelFile.LastWriteTime
             Catch
             End Try

@@ -160,8 +160,20 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactDataFromASignatureTakesAddressAndFax()
+        {
+            // As MailSender reads a mail's signature: street, country code and postal code on one line, a fax after a plain "F".
+            var contact = new ContactItem();
+            contact.SetOrRefreshContactDataFormClipboard(null, false, false, false, "Muster GmbH\r\nHauptstr. 5, D-12345 Stadt\r\nF 0711 1234567");
+            Assert.Equal(("Hauptstr. 5", "12345", "Stadt", "0711 1234567"), (contact.BusinessAddress.AddressStreet, contact.BusinessAddress.AddressPostalCode, contact.BusinessAddress.AddressCity, contact.ContactTelephonePhoneNumbers.BusinessFaxNumber));
+        }
+
+        [Fact]
         public void FeiertageOf2025()
         {
+            // A machine with month-first dates reads the fixed dates as German dates too.
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("en-US");
+            Assert.Equal("Tag der dt. Einheit", Feiertage.GetFeiertag(new DateTime(2025, 10, 3), Bundesland.Berlin).Name);
             // The fixed dates are read as German dates, as on the program's machines.
             System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
             Assert.Equal("Ostermontag", Feiertage.GetFeiertag(new DateTime(2025, 4, 21), Bundesland.Berlin).Name);
@@ -177,6 +189,15 @@ namespace Elledex.Tests
             Assert.Equal(new DateTime(2024, 3, 31), Feiertage.GetOsterSonntag(2024));
             Assert.Equal(new DateTime(2049, 4, 18), Feiertage.GetOsterSonntag(2049));
             Assert.Equal(new DateTime(2076, 4, 19), Feiertage.GetOsterSonntag(2076));
+        }
+
+        [Fact]
+        public void MailRecipientsTakeANewAddressThatBeginsOneAlreadyListed()
+        {
+            // As the mail's options add the categories' and the distribution list's addresses to its recipients.
+            var to = "erika@muster.dev";
+            MailSender.SetMailAddressesString(ref to, "Erika@Muster.dev;erika@muster.de");
+            Assert.Equal("erika@muster.dev;erika@muster.de", to);
         }
     }
 }

@@ -66,11 +66,12 @@ namespace Elledex.Tests
             for (int i = 0; i < 300 && (Indexer.IsRunning || Core.Common.flagAppointmentsTableIsFilling); i++) System.Threading.Thread.Sleep(100);
             Environment.SetEnvironmentVariable("MAILSTORE_PATH", null);
             Core.Common.MDB = null;
+            Core.Common.ModulCategories = false;
             try { Directory.Delete(_dir, true); } catch (IOException) { }
         }
 
         // A contact saved as the program saves one: into the mail store's contacts folder and the index.
-        private ContactItem AddContact(string first, string last, string company, string email = null)
+        private ContactItem AddContact(string first, string last, string company, string email = null, string categories = null)
         {
             var contact = new ContactItem { FolderPath = Core.Common.OIConfig.Outlook.Adresse.FolderPath };
             contact.BeginEdit();
@@ -78,6 +79,7 @@ namespace Elledex.Tests
             contact.LastName = last;
             contact.CompanyName = company;
             contact.Email1Address = email;
+            contact.Categories = categories;
             Elledex.Core.OutlookHelper.OutlookController.SaveContactItem(contact);
             return contact;
         }
@@ -393,6 +395,42 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ContactsViewSavedAsANewViewAndRenamedIsKeptUnderItsNewName()
+        {
+            // The configuration's views folder; a user without master-data rights: his views go to his own list there.
+            Directory.CreateDirectory(Core.Common.PublicViewsPath);
+            Core.Common.MDB.GetUserFromName(Core.Common.Benutzer).MasterDataUser = false;
+            // The list remembers its last view for the next opening: that of the other tests.
+            var lastView = Forms.My.MySettingsProperty.Settings.Views_CurrentViewNameContacts;
+            try
+            {
+                var form = Shown<ViewsForm>(() => FormConnector.GetInstance().ShowContactsForm());
+                // The name typed into the program's input box and confirmed.
+                void Type(Action click, string title, string name)
+                {
+                    UiThread.Post(click);
+                    var box = UiThread.Until(() => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == title && f.Visible));
+                    UiThread.Run(() =>
+                    {
+                        box.Controls.OfType<TextBox>().Single().Text = name;
+                        box.Controls.OfType<Button>().Single(b => b.Text == "OK").PerformClick();
+                    });
+                    UiThread.Until(() => box.Visible ? null : "");
+                    UiThread.NoDialog();
+                }
+                Type(() => form.cmdNeueAnsicht.PerformClick(), "Ansichten", "Kunden");
+                // The user clicks the new view in his list.
+                UiThread.Run(() => form.NavBarGroupAnsichtenUser.ItemLinks.Single(l => l.Caption == "Kunden").PerformClick());
+                Type(() => form.cmdAnsichtUmbennen.PerformClick(), "Ansicht Kunden umbenennen", "Stammkunden");
+                Assert.Equal("Stammkunden", UiThread.Run(() => form.NavBarControl1.SelectedLink.Item.Caption));
+                var names = Views.LoadContactViewsUser().ViewList.Select(v => v.Name).ToList();
+                Assert.Contains("Stammkunden", names);
+                Assert.DoesNotContain("Kunden", names);
+            }
+            finally { Forms.My.MySettingsProperty.Settings.Views_CurrentViewNameContacts = lastView; }
+        }
+
+        [Fact]
         public void ResourcePlanningOpensFromTheContactsView()
         {
             // The user has the resource module, as the start finds it.
@@ -533,7 +571,10 @@ namespace Elledex.Tests
             // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
             Core.Common.OIConfig.Documents.Index.Single(i => i.Index == 1).Name = "Projekt";
             Core.Common.MDB.Index1.Add(new MasterData.Index { Name = "Projekt A" });
-            AddContact("Erika", "Mustermann", "Muster GmbH");
+            Core.Common.MDB.Categories.Add(new MasterData.Category { Name = "Kunde" });
+            // The categories module as the start finds it in the trial's licence.
+            Core.Common.ModulCategories = Core.Common.LicInfo.ModulCategories;
+            AddContact("Erika", "Mustermann", "Muster GmbH", categories: "Kunde;Lieferant;Partner");
             AddContact("Hans", "Beispiel", "Beispiel AG");
             var views = UiThread.Run(() => ViewsFormController.ShowViewsForm(ViewsForm.ViewType.Contacts));
             var closed = false;
@@ -547,17 +588,29 @@ namespace Elledex.Tests
             // In the change dialog: "Projekt A" picked for the index, start (its question is answered).
             var changer = UiThread.Open<ItemChangerForm>();
             UiThread.Run(() => UserInput.Type(changer.LayoutControl1, "Projekt:", "Projekt A"));
+            // "Kunde" picked in the categories dialog to be removed: the contact's other categories stay as they were.
+            UiThread.Post(() => UserInput.Click(changer, "Kategorien entfernen"));
+            var categories = UiThread.Open<CategoriesForm>();
+            UiThread.Run(() =>
+            {
+                CheckedListBox list = categories.Controls.OfType<DevExpress.XtraEditors.CheckedListBoxControl>().Single();
+                list.SetItemChecked(list.Items.Cast<object>().ToList().FindIndex(i => i.ToString() == "Kunde"), true);
+                categories.AcceptButton.PerformClick();
+            });
+            // The changes start once the dialog has handed its categories over.
+            UiThread.Until(() => categories.Visible ? null : "");
             UiThread.Post(() => UserInput.Click(changer, "Änderungen ausführen"));
             UiThread.Answer(DialogResult.Yes);
             UiThread.Until(() => closed ? "" : null);
 
-            string Index1(string filter) => UiThread.Run(() =>
+            ContactItem Contact(string filter) => UiThread.Run(() =>
             {
                 views.GridViewMain.ApplyFindFilter(filter);
-                return Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null).Index.Index1;
+                return Elledex.Core.OutlookHelper.OutlookController.GetContactItemFromOlContact(((XPOContact)views.GridViewMain.GetRow(0)).EntryID, null);
             });
-            Assert.Equal("Projekt A", Index1("Muster"));
-            Assert.Null(Index1("Beispiel"));
+            Assert.Equal("Projekt A", Contact("Muster").Index.Index1);
+            Assert.Equal("Lieferant;Partner", Contact("Muster").Categories);
+            Assert.Null(Contact("Beispiel").Index.Index1);
         }
 
         // The mail merge of two contacts with e-mail addresses, opened from the contacts view and started.
@@ -673,6 +726,18 @@ namespace Elledex.Tests
                 .Invoke(form, new object[] { Elledex.Enums.TerminAbrechnungsStatus.Freigegeben, true }));
             UiThread.Until(() => Status("Workshop code grün") == "CODE_GRAU" ? "" : null);
             Assert.Equal("Freigegeben", Status("Beratung Muster GmbH"));
+
+            // "Import Termine" while a fill runs also reads the appointments older than the indexed months, once that fill has ended.
+            Core.Common.OIConfig.AppointmentMonthsToIndex = 12;
+            var old = (RDOAppointmentItem)calendar.Items.Add("IPM.Appointment");
+            old.Subject = "Altes Angebot";
+            old.Start = DateTime.Today.AddYears(-3).AddHours(10);
+            old.End = old.Start.AddHours(1);
+            old.Save();
+            Core.Common.LoadTblAppointments();
+            UiThread.Run(() => form.BarButtonItemImportAppointments.PerformClick());
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count < 3); i++) System.Threading.Thread.Sleep(100);
+            lock (Core.Common.TblAppointments) Assert.Contains(Core.Common.TblAppointments, r => r.Subject == "Altes Angebot");
             UiThread.NoDialog();
         }
 

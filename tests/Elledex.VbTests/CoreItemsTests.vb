@@ -91,6 +91,19 @@ Public Class CoreItemsTests
     End Sub
 
     <Fact>
+    Public Sub MasterData_WorkFoundByName_AndFilteredForAMailboxFolder()
+        Dim md As New MasterData
+        ' The old database imported twice: the same activity name stands twice, the first one counts.
+        md.Workings.Add(New MasterData.Work With {.Name = "Beratung", .Cost = 90D})
+        md.Workings.Add(New MasterData.Work With {.Name = "Beratung", .Cost = 80D})
+        Assert.Equal(90D, md.GetWorkFromName("Beratung").Cost)
+        md.Subjects.Add(New MasterData.Subject With {.Name = "Angebot", .OutlookFolderPathFilter = "Projekte"})
+        md.Subjects.Add(New MasterData.Subject With {.Name = "Mahnung", .OutlookFolderPathFilter = "Buchhaltung"})
+        Dim filtered = md.GetFilteredMDB("\\Postfach - Anna\Posteingang\Projekte")
+        Assert.Equal({"Angebot"}, filtered.Subjects.Select(Function(x) x.Name).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Verteiler_AddressBookEntryAndIndexedContact_StoredAndLoadedBack()
         XpoDefault.DataLayer = New SimpleDataLayer(New InMemoryDataStore())
         XpoDefault.Session = Nothing
@@ -107,6 +120,10 @@ Public Class CoreItemsTests
         Dim loaded = New VerteilerExtern(activity).Load()
         Assert.Equal(VerteilerType.OAB, loaded.Single(Function(x) x.Email1Address = "extern@firma.de").VerteilerType)
         Assert.Equal(VerteilerType.Contact, loaded.Single(Function(x) x.OIContactID = "C7").VerteilerType)
+        ' An address-book entry that carries a contact ID joins the stored IDs; C7 stays.
+        list.AddContact(New XPOContact With {.OIContactID = "C8", .Email1Address = "b@firma.de"})
+        Call New VerteilerExtern(activity).Load()
+        Assert.Equal("C7;C8", activity.VerteilerContactIDs)
         ' A category brings in every indexed contact that carries it.
         activity.VerteilerContactIDs = Nothing
         activity.VerteilerCategories = "Kunde"
@@ -119,6 +136,8 @@ Public Class CoreItemsTests
         Using uow As New UnitOfWork(New SimpleDataLayer(New InMemoryDataStore()))
             Dim mine As New XPOActivity(uow) With {.VorgangZustaendig = "anna"}
             Dim other As New XPOActivity(uow) With {.VorgangZustaendig = "Bernd"}
+            ' A longer name that only contains a user's name is another user, as in the SQL below.
+            Dim longer As New XPOActivity(uow) With {.VorgangZustaendig = "Annabelle"}
             uow.CommitChanges()
             Dim found = New XPCollection(Of XPOActivity)(uow, CriteriaOperator.Parse("IsCurrentUser([VorgangZustaendig])"))
             Assert.Equal({mine}, found.ToArray())
@@ -153,6 +172,19 @@ Public Class CoreItemsTests
         Dim fresh As New ActivityItem With {.Subject = "Neu"}
         fresh.SetHistoryText("Anna")
         Assert.Empty(fresh.ActivityEntries)
+    End Sub
+    <Fact>
+    Public Sub ContactItem_UserPropertyChangesBecomeHistory_AlsoForANewField()
+        Dim contact As New ContactItem With {.EntryID = "K1", .UserProperties = New dsUserProperties.UserPropertyDataTable}
+        contact.UserProperties.Rows.Add("UPKunde", Nothing, Nothing, Nothing, Nothing, Nothing, "alt")
+        contact.AcceptChanges()
+        contact.UserProperties.AcceptChanges()
+        contact.SetUserpropertyValueByName("UPKunde", "neu")
+        ' A field the contact did not carry before.
+        contact.UserProperties.Rows.Add("UPBranche", Nothing, Nothing, Nothing, Nothing, Nothing, "Handel")
+        contact.SetHistoryText("Anna")
+        Assert.Contains("UPKunde: alt -> neu", contact.AdrHistorie)
+        Assert.Contains("UPBranche:  -> Handel", contact.AdrHistorie)
     End Sub
     ' A folder as 009 makes it: its own class on XPOBaseFolder.
     Public Class TestFolder
