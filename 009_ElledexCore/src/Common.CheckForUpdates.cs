@@ -122,17 +122,17 @@ namespace Elledex.Core
 
                 switch (updateintervall)
                 {
-                    case var @case when @case == Configuration.Config.AutoUpdateIntervall.Täglich:
+                    case Configuration.Config.AutoUpdateIntervall.Täglich:
                         {
                             timeSpan = new TimeSpan(1, 0, 0, 0);
                             break;
                         }
-                    case var case1 when case1 == Configuration.Config.AutoUpdateIntervall.Wöchentlich:
+                    case Configuration.Config.AutoUpdateIntervall.Wöchentlich:
                         {
                             timeSpan = new TimeSpan(7, 0, 0, 0);
                             break;
                         }
-                    case var case2 when case2 == Configuration.Config.AutoUpdateIntervall.Monatlich:
+                    case Configuration.Config.AutoUpdateIntervall.Monatlich:
                         {
                             timeSpan = new TimeSpan(30, 0, 0, 0);
                             break;

@@ -47,7 +47,7 @@ namespace Elledex.Forms
                 Utils.LoadGridLookUpEditView(RibbonControl1.RepositoryItems);
                 switch (FormViewType)
                 {
-                    case var @case when @case == ViewType.Contacts:
+                    case ViewType.Contacts:
                         {
                             // The nullable chain ends in .Value, so a missing BenutzerAbs throws
                             // here and the catch below shows the error instead of hiding the
@@ -55,15 +55,15 @@ namespace Elledex.Forms
                             BarButtonItemCleanUPContactIDs.SetVisibility((Common.BenutzerAbs?.AdminModus).Value);
                             break;
                         }
-                    case var case1 when case1 == ViewType.Tasks:
+                    case ViewType.Tasks:
                         {
                             break;
                         }
-                    case var case2 when case2 == ViewType.Appointments:
+                    case ViewType.Appointments:
                         {
                             break;
                         }
-                    case var case3 when case3 == ViewType.ContactsFindContact:
+                    case ViewType.ContactsFindContact:
                         {
                             StartPosition = FormStartPosition.CenterScreen;
                             if (DockPanelSearch.IsNotNull())
@@ -73,11 +73,11 @@ namespace Elledex.Forms
 
                             break;
                         }
-                    case var case4 when case4 == ViewType.TasksWV:
+                    case ViewType.TasksWV:
                         {
                             break;
                         }
-                    case var case5 when case5 == ViewType.TasksEMail:
+                    case ViewType.TasksEMail:
                         {
                             RibbonPageSeminar.Visible = false;
                             RibbonPageView.Visible = false;

@@ -284,9 +284,9 @@ namespace Elledex.Core.OutlookHelper
                 // store kinds.
                 switch (olItem.Store.StoreKind)
                 {
-                    case var @case when @case == TxStoreKind.skPstAnsi:
-                    case var case1 when case1 == TxStoreKind.skPstUnicode:
-                    case var case2 when case2 == TxStoreKind.skBCM:
+                    case TxStoreKind.skPstAnsi:
+                    case TxStoreKind.skPstUnicode:
+                    case TxStoreKind.skBCM:
                         {
                             return;
                         }
