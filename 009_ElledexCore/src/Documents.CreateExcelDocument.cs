@@ -21,8 +21,8 @@ namespace Elledex.Core {
 
             try {
                 {
-                    var withBlock = workbook = OfficeExtension.GetExcelWorkbook(templatePath);
-                    app = withBlock.Application;
+                    workbook = OfficeExtension.GetExcelWorkbook(templatePath);
+                    app = workbook.Application;
                     OfficeExtension.SetCustomDocumentProperties(workbook, props);
                     OfficeExtension.SetBuiltinDocumentPropertyKeywords(workbook, props);
                     string newdir = GetTempFileNameInDirectory(docPath);

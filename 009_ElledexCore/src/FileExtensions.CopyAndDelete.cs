@@ -29,10 +29,9 @@ namespace Elledex.Core
             bool createAnyway = overwriteOption != OverwriteOption.None;
 
             {
-                var withBlock = targetDirectory;
-                if (!withBlock.Exists)
+                if (!targetDirectory.Exists)
                 {
-                    withBlock.Create();
+                    targetDirectory.Create();
                     // The new target holds no files, so every source file is copied without
                     // comparing.
                     overwriteOption = OverwriteOption.Allways;

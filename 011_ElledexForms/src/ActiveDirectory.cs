@@ -763,9 +763,8 @@ namespace Elledex.Forms
                         if (match.Success)
                         {
                             {
-                                var withBlock = match;
-                                var groupname = withBlock.Groups["name"].Value;
-                                var val = withBlock.Groups["val"].Value;
+                                var groupname = match.Groups["name"].Value;
+                                var val = match.Groups["val"].Value;
                                 if (groupname != null && !string.IsNullOrWhiteSpace(groupname) && val != null && !string.IsNullOrWhiteSpace(val))
                                 {
                                     var properties = typeof(ADUser).GetProperties();

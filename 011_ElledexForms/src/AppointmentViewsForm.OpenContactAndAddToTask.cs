@@ -74,37 +74,36 @@ namespace Elledex.Forms
                     if (p.Subject.IsNotEmptyOrWhiteSpace())
                     {
                         {
-                            var withBlock = p;
                             // Keeps only the text after the last "]", so "[x] abc def" gives "abc
                             // def".
-                            int i = withBlock.Subject.LastIndexOf("]");
+                            int i = p.Subject.LastIndexOf("]");
                             if (i > -1)
-                                withBlock = new
+                                p = new
                                 {
-                                    Subject = Strings.Trim(withBlock.Subject.Substring(checked(i + 1))),
-                                    withBlock.Creator
+                                    Subject = Strings.Trim(p.Subject.Substring(checked(i + 1))),
+                                    p.Creator
                                 };
-                            if ((withBlock.Subject ?? "") != Strings.Trim(""))
+                            if ((p.Subject ?? "") != Strings.Trim(""))
                             {
                                 try
                                 {
-                                    var subjectWords = withBlock.Subject.Split(" ");
+                                    var subjectWords = p.Subject.Split(" ");
                                     // A leading ":" token is skipped, so ": abc def" gives "abc",
                                     // and "abc def" also gives "abc".
                                     if ((subjectWords[0] ?? "") == ":")
                                     {
-                                        withBlock = new
+                                        p = new
                                         {
                                             Subject = subjectWords[1],
-                                            withBlock.Creator
+                                            p.Creator
                                         };
                                     }
                                     else
                                     {
-                                        withBlock = new
+                                        p = new
                                         {
                                             Subject = subjectWords[0],
-                                            withBlock.Creator
+                                            p.Creator
                                         };
                                     }
                                 }
@@ -116,7 +115,6 @@ namespace Elledex.Forms
                                     ProjectData.ClearProjectError();
                                 }
                             }
-                            p = withBlock;
                         }
                     }
                 }

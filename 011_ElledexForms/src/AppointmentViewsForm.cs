@@ -35,25 +35,25 @@ namespace Elledex.Forms
                 // hand. The -= below matches a delegate by target and method. It therefore removes
                 // the one an earlier += added, even though each call builds a new delegate.
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemMark_ItemClick;
-                var withBlock = _BarButtonItemMarkStorno;
+                var item = _BarButtonItemMarkStorno;
                 // Detach from the outgoing item first. Without this, the old item keeps raising
                 // the handler for as long as it lives, and after two replacements the handler
                 // would fire from both items.
-                if (withBlock is object)
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 // Store before attaching, so that the field and the subscription refer to the same
                 // item by the time the lock is released.
                 _BarButtonItemMarkStorno = value;
-                withBlock = _BarButtonItemMarkStorno;
+                item = _BarButtonItemMarkStorno;
                 // Null is accepted: the handler is removed and nothing new is attached.
                 // Reassigning the same instance detaches and then reattaches it, which leaves
                 // exactly one subscription, never two.
-                if (withBlock is object)
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -73,17 +73,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemShowMasterData_ItemClick;
-                var withBlock = _BarButtonItemShowMasterData;
-                if (withBlock is object)
+                var item = _BarButtonItemShowMasterData;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemShowMasterData = value;
-                withBlock = _BarButtonItemShowMasterData;
-                if (withBlock is object)
+                item = _BarButtonItemShowMasterData;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -99,17 +99,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemShowUserConfig_ItemClick;
-                var withBlock = _BarButtonItemShowUserConfig;
-                if (withBlock is object)
+                var item = _BarButtonItemShowUserConfig;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemShowUserConfig = value;
-                withBlock = _BarButtonItemShowUserConfig;
-                if (withBlock is object)
+                item = _BarButtonItemShowUserConfig;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -125,17 +125,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemShowConfig_ItemClick;
-                var withBlock = _BarButtonItemShowConfig;
-                if (withBlock is object)
+                var item = _BarButtonItemShowConfig;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemShowConfig = value;
-                withBlock = _BarButtonItemShowConfig;
-                if (withBlock is object)
+                item = _BarButtonItemShowConfig;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -151,17 +151,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemSupportanfrage_ItemClick;
-                var withBlock = _BarButtonItemSupportanfrage;
-                if (withBlock is object)
+                var item = _BarButtonItemSupportanfrage;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemSupportanfrage = value;
-                withBlock = _BarButtonItemSupportanfrage;
-                if (withBlock is object)
+                item = _BarButtonItemSupportanfrage;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -177,17 +177,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemFernwartung_ItemClick;
-                var withBlock = _BarButtonItemFernwartung;
-                if (withBlock is object)
+                var item = _BarButtonItemFernwartung;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemFernwartung = value;
-                withBlock = _BarButtonItemFernwartung;
-                if (withBlock is object)
+                item = _BarButtonItemFernwartung;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -203,17 +203,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemCheckUpdate_ItemClick;
-                var withBlock = _BarButtonItemCheckUpdate;
-                if (withBlock is object)
+                var item = _BarButtonItemCheckUpdate;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemCheckUpdate = value;
-                withBlock = _BarButtonItemCheckUpdate;
-                if (withBlock is object)
+                item = _BarButtonItemCheckUpdate;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -229,17 +229,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemInfo_ItemClick;
-                var withBlock = _BarButtonItemInfo;
-                if (withBlock is object)
+                var item = _BarButtonItemInfo;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemInfo = value;
-                withBlock = _BarButtonItemInfo;
-                if (withBlock is object)
+                item = _BarButtonItemInfo;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -258,17 +258,17 @@ namespace Elledex.Forms
                 // CloseApp. C# is case-sensitive, so this line must match the handler's spelling
                 // exactly or it will not compile.
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemCloseAPP_ItemClick;
-                var withBlock = _BarButtonItemCloseApp;
-                if (withBlock is object)
+                var item = _BarButtonItemCloseApp;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemCloseApp = value;
-                withBlock = _BarButtonItemCloseApp;
-                if (withBlock is object)
+                item = _BarButtonItemCloseApp;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -284,17 +284,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemClose_ItemClick;
-                var withBlock = _BarButtonItemClose;
-                if (withBlock is object)
+                var item = _BarButtonItemClose;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemClose = value;
-                withBlock = _BarButtonItemClose;
-                if (withBlock is object)
+                item = _BarButtonItemClose;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -329,17 +329,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemOutlook_ItemClick;
-                var withBlock = _BarButtonItemOutlook;
-                if (withBlock is object)
+                var item = _BarButtonItemOutlook;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemOutlook = value;
-                withBlock = _BarButtonItemOutlook;
-                if (withBlock is object)
+                item = _BarButtonItemOutlook;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -355,17 +355,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemDashboard_ItemClick;
-                var withBlock = _BarButtonItemDashboard;
-                if (withBlock is object)
+                var item = _BarButtonItemDashboard;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemDashboard = value;
-                withBlock = _BarButtonItemDashboard;
-                if (withBlock is object)
+                item = _BarButtonItemDashboard;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -381,17 +381,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemContacts_ItemClick;
-                var withBlock = _BarButtonItemContacts;
-                if (withBlock is object)
+                var item = _BarButtonItemContacts;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemContacts = value;
-                withBlock = _BarButtonItemContacts;
-                if (withBlock is object)
+                item = _BarButtonItemContacts;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -407,17 +407,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemTasks_ItemClick;
-                var withBlock = _BarButtonItemTasks;
-                if (withBlock is object)
+                var item = _BarButtonItemTasks;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemTasks = value;
-                withBlock = _BarButtonItemTasks;
-                if (withBlock is object)
+                item = _BarButtonItemTasks;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -433,17 +433,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemWV_ItemClick;
-                var withBlock = _BarButtonItemWV;
-                if (withBlock is object)
+                var item = _BarButtonItemWV;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemWV = value;
-                withBlock = _BarButtonItemWV;
-                if (withBlock is object)
+                item = _BarButtonItemWV;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -697,17 +697,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemAddUnboundCollumn_ItemClick;
-                var withBlock = _BarButtonItemAddUnboundCollumn;
-                if (withBlock is object)
+                var item = _BarButtonItemAddUnboundCollumn;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemAddUnboundCollumn = value;
-                withBlock = _BarButtonItemAddUnboundCollumn;
-                if (withBlock is object)
+                item = _BarButtonItemAddUnboundCollumn;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -737,17 +737,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemResetDesign_ItemClick;
-                var withBlock = _BarButtonItemResetDesign;
-                if (withBlock is object)
+                var item = _BarButtonItemResetDesign;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemResetDesign = value;
-                withBlock = _BarButtonItemResetDesign;
-                if (withBlock is object)
+                item = _BarButtonItemResetDesign;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -777,17 +777,17 @@ namespace Elledex.Forms
             set
             {
                 DevExpress.XtraBars.ItemClickEventHandler eventHandler = BarButtonItemReloadAppointments_ItemClick;
-                var withBlock = _BarButtonItemReloadAppointments;
-                if (withBlock is object)
+                var item = _BarButtonItemReloadAppointments;
+                if (item is object)
                 {
-                    withBlock.ItemClick -= eventHandler;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItemReloadAppointments = value;
-                withBlock = _BarButtonItemReloadAppointments;
-                if (withBlock is object)
+                item = _BarButtonItemReloadAppointments;
+                if (item is object)
                 {
-                    withBlock.ItemClick += eventHandler;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -824,17 +824,17 @@ namespace Elledex.Forms
                 // receives a cancelable argument, so it can stop the panel from expanding. This
                 // hookup follows the same detach, store and attach order as the buttons.
                 DevExpress.XtraBars.Docking.DockPanelCancelEventHandler eventHandler = DockPanelPreview_Expanding;
-                var withBlock = _DockPanelPreview;
-                if (withBlock is object)
+                var panel = _DockPanelPreview;
+                if (panel is object)
                 {
-                    withBlock.Expanding -= eventHandler;
+                    panel.Expanding -= eventHandler;
                 }
 
                 _DockPanelPreview = value;
-                withBlock = _DockPanelPreview;
-                if (withBlock is object)
+                panel = _DockPanelPreview;
+                if (panel is object)
                 {
-                    withBlock.Expanding += eventHandler;
+                    panel.Expanding += eventHandler;
                 }
             }
         }

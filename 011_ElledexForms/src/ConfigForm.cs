@@ -245,18 +245,18 @@ namespace Elledex.Forms
                 // InitializeComponent only assigns the property, so this is the only place the
                 // handler gets attached. The delegate is rebuilt each time, but it still removes
                 // the earlier one because delegates compare equal by target and method.
-                DevExpress.XtraBars.ItemClickEventHandler val = this.BarButtonItem1_ItemClick;
-                var val2 = _BarButtonItem1;
-                if (val2 != null)
+                DevExpress.XtraBars.ItemClickEventHandler eventHandler = this.BarButtonItem1_ItemClick;
+                var item = _BarButtonItem1;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick -= val;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItem1 = value;
-                val2 = _BarButtonItem1;
-                if (val2 != null)
+                item = _BarButtonItem1;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick += val;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -321,18 +321,18 @@ namespace Elledex.Forms
             set
             {
                 // Same handler wiring as BarButtonItem1, here for BarButtonItem2_ItemClick.
-                DevExpress.XtraBars.ItemClickEventHandler val = this.BarButtonItem2_ItemClick;
-                var val2 = _BarButtonItem2;
-                if (val2 != null)
+                DevExpress.XtraBars.ItemClickEventHandler eventHandler = this.BarButtonItem2_ItemClick;
+                var item = _BarButtonItem2;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick -= val;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItem2 = value;
-                val2 = _BarButtonItem2;
-                if (val2 != null)
+                item = _BarButtonItem2;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick += val;
+                    item.ItemClick += eventHandler;
                 }
             }
         }
@@ -343,18 +343,18 @@ namespace Elledex.Forms
             set
             {
                 // Same handler wiring as BarButtonItem1, here for BarButtonItem3_ItemClick.
-                DevExpress.XtraBars.ItemClickEventHandler val = this.BarButtonItem3_ItemClick;
-                var val2 = _BarButtonItem3;
-                if (val2 != null)
+                DevExpress.XtraBars.ItemClickEventHandler eventHandler = this.BarButtonItem3_ItemClick;
+                var item = _BarButtonItem3;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick -= val;
+                    item.ItemClick -= eventHandler;
                 }
 
                 _BarButtonItem3 = value;
-                val2 = _BarButtonItem3;
-                if (val2 != null)
+                item = _BarButtonItem3;
+                if (item != null)
                 {
-                    ((DevExpress.XtraBars.BarItem)val2).ItemClick += val;
+                    item.ItemClick += eventHandler;
                 }
             }
         }

@@ -139,16 +139,16 @@ namespace Elledex.Forms
             {
                 try
                 {
-                    var withBlock = sender as GridLookUpEdit;
-                    if (withBlock.IsNull())
+                    var editor = sender as GridLookUpEdit;
+                    if (editor.IsNull())
                         return;
                     // A null old value counts as an empty string; when the text matches the old
                     // value case-insensitively, the entry is unchanged and no template is applied.
-                    if ((((BaseEdit)withBlock).OldEditValue as string ?? "").EquivalentTo(withBlock.Text))
+                    if ((((BaseEdit)editor).OldEditValue as string ?? "").EquivalentTo(editor.Text))
                         return;
                     // The field number comes from the digits in the editor's name, so the name
                     // must contain its slot number.
-                    SetAdrFieldTemplateProperties(withBlock.GetSelectedDataRow() as MasterData.AdrField, Conversions.ToInteger(withBlock.Name.ExtractDigits()));
+                    SetAdrFieldTemplateProperties(editor.GetSelectedDataRow() as MasterData.AdrField, Conversions.ToInteger(editor.Name.ExtractDigits()));
                     return;
                 }
                 catch (Exception ex)

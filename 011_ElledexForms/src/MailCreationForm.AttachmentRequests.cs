@@ -33,32 +33,11 @@ namespace Elledex.Forms
             // Folder contents are loaded synchronously from the file server before the row
             // expands, so the wait form is shown first and closed once loading returns.
             SplashScreenManager.ShowForm(this, typeof(ProgressWaitForm), false, true, false, 2000);
-            var withBlock = SplashScreenManager.Default;
             // Default is null when no wait form is open, so each wait-form call is skipped instead
             // of throwing.
-            if (withBlock is null)
-            {
-            }
-            else
-            {
-                withBlock.SendCommand(ProgressWaitForm.WaitFormCommand.ChangeVisibilityProgressbar, false);
-            }
-            var withBlock1 = SplashScreenManager.Default;
-            if (withBlock1 is null)
-            {
-            }
-            else
-            {
-                withBlock1.SetWaitFormCaption("Die aktuellen Inhalte werden ermittelt.");
-            }
-            var withBlock2 = SplashScreenManager.Default;
-            if (withBlock2 is null)
-            {
-            }
-            else
-            {
-                withBlock2.SetWaitFormDescription("Die Wartezeit ist abhängig von der Antwortzeit des Datei-Servers.");
-            }
+            SplashScreenManager.Default?.SendCommand(ProgressWaitForm.WaitFormCommand.ChangeVisibilityProgressbar, false);
+            SplashScreenManager.Default?.SetWaitFormCaption("Die aktuellen Inhalte werden ermittelt.");
+            SplashScreenManager.Default?.SetWaitFormDescription("Die Wartezeit ist abhängig von der Antwortzeit des Datei-Servers.");
             var AE = (ActivityEntry)GridViewAttachments.GetRow(e.RowHandle);
             // A handle with no data row yields null, and the row then expands without loading
             // files.

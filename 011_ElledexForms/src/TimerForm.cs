@@ -121,18 +121,18 @@ namespace Elledex.Forms
             {
                 // The handler is unhooked from the old button before the new one is hooked, so
                 // reassigning the property leaves no stale or doubled subscription.
-                System.Windows.Forms.KeyEventHandler value1 = ButtonOK_Keydown;
-                var tempVar = _ButtonOK;
-                if (tempVar is not null)
+                System.Windows.Forms.KeyEventHandler eventHandler = ButtonOK_Keydown;
+                var button = _ButtonOK;
+                if (button is not null)
                 {
-                    tempVar.KeyDown -= value1;
+                    button.KeyDown -= eventHandler;
                 }
 
                 _ButtonOK = value;
-                tempVar = _ButtonOK;
-                if (tempVar is not null)
+                button = _ButtonOK;
+                if (button is not null)
                 {
-                    tempVar.KeyDown += value1;
+                    button.KeyDown += eventHandler;
                 }
             }
         }
@@ -151,18 +151,18 @@ namespace Elledex.Forms
             {
                 // Cancel is wired to the same handler as OK, so Ctrl+E or Ctrl+S while Cancel has
                 // focus still confirms the dialog.
-                System.Windows.Forms.KeyEventHandler value1 = ButtonOK_Keydown;
-                var tempVar = _ButtonCancel;
-                if (tempVar is not null)
+                System.Windows.Forms.KeyEventHandler eventHandler = ButtonOK_Keydown;
+                var button = _ButtonCancel;
+                if (button is not null)
                 {
-                    tempVar.KeyDown -= value1;
+                    button.KeyDown -= eventHandler;
                 }
 
                 _ButtonCancel = value;
-                tempVar = _ButtonCancel;
-                if (tempVar is not null)
+                button = _ButtonCancel;
+                if (button is not null)
                 {
-                    tempVar.KeyDown += value1;
+                    button.KeyDown += eventHandler;
                 }
             }
         }
