@@ -29,10 +29,9 @@ namespace Elledex.Core {
                     if (Directory.Exists(tmpFolderPath))
                         Directory.Delete(tmpFolderPath, true);
                 }
-                catch (Exception ex1)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex1);
-                    var ex = ex1;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
                 // A stored licence is used when present, otherwise one is fetched; without the API
@@ -47,75 +46,72 @@ namespace Elledex.Core {
                 // gives false.
                 var validKey = new Func<RegistryKey, bool>(x => x is object && x.GetSubKeyNames().Contains("FunktionskennzeichenErsetzenInBetrefftext"));
                 // Checked in order: current user 32-bit, current user 64-bit, local machine
-                // 32-bit, local machine 64-bit. Each later view is read only while flag is still
-                // false.
-                var registryKeyHkcu1Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
-                bool flag;
+                // 32-bit, local machine 64-bit. Each later view is read only while no key was found.
+                var currentUserKey32 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                bool settingsKeyFound;
 
                 try
                 {
-                    flag = validKey(registryKeyHkcu1Software3);
+                    settingsKeyFound = validKey(currentUserKey32);
                 }
                 finally
                 {
-                    registryKeyHkcu1Software3?.Dispose();
+                    currentUserKey32?.Dispose();
                 }
 
                 try
                 {
-                    if (!flag)
+                    if (!settingsKeyFound)
                     {
-                        var registryKeyHkcu2Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                        var currentUserKey64 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.CurrentUser, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
                         try
                         {
-                            flag = validKey(registryKeyHkcu2Software3);
+                            settingsKeyFound = validKey(currentUserKey64);
                         }
                         finally
                         {
-                            registryKeyHkcu2Software3?.Dispose();
+                            currentUserKey64?.Dispose();
                         }
                     }
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex2);
-                    var ex = ex2;
+                    ProjectData.SetProjectError(ex);
                     ProjectData.ClearProjectError();
                 }
 
                 // Unlike the other three lookups, an exception from this one is not caught here
                 // and goes to the outer catch.
-                if (!flag)
+                if (!settingsKeyFound)
                 {
-                    var registryKeyHklm1Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                    var localMachineKey32 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).OpenSubKey("Software" + "\\" + "Outlook Elledex");
                     try
                     {
-                        flag = validKey(registryKeyHklm1Software3);
+                        settingsKeyFound = validKey(localMachineKey32);
                     }
                     finally
                     {
-                        registryKeyHklm1Software3?.Dispose();
+                        localMachineKey32?.Dispose();
                     }
                 }
 
-                if (!flag)
+                if (!settingsKeyFound)
                 {
                     try
                     {
-                        var registryKeyHklm2Software3 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
+                        var localMachineKey64 = Microsoft.Win32.RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64).OpenSubKey("Software" + "\\" + "Outlook Elledex");
                         try
                         {
-                            flag = validKey(registryKeyHklm2Software3);
+                            settingsKeyFound = validKey(localMachineKey64);
                         }
                         finally
                         {
-                            registryKeyHklm2Software3?.Dispose();
+                            localMachineKey64?.Dispose();
                         }
                     }
-                    catch (Exception ex3)
+                    catch (Exception ex)
                     {
-                        ProjectData.SetProjectError(ex3);
-                        var ex = ex3;
+                        ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -123,7 +119,7 @@ namespace Elledex.Core {
                 // With no settings key found, the MSGraph helper next to the add-in is the only
                 // option, and it also needs a global or local configuration file unless configInit
                 // is set.
-                if (!flag)
+                if (!settingsKeyFound)
                 {
 
                     var startupPathAPIMSGraph = Path.Combine(Application.StartupPath, "Elledex.API.MSGraph.exe");
@@ -162,10 +158,9 @@ namespace Elledex.Core {
                         throw new Exception("Unvollständige konfiguration (3).");
                     }
                 }
-                catch (Exception ex44)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex44);
-                    var ex = ex44;
+                    ProjectData.SetProjectError(ex);
                     MiscellaneousExtension.Save(ex);
                     ProjectData.ClearProjectError();
                 }
@@ -186,10 +181,9 @@ namespace Elledex.Core {
                     Directory.CreateDirectory(Path.GetDirectoryName(Conversions.ToString(APIConfigPathLocal)));
                     File.Copy(Conversions.ToString(APIConfigPathGlobal), Conversions.ToString(APIConfigPathLocal), true);
                 }
-                catch (Exception ex55)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex55);
-                    var ex = ex55;
+                    ProjectData.SetProjectError(ex);
                     MiscellaneousExtension.SaveIfDebugmodus(ex);
                     ProjectData.ClearProjectError();
                 }
@@ -208,22 +202,21 @@ namespace Elledex.Core {
                         File.WriteAllText(Path.Combine(cachePath, "APIUsername"), Common.Benutzer);
                     }
                 }
-                catch (Exception ex66)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex66);
-                    var ex = ex66;
+                    ProjectData.SetProjectError(ex);
                     MiscellaneousExtension.SaveIfDebugmodus(ex);
                     ProjectData.ClearProjectError();
                 }
 
                 // Test transfer using an empty mail entry and user properties loaded from file;
                 // the outcome of MoveToAPI is not checked here.
-                var activityItem1 = new ActivityItem();
+                var testItem = new ActivityItem();
                 var userPropertyDataTable = new dsUserProperties.UserPropertyDataTable();
-                activityItem1.UserProperties = userPropertyDataTable;
-                var userPropertyDataTable1 = activityItem1.UserProperties;
-                UserPropertiesExtension.LoadFromFile(ref userPropertyDataTable1);
-                activityItem1.UserProperties = userPropertyDataTable1;
+                testItem.UserProperties = userPropertyDataTable;
+                var testItemProperties = testItem.UserProperties;
+                UserPropertiesExtension.LoadFromFile(ref testItemProperties);
+                testItem.UserProperties = testItemProperties;
                 var fileNameOptions = new Documents.FileNameOptions();
                 string boundText = "";
                 string permission = "";
@@ -233,12 +226,11 @@ namespace Elledex.Core {
                 activityEntry.Type = ActivityEntry.ActivityEntryType.Mail;
                 activityEntry.Mail = new MailItem();
                 int otdVersion = 0;
-                MoveToAPI(activityItem1, fileNameOptions, boundText, permission, null, useModelProperties, buildFileName, activityEntry, false, otdVersion, false);
+                MoveToAPI(testItem, fileNameOptions, boundText, permission, null, useModelProperties, buildFileName, activityEntry, false, otdVersion, false);
             }
-            catch (Exception ex7)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex7);
-                var ex = ex7;
+                ProjectData.SetProjectError(ex);
                 MiscellaneousExtension.SaveIfDebugmodus(ex);
                 inCompleteConfig = true;
                 ProjectData.ClearProjectError();

@@ -53,18 +53,18 @@ public static partial class ContactExtensions
                             {
                                 contact.ContactTelephonePhoneNumbers.BeginEdit();
                                 var contactTelephonePhoneNumbers = contact.ContactTelephonePhoneNumbers;
-                                string name = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
-                                string name2 = "GetValue";
+                                string fieldName = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
+                                string methodName = "GetValue";
                                 object[] args = { xpo };
                                 bool[] copyBack = { true };
-                                object obj = NewLateBinding.LateGet(persistentProperty, null, name2, args, null, null, copyBack);
+                                object value = NewLateBinding.LateGet(persistentProperty, null, methodName, args, null, null, copyBack);
                                 // The late-bound GetValue call may write back its argument, so xpo
                                 // is reassigned from the copied-back slot to keep later iterations
                                 // reading the same object.
                                 if (copyBack[0])
                                     xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args[0]), typeof(XPOContact));
 
-                                contactTelephonePhoneNumbers.SetValue(name, RuntimeHelpers.GetObjectValue(obj));
+                                contactTelephonePhoneNumbers.SetValue(fieldName, RuntimeHelpers.GetObjectValue(value));
                             }
                             else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Mailing"], null, null, null)))
                             {
@@ -73,17 +73,17 @@ public static partial class ContactExtensions
                                 // The "Mailing" prefix is stripped so the field matches the
                                 // address section's own names, e.g. "MailingCity" is set as "City"
                                 // on BusinessAddress.
-                                string name3 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["Mailing", ""], null, null, null));
-                                string name4 = "GetValue";
-                                object[] args2 = { xpo };
-                                bool[] copyBack2 = { true };
-                                object obj2 = NewLateBinding.LateGet(persistentProperty, null, name4, args2, null, null, copyBack2);
-                                if (copyBack2[0])
+                                string fieldName = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["Mailing", ""], null, null, null));
+                                string methodName = "GetValue";
+                                object[] args = { xpo };
+                                bool[] copyBack = { true };
+                                object value = NewLateBinding.LateGet(persistentProperty, null, methodName, args, null, null, copyBack);
+                                if (copyBack[0])
                                 {
-                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args2[0]), typeof(XPOContact));
+                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args[0]), typeof(XPOContact));
                                 }
 
-                                businessAddress.SetValue(name3, RuntimeHelpers.GetObjectValue(obj2));
+                                businessAddress.SetValue(fieldName, RuntimeHelpers.GetObjectValue(value));
                             }
                             else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["AdrFeld"], null, null, null)))
                             {
@@ -91,47 +91,47 @@ public static partial class ContactExtensions
                                 var adrFields = contact.AdrFields;
                                 // Stored names use "AdrFeld" while the item section uses
                                 // "AdrField", e.g. "AdrFeld3" is set as "AdrField3".
-                                string name5 = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["AdrFeld", "AdrField"], null, null, null));
-                                string name6 = "GetValue";
-                                object[] args3 = { xpo };
-                                bool[] copyBack3 = { true };
-                                object obj4 = NewLateBinding.LateGet(persistentProperty, null, name6, args3, null, null, copyBack3);
-                                if (copyBack3[0])
+                                string fieldName = Conversions.ToString(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Replace", ["AdrFeld", "AdrField"], null, null, null));
+                                string methodName = "GetValue";
+                                object[] args = { xpo };
+                                bool[] copyBack = { true };
+                                object value = NewLateBinding.LateGet(persistentProperty, null, methodName, args, null, null, copyBack);
+                                if (copyBack[0])
                                 {
-                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args3[0]), typeof(XPOContact));
+                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args[0]), typeof(XPOContact));
                                 }
 
-                                adrFields.SetValue(name5, RuntimeHelpers.GetObjectValue(obj4));
+                                adrFields.SetValue(fieldName, RuntimeHelpers.GetObjectValue(value));
                             }
                             else if (Conversions.ToBoolean(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "Contains", ["Index"], null, null, null)))
                             {
                                 contact.Index.BeginEdit();
                                 var index = contact.Index;
-                                string name7 = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
-                                string name8 = "GetValue";
-                                object[] args4 = { xpo };
-                                bool[] copyBack4 = { true };
-                                object obj5 = NewLateBinding.LateGet(persistentProperty, null, name8, args4, null, null, copyBack4);
-                                if (copyBack4[0])
+                                string fieldName = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
+                                string methodName = "GetValue";
+                                object[] args = { xpo };
+                                bool[] copyBack = { true };
+                                object value = NewLateBinding.LateGet(persistentProperty, null, methodName, args, null, null, copyBack);
+                                if (copyBack[0])
                                 {
-                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args4[0]), typeof(XPOContact));
+                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args[0]), typeof(XPOContact));
                                 }
 
-                                index.SetValue(name7, RuntimeHelpers.GetObjectValue(obj5));
+                                index.SetValue(fieldName, RuntimeHelpers.GetObjectValue(value));
                             }
                             else if (Conversions.ToBoolean(Operators.NotObject(NewLateBinding.LateGet(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null), null, "StartsWith", ["UP"], null, null, null))))
                             {
-                                string name9 = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
-                                string name10 = "GetValue";
-                                object[] args5 = { xpo };
-                                bool[] copyBack5 = { true };
-                                object obj6 = NewLateBinding.LateGet(persistentProperty, null, name10, args5, null, null, copyBack5);
-                                if (copyBack5[0])
+                                string fieldName = Conversions.ToString(NewLateBinding.LateGet(persistentProperty, null, "Name", [], null, null, null));
+                                string methodName = "GetValue";
+                                object[] args = { xpo };
+                                bool[] copyBack = { true };
+                                object value = NewLateBinding.LateGet(persistentProperty, null, methodName, args, null, null, copyBack);
+                                if (copyBack[0])
                                 {
-                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args5[0]), typeof(XPOContact));
+                                    xpo = (XPOContact)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(args[0]), typeof(XPOContact));
                                 }
 
-                                contact.SetValue(name9, RuntimeHelpers.GetObjectValue(obj6));
+                                contact.SetValue(fieldName, RuntimeHelpers.GetObjectValue(value));
                             }
                         }
                     }

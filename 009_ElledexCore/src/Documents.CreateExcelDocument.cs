@@ -93,7 +93,7 @@ namespace Elledex.Core {
                 MiscellaneousExtension.Show(ex, "");
                 try {
                     app.Quit();
-                } catch (Exception ex1) {
+                } catch (Exception) {
                 } finally {
                     comObject = app;
                     OutlookExtension.ReleaseComObject(ref comObject);
@@ -130,7 +130,7 @@ namespace Elledex.Core {
                 MiscellaneousExtension.Show(ex, "");
                 try {
                     app.Quit();
-                } catch (Exception ex1) {
+                } catch (Exception) {
                 }
             } finally {
                 // The references are released even on success, and Excel stays open because only

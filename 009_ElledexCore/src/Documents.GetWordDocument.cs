@@ -138,7 +138,7 @@ namespace Elledex.Core
                 {
                     ((_Application)application).Quit();
                 }
-                catch (Exception ex2)
+                catch (Exception)
                 {
                 }
                 finally

@@ -86,17 +86,15 @@ public partial class Importer : IDisposable
 			{
 				return;
 			}
-			foreach (ElledexImportSettings.Profile current in profileen)
+			foreach (ElledexImportSettings.Profile profil in profileen)
 			{
-				ElledexImportSettings.Profile profil = current;
 				ImportProfile(profil, importFolder);
 			}
 			// Status mails are gathered across all profiles and saved once, after every profile
 			// has run, then cleared for the next run.
-			foreach (KeyValuePair<string, StatusMail> current2 in statusMails)
+			foreach (KeyValuePair<string, StatusMail> statusMail in statusMails)
 			{
-				KeyValuePair<string, StatusMail> tmp = current2;
-				tmp.Value.Save();
+				statusMail.Value.Save();
 			}
 			statusMails.Clear();
 		}

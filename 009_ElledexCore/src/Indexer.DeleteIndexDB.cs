@@ -43,7 +43,7 @@ namespace Elledex.Core
                             s.ExecuteNonQuery("DROP TABLE [XPOBaseItem]");
                             s.ExecuteNonQuery("DROP TABLE [Folder]");
                         }
-                        catch (Exception ex2)
+                        catch (Exception)
                         {
                             try
                             {
@@ -52,7 +52,7 @@ namespace Elledex.Core
                                 s.ExecuteNonQuery("DELETE FROM [XPOBaseItem]");
                                 s.ExecuteNonQuery("DELETE FROM [Folder]");
                             }
-                            catch (Exception ex3)
+                            catch (Exception)
                             {
                             }
                         }

@@ -68,11 +68,11 @@ namespace Elledex.Core
             {
               // Oids are handled in batches of 1000 to keep each IN criterion bounded. For
               // example, 2500 Oids run as 1000, 1000 and 500.
-              foreach (var source2 in Observable.ToEnumerable(Observable.Buffer(enumerable.ToObservable(), 1000)))
+              foreach (var oidBatch in Observable.ToEnumerable(Observable.Buffer(enumerable.ToObservable(), 1000)))
               {
                 try
                 {
-                  using (var collection = new XPCollection<T>(unitOfWork, unitOfWork.GetObjects(unitOfWork.GetClassInfo<T>(), new InOperator("Oid", source2), null, 0, false, false)))
+                  using (var collection = new XPCollection<T>(unitOfWork, unitOfWork.GetObjects(unitOfWork.GetClassInfo<T>(), new InOperator("Oid", oidBatch), null, 0, false, false)))
                   {
                     var text = "";
                     if (collection.GetObjectClassInfo().FindMember("MailMergeActivities") != null)
@@ -93,7 +93,7 @@ namespace Elledex.Core
                       {
                         // The Oid leaves the batch before its object is removed, so the finally
                         // delete below skips items already deleted through the collection.
-                        source2.Remove(collection[0].Oid);
+                        oidBatch.Remove(collection[0].Oid);
                         collection.Remove(collection[0]);
                       }
 
@@ -109,7 +109,7 @@ namespace Elledex.Core
                 {
                   // This runs even when the mail-merge pass throws, so the whole remaining batch
                   // is always deleted.
-                  XPOExtension.Delete<T>(unitOfWork, new InOperator("Oid", source2));
+                  XPOExtension.Delete<T>(unitOfWork, new InOperator("Oid", oidBatch));
                   unitOfWork.CommitChanges();
                 }
               }

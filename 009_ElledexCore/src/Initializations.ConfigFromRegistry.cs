@@ -207,12 +207,12 @@ namespace Elledex.Core
                                 {
                                     File.Delete(strCurFile);
                                 }
-                                catch (Exception ex2)
+                                catch (Exception)
                                 {
                                 }
                             }
                         }
-                        catch (Exception ex2)
+                        catch (Exception)
                         {
                         }
                     }

@@ -23,37 +23,37 @@ namespace Elledex.Core
         {
             [CompilerGenerated] add
             {
-                InitializiationAbortedEventHandler initializiationAbortedEventHandler = this.InitializiationAbortedEvent;
-                InitializiationAbortedEventHandler initializiationAbortedEventHandler2;
+                InitializiationAbortedEventHandler current = this.InitializiationAbortedEvent;
+                InitializiationAbortedEventHandler expected;
                 do
                 {
-                    initializiationAbortedEventHandler2 = initializiationAbortedEventHandler;
+                    expected = current;
                     // Delegate lists are immutable, so Combine builds a new list rather than
                     // changing the shared one. Combining with a null field yields just the new
                     // handler, and a null value leaves the list as it was.
-                    InitializiationAbortedEventHandler value2 = (InitializiationAbortedEventHandler)Delegate.Combine(initializiationAbortedEventHandler2, value);
+                    InitializiationAbortedEventHandler updated = (InitializiationAbortedEventHandler)Delegate.Combine(expected, value);
                     // CompareExchange stores the new list only if the field still holds the list
                     // this pass was built from, and returns whatever the field held. If another
                     // thread changed it in between, the loop retries with that newer list, so no
                     // concurrent subscription is lost.
-                    initializiationAbortedEventHandler = Interlocked.CompareExchange<InitializiationAbortedEventHandler>(ref this.InitializiationAbortedEvent, value2, initializiationAbortedEventHandler2);
+                    current = Interlocked.CompareExchange<InitializiationAbortedEventHandler>(ref this.InitializiationAbortedEvent, updated, expected);
                 }
-                while ((object)initializiationAbortedEventHandler != (object)initializiationAbortedEventHandler2);
+                while ((object)current != (object)expected);
             }
             [CompilerGenerated] remove
             {
-                InitializiationAbortedEventHandler initializiationAbortedEventHandler = this.InitializiationAbortedEvent;
-                InitializiationAbortedEventHandler initializiationAbortedEventHandler2;
+                InitializiationAbortedEventHandler current = this.InitializiationAbortedEvent;
+                InitializiationAbortedEventHandler expected;
                 do
                 {
-                    initializiationAbortedEventHandler2 = initializiationAbortedEventHandler;
+                    expected = current;
                     // Remove drops only the last matching entry, so a handler added twice needs
                     // two removals. A handler that is not present leaves the list unchanged, and
                     // removing the only handler leaves the field null.
-                    InitializiationAbortedEventHandler value2 = (InitializiationAbortedEventHandler)Delegate.Remove(initializiationAbortedEventHandler2, value);
-                    initializiationAbortedEventHandler = Interlocked.CompareExchange<InitializiationAbortedEventHandler>(ref this.InitializiationAbortedEvent, value2, initializiationAbortedEventHandler2);
+                    InitializiationAbortedEventHandler updated = (InitializiationAbortedEventHandler)Delegate.Remove(expected, value);
+                    current = Interlocked.CompareExchange<InitializiationAbortedEventHandler>(ref this.InitializiationAbortedEvent, updated, expected);
                 }
-                while ((object)initializiationAbortedEventHandler != (object)initializiationAbortedEventHandler2);
+                while ((object)current != (object)expected);
             }
         }
 
@@ -64,27 +64,27 @@ namespace Elledex.Core
         {
             [CompilerGenerated] add
             {
-                ShowInstallWizardEventHandler showInstallWizardEventHandler = this.ShowInstallWizardEvent;
-                ShowInstallWizardEventHandler showInstallWizardEventHandler2;
+                ShowInstallWizardEventHandler current = this.ShowInstallWizardEvent;
+                ShowInstallWizardEventHandler expected;
                 do
                 {
-                    showInstallWizardEventHandler2 = showInstallWizardEventHandler;
-                    ShowInstallWizardEventHandler value2 = (ShowInstallWizardEventHandler)Delegate.Combine(showInstallWizardEventHandler2, value);
-                    showInstallWizardEventHandler = Interlocked.CompareExchange<ShowInstallWizardEventHandler>(ref this.ShowInstallWizardEvent, value2, showInstallWizardEventHandler2);
+                    expected = current;
+                    ShowInstallWizardEventHandler updated = (ShowInstallWizardEventHandler)Delegate.Combine(expected, value);
+                    current = Interlocked.CompareExchange<ShowInstallWizardEventHandler>(ref this.ShowInstallWizardEvent, updated, expected);
                 }
-                while ((object)showInstallWizardEventHandler != (object)showInstallWizardEventHandler2);
+                while ((object)current != (object)expected);
             }
             [CompilerGenerated] remove
             {
-                ShowInstallWizardEventHandler showInstallWizardEventHandler = this.ShowInstallWizardEvent;
-                ShowInstallWizardEventHandler showInstallWizardEventHandler2;
+                ShowInstallWizardEventHandler current = this.ShowInstallWizardEvent;
+                ShowInstallWizardEventHandler expected;
                 do
                 {
-                    showInstallWizardEventHandler2 = showInstallWizardEventHandler;
-                    ShowInstallWizardEventHandler value2 = (ShowInstallWizardEventHandler)Delegate.Remove(showInstallWizardEventHandler2, value);
-                    showInstallWizardEventHandler = Interlocked.CompareExchange<ShowInstallWizardEventHandler>(ref this.ShowInstallWizardEvent, value2, showInstallWizardEventHandler2);
+                    expected = current;
+                    ShowInstallWizardEventHandler updated = (ShowInstallWizardEventHandler)Delegate.Remove(expected, value);
+                    current = Interlocked.CompareExchange<ShowInstallWizardEventHandler>(ref this.ShowInstallWizardEvent, updated, expected);
                 }
-                while ((object)showInstallWizardEventHandler != (object)showInstallWizardEventHandler2);
+                while ((object)current != (object)expected);
             }
         }
 

@@ -12,31 +12,31 @@ namespace Elledex.Core
         {
             add
             {
-                Action<T> action;
-                Action<T> action2 = ResultEvent;
+                Action<T> expected;
+                Action<T> current = ResultEvent;
                 do
                 {
-                    action = action2;
-                    Action<T> value2 = (Action<T>)Delegate.Combine(action, value);
+                    expected = current;
+                    Action<T> updated = (Action<T>)Delegate.Combine(expected, value);
                     // Lock-free subscribe: retry if another thread changed the delegate between
                     // the read and the exchange.
-                    action2 = System.Threading.Interlocked.CompareExchange(ref ResultEvent, value2, action);
+                    current = System.Threading.Interlocked.CompareExchange(ref ResultEvent, updated, expected);
                 }
-                while (action2 != action);
+                while (current != expected);
             }
             remove
             {
-                Action<T> action;
-                Action<T> action2 = ResultEvent;
+                Action<T> expected;
+                Action<T> current = ResultEvent;
                 do
                 {
-                    action = action2;
-                    Action<T> value2 = (Action<T>)Delegate.Remove(action, value);
+                    expected = current;
+                    Action<T> updated = (Action<T>)Delegate.Remove(expected, value);
                     // Same retry loop as add, so concurrent add and remove calls cannot drop each
                     // other's change.
-                    action2 = System.Threading.Interlocked.CompareExchange(ref ResultEvent, value2, action);
+                    current = System.Threading.Interlocked.CompareExchange(ref ResultEvent, updated, expected);
                 }
-                while (action2 != action);
+                while (current != expected);
             }
         }
 
@@ -66,18 +66,18 @@ namespace Elledex.Core
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
             set
             {
-                ElapsedEventHandler value2 = new ElapsedEventHandler(timer_Elapsed);
+                ElapsedEventHandler elapsedHandler = new ElapsedEventHandler(timer_Elapsed);
                 if (_timer != null)
                 {
                     // A new delegate over the same instance and method compares equal, so this
                     // detaches the handler attached earlier.
-                    _timer.Elapsed -= value2;
+                    _timer.Elapsed -= elapsedHandler;
                 }
 
                 _timer = value;
                 if (_timer != null)
                 {
-                    _timer.Elapsed += value2;
+                    _timer.Elapsed += elapsedHandler;
                 }
             }
         }

@@ -417,8 +417,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex22 = ex;
-                Interaction.MsgBox(ex22.Message);
+                Interaction.MsgBox(ex.Message);
                 ProjectData.ClearProjectError();
             }
         }
@@ -1019,8 +1018,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex5 = ex;
-                Interaction.MsgBox(ex5.Message, MsgBoxStyle.Critical, "OI-Kürzel konnten nicht generiert werden");
+                Interaction.MsgBox(ex.Message, MsgBoxStyle.Critical, "OI-Kürzel konnten nicht generiert werden");
                 ProjectData.ClearProjectError();
             }
         }
@@ -1073,8 +1071,7 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                Exception ex3 = ex;
-                Interaction.MsgBox(ex3.Message, MsgBoxStyle.Critical, "ActiveDirectory-Login konnte nicht überprüft werden!");
+                Interaction.MsgBox(ex.Message, MsgBoxStyle.Critical, "ActiveDirectory-Login konnte nicht überprüft werden!");
                 CheckLoginRet = false;
                 ProjectData.ClearProjectError();
             }

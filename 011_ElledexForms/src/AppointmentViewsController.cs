@@ -61,9 +61,9 @@ namespace Elledex.Forms
                     // The parent is null on the first call. The final argument makes the wait form
                     // appear only after 1000 ms.
                     SplashScreenManager.ShowForm(appointmentViewsForm, typeof(ProgressWaitForm), true, true, false, 1000);
-                    SplashScreenManager default2 = SplashScreenManager.Default;
+                    SplashScreenManager splashScreenManager = SplashScreenManager.Default;
                     // Caption and command calls apply only to a wait form.
-                    if (default2 is not null && default2.ActiveSplashFormTypeInfo.Mode == Mode.WaitForm)
+                    if (splashScreenManager is not null && splashScreenManager.ActiveSplashFormTypeInfo.Mode == Mode.WaitForm)
                     {
                         (SplashScreenManager.Default)?.SetWaitFormCaption("Termine werden geladen...");
                         (SplashScreenManager.Default)?.SetWaitFormDescription("Die Wartezeit ist abhängig von der Outlook-Anbindung");
@@ -75,7 +75,6 @@ namespace Elledex.Forms
                 {
                     // Wait-form failures are swallowed so the window still opens.
                     ProjectData.SetProjectError(ex);
-                    var ex2 = ex;
                     ProjectData.ClearProjectError();
                 }
                 if (appointmentViewsForm.IsNull())
@@ -92,11 +91,10 @@ namespace Elledex.Forms
                 appointmentViewsForm.Activate();
                 
             }
-            catch (Exception ex3)
+            catch (Exception ex)
             {
-                ProjectData.SetProjectError(ex3);
-                var ex4 = ex3;
-                ex4.Show("");
+                ProjectData.SetProjectError(ex);
+                ex.Show("");
                 ProjectData.ClearProjectError();
             }
             finally

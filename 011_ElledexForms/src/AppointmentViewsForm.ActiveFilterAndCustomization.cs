@@ -99,10 +99,10 @@ namespace Elledex.Forms
 
                 // The search box is found among the form's direct child controls only; if there is
                 // none, the form itself keeps the focus from the Select call above.
-                var searchControl1 = cform.Controls.OfType<SearchControl>().FirstOrDefault();
-                if (searchControl1 is not null)
+                var searchControl = cform.Controls.OfType<SearchControl>().FirstOrDefault();
+                if (searchControl is not null)
                 {
-                    searchControl1.Select();
+                    searchControl.Select();
                 }
             }
             catch (Exception ex)

@@ -91,8 +91,8 @@ namespace Elledex.Forms
                 {
                     // If the switch throws, the selection falls back to the "Standard" view
                     // without clicking it.
-                    NavBarItem navBarItem2 = NavBarControl1.Items["Standard"];
-                    NavBarControl1.SelectedLink = navBarItem2.Links[0];
+                    NavBarItem standardItem = NavBarControl1.Items["Standard"];
+                    NavBarControl1.SelectedLink = standardItem.Links[0];
                 }
                 catch (Exception ex2)
                 {

@@ -23,7 +23,7 @@ namespace Elledex.Forms
             Shown += CertificatesForm_Shown;
             // Shown handlers run in the order they were added, so the saved form settings and grid
             // layout are restored before the data is bound.
-            Shown += (object a0, EventArgs a1) => LoadData();
+            Shown += (sender, e) => LoadData();
             InitializeComponent();
             OLContactItem = olContact;
         }

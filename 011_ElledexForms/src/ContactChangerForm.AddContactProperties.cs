@@ -63,14 +63,14 @@ namespace Elledex.Forms
 								mer.SeparatorKind = SeparatorKind.String;
 								// First cell shows the property name and current value read-only;
 								// the second is a 15-pixel tick box starting unticked.
-								var p1 = mer.PropertiesCollection.Add();
-								var p2 = mer.PropertiesCollection.Add();
-								p2.Value = false;
-								p2.Width = 15;
-								p2.CellWidth = 15;
-								p1.Caption = prop.PropName;
-								p1.ReadOnly = true;
-								p1.Value = item.GetValue(o.Key, prop.PropName);
+								var nameCell = mer.PropertiesCollection.Add();
+								var tickCell = mer.PropertiesCollection.Add();
+								tickCell.Value = false;
+								tickCell.Width = 15;
+								tickCell.CellWidth = 15;
+								nameCell.Caption = prop.PropName;
+								nameCell.ReadOnly = true;
+								nameCell.Value = item.GetValue(o.Key, prop.PropName);
 								mer.Tag = o.Key;
 								row.ChildRows.Add(mer);
 							}

@@ -63,19 +63,19 @@ public partial class ContactForm : RibbonForm, IValidateChildrenWorkaround
         {
             string text = "{0} {1}".FormatWith(DateTime.Now.ToShortDateString(), DateTime.Now.ToShortTimeString());
             DocumentRange range = RichEditControlBody.Document.Range;
-            string text2 = Common.BenutzerAbs.ShortSign;
-            if (text2.IsEmpty())
+            string shortSign = Common.BenutzerAbs.ShortSign;
+            if (shortSign.IsEmpty())
             {
                 string[] words = Common.Benutzer.ToLower().GetWords();
                 // Fallback initials are the first letter of the first word plus up to 3 letters of
                 // the last word: "ab cdefg" gives "acde".
-                text2 = "{0}{1}".FormatWith(words[0].FirstOrDefault(), 
+                shortSign = "{0}{1}".FormatWith(words[0].FirstOrDefault(), 
                     words.LastOrDefault().Take(3)
                         .ToArray().Join(""));
             }
             // Inserts a line break, then "date time initials: ", then another line break, at the
             // start of the document.
-            RichEditControlBody.Document.InsertText(range.Start, "{0}{1} {2}: {0}".FormatWith("\r\n", text, text2));
+            RichEditControlBody.Document.InsertText(range.Start, "{0}{1} {2}: {0}".FormatWith("\r\n", text, shortSign));
             // SendKeys goes to the focused control, so focus comes first. Ctrl+Home, Down and End
             // then put the caret at the end of the new stamp line.
             RichEditControlBody.Focus();

@@ -59,16 +59,16 @@ namespace Elledex.Forms
                     // A dimension takes the display name of its XPO member. If the entity has no
                     // such member, it keeps its current name.
                     var xpmemberInfo = xpoDataSource.EntityType.FindMember(d.DataMember);
-                    string name2;
+                    string displayName;
                     if ((xpmemberInfo != null))
                     {
-                        name2 = xpmemberInfo.DisplayName;
+                        displayName = xpmemberInfo.DisplayName;
                     }
                     else
                     {
-                        name2 = null;
+                        displayName = null;
                     }
-                    dimension.Name = (name2 ?? d.Name);
+                    dimension.Name = (displayName ?? d.Name);
                 };
                 dimensionsByDataDashboardItem.ForEach(action);
             });

@@ -119,8 +119,7 @@ namespace Elledex.Forms
 				// Unlike the view methods below, this method saves errors rather than showing them
 				// to the user.
 				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				ex2.Save("");
+				ex.Save("");
 				ProjectData.ClearProjectError();
 			}
 		}

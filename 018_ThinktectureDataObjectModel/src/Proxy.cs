@@ -280,8 +280,8 @@ namespace Thinktecture.DataObjectModel
       il.Emit(OpCodes.Stfld, handlerField);
       il.Emit(OpCodes.Ret);
 
-      var ctor2 = _typeBuilder.DefineConstructor(MethodAttributes.Public, CallingConventions.ExplicitThis, new Type[] { dataObjectType });
-      il = ctor2.GetILGenerator();
+      var dataObjectCtor = _typeBuilder.DefineConstructor(MethodAttributes.Public, CallingConventions.ExplicitThis, new Type[] { dataObjectType });
+      il = dataObjectCtor.GetILGenerator();
       // This constructor stores the given object before calling the base constructor, so the field
       // is already set if the base constructor reaches members that read it.
       il.Emit(OpCodes.Ldarg_0);

@@ -51,15 +51,15 @@ namespace Elledex.VisualStudioHelper
 
             if (retVal != null)
             {
-                var retVal2 = (Type[])retVal.GetValue(normalSerializer);
+                var types = (Type[])retVal.GetValue(normalSerializer);
                 // An empty or null array means nothing is cached and there is nothing to check.
-                if ((retVal2 != null) && (retVal2.Count() > 0))
+                if ((types != null) && (types.Count() > 0))
                 {
                     var t = GetReflectionTypeFromTypeHelper(manager, typeof(System.ComponentModel.IContainer));
                     // The first constructor parameter must be IContainer as the designer resolves
                     // it; otherwise the saved code would create the component without its
                     // container.
-                    if (!t.Equals(retVal2[0]))
+                    if (!t.Equals(types[0]))
                     {
                         // Clearing the cached constructor lets the next save look it up again. The
                         // exception stops this save so the user saves a second time.
