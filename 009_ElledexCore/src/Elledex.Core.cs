@@ -113,12 +113,11 @@ namespace Elledex.Core {
                 }
                 catch (Exception ex) {
                     ProjectData.SetProjectError(ex);
-                    Exception e = ex;
                     // Timeouts are recognised only by message text. They are saved, and a dialog
                     // appears only for searches without a task ID or with "*". All other errors
                     // are shown.
-                    if ((e.Message == Timeoutmsg)) {
-                        MiscellaneousExtension.Save(e, "");
+                    if ((ex.Message == Timeoutmsg)) {
+                        MiscellaneousExtension.Save(ex, "");
                         if (((oiTaskId.IsEmptyOrWhiteSpace() 
                                         || (oiTaskId == "*")) 
                                     == true)) {
@@ -126,7 +125,7 @@ namespace Elledex.Core {
                         }
                     }
                     else {
-                        MiscellaneousExtension.Show(e, "");
+                        MiscellaneousExtension.Show(ex, "");
                     }
                     ProjectData.ClearProjectError();
                 }
@@ -179,13 +178,12 @@ namespace Elledex.Core {
                     }
                     catch (Exception ex) {
                         ProjectData.SetProjectError(ex);
-                        Exception e = ex;
-                        if ((e.Message == Timeoutmsg)) {
-                            MiscellaneousExtension.Save(e, "");
+                        if ((ex.Message == Timeoutmsg)) {
+                            MiscellaneousExtension.Save(ex, "");
                             ControlExtension.ShowMsgBox(string.Format("Eine neue Version konnte leider nicht angelegt werden!{0}Bitte wenden Sie sich an Ihren Administrator.", "\r\n".Repeat(2)));
                         }
                         else {
-                            MiscellaneousExtension.Show(e, "");
+                            MiscellaneousExtension.Show(ex, "");
                         }
                         ProjectData.ClearProjectError();
                     }
@@ -222,13 +220,12 @@ namespace Elledex.Core {
                     }
                     catch (Exception ex) {
                         ProjectData.SetProjectError(ex);
-                        Exception e = ex;
-                        if ((e.Message == Timeoutmsg)) {
-                            MiscellaneousExtension.Save(e, "");
+                        if ((ex.Message == Timeoutmsg)) {
+                            MiscellaneousExtension.Save(ex, "");
                             ControlExtension.ShowMsgBox(string.Format("Das Dokument \'{0}\' konnte nicht geöffnet werden!{1}Bitte wenden Sie sich an Ihren Administrator.", filepath, "\r\n".Repeat(2)));
                         }
                         else {
-                            MiscellaneousExtension.Show(e, "");
+                            MiscellaneousExtension.Show(ex, "");
                         }
                         ProjectData.ClearProjectError();
                     }

@@ -136,11 +136,10 @@ namespace Elledex.Core
                            comexception)
                     {
                         ProjectData.SetProjectError(comexception);
-                        var comEx = comexception;
                         // Only the 0x800706BA error text is retried, sleeping 500 ms and
                         // rebuilding the session first. Any other COM error is shown and the
                         // method falls through to return null.
-                        if (comEx.Message.Contains("0x800706BA") &
+                        if (comexception.Message.Contains("0x800706BA") &
                             retryCount < 10)
                         {
                             //Wartendauer=500, Initsession wiederholen

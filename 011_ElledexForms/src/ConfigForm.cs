@@ -392,10 +392,9 @@ namespace Elledex.Forms
                 // The Visual Basic runtime error state is set before the message is shown and
                 // cleared afterwards, so it does not outlive this handler.
                 ProjectData.SetProjectError(ex);
-                var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(ex, "");
                 ProjectData.ClearProjectError();
             }
         }
@@ -415,10 +414,9 @@ namespace Elledex.Forms
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var Exep = ex;
                 // The error is shown to the user with an empty caption, and the click ends without
                 // rethrowing.
-                PGK.Extensions.MiscellaneousExtension.Show(Exep, "");
+                PGK.Extensions.MiscellaneousExtension.Show(ex, "");
                 ProjectData.ClearProjectError();
             }
         }

@@ -31,7 +31,6 @@ namespace Elledex.Forms
                 // Any failure while logging is swallowed, so writing to the log never interrupts
                 // the caller.
                 ProjectData.SetProjectError(ex);
-                var logEx = ex;
                 ProjectData.ClearProjectError();
             }
         }
