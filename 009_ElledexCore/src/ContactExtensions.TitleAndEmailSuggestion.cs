@@ -32,24 +32,15 @@ namespace Elledex.Core
         {
             try
             {
-                var obj = contact;
                 // Addresses whose domain counts as ignored get no website, as do addresses without
                 // "@".
-                if (obj.Email1Address.IsNotEmptyOrWhiteSpace() && obj.Email1Address.Contains("@") && !Common.MDB.ContainsIgnoredDomain(obj.Email1Address))
+                if (contact.Email1Address.IsNotEmptyOrWhiteSpace() && contact.Email1Address.Contains("@") && !Common.MDB.ContainsIgnoredDomain(contact.Email1Address))
                 {
-                    string domain = obj.Email1Address.GetAfter("@");
+                    string domain = contact.Email1Address.GetAfter("@");
                     if (domain.IsNotEmptyOrWhiteSpace() && domain.Length > 2 && domain.Contains("."))
                     {
                         return "www." + domain;
                     }
-                    else
-                    {
-                        obj = null;
-                    }
-                }
-                else
-                {
-                    obj = null;
                 }
             }
             catch (Exception)
@@ -65,25 +56,23 @@ namespace Elledex.Core
 
             try
             {
-                var obj = contact;
-                if (obj.LastName.IsNotEmptyOrWhiteSpace())
+                if (contact.LastName.IsNotEmptyOrWhiteSpace())
                 {
-                    lstnameFirstname = (obj.FirstName.IsEmptyOrWhiteSpace() ? obj.LastName : string.Format("{0}.{1}", obj.FirstName, obj.LastName)).ConvertUmlaute();
+                    lstnameFirstname = (contact.FirstName.IsEmptyOrWhiteSpace() ? contact.LastName : string.Format("{0}.{1}", contact.FirstName, contact.LastName)).ConvertUmlaute();
                 }
                 // A template domain takes priority over the web page.
-                if (obj.TemplateEmailDomain.IsNotEmpty())
+                if (contact.TemplateEmailDomain.IsNotEmpty())
                 {
-                    widDomain = obj.TemplateEmailDomain;
+                    widDomain = contact.TemplateEmailDomain;
                 }
-                else if (obj.WebPage.IsNotEmptyOrWhiteSpace())
+                else if (contact.WebPage.IsNotEmptyOrWhiteSpace())
                 {
-                    var match = System.Text.RegularExpressions.Regex.Match(obj.WebPage, @"((H|h){0,1}(T|t){0,1}(F|f){0,1}(T|t)(P|p)(E|e){0,1}(S|s){0,1}:){0,1}(\\|\/){0,4}(www(2){0,1}\.|WWW(2){0,1}\.){0,1}(?'domain'.+\.[^/]+)");
+                    var match = System.Text.RegularExpressions.Regex.Match(contact.WebPage, @"((H|h){0,1}(T|t){0,1}(F|f){0,1}(T|t)(P|p)(E|e){0,1}(S|s){0,1}:){0,1}(\\|\/){0,4}(www(2){0,1}\.|WWW(2){0,1}\.){0,1}(?'domain'.+\.[^/]+)");
                     if (match.Success)
                     {
                         widDomain = match.Groups["domain"].Value;
                     }
                 }
-                obj = null;
             }
             catch (Exception)
             {
