@@ -126,7 +126,7 @@ namespace Elledex.Core {
                     ApiType = APIOI.ApiKind.MSGraph;
                     if (File.Exists(startupPathAPIMSGraph))
                     {
-                        if (File.Exists(Conversions.ToString(APIConfigPathGlobal)) || File.Exists(Conversions.ToString(APIConfigPathLocal)) || configInit)
+                        if (File.Exists(APIConfigPathGlobal) || File.Exists(APIConfigPathLocal) || configInit)
                         {
                             APIOI.startupPathAPI = startupPathAPIMSGraph;
                             FunctionModeKey = "BS";
@@ -167,9 +167,9 @@ namespace Elledex.Core {
 
                 // The request and response exchange folders must exist before the test transfer; a
                 // stale API.xml is removed so the transfer does not pick up an old request.
-                Directory.CreateDirectory(Conversions.ToString(TransFolderPathAPI));
-                Directory.CreateDirectory(Conversions.ToString(TransFolderPathAPIResponse));
-                string filename = Path.Combine(Conversions.ToString(TransFolderPathAPI), "API.xml");
+                Directory.CreateDirectory(TransFolderPathAPI);
+                Directory.CreateDirectory(TransFolderPathAPIResponse);
+                string filename = Path.Combine(TransFolderPathAPI, "API.xml");
                 if (File.Exists(filename))
                     File.Delete(filename);
 
@@ -178,8 +178,8 @@ namespace Elledex.Core {
                     // The global configuration overwrites the local copy on every start. If the
                     // global file is missing, the copy fails quietly and any existing local file
                     // stays as it was.
-                    Directory.CreateDirectory(Path.GetDirectoryName(Conversions.ToString(APIConfigPathLocal)));
-                    File.Copy(Conversions.ToString(APIConfigPathGlobal), Conversions.ToString(APIConfigPathLocal), true);
+                    Directory.CreateDirectory(Path.GetDirectoryName(APIConfigPathLocal));
+                    File.Copy(APIConfigPathGlobal, APIConfigPathLocal, true);
                 }
                 catch (Exception ex)
                 {

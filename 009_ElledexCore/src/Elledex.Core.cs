@@ -42,11 +42,11 @@ namespace Elledex.Core {
                 string dtFormat = dt.ToString("dd.MM.yyyy H_mm_ss_fff");
                 // The connector learns this path from the ResponseFilePath line and writes its
                 // answer there, so the name must be fixed before the request is written.
-                string responsePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), string.Format("APISearch-{0}", dtFormat));
+                string responsePath = Path.Combine(TransFolderPathAPIResponse, string.Format("APISearch-{0}", dtFormat));
                 try {
                     // The connector reads the request by line position: task ID first, search term
                     // second, then the labelled options. Keep this order.
-                    File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), string.Format("APISearch-{0}", dtFormat)), new string[] {
+                    File.WriteAllLines(Path.Combine(TransFolderPathAPI, string.Format("APISearch-{0}", dtFormat)), new string[] {
                                 string.Format("OITaskID:{0}", oiTaskId.IfEmpty("")),
                                 searchTerm,
                                 string.Format("AdditionalPropertiesSearch:{0}", additionalPropertiesSearch.ToString()),
@@ -153,11 +153,11 @@ namespace Elledex.Core {
                     CheckIfAPIIsRunning();
                     DateTime dt = DateTime.Now;
                     string dtFormat = dt.ToString("dd.MM.yyyy H_mm_ss_fff");
-                    string responsePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), string.Format("APICreateVersion-{0}", dtFormat));
+                    string responsePath = Path.Combine(TransFolderPathAPIResponse, string.Format("APICreateVersion-{0}", dtFormat));
                     try {
                         // Request layout: the document path on the first line, the response path
                         // on the second.
-                        File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), string.Format("APICreateVersion-{0}", dtFormat)), new string[] {
+                        File.WriteAllLines(Path.Combine(TransFolderPathAPI, string.Format("APICreateVersion-{0}", dtFormat)), new string[] {
                                     filePath,
                                     string.Concat("ResponseFilePath:", responsePath)});
                         int absoluteTimeout = ((Common.DebugModus == false) 
@@ -205,9 +205,9 @@ namespace Elledex.Core {
                     CheckIfAPIIsRunning();
                     DateTime dt = DateTime.Now;
                     string dtFormat = dt.ToString("dd.MM.yyyy H_mm_ss_fff");
-                    string responsePath = Path.Combine(Conversions.ToString(TransFolderPathAPIResponse), string.Format("APIOpen-{0}", dtFormat));
+                    string responsePath = Path.Combine(TransFolderPathAPIResponse, string.Format("APIOpen-{0}", dtFormat));
                     try {
-                        File.WriteAllLines(Path.Combine(Conversions.ToString(TransFolderPathAPI), string.Format("APIOpen-{0}", dtFormat)), new string[] {
+                        File.WriteAllLines(Path.Combine(TransFolderPathAPI, string.Format("APIOpen-{0}", dtFormat)), new string[] {
                                     filepath,
                                     string.Concat("ResponseFilePath:", responsePath)});
                         int absoluteTimeout = ((Common.DebugModus == false) 

@@ -180,8 +180,8 @@ namespace Elledex.Core
                 try
                 {
                     // The log folder is kept whenever DebugLogging is enabled for the user.
-                    if (Directory.Exists(Common.GetLocalPath(Conversions.ToString(LoggingHelper.LocalLogFolderName))) && !Common.OIConfigUser.DebugLogging)
-                        Directory.Delete(Common.GetLocalPath(Conversions.ToString(LoggingHelper.LocalLogFolderName)), true);
+                    if (Directory.Exists(Common.GetLocalPath(LoggingHelper.LocalLogFolderName)) && !Common.OIConfigUser.DebugLogging)
+                        Directory.Delete(Common.GetLocalPath(LoggingHelper.LocalLogFolderName), true);
                 }
                 catch (Exception ex)
                 {
@@ -191,8 +191,8 @@ namespace Elledex.Core
                 {
                     try
                     {
-                        if (Directory.Exists(Common.GetLocalPath(Conversions.ToString(LoggingHelper.LocalLogFolderNameOLD))) && !Common.OIConfigUser.DebugLogging)
-                            Directory.Delete(Common.GetLocalPath(Conversions.ToString(LoggingHelper.LocalLogFolderNameOLD)), true);
+                        if (Directory.Exists(Common.GetLocalPath(LoggingHelper.LocalLogFolderNameOLD)) && !Common.OIConfigUser.DebugLogging)
+                            Directory.Delete(Common.GetLocalPath(LoggingHelper.LocalLogFolderNameOLD), true);
                     }
                     catch (Exception ex)
                     {
@@ -200,7 +200,7 @@ namespace Elledex.Core
                         // are deleted one by one. Files that are locked are skipped.
                         try
                         {
-                            var oldLogFiles = Directory.EnumerateFiles(Common.GetLocalPath(Conversions.ToString(LoggingHelper.LocalLogFolderNameOLD)));
+                            var oldLogFiles = Directory.EnumerateFiles(Common.GetLocalPath(LoggingHelper.LocalLogFolderNameOLD));
                             foreach (string strCurFile in oldLogFiles)
                             {
                                 try
