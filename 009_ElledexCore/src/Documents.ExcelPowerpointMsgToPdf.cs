@@ -20,8 +20,7 @@ namespace Elledex.Core
 				if (toPDFA)
 				{
 					pdfExportOptions = new DevExpress.XtraPrinting.PdfExportOptions();
-					// The cast picks a PdfACompatibility member by its numeric value.
-					pdfExportOptions.PdfACompatibility = (DevExpress.XtraPrinting.PdfACompatibility)6;
+					pdfExportOptions.PdfACompatibility = DevExpress.XtraPrinting.PdfACompatibility.PdfA3a;
 					workbook.ExportToPdf(tmpPath, pdfExportOptions);
 				}
 				else
