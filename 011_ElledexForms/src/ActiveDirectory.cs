@@ -149,13 +149,12 @@ namespace Elledex.Forms
                         foreach (SearchResult props in searcher.FindAll())
                         {
                             var user = new ADUser();
-                            ADUser user2 = user;
                             try
                             {
                                 // Indexing [0] throws when the attribute is absent, so each
                                 // attribute has its own try. A missing attribute leaves its field
                                 // null and the rest are still read.
-                                user2.City = Conversions.ToString(props.Properties["l"][0]);
+                                user.City = Conversions.ToString(props.Properties["l"][0]);
                             }
                             catch (Exception ex)
                             {
@@ -169,7 +168,7 @@ namespace Elledex.Forms
                                 // so a single value "Text" gives "Text\r\n\r\n".
                                 foreach (object value in props.Properties[Comment])
                                 {
-                                    user2.Comment = user2.Comment + (value as string) + "\r\n\r\n";
+                                    user.Comment = user.Comment + (value as string) + "\r\n\r\n";
                                 }
                             }
                             catch (Exception ex)
@@ -180,7 +179,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Company = Conversions.ToString(props.Properties[Company][0]);
+                                user.Company = Conversions.ToString(props.Properties[Company][0]);
                             }
                             catch (Exception ex)
                             {
@@ -190,7 +189,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Department = Conversions.ToString(props.Properties[Department][0]);
+                                user.Department = Conversions.ToString(props.Properties[Department][0]);
                             }
                             catch (Exception ex)
                             {
@@ -200,7 +199,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.EMail = Conversions.ToString(props.Properties[EMail][0]);
+                                user.EMail = Conversions.ToString(props.Properties[EMail][0]);
                             }
                             catch (Exception ex)
                             {
@@ -214,7 +213,7 @@ namespace Elledex.Forms
                                 // is blank.
                                 foreach (object value in props.Properties[EMail2])
                                 {
-                                    user2.EMail = user2.EMail + (value as string) + "\r\n";
+                                    user.EMail = user.EMail + (value as string) + "\r\n";
                                 }
                             }
                             catch (Exception ex)
@@ -225,7 +224,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Fax = Conversions.ToString(props.Properties[Fax][0]);
+                                user.Fax = Conversions.ToString(props.Properties[Fax][0]);
                             }
                             catch (Exception ex)
                             {
@@ -235,7 +234,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Name = Conversions.ToString(props.Properties[Name][0]);
+                                user.Name = Conversions.ToString(props.Properties[Name][0]);
                             }
                             catch (Exception ex)
                             {
@@ -245,7 +244,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Givenname = Conversions.ToString(props.Properties[Givenname][0]);
+                                user.Givenname = Conversions.ToString(props.Properties[Givenname][0]);
                             }
                             catch (Exception ex)
                             {
@@ -255,7 +254,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Surname = Conversions.ToString(props.Properties[Surname][0]);
+                                user.Surname = Conversions.ToString(props.Properties[Surname][0]);
                             }
                             catch (Exception ex)
                             {
@@ -265,7 +264,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.PLZ = Conversions.ToString(props.Properties[PLZ][0]);
+                                user.PLZ = Conversions.ToString(props.Properties[PLZ][0]);
                             }
                             catch (Exception ex)
                             {
@@ -275,7 +274,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Position = Conversions.ToString(props.Properties[Position][0]);
+                                user.Position = Conversions.ToString(props.Properties[Position][0]);
                             }
                             catch (Exception ex)
                             {
@@ -285,7 +284,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Street = Conversions.ToString(props.Properties[Street][0]);
+                                user.Street = Conversions.ToString(props.Properties[Street][0]);
                             }
                             catch (Exception ex)
                             {
@@ -295,7 +294,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Telephone = Conversions.ToString(props.Properties[TelephoneNumber][0]);
+                                user.Telephone = Conversions.ToString(props.Properties[TelephoneNumber][0]);
                             }
                             catch (Exception ex)
                             {
@@ -305,7 +304,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.Mobil = Conversions.ToString(props.Properties[Mobile][0]);
+                                user.Mobil = Conversions.ToString(props.Properties[Mobile][0]);
                             }
                             catch (Exception ex)
                             {
@@ -316,7 +315,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.AccountName = Conversions.ToString(props.Properties[Accountname][0]);
+                                user.AccountName = Conversions.ToString(props.Properties[Accountname][0]);
                             }
                             catch (Exception ex)
                             {
@@ -326,12 +325,12 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.DisplayName = Conversions.ToString(props.Properties[Displayname][0]);
+                                user.DisplayName = Conversions.ToString(props.Properties[Displayname][0]);
                                 // When displayname is set it overwrites AccountName. From here on,
                                 // the "$" check, the IDAD fallback and the group matching all see
                                 // the display name, not samaccountname. The group path keeps
                                 // samaccountname.
-                                user2.AccountName = user2.DisplayName;
+                                user.AccountName = user.DisplayName;
                             }
                             catch (Exception ex)
                             {
@@ -341,7 +340,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.ShortSign = Conversions.ToString(props.Properties[ShortSign][0]);
+                                user.ShortSign = Conversions.ToString(props.Properties[ShortSign][0]);
                             }
                             catch (Exception ex)
                             {
@@ -351,7 +350,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.OILocation = Conversions.ToString(props.Properties[OILocation][0]);
+                                user.OILocation = Conversions.ToString(props.Properties[OILocation][0]);
                             }
                             catch (Exception ex)
                             {
@@ -361,7 +360,7 @@ namespace Elledex.Forms
 
                             try
                             {
-                                user2.IDAD = Conversions.ToString(props.Properties["Guid"][0]);
+                                user.IDAD = Conversions.ToString(props.Properties["Guid"][0]);
                             }
                             catch (Exception ex)
                             {
@@ -371,21 +370,19 @@ namespace Elledex.Forms
 
                             // When no "Guid" value was read, IDAD falls back to AccountName, which
                             // may already hold the display name.
-                            if (string.IsNullOrWhiteSpace(user2.IDAD))
+                            if (string.IsNullOrWhiteSpace(user.IDAD))
                             {
-                                user2.IDAD = user2.AccountName;
+                                user.IDAD = user.AccountName;
                             }
 
                             // CompareString treats null as an empty string, so with the whitespace
                             // test Name is replaced only when DisplayName has visible text. This
                             // must run before GetADUserGroups, which matches members against Name.
-                            if (Operators.CompareString(user2.DisplayName, null, false) != 0 && !string.IsNullOrWhiteSpace(user2.DisplayName))
+                            if (Operators.CompareString(user.DisplayName, null, false) != 0 && !string.IsNullOrWhiteSpace(user.DisplayName))
                             {
-                                user2.Name = user2.DisplayName;
+                                user.Name = user.DisplayName;
                             }
 
-                            // user2 is only an alias; user still refers to the filled object.
-                            user2 = null;
                             // This runs one full group search per user, so 500 users and 300
                             // groups mean 500 searches each returning 300 groups.
                             GetADUserGroups(ref rootAD, ref user);
@@ -480,8 +477,7 @@ namespace Elledex.Forms
                                     if (Operators.CompareString(user.AccountName, member.Substring(0, IndexOfUnescapedComma(member)).Replace("CN=", "").Replace("\\,", ","), false) == 0 ||
                                         Operators.CompareString(user.Name, member.Substring(0, IndexOfUnescapedComma(member)).Replace("CN=", "").Replace("\\,", ","), false) == 0)
                                     {
-                                        ADUser user2 = user;
-                                        user2.ADGroups = user2.ADGroups + res.Properties[Name][0].ToString() + ";";
+                                        user.ADGroups = user.ADGroups + res.Properties[Name][0].ToString() + ";";
                                     }
                                 }
                                 catch (Exception ex)
@@ -537,10 +533,9 @@ namespace Elledex.Forms
                     {
                         var entry = new DirectoryEntry(RuntimeHelpers.GetObjectValue(member));
                         var user = new ADUser();
-                        ADUser user2 = user;
                         try
                         {
-                            user2.City = Conversions.ToString(entry.Properties["l"][0]);
+                            user.City = Conversions.ToString(entry.Properties["l"][0]);
                         }
                         catch (Exception ex)
                         {
@@ -552,7 +547,7 @@ namespace Elledex.Forms
                         {
                             foreach (object value in entry.Properties[Comment])
                             {
-                                user2.Comment = user2.Comment + (value as string) + "\r\n\r\n";
+                                user.Comment = user.Comment + (value as string) + "\r\n\r\n";
                             }
                         }
                         catch (Exception ex)
@@ -563,7 +558,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Company = Conversions.ToString(entry.Properties[Company][0]);
+                            user.Company = Conversions.ToString(entry.Properties[Company][0]);
                         }
                         catch (Exception ex)
                         {
@@ -573,7 +568,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Department = Conversions.ToString(entry.Properties[Department][0]);
+                            user.Department = Conversions.ToString(entry.Properties[Department][0]);
                         }
                         catch (Exception ex)
                         {
@@ -583,14 +578,14 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.EMail = Conversions.ToString(entry.Properties[EMail][0]);
+                            user.EMail = Conversions.ToString(entry.Properties[EMail][0]);
                             // Unlike the all-users path, proxyAddresses are read only after a mail
                             // value was read and found blank.
-                            if (string.IsNullOrWhiteSpace(user2.EMail))
+                            if (string.IsNullOrWhiteSpace(user.EMail))
                             {
                                 foreach (object value in entry.Properties[EMail2])
                                 {
-                                    user2.EMail = user2.EMail + (value as string) + "\r\n";
+                                    user.EMail = user.EMail + (value as string) + "\r\n";
                                 }
                             }
                         }
@@ -602,7 +597,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Fax = Conversions.ToString(entry.Properties[Fax][0]);
+                            user.Fax = Conversions.ToString(entry.Properties[Fax][0]);
                         }
                         catch (Exception ex)
                         {
@@ -612,7 +607,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Name = Conversions.ToString(entry.Properties[Name][0]);
+                            user.Name = Conversions.ToString(entry.Properties[Name][0]);
                         }
                         catch (Exception ex)
                         {
@@ -622,7 +617,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Givenname = Conversions.ToString(entry.Properties[Givenname][0]);
+                            user.Givenname = Conversions.ToString(entry.Properties[Givenname][0]);
                         }
                         catch (Exception ex)
                         {
@@ -632,7 +627,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Surname = Conversions.ToString(entry.Properties[Surname][0]);
+                            user.Surname = Conversions.ToString(entry.Properties[Surname][0]);
                         }
                         catch (Exception ex)
                         {
@@ -642,7 +637,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.PLZ = Conversions.ToString(entry.Properties[PLZ][0]);
+                            user.PLZ = Conversions.ToString(entry.Properties[PLZ][0]);
                         }
                         catch (Exception ex)
                         {
@@ -652,7 +647,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Street = Conversions.ToString(entry.Properties[Street][0]);
+                            user.Street = Conversions.ToString(entry.Properties[Street][0]);
                         }
                         catch (Exception ex)
                         {
@@ -662,7 +657,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Telephone = Conversions.ToString(entry.Properties[TelephoneNumber][0]);
+                            user.Telephone = Conversions.ToString(entry.Properties[TelephoneNumber][0]);
                         }
                         catch (Exception ex)
                         {
@@ -672,7 +667,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.Mobil = Conversions.ToString(entry.Properties[Mobile][0]);
+                            user.Mobil = Conversions.ToString(entry.Properties[Mobile][0]);
                         }
                         catch (Exception ex)
                         {
@@ -682,7 +677,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.AccountName = Conversions.ToString(entry.Properties[Accountname][0]);
+                            user.AccountName = Conversions.ToString(entry.Properties[Accountname][0]);
                         }
                         catch (Exception ex)
                         {
@@ -692,7 +687,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.DisplayName = Conversions.ToString(entry.Properties[Displayname][0]);
+                            user.DisplayName = Conversions.ToString(entry.Properties[Displayname][0]);
                         }
                         catch (Exception ex)
                         {
@@ -702,7 +697,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.ShortSign = Conversions.ToString(entry.Properties[ShortSign][0]);
+                            user.ShortSign = Conversions.ToString(entry.Properties[ShortSign][0]);
                         }
                         catch (Exception ex)
                         {
@@ -712,7 +707,7 @@ namespace Elledex.Forms
 
                         try
                         {
-                            user2.OILocation = Conversions.ToString(entry.Properties[OILocation][0]);
+                            user.OILocation = Conversions.ToString(entry.Properties[OILocation][0]);
                         }
                         catch (Exception ex)
                         {
@@ -722,13 +717,12 @@ namespace Elledex.Forms
 
                         // Here IDAD comes from the object's own Guid, so no fallback to
                         // AccountName is needed.
-                        user2.IDAD = entry.Guid.ToString();
-                        if (Operators.CompareString(user2.DisplayName, null, false) != 0 && !string.IsNullOrWhiteSpace(user2.DisplayName))
+                        user.IDAD = entry.Guid.ToString();
+                        if (Operators.CompareString(user.DisplayName, null, false) != 0 && !string.IsNullOrWhiteSpace(user.DisplayName))
                         {
-                            user2.Name = user2.DisplayName;
+                            user.Name = user.DisplayName;
                         }
 
-                        user2 = null;
                         GetADUserGroups(ref rootAD, ref user);
                         AddPropValuesViaGivenGroupNames(ref user);
                         // index starts at 1 and is reported before the increment, so the first
