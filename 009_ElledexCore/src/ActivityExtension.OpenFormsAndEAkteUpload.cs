@@ -16,8 +16,8 @@ namespace Elledex.Core
 		{
 			// An empty taskID returns null without scanning; otherwise the first open form tagged
 			// with a matching activity, contact or calendar item is returned.
-			Form form1 = (StringExtensions.IsEmpty(taskID) ? null : Enumerable.FirstOrDefault<Form>(Enumerable.Where<Form>(MiscellaneousExtension.GetOpenForms(), (Form w) => (w.Tag is ActivityItem && (w.Tag as ActivityItem).TaskID.ToString() == taskID) || (w.Tag is ContactItem && (w.Tag as ContactItem).TaskID.ToString() == taskID) || (w.Tag is CalendarItem && (w.Tag as CalendarItem).TaskID.ToString() == taskID))));
-			return form1;
+			Form form = (StringExtensions.IsEmpty(taskID) ? null : Enumerable.FirstOrDefault<Form>(Enumerable.Where<Form>(MiscellaneousExtension.GetOpenForms(), (Form w) => (w.Tag is ActivityItem && (w.Tag as ActivityItem).TaskID.ToString() == taskID) || (w.Tag is ContactItem && (w.Tag as ContactItem).TaskID.ToString() == taskID) || (w.Tag is CalendarItem && (w.Tag as CalendarItem).TaskID.ToString() == taskID))));
+			return form;
 		}
 
 		public static ActivityItem FindActivityItemInOpenForms(string taskID)

@@ -149,11 +149,11 @@ namespace Elledex.Core
 									// precision so entries within a second stay distinct.
 									string errorFileName = Path.GetFileNameWithoutExtension(logFile) + "_" + DateTime.Now.ToString("yyyyMMdd_HHmmssfff") + ".txt";
 
-									using (FileStream fileStream2 = File.Create(path + "\\" + errorFileName))
+									using (FileStream errorFileStream = File.Create(path + "\\" + errorFileName))
 									{
 										byte[] bytes = System.Text.Encoding.UTF8.GetBytes(txtForTask);
-										fileStream2.Write(bytes, 0, bytes.Length);
-										fileStream2.Flush();
+										errorFileStream.Write(bytes, 0, bytes.Length);
+										errorFileStream.Flush();
 									}
 									attempt = 0;
 								}

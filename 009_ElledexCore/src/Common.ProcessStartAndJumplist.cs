@@ -78,7 +78,7 @@ public static partial class Common
                                         if (o is not null)
                                             VarObject = o;
                                     }
-                                    catch (Exception exp2)
+                                    catch (Exception)
                                     {
                                         if (!propName.StartsWith("UP"))
                                             exp.Save($"VariablenName: {propName}");

@@ -77,22 +77,22 @@ public partial class Importer : IDisposable
             }
             // The four sender and mail entries are always appended after the parsed fields, so a
             // mail line using one of these names is followed by the mail's own value in the list.
-            ElledexImportSettings.Profile.Mapping mapping1 = new ElledexImportSettings.Profile.Mapping();
-            mapping1.FieldName = "Absender-Email-Adresse";
-            mapping1.StandardValue = mail.SenderAddress;
-            importProps.Add(mapping1);
-            ElledexImportSettings.Profile.Mapping mapping2 = new ElledexImportSettings.Profile.Mapping();
-            mapping2.FieldName = "Absender-Email-EntryID";
-            mapping2.StandardValue = mail.EntryID;
-            importProps.Add(mapping2);
-            ElledexImportSettings.Profile.Mapping mapping3 = new ElledexImportSettings.Profile.Mapping();
-            mapping3.FieldName = "Absender-Email-Body";
-            mapping3.StandardValue = mail.Body;
-            importProps.Add(mapping3);
-            ElledexImportSettings.Profile.Mapping mapping4 = new ElledexImportSettings.Profile.Mapping();
-            mapping4.FieldName = "Absender-Email-Subject";
-            mapping4.StandardValue = mail.Subject;
-            importProps.Add(mapping4);
+            ElledexImportSettings.Profile.Mapping senderAddress = new ElledexImportSettings.Profile.Mapping();
+            senderAddress.FieldName = "Absender-Email-Adresse";
+            senderAddress.StandardValue = mail.SenderAddress;
+            importProps.Add(senderAddress);
+            ElledexImportSettings.Profile.Mapping senderEntryID = new ElledexImportSettings.Profile.Mapping();
+            senderEntryID.FieldName = "Absender-Email-EntryID";
+            senderEntryID.StandardValue = mail.EntryID;
+            importProps.Add(senderEntryID);
+            ElledexImportSettings.Profile.Mapping mailBody = new ElledexImportSettings.Profile.Mapping();
+            mailBody.FieldName = "Absender-Email-Body";
+            mailBody.StandardValue = mail.Body;
+            importProps.Add(mailBody);
+            ElledexImportSettings.Profile.Mapping mailSubject = new ElledexImportSettings.Profile.Mapping();
+            mailSubject.FieldName = "Absender-Email-Subject";
+            mailSubject.StandardValue = mail.Subject;
+            importProps.Add(mailSubject);
         }
         catch (ThreadAbortException ex)
         {

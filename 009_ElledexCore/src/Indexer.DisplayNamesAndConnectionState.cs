@@ -55,11 +55,11 @@ namespace Elledex.Core
                     {
                         foreach (XPMemberInfo member in ci.PersistentProperties)
                         {
-                            foreach (Config.AdrFeldBezAndUser.AdrFeldConfig idx2 in OIConfig.AdrFeld.AdrFeldBez)
+                            foreach (Config.AdrFeldBezAndUser.AdrFeldConfig adrFeld in OIConfig.AdrFeld.AdrFeldBez)
                             {
-                                if (member.Name.Equals("AdrFeld" + idx2.Index))
+                                if (member.Name.Equals("AdrFeld" + adrFeld.Index))
                                 {
-                                    member.DisplayName = idx2.Name;
+                                    member.DisplayName = adrFeld.Name;
                                 }
                             }
                         }

@@ -43,12 +43,12 @@ public partial class Initializations
 
           Action dateTimeDifferent = delegate
             {
-              FileStream stream1 = File.Open(source, FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
-              FileStream stream2 = File.Open(dest, FileMode.Create, FileAccess.Write, FileShare.None);
+              FileStream sourceStream = File.Open(source, FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
+              FileStream destStream = File.Open(dest, FileMode.Create, FileAccess.Write, FileShare.None);
 
-              stream1.CopyTo(stream2);
-              stream1.Close();
-              stream2.Close();
+              sourceStream.CopyTo(destStream);
+              sourceStream.Close();
+              destStream.Close();
               File.SetCreationTime(dest, File.GetCreationTime(source));
             };
 

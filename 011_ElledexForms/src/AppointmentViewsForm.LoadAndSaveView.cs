@@ -119,12 +119,12 @@ public partial class AppointmentViewsForm : RibbonForm
 
             bool isAdmin = MDB.GetUserFromName(Common.Benutzer).MasterDataUser;
             string userPrefix = "";
-            NavBarGroup parentGroup1;
+            NavBarGroup parentGroup;
             {
                 var navBar = NavBarControl1;
                 // Rename, delete and save act on the group of the selected link. A new view
                 // chooses its own group below.
-                parentGroup1 = (navBar is null ? null : navBar.SelectedLink?.Group);
+                parentGroup = (navBar is null ? null : navBar.SelectedLink?.Group);
             }
 
             if (sender == cmdNeueAnsicht)
@@ -134,32 +134,32 @@ public partial class AppointmentViewsForm : RibbonForm
                 // Everyone else, or a "No" answer, goes to the personal views.
                 if (isAdmin && (Operators.CompareString(viewName, "Standard", false) == 0 || this.ShowMsgBox("Möchten Sie die Ansicht in den zentralen Ansichten speichern?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes))
                 {
-                    parentGroup1 = NavBarGroupAnsichten;
+                    parentGroup = NavBarGroupAnsichten;
                 }
                 // Ansicht in zentralen Gruppen zu speichern
                 else
                 {
-                    parentGroup1 = NavBarGroupAnsichtenUser;
+                    parentGroup = NavBarGroupAnsichtenUser;
                 }
                 // Sonst Ansicht nur mit Bezug auf User in die useransichten speichern
             }
-            else if (!isAdmin && parentGroup1 == NavBarGroupAnsichten)
+            else if (!isAdmin && parentGroup == NavBarGroupAnsichten)
             {
                 ControlExtension.ShowMsgBox("Sie besitzen nicht die erforderliche Berechtigung zentrale Ansichten zu ändern. Sie können nur ihre persönlichen Ansichten bearbeiten.");
                 return;
             }
             // Wenn Ablage in dir Users abgelegt werden soll, aber eine globale Ansicht bearbeitet werden soll, ist das nicht erlaubt
             {
-                var views = (parentGroup1 == NavBarGroupAnsichten ? viewsAllUsers : viewsUser);
+                var views = (parentGroup == NavBarGroupAnsichten ? viewsAllUsers : viewsUser);
                 // Wenn, dann nur für den aktuellen Benutzer anzeigen
-                if (parentGroup1 == NavBarGroupAnsichten)
+                if (parentGroup == NavBarGroupAnsichten)
                 {
                     views = viewsAllUsers;
                 }
                 else
                 {
                     views = viewsUser;
-                    parentGroup1 = NavBarGroupAnsichtenUser;
+                    parentGroup = NavBarGroupAnsichtenUser;
                     userPrefix = "User";
                 }
 
@@ -183,7 +183,7 @@ public partial class AppointmentViewsForm : RibbonForm
 
                             // Neue Ansicht wird angelegt
                             currentView = views.Add(viewName, xml);
-                            var newNavBarItem = parentGroup1.AddItem();
+                            var newNavBarItem = parentGroup.AddItem();
                             // The suffix keeps a personal nav item's name apart from a central
                             // item with the same caption.
                             newNavBarItem.Item.Name = StringExtensions.FormatWith("{0}{1}", new object[] { currentView.Name, userPrefix });
@@ -239,7 +239,7 @@ public partial class AppointmentViewsForm : RibbonForm
 
                 // Every branch that gets this far ends here: the captions are sorted and the whole
                 // list is saved once.
-                parentGroup1.ItemLinks.SortByCaption();
+                parentGroup.ItemLinks.SortByCaption();
                 views.Save();
             }
         }

@@ -604,18 +604,18 @@ namespace Elledex.Forms
             {
                 // The handler names differ from lookup 1, but both delegates point at the same two
                 // methods. Lookups 1 to 5 are wired identically.
-                System.Windows.Forms.KeyEventHandler keyUpEventHandler1 = RepositoryItemGridLookUpEdit_KeyUp;
+                System.Windows.Forms.KeyEventHandler keyUpEventHandler = RepositoryItemGridLookUpEdit_KeyUp;
                 System.EventHandler eventHandler = RepositoryItemGridLookUpEdit_Popup;
                 if (_RepositoryItemGridLookUpEdit2 != null)
                 {
-                    _RepositoryItemGridLookUpEdit2.KeyUp -= keyUpEventHandler1;
+                    _RepositoryItemGridLookUpEdit2.KeyUp -= keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit2.Popup -= eventHandler;
                 }
 
                 _RepositoryItemGridLookUpEdit2 = value;
                 if (_RepositoryItemGridLookUpEdit2 != null)
                 {
-                    _RepositoryItemGridLookUpEdit2.KeyUp += keyUpEventHandler1;
+                    _RepositoryItemGridLookUpEdit2.KeyUp += keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit2.Popup += eventHandler;
                 }
             }
@@ -689,18 +689,18 @@ namespace Elledex.Forms
             {
                 // Same wiring as lookups 1 and 2: one shared KeyUp method and one shared Popup
                 // method.
-                System.Windows.Forms.KeyEventHandler keyUpEventHandler2 = RepositoryItemGridLookUpEdit_KeyUp;
+                System.Windows.Forms.KeyEventHandler keyUpEventHandler = RepositoryItemGridLookUpEdit_KeyUp;
                 System.EventHandler eventHandler = RepositoryItemGridLookUpEdit_Popup;
                 if (_RepositoryItemGridLookUpEdit3 != null)
                 {
-                    _RepositoryItemGridLookUpEdit3.KeyUp -= keyUpEventHandler2;
+                    _RepositoryItemGridLookUpEdit3.KeyUp -= keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit3.Popup -= eventHandler;
                 }
 
                 _RepositoryItemGridLookUpEdit3 = value;
                 if (_RepositoryItemGridLookUpEdit3 != null)
                 {
-                    _RepositoryItemGridLookUpEdit3.KeyUp += keyUpEventHandler2;
+                    _RepositoryItemGridLookUpEdit3.KeyUp += keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit3.Popup += eventHandler;
                 }
             }
@@ -772,18 +772,18 @@ namespace Elledex.Forms
             set
             {
                 // Same wiring as the other grid lookups. Lookup 4 has no handler of its own.
-                System.Windows.Forms.KeyEventHandler keyUpEventHandler3 = RepositoryItemGridLookUpEdit_KeyUp;
+                System.Windows.Forms.KeyEventHandler keyUpEventHandler = RepositoryItemGridLookUpEdit_KeyUp;
                 System.EventHandler eventHandler = RepositoryItemGridLookUpEdit_Popup;
                 if (_RepositoryItemGridLookUpEdit4 != null)
                 {
-                    _RepositoryItemGridLookUpEdit4.KeyUp -= keyUpEventHandler3;
+                    _RepositoryItemGridLookUpEdit4.KeyUp -= keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit4.Popup -= eventHandler;
                 }
 
                 _RepositoryItemGridLookUpEdit4 = value;
                 if (_RepositoryItemGridLookUpEdit4 != null)
                 {
-                    _RepositoryItemGridLookUpEdit4.KeyUp += keyUpEventHandler3;
+                    _RepositoryItemGridLookUpEdit4.KeyUp += keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit4.Popup += eventHandler;
                 }
             }
@@ -855,18 +855,18 @@ namespace Elledex.Forms
             set
             {
                 // Same wiring as the other grid lookups. Lookup 5 has no handler of its own.
-                System.Windows.Forms.KeyEventHandler keyUpEventHandler4 = RepositoryItemGridLookUpEdit_KeyUp;
+                System.Windows.Forms.KeyEventHandler keyUpEventHandler = RepositoryItemGridLookUpEdit_KeyUp;
                 System.EventHandler eventHandler = RepositoryItemGridLookUpEdit_Popup;
                 if (_RepositoryItemGridLookUpEdit5 != null)
                 {
-                    _RepositoryItemGridLookUpEdit5.KeyUp -= keyUpEventHandler4;
+                    _RepositoryItemGridLookUpEdit5.KeyUp -= keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit5.Popup -= eventHandler;
                 }
 
                 _RepositoryItemGridLookUpEdit5 = value;
                 if (_RepositoryItemGridLookUpEdit5 != null)
                 {
-                    _RepositoryItemGridLookUpEdit5.KeyUp += keyUpEventHandler4;
+                    _RepositoryItemGridLookUpEdit5.KeyUp += keyUpEventHandler;
                     _RepositoryItemGridLookUpEdit5.Popup += eventHandler;
                 }
             }

@@ -33,20 +33,20 @@ namespace Elledex.Forms
         {
             Action<OLFolderConfig> addNode = item =>
             {
-                TreeListNode node1;
+                TreeListNode node;
                 if (TreeList1.Nodes.Any())
                 {
-                    node1 = TreeList1.Nodes.First().Nodes.Add(new object[] { FileExtensions.GetPathSegments(item.FolderPath, 2) });
+                    node = TreeList1.Nodes.First().Nodes.Add(new object[] { FileExtensions.GetPathSegments(item.FolderPath, 2) });
                 }
                 else
                 {
-                    node1 = TreeList1.Nodes.Add(new object[] { FileExtensions.GetPathSegments(item.FolderPath, 2) });
+                    node = TreeList1.Nodes.Add(new object[] { FileExtensions.GetPathSegments(item.FolderPath, 2) });
                 }
-                node1.Tag = item;
+                node.Tag = item;
                 // FolderType indexes SvgImageCollection1: 0 open, 1 appointment, 2 bo_contact, 3
                 // task.
-                node1.ImageIndex = item.FolderType;
-                node1.SelectImageIndex = item.FolderType;
+                node.ImageIndex = item.FolderType;
+                node.SelectImageIndex = item.FolderType;
             };
             TreeList1.BeginUnboundLoad();
             // Added first so that every later node nests under this single root; the lambda only

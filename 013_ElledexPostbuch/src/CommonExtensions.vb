@@ -93,8 +93,8 @@ Module CommonExtensions
             oldEntries &= item & vbCrLf
           Next
         Else
-          For i2 As Integer = oldLines.Count - addNewLines To oldLines.Count - 1
-            oldEntries &= oldLines.Item(i2) & vbCrLf
+          For i As Integer = oldLines.Count - addNewLines To oldLines.Count - 1
+            oldEntries &= oldLines.Item(i) & vbCrLf
           Next
         End If
       Catch ex1 As Exception

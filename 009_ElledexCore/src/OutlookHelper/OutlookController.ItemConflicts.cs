@@ -84,9 +84,9 @@ namespace Elledex.Core.OutlookHelper
                                         {
                                             lItem.Delete();
                                         }
-                                        catch (Exception lException1)
+                                        catch (Exception ex)
                                         {
-                                            MiscellaneousExtension.Save(lException1, "");
+                                            MiscellaneousExtension.Save(ex, "");
                                         }
                                     }
                                 }
