@@ -112,7 +112,6 @@ namespace Elledex.Core
                         catch (Exception ex)
                         {
                             ProjectData.SetProjectError(ex);
-                            Exception suppressEx = ex;
                             value = -1;
                             ProjectData.ClearProjectError();
                         }
@@ -121,17 +120,15 @@ namespace Elledex.Core
                 catch (System.IO.IOException ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    IOException iOException = ex;
-                    iOException.Show($"Die automatische Rechungsnummer konnte nicht automatisch generiert werden.{"\r\n"}{"\r\n"}Bitte überprüfen Sie Ihre Netzwerkverbindung un versuchen es erneut.");
+                    ex.Show($"Die automatische Rechungsnummer konnte nicht automatisch generiert werden.{"\r\n"}{"\r\n"}Bitte überprüfen Sie Ihre Netzwerkverbindung un versuchen es erneut.");
                     // After the increment below this becomes 0, so nothing is saved and "0" is
                     // returned.
                     value = -1;
                     ProjectData.ClearProjectError();
                 }
-                catch (Exception ex2)
+                catch (Exception ex)
                 {
-                    ProjectData.SetProjectError(ex2);
-                    Exception exception = ex2;
+                    ProjectData.SetProjectError(ex);
                     value = -1;
                     ProjectData.ClearProjectError();
                 }
@@ -178,9 +175,8 @@ namespace Elledex.Core
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     // Write errors are stored through Save and not passed on to the caller.
-                    ex2.Save("");
+                    ex.Save("");
                     ProjectData.ClearProjectError();
                 }
             }
