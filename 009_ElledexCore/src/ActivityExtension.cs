@@ -106,7 +106,7 @@ namespace Elledex.Core
                     report.StopPageBuilding();
                     report.CreateDocument();
                 }
-                catch (Exception ex1)
+                catch (Exception)
                 {
                     // When the icon template fails to render, the template without icons replaces
                     // the default file on disk for all later runs, and the report is rebuilt once

@@ -142,7 +142,7 @@ namespace Elledex.Core
                 lastShownErrorText = errorText;
                
             }
-            catch (Exception ex2)
+            catch (Exception)
             {
             }
 
@@ -179,7 +179,7 @@ namespace Elledex.Core
                     ControlExtension.ShowMsgBox(msgBoxText, MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 }
             }
-            catch (Exception ex3)
+            catch (Exception)
             {
             }
         }
