@@ -24,12 +24,12 @@ namespace Elledex.Core
                         // so the bridge can pair them. Two calls in the same millisecond would
                         // produce the same file name.
                         var filenameTick = nowTick.ToString("dd.MM.yyyy H_mm_ss_fff");
-                        var responseFilePath = Path.Combine(Conversions.ToString(APIOI.TransFolderPathAPIResponse), StringExtensions.FormatWith("APIDelete-{0}", filenameTick));
+                        var responseFilePath = Path.Combine(APIOI.TransFolderPathAPIResponse, StringExtensions.FormatWith("APIDelete-{0}", filenameTick));
                         try
                         {
                             // The bridge reads this line order: path, recursive flag, then the
                             // response path after the "ResponseFilePath:" prefix.
-                            File.WriteAllLines(Path.Combine(Conversions.ToString(APIOI.TransFolderPathAPI), StringExtensions.FormatWith("APIDelete-{0}", filenameTick)), new[] { path, recursive.ToString(), "ResponseFilePath:" + responseFilePath });
+                            File.WriteAllLines(Path.Combine(APIOI.TransFolderPathAPI, StringExtensions.FormatWith("APIDelete-{0}", filenameTick)), new[] { path, recursive.ToString(), "ResponseFilePath:" + responseFilePath });
                             // Inside the MSGraph case this gives 60, or 120 when DebugModus is on.
                             // The eAkte values apply only if ApiType changes during the call.
                             var maxcount = Common.DebugModus == false ? APIOI.ApiType == APIOI.ApiKind.eAkte ? 240 : 60 : APIOI.ApiType == APIOI.ApiKind.eAkte ? 480 : 120;
@@ -94,10 +94,10 @@ namespace Elledex.Core
 
                         var nowTick = DateAndTime.Now;
                         var filenameTick = nowTick.ToString("dd.MM.yyyy H_mm_ss_fff");
-                        var responseFilePath = Path.Combine(Conversions.ToString(APIOI.TransFolderPathAPIResponse), StringExtensions.FormatWith("APIFileList-{0}", filenameTick));
+                        var responseFilePath = Path.Combine(APIOI.TransFolderPathAPIResponse, StringExtensions.FormatWith("APIFileList-{0}", filenameTick));
                         try
                         {
-                            var filePath = Path.Combine(Conversions.ToString(APIOI.TransFolderPathAPI), StringExtensions.FormatWith("APIFileList-{0}", filenameTick));
+                            var filePath = Path.Combine(APIOI.TransFolderPathAPI, StringExtensions.FormatWith("APIFileList-{0}", filenameTick));
                             // The case-insensitive "http" check tells the bridge whether path is a
                             // URL rather than a storage path.
                             var isHTTP = path.ToLower().StartsWith("http");

@@ -55,15 +55,15 @@ namespace Elledex.Core
                             Items.MailItem statusMail = new Items.MailItem();
                             // The appointment-specific report layout is preferred when present;
                             // otherwise the layout without icons is used.
-                            object path1 = Path.Combine(Common.LocalReportsPath, "StatusMail-OhneIcons.repx");
+                            string reportPath = Path.Combine(Common.LocalReportsPath, "StatusMail-OhneIcons.repx");
                             if (File.Exists(Path.Combine(Common.LocalReportsPath, "StatusMail-Termin.repx")))
                             {
-                                path1 = Path.Combine(Common.LocalReportsPath, "StatusMail-Termin.repx");
+                                reportPath = Path.Combine(Common.LocalReportsPath, "StatusMail-Termin.repx");
                             }
 
                             string htmlContent =
                                 activity.GetStatusReportAsHTMLString(ref statusMail, null, statusMailFilter,
-                                    path1.ToString());
+                                    reportPath);
                             // Attachments produced by the report are collected in the shared list
                             // rather than attached here, because an appointment body cannot hold
                             // them directly.

@@ -163,7 +163,7 @@ Partial Public Class MainForm
                 If .FileName.Contains("Config.xml") Then
                     ShowMsgBox(Me, "Weisen Sie die Masterdata.xml zu, NICHT die Outlook Elledex Config.xml", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
-                    txtStammdaten.Text = .FileName.ToString
+                    txtStammdaten.Text = .FileName
                 End If
 
             End If
