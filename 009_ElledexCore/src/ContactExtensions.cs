@@ -55,24 +55,23 @@ namespace Elledex.Core
                     webRequest.Method = "GET";
                     webRequest.ContentType = "application/x-www-form-urlencoded";
                     webRequest.UserAgent = "Outlook Elledex";
-                    string proxyServer1 = "";
+                    string proxyServer = "";
                     try
                     {
-                        proxyServer1 = Conversions.ToString(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\\Software\\Microsoft\\Windows\\CurrentVersion\\Internet Settings", "ProxyServer", (object)string.Empty));
+                        proxyServer = Conversions.ToString(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\\Software\\Microsoft\\Windows\\CurrentVersion\\Internet Settings", "ProxyServer", (object)string.Empty));
                         if (Conversions.ToInteger(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\\Software\\Microsoft\\Windows\\CurrentVersion\\Internet Settings", "ProxyEnable", (object)0)) == 0)
-                            proxyServer1 = "";
+                            proxyServer = "";
                     }
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
                         ProjectData.ClearProjectError();
                     }
-                    if (proxyServer1 != null && !string.IsNullOrWhiteSpace(proxyServer1))
+                    if (proxyServer != null && !string.IsNullOrWhiteSpace(proxyServer))
                     {
-                        var webProxy = new WebProxy(proxyServer1);
+                        var webProxy = new WebProxy(proxyServer);
                         webProxy.Credentials = CredentialCache.DefaultNetworkCredentials;
-                        var webProxy1 = webProxy;
-                        webRequest.Proxy = (IWebProxy)webProxy1;
+                        webRequest.Proxy = webProxy;
                     }
                     // The timestamp is set before the request, so a failing request still counts
                     // toward the one-second spacing.
@@ -94,25 +93,25 @@ namespace Elledex.Core
                                 {
                                     selectedRecord.city = selectedRecord.city;
                                 }
-                                catch (Exception ex1)
+                                catch (Exception cityMissing)
                                 {
-                                    ProjectData.SetProjectError(ex1);
+                                    ProjectData.SetProjectError(cityMissing);
                                     try
                                     {
                                         try
                                         {
                                             selectedRecord.city = selectedRecord.town;
                                         }
-                                        catch (Exception ex2)
+                                        catch (Exception townMissing)
                                         {
-                                            ProjectData.SetProjectError(ex2);
+                                            ProjectData.SetProjectError(townMissing);
                                             selectedRecord.city = selectedRecord.village;
                                             ProjectData.ClearProjectError();
                                         }
                                     }
-                                    catch (Exception ex3)
+                                    catch (Exception villageMissing)
                                     {
-                                        ProjectData.SetProjectError(ex3);
+                                        ProjectData.SetProjectError(villageMissing);
                                         selectedRecord.city = selectedRecord.state;
                                         ProjectData.ClearProjectError();
                                     }
@@ -126,9 +125,9 @@ namespace Elledex.Core
                                 if (Operators.CompareString(Regex.Match(plz ?? string.Empty, "[\\d]+").Value, selectedRecord.postcode, false) == 0 || Operators.CompareString(city.ToLower(), selectedRecord.city.ToLower(), false) == 0 && (street.IsEmptyOrWhiteSpace() || street.ToLower().Trim().StartsWith(selectedRecord.road.ToLower())))
                                     return place;
                             }
-                            catch (Exception ex4)
+                            catch (Exception ex)
                             {
-                                ProjectData.SetProjectError(ex4);
+                                ProjectData.SetProjectError(ex);
                                 ProjectData.ClearProjectError();
                             }
                         }
@@ -158,14 +157,14 @@ namespace Elledex.Core
                 var nominatimSentence = GetNominatimSearchResult(country, plz, city, street);
                 if (nominatimSentence == null)
                     return (Coordinates)null;
-                double result1 = 0.0;
-                double result2 = 0.0;
+                double latitude = 0.0;
+                double longitude = 0.0;
                 // The values are parsed with the invariant culture, so the dot is read as decimal
                 // separator under any culture, e.g. "52.52" = 52.52.
-                double.TryParse(nominatimSentence.lat, NumberStyles.Float, CultureInfo.InvariantCulture, out result1);
-                double.TryParse(nominatimSentence.lon, NumberStyles.Float, CultureInfo.InvariantCulture, out result2);
+                double.TryParse(nominatimSentence.lat, NumberStyles.Float, CultureInfo.InvariantCulture, out latitude);
+                double.TryParse(nominatimSentence.lon, NumberStyles.Float, CultureInfo.InvariantCulture, out longitude);
                 // 0/0 is treated as a failed parse, not as a real location.
-                if (result1 == 0.0 && result2 == 0.0)
+                if (latitude == 0.0 && longitude == 0.0)
                     return (Coordinates)null;
                 string _plz = nominatimSentence.postcode;
                 // For an unknown input postal code the display shows the found one, e.g.
@@ -176,7 +175,7 @@ namespace Elledex.Core
                 // "Hauptstr.\r\n10115 Berlin".
                 string str = "{0}{1}{2} {3}".FormatWith((nominatimSentence.IsroadNull() ? "" : nominatimSentence.road).Trim(), "\r\n", _plz.IfNull("").Trim(), nominatimSentence.city.IfNull("").Trim())?.Trim();
                 var coordinates = new Coordinates();
-                coordinates.GeoData = new DevExpress.XtraMap.GeoPoint(result1, result2);
+                coordinates.GeoData = new DevExpress.XtraMap.GeoPoint(latitude, longitude);
                 coordinates.DisplayText = str;
                 return coordinates;
             }

@@ -22,51 +22,51 @@ namespace Elledex.Core
 			IEnumerable<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>> enumerable = mailWorkerItem.Attachments?.IgnoreNulls() ?? Enumerable.Empty<ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType>>();
 			foreach (ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> attachment in enumerable)
 			{
-				ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> current2 = attachment;
+				ValueTuple<string, Elledex.Core.Items.ActivityEntry.AttachmentType> entry = attachment;
 				// Web addresses are downloaded first unless they are SharePoint shares, which keep
 				// the address so a link can be made from it.
-				if (current2.Item1.StartsWith("http") && current2.Item2 != Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint)
+				if (entry.Item1.StartsWith("http") && entry.Item2 != Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint)
 				{
-					current2.Item1 = DownloadFile(current2.Item1, false);
-					if (current2.Item1.IsEmptyOrWhiteSpace())
+					entry.Item1 = DownloadFile(entry.Item1, false);
+					if (entry.Item1.IsEmptyOrWhiteSpace())
 					{
 						continue;
 					}
 				}
-				if ((current2.Item1.StartsWith("http") && current2.Item2 == Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint) || File.Exists(current2.Item1) || (ApiType == ApiKind.MSGraph && !File.Exists(current2.Item1) && current2.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF)))
+				if ((entry.Item1.StartsWith("http") && entry.Item2 == Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint) || File.Exists(entry.Item1) || (ApiType == ApiKind.MSGraph && !File.Exists(entry.Item1) && entry.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF)))
 				{
 					string pdfPath = "";
 					// Under MSGraph, Original and PDF entries may name a file that isn't local
 					// yet, so it is downloaded here before conversion.
-					if (ApiType == ApiKind.MSGraph && !File.Exists(current2.Item1) && current2.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF))
+					if (ApiType == ApiKind.MSGraph && !File.Exists(entry.Item1) && entry.Item2.EqualsAny(Elledex.Core.Items.ActivityEntry.AttachmentType.Original, Elledex.Core.Items.ActivityEntry.AttachmentType.PDF))
 					{
-						string key = current2.Item1;
-						current2.Item1 = DownloadFile(current2.Item1, false);
-						if (!File.Exists(current2.Item1))
+						string key = entry.Item1;
+						entry.Item1 = DownloadFile(entry.Item1, false);
+						if (!File.Exists(entry.Item1))
 						{
 							ControlExtension.ShowMsgBox($"Die Datei '{key}' konnte nicht gefunden werden und wird nicht hinzugefügt.");
 							continue;
 						}
 					}
-					Elledex.Core.Items.ActivityEntry.AttachmentType attachmentType = current2.Item2;
+					Elledex.Core.Items.ActivityEntry.AttachmentType attachmentType = entry.Item2;
 					switch (attachmentType)
 					{
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.None:
-						current2.Item1 = null;
+						entry.Item1 = null;
 						break;
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.Original:
 						break;
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.PDF:
 						// If conversion fails the original file is attached instead; pdfPath stays
 						// empty, so nothing is deleted below.
-						pdfPath = Documents.ConvertFilesToPdf(current2.Item1, false, true);
+						pdfPath = Documents.ConvertFilesToPdf(entry.Item1, false, true);
 						if (!pdfPath.IsEmpty())
 						{
-							current2.Item1 = pdfPath;
+							entry.Item1 = pdfPath;
 						}
 						else
 						{
-							ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der PDF-Konvertierung!{"\r\n".Repeat(2)}Die Datei '{current2.Item1}' wird im ursprünglichem Format hinzugefügt.");
+							ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der PDF-Konvertierung!{"\r\n".Repeat(2)}Die Datei '{entry.Item1}' wird im ursprünglichem Format hinzugefügt.");
 						}
 						break;
 					case Elledex.Core.Items.ActivityEntry.AttachmentType.Sharepoint:
@@ -77,7 +77,7 @@ namespace Elledex.Core
 							// keeps the path so the file is still attached.
 							foreach (string current in sharepointpermissions.Select((PermissionSharepoint i) => i.EMail, true))
 							{
-								string filepath = current2.Item1;
+								string filepath = entry.Item1;
 								string user = current;
 								bool dontwait = false;
 								// With no deadline, DateTime.MaxValue is passed to
@@ -86,32 +86,32 @@ namespace Elledex.Core
 								string link = CreateSharepointLink(filepath, user, dontwait, nullable.Value);
 								if (link.IsNotEmptyOrWhiteSpace())
 								{
-									linkText += $"Freigabe an '{current}'{"\r\n"}Datei: '{Path.GetFileName(current2.Item1).Replace("_", " ")}'{"\r\n"}Sharepoint-Link: {link}{"\r\n".Repeat(2)}";
+									linkText += $"Freigabe an '{current}'{"\r\n"}Datei: '{Path.GetFileName(entry.Item1).Replace("_", " ")}'{"\r\n"}Sharepoint-Link: {link}{"\r\n".Repeat(2)}";
 								}
 								else
 								{
-									ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der Sharepoint-Link-Erstellung!{"\r\n".Repeat(2)}Die Datei '{current2.Item1}' wird im ursprünglichem Format hinzugefügt.");
+									ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der Sharepoint-Link-Erstellung!{"\r\n".Repeat(2)}Die Datei '{entry.Item1}' wird im ursprünglichem Format hinzugefügt.");
 									linkFailed = true;
 								}
 							}
 							if (!linkFailed)
 							{
-								current2.Item1 = null;
+								entry.Item1 = null;
 							}
 						}
 						else
 						{
-							ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der Sharepoint-Link-Erstellung!{"\r\n".Repeat(2)}Die Datei '{current2.Item1}' wird im ursprünglichem Format hinzugefügt.");
+							ControlExtension.ShowMsgBox($"Es ist ein Fehler aufgetreten bei der Sharepoint-Link-Erstellung!{"\r\n".Repeat(2)}Die Datei '{entry.Item1}' wird im ursprünglichem Format hinzugefügt.");
 						}
 						break;
 					}
 					// Null here means the entry was None or shared as links only, so nothing is
 					// attached.
-					if (current2.Item1.IsEmptyOrWhiteSpace())
+					if (entry.Item1.IsEmptyOrWhiteSpace())
 					{
 						continue;
 					}
-					olMail.Attachments.Add(current2.Item1, Missing.Value, Missing.Value, Path.GetFileName(current2.Item1).Replace("_", " "));
+					olMail.Attachments.Add(entry.Item1, Missing.Value, Missing.Value, Path.GetFileName(entry.Item1).Replace("_", " "));
 					// The temporary PDF is deleted right after Add (a file that already was a PDF
 					// is attached itself and stays), and a failed delete is ignored.
 					try
@@ -126,7 +126,7 @@ namespace Elledex.Core
 					}
 					continue;
 				}
-				ControlExtension.ShowMsgBox($"Die Datei '{current2.Item1}' konnte nicht gefunden werden und wird nicht hinzugefügt.");
+				ControlExtension.ShowMsgBox($"Die Datei '{entry.Item1}' konnte nicht gefunden werden und wird nicht hinzugefügt.");
 			}
 			return linkText.IfEmpty("");
 		}

@@ -55,7 +55,7 @@ namespace Elledex.Core
 
                     if (InitalizeFiles())
                     {
-                        HunspellDictionary hunspellDictionary1 = null;
+                        HunspellDictionary hunspellDictionary = null;
                         List<SpellCheckerCustomDictionary> SpellCheckerCustomDictionaries = [];
 
                         string localPath = Common.GetLocalPath(DirName);
@@ -65,14 +65,14 @@ namespace Elledex.Core
 
                         if (File.Exists(dicFile) && File.Exists(affFiLe))
                         {
-                            hunspellDictionary1 = new HunspellDictionary
+                            hunspellDictionary = new HunspellDictionary
                             {
                                 Culture = new CultureInfo("de-DE"),
                                 DictionaryPath = dicFile,
                                 GrammarPath = affFiLe
                             };
                             // Load the dictionary for checking.
-                            hunspellDictionary1.Load();
+                            hunspellDictionary.Load();
                         }
 
                         foreach (String dictionaryfileName in dictionaryFileNamesCustom)
@@ -102,11 +102,11 @@ namespace Elledex.Core
 
                         string customerDictionaryFile = Path.Combine(localPath, "Costum.dic");
 
-                        SpellCheckerCustomDictionary spellCheckerCustomDictionary2 = null;
+                        SpellCheckerCustomDictionary customerDictionary = null;
 
                         if (File.Exists(customerDictionaryFile))
                         {
-                            spellCheckerCustomDictionary2 = new SpellCheckerCustomDictionary
+                            customerDictionary = new SpellCheckerCustomDictionary
                             {
                                 AlphabetPath = "",
                                 CacheKey = null,
@@ -115,12 +115,12 @@ namespace Elledex.Core
                                 Encoding = Encoding.GetEncoding(1252),
                                 CaseSensitive = true
                             };
-                            spellCheckerCustomDictionary2.Load();
-                            SpellCheckerCustomDictionaries.Add(spellCheckerCustomDictionary2);
+                            customerDictionary.Load();
+                            SpellCheckerCustomDictionaries.Add(customerDictionary);
                         }
 
                         //verwendete Spellchecker aktualisieren.
-                        if (hunspellDictionary1.IsNotNull() || spellCheckerCustomDictionary2.IsNotNull() || SpellCheckerCustomDictionaries.IsNotNull())
+                        if (hunspellDictionary.IsNotNull() || customerDictionary.IsNotNull() || SpellCheckerCustomDictionaries.IsNotNull())
                             Common.MainForm.RunInUIThread(() =>
                             {
                                 // Each successful call replaces the shared instance with a new
@@ -140,11 +140,11 @@ namespace Elledex.Core
 
                                 #region "Add Dictionaries 
 
-                                if (hunspellDictionary1.IsNotNull())
-                                    _spellChecker1.Dictionaries.Add(hunspellDictionary1);
+                                if (hunspellDictionary.IsNotNull())
+                                    _spellChecker1.Dictionaries.Add(hunspellDictionary);
 
-                                if (spellCheckerCustomDictionary2.IsNotNull())
-                                    _spellChecker1.Dictionaries.Add(spellCheckerCustomDictionary2);
+                                if (customerDictionary.IsNotNull())
+                                    _spellChecker1.Dictionaries.Add(customerDictionary);
 
                                 foreach (SpellCheckerCustomDictionary spellCheckerCustomDictionary in SpellCheckerCustomDictionaries)
                                 {

@@ -46,28 +46,28 @@ namespace Elledex.Helpers
         }
 
         /// <summary>
-        /// Easter Sunday by a fixed-constant congruence formula. Example for 2024: num3 = 214 % 30
-        /// = 4, num4 = 33 % 7 = 5, korrektur = 0 (164 / 451 &lt; 1), so num5 = 31 and the result is
-        /// 31 March.
+        /// Easter Sunday by a fixed-constant congruence formula. Example for 2024:
+        /// tageBisVollmond = 214 % 30 = 4, tageBisSonntag = 33 % 7 = 5, korrektur = 0
+        /// (164 / 451 &lt; 1), so tag = 31 and the result is 31 March.
         /// </summary>
         public static DateTime GetOsterSonntag(int jahr)
         {
-            int num = jahr % 4;
-            int num2 = jahr % 7;
-            var item = jahr % 19;
-            int num3 = (19 * item + 24) % 30;
-            int num4 = (2 * num + 4 * num2 + 6 * num3 + 5) % 7;
+            int schaltjahrZyklus = jahr % 4;
+            int wochentagZyklus = jahr % 7;
+            var mondZyklus = jahr % 19;
+            int tageBisVollmond = (19 * mondZyklus + 24) % 30;
+            int tageBisSonntag = (2 * schaltjahrZyklus + 4 * wochentagZyklus + 6 * tageBisVollmond + 5) % 7;
             // When the ratio reaches 1, korrektur moves the date back a full week.
-            int korrektur = (double)(item + 11 * num3 + 22 * num4) / 451.0 < 1.0 ? 0 : 1;
-            int num5 = 22 + num3 + num4 - 7 * korrektur;
-            int num6 = 3;
+            int korrektur = (double)(mondZyklus + 11 * tageBisVollmond + 22 * tageBisSonntag) / 451.0 < 1.0 ? 0 : 1;
+            int tag = 22 + tageBisVollmond + tageBisSonntag - 7 * korrektur;
+            int monat = 3;
             // Day counts above 31 roll into April, e.g. 35 becomes 4 April.
-            if (num5 > 31)
+            if (tag > 31)
             {
-                num5 -= 31;
-                num6++;
+                tag -= 31;
+                monat++;
             }
-            return new DateTime(jahr, num6, num5);
+            return new DateTime(jahr, monat, tag);
         }
         #endregion
 
