@@ -41,23 +41,23 @@ namespace PrinoNia
 
         /// <summary>
         /// Mixes two tracks at half gain each so that two full-scale samples sum to at most 1.0.
-        /// The output takes reader1's format, so both inputs must match.
+        /// The output takes the In track's format, so both inputs must match.
         /// </summary>
         public static void Merge(string In, string Out, string output)
         {
-            var reader1 = new AudioFileReader(In);
-            var reader2 = new AudioFileReader(Out);
+            var inReader = new AudioFileReader(In);
+            var outReader = new AudioFileReader(Out);
 
 
 
             // Length is in bytes of the float stream, so dividing by 4 gives the sample count;
             // 64000 bytes give 16000 floats.
-            float[] inarr = new float[reader1.Length / (reader1.WaveFormat.BitsPerSample / 8)];
-            reader1.Read(inarr, 0, inarr.Length);
+            float[] inarr = new float[inReader.Length / (inReader.WaveFormat.BitsPerSample / 8)];
+            inReader.Read(inarr, 0, inarr.Length);
 
 
-            float[] outarr = new float[reader2.Length / (reader2.WaveFormat.BitsPerSample / 8)];
-            reader2.Read(outarr, 0, outarr.Length);
+            float[] outarr = new float[outReader.Length / (outReader.WaveFormat.BitsPerSample / 8)];
+            outReader.Read(outarr, 0, outarr.Length);
 
             var maxlenght = Math.Max(inarr.Length, outarr.Length);
 
@@ -84,7 +84,7 @@ namespace PrinoNia
                 addInput = outarr.Length - inarr.Length;
                 inHigher = false;
             }
-            using (WaveFileWriter writer = new WaveFileWriter(output, reader1.WaveFormat))
+            using (WaveFileWriter writer = new WaveFileWriter(output, inReader.WaveFormat))
             {
 
                 for (int n = 0; n < maxlenght; n++)
@@ -144,13 +144,13 @@ namespace PrinoNia
                         }
                     }
 
-                    // Mono output means one float per sample frame, written at reader1's rate.
+                    // Mono output means one float per sample frame, written at inReader's rate.
                     writer.WriteSample(inval + outval);
                 }
             }
             try
             {
-                reader1.Close();
+                inReader.Close();
             }
             catch (Exception ex)
             {
@@ -158,7 +158,7 @@ namespace PrinoNia
             }
             try
             {
-                reader2.Close();
+                outReader.Close();
             }
             catch (Exception ex)
             {

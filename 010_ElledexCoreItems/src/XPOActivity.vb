@@ -170,26 +170,26 @@ Public Class XPOActivity : Inherits XPOBaseItem
         ' For an empty ID this returns four Nothing values, which SetLastDates would write as
         ' NULLs.
         If oiContactID.IsEmpty Then Return New Object(3) {}
-        Dim select2 As String = " FROM XPOActivity INNER JOIN XPOBaseItem ON XPOActivity.OID = XPOBaseItem.OID WHERE [XPOBaseItem].[OIContactID] = @oiContactID"
+        Dim fromOwnActivities As String = " FROM XPOActivity INNER JOIN XPOBaseItem ON XPOActivity.OID = XPOBaseItem.OID WHERE [XPOBaseItem].[OIContactID] = @oiContactID"
         If IsSQLServerStore AndAlso SetLastDatesMailMergeOnSaving Then
-            Dim select1 As String = String.Format("Select max([_OIChangedTime]), max([{0}]) ", "LastDateDocument")
+            Dim selectSql As String = String.Format("Select max([_OIChangedTime]), max([{0}]) ", "LastDateDocument")
             ' The RIGHT OUTER JOIN keeps activities that have no mail-merge rows. The OR also
             ' counts activities where this contact is only a recipient. One activity joined to
             ' many recipients repeats rows, but MAX is not affected by duplicates.
-            select1 &= "FROM MailMergeContactsActivities RIGHT OUTER JOIN XPOActivity ON MailMergeContactsActivities.MailMergeActivities = XPOActivity.OID INNER JOIN XPOBaseItem ON XPOActivity.OID = XPOBaseItem.OID "
-            select1 &= String.Format("WHERE [XPOBaseItem].[OIContactID] = @oiContactID OR MailMergeContactsActivities.MailMergeContacts = {0}", contactOid)
-            Dim objects1 As Object() = session.ExecuteQuery(select1, {"@oiContactID"}, {oiContactID}).ResultSet.FirstOrDefault?.Rows.FirstOrDefault?.Values
+            selectSql &= "FROM MailMergeContactsActivities RIGHT OUTER JOIN XPOActivity ON MailMergeContactsActivities.MailMergeActivities = XPOActivity.OID INNER JOIN XPOBaseItem ON XPOActivity.OID = XPOBaseItem.OID "
+            selectSql &= String.Format("WHERE [XPOBaseItem].[OIContactID] = @oiContactID OR MailMergeContactsActivities.MailMergeContacts = {0}", contactOid)
+            Dim lastContactAndDocument As Object() = session.ExecuteQuery(selectSql, {"@oiContactID"}, {oiContactID}).ResultSet.FirstOrDefault?.Rows.FirstOrDefault?.Values
             ' Appointment and phone-call dates come only from activities the contact owns,
             ' never from mail merges it received.
-            select1 = String.Format("Select max([{0}]), max([{1}]) ", "LastDateAppointment", "LastDatePhoneCall") & select2
-            Dim objects2 As Object() = session.ExecuteQuery(select1, {"@oiContactID"}, {oiContactID}).ResultSet.FirstOrDefault?.Rows.FirstOrDefault?.Values
-            ' The two result rows are interleaved back into SetLastDates' order. objects1
-            ' supplies contact time and document, objects2 supplies appointment and phone
-            ' call.
-            Return New Object() {objects1(0), objects2(0), objects1(1), objects2(1)}
+            selectSql = String.Format("Select max([{0}]), max([{1}]) ", "LastDateAppointment", "LastDatePhoneCall") & fromOwnActivities
+            Dim lastAppointmentAndPhoneCall As Object() = session.ExecuteQuery(selectSql, {"@oiContactID"}, {oiContactID}).ResultSet.FirstOrDefault?.Rows.FirstOrDefault?.Values
+            ' The two result rows are interleaved back into SetLastDates' order.
+            ' lastContactAndDocument supplies contact time and document,
+            ' lastAppointmentAndPhoneCall supplies appointment and phone call.
+            Return New Object() {lastContactAndDocument(0), lastAppointmentAndPhoneCall(0), lastContactAndDocument(1), lastAppointmentAndPhoneCall(1)}
         End If
         ' The column order of this query already matches the parameter order in SetLastDates.
-        Dim strSql As String = String.Format("Select max([_OIChangedTime]), max([{0}]), max([{1}]), max([{2}]) ", "LastDateAppointment", "LastDateDocument", "LastDatePhoneCall") & select2
+        Dim strSql As String = String.Format("Select max([_OIChangedTime]), max([{0}]), max([{1}]), max([{2}]) ", "LastDateAppointment", "LastDateDocument", "LastDatePhoneCall") & fromOwnActivities
         Dim objects As Object() = session.ExecuteQuery(strSql, {"@oiContactID"}, {oiContactID}).ResultSet.FirstOrDefault?.Rows.FirstOrDefault?.Values
         Return objects
     End Function

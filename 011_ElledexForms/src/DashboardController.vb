@@ -137,8 +137,8 @@ Namespace Elledex.Forms
             If WindowsFormsSettings.TouchUIMode = CType(1, DevExpress.LookAndFeel.TouchUIMode) Then
                 ' In touch mode a "Touch" prefixed copy of the chosen file wins when it exists,
                 ' e.g. Views\TouchDashboard.xml for the default name.
-                Dim fileName2 As String = IO.Path.Combine(LocalWorkingPath, "Views", "Touch" & Me.DashboardFileName.IfEmptyOrWhiteSpace(STR_DashboardXMLFileName))
-                If IO.File.Exists(fileName2) Then fileName = fileName2
+                Dim touchFileName As String = IO.Path.Combine(LocalWorkingPath, "Views", "Touch" & Me.DashboardFileName.IfEmptyOrWhiteSpace(STR_DashboardXMLFileName))
+                If IO.File.Exists(touchFileName) Then fileName = touchFileName
             End If
             If Not IO.File.Exists(fileName) Then
                 ' Overwrites the configured name, so later loads no longer look for the missing
@@ -217,15 +217,15 @@ Namespace Elledex.Forms
             Next
 
             'Caption aller Daten Items updaten
-            For Each ds1 In Me.Dashboard.Items.Where(Function(x) x.IsOfTypeOrInherits(Of DataDashboardItem)() AndAlso x.CastTo(Of DataDashboardItem)().DataSource Is ds).Select(Function(x) x.CastTo(Of DataDashboardItem)())
+            For Each dataItem In Me.Dashboard.Items.Where(Function(x) x.IsOfTypeOrInherits(Of DataDashboardItem)() AndAlso x.CastTo(Of DataDashboardItem)().DataSource Is ds).Select(Function(x) x.CastTo(Of DataDashboardItem)())
                 ' Captions take the persistent member's display name when the member exists on the
                 ' class and keep their current name otherwise.
-                ds1.GetDimensions.ForEach(Sub(x) x.Name = If(classInfo.FindMember(x.DataMember)?.DisplayName, x.Name))
+                dataItem.GetDimensions.ForEach(Sub(x) x.Name = If(classInfo.FindMember(x.DataMember)?.DisplayName, x.Name))
                 ' Ensures every item bound to this source carries Oid, as a hidden dimension,
                 ' unless it already shows it.
-                If Not ds1.GetDimensions.Any(Function(x) x.DataMember.EquivalentTo("OID")) Then ds1.HiddenDimensions.Add(New Dimension("Oid"))
-                ds1.GetMeasures.ForEach(Sub(x) x.Name = If(classInfo.FindMember(x.DataMember)?.DisplayName, x.Name))
-                If Not ds1.GetMeasures.Any(Function(x) x.DataMember.EquivalentTo("OID")) Then ds1.HiddenMeasures.Add(New Measure("Oid"))
+                If Not dataItem.GetDimensions.Any(Function(x) x.DataMember.EquivalentTo("OID")) Then dataItem.HiddenDimensions.Add(New Dimension("Oid"))
+                dataItem.GetMeasures.ForEach(Sub(x) x.Name = If(classInfo.FindMember(x.DataMember)?.DisplayName, x.Name))
+                If Not dataItem.GetMeasures.Any(Function(x) x.DataMember.EquivalentTo("OID")) Then dataItem.HiddenMeasures.Add(New Measure("Oid"))
             Next
 
             ' Data is assigned only after the view has loaded, so the splash screen usually closes

@@ -334,11 +334,11 @@ namespace Elledex.Forms
         private bool CreateActivityFromEvent()
         {
             var refEvent = eventItem;
-            string contactType1 = refEvent?.Branch?.Name ?? "";
+            string branchName = refEvent?.Branch?.Name ?? "";
             // Task folder of type 53 whose name matches the branch after TidyUp; with no branch
             // name the default folder is used.
-            OLFolderConfig refTaskFolderConfig = StringExtensions.IsNotEmpty(contactType1)
-                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(contactType2 => contactType2.FolderType == 53 && contactType2.FolderDisplayName.TidyUp() == contactType1.TidyUp())
+            OLFolderConfig refTaskFolderConfig = StringExtensions.IsNotEmpty(branchName)
+                ? Elledex.Core.Common.OIConfig.GetWorkingTaskFolders().FirstOrDefault(folder => folder.FolderType == 53 && folder.FolderDisplayName.TidyUp() == branchName.TidyUp())
                 : null;
             var actItem = ActivityFormController.CreateActivityItem(refTaskFolderConfig?.FolderPath);
             // False tells the caller no activity could be prepared.
@@ -352,7 +352,7 @@ namespace Elledex.Forms
             {
                 // Index1 takes the branch name first, then an existing Index1, then the subject's
                 // default.
-                actItem.Index.Index1 = StringExtensions.IfEmpty(contactType1, StringExtensions.IfEmpty(actItem.Index.Index1, indexItem.Index1.DefaultValue));
+                actItem.Index.Index1 = StringExtensions.IfEmpty(branchName, StringExtensions.IfEmpty(actItem.Index.Index1, indexItem.Index1.DefaultValue));
                 actItem.Index.Index2 = indexItem.Index2.DefaultValue;
                 actItem.Index.Index3 = indexItem.Index3.DefaultValue;
                 actItem.Index.Index4 = indexItem.Index4.DefaultValue;
@@ -383,15 +383,15 @@ namespace Elledex.Forms
                     // hidden in the dialog.
                     var fileNameOptions = FileNameOptions.Create(actItem, Microsoft.VisualBasic.DateAndTime.Now, "test.txt");
 
-                    using (var f1 = new FileCreationForm { FileNameOptions = fileNameOptions })
+                    using (var fileCreationForm = new FileCreationForm { FileNameOptions = fileNameOptions })
                     {
-                        f1.IgnoreConfig = true;
-                        f1.AskUseforAllFiles = false;
-                        f1.HideFileNameAndSubject = true;
-                        f1.LayoutControlItemCheckMarked.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
-                        f1.Text = "Vorgangsdaten";
+                        fileCreationForm.IgnoreConfig = true;
+                        fileCreationForm.AskUseforAllFiles = false;
+                        fileCreationForm.HideFileNameAndSubject = true;
+                        fileCreationForm.LayoutControlItemCheckMarked.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never;
+                        fileCreationForm.Text = "Vorgangsdaten";
                         // Cancelling the dialog abandons the whole activity.
-                        if (f1.ShowDialog(this) == DialogResult.Cancel)
+                        if (fileCreationForm.ShowDialog(this) == DialogResult.Cancel)
                         {
                             return false;
                         }

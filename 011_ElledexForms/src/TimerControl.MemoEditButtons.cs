@@ -116,17 +116,18 @@ namespace Elledex.Forms
                 try
                 {
                     int i = 0;
-                    DXSubMenuItem subItem1 = null;
+                    DXSubMenuItem timerTextsMenu = null;
                     // The submenu exists only for more than two buttons. The unplaced list puts
-                    // its first item in the main menu and the rest in subItem1. With two or fewer
-                    // buttons subItem1 stays null, and the rest go directly in the main menu.
+                    // its first item in the main menu and the rest in timerTextsMenu. With two or
+                    // fewer buttons timerTextsMenu stays null, and the rest go directly in the
+                    // main menu.
                     if (TimerButtonConfig.Count > 2)
                     {
-                        subItem1 = new DXSubMenuItem();
-                        subItem1.Caption = "Timer-Texte";
-                        subItem1.BeginGroup = true;
-                        this.dispColl.Add(subItem1);
-                        e.Menu.Items.Add(subItem1);
+                        timerTextsMenu = new DXSubMenuItem();
+                        timerTextsMenu.Caption = "Timer-Texte";
+                        timerTextsMenu.BeginGroup = true;
+                        this.dispColl.Add(timerTextsMenu);
+                        e.Menu.Items.Add(timerTextsMenu);
                     }
 
                     // Unplaced snippets are ordered by SortOrder. Placed snippets come after,
@@ -149,8 +150,8 @@ namespace Elledex.Forms
                                 DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
                                 submSubmItem.Tag = t;
                                 submSubmItem.Click += MenuItemClicked;
-                                if (subItem1 != null)
-                                    subItem1.Items.Add(submSubmItem);
+                                if (timerTextsMenu != null)
+                                    timerTextsMenu.Items.Add(submSubmItem);
                                 else
                                     e.Menu.Items.Add(submSubmItem);
                             }

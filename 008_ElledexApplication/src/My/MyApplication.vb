@@ -113,7 +113,7 @@ Partial Friend Class MyApplication
         ' startup continues, possibly with default look and no splash.
         Common.InitVisualStyles()
         Try
-            Using e1 = New RichTextBox
+            Using warmUpRichTextBox = New RichTextBox
             End Using
             DeserializationSettings.RegisterTrustedAssembly(GetType(Indexer).Assembly)
             DeserializationSettings.RegisterTrustedAssembly(GetType(ActivityEntries).Assembly)

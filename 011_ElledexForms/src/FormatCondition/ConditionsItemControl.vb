@@ -155,12 +155,12 @@ Public Class ConditionsItemControl
         item.ApplyToRow = ceRow.Checked
     End Sub
 
-    Private Sub SetValue(value1 As Boolean, val As Object)
+    Private Sub SetValue(isFirstValue As Boolean, val As Object)
         Try
             ' If the entered value can't be converted to the column type, the catch leaves the
             ' item unchanged. Nothing is passed through without conversion.
             If val IsNot Nothing Then val = Convert.ChangeType(val, item.Column.ColumnType)
-            If value1 = True Then
+            If isFirstValue = True Then
                 item.Value1 = val
             Else
                 item.Value2 = val
@@ -171,7 +171,7 @@ Public Class ConditionsItemControl
         ' The editor is refilled from the item so it shows the converted value, or the old value
         ' after a failed conversion.
         init = True
-        If value1 = True Then
+        If isFirstValue = True Then
             be1.EditValue = item.Value1
         Else
             be2.EditValue = item.Value2
