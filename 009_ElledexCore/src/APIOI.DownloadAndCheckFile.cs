@@ -48,20 +48,20 @@ public static partial class APIOI
                     if (result && Directory.Exists(destinationFolder))
                         return true;
                 }
-                catch (Exception ex1)
+                catch (Exception ex)
                 {
                     // With doNotShowError set, the error is only saved in debug mode and no
                     // message box appears.
                     if (doNotShowError)
-                        ex1.SaveIfDebugmodus();
-                    else if (ex1.Message == Timeoutmsg)
+                        ex.SaveIfDebugmodus();
+                    else if (ex.Message == Timeoutmsg)
                     {
-                        ex1.Save();
+                        ex.Save();
                         ControlExtension.ShowMsgBox(
                             $"Der Ordner '{sourceFolder}' konnte nicht heruntergeladen werden{"\r\n".Repeat(2)}Bitte wenden Sie sich an Ihren Administrator.");
                     }
                     else
-                        ex1.Show();
+                        ex.Show();
                 }
 
                 return false;
