@@ -33,20 +33,10 @@ namespace Elledex.Forms
             {
                 this.LoadFormSettings();
 
-                {
-                    var withBlock = RibbonControl.Toolbar;
-                    if (withBlock is null)
-                    {
-                    }
-                    else
-                    {
-                        withBlock.RestoreLayoutFromXml();
-                    }
-                }
+                RibbonControl.Toolbar?.RestoreLayoutFromXml();
 
-                var withBlock1 = GridViewAttachments;
-                withBlock1.RestoreLayoutFromXml(useDefaultColumns: false);
-                withBlock1.ExpandAllGroups();
+                GridViewAttachments.RestoreLayoutFromXml(useDefaultColumns: false);
+                GridViewAttachments.ExpandAllGroups();
 
                 LayoutControl1.LoadLayoutControlSettings();
             }
@@ -68,16 +58,7 @@ namespace Elledex.Forms
 
                 this.SaveFormSettings();
 
-                {
-                    var withBlock = RibbonControl.Toolbar;
-                    if (withBlock is null)
-                    {
-                    }
-                    else
-                    {
-                        withBlock.SaveLayoutToXml();
-                    }
-                }
+                RibbonControl.Toolbar?.SaveLayoutToXml();
 
                 GridViewAttachments.SaveLayoutToXml();
 
@@ -97,16 +78,7 @@ namespace Elledex.Forms
             {
                 this.DeleteFormSettingsFile();
 
-                {
-                    var withBlock = RibbonControl.Toolbar;
-                    if (withBlock is null)
-                    {
-                    }
-                    else
-                    {
-                        withBlock.DeleteLayoutFile();
-                    }
-                }
+                RibbonControl.Toolbar?.DeleteLayoutFile();
 
                 LayoutControl1.DeleteLayoutControlSettingsFile();
                 GridViewAttachments.DeleteLayoutFile();
