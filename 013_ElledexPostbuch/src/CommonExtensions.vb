@@ -72,7 +72,7 @@ Module CommonExtensions
         If Common.MainForm?.configOI.LizenzName.ToLower.Contains("musterkunde")
           show = False
         End If
-      Catch ex1 As Exception
+      Catch
       End Try
 
       ' Pfad zu unserer Log-Datei
@@ -97,7 +97,7 @@ Module CommonExtensions
             oldEntries &= oldLines.Item(i) & vbCrLf
           Next
         End If
-      Catch ex1 As Exception
+      Catch
       End Try
 
       If ex.IsNotNull Then
@@ -127,13 +127,13 @@ Module CommonExtensions
           End If
           msg &= vbCrLf & vbCrLf & temp
           msg = msg.Trim
-        Catch ex2 As Exception
+        Catch
         End Try
         If msg.IsNotEmptyOrWhiteSpace Then
           ShowMsgBox(msg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
       End If
-    Catch ex2 As Exception
+    Catch
       ' Falls back to the application log with whatever text was built before the failure.
       My.Application.Log.WriteEntry(logText)
     End Try

@@ -90,7 +90,7 @@ Module ExtensionsFileCheck
             Dim tmpSPath As String = String.Empty
             Try
                 tmpSPath = CType(obj, ShellObject).ParsingName
-            Catch ex1 As Exception
+            Catch
 
             End Try
             ex.Save("Pfad: " + tmpSPath)

@@ -21,7 +21,7 @@ Public Class PDFPrinterV3
         Catch ex As Exception
             Try
                 _pdfCreator = CreateObject("PDFCreator.PDFCreatorObj")
-            Catch ex2 As Exception
+            Catch
                 Throw New NotImplementedException(String.Format("Bitte installieren Sie den aktuell unterstützten PDFCreator für diese Funktionalität.{0}{0}Der Vorgang wird nun abgebrochen!", vbCrLf))
             End Try
         End Try

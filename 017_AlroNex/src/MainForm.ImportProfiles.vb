@@ -470,7 +470,7 @@ Partial Public Class MainForm
                 For Each c As OLFolderConfig In Common.OIConfig.Outlook.AdresseArray
                     Try
                         .Properties.Items.Add(c.FolderPath)
-                    Catch ex1 As Exception
+                    Catch
                     End Try
                 Next
                 .SelectedIndex = 0

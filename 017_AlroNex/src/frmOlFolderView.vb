@@ -103,7 +103,7 @@ Friend Class frmOlFolderView
                             _kalender = _ns.GetSharedDefaultFolder(_recp, Outlook.OlDefaultFolders.olFolderCalendar)
                             _specificKalender = sess.GetFolderFromID(_kalender.EntryID, _kalender.StoreID)
 
-                        Catch ex1 As Exception
+                        Catch
                             ' The first exception is rethrown, so the outer handler logs it and
                             ' shows the not-shared warning for this user.
                             Throw ex  ' Fehler hier und Meldung

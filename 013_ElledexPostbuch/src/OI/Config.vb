@@ -603,14 +603,14 @@ Public Class Config
                         tbl.Load(oReader)
                     End Using
 
-                Catch ex2 As Exception
+                Catch
                     Try
                         Using comm As SqlClient.SqlCommand = sqlConnection1.CreateCommand()
                             comm.CommandText = "Select FileAs,FirstName,LastName,CompanyName,OIContactID,VorgangZustaendig,CustomerID,MailingAddressCity,MailingAddressStreet,MailingAddressPostalCode,Email1Address,Title,UPTitle,UPFirstName,UPLastName FROM [dbo].[XPOBaseItem],[dbo].[XPOContact]  where [dbo].[XPOBaseItem].OID = [dbo].[XPOContact].OID"
                             Dim oReader As SqlClient.SqlDataReader = comm.ExecuteReader()
                             tbl.Load(oReader)
                         End Using
-                    Catch ex3 As Exception
+                    Catch
                         ' This last attempt has no handler of its own. If it fails, the outer
                         ' Catch shows the error, and the empty or partial table is still stored
                         ' and returned.
