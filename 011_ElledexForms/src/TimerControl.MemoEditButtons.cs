@@ -139,7 +139,7 @@ namespace Elledex.Forms
                             i += 1;
                             if (i == 1)
                             {
-                                DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
+                                DXMenuItem submSubmItem = new DXMenuItem((t.Text.Length == 0 ? " ?????? " : t.Text));
                                 submSubmItem.Tag = t;
                                 submSubmItem.Click += MenuItemClicked;
                                 submSubmItem.BeginGroup = true;
@@ -147,7 +147,7 @@ namespace Elledex.Forms
                             }
                             else
                             {
-                                DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
+                                DXMenuItem submSubmItem = new DXMenuItem((t.Text.Length == 0 ? " ?????? " : t.Text));
                                 submSubmItem.Tag = t;
                                 submSubmItem.Click += MenuItemClicked;
                                 if (timerTextsMenu != null)
@@ -162,7 +162,7 @@ namespace Elledex.Forms
                         i += 1;
                         if (i == 1)
                         {
-                            DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
+                            DXMenuItem submSubmItem = new DXMenuItem((t.Text.Length == 0 ? " ?????? " : t.Text));
                             submSubmItem.Tag = t;
                             submSubmItem.Click += MenuItemClicked;
                             submSubmItem.BeginGroup = true;
@@ -170,7 +170,7 @@ namespace Elledex.Forms
                         }
                         else
                         {
-                            DXMenuItem submSubmItem = new DXMenuItem((Convert.ToString(t.Text).Length == 0 ? " ?????? " : Convert.ToString(t.Text)));
+                            DXMenuItem submSubmItem = new DXMenuItem((t.Text.Length == 0 ? " ?????? " : t.Text));
                             submSubmItem.Tag = t;
                             submSubmItem.Click += MenuItemClicked;
                             e.Menu.Items.Add(submSubmItem);

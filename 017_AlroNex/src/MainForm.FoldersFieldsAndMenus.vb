@@ -180,7 +180,7 @@ Partial Public Class MainForm
                     MsgBox("Die Option 'Leerzeichen im Dokumentenpfad zulassen' ist nicht aktiviert. Bitte wählen Sie einen Ordner-Pfad, der keine Leerzeichen enthält.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
-                txtDokumente.Text = .SelectedPath.ToString
+                txtDokumente.Text = .SelectedPath
 
             End If
         End With
@@ -230,7 +230,7 @@ Partial Public Class MainForm
             .ShowNewFolderButton = False
             .SelectedPath = txtVorlagen.Text
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                txtVorlagen.Text = .SelectedPath.ToString
+                txtVorlagen.Text = .SelectedPath
                 ' The mail template folder is checked or created right after a new template path
                 ' is chosen.
                 ReadMailTemplates()

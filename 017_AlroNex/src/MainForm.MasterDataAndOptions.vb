@@ -304,7 +304,7 @@ Partial Public Class MainForm
                 If Common.OIConfig.Documents.AllowSpaceInDocPath = False AndAlso .SelectedPath.Contains(" ") Then
                     MsgBox("Die Option 'Leerzeichen im Dokumentenpfad zulassen' ist nicht aktiviert. Bitte wählen Sie einen Ordner-Pfad, der keine Leerzeichen enthält.", MsgBoxStyle.Information)
                 Else
-                    folderPath = .SelectedPath.ToString
+                    folderPath = .SelectedPath
                     Me.ElledexPhoneConfigBindingSource.ResetBindings(True)
                 End If
             End If
