@@ -114,14 +114,7 @@ namespace Elledex.API.MSGraph.FileLists
                 if (recursive || upperLevel)
                 {
                     // All pages of children returned by the request are processed.
-                    var driveItemChildren = await Common.graphServiceClient.Drives[Common.sharepointDriveId].Items[sharepointFileId].Children.Request().GetAsync(ct);
-                    var allChildren = new List<DriveItem>(driveItemChildren);
-                    while (driveItemChildren.NextPageRequest != null)
-                    {
-                        driveItemChildren = await driveItemChildren.NextPageRequest.GetAsync(ct);
-                        allChildren.AddRange(driveItemChildren);
-                    }
-                    foreach (var drItemC in allChildren)
+                    foreach (var drItemC in await GraphWorker.ChildrenAsync(Common.graphServiceClient.Drives[Common.sharepointDriveId].Items[sharepointFileId], ct))
                     {
                         string childPath = path;
                         if (drItemC.Folder != null)
