@@ -60,10 +60,9 @@ namespace Elledex.Core
                                             // compared exactly after trimming.
                                             if (Strings.Trim(iCategory) == strCategory)
                                             {
-                                                // The check compares whole entries of the list
-                                                // built so far, case-sensitively; an address is
-                                                // skipped only if it equals one already added.
-                                                if (contact.Email1Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email1Address) < 0)
+                                                // SetMailAddressesString skips an address that
+                                                // already stands as a whole entry in the list.
+                                                if (contact.Email1Address.IsNotEmpty())
                                                 {
                                                     SetMailAddressesString(ref strAddresses, contact.Email1Address);
                                                 }
@@ -72,11 +71,11 @@ namespace Elledex.Core
                                                 // each contact is used.
                                                 if (!Common.OIConfig.SendMailEmail1)
                                                 {
-                                                    if (contact.Email2Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email2Address) < 0)
+                                                    if (contact.Email2Address.IsNotEmpty())
                                                     {
                                                         SetMailAddressesString(ref strAddresses, contact.Email2Address);
                                                     }
-                                                    if (contact.Email3Address.IsNotEmpty() && Array.IndexOf(strAddresses.Split(';'), contact.Email3Address) < 0)
+                                                    if (contact.Email3Address.IsNotEmpty())
                                                     {
                                                         SetMailAddressesString(ref strAddresses, contact.Email3Address);
                                                     }
