@@ -921,7 +921,10 @@ namespace Thinktecture.DataObjectModel
 
       T item = this[index];
 
-      CheckDeletePermission(item);
+      if (!CheckDeletePermission(item))
+      {
+        return;
+      }
 
       TraceInformation(TraceId.RemoveItem, index + "[" + item + "]");
 

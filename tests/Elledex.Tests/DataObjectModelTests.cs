@@ -160,6 +160,16 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ListWithoutRemovalKeepsItsStoredItems()
+        {
+            var list = People();
+            list.BeginEdit();
+            list.AllowRemove = false;
+            list.RemoveAt(1);
+            Assert.Equal(4, list.Count);
+        }
+
+        [Fact]
         public void ViewFiltersByCompiledExpressionAndSorts()
         {
             var view = People().DefaultView;
