@@ -943,26 +943,6 @@ namespace Thinktecture.DataObjectModel
 
       UnregisterPropertyChanged(item);
 
-      // remove all references in views
-      foreach (DataObjectView<T> view in _views)
-      {
-        if (view.ListAction == false)
-        {
-          int viewIndex = FindViewItem(view, index);
-
-          if (viewIndex != -1)
-          {
-            ListAction = true;
-            view.List.ListAction = true;
-
-            view.RemoveAt(viewIndex);
-
-            view.List.ListAction = false;
-            ListAction = false;
-          }
-        }
-      }
-
       bool changedPerm = false;
 
       try
@@ -972,6 +952,26 @@ namespace Thinktecture.DataObjectModel
         {
           AllowRemove = true;
           changedPerm = true;
+        }
+
+        // remove all references in views
+        foreach (DataObjectView<T> view in _views)
+        {
+          if (view.ListAction == false)
+          {
+            int viewIndex = FindViewItem(view, index);
+
+            if (viewIndex != -1)
+            {
+              ListAction = true;
+              view.List.ListAction = true;
+
+              view.RemoveAt(viewIndex);
+
+              view.List.ListAction = false;
+              ListAction = false;
+            }
+          }
         }
 
         base.RemoveItem(index);

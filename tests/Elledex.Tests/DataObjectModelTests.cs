@@ -167,6 +167,11 @@ namespace Elledex.Tests
             list.AllowRemove = false;
             list.RemoveAt(1);
             Assert.Equal(4, list.Count);
+
+            // An item added since may still go, as its undo takes it out.
+            list.Add(new Person { Name = "New" });
+            list.Undo();
+            Assert.Equal(4, list.Count);
         }
 
         [Fact]
