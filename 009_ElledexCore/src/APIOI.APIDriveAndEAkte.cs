@@ -170,10 +170,6 @@ namespace Elledex.Core
                     if (File.Exists(tempFilePath))
                         return tempFilePath;
                 }
-                else
-                {
-                    return null;
-                }
 
                 if (string.IsNullOrWhiteSpace(filepath))
                 {

@@ -192,6 +192,17 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void PdfOutsideTheEAkteIsFetchedIntoATempFile()
+        {
+            // Without the eAkte API (the default API type) a PDF is fetched by its address, here a local file's.
+            var pdf = Path.Combine(_dir, "Rechnung.pdf");
+            File.WriteAllText(pdf, "%PDF-1.4");
+            var fetched = APIOI.TryGeteAkteFileFromHTTP(pdf);
+            Assert.Equal("%PDF-1.4", File.ReadAllText(fetched));
+            File.Delete(fetched);
+        }
+
+        [Fact]
         public void MailRecipientsTakeANewAddressThatBeginsOneAlreadyListed()
         {
             // As the mail's options add the categories' and the distribution list's addresses to its recipients.
