@@ -269,7 +269,7 @@ namespace Elledex.Core {
 							}
 
 							// 08.06.24 - Neuer Betreff = alter Betreff ohne Markierungen (#TA#...#OI#.....#)
-							olAppointmentItem.Subject = olAppointmentItem.Subject.Replace(match.Groups["Name"].Value, "")
+							olAppointmentItem.Subject = olAppointmentItem.Subject.Replace(match.Groups["Rest"].Value, "")
 							                                             .Trim();
 
 							// 08.06.2024 - Betreff in Vorgang festhalten
