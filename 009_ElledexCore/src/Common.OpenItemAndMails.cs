@@ -41,10 +41,9 @@ namespace Elledex.Core
                     catch (System.Exception ex)
                     {
                         // The second lookup runs only when the first throws and a store ID is
-                        // given; the store ID is passed as a Boolean through
-                        // Conversions.ToBoolean.
+                        // given; it looks in that store.
                         if (storeID.IsNotEmpty())
-                            objOutItem = OutlookHelper.OutlookController.GetRDOItem(entryID, Conversions.ToBoolean(storeID));
+                            objOutItem = OutlookHelper.OutlookController.GetRDOItem(entryID, false, 0, storeID);
                     }
                 }
                 catch (System.Exception ex)
