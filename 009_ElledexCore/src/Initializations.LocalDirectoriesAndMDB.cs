@@ -152,6 +152,7 @@ public partial class Initializations
       else
       {
         ControlExtension.ShowMsgBox("Die Stammdaten konnten nicht ins XML-Format (MasterData.xml) konvertiert werden. Eventuell haben Sie keine Berechtigung die Konfiguration zu ändern. Setzen Sie sich mit Ihrem Elledex Administrator in Verbindung!");
+        isReadingMDB = false;
         return;
       }
     }
@@ -174,7 +175,8 @@ public partial class Initializations
       Common.ShowError("Es gab ein Problem beim Laden der 'MasterData.xml'!{0}{0}{1}".FormatWith("\r\n", ex.Message), ex);
     }
 
-    // Reached on every path except the two early returns, which leave isReadingMDB as it was.
+    // Reached on every path except the two early returns: a call while a load runs leaves
+    // isReadingMDB as it was, a failed conversion clears it before it returns.
     isReadingMDB = false;
   }
 }

@@ -566,6 +566,22 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void MasterDataIsReadAgainAfterAFailedConversion()
+        {
+            // No master data path, no old database and no local copy: the conversion fails and says so.
+            var path = Core.Common.OIConfig.MasterDataPath;
+            Core.Common.OIConfig.MasterDataPath = "";
+            File.Delete(Path.Combine(Core.Common.LocalWorkingPath, "MasterData.xml"));
+            Core.Common.MDB = null;
+            UiThread.Post(() => Initializations.ReadMDB());
+            UiThread.Answer(DialogResult.OK);
+            // The path given again, the next read (as on closing the master data screen) loads the master data.
+            Core.Common.OIConfig.MasterDataPath = path;
+            UiThread.Run(() => Initializations.ReadMDB(0));
+            Assert.Equal(Core.Common.Benutzer, Core.Common.MDB?.Users.Single().Name);
+        }
+
+        [Fact]
         public void BulkChangeOfTheFilteredContactsSetsTheirIndex()
         {
             // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
