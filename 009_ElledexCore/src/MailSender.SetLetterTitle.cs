@@ -185,10 +185,11 @@ namespace Elledex.Core
                             }
 
                             letterTitle = GetLetterTitleFromMailAddress(adr);
-                            if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0)
+                            if (Operators.CompareString(letterTitle, "Sehr geehrte Damen und Herren", TextCompare: false) == 0 && mailWorkerItem.ReplyOption != MailReplyOption.Forward)
                             {
                                 // If the database gives nothing, this falls back to the activity
-                                // contact's greeting, which may be a personal one.
+                                // contact's greeting, which may be a personal one; a forward keeps
+                                // the formal default set above.
                                 letterTitle = mailWorkerItem.Activity.ContactItem.LetterTitle;
                             }
                         }

@@ -107,6 +107,29 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ForwardOfAMailFromTheActivityGreetsFormally()
+        {
+            // As the program starts: the user in the master data, the trial's licence checked.
+            Core.Common.MDB.Users.Add(new MasterData.User { Name = Core.Common.Benutzer });
+            Assert.True(LicenceInfo.GetLicenceInfo().Check(false));
+            var activity = NewSavedActivity("Anfrage Muster GmbH");
+            // A mail the contact sent, as a message file; forwarded from the activity, whose contact has a personal greeting.
+            var received = Path.Combine(_dir, "Anfrage.msg");
+            File.WriteAllText(received, "<item kind=\"0\"><prop name=\"Subject\" type=\"String\">Anfrage</prop><prop name=\"SenderEmailAddress\" type=\"String\">hans@muster.de</prop><prop name=\"Sent\" type=\"Boolean\">True</prop></item>");
+            var item = UiThread.Run(() =>
+            {
+                activity.ActivityItem.ContactItem = new ContactItem { LastName = "Muster", Email1Address = "hans@muster.de", LetterTitle = "Sehr geehrter Herr Muster" };
+                return new MailWorkerItem { MailType = MailItem.MailType.Normal, Activity = activity.ActivityItem, SetLetterTitle = true, ReplyMailPath = received, ReplyOption = MailReplyOption.Forward };
+            });
+            Core.Common.StartOutlook();
+            UiThread.Run(() => new MailSender().CreateOlMailItem(item));
+            var mail = new Outlook.Application().Inspectors.Cast<Outlook.Inspector>().Select(i => i.CurrentItem as Outlook.MailItem).Last(m => m != null && m.Subject == "WG: Anfrage");
+            // To no one yet, it greets formally.
+            Assert.Equal("", mail.To);
+            Assert.Contains("Sehr geehrte Damen und Herren,", mail.HTMLBody);
+        }
+
+        [Fact]
         public void TemplatesAreReorderedAndAnAttachmentIsAddedOnce()
         {
             var templates = SignatureFiles();
