@@ -77,11 +77,12 @@ namespace Elledex.Core.OutlookHelper
                             // Release the pre-conversion COM wrapper before re-reading, so the
                             // next reads see the item under its new message class.
                             object rNew = olItem;
+                            var savedEntryID = olItem.EntryID;
                             OutlookExtension.ReleaseComObject(ref rNew);
                             olItem = (RDOContactItem)rNew;
-                            // The item was just saved, so an empty EntryID here would also be
-                            // empty on the incoming item; the re-read uses the incoming EntryID.
-                            olItem = (RDOContactItem)GetRDOItem(item.EntryID, false);
+                            // The re-read uses the saved item's EntryID: a new contact has none on
+                            // the incoming item yet.
+                            olItem = (RDOContactItem)GetRDOItem(savedEntryID, false);
                         }
                     }
 
