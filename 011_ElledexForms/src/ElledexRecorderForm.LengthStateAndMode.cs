@@ -21,7 +21,7 @@ namespace Elledex.Forms
                 fractionPart = Convert.ToString(length).Split(',') [1];
                 // A single fraction digit is padded as tenths, so ",5" reads as 50 and not 05.
                 if (fractionPart.Length == 1)
-                    fractionPart = "0" + fractionPart;
+                    fractionPart = fractionPart + "0";
                 try
                 {
                     fractionPart = fractionPart.Substring(0, 2);

@@ -266,6 +266,16 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void RecordedLengthShowsTenthsOfASecondAsTheirHundredths()
+        {
+            // Under the German culture the program runs in, 12,5 s reads 12:50.
+            var culture = Thread.CurrentThread.CurrentCulture;
+            Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try { Assert.Equal("12:50", ElledexRecorderForm.GetLengthString(12.5)); }
+            finally { Thread.CurrentThread.CurrentCulture = culture; }
+        }
+
+        [Fact]
         public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
         {
             var activity = NewSavedActivity("Wartung");
