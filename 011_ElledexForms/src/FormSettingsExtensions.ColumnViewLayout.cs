@@ -142,7 +142,7 @@ public static partial class FormSettingsExtensions
             view.ApplyFindFilter("");
         }
 
-        // The public-path flag is not passed, so the layout is always saved to the local folder.
+        // The layout is saved to the local folder; with saveAlsoPublic also to the public one.
         var path = GetLayoutPath(view, formName, fullSave);
         if (path.IsNotEmpty())
         {
@@ -151,6 +151,10 @@ public static partial class FormSettingsExtensions
             if (fullSave)
             {
                 view.SaveLayoutToXml(path, OptionsLayoutBase.FullLayout);
+                if (saveAlsoPublic)
+                {
+                    view.SaveLayoutToXml(GetLayoutPath(view, formName, fullSave, true), OptionsLayoutBase.FullLayout);
+                }
                 notify(path);
             }
             else
@@ -158,6 +162,7 @@ public static partial class FormSettingsExtensions
                 view.SaveLayoutToXml(path);
                 if (saveAlsoPublic)
                 {
+                    view.SaveLayoutToXml(GetLayoutPath(view, formName, fullSave, true));
                     notify(path);
                 }
             }

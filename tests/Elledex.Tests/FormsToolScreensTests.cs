@@ -276,6 +276,33 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void GridLayoutSavedAlsoPublicIsRestoredWhereTheUserHasNone()
+        {
+            // The public folder beside the configuration.
+            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
+            Directory.CreateDirectory(Core.Common.GetPublicPath("FormSettings"));
+            DevExpress.XtraGrid.Views.Grid.GridView Grid()
+            {
+                var grid = new DevExpress.XtraGrid.GridControl();
+                var view = (DevExpress.XtraGrid.Views.Grid.GridView)grid.MainView;
+                view.Name = "GridViewLayout";
+                view.Columns.AddField("Betreff").Visible = true;
+                new Form { Name = "LayoutForm", Controls = { grid } }.Show();
+                return view;
+            }
+            UiThread.Run(() =>
+            {
+                var view = Grid();
+                view.Columns[0].Visible = false;
+                view.SaveLayoutToXml(true, "", false, true);
+                File.Delete(view.GetLayoutPath());
+                var other = Grid();
+                other.RestoreLayoutFromXml(false);
+                Assert.False(other.Columns[0].Visible);
+            });
+        }
+
+        [Fact]
         public void TimeSheetSavedFromTheReportDesignerGoesToItsActivity()
         {
             var activity = NewSavedActivity("Wartung");
