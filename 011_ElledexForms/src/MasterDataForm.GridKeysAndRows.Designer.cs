@@ -15,11 +15,11 @@ namespace Elledex.Forms {
             try {
                 if ( e.Control && e.KeyCode == Keys.V ) {
                     var data = GetClipboardData().Split( new[] { '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries );
-                    if ( data.Length >= 2 ) {
+                    if ( data.Length >= 1 ) {
                         var view = ( GridView )MasterDataGridControl.MainView;
                         var rowHandles = view.GetSelectedRows();
                         var cells = view.GetSelectedCells();
-                        if ( (data.Count() >= 1) && rowHandles.Count() == 1 ) {
+                        if ( (data.Count() >= 2) && rowHandles.Count() == 1 ) {
                             view.ClearSorting();
                             foreach ( var row in data ) {
                                 AddRow( view, row );

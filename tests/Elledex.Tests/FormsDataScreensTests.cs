@@ -582,6 +582,25 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void MasterDataLinePastedIntoTheSelectedRows()
+        {
+            var form = Shown<MasterDataForm>(() => FormConnector.GetInstance().ShowMDB());
+            UiThread.Run(() =>
+            {
+                // Positions: two rows selected, one copied line pasted with Ctrl+V fills both.
+                UserInput.Click(form, "Position");
+                var table = form.MasterDataGridControl.Controls.OfType<DataGridView>().Single();
+                table.Rows[0].Selected = table.Rows[1].Selected = true;
+                Clipboard.SetText("Vorstand");
+                typeof(DataGridView).GetMethod("OnKeyDown", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                    .Invoke(table, new object[] { new KeyEventArgs(Keys.Control | Keys.V) });
+                Assert.Equal(new[] { "Vorstand", "Vorstand" }, form.MasterData.JobTitle.Take(2).Select(j => j.Name));
+            });
+            UiThread.Post(() => form.Close());
+            UiThread.Answer(DialogResult.No);
+        }
+
+        [Fact]
         public void BulkChangeOfTheFilteredContactsSetsTheirIndex()
         {
             // Index 1 named "Projekt" in the configuration, "Projekt A" one of its master data values.
