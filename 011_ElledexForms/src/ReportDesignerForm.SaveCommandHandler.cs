@@ -51,9 +51,8 @@ public partial class ReportDesignerForm : RibbonForm
                 case ReportCommand.SaveAll:
                     return true;
                 default:
-                    // OpenFile and SaveAll are claimed here too, so the designer's own handling of
-                    // them never runs, while HandleCommand does nothing for them.
-                    return command == ReportCommand.OpenFile;
+                    // Other commands, OpenFile among them, are left to the designer's own handling.
+                    return false;
             }
         }
 
