@@ -59,7 +59,7 @@ public partial class ReportDesignerForm : RibbonForm
         public void HandleCommand(ReportCommand command, object[] args)
         {
             bool useNextHandler = false;
-            if (CanHandleCommand(command, ref useNextHandler) && PGK.Extensions.ObjectExtensions.EqualsAny(command, ReportCommand.SaveFile, ReportCommand.SaveFileAs))
+            if (CanHandleCommand(command, ref useNextHandler) && PGK.Extensions.ObjectExtensions.EqualsAny(command, ReportCommand.SaveFile, ReportCommand.SaveFileAs, ReportCommand.SaveAll))
             {
                 SaveAs();
             }
