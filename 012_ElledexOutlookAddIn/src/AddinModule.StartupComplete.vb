@@ -34,7 +34,10 @@ Partial Public Class AddinModule
 
 				s.Do(Sub(args) System.Diagnostics.Debug.Print("Batman")) _
 					.Delay(TimeSpan.FromSeconds(10)) _
-					.Subscribe(Sub(args) Inititialize())
+					.Subscribe(Sub(args)
+											 canConnect = True
+											 Inititialize()
+										 End Sub)
 			End If
 
 		Catch ex As Exception

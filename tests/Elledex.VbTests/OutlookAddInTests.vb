@@ -82,6 +82,19 @@ Public Class OutlookAddInTests
         Assert.Contains("sent " & mail.EntryID & ": X 2", output)
     End Sub
 
+    ' Outlook starts before 008: the add-in connects once an explorer shows a folder named "Calendar"; from then on a
+    ' status mail opens its activity in 008 instead of the mail.
+    <Fact>
+    Public Sub Without008_AnExplorerOnTheCalendar_ConnectsTheAddin()
+        Dim app As New Microsoft.Office.Interop.Outlook.Application()
+        Dim calendar = app.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar).Folders.Add("Calendar")
+        Dim mail = CType(app.CreateItem(OlItemType.olMailItem), MailItem)
+        mail.Subject = "Elledex aktualisiert: Wartung" : mail.HTMLBody = "<p>VorgangID:T4711</p>"
+        mail.Save()
+        Dim output = Host("explorer " & CType(calendar, Object).EntryID, "wait 20", "open " & mail.EntryID, "wait 5")
+        Assert.Contains("open of " & mail.EntryID & " cancelled", output)
+    End Sub
+
     <Fact>
     Public Sub WithoutConfig_TheAddinStaysInactive_AndStarts008()
         File.Delete(Path.Combine(dir, "home", ".mono", "registry", "CurrentUser", "software", "outlook elledex", "values.xml"))
