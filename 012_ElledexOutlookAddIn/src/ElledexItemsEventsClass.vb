@@ -143,9 +143,10 @@ Public Class ElledexItemsEventsClass
             ' Entries from several windows can pile up. More than 6 waiting entries are
             ' replaced by one index run, and the queue is emptied.
             If refreshQueue.Count > 6 Then
+                Dim anyMoved = refreshQueue.Any(Function(x) Not x.ItemType.HasValue)
                 Task.Run(Sub()
                              Dim objApp As IApplication = GetElledexApplication(False)
-                             objApp.Outlook.StartIndexer(refreshQueue.Any(Function(x) Not x.ItemType.HasValue))
+                             objApp.Outlook.StartIndexer(anyMoved)
                          End Sub).IgnoreExceptions()
                 refreshQueue.Clear()
             Else
