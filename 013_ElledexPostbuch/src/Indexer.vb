@@ -138,7 +138,7 @@ Public NotInheritable Class Indexer
                           End If
                         End If
                       Catch ex As Exception
-                        ex.Show(False, "{0}{2}{1}".FormatWith(oiTaskId, activityEntry.FilePath, vbNewLine))
+                        ex.Show(False, "{0}{2}{1}".FormatWith(oiTaskId, activityEntry?.FilePath, vbNewLine))
 
                         ' DropChanges discards every uncommitted change in the unit of work,
                         ' including earlier entries of this message.
