@@ -88,8 +88,8 @@ internal static partial class IndexerExtension
                         var xpoItem = SaveToIndex<XPO>(rdoItem, unitOfWork);
                         try
                         {
-                            // If the commit fails because a value is too long, the values are
-                            // trimmed but not committed again inside this block.
+                            // If the commit fails because a value is too long, TrimValuesToMaxSize
+                            // trims the values and commits this unit of work again.
                             unitOfWork.CommitChanges();
                         }
                         catch (OverflowException ex)

@@ -34,8 +34,8 @@ internal static partial class IndexerExtension
             }
             catch (OverflowException ex)
             {
-                // On overflow the values are trimmed in memory only; the trimmed item is not
-                // committed again here.
+                // On overflow TrimValuesToMaxSize trims the values and commits the item's
+                // unit of work again.
                 xpoItem!.TrimValuesToMaxSize();
             }
             catch (InvalidOperationException ex)
