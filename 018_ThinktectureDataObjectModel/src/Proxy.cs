@@ -782,9 +782,8 @@ namespace Thinktecture.DataObjectModel
     }
 
     /// <summary>
-    /// Returns the first case-insensitive match of the word that has a separator char before it and
-    /// a separator or the end after it; a match at index 0 is accepted without checking the next
-    /// char.
+    /// Returns the first case-insensitive match of the word that has a separator char or the start
+    /// before it and a separator or the end after it.
     /// </summary>
     static int FindFunction(string expression, string functionName, int startIndex)
     {
@@ -793,7 +792,7 @@ namespace Thinktecture.DataObjectModel
       if (index > -1)
       {
         // Check last and next char
-        if (index == 0 || (CheckToken(expression[index - 1]) && (index + functionName.Length == expression.Length || CheckToken(expression[index + functionName.Length]))))
+        if ((index == 0 || CheckToken(expression[index - 1])) && (index + functionName.Length == expression.Length || CheckToken(expression[index + functionName.Length])))
           return index;
         else
           return FindFunction(expression, functionName, index + 1);

@@ -14,10 +14,12 @@ namespace Elledex.Tests
         private int _id;
         private string _name;
         private int _age;
+        private string _ort;
 
         public int Id { get { return _id; } set { OnPropertyChanging("Id"); _id = value; OnPropertyChanged("Id"); } }
         public string Name { get { return _name; } set { OnPropertyChanging("Name"); _name = value; OnPropertyChanged("Name"); } }
         public int Age { get { return _age; } set { OnPropertyChanging("Age"); _age = value; OnPropertyChanged("Age"); } }
+        public string Ort { get { return _ort; } set { OnPropertyChanging("Ort"); _ort = value; OnPropertyChanged("Ort"); } }
     }
 
     public class DataObjectModelTests
@@ -27,7 +29,7 @@ namespace Elledex.Tests
             return new DataObjectList<Person>(new[]
             {
                 new Person { Id = 1, Name = "Bob", Age = 5 },
-                new Person { Id = 2, Name = "Al", Age = 7 },
+                new Person { Id = 2, Name = "Al", Age = 7, Ort = "Bonn" },
                 new Person { Id = 3, Name = "Bob", Age = 2 },
                 new Person { Id = 4, Name = "Cy", Age = 4 },
             }, "Id");
@@ -188,6 +190,9 @@ namespace Elledex.Tests
             Assert.Equal(new[] { 4 }, view.Select(p => p.Id));
 
             view.Filter = "6 < Age";
+            Assert.Equal(new[] { 2 }, view.Select(p => p.Id));
+            // A field at the start whose name begins with "or" stays a field.
+            view.Filter = "Ort = 'Bonn' AND Age > 3";
             Assert.Equal(new[] { 2 }, view.Select(p => p.Id));
 
             view.Filter = "Name = 'Bob' OR Age > 6";
