@@ -22,10 +22,10 @@ public static partial class FileExtensions
             // at different depths count as matching.
             IEnumerable<string> sourceFileKeys = EnumerateDirectoriesSave(source, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
                 select ("\\" + di.Name + "\\" + fi.Name).ToLower());
-            // Except also drops duplicate keys, so each path is tried once.
+            // A file without a match is deleted at its own path, not at the root joined with its key.
             IEnumerable<string> filesToDelete = EnumerateDirectoriesSave(filesToDeleteDirectory, filterFolders).SelectMany((DirectoryInfo di) => from fi in di.GetFiles()
-                    select ("\\" + di.Name + "\\" + fi.Name).ToLower()).Except(sourceFileKeys)
-                .Select(fi => filesToDeleteDirectory + fi, true);
+                    where !sourceFileKeys.Contains(("\\" + di.Name + "\\" + fi.Name).ToLower())
+                    select fi.FullName).ToList();
             filesToDelete.ForEach(delegate(string path)
             {
                 FileInfo fi = new FileInfo(path);

@@ -210,5 +210,19 @@ namespace Elledex.Tests
             MailSender.SetMailAddressesString(ref to, "Erika@Muster.dev;erika@muster.de");
             Assert.Equal("erika@muster.dev;erika@muster.de", to);
         }
+
+        [Fact]
+        public void SignatureSyncDeletesTheUnmatchedFileAtItsOwnPath()
+        {
+            // As 008's CopySignatures: the user's signature folder against the template folder, which lacks old.png.
+            var signatures = Directory.CreateDirectory(Path.Combine(_dir, "sig"));
+            Directory.CreateDirectory(Path.Combine(signatures.FullName, "alt", "bilder"));
+            Directory.CreateDirectory(Path.Combine(signatures.FullName, "bilder"));
+            File.WriteAllText(Path.Combine(signatures.FullName, "alt", "bilder", "old.png"), "unmatched");
+            File.WriteAllText(Path.Combine(signatures.FullName, "bilder", "old.png"), "elsewhere");
+            signatures.DeleteDiffFilesInSubDirectories(Directory.CreateDirectory(Path.Combine(_dir, "vorlagen")));
+            Assert.False(File.Exists(Path.Combine(signatures.FullName, "alt", "bilder", "old.png")));
+            Assert.True(File.Exists(Path.Combine(signatures.FullName, "bilder", "old.png")));
+        }
     }
 }
