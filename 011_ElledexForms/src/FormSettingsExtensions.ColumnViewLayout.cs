@@ -55,7 +55,7 @@ public static partial class FormSettingsExtensions
                 var rightMargin = workingArea.Right + topMargin;
                 // Each edge may lie up to 300 px outside the area. If any edge is outside that
                 // range, the form moves to 10,10 inside the working area that contains it.
-                if (!formBounds.Bottom.IsBetween(-topMargin, bottomMargin) || !formBounds.Left.IsBetween(leftMargin, rightMargin) || !formBounds.Right.IsBetween(leftMargin, rightMargin) || !formBounds.Top.IsBetween(-topMargin, bottomMargin))
+                if (!formBounds.Bottom.IsBetween(workingArea.Top - topMargin, bottomMargin) || !formBounds.Left.IsBetween(leftMargin, rightMargin) || !formBounds.Right.IsBetween(leftMargin, rightMargin) || !formBounds.Top.IsBetween(workingArea.Top - topMargin, bottomMargin))
                 {
                     var targetArea = Screen.GetWorkingArea(form.Bounds);
                     form.SetDesktopLocation(targetArea.X + 10, targetArea.Y + 10);
