@@ -43,13 +43,13 @@ namespace Elledex.Forms
                     if (tablecellWork.IsNotNull())
                     {
                         // The pattern expects text, a mark ("O" or "X"), more text, a second mark,
-                        // then the rest. If it does not match, all groups are empty and the cell
-                        // text becomes just the two marks.
+                        // then the rest. If it does not match, the cell text is left as it is.
                         Match match = new Regex(string.Format("(?'a'[^{0}]+)({0}|{1})(?'b'[^{0}{1}]+)({0}|{1})(?'c'.*)", unselected, selected)).Match(tablecellWork.Text);
 
                         // The two marks are always set opposite: checked puts "X" first and "O"
                         // second, unchecked the reverse.
-                        tablecellWork.Text = match.Groups["a"].Value + (CheckEditWorkOK.Checked == true ? selected : unselected) + match.Groups["b"].Value + (CheckEditWorkOK.Checked == true ? unselected : selected) + match.Groups["c"].Value;
+                        if (match.Success)
+                            tablecellWork.Text = match.Groups["a"].Value + (CheckEditWorkOK.Checked == true ? selected : unselected) + match.Groups["b"].Value + (CheckEditWorkOK.Checked == true ? unselected : selected) + match.Groups["c"].Value;
                     }
                 }
                 // Saving comes before showing the preview, so the preview reflects the new

@@ -355,6 +355,33 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void SignatureLeavesTheTextOfAWorkCellWithoutMarks()
+        {
+            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
+            Core.Common.SetPublicPathMembers();
+            Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "OI-Stundennachweis.repx"), true);
+            Core.Common.OIConfig.Documents.RootPath = _dir;
+            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
+            appointment.Subject = "Wartung Heizung";
+            appointment.Save();
+            Core.Common.ModulElledexTime = true;
+            try { UiThread.Post(() => FormConnector.GetInstance().CreateHourReport(appointment.EntryID)); }
+            finally { UiThread.Run(() => Core.Common.ModulElledexTime = false); }
+            var designer = UiThread.Open<ReportDesignerForm>();
+            // The layout's work cell, its text without the two approval marks.
+            var work = new DevExpress.XtraReports.UI.XRControl { Name = "Work", Text = "Arbeiten ausgeführt" };
+            UiThread.Run(() =>
+            {
+                designer.XrDesignMdiController1.ActiveDesignPanel.Report.Controls.Add(work);
+                Assert.True(designer.SimpleButtonSignatureOK.Visible);
+                designer.SimpleButtonSignatureOK.PerformClick();
+            });
+            UiThread.NoDialog();
+            Assert.Equal("Arbeiten ausgeführt", work.Text);
+        }
+
+        [Fact]
         public void FileHandedOnToAnActivityIsMovedIntoItsDocumentFolder()
         {
             var activity = NewSavedActivity("Wartung");
