@@ -36,8 +36,8 @@ Module XPOExtensions
 			Dim fileContent As FileContent = obj.Query(Of FileContent).FirstOrDefault(Function(x) x.FilePath = filePath)
 
 			Dim fi As New FileInfo(filePath)
-			' A cached entry is reused only while the file's write time is unchanged; otherwise a
-			' new FileContent is created rather than the old one updated.
+			' A cached entry is reused only while the file's write time is unchanged; otherwise the
+			' entry of that path is read again, and a new FileContent is made only when there is none.
 			If fileContent.IsNotNull AndAlso fi.LastWriteTime = fileContent.LastWriteTime Then
 				Return fileContent
 			Else
@@ -58,7 +58,7 @@ Module XPOExtensions
 						contentString = Regex.Replace(contentString, "[ \(\)""]+", " ")
 						contentString = Regex.Replace(contentString, "<VorgangID:T[^>]+>", "")
 
-						fileContent = CType(obj.GetClassInfo(Of FileContent).CreateObject(obj), FileContent)
+						If fileContent.IsNull Then fileContent = CType(obj.GetClassInfo(Of FileContent).CreateObject(obj), FileContent)
 						fileContent.ContentTXT = contentString.Trim
 
 						fileContent.LastWriteTime = fi.LastWriteTime

@@ -387,6 +387,22 @@ Public Class PostbuchTests
     End Sub
 
     <Fact>
+    Public Sub TheContentOfAChangedFileIsReadAgainIntoItsOneEntry()
+        Dim file = Path.Combine(folder, "brief.txt")
+        For Each version In {"Erste Fassung", "Zweite Fassung"}
+            IO.File.WriteAllText(file, version)
+            IO.File.SetLastWriteTime(file, Date.Now.AddMinutes(If(version.StartsWith("Erste"), -5, 0)))
+            Using uow As New UnitOfWork
+                uow.GetOrCreateFileContent(file)
+                uow.CommitChanges()
+            End Using
+        Next
+        Using uow As New UnitOfWork
+            Assert.Equal("Zweite Fassung", uow.Query(Of FileContent).Single().ContentTXT)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileCheckFindsAFileMissingInTheActivitiesAndOneMissingInTheFileSystem()
         Dim onDisk = Path.Combine(folder, "Angebot.pdf")
         File.WriteAllText(onDisk, "%PDF")
