@@ -196,14 +196,15 @@ Partial Friend Class ADXOlFormModuleTime
                         Dim tid As String = up.Value
                         If tid.IsNotEmpty Then
                             ' Runs on a worker task, so the save does not wait for the main
-                            ' application.
+                            ' application. The change is reported with it, so a later save
+                            ' without a change asks for no further mail.
+                            Me.sendAppointmentReportChanged = False
                             Dim ipc = Task.Run(Sub() AppConnector.GetElledexApplication(True).Forms.SendAppointmentStatusMail(tid, currObj.EntryID)).IgnoreExceptions
                             Exit Sub
                         End If
 
                     End If
-                    ' Reached only when no request was made. After a request, Exit Sub leaves the
-                    ' flag set.
+                    ' Reached only when no request was made; the request above resets the flag too.
                     Me.sendAppointmentReportChanged = False
                 End If
             End If

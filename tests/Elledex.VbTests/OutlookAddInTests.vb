@@ -106,6 +106,19 @@ Public Class OutlookAddInTests
         Assert.Equal("", Recorded().Trim())
     End Sub
 
+    ''' <summary>The region "Terminabrechnung" on the appointment, as the forms manager shows it behind the module gate.</summary>
+    Private Shared Function ShowTimeRegion(appt As AppointmentItem, calendar As MAPIFolder) As AddinExpress.OL.ADXOlForm
+        Dim md As New Elledex.Core.Items.MasterData()
+        md.Workings.Add(New Elledex.Core.Items.MasterData.Work With {.Name = "Beratung", .Cost = 90D})
+        Elledex.Core.Common.MDB = md
+        Dim manager As New AddinExpress.OL.ADXOlFormsManager()
+        manager.SetOwner(New Elledex.OutlookAddIn.AddinModule())
+        Dim region As New AddinExpress.OL.ADXOlFormsCollectionItem With {.FormClassName = "Elledex.OutlookAddIn.ADXOlFormModuleTime", .InspectorMessageClass = "IPM.Appointment"}
+        region.FolderNames.Add(calendar.FolderPath)
+        manager.Items.Add(region)
+        Return manager.ShowForms(appt.GetInspector, calendar.FolderPath).Single()
+    End Function
+
     ' Job: the form region "Terminabrechnung" writes what is entered into it to the appointment's user properties.
     ' Its module gate (info.dat's time flag, which 008 writes from a licence with the time module) can't be passed
     ' here: the test starts behind it, with the forms manager set up as InitializeModules sets it when the flag is on
@@ -116,15 +129,7 @@ Public Class OutlookAddInTests
         Dim calendar = app.Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar)
         Dim appt = CType(calendar.Items.Add(OlItemType.olAppointmentItem), AppointmentItem)
         appt.Subject = "Wartung" : appt.Save()
-        Dim md As New Elledex.Core.Items.MasterData()
-        md.Workings.Add(New Elledex.Core.Items.MasterData.Work With {.Name = "Beratung", .Cost = 90D})
-        Elledex.Core.Common.MDB = md
-        Dim manager As New AddinExpress.OL.ADXOlFormsManager()
-        manager.SetOwner(New Elledex.OutlookAddIn.AddinModule())
-        Dim region As New AddinExpress.OL.ADXOlFormsCollectionItem With {.FormClassName = "Elledex.OutlookAddIn.ADXOlFormModuleTime", .InspectorMessageClass = "IPM.Appointment"}
-        region.FolderNames.Add(calendar.FolderPath)
-        manager.Items.Add(region)
-        Dim form = manager.ShowForms(appt.GetInspector, calendar.FolderPath).Single()
+        Dim form = ShowTimeRegion(appt, calendar)
         Try
             CType(form.Controls.Find("SpesenTextKurzMemoEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "Parkhaus"
             CType(form.Controls.Find("TerminKmTextEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "42"
@@ -139,5 +144,55 @@ Public Class OutlookAddInTests
         Assert.Equal(42.0, CDbl(stored.UserProperties.Find("TerminKm").Value))
         Assert.Equal("Beratung", stored.UserProperties.Find("TerminTaetigkeit").Value)
         Assert.Equal(90.0, CDbl(stored.UserProperties.Find("TerminKostensatz").Value))
+    End Sub
+
+    ''' <summary>008 as the add-in reaches it (IPC): notes the name of each call; its Forms is another such recorder.</summary>
+    Private Class Recorder
+        Inherits System.Runtime.Remoting.Proxies.RealProxy
+        Private ReadOnly calls As List(Of String)
+
+        Public Sub New(type As Type, calls As List(Of String))
+            MyBase.New(type)
+            Me.calls = calls
+        End Sub
+
+        Public Overrides Function Invoke(msg As System.Runtime.Remoting.Messaging.IMessage) As System.Runtime.Remoting.Messaging.IMessage
+            Dim [call] = DirectCast(msg, System.Runtime.Remoting.Messaging.IMethodCallMessage)
+            SyncLock calls
+                calls.Add([call].MethodName)
+            End SyncLock
+            Dim result = If([call].MethodName = "get_Forms", New Recorder(GetType(Elledex.Contracts.IFormConnector), calls).GetTransparentProxy(), Nothing)
+            Return New System.Runtime.Remoting.Messaging.ReturnMessage(result, Nothing, 0, [call].LogicalCallContext, [call])
+        End Function
+    End Class
+
+    ' A change in the region saved on an appointment of an activity asks 008 for the activity's status mail; the
+    ' appointment saved again without a change asks no more. 008 is the recorder, where AppConnector keeps its connection.
+    <Fact>
+    Public Sub FormRegion_AsksForTheStatusMailOncePerChange()
+        Dim calls As New List(Of String)
+        Dim connector = GetType(Elledex.OutlookAddIn.AppConnector)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        connector.GetField("_disableIPC", flags).SetValue(Nothing, True)
+        connector.GetField("app", flags).SetValue(Nothing, New Recorder(GetType(Elledex.Contracts.IApplication), calls).GetTransparentProxy())
+        Dim calendar = New Microsoft.Office.Interop.Outlook.Application().Session.GetDefaultFolder(OlDefaultFolders.olFolderCalendar)
+        Dim appt = CType(calendar.Items.Add(OlItemType.olAppointmentItem), AppointmentItem)
+        appt.Subject = "Wartung" : appt.UserProperties.Add("OITaskID", OlUserPropertyType.olText).Value = "T4711" : appt.Save()
+        Dim form = ShowTimeRegion(appt, calendar)
+        Try
+            CType(form.Controls.Find("TerminKmTextEdit", True).Single(), DevExpress.XtraEditors.BaseEdit).EditValue = "12"
+            appt.Save()
+            appt.Save()
+            Dim until = Date.Now.AddSeconds(10)
+            While Not calls.Contains("SendAppointmentStatusMail") AndAlso Date.Now < until
+                Threading.Thread.Sleep(100)
+            End While
+            Threading.Thread.Sleep(1000)
+        Finally
+            form.Close()
+            connector.GetField("_disableIPC", flags).SetValue(Nothing, Nothing)
+            connector.GetField("app", flags).SetValue(Nothing, Nothing)
+        End Try
+        Assert.Equal(1, calls.Where(Function(c) c = "SendAppointmentStatusMail").Count())
     End Sub
 End Class
