@@ -116,9 +116,11 @@ Public Class ElledexItemsEventsClass
                                                                                                                ' changed contacts in one window give a single
                                                                                                                ' StartIndexer(False).
                                                                                                                If toDelete.Count < 7 Then
-                                                                                                                   toDelete.ForEach(Sub(x)
-                                                                                                                                        refreshQueue.Enqueue(x)
-                                                                                                                                    End Sub)
+                                                                                                                   SyncLock refreshQueue
+                                                                                                                       toDelete.ForEach(Sub(x)
+                                                                                                                                            refreshQueue.Enqueue(x)
+                                                                                                                                        End Sub)
+                                                                                                                   End SyncLock
                                                                                                                Else
                                                                                                                    Task.Run(Sub()
                                                                                                                                 Dim objApp As IApplication = GetElledexApplication(False)
@@ -133,42 +135,49 @@ Public Class ElledexItemsEventsClass
                                                                                                        End Sub)
 
             ' This fires each second only while the queue holds entries, and each tick sends
-            ' one entry. So 5 queued entries take about 5 seconds.
-            Observable.Interval(1.Seconds).Where(Function(x) refreshQueue.Any).Subscribe(Sub(a) RefreshQueues())
+            ' one entry. So 5 queued entries take about 5 seconds. The queue is filled and
+            ' emptied on different pool threads, so each use of it holds its lock.
+            Observable.Interval(1.Seconds).Where(Function(x)
+                                                     SyncLock refreshQueue
+                                                         Return refreshQueue.Any
+                                                     End SyncLock
+                                                 End Function).Subscribe(Sub(a) RefreshQueues())
         End If
     End Sub
 
     Private Sub RefreshQueues()
         Try
-            ' Entries from several windows can pile up. More than 6 waiting entries are
-            ' replaced by one index run, and the queue is emptied.
-            If refreshQueue.Count > 6 Then
-                Dim anyMoved = refreshQueue.Any(Function(x) Not x.ItemType.HasValue)
-                Task.Run(Sub()
-                             Dim objApp As IApplication = GetElledexApplication(False)
-                             objApp.Outlook.StartIndexer(anyMoved)
-                         End Sub).IgnoreExceptions()
-                refreshQueue.Clear()
-            Else
-                Dim item = refreshQueue.Dequeue()
-
-                If item.IsNull Then Return
-
-                ' Typed entries are refreshed in the app. Untyped ones come from moves and are
-                ' deleted there.
-                If item.ItemType.HasValue Then
+            SyncLock refreshQueue
+                ' Entries from several windows can pile up. More than 6 waiting entries are
+                ' replaced by one index run, and the queue is emptied.
+                If refreshQueue.Count > 6 Then
+                    Dim anyMoved = refreshQueue.Any(Function(x) Not x.ItemType.HasValue)
                     Task.Run(Sub()
                                  Dim objApp As IApplication = GetElledexApplication(False)
-                                 objApp.Outlook.AddItemToRefresh(item.EntryID, item.ItemType)
+                                 objApp.Outlook.StartIndexer(anyMoved)
                              End Sub).IgnoreExceptions()
+                    refreshQueue.Clear()
                 Else
-                    Task.Run(Sub()
-                                 Dim objApp As IApplication = GetElledexApplication(False)
-                                 objApp.Outlook.DeleteItem(item.EntryID)
-                             End Sub).IgnoreExceptions()
-                End If
+                    Dim item = refreshQueue.Dequeue()
 
-            End If
+                    If item.IsNull Then Return
+
+                    ' Typed entries are refreshed in the app. Untyped ones come from moves and are
+                    ' deleted there.
+                    If item.ItemType.HasValue Then
+                        Task.Run(Sub()
+                                     Dim objApp As IApplication = GetElledexApplication(False)
+                                     objApp.Outlook.AddItemToRefresh(item.EntryID, item.ItemType)
+                                 End Sub).IgnoreExceptions()
+                    Else
+                        Task.Run(Sub()
+                                     Dim objApp As IApplication = GetElledexApplication(False)
+                                     objApp.Outlook.DeleteItem(item.EntryID)
+                                 End Sub).IgnoreExceptions()
+                    End If
+
+                End If
+            End SyncLock
         Catch ex As Exception
             ex.Save()
         End Try
