@@ -200,18 +200,27 @@ Public Class FileForm
 
         fileWorker = New FileCheck
 
+        ' The grid is read on the window's thread, and the entries are loaded in a unit of work
+        ' of the worker's own: the window and MainForm go on using UnitOfWork1 meanwhile.
+        Dim selectedRowsCount As Integer
+        Dim activeFilter As DevExpress.Data.Filtering.CriteriaOperator = Nothing
+        Me.Invoke(New System.Action(Sub()
+                                        selectedRowsCount = GridView1.SelectedRowsCount
+                                        activeFilter = GridView1.ActiveFilterCriteria
+                                    End Sub))
+
         ' A selection is only required to start the run. The change then covers every row that
         ' matches the grid's active filter, not just the selected rows.
-        If GridView1.SelectedRowsCount > 0 Then
+        If selectedRowsCount > 0 Then
 
             Try
 
             If entryTyp = 0 Then
 
-                    Using entries As New XPCollection(Of FileMissingInAcivities)(UnitOfWork1)
+                    Using uow As New UnitOfWork, entries As New XPCollection(Of FileMissingInAcivities)(uow)
                         ' The grid's filter criteria are reused as the XPO filter, so the
                         ' collection holds the entries the grid shows.
-                        entries.Filter = GridView1.ActiveFilterCriteria
+                        entries.Filter = activeFilter
 
                         fileWorker.ChangeEntries(entries)
 
@@ -219,8 +228,8 @@ Public Class FileForm
 
             ElseIf entryTyp = 1 Then
 
-                    Using entries As New XPCollection(Of FileMissingInFileSystem)(UnitOfWork1)
-                        entries.Filter = GridView1.ActiveFilterCriteria
+                    Using uow As New UnitOfWork, entries As New XPCollection(Of FileMissingInFileSystem)(uow)
+                        entries.Filter = activeFilter
 
                         fileWorker.ChangeEntries(entries)
 
