@@ -29,7 +29,7 @@ namespace Elledex.Forms
                     // TitleComboBoxEdit.CloseUp
                     TitleComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.Title = TitleComboBoxEdit.EditValue.ToString();
+                            ContactItem.Title = TitleComboBoxEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }

@@ -214,6 +214,20 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void TitleListOfANewContactOpenedAndClosedEmptyLeavesTheTitleEmpty()
+        {
+            var form = UiThread.Run(() => ContactFormController.ShowForm("", ContactFormController.CreateContactItem(Core.Common.OIConfig.Outlook.Adresse)));
+            UiThread.Until(() => form.Visible ? "" : null);
+            // The title's list dropped down and closed with nothing picked (Run fails on an error of its event).
+            UiThread.Run(() =>
+            {
+                form.TitleComboBoxEdit.ShowPopup();
+                form.TitleComboBoxEdit.ClosePopup();
+            });
+            Assert.Null(UiThread.Run(() => form.ContactItem.Title));
+        }
+
+        [Fact]
         public void AppointmentWithNotesFromTheContactFormShowsInOutlooksWindow()
         {
             var stored = AddContact("Erika", "Mustermann", "Muster GmbH");
