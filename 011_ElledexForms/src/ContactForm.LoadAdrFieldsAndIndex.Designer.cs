@@ -41,7 +41,7 @@ namespace Elledex.Forms
                     // JobTitleComboBoxEdit.CloseUp
                     JobTitleComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.JobTitle = JobTitleComboBoxEdit.EditValue.ToString();
+                            ContactItem.JobTitle = JobTitleComboBoxEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -53,7 +53,7 @@ namespace Elledex.Forms
                     // ProfessionComboBoxEdit.CloseUp
                     ProfessionComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.Profession = ProfessionComboBoxEdit.EditValue.ToString();
+                            ContactItem.Profession = ProfessionComboBoxEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -65,7 +65,7 @@ namespace Elledex.Forms
                     // TitlePredicateGridLookUpEdit.CloseUp
                     TitlePredicateGridLookUpEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.TitlePredicate = TitlePredicateGridLookUpEdit.EditValue.ToString();
+                            ContactItem.TitlePredicate = TitlePredicateGridLookUpEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -77,7 +77,7 @@ namespace Elledex.Forms
                     // TitleAcademicGridLookUpEdit.CloseUp
                     TitleAcademicGridLookUpEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.TitleAcademic = TitleAcademicGridLookUpEdit.EditValue.ToString();
+                            ContactItem.TitleAcademic = TitleAcademicGridLookUpEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
@@ -89,7 +89,7 @@ namespace Elledex.Forms
                     // SuffixComboBoxEdit.CloseUp
                     SuffixComboBoxEdit.GetEventAsObservable<DevExpress.XtraEditors.Controls.CloseUpEventArgs>("CloseUp").Subscribe(_ =>
                         {
-                            ContactItem.Suffix = SuffixComboBoxEdit.EditValue.ToString();
+                            ContactItem.Suffix = SuffixComboBoxEdit.EditValue?.ToString();
                         })
                         .AddToCompositeDisposable(dispColl);
                 }
