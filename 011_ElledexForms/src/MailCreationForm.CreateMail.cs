@@ -66,6 +66,7 @@ namespace Elledex.Forms
                 item.Attachments.AddRangeUnique(GetAttachments());
                 item.Signatures.AddRangeUnique(templates.Select(co => co.Path));
                 item.SetLetterTitle = BarCheckItemMailSendOptionsSetLetterTitle.Checked;
+                this.DialogResult = DialogResult.OK;
             }
             catch (Exception exception)
             {
@@ -73,9 +74,8 @@ namespace Elledex.Forms
             }
             finally
             {
-                // Runs even after an exception, so the caller always gets OK and must cope with a
-                // partly filled item.
-                this.DialogResult = DialogResult.OK;
+                // Runs even after an exception; only a fully filled item returns OK, so the caller
+                // makes no mail from a partly filled one.
                 Close();
             }
         }
