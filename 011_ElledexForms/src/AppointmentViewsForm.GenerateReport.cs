@@ -270,8 +270,10 @@ namespace Elledex.Forms
                             }
                             else if (ReportPreviewAppointmentCtrl.ShowReportPreview(report, currentChartView, repGen, reportCreationTyp, rgInvoiceNow, rgInvoiceID, qqTaskNumbers, qqContactNumbers, printingDocument, this))
                             {
-                                // Termine ohne Vorgangs- / Kontakt-Zuordnung (Trennungsstatus <> 3)
-                                GridViewTermine.ActiveFilterString = $"({GridViewTermine.ActiveFilterString}) AND [{colTerminAbrechnungsStatus.FieldName}] != '{TerminAbrechnungsStatus.Abgerechnet.ToString()}'";
+                                // Termine ohne Vorgangs- / Kontakt-Zuordnung (Trennungsstatus <> 3); with no filter set, the
+                                // condition stands alone.
+                                var notBilledFilter = $"[{colTerminAbrechnungsStatus.FieldName}] != '{TerminAbrechnungsStatus.Abgerechnet.ToString()}'";
+                                GridViewTermine.ActiveFilterString = string.IsNullOrEmpty(GridViewTermine.ActiveFilterString) ? notBilledFilter : $"({GridViewTermine.ActiveFilterString}) AND {notBilledFilter}";
 
                                 if (GridViewTermine.DataRowCount > 0)
                                 {

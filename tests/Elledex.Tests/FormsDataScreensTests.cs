@@ -791,6 +791,43 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void AppointmentsReportSavedFromItsPreviewWithNoFilterListsTheAppointmentsNotBilled()
+        {
+            // A report layout in the appointments' reports folder beside the configuration, and an appointment listed.
+            Core.Common.OIConfig.ConfigPath = Path.Combine(_dir, "Outlook Elledex Config.xml");
+            Core.Common.SetPublicPathMembers();
+            Directory.CreateDirectory(Core.Common.PublicReportsPathAppointment);
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "Appointments", "OI-Stundennachweis.repx"), Path.Combine(Core.Common.PublicReportsPathAppointment, "Stunden.repx"), true);
+            var appointment = (RDOAppointmentItem)_session.GetDefaultFolder(rdoDefaultFolders.olFolderCalendar).Items.Add("IPM.Appointment");
+            appointment.Subject = "Beratung Muster GmbH";
+            appointment.Start = DateTime.Today.AddHours(10);
+            appointment.End = DateTime.Today.AddHours(11);
+            appointment.Save();
+            Core.Common.LoadTblAppointments();
+            for (int i = 0; i < 200 && (Core.Common.flagAppointmentsTableIsFilling || Core.Common.TblAppointments.Rows.Count < 1); i++) System.Threading.Thread.Sleep(100);
+            // Behind the licence: its time module, which gives the view its "Auswertung".
+            Core.Common.ModulElledexTime = true;
+            try
+            {
+                var form = Shown<AppointmentViewsForm>(() => FormConnector.GetInstance().ShowAppointmentsForm());
+                UiThread.Until(() => form.GridViewTermine.RowCount < 1 ? null : "");
+                // "Auswertung" with the layout picked, no filter set in the list; saved from the preview, and with no
+                // activity to the appointment the user keeps it out of the import folder.
+                UiThread.Post(() => form.PopupmenuSelectReport.ItemLinks.Cast<DevExpress.XtraBars.BarItemLink>().Single(l => l.Item.Caption == "Stunden.repx").Item.PerformClick());
+                // The preview tells that it shows the report picked.
+                UiThread.Answer(DialogResult.OK);
+                var designer = UiThread.Open<ReportDesignerForm>();
+                UiThread.Post(() => UserInput.Click(designer, "In Vorgang speichern"));
+                UiThread.Answer(DialogResult.No);
+                // The list then shows the appointments not billed, and says so.
+                Assert.Contains("übersprungen und nun angezeigt", UiThread.Until(() => UiThread.CloseDialogs().FirstOrDefault()));
+                Assert.Equal("[TerminAbrechnungsStatus] != 'Abgerechnet'", UiThread.Run(() => form.GridViewTermine.ActiveFilterString));
+                UiThread.NoDialog();
+            }
+            finally { Core.Common.ModulElledexTime = false; }
+        }
+
+        [Fact]
         public void TasksViewListsTheIndexedActivities()
         {
             // An activity saved as the program saves one, taken into the index as the add-in reports a changed item.
