@@ -34,9 +34,9 @@ namespace Elledex.Core
 			}
 			else
 			{
-				// Selected row handles are read through the list source, and empty IDs are
+				// The selected rows' IDs are read by their row handles, and empty IDs are
 				// dropped.
-				taskIDs = (from r in view.GetSelectedRows() select view.GetListSourceRowCellValue(r, "OITASKID") as string).Where(x => !x.IsEmpty()).ToList();
+				taskIDs = (from r in view.GetSelectedRows() select view.GetRowCellValue(r, "OITASKID") as string).Where(x => !x.IsEmpty()).ToList();
 			}
 			return taskIDs;
 		}
