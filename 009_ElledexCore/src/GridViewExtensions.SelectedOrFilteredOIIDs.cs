@@ -53,7 +53,7 @@ namespace Elledex.Core
 			}
 			else
 			{
-				ids = (from r in view.GetSelectedRows() select view.GetListSourceRowCellValue(r, "OIContactID") as string).Where(x => !x.IsEmpty()).ToList();
+				ids = (from r in view.GetSelectedRows() select view.GetRowCellValue(r, "OIContactID") as string).Where(x => !x.IsEmpty()).ToList();
 			}
 			return ids;
 		}				

@@ -235,7 +235,14 @@ namespace DevExpress.XtraGrid.Views.Base
         }
 
         public object GetRowCellValue(int rowHandle, GridColumn column) => GetRowCellValue(rowHandle, column.FieldName);
-        public object GetListSourceRowCellValue(int listSourceRowIndex, string fieldName) => GetRowCellValue(listSourceRowIndex, fieldName);
+
+        /// <summary>A cell of the data source's row at that index, the rows as the source holds them (before the view's filter).</summary>
+        public object GetListSourceRowCellValue(int listSourceRowIndex, string fieldName)
+        {
+            var rows = GridControl?.DataSource == null ? null : ListBindingHelper.GetList(GridControl.DataSource) as IList;
+            var row = rows != null && listSourceRowIndex >= 0 && listSourceRowIndex < rows.Count ? rows[listSourceRowIndex] : null;
+            return row == null ? null : TypeDescriptor.GetProperties(row).Find(fieldName, true)?.GetValue(row);
+        }
 
         public void DeleteRow(int rowHandle)
         {

@@ -492,6 +492,10 @@ namespace Elledex.Tests
             // The serial document is a Word document with each contact's letter.
             var letters = SaveMailMergeDocument(mailMerge, Path.Combine(_dir, "Rundbrief.docx"));
             Assert.Equal(new[] { "Sehr geehrte/r Mustermann,", "Ihre Muster GmbH ist eingeladen.", "", "Sehr geehrte/r Beispiel,", "Ihre Beispiel AG ist eingeladen." }, letters);
+            // The rows found by the search box: the mail merge takes their contacts (#37).
+            UiThread.Run(() => { mailMerge.Close(); views.GridViewMain.ApplyFindFilter("Beispiel"); });
+            mailMerge = Pick("Gruss");
+            Assert.Equal(new[] { "Beispiel" }, UiThread.Run(() => mailMerge.XpCollectionContacts.Cast<XPOContact>().Select(c => c.LastName).ToList()));
         }
 
         /// <summary>"Seriendokument erstellen" clicked, the document saved as the user names it; its paragraphs' text.</summary>
