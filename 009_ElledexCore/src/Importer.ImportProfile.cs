@@ -110,17 +110,25 @@ namespace Elledex.Core
                 var addMailInfo = new Action<RDOMail>(item => MailInfos.Add(GetMailInfo(item)));
 
                 // Queued entry IDs of newly arrived mails are used only when no import folder is
-                // given; they are dequeued, so each is handled once, and a message that cannot be
-                // opened is logged and skipped.
-                if (entryIDs.Any() & importFolder.IsNull())
+                // given; they are dequeued into the run's own list, from which each profile takes
+                // the mails whose subject fits its filter (as the folder search below matches it),
+                // so each is handled once, and a message that cannot be opened is logged and skipped.
+                if ((entryIDs.Any() || queuedEntryIDs != null) & importFolder.IsNull())
                 {
-                    while (entryIDs.TryDequeue(out var entryID))
+                    queuedEntryIDs = queuedEntryIDs ?? new List<string>();
+                    while (entryIDs.TryDequeue(out var queued))
+                        queuedEntryIDs.Add(queued);
+                    foreach (var entryID in queuedEntryIDs.ToList())
                     {
                         try
                         {
-                            // The subject filter is not applied here, so every queued message is
-                            // read regardless of its subject.
-                            addMailInfo(session.GetMessageFromID(entryID, Missing.Value, Missing.Value));
+                            RDOMail item = session.GetMessageFromID(entryID, Missing.Value, Missing.Value);
+                            var itemSubject = item.Subject ?? "";
+                            if (subject.EndsWith("*") ? itemSubject.StartsWith(subject.Substring(0, subject.Length - 1), StringComparison.CurrentCultureIgnoreCase) : itemSubject.IndexOf(subject, StringComparison.CurrentCultureIgnoreCase) >= 0)
+                            {
+                                addMailInfo(item);
+                                queuedEntryIDs.Remove(entryID);
+                            }
                         }
                         catch (Exception ex)
                         {

@@ -25,6 +25,8 @@ namespace Elledex.Core
         private string EMailFolderPath;
         /// <summary>Entry ids of new mails waiting for the automatic import.</summary>
         private static readonly ConcurrentQueue<string> entryIDs = new ConcurrentQueue<string>();
+        /// <summary>The queued entry ids that this run took and no profile has taken yet (null: the run took none).</summary>
+        private System.Collections.Generic.List<string> queuedEntryIDs;
 
         public void Dispose() => OutlookExtension.ReleaseCom(ref session);
 

@@ -142,6 +142,32 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void AutoImportOfNewMailsGivesEachProfileTheMailsOfItsSubject()
+        {
+            // Two import profiles that file their form mails into folders of their own, and a new mail for each, as the
+            // add-in hands their entry ids on (#38).
+            Core.Common.SetOutlookInstance(new Microsoft.Office.Interop.Outlook.Application());
+            var inbox = RDOExtension.CreateRDOSession(true).GetDefaultFolder(rdoDefaultFolders.olFolderInbox);
+            var folders = new[] { inbox.Folders.Add("Anfragen"), inbox.Folders.Add("Bestellungen") };
+            var settings = new ElledexImportSettings();
+            settings.Profiles.Add(new ElledexImportSettings.Profile { ProfileName = "Anfrage", SubjectFormMail = "Anfrage", DeletedItemsFolderPath = folders[0].FolderPath });
+            settings.Profiles.Add(new ElledexImportSettings.Profile { ProfileName = "Bestellung", SubjectFormMail = "Bestellung", DeletedItemsFolderPath = folders[1].FolderPath });
+            var workingPath = Core.Common.LocalWorkingPath;
+            Core.Common.LocalWorkingPath = _dir;
+            try
+            {
+                settings.Save(Importer.GetLocalImportFilePath());
+                string NewMail(string subject) { var mail = inbox.Items.Add(); mail.Subject = subject; mail.Body = "Name: Mustermann"; mail.Save(); return mail.EntryID; }
+                Importer.StartAutoImportAsync(NewMail("Bestellung 4711") + "," + NewMail("Anfrage Muster GmbH"));
+                string[] Filed(RDOFolder folder) => folder.Items.Cast<RDOMail>().Select(m => m.Subject).ToArray();
+                for (var end = DateTime.Now.AddSeconds(30); Filed(folders[1]).Length == 0 && DateTime.Now < end; System.Threading.Thread.Sleep(500)) { }
+                Assert.Equal(new[] { "Anfrage Muster GmbH" }, Filed(folders[0]));
+                Assert.Equal(new[] { "Bestellung 4711" }, Filed(folders[1]));
+            }
+            finally { Core.Common.LocalWorkingPath = workingPath; }
+        }
+
+        [Fact]
         public void UpdateCheckStartsTheUpdatersCopyWithItsSettings()
         {
             // 009 starts a copy of the updater from the local working folder: it asks the server that the
