@@ -86,6 +86,7 @@ internal static partial class IndexerExtension
         }
         catch (InvalidOperationException ex)
         {
+            throw;
         }
         catch (Exception ex)
         {
