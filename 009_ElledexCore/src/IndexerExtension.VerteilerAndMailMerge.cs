@@ -95,6 +95,7 @@ namespace Elledex.Core
                                 catch (Exception ex)
                                 {
                                     ProjectData.SetProjectError(ex);
+                                    unit.DropChanges();
                                     MiscellaneousExtension.Save(ex, $"OITaskID: {xpoActivity?.OITaskID}");
                                     ProjectData.ClearProjectError();
                                 }
