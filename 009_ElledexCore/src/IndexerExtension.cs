@@ -105,6 +105,7 @@ namespace Elledex.Core
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
+                uow.DropChanges();
                 // Errors mentioning MailMergeContactsActivities are swallowed without being saved.
                 if (!ex.ToString().ContainsEquivalenceTo("MailMergeContactsActivities"))
                 {
