@@ -219,8 +219,9 @@ Der Vorgang wird nun abgebrochen!")
                 // returned instead.
                 return docPathMergedPDF;
             }
-            catch (Exception)
+            catch (Exception exception)
             {
+                exception.Save();
             }
 
             return null;
