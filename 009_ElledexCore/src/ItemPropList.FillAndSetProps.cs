@@ -211,7 +211,7 @@ public partial class ItemPropList : List<MappingItem>
         {
             var ele = (ContactItem)item;
             ele.AdrZustaendigOrg = ele.AdrZustaendig;
-            ele.WebPage = Conversions.ToString(this.FirstOrDefault(p => p.OlPropertyName == "Zustaendig")?.Value);
+            ele.WebPage = Conversions.ToString(GetValueByOlPropertyName("WebPage", ele.WebPage));
         }
         // wenn der Wert leer ist
         var aufnehmer = item.GetValue("OICreator") as string;

@@ -106,6 +106,7 @@ namespace Elledex.Tests
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "M");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Nachname", "Mustermann");
                 UserInput.Type(form.ElledexItemFormLayoutControl, "Geschäftlich", "0711 123456");
+                UserInput.Type(form.ElledexItemFormLayoutControl, "Webseite", "www.muster.example");
                 UserInput.Tick(form.ElledexItemFormLayoutControl, "Postanschrift privat");
                 UserInput.Click(form, "Speichern");
             });
@@ -122,7 +123,7 @@ namespace Elledex.Tests
             UiThread.NoDialog();
             UiThread.Run(() =>
             {
-                Assert.Equal("Muster GmbH", form.CompanyNameTextEdit.Text);
+                Assert.Equal(("Muster GmbH", "www.muster.example"), (form.CompanyNameTextEdit.Text, form.WebPageTextEdit.Text));
                 Assert.Equal(ContactItem.MailingAddressSelection.Home, form.ContactItem.SelectedMailingAddress);
                 // "Speichern unter" and the title show the stored filing name.
                 Assert.Equal(("Muster GmbH (Mustermann, Erika)", "Muster GmbH (Mustermann, Erika)"), (form.FileAsComboxEdit.Text, form.Text));
