@@ -191,9 +191,8 @@ namespace Elledex.Core
 		}
 		public static string ConvertUNCPathToPathDirectMatch(string uncPath)
 		{
-			// All spaces are removed here, so the later space-to-underscore replacement never
-			// finds any.
-			uncPath = uncPath.Trim().Replace(" ", "");
+			// Only the blanks around the path go; those inside a folder or file name stay.
+			uncPath = uncPath.Trim();
 
 			if (string.IsNullOrWhiteSpace(uncPath))
 			{
@@ -202,7 +201,7 @@ namespace Elledex.Core
 
 			try
 			{
-				uncPath = uncPath.Replace(" ", "_").Replace("/", @"\");
+				uncPath = uncPath.Replace("/", @"\");
 
 				// Removing backslashes and the File prefix lets a drive colon land at index 1 even
 				// when written as "File:\\C:\x", so the leading backslashes are kept outside the

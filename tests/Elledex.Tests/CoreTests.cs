@@ -218,6 +218,12 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void DrivePathOfAFileLinkKeepsTheSpacesOfItsFolderNames()
+        {
+            Assert.Equal(@"C:\Kunden Akte\Angebot Muster.docx", RegExWorker.ConvertUNCPathToPathDirectMatch(@"File:\\c:\Kunden Akte\Angebot Muster.docx"));
+        }
+
+        [Fact]
         public void PdfOutsideTheEAkteIsFetchedIntoATempFile()
         {
             // Without the eAkte API (the default API type) a PDF is fetched by its address, here a local file's.
