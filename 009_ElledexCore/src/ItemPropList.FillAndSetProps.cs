@@ -162,7 +162,7 @@ public partial class ItemPropList : List<MappingItem>
                 {
                     // Nested type names use "+" in the stored name. The lookup is case-insensitive
                     // and returns null instead of throwing when the type is not found.
-                    type = Type.GetType(p.TypeName.Replace("+", "."), false, true);
+                    type = Type.GetType(p.TypeName, false, true);
                 }
 
                 // Property zuweisen
