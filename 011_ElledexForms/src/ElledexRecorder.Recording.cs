@@ -136,11 +136,11 @@ namespace Elledex.Forms
                         {
                             // A zero PauseTime means no pause point was set, so the playback
                             // position is taken as the pause point and the new take becomes the
-                            // whole result.
+                            // whole result, or in insert mode goes before the whole recording.
                             if (PauseTime.TotalSeconds == 0)
                             {
                                 PauseTime = new TimeSpan(0, 0, (int)Math.Round(WmpInstanz.Ctlcontrols.currentPosition));
-                                mergedFile = mciRecSoundFilePath;  // am Ende
+                                mergedFile = CurrentRecMode == RecMode.Einfügen ? MergeTwoWavFiles(mciRecSoundFilePath, CurrentRecFile) : mciRecSoundFilePath;  // am Ende
                             }
                             else // Überschreiben -> mit Cut verbinden
                             {

@@ -266,6 +266,34 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void DictationInsertedAtTheStartKeepsTheRecording()
+        {
+            var tone = Path.Combine(_dir, "tone.wav");
+            NAudio.Wave.WaveFileWriter.CreateWaveFile16(tone, new NAudio.Wave.SampleProviders.SignalGenerator(44100, 1) { Frequency = 440, Gain = 0.5 }.Take(TimeSpan.FromSeconds(3)));
+            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", "Mikrofon=" + tone);
+            string recorded = null;
+            var form = UiThread.Run(() =>
+            {
+                var recorder = new ElledexRecorderForm();
+                recorder.RecordFinished += (s, e) => recorded = e.FilePath;
+                recorder.Show();
+                return recorder;
+            });
+            // A take, the player back at its start after it; then "Einfügen" and a second take there.
+            UiThread.Run(() => { form.BarCheckItemJumpToStartAfterRecord.PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
+            Thread.Sleep(1500);
+            UiThread.Run(() => { form.BarButtonItemChangeRecStatus.PerformClick(); form.BarButtonItemModusEinfügen.PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
+            Thread.Sleep(1500);
+            UiThread.Post(() => form.BarButtonItemSaveAndClose.PerformClick());
+            UiThread.Answer(DialogResult.Yes);
+
+            UiThread.Until(() => recorded);
+            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", null);
+            using (var wav = new NAudio.Wave.WaveFileReader(recorded))
+                Assert.True(wav.TotalTime > TimeSpan.FromSeconds(2.5), wav.TotalTime.ToString());
+        }
+
+        [Fact]
         public void RecordedLengthShowsTenthsOfASecondAsTheirHundredths()
         {
             // Under the German culture the program runs in, 12,5 s reads 12:50.
