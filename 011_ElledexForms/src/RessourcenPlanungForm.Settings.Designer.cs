@@ -61,7 +61,7 @@ namespace Elledex.Forms
                     var timelineView = SchedulerControl1.ActiveView as global::DevExpress.XtraScheduler.TimelineView;
                     if (timelineView.IsNotNull())
                     {
-                        timelineView.Scales.ForEach(a => a.Enabled = false);
+                        timelineView.Scales.ForEach(a => a.Enabled = currentView.ActiveViewSelectedIntervalsTimeLine.IfEmpty("").Split(';').Contains(a.TimeSpan.Ticks.ToString()));
                     }
                 }
             }

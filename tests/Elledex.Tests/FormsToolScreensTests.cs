@@ -566,6 +566,31 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void ResourcePlanningsTimelineOpensAgainWithItsScales()
+        {
+            Core.Common.MDB.Users.Add(new MasterData.User { Name = Core.Common.Benutzer, EMail = "planer@example.invalid" });
+            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
+            var form = UiThread.Open<RessourcenPlanungForm>();
+            // The user switches to "Zeitachse", has only the days' scale on and closes the planning.
+            UiThread.Run(() =>
+            {
+                UserInput.Click(form, "Zeitachse");
+                form.SchedulerControl1.TimelineView.Scales[0].Enabled = true;
+                form.SchedulerControl1.TimelineView.Scales[1].Enabled = false;
+                form.Close();
+            });
+            UiThread.Run(() => RessourcenPlanungForm.GetRessourcenPlanungFormInstanceAndShow());
+            form = UiThread.Open<RessourcenPlanungForm>();
+            UiThread.Run(() =>
+            {
+                Assert.Equal(new[] { true, false }, form.SchedulerControl1.TimelineView.Scales.Select(s => s.Enabled));
+                UserInput.Click(form, "Tag");
+                form.Close();
+            });
+            UiThread.NoDialog();
+        }
+
+        [Fact]
         public void UserConfigurationEditsTheProgramsUserConfiguration()
         {
             Core.Common.OIConfigUser.ContactSyncTimeIntervalMin = 60;
