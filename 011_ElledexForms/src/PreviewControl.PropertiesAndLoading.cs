@@ -156,7 +156,7 @@ public partial class PreviewControl : XtraUserControl
                             RichEditControl1.Visible = true;
                             break;
                         }
-                    case ".doc" or ".docx":
+                    case ".doc" or ".docx" or ".odt" or ".ott" or ".oth":
                         {
                             try
                             {
@@ -197,7 +197,7 @@ public partial class PreviewControl : XtraUserControl
                             break;
                         }
                     // Unlike the .doc branch, this one also hides the other viewers.
-                    case ".ppt" or ".pptx" or ".pdf" or ".rm" or ".vsd" or".vsdx":
+                    case ".ppt" or ".pptx" or ".pps" or ".ppsx" or ".pdf" or ".rm" or ".vsd" or".vsdx":
                         {
                             PreviewHandlerHostControl1.FilePath = "";
                             PreviewHandlerHostControl1.UnloadPreview();
@@ -214,7 +214,7 @@ public partial class PreviewControl : XtraUserControl
                         }
                     // The spreadsheet control also handles text and source files; if loading
                     // fails, nothing is made visible.
-                    case ".pps" or ".ppsx" or ".xls" or ".xlsx" or ".csv" or ".ods" or ".xlsm" or ".xlsb" or ".ots" or ".txt" or".odt" or ".ott" or ".oth" or ".h" or ".cs":
+                    case ".xls" or ".xlsx" or ".csv" or ".ods" or ".xlsm" or ".xlsb" or ".ots" or ".txt" or ".h" or ".cs":
                         {
                             try
                             {

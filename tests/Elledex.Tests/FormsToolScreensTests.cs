@@ -188,6 +188,24 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void PreviewShowsASlideshowAndAnOpenDocumentText()
+        {
+            var preview = UiThread.Run(() =>
+            {
+                var control = new PreviewControl { Dock = DockStyle.Fill };
+                new Form { Controls = { control } }.Show();
+                return control;
+            });
+            // The shell's previewer shows them (a spreadsheet can't read them).
+            foreach (var file in new[] { Path.Combine(_dir, "Vortrag.ppsx"), Path.Combine(_dir, "Brief.odt") })
+            {
+                File.WriteAllText(file, "");
+                UiThread.Run(() => preview.LoadFromFile(file));
+                UiThread.Run(() => Assert.True(preview.PreviewHandlerHostControl1.Visible && preview.PreviewHandlerHostControl1.FilePath == file, file));
+            }
+        }
+
+        [Fact]
         public void ResourcePlanningsTimePaneSavesOneAppointmentAfterTheOther()
         {
             // Two coming appointments, as the planning lists them.
