@@ -7,7 +7,7 @@ namespace Elledex.Forms
         {
             Abspielen,
             Anfügen,
-            Anhängen,
+            Anhängen = Anfügen,
             Einfügen,
             Überschreiben
         }

@@ -283,8 +283,10 @@ namespace Elledex.Tests
                 Assert.True(wav.TotalTime > TimeSpan.FromSeconds(0.5), wav.TotalTime.ToString());
         }
 
-        [Fact]
-        public void DictationInsertedAtTheStartKeepsTheRecording()
+        [Theory]
+        [InlineData("Einfügen")]
+        [InlineData("Anfügen")]
+        public void DictationTakenAgainWithThePlayerAtTheStartKeepsTheRecording(string mode)
         {
             var tone = Path.Combine(_dir, "tone.wav");
             NAudio.Wave.WaveFileWriter.CreateWaveFile16(tone, new NAudio.Wave.SampleProviders.SignalGenerator(44100, 1) { Frequency = 440, Gain = 0.5 }.Take(TimeSpan.FromSeconds(3)));
@@ -297,10 +299,10 @@ namespace Elledex.Tests
                 recorder.Show();
                 return recorder;
             });
-            // A take, the player back at its start after it; then "Einfügen" and a second take there.
+            // A take, the player back at its start after it; then the mode and a second take.
             UiThread.Run(() => { form.BarCheckItemJumpToStartAfterRecord.PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
             Thread.Sleep(1500);
-            UiThread.Run(() => { form.BarButtonItemChangeRecStatus.PerformClick(); form.BarButtonItemModusEinfügen.PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
+            UiThread.Run(() => { form.BarButtonItemChangeRecStatus.PerformClick(); (mode == "Einfügen" ? form.BarButtonItemModusEinfügen : form.BarButtonItemModusAnfügen).PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
             Thread.Sleep(1500);
             UiThread.Post(() => form.BarButtonItemSaveAndClose.PerformClick());
             UiThread.Answer(DialogResult.Yes);
