@@ -37,7 +37,7 @@ Partial Public Class AddinModule
 					.Subscribe(Sub(args)
 											 canConnect = True
 											 Inititialize()
-										 End Sub)
+										 End Sub, Sub(ex) ex.Save())
 			End If
 
 		Catch ex As Exception

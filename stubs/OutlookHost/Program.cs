@@ -3,7 +3,8 @@
 // its ProgId attribute, as COM would), hands it the Outlook application of the shared mail store stand-in,
 // and then does what the user and Outlook would, one command a line (arguments first, then standard input):
 //   click <caption or id>      the user clicks that ribbon control or command bar button (in the last inspector opened)
-//   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer)
+//   explorer <folder entry id> Outlook opens an explorer on that folder (NewExplorer); on a folder that is gone
+//                              (its store no longer there) the explorer has no folder that can be read
 //   open <entry id>            the user opens the item in an inspector (InspectorActivate, form regions, the item's Open;
 //                              not cancelled, its window shows and is the active inspector)
 //   send <entry id>            Outlook sends the mail (ItemSend, then the mail goes to the sent items)
@@ -52,7 +53,7 @@ namespace OutlookHost
                         break;
                     case "explorer":
                         dynamic explorer = Activator.CreateInstance(((object)outlook).GetType().Assembly.GetType("Microsoft.Office.Interop.Outlook.Explorer", true));
-                        explorer.CurrentFolder = outlook.Session.GetFolderFromID(arg);
+                        try { explorer.CurrentFolder = outlook.Session.GetFolderFromID(arg); } catch (COMException) { }
                         module.OutlookAppEvents.RaiseNewExplorer(explorer);
                         break;
                     case "send":

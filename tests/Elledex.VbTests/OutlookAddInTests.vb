@@ -95,6 +95,15 @@ Public Class OutlookAddInTests
         Assert.Contains("open of " & mail.EntryID & " cancelled", output)
     End Sub
 
+    ' An explorer whose folder can't be read (its store gone) fails the add-in's wait for the calendar, not Outlook.
+    <Fact>
+    Public Sub Without008_AnExplorerOnAMissingFolder_LeavesOutlookRunning()
+        Dim mail = CType(New Microsoft.Office.Interop.Outlook.Application().CreateItem(OlItemType.olMailItem), MailItem)
+        mail.Save()
+        Dim output = Host("explorer 0000", "wait 6", "save " & mail.EntryID)
+        Assert.Contains("saved " & mail.EntryID, output)
+    End Sub
+
     <Fact>
     Public Sub WithoutConfig_TheAddinStaysInactive_AndStarts008()
         File.Delete(Path.Combine(dir, "home", ".mono", "registry", "CurrentUser", "software", "outlook elledex", "values.xml"))
