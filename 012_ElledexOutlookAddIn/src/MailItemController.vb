@@ -252,12 +252,12 @@ Class MailItemController
                                           Try
                                               If newValue.IsEmptyOrWhiteSpace OrElse Not File.Exists(newValue) Then Exit Sub
 
-                                              ' Pictures are inserted two seconds later on a
-                                              ' background task. Each marker is replaced by an
+                                              ' Pictures are inserted at once, in turn with the
+                                              ' other markers. Each marker is replaced by an
                                               ' inline picture, then the user's selection is put
                                               ' back. If the file is missing, the marker stays in
                                               ' the text.
-                                              Task.Factory.StartNewDelayed(2000, New Action(Sub()
+                                              Call New Action(Sub()
                                                                                                 objSearch.Text = If(replaceTyp = ReplaceBraceTyp.Eckig, "[{0}]".FormatWith(oldValue), "{{{0}}}".FormatWith(oldValue))
                                                                                                 objSearch.ClearFormatting()
                                                                                                 Dim startPos As Integer
@@ -275,7 +275,7 @@ Class MailItemController
                                                                                                     doc.Application.Selection.End = [end]
                                                                                                 End While
 
-                                                                                            End Sub))
+                                                                                            End Sub).Invoke()
                                           Catch ex As Exception
                                           End Try
                                       End Sub
