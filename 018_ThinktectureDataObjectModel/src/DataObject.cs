@@ -347,8 +347,18 @@ namespace Thinktecture.DataObjectModel
 		private bool UndoToBeginEdit()
 		{
 			TraceInformation(TraceId.UndoToBeginEdit);
-			// Works like UndoToPoint but stops after undoing the entry flagged IsEditing.
+			// Works like UndoToPoint but stops after undoing the entry flagged IsEditing. While the
+			// flag is still pending, no change was made since BeginEdit and nothing is undone.
+			if (_isEditing)
+			{
+				return true;
+			}
+			bool isBeginEdit = UndoStack.Count > 0 && UndoStack.Peek().IsEditing;
 			Undo();
+			if (isBeginEdit)
+			{
+				return true;
+			}
 			if (UndoStack.Count > 0)
 			{
 				if (UndoStack.Peek().IsEditing)

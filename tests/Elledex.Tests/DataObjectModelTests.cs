@@ -63,6 +63,24 @@ namespace Elledex.Tests
         }
 
         [Fact]
+        public void CancelEditUndoesOnlyTheChangesSinceBeginEdit()
+        {
+            var person = new Person { Name = "Bob", Age = 5 };
+            IEditableObject edit = person;
+            person.BeginEdit();
+            person.Name = "Robert";
+            edit.BeginEdit();
+            edit.CancelEdit();
+            Assert.Equal("Robert", person.Name);
+
+            edit.BeginEdit();
+            person.Age = 6;
+            edit.CancelEdit();
+            Assert.Equal(5, person.Age);
+            Assert.Equal("Robert", person.Name);
+        }
+
+        [Fact]
         public void RolledBackTransactionUndoesItsChanges()
         {
             var person = new Person { Name = "Bob", Age = 5 };
