@@ -643,7 +643,19 @@ namespace Thinktecture.DataObjectModel
 
     private bool UndoToBeginEdit()
     {
+      if (_isEditing)
+      {
+        return true;
+      }
+
+      UndoListOperation<T> top = UndoStack.Count > 0 ? UndoStack.Peek() : UndoListOperation<T>.Empty;
+
       Undo();
+
+      if (!top.IsEmpty && top.IsEditing)
+      {
+        return true;
+      }
 
       UndoListOperation<T> peek = UndoStack.Count > 0 ? UndoStack.Peek() : UndoListOperation<T>.Empty;
 

@@ -78,6 +78,19 @@ namespace Elledex.Tests
             edit.CancelEdit();
             Assert.Equal(5, person.Age);
             Assert.Equal("Robert", person.Name);
+
+            // An item of a list: the list's undo stack serves the cancel.
+            var list = People();
+            IEditableObject row = list[1];
+            list.BeginEdit();
+            list[0].Name = "Bobby";
+            row.BeginEdit();
+            row.CancelEdit();
+            row.BeginEdit();
+            list[1].Age = 8;
+            row.CancelEdit();
+            Assert.Equal(7, list[1].Age);
+            Assert.Equal("Bobby", list[0].Name);
         }
 
         [Fact]
