@@ -969,7 +969,7 @@ namespace Thinktecture.DataObjectModel
 					// Only the property being undone is compared with its recorded original. An
 					// Insert or Delete state is never changed here.
 					if (OriginalValues.ContainsKey(op.PropertyName) && 
-						OriginalValues[op.PropertyName].Equals(op.PropertyValue) && 
+						Equals(OriginalValues[op.PropertyName], op.PropertyValue) && 
 						State != DataObjectStateType.Insert && 
 						State != DataObjectStateType.Delete)
 					{

@@ -60,6 +60,11 @@ namespace Elledex.Tests
             Assert.Equal("Robert", person.Name);
             Assert.Equal(5, person.Age);
             Assert.Equal(DataObjectStateType.Update, person.State);
+            // A null original is put back too.
+            person.Ort = "Bonn";
+            person.Undo();
+            Assert.Null(person.Ort);
+            Assert.Equal(DataObjectEditMode.Edit, person.Mode);
         }
 
         [Fact]
