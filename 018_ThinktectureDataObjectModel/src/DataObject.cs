@@ -966,10 +966,10 @@ namespace Thinktecture.DataObjectModel
 				{
 					ReflectionHelper.SetPropertyValue(op.PropertyName, op.PropertyValue, this);
 
-					// Only the property being undone is compared with its recorded original. An
-					// Insert or Delete state is never changed here.
+					// The state goes back to Unchanged once every property with a recorded original
+					// holds it again. An Insert or Delete state is never changed here.
 					if (OriginalValues.ContainsKey(op.PropertyName) && 
-						Equals(OriginalValues[op.PropertyName], op.PropertyValue) && 
+						OriginalValues.All(original => Equals(original.Value, ReflectionHelper.GetPropertyValue(original.Key, this))) && 
 						State != DataObjectStateType.Insert && 
 						State != DataObjectStateType.Delete)
 					{

@@ -52,6 +52,7 @@ namespace Elledex.Tests
 
             person.Undo();
             Assert.Equal(5, person.Age);
+            Assert.Equal(DataObjectStateType.Update, person.State);
             person.Undo();
             Assert.Equal("Bob", person.Name);
             Assert.Equal(DataObjectStateType.Unchanged, person.State);
