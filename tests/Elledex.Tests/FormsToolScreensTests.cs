@@ -257,30 +257,42 @@ namespace Elledex.Tests
                 f => File.GetLastWriteTime(f) >= started && File.ReadAllText(f).Contains("TimerControl"));
         }
 
-        [Fact]
-        public void DictationIsRecordedToAWaveFile()
+        private string _recorded;
+
+        // The stand-in microphone (stubs/NAudio) plays a tone from a WAV file; the recorder is opened on it.
+        private ElledexRecorderForm OpenRecorderOnATone()
         {
-            // The stand-in microphone (stubs/NAudio) plays a tone from a WAV file.
             var tone = Path.Combine(_dir, "tone.wav");
             NAudio.Wave.WaveFileWriter.CreateWaveFile16(tone, new NAudio.Wave.SampleProviders.SignalGenerator(44100, 1) { Frequency = 440, Gain = 0.5 }.Take(TimeSpan.FromSeconds(3)));
             Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", "Mikrofon=" + tone);
-            string recorded = null;
-            var form = UiThread.Run(() =>
+            return UiThread.Run(() =>
             {
                 var recorder = new ElledexRecorderForm();
-                recorder.RecordFinished += (s, e) => recorded = e.FilePath;
+                recorder.RecordFinished += (s, e) => _recorded = e.FilePath;
                 recorder.Show();
                 return recorder;
             });
-            UiThread.Run(() => form.BarButtonItemChangeRecStatus.PerformClick());
-            Thread.Sleep(1500);
+        }
+
+        // "Speichern und Schließen", answered Yes; the file handed on is longer than the given seconds.
+        private void AssertSavedRecordingIsLongerThan(ElledexRecorderForm form, double seconds)
+        {
             UiThread.Post(() => form.BarButtonItemSaveAndClose.PerformClick());
             UiThread.Answer(DialogResult.Yes);
 
-            UiThread.Until(() => recorded);
+            UiThread.Until(() => _recorded);
             Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", null);
-            using (var wav = new NAudio.Wave.WaveFileReader(recorded))
-                Assert.True(wav.TotalTime > TimeSpan.FromSeconds(0.5), wav.TotalTime.ToString());
+            using (var wav = new NAudio.Wave.WaveFileReader(_recorded))
+                Assert.True(wav.TotalTime > TimeSpan.FromSeconds(seconds), wav.TotalTime.ToString());
+        }
+
+        [Fact]
+        public void DictationIsRecordedToAWaveFile()
+        {
+            var form = OpenRecorderOnATone();
+            UiThread.Run(() => form.BarButtonItemChangeRecStatus.PerformClick());
+            Thread.Sleep(1500);
+            AssertSavedRecordingIsLongerThan(form, 0.5);
         }
 
         [Theory]
@@ -288,29 +300,13 @@ namespace Elledex.Tests
         [InlineData("Anfügen")]
         public void DictationTakenAgainWithThePlayerAtTheStartKeepsTheRecording(string mode)
         {
-            var tone = Path.Combine(_dir, "tone.wav");
-            NAudio.Wave.WaveFileWriter.CreateWaveFile16(tone, new NAudio.Wave.SampleProviders.SignalGenerator(44100, 1) { Frequency = 440, Gain = 0.5 }.Take(TimeSpan.FromSeconds(3)));
-            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", "Mikrofon=" + tone);
-            string recorded = null;
-            var form = UiThread.Run(() =>
-            {
-                var recorder = new ElledexRecorderForm();
-                recorder.RecordFinished += (s, e) => recorded = e.FilePath;
-                recorder.Show();
-                return recorder;
-            });
+            var form = OpenRecorderOnATone();
             // A take, the player back at its start after it; then the mode and a second take.
             UiThread.Run(() => { form.BarCheckItemJumpToStartAfterRecord.PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
             Thread.Sleep(1500);
             UiThread.Run(() => { form.BarButtonItemChangeRecStatus.PerformClick(); (mode == "Einfügen" ? form.BarButtonItemModusEinfügen : form.BarButtonItemModusAnfügen).PerformClick(); form.BarButtonItemChangeRecStatus.PerformClick(); });
             Thread.Sleep(1500);
-            UiThread.Post(() => form.BarButtonItemSaveAndClose.PerformClick());
-            UiThread.Answer(DialogResult.Yes);
-
-            UiThread.Until(() => recorded);
-            Environment.SetEnvironmentVariable("NAUDIO_CAPTURE_DEVICES", null);
-            using (var wav = new NAudio.Wave.WaveFileReader(recorded))
-                Assert.True(wav.TotalTime > TimeSpan.FromSeconds(2.5), wav.TotalTime.ToString());
+            AssertSavedRecordingIsLongerThan(form, 2.5);
         }
 
         [Fact]
