@@ -594,6 +594,8 @@ namespace Elledex.Tests
             Core.Common.MDB = null;
             UiThread.Post(() => Initializations.ReadMDB());
             UiThread.Answer(DialogResult.OK);
+            // The first read ends only once its message is gone; a read before that returns at once.
+            UiThread.Until(() => Application.OpenForms.Cast<Form>().Any(f => f.GetType().Name == "MessageBoxForm") ? null : "closed");
             // The path given again, the next read (as on closing the master data screen) loads the master data.
             Core.Common.OIConfig.MasterDataPath = path;
             UiThread.Run(() => Initializations.ReadMDB(0));
